@@ -1,0 +1,64 @@
+Partial Class OrdiniDaSaldare
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents _tabDaSaldare As System.Windows.Forms.TabControl
+    Friend WithEvents _pgIntestazione As System.Windows.Forms.TabPage
+    Friend WithEvents _gbEmittente As System.Windows.Forms.GroupBox
+    Friend WithEvents _cmbDeposito As System.Windows.Forms.ComboBox
+    Friend WithEvents _cmbAzienda As System.Windows.Forms.ComboBox
+    Friend WithEvents _lblAzienda As System.Windows.Forms.Label
+    Friend WithEvents _lblDeposito As System.Windows.Forms.Label
+    Friend WithEvents _gbInfoDDT As System.Windows.Forms.GroupBox
+    Friend WithEvents _dtpDataDDT As System.Windows.Forms.DateTimePicker
+    Friend WithEvents _lblDataDDT As System.Windows.Forms.Label
+    Friend WithEvents _dtpDataEvasione As System.Windows.Forms.DateTimePicker
+    Friend WithEvents _txtNumeroDDT As System.Windows.Forms.TextBox
+    Friend WithEvents _lblNumeroDDT As System.Windows.Forms.Label
+    Friend WithEvents _lblDataEvasione As System.Windows.Forms.Label
+    Friend WithEvents _gbInfoFornitori As System.Windows.Forms.GroupBox
+    Friend WithEvents _cmbPagamenti As System.Windows.Forms.ComboBox
+    Friend WithEvents _lblTipologiaPagamento As System.Windows.Forms.Label
+    Friend WithEvents _gbIntestazioneOrdini As System.Windows.Forms.GroupBox
+    Friend WithEvents _dtpDataCreazione As System.Windows.Forms.DateTimePicker
+    Friend WithEvents _txtNOrdPrec As System.Windows.Forms.TextBox
+    Friend WithEvents _lblNumOrdPrec As System.Windows.Forms.Label
+    Friend WithEvents _txtNOrd As System.Windows.Forms.TextBox
+    Friend WithEvents _txtDenFornitore As System.Windows.Forms.TextBox
+    Friend WithEvents _lblDenominazione As System.Windows.Forms.Label
+    Friend WithEvents _lblDataCreazione As System.Windows.Forms.Label
+    Friend WithEvents _lblNumOrdine As System.Windows.Forms.Label
+    Friend WithEvents _pgInsert As System.Windows.Forms.TabPage
+    Friend WithEvents _txtInsertTotOrdine As System.Windows.Forms.TextBox
+    Friend WithEvents _gbInserimentoArt As System.Windows.Forms.GroupBox
+    Friend WithEvents _txtQtaDaSaldare As System.Windows.Forms.TextBox
+    Friend WithEvents _chkDaSaldare As System.Windows.Forms.CheckBox
+    Friend WithEvents _lblQtaDaSaldare As System.Windows.Forms.Label
+    Friend WithEvents _txtBarcodeArticolo As System.Windows.Forms.TextBox
+    Friend WithEvents _lstClienti As System.Windows.Forms.ListBox
+    Friend WithEvents _lstDenominazioneArticolo As System.Windows.Forms.ListBox
+    Friend WithEvents _lstCodiceArtForn As System.Windows.Forms.ListBox
+    Friend WithEvents _cmbClienti As System.Windows.Forms.ComboBox
+    Friend WithEvents _lblCliente As System.Windows.Forms.Label
+    Friend WithEvents _cmbUnita As System.Windows.Forms.ComboBox
+    Friend WithEvents _lblUdm As System.Windows.Forms.Label
+    Friend WithEvents _txtQta As System.Windows.Forms.TextBox
+    Friend WithEvents _lblQta As System.Windows.Forms.Label
+    Friend WithEvents _txtPrzTot As System.Windows.Forms.TextBox
+    Friend WithEvents _lblPreTot As System.Windows.Forms.Label
+    Friend WithEvents _txtPrzAcq As System.Windows.Forms.TextBox
+    Friend WithEvents _lblPreUni As System.Windows.Forms.Label
+    Friend WithEvents _lblCodiceBarre As System.Windows.Forms.Label
+    Friend WithEvents _txtDenArticolo As System.Windows.Forms.TextBox
+    Friend WithEvents _txtCodArtForn As System.Windows.Forms.TextBox
+    Friend WithEvents _lblCodice As System.Windows.Forms.Label
+    Friend WithEvents _lblDenArticolo As System.Windows.Forms.Label
+    Friend WithEvents _lblIntertTotOrdine As System.Windows.Forms.Label
+    Friend WithEvents _gbInfoArt As System.Windows.Forms.GroupBox
+    Friend WithEvents _txtAgio As System.Windows.Forms.TextBox
+    Friend WithEvents _lblAGIO As System.Windows.Forms.Label
+    Friend WithEvents _txtPrzVendita As System.Windows.Forms.TextBox
+    Friend WithEvents _chkInPromozione As System.Windows.Forms.CheckBox
+    Friend WithEvents _lblPreUniVendita As System.Windows.Forms.Label
+    Friend WithEvents _cmbInsertOrdineSelezionato As System.Windows.Forms.ComboBox
+
+End Class

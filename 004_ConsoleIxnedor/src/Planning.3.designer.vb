@@ -1,0 +1,49 @@
+Partial Class Planning
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents _pcbM01G22 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM01G23 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM01G18 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM01G21 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM01G19 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM01G17 As System.Windows.Forms.PictureBox
+    Friend WithEvents _panel02 As System.Windows.Forms.Panel
+    Friend WithEvents _pcbM02G28 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G16 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G30 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G12 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G31 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G14 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G26 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G15 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G29 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G10 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G27 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G13 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G25 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G11 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G24 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G09 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G20 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G08 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G22 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G04 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G23 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G06 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G18 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G07 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G21 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G02 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G19 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G05 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G17 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G03 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM02G01 As System.Windows.Forms.PictureBox
+    Friend WithEvents _panel03 As System.Windows.Forms.Panel
+    Friend WithEvents _pcbM03G28 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G16 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G30 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G12 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G31 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G14 As System.Windows.Forms.PictureBox
+End Class

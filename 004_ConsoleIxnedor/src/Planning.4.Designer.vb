@@ -1,0 +1,49 @@
+Partial Class Planning
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents _pcbM03G26 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G15 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G29 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G10 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G27 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G13 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G25 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G11 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G24 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G09 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G20 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G08 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G22 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G04 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G23 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G06 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G18 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G07 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G21 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G02 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G19 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G05 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G17 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G03 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM03G01 As System.Windows.Forms.PictureBox
+    Friend WithEvents _panel04 As System.Windows.Forms.Panel
+    Friend WithEvents _pcbM04G28 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G16 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G30 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G12 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G31 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G14 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G26 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G15 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G29 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G10 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G27 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G13 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G25 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G11 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G24 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G09 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G20 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G08 As System.Windows.Forms.PictureBox
+    Friend WithEvents _pcbM04G22 As System.Windows.Forms.PictureBox
+End Class

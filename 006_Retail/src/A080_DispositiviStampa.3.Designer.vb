@@ -1,0 +1,63 @@
+Partial Class A080_DispositiviStampa
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _lsvCategorieInfoSec As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader13 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader14 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader15 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents _rdbProspetti As System.Windows.Forms.RadioButton
+    Friend WithEvents _btnAggiungiATutteCategorieLiberePreconto As System.Windows.Forms.Button
+    Friend WithEvents _lsvCategorieProspetti As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents _rdbPreconti As System.Windows.Forms.RadioButton
+    Friend WithEvents _rdbScontrini As System.Windows.Forms.RadioButton
+    Friend WithEvents _lsvCategoriePreconti As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader16 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader17 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader18 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader19 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents _btnRimuoviTutteCategorie As System.Windows.Forms.Button
+    Friend WithEvents _btnAggiungiATutteCategorieLibere As System.Windows.Forms.Button
+    Friend WithEvents _lsvCategorieRegistratori As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents _lblGiallo As System.Windows.Forms.Label
+    Friend WithEvents _lblRosso As System.Windows.Forms.Label
+    Friend WithEvents _lblVerde As System.Windows.Forms.Label
+    Friend WithEvents _lblCeleste As System.Windows.Forms.Label
+    Friend WithEvents _lblViola As System.Windows.Forms.Label
+    Friend WithEvents _tbpSuddivisioneComande As System.Windows.Forms.TabPage
+    Friend WithEvents _btnResetSuddivisione As System.Windows.Forms.Button
+    Friend WithEvents _lsvSuddivisioneComande As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader26 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader27 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader28 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents _tbpImpostazioni As System.Windows.Forms.TabPage
+    Friend WithEvents _txtCodaProspetto As System.Windows.Forms.TextBox
+    Friend WithEvents _lblCodaProspetto As System.Windows.Forms.Label
+    Friend WithEvents _btnSalvaImpostazioniProspetto As System.Windows.Forms.Button
+    Friend WithEvents _lblIntestazioneProspetto As System.Windows.Forms.Label
+    Friend WithEvents _txtIntestazioneProspetto As System.Windows.Forms.TextBox
+    Friend WithEvents _lsvRegCassa As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents _chkVisualizzaArticoliDisplay As System.Windows.Forms.CheckBox
+    Friend WithEvents _btnDefault As System.Windows.Forms.Button
+    Friend WithEvents _txtCodicePostazione As System.Windows.Forms.TextBox
+    Friend WithEvents _btnChiudi As System.Windows.Forms.Button
+    Friend WithEvents _lblCodice As System.Windows.Forms.Label
+    Friend WithEvents _fbdPath As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents _rdbComandeRisto As System.Windows.Forms.RadioButton
+    Friend WithEvents _lblBianca As System.Windows.Forms.Label
+    Friend WithEvents _lsvCategorieComandeRisto As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader24 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader25 As System.Windows.Forms.ColumnHeader
+
+End Class

@@ -1,0 +1,74 @@
+Partial Class A140_Impostazioni
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents _tb_impostazioni As System.Windows.Forms.TabControl
+    Friend WithEvents _tb_generali As System.Windows.Forms.TabPage
+    Friend WithEvents _tb_specifici As System.Windows.Forms.TabPage
+    Friend WithEvents _pct As System.Windows.Forms.PictureBox
+    Friend WithEvents _lbl_skin As System.Windows.Forms.Label
+    Friend WithEvents _cmb_skin As System.Windows.Forms.ComboBox
+    Friend WithEvents _lbl_prov As System.Windows.Forms.Label
+    Friend WithEvents _lbl_citta As System.Windows.Forms.Label
+    Friend WithEvents _lbl_cap As System.Windows.Forms.Label
+    Friend WithEvents _txt_via As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_cap As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_citta As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_prov As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_rag_soc As System.Windows.Forms.TextBox
+    Friend WithEvents _lbl_via As System.Windows.Forms.Label
+    Friend WithEvents _lbl_rag_soc As System.Windows.Forms.Label
+    Friend WithEvents _cmb_lingua As System.Windows.Forms.ComboBox
+    Friend WithEvents _lbl_lingua As System.Windows.Forms.Label
+    Friend WithEvents _gb_intestazione As System.Windows.Forms.GroupBox
+    Friend WithEvents _chk_decimali As System.Windows.Forms.CheckBox
+    Friend WithEvents _chk_login As System.Windows.Forms.CheckBox
+
+    Friend WithEvents _gb_tabacchi As System.Windows.Forms.GroupBox
+    Friend WithEvents _lbl_riv As System.Windows.Forms.Label
+    Friend WithEvents _lbl_comune As System.Windows.Forms.Label
+    Friend WithEvents _lbl_codcliente As System.Windows.Forms.Label
+    Friend WithEvents _lbl_deposito As System.Windows.Forms.Label
+
+    Friend WithEvents _txt_nome As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_comune As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_cognome As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_tel As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_codcliente As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_deposito As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents _lbl_tel As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents _txt_riv As System.Windows.Forms.TextBox
+    Friend WithEvents _txt_nome_file_xls As System.Windows.Forms.TextBox
+    Friend WithEvents _lbl_nome_file_xls As System.Windows.Forms.Label
+    Friend WithEvents _txt_percorso_xls As System.Windows.Forms.TextBox
+    Friend WithEvents _lbl_percorso_xls As System.Windows.Forms.Label
+    Friend WithEvents _txt_n_conf As System.Windows.Forms.TextBox
+    Friend WithEvents _lbl_n_conf As System.Windows.Forms.Label
+    Friend WithEvents _txt_livello_giac As System.Windows.Forms.TextBox
+    Friend WithEvents _lbl_livello_giac As System.Windows.Forms.Label
+    Friend WithEvents _gb_confezioni As System.Windows.Forms.GroupBox
+    Friend WithEvents _gb_impogenerali As System.Windows.Forms.GroupBox
+    Friend WithEvents _bnAnnulla As System.Windows.Forms.Button
+    Friend WithEvents _bnAggiorna As System.Windows.Forms.Button
+    Friend WithEvents _lbl_limite_scontrino As System.Windows.Forms.Label
+    Friend WithEvents _txt_limite_scontrino As System.Windows.Forms.TextBox
+    Friend WithEvents _chk_esporta_su_excel As System.Windows.Forms.CheckBox
+    Friend WithEvents _chk_leggi_bilance As System.Windows.Forms.CheckBox
+    Friend WithEvents _chk_conteggio_cassa As System.Windows.Forms.CheckBox
+    Friend WithEvents _tb_operazioniArchivi As System.Windows.Forms.TabPage
+    Friend WithEvents _gb_annullaDocumento As System.Windows.Forms.GroupBox
+    Friend WithEvents _txt_numero_doc As System.Windows.Forms.TextBox
+    Friend WithEvents _NumDoc As System.Windows.Forms.Label
+    Friend WithEvents _cmb_tipoDoc As System.Windows.Forms.ComboBox
+    Friend WithEvents _tipoDoc As System.Windows.Forms.Label
+    Friend WithEvents _tb_specifici2 As System.Windows.Forms.TabPage
+    Friend WithEvents _gb_valoriBollati As System.Windows.Forms.GroupBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents _txt_vbfax As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents _txt_vb_mail As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents _txt_vb_cell As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,480 @@
+Option Strict Off
+Option Explicit On
+
+Partial Public Class MIVODORDataSet
+    Inherits Global.System.Data.DataSet
+    
+    Partial Public Class SP_REPORT_ANAGRAFICA_OPERATORIDataTable
+        Inherits Global.System.Data.DataTable
+        Implements Global.System.Collections.IEnumerable
+        
+        Public Event SP_REPORT_ANAGRAFICA_OPERATORIRowChanged As SP_REPORT_ANAGRAFICA_OPERATORIRowChangeEventHandler
+        
+        Public Event SP_REPORT_ANAGRAFICA_OPERATORIRowDeleted As SP_REPORT_ANAGRAFICA_OPERATORIRowChangeEventHandler
+        
+        Public Event SP_REPORT_ANAGRAFICA_OPERATORIRowDeleting As SP_REPORT_ANAGRAFICA_OPERATORIRowChangeEventHandler
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Sub AddSP_REPORT_ANAGRAFICA_OPERATORIRow(ByVal row As SP_REPORT_ANAGRAFICA_OPERATORIRow)
+            Me.Rows.Add(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Function AddSP_REPORT_ANAGRAFICA_OPERATORIRow(ByVal CODICE As String, ByVal DENOMINAZIONE As String, ByVal COGNOME As String, ByVal NOME As String, ByVal INDIRIZZO As String, ByVal CITTA As String, ByVal CODFISC As String, ByVal PIVA As String, ByVal TELEFONO As String, ByVal FAX As String, ByVal CELLULARE As String, ByVal MAIL As String, ByVal WEB As String, ByVal BARCODE As String) As SP_REPORT_ANAGRAFICA_OPERATORIRow
+            Dim rowSP_REPORT_ANAGRAFICA_OPERATORIRow As SP_REPORT_ANAGRAFICA_OPERATORIRow = CType(Me.NewRow,SP_REPORT_ANAGRAFICA_OPERATORIRow)
+            Dim columnValuesArray() As Object = New Object() {CODICE, DENOMINAZIONE, COGNOME, NOME, INDIRIZZO, CITTA, CODFISC, PIVA, TELEFONO, FAX, CELLULARE, MAIL, WEB, BARCODE}
+            rowSP_REPORT_ANAGRAFICA_OPERATORIRow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowSP_REPORT_ANAGRAFICA_OPERATORIRow)
+            Return rowSP_REPORT_ANAGRAFICA_OPERATORIRow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function FindByCODICE(ByVal CODICE As String) As SP_REPORT_ANAGRAFICA_OPERATORIRow
+            Return CType(Me.Rows.Find(New Object() {CODICE}),SP_REPORT_ANAGRAFICA_OPERATORIRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
+            Return Me.Rows.GetEnumerator
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overrides Function Clone() As Global.System.Data.DataTable
+            Dim cln As SP_REPORT_ANAGRAFICA_OPERATORIDataTable = CType(MyBase.Clone,SP_REPORT_ANAGRAFICA_OPERATORIDataTable)
+            cln.InitVars
+            Return cln
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New SP_REPORT_ANAGRAFICA_OPERATORIDataTable
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columnCODICE = MyBase.Columns("CODICE")
+            Me.columnDENOMINAZIONE = MyBase.Columns("DENOMINAZIONE")
+            Me.columnCOGNOME = MyBase.Columns("COGNOME")
+            Me.columnNOME = MyBase.Columns("NOME")
+            Me.columnINDIRIZZO = MyBase.Columns("INDIRIZZO")
+            Me.columnCITTA = MyBase.Columns("CITTA")
+            Me.columnCODFISC = MyBase.Columns("CODFISC")
+            Me.columnPIVA = MyBase.Columns("PIVA")
+            Me.columnTELEFONO = MyBase.Columns("TELEFONO")
+            Me.columnFAX = MyBase.Columns("FAX")
+            Me.columnCELLULARE = MyBase.Columns("CELLULARE")
+            Me.columnMAIL = MyBase.Columns("MAIL")
+            Me.columnWEB = MyBase.Columns("WEB")
+            Me.columnBARCODE = MyBase.Columns("BARCODE")
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columnCODICE = New Global.System.Data.DataColumn("CODICE", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnCODICE)
+            Me.columnDENOMINAZIONE = New Global.System.Data.DataColumn("DENOMINAZIONE", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnDENOMINAZIONE)
+            Me.columnCOGNOME = New Global.System.Data.DataColumn("COGNOME", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnCOGNOME)
+            Me.columnNOME = New Global.System.Data.DataColumn("NOME", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNOME)
+            Me.columnINDIRIZZO = New Global.System.Data.DataColumn("INDIRIZZO", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnINDIRIZZO)
+            Me.columnCITTA = New Global.System.Data.DataColumn("CITTA", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnCITTA)
+            Me.columnCODFISC = New Global.System.Data.DataColumn("CODFISC", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnCODFISC)
+            Me.columnPIVA = New Global.System.Data.DataColumn("PIVA", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnPIVA)
+            Me.columnTELEFONO = New Global.System.Data.DataColumn("TELEFONO", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnTELEFONO)
+            Me.columnFAX = New Global.System.Data.DataColumn("FAX", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnFAX)
+            Me.columnCELLULARE = New Global.System.Data.DataColumn("CELLULARE", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnCELLULARE)
+            Me.columnMAIL = New Global.System.Data.DataColumn("MAIL", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnMAIL)
+            Me.columnWEB = New Global.System.Data.DataColumn("WEB", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWEB)
+            Me.columnBARCODE = New Global.System.Data.DataColumn("BARCODE", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnBARCODE)
+            Me.Constraints.Add(New Global.System.Data.UniqueConstraint("Constraint1", New Global.System.Data.DataColumn() {Me.columnCODICE}, true))
+            Me.columnCODICE.AllowDBNull = false
+            Me.columnCODICE.Unique = true
+            Me.columnCODICE.MaxLength = 16
+            Me.columnDENOMINAZIONE.AllowDBNull = false
+            Me.columnDENOMINAZIONE.MaxLength = 100
+            Me.columnCOGNOME.AllowDBNull = false
+            Me.columnCOGNOME.MaxLength = 100
+            Me.columnNOME.AllowDBNull = false
+            Me.columnNOME.MaxLength = 100
+            Me.columnINDIRIZZO.MaxLength = 50
+            Me.columnCITTA.MaxLength = 50
+            Me.columnCODFISC.MaxLength = 16
+            Me.columnPIVA.MaxLength = 11
+            Me.columnTELEFONO.MaxLength = 15
+            Me.columnFAX.MaxLength = 15
+            Me.columnCELLULARE.MaxLength = 50
+            Me.columnMAIL.MaxLength = 100
+            Me.columnWEB.MaxLength = 100
+            Me.columnBARCODE.MaxLength = 13
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function NewSP_REPORT_ANAGRAFICA_OPERATORIRow() As SP_REPORT_ANAGRAFICA_OPERATORIRow
+            Return CType(Me.NewRow,SP_REPORT_ANAGRAFICA_OPERATORIRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
+            Return New SP_REPORT_ANAGRAFICA_OPERATORIRow(builder)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function GetRowType() As Global.System.Type
+            Return GetType(SP_REPORT_ANAGRAFICA_OPERATORIRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanged(e)
+            RaiseEvent SP_REPORT_ANAGRAFICA_OPERATORIRowChanged(Me, New SP_REPORT_ANAGRAFICA_OPERATORIRowChangeEvent(CType(e.Row,SP_REPORT_ANAGRAFICA_OPERATORIRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanging(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanging(e)
+            RaiseEvent SP_REPORT_ANAGRAFICA_OPERATORIRowChanging(Me, New SP_REPORT_ANAGRAFICA_OPERATORIRowChangeEvent(CType(e.Row,SP_REPORT_ANAGRAFICA_OPERATORIRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleted(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleted(e)
+            RaiseEvent SP_REPORT_ANAGRAFICA_OPERATORIRowDeleted(Me, New SP_REPORT_ANAGRAFICA_OPERATORIRowChangeEvent(CType(e.Row,SP_REPORT_ANAGRAFICA_OPERATORIRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleting(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleting(e)
+            RaiseEvent SP_REPORT_ANAGRAFICA_OPERATORIRowDeleting(Me, New SP_REPORT_ANAGRAFICA_OPERATORIRowChangeEvent(CType(e.Row,SP_REPORT_ANAGRAFICA_OPERATORIRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub RemoveSP_REPORT_ANAGRAFICA_OPERATORIRow(ByVal row As SP_REPORT_ANAGRAFICA_OPERATORIRow)
+            Me.Rows.Remove(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Shared Function GetTypedTableSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
+            Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType
+            Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence
+            Dim ds As MIVODORDataSet = New MIVODORDataSet
+            Dim any1 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny
+            any1.Namespace = "http://www.w3.org/2001/XMLSchema"
+            any1.MinOccurs = New Decimal(0)
+            any1.MaxOccurs = Decimal.MaxValue
+            any1.ProcessContents = Global.System.Xml.Schema.XmlSchemaContentProcessing.Lax
+            sequence.Items.Add(any1)
+            Dim any2 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny
+            any2.Namespace = "urn:schemas-microsoft-com:xml-diffgram-v1"
+            any2.MinOccurs = New Decimal(1)
+            any2.ProcessContents = Global.System.Xml.Schema.XmlSchemaContentProcessing.Lax
+            sequence.Items.Add(any2)
+            Dim attribute1 As Global.System.Xml.Schema.XmlSchemaAttribute = New Global.System.Xml.Schema.XmlSchemaAttribute
+            attribute1.Name = "namespace"
+            attribute1.FixedValue = ds.Namespace
+            type.Attributes.Add(attribute1)
+            Dim attribute2 As Global.System.Xml.Schema.XmlSchemaAttribute = New Global.System.Xml.Schema.XmlSchemaAttribute
+            attribute2.Name = "tableTypeName"
+            attribute2.FixedValue = "SP_REPORT_ANAGRAFICA_OPERATORIDataTable"
+            type.Attributes.Add(attribute2)
+            type.Particle = sequence
+            Dim dsSchema As Global.System.Xml.Schema.XmlSchema = ds.GetSchemaSerializable
+            If xs.Contains(dsSchema.TargetNamespace) Then
+                Dim s1 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream
+                Dim s2 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream
+                Try 
+                    Dim schema As Global.System.Xml.Schema.XmlSchema = Nothing
+                    dsSchema.Write(s1)
+                    Dim schemas As Global.System.Collections.IEnumerator = xs.Schemas(dsSchema.TargetNamespace).GetEnumerator
+                    Do While schemas.MoveNext
+                        schema = CType(schemas.Current,Global.System.Xml.Schema.XmlSchema)
+                        s2.SetLength(0)
+                        schema.Write(s2)
+                        If (s1.Length = s2.Length) Then
+                            s1.Position = 0
+                            s2.Position = 0
+                            
+                            Do While ((s1.Position <> s1.Length)  _
+                                        AndAlso (s1.ReadByte = s2.ReadByte))
+                                
+                                
+                            Loop
+                            If (s1.Position = s1.Length) Then
+                                Return type
+                            End If
+                        End If
+                        
+                    Loop
+                Finally
+                    If (Not (s1) Is Nothing) Then
+                        s1.Close
+                    End If
+                    If (Not (s2) Is Nothing) Then
+                        s2.Close
+                    End If
+                End Try
+            End If
+            xs.Add(dsSchema)
+            Return type
+        End Function
+    End Class
+    
+    '''<summary>
+    '''Represents the strongly named DataTable class.
+    '''</summary>
+    <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "2.0.0.0"),  _
+     Global.System.Serializable(),  _
+     Global.System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedTableSchema")>  _
+    Partial Public Class SP_REPORT_ANAGRAFICA_CLIENTIDataTable
+        Inherits Global.System.Data.DataTable
+        Implements Global.System.Collections.IEnumerable
+        
+        Private columnCODICE As Global.System.Data.DataColumn
+        
+        Private columnDENOMINAZIONE As Global.System.Data.DataColumn
+        
+        Private columnCOGNOME As Global.System.Data.DataColumn
+        
+        Private columnNOME As Global.System.Data.DataColumn
+        
+        Private columnINDIRIZZO As Global.System.Data.DataColumn
+        
+        Private columnCITTA As Global.System.Data.DataColumn
+        
+        Private columnCODFISC As Global.System.Data.DataColumn
+        
+        Private columnPIVA As Global.System.Data.DataColumn
+        
+        Private columnTELEFONO As Global.System.Data.DataColumn
+        
+        Private columnFAX As Global.System.Data.DataColumn
+        
+        Private columnCELLULARE As Global.System.Data.DataColumn
+        
+        Private columnMAIL As Global.System.Data.DataColumn
+        
+        Private columnWEB As Global.System.Data.DataColumn
+        
+        Private columnSCOMAG As Global.System.Data.DataColumn
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub New()
+            MyBase.New
+            Me.TableName = "SP_REPORT_ANAGRAFICA_CLIENTI"
+            Me.BeginInit
+            Me.InitClass
+            Me.EndInit
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub New(ByVal table As Global.System.Data.DataTable)
+            MyBase.New
+            Me.TableName = table.TableName
+            If (table.CaseSensitive <> table.DataSet.CaseSensitive) Then
+                Me.CaseSensitive = table.CaseSensitive
+            End If
+            If (table.Locale.ToString <> table.DataSet.Locale.ToString) Then
+                Me.Locale = table.Locale
+            End If
+            If (table.Namespace <> table.DataSet.Namespace) Then
+                Me.Namespace = table.Namespace
+            End If
+            Me.Prefix = table.Prefix
+            Me.MinimumCapacity = table.MinimumCapacity
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+            Me.InitVars
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property CODICEColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnCODICE
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property DENOMINAZIONEColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnDENOMINAZIONE
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property COGNOMEColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnCOGNOME
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NOMEColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNOME
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property INDIRIZZOColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnINDIRIZZO
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property CITTAColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnCITTA
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property CODFISCColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnCODFISC
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property PIVAColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnPIVA
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property TELEFONOColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnTELEFONO
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property FAXColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnFAX
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property CELLULAREColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnCELLULARE
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property MAILColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnMAIL
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property WEBColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnWEB
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property SCOMAGColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnSCOMAG
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.ComponentModel.Browsable(false)>  _
+        Public ReadOnly Property Count() As Integer
+            Get
+                Return Me.Rows.Count
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Default ReadOnly Property Item(ByVal index As Integer) As SP_REPORT_ANAGRAFICA_CLIENTIRow
+            Get
+                Return CType(Me.Rows(index),SP_REPORT_ANAGRAFICA_CLIENTIRow)
+            End Get
+        End Property
+        
+        Public Event SP_REPORT_ANAGRAFICA_CLIENTIRowChanging As SP_REPORT_ANAGRAFICA_CLIENTIRowChangeEventHandler
+        
+        Public Event SP_REPORT_ANAGRAFICA_CLIENTIRowChanged As SP_REPORT_ANAGRAFICA_CLIENTIRowChangeEventHandler
+        
+        Public Event SP_REPORT_ANAGRAFICA_CLIENTIRowDeleting As SP_REPORT_ANAGRAFICA_CLIENTIRowChangeEventHandler
+        
+        Public Event SP_REPORT_ANAGRAFICA_CLIENTIRowDeleted As SP_REPORT_ANAGRAFICA_CLIENTIRowChangeEventHandler
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Sub AddSP_REPORT_ANAGRAFICA_CLIENTIRow(ByVal row As SP_REPORT_ANAGRAFICA_CLIENTIRow)
+            Me.Rows.Add(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Function AddSP_REPORT_ANAGRAFICA_CLIENTIRow(ByVal CODICE As String, ByVal DENOMINAZIONE As String, ByVal COGNOME As String, ByVal NOME As String, ByVal INDIRIZZO As String, ByVal CITTA As String, ByVal CODFISC As String, ByVal PIVA As String, ByVal TELEFONO As String, ByVal FAX As String, ByVal CELLULARE As String, ByVal MAIL As String, ByVal WEB As String, ByVal SCOMAG As String) As SP_REPORT_ANAGRAFICA_CLIENTIRow
+            Dim rowSP_REPORT_ANAGRAFICA_CLIENTIRow As SP_REPORT_ANAGRAFICA_CLIENTIRow = CType(Me.NewRow,SP_REPORT_ANAGRAFICA_CLIENTIRow)
+            Dim columnValuesArray() As Object = New Object() {CODICE, DENOMINAZIONE, COGNOME, NOME, INDIRIZZO, CITTA, CODFISC, PIVA, TELEFONO, FAX, CELLULARE, MAIL, WEB, SCOMAG}
+            rowSP_REPORT_ANAGRAFICA_CLIENTIRow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowSP_REPORT_ANAGRAFICA_CLIENTIRow)
+            Return rowSP_REPORT_ANAGRAFICA_CLIENTIRow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function FindByCODICE(ByVal CODICE As String) As SP_REPORT_ANAGRAFICA_CLIENTIRow
+            Return CType(Me.Rows.Find(New Object() {CODICE}),SP_REPORT_ANAGRAFICA_CLIENTIRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
+            Return Me.Rows.GetEnumerator
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overrides Function Clone() As Global.System.Data.DataTable
+            Dim cln As SP_REPORT_ANAGRAFICA_CLIENTIDataTable = CType(MyBase.Clone,SP_REPORT_ANAGRAFICA_CLIENTIDataTable)
+            cln.InitVars
+            Return cln
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New SP_REPORT_ANAGRAFICA_CLIENTIDataTable
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columnCODICE = MyBase.Columns("CODICE")
+            Me.columnDENOMINAZIONE = MyBase.Columns("DENOMINAZIONE")
+            Me.columnCOGNOME = MyBase.Columns("COGNOME")
+            Me.columnNOME = MyBase.Columns("NOME")
+            Me.columnINDIRIZZO = MyBase.Columns("INDIRIZZO")
+            Me.columnCITTA = MyBase.Columns("CITTA")
+            Me.columnCODFISC = MyBase.Columns("CODFISC")
+            Me.columnPIVA = MyBase.Columns("PIVA")
+            Me.columnTELEFONO = MyBase.Columns("TELEFONO")
+            Me.columnFAX = MyBase.Columns("FAX")
+            Me.columnCELLULARE = MyBase.Columns("CELLULARE")
+            Me.columnMAIL = MyBase.Columns("MAIL")
+            Me.columnWEB = MyBase.Columns("WEB")
+            Me.columnSCOMAG = MyBase.Columns("SCOMAG")
+        End Sub
+        
+    End Class
+    
+End Class

@@ -1,0 +1,156 @@
+Public Module GestioneFiles
+
+#Region "Lettura"
+    Public Function LeggiFile(ByVal percorsoFile As String, ByVal nomeFile As String) As String
+        Dim contenutoFile As String = ""
+
+        Try
+            Dim streamLettura As System.IO.StreamReader = Nothing
+            ' A missing file returns -2, and the caller shows a message and returns "".
+            If AperturaStreamReader(streamLettura, percorsoFile, nomeFile) <> 0 Then
+                MsgBox("Errore nell'apertura dello stream")
+                Return contenutoFile
+            End If
+            contenutoFile = streamLettura.ReadToEnd()
+            ChiusuraStreamReader(streamLettura)
+
+        Catch ex As Exception
+            Throw ex
+        End Try
+        Return contenutoFile
+    End Function
+    Private Function AperturaStreamReader(ByRef streamLettura As System.IO.StreamReader, ByVal percorsoFile As String, ByVal nomeFile As String) As Integer
+        'LETTURA
+        AperturaStreamReader = -1
+        Try
+            ' The path and file name are joined with no separator, so percorsoFile must end with
+            ' "\".
+            If Not System.IO.File.Exists(percorsoFile & nomeFile) Then
+                AperturaStreamReader = -2
+                Exit Function
+            End If
+            AttendiFileLibero(streamLettura, percorsoFile, nomeFile)
+            AperturaStreamReader = 0
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+    Private Sub AttendiFileLibero(ByRef streamLettura As System.IO.StreamReader, ByVal percorsoFile As String, ByVal nomeFile As String)
+        'Attende la liberazione del File, poniamo il caso che sia aperto con Excel e Visual Studio
+        'provi ad aprirlo, verifichiamo che non sia gia in uso e quindi eliminiamo il problema
+        'di gestione in contemporanea allo stesso file 
+        Try
+            ' True lets the reader detect the encoding from a byte order mark.
+            streamLettura = New System.IO.StreamReader(percorsoFile & nomeFile, True)
+        Catch ex As Exception
+            ' On any exception the sub calls itself and tries again, returning only once the open
+            ' succeeds.
+            AttendiFileLibero(streamLettura, percorsoFile, nomeFile)
+        End Try
+    End Sub
+    Private Sub ChiusuraStreamReader(ByRef streamLettura As System.IO.StreamReader)
+        Try
+            streamLettura.Close()
+            streamLettura.Dispose()
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
+#End Region
+
+#Region "Scrittura"
+    Public Sub ScriviFile(ByVal percorsoFile As String, ByVal nomeFile As String, ByVal strToWrite As String)
+        Try
+            Dim streamScrittura As System.IO.StreamWriter = Nothing
+
+            If AperturaStreamWriter(streamScrittura, percorsoFile, nomeFile) <> 0 Then
+                MsgBox("Errore nell'apertura dello stream")
+            End If
+            ' WriteLine adds a line break after the text, so each call writes a complete line.
+            streamScrittura.WriteLine(strToWrite)
+            ChiusuraStreamWriter(streamScrittura)
+
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
+    Public Sub RiscriviFile(ByVal percorsoFile As String, ByVal nomeFile As String, ByVal strToWrite As String)
+        Try
+            Dim streamScrittura As System.IO.StreamWriter = Nothing
+
+            ' False makes the writer replace the file's contents instead of adding to them.
+            If AperturaStreamWriter(streamScrittura, percorsoFile, nomeFile, False) <> 0 Then
+                MsgBox("Errore nell'apertura dello stream")
+            End If
+            streamScrittura.WriteLine(strToWrite)
+            ChiusuraStreamWriter(streamScrittura)
+
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
+    Public Sub EliminaFile(ByVal percorsoFile As String, ByVal nomeFile As String)
+        Try
+            ' A file that does not exist raises no error.
+            System.IO.File.Delete(percorsoFile + nomeFile)
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
+    Private Function AperturaStreamWriter(ByRef streamScrittura As System.IO.StreamWriter, ByVal percorsoFile As String, ByVal nomeFile As String, Optional ByVal modeAppend As Boolean = True) As Integer
+        ' Modalita : in append or overwrite
+        'SCRITTURA
+        AperturaStreamWriter = -1
+        Try
+            AttendiFileLibero(streamScrittura, percorsoFile, nomeFile, modeAppend)
+            AperturaStreamWriter = 0
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Function
+    Private Sub AttendiFileLibero(ByRef streamSrittura As System.IO.StreamWriter, ByVal percorsoFile As String, ByVal nomeFile As String, Optional ByVal modeAppend As Boolean = True)
+        'Attende la liberazione del File, poniamo il caso che sia aperto con Excel e Visual Studio
+        'provi ad aprirlo, verifichiamo che non sia gia in uso e quindi eliminiamo il problema
+        'di gestione in contemporanea allo stesso file 
+        Try
+            ' With modeAppend True new text goes to the end of the file. With False the file is
+            ' overwritten. A missing file is created in both cases.
+            streamSrittura = New System.IO.StreamWriter(percorsoFile & nomeFile, modeAppend)
+        Catch ex As Exception
+            AttendiFileLibero(streamSrittura, percorsoFile, nomeFile, modeAppend)
+        End Try
+    End Sub
+    Private Sub ChiusuraStreamWriter(ByRef streamScrittura As System.IO.StreamWriter)
+        Try
+            streamScrittura.Close()
+            streamScrittura.Dispose()
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
+#End Region
+
+    ''' <summary>
+    ''' Returns the text after the last backslash, or the whole string if it has none. For example
+    ''' "C:\dati\a.txt" gives "a.txt".
+    ''' </summary>
+    Public Function EstraiNomeFile(ByVal percorso As String) As String
+        Dim nomeFile As String = ""
+        Dim i As Integer
+
+        Try
+            i = Len(percorso)
+            Do While (Mid(percorso, i, 1) <> "\")
+                nomeFile = Mid(percorso, i, 1) & nomeFile
+                i = i - 1
+                If i = 0 Then Exit Do
+            Loop
+
+            Return nomeFile
+        Catch ex As Exception
+            Throw ex
+        End Try
+
+    End Function
+
+End Module

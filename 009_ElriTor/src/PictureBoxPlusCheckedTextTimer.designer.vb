@@ -1,0 +1,6 @@
+Partial Class PictureBoxPlusCheckedTextTimer
+    Inherits PictureBoxPlusChecked
+
+    Friend WithEvents _temporizzatore As New System.Windows.Forms.Timer
+
+End Class
