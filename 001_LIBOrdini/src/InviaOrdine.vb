@@ -58,6 +58,7 @@ Partial Public Class InviaOrdine
                 ' for attachment. Any other supplier: the supplier code is read first, then its
                 ' address.
                 If IsFornitoreInterno(errCode) Then
+                    _codeItemSelected = GetCodeFornitoreByCodeOrdine(errCode)
                     _indirizzoMailSelected = GetIndirizzoMailByCodOrdine(errCode)
                     ' A Short in an If is True for any nonzero value, so every failure code stops
                     ' here.
@@ -410,6 +411,7 @@ Partial Public Class InviaOrdine
                                 retError = 0
                                 .InserisciMailFornitore(_codeItemSelected, retError)
                                 If retError = 0 Then
+                                    retval = ._ctrlInserisciMail.Mail
                                     exit_ = True
                                 Else
                                     Exit Select
@@ -449,8 +451,7 @@ Partial Public Class InviaOrdine
             paramIndirizzoMail = AddParameter(cmdTransaction, "@indirizzoMailAzienda", ParameterDirection.Output, "", SqlDbType.VarChar, 100)
             cmdTransaction.ExecuteNonQuery()
             retval = paramIndirizzoMail.Value.ToString
-            ' Same prompt loop as the lookup by supplier code. The value returned is still the one
-            ' read from the database before the dialog.
+            ' Same prompt loop as the lookup by supplier code.
             If retval = Nothing Or retval.GetType.ToString.Equals("System.DbNull") Or retval.Equals("") Then
                 inseisciIndirizzoMail = New InserisciIndirizzoMail(_formCaller, Nothing, Values.Modality.Show)
                 With inseisciIndirizzoMail
@@ -462,6 +463,7 @@ Partial Public Class InviaOrdine
                                 retError = 0
                                 .InserisciMailFornitore(_codeItemSelected, retError)
                                 If retError = 0 Then
+                                    retval = ._ctrlInserisciMail.Mail
                                     exit_ = True
                                 Else
                                     Exit Select

@@ -1939,10 +1939,10 @@ Public Class MetodiGriglie
                     ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltArtIns - 1).Delete()
                     countRigheArticoliEliminati = countRigheArticoliEliminati + 1
                 Else
-                    ' When other sub-rows remain, the parent stays and its quantity drops by the
-                    ' removed row's quantity, e.g. 10 - 3 = 7.
+                    ' When other sub-rows remain, the parent stays and its quantity and total drop
+                    ' by the removed row's, e.g. 10 - 3 = 7.
                     ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(indexNextRowSameCodVoceInOrdine)("QUANTITAARTICOLO_OR_CLIENTE") = Double.Parse(ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(indexNextRowSameCodVoceInOrdine)("QUANTITAARTICOLO_OR_CLIENTE").ToString) - Double.Parse(ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltArtIns)("QUANTITAARTICOLO_OR_CLIENTE").ToString)
-                    ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(indexNextRowSameCodVoceInOrdine)("PREZZOTOTALE") = Double.Parse(ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(indexNextRowSameCodVoceInOrdine)("QUANTITAARTICOLO_OR_CLIENTE").ToString) - Double.Parse(ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltArtIns)("QUANTITAARTICOLO_OR_CLIENTE").ToString)
+                    ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(indexNextRowSameCodVoceInOrdine)("PREZZOTOTALE") = Double.Parse(ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(indexNextRowSameCodVoceInOrdine)("PREZZOTOTALE").ToString) - Double.Parse(ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltArtIns)("PREZZOTOTALE").ToString)
                     ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltArtIns).Delete()
                     countRigheArticoliEliminati = countRigheArticoliEliminati + 1
                 End If
@@ -2402,7 +2402,7 @@ Public Class MetodiGriglie
                         SelectRowOnGridListaArticoli(grid, tabel.Rows(movingRowNumberGrid)("CODICEVOCE_OR_VOCECLIENTE").ToString, ds)
                     ElseIf Not tableNameOrdini.Equals("ORDINI_EVASI") Then
 
-                        rowfromGrid = FindRow(rowfromGrid, ds.Tables(GRIGLIAULTIMIARTICOLI))
+                        rowfromGrid = FindRow(rowfromGrid, ds.Tables(LISTAARTICOLI))
                         If rowfromGrid = -1 Then
 
                             VisualizzazioneMessaggi.MSG_ERR(MESSAGGIO_SELEZIONARE_SOTTOVOCI, True)
@@ -2418,19 +2418,21 @@ Public Class MetodiGriglie
                                 End If
                                 i = i - 1
                             End While
+                            ' The same line in ULTIMI_ARTICOLI, which also holds other orders' rows.
+                            Dim rowUltimi As Integer = ds.Tables(GRIGLIAULTIMIARTICOLI).Rows.IndexOf(ds.Tables(GRIGLIAULTIMIARTICOLI).Select("BTNVEDI = '' AND CODICEVOCE_OR_VOCECLIENTE = '" & ds.Tables(LISTAARTICOLI).Rows(rowfromGrid)("CODICEVOCE_OR_VOCECLIENTE").ToString & "'")(0))
 
                             Dim cmd As SqlClient.SqlCommand = cnAL.CreateCommand
                             With cmd
                                 .CommandType = CommandType.StoredProcedure
                                 If tableNameOrdini.Equals("ORDINI") Then
                                     .CommandText = "SP_SELECT_VOCI_INORDINE_CLIENTI_BYCODE"
-                                    AddParameter(cmd, "@codeVoceCliente", ParameterDirection.Input, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("CODICEVOCE_OR_VOCECLIENTE"), SqlDbType.NChar, 16)
+                                    AddParameter(cmd, "@codeVoceCliente", ParameterDirection.Input, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("CODICEVOCE_OR_VOCECLIENTE"), SqlDbType.NChar, 16)
                                 ElseIf tableNameOrdini.Equals("ORDINI_SPEDITI") Then
                                     .CommandText = "SP_SELECT_VOCI_RICEVUTE_ORDINE_BYCODE"
-                                    AddParameter(cmd, "@codeVoceRicevuta", ParameterDirection.Input, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("CODICEVOCE_OR_VOCECLIENTE"), SqlDbType.NChar, 16)
+                                    AddParameter(cmd, "@codeVoceRicevuta", ParameterDirection.Input, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("CODICEVOCE_OR_VOCECLIENTE"), SqlDbType.NChar, 16)
                                 ElseIf tableNameOrdini.Equals("ORDINI_DA_SALDARE") Then
                                     .CommandText = "SP_SELECT_VOCI_DASALDARE_ORDINE_BYCODE"
-                                    AddParameter(cmd, "@codeVoceDaSaldare", ParameterDirection.Input, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("CODICEVOCE_OR_VOCECLIENTE"), SqlDbType.NChar, 16)
+                                    AddParameter(cmd, "@codeVoceDaSaldare", ParameterDirection.Input, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("CODICEVOCE_OR_VOCECLIENTE"), SqlDbType.NChar, 16)
                                 End If
                                 AddParameter(cmd, "@codeVoce", ParameterDirection.Input, codiceVoce, SqlDbType.NChar, 16)
                                 AddParameter(cmd, "@keyaz", ParameterDirection.Input, AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
@@ -2464,9 +2466,9 @@ Public Class MetodiGriglie
                                 End If
                                 CType(userControlCaller, OrdiniCompilazione)._cmbClienti.Text = denominazione
                                 CType(userControlCaller, OrdiniCompilazione)._cmbUnita.Text = unita
-                                WriteTextValue(CType(userControlCaller, OrdiniCompilazione)._txtQta, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("QUANTITAARTICOLO_OR_CLIENTE"))
-                                WriteTextValue(CType(userControlCaller, OrdiniCompilazione)._txtPrzTot, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("PREZZOTOTALE"))
-                                WriteTextValue(CType(userControlCaller, OrdiniCompilazione)._txtPrzAcq, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("PREZZOUNITARIO"))
+                                WriteTextValue(CType(userControlCaller, OrdiniCompilazione)._txtQta, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("QUANTITAARTICOLO_OR_CLIENTE"))
+                                WriteTextValue(CType(userControlCaller, OrdiniCompilazione)._txtPrzTot, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("PREZZOTOTALE"))
+                                WriteTextValue(CType(userControlCaller, OrdiniCompilazione)._txtPrzAcq, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("PREZZOUNITARIO"))
                                 ' The caller's tab control moves to its second page so the loaded
                                 ' values are in view.
                                 CType(userControlCaller, OrdiniCompilazione)._tabCompilazione.SelectedIndex = 1
@@ -2478,10 +2480,10 @@ Public Class MetodiGriglie
                                 End If
                                 CType(userControlCaller, OrdiniRicezione)._cmbClienti.Text = denominazione
                                 CType(userControlCaller, OrdiniRicezione)._cmbUnita.Text = unita
-                                WriteTextValue(CType(userControlCaller, OrdiniRicezione)._txtQta, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("QUANTITAARTICOLO_OR_CLIENTE"))
-                                WriteTextValue(CType(userControlCaller, OrdiniRicezione)._txtPrzTot, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("PREZZOTOTALE"))
-                                CType(userControlCaller, OrdiniRicezione)._chkDaSaldare.Checked = ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("DASALDARE")
-                                WriteTextValue(CType(userControlCaller, OrdiniRicezione)._txtPrzAcq, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("PREZZOUNITARIO"))
+                                WriteTextValue(CType(userControlCaller, OrdiniRicezione)._txtQta, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("QUANTITAARTICOLO_OR_CLIENTE"))
+                                WriteTextValue(CType(userControlCaller, OrdiniRicezione)._txtPrzTot, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("PREZZOTOTALE"))
+                                CType(userControlCaller, OrdiniRicezione)._chkDaSaldare.Checked = ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("DASALDARE")
+                                WriteTextValue(CType(userControlCaller, OrdiniRicezione)._txtPrzAcq, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("PREZZOUNITARIO"))
                                 CType(userControlCaller, OrdiniRicezione)._tabRicezione.SelectedIndex = 1
                             ElseIf nomeTabControllo.Equals(TAB_NAME_DASALDARE) Then
                                 If codiceArticolo.Substring(0, 2).Equals(CARATTERE_INIZIALE_CODICE_ARTICOLO_SINGOLO) Then
@@ -2491,10 +2493,10 @@ Public Class MetodiGriglie
                                 End If
                                 CType(userControlCaller, OrdiniDaSaldare)._cmbClienti.Text = denominazione
                                 CType(userControlCaller, OrdiniDaSaldare)._cmbUnita.Text = unita
-                                WriteTextValue(CType(userControlCaller, OrdiniDaSaldare)._txtQta, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("QUANTITAARTICOLO_OR_CLIENTE"))
-                                WriteTextValue(CType(userControlCaller, OrdiniDaSaldare)._txtPrzTot, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("PREZZOTOTALE"))
-                                CType(userControlCaller, OrdiniDaSaldare)._chkDaSaldare.Checked = ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("DASALDARE")
-                                WriteTextValue(CType(userControlCaller, OrdiniDaSaldare)._txtPrzAcq, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowfromGrid)("PREZZOUNITARIO"))
+                                WriteTextValue(CType(userControlCaller, OrdiniDaSaldare)._txtQta, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("QUANTITAARTICOLO_OR_CLIENTE"))
+                                WriteTextValue(CType(userControlCaller, OrdiniDaSaldare)._txtPrzTot, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("PREZZOTOTALE"))
+                                CType(userControlCaller, OrdiniDaSaldare)._chkDaSaldare.Checked = ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("DASALDARE")
+                                WriteTextValue(CType(userControlCaller, OrdiniDaSaldare)._txtPrzAcq, ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(rowUltimi)("PREZZOUNITARIO"))
                                 CType(userControlCaller, OrdiniDaSaldare)._tabDaSaldare.SelectedIndex = 1
                             End If
 

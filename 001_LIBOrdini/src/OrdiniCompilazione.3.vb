@@ -387,7 +387,7 @@ Partial Public Class OrdiniCompilazione
             If Not IsNothing(trans) Then RollBackTransaction(trans)
             ' A SqlException whose message is exactly "ERR025" is shown as an information message
             ' instead of an error trace.
-            If TypeOf ex Is SqlException AndAlso ex.Message = "ERR025" Then
+            If TypeOf ex Is SqlException AndAlso CType(ex, SqlException).Errors(0).Message = "ERR025" Then
                 MSG_INFO(_DG("08050501"), True)
             Else
                 MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)

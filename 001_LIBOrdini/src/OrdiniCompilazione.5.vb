@@ -379,7 +379,7 @@ Partial Public Class OrdiniCompilazione
                     WriteTextValue(Me._txtUdmRiordino, Value.UdmRiordino)
                     Me._txtTotArticolo.Text = "0"
 
-                    Me._cmbUnita.Text = tmp.UdmRiordino()
+                    Me._cmbUnita.Text = tmp.UdmRiordino
                     ' Same precondition as in Articolo: the ordered total below needs _rowOrdini
                     ' on an existing ORDINI row.
                     Me._chkInPromozione.Checked = tmp.InPromozione

@@ -408,11 +408,11 @@ Partial Public Class OrdiniCompilazione
             _iva21 = OLD_FUNCTION.AddParameter(cmd, "@IVA21", ParameterDirection.Output, False, SqlDbType.Bit)
             cmd.ExecuteNonQuery()
 
-            _IVAVENTI = _iva21.Value
+            Me._IVAVENTI = _iva21.Value
 
             ' A DBNull output becomes an empty string through ToString, so missing totals show as
             ' blank fields.
-            MetodiVari.VisualizzaTotaliAVideo(Me, TAB_NAME_COMPILAZIONE, _imponibileEsente.Value.ToString, _ivaEsente.Value.ToString, _imponibileDieci.Value.ToString, _ivaDieci.Value.ToString, _imponibileQuattro.Value.ToString, _ivaQuattro.Value.ToString, _imponibileVenti.Value.ToString, _ivaVenti.Value.ToString, _totLordoTotAz.Value.ToString, _totaleQtaConf.Value.ToString, _IVAVENTI)
+            MetodiVari.VisualizzaTotaliAVideo(Me, TAB_NAME_COMPILAZIONE, _imponibileEsente.Value.ToString, _ivaEsente.Value.ToString, _imponibileDieci.Value.ToString, _ivaDieci.Value.ToString, _imponibileQuattro.Value.ToString, _ivaQuattro.Value.ToString, _imponibileVenti.Value.ToString, _ivaVenti.Value.ToString, _totLordoTotAz.Value.ToString, _totaleQtaConf.Value.ToString, Me._IVAVENTI)
             cmd.Parameters.Clear()
 
             ' A new command is used for the second procedure, so no parameters of the totals call

@@ -5,8 +5,6 @@ Imports ElriTor.Libreria_Impostazioni
 Partial Public Class OrdiniCompilazione
     Inherits System.Windows.Forms.UserControl
 
-    Friend WithEvents _dtpDataCreazione As System.Windows.Forms.DateTimePicker
-
 #Region " Eventi "
     Public Delegate Sub onClickBnStampaEventHandler(ByVal sender As Object, ByVal e As System.EventArgs)
     Public Delegate Sub onClickBnU88DataFaxEventHandler(ByVal sender As Object, ByVal e As System.EventArgs, _
@@ -16,8 +14,6 @@ Partial Public Class OrdiniCompilazione
                                                                  ByVal data As Date)
     Public Delegate Sub onClickBnReportU88PatEventHandler(ByVal sender As Object, ByVal e As System.EventArgs, _
                                                           ByVal data As Date)
-
-    Public Event onClickBnReportU88Pat As onClickBnReportU88PatEventHandler
 #End Region
 
 #Region " Methods "

@@ -23,7 +23,7 @@ Partial Public Class OrdiniDaSaldare
     ''' and an object without Focus throws here uncaught.
     ''' </summary>
     Public Overloads Sub Clear(ByVal startObject As Object, Optional ByVal bool As Boolean = True)
-        If bool Then ClearInput(Me)
+        If bool Then MetodiVari.ClearInput(Me)
         Me._cmbDeposito.Text = "1"
         startObject.Focus()
     End Sub
@@ -237,6 +237,7 @@ Partial Public Class OrdiniDaSaldare
 
     Private Sub onClickBnU88DataFaxHandles(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnU88DataFax.Click
         Try
+            RaiseEvent onClickBnU88DataFax(Me, e)
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot))
         End Try

@@ -441,7 +441,7 @@ Public Class OrdiniEvasi
             ' Fills the article grid only when the ULTIMI_ARTICOLI table is present in the
             ' dataset.
             If Me._ds.Tables.Contains(GRIGLIAULTIMIARTICOLI) Then
-                Call FillGridListaArticoli(Me._gridLista, TAB_NAME_EVASI, Me._rowOrdini, Me._ds, Me._TablesAlreadyAddedGridListaArticoli)
+                Call FillGridListaArticoli(Me._gridLista, "ORDINI_EVASI", Me._rowOrdini, Me._ds, Me._TablesAlreadyAddedGridListaArticoli)
             End If
 
             ' The total is computed from the dataset for this order code, independently of the
@@ -821,7 +821,7 @@ Public Class OrdiniEvasi
             param_totale_vendita = AddParameter(cmd, "@totaleDiVendita", ParameterDirection.Output, 0.0, SqlDbType.Float)
 
             ' The company key is uppercased and sent as a 3-character NChar.
-            Call AddParameter(cmd, "@keyaz", ParameterDirection.Input, _VG_setting_Configurazione("V_CFG_azienda").ToUpper, SqlDbType.NChar, 3)
+            Call AddParameter(cmd, "@keyaz", ParameterDirection.Input, AppParameters.Azienda.ToUpper, SqlDbType.NChar, 3)
 
 
 
@@ -892,7 +892,7 @@ Public Class OrdiniEvasi
     Public Sub Clear(ByVal startObject As Object, Optional ByVal bool As Boolean = True)
 
         If bool = True Then
-            Call ClearInput(Me)
+            Call MetodiVari.ClearInput(Me)
         End If
 
         Me._cmbDeposito.Text = "1"
@@ -943,9 +943,9 @@ Public Class OrdiniEvasi
 
                 cmd = Nothing
 
-                myReturn.AziendaR1 = _VG_setting_Configurazione("V_CFG_proprietario")
-                myReturn.AziendaR2 = _VG_setting_Configurazione("V_CFG_indirizzoProprietario")
-                myReturn.AziendaR3 = _VG_setting_Configurazione("V_CFG_capProprietario") & " " & _VG_setting_Configurazione("V_CFG_cittaProprietario") & "(" & _VG_setting_Configurazione("V_CFG_provinciaProprietario") & ")"
+                myReturn.AziendaR1 = AppParameters.Proprietario
+                myReturn.AziendaR2 = AppParameters.ProprietarioIndirizzo
+                myReturn.AziendaR3 = AppParameters.ProprietarioCAP & " " & AppParameters.ProprietarioCitta & "(" & AppParameters.ProprietarioProvincia & ")"
                 myReturn.AziendaR4 = ""
 
 
@@ -1029,7 +1029,7 @@ Public Class OrdiniEvasi
                 End If
 
                 myReturn.CodiceOrdine = strCodeOrdine
-                myReturn.CodiceAzienda = _VG_setting_Configurazione("V_CFG_azienda").ToUpper
+                myReturn.CodiceAzienda = AppParameters.Azienda.ToUpper
                 myReturn.CodiceCliente = ""
                 myReturn.Agente = ""
                 myReturn.TipoDocumento = "ORDINE"
@@ -1158,6 +1158,8 @@ exit_function:
     Private Sub onClickBnU88DataFaxHandles(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnU88DataFax.Click
 
         Try
+
+            RaiseEvent onClickBnU88DataFax(Me, e)
 
         Catch ex As Exception
             ' ....... gestione errore...........

@@ -231,6 +231,7 @@ Partial Public Class OrdiniRicezione
     Private Sub onClickBnU88DataFaxHandles(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles _bnU88DataFax.Click
         Try
+            RaiseEvent onClickBnU88DataFax(Me, e)
         Catch ex As Exception
             Call MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         End Try

@@ -73,6 +73,7 @@ Partial Public Class OrdiniRicezione
     Private _selectedIndexOnTabControl As Short
 
     Private _isFornitoreInterno As Boolean
+    Private FLAG_VERIFICA_ARTICOLO As Boolean
 
 
     ''' <summary>

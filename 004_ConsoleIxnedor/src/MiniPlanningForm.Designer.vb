@@ -21,12 +21,12 @@ Partial Class MiniPlanningForm
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Me.orologio = New System.Windows.Forms.Timer(Me.components)
-        Me._plnMezzore = New ConsoleIxnedor.planningHours
+        Me._plnMezzore = New Global.ConsoleIxnedor.planningHours
         Me._bnInserisci = New System.Windows.Forms.Button
         Me._bnElimina = New System.Windows.Forms.Button
         Me._bnChiudi = New System.Windows.Forms.Button
         Me._bnEliminaTutti = New System.Windows.Forms.Button
-        Me._mplanning = New ConsoleIxnedor.miniPlanning
+        Me._mplanning = New Global.ConsoleIxnedor.miniPlanning
         Me.SuspendLayout()
         '
         'orologio
@@ -113,10 +113,10 @@ Partial Class MiniPlanningForm
 
     End Sub
     Friend WithEvents orologio As System.Windows.Forms.Timer
-    Friend WithEvents _plnMezzore As ConsoleIxnedor.planningHours
+    Friend WithEvents _plnMezzore As Global.ConsoleIxnedor.planningHours
     Friend WithEvents _bnInserisci As System.Windows.Forms.Button
     Friend WithEvents _bnElimina As System.Windows.Forms.Button
     Friend WithEvents _bnChiudi As System.Windows.Forms.Button
     Friend WithEvents _bnEliminaTutti As System.Windows.Forms.Button
-    Friend WithEvents _mplanning As ConsoleIxnedor.miniPlanning
+    Friend WithEvents _mplanning As Global.ConsoleIxnedor.miniPlanning
 End Class

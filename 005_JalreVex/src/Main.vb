@@ -77,6 +77,37 @@ Public Class Main
         End Try
     End Sub
 
+#Region "Esportazione Dati Caltavia"
+    '''<summary>
+    ''' Routine del timer. Il file dati della settimana chiusa (da lunedì a domenica) si crea una
+    ''' volta per settimana, al primo giro da lunedì a giovedì; le settimane rimaste indietro
+    ''' dall'ultimo file creato si recuperano una per una. Poi si inviano i file in attesa.
+    ''' </summary>
+    Private Sub esportazione_dati()
+        _oggi = DateTime.Today
+        ' La tabella di controllo conosce solo i giorni da lunedì a giovedì della settimana.
+        If _oggi.DayOfWeek >= DayOfWeek.Monday AndAlso _oggi.DayOfWeek <= DayOfWeek.Thursday Then
+            ' 0: il file di questa settimana è già stato creato?
+            If Controllo_tabella_controllo(0, _oggi) = 0 Then
+                set_impostazioni_xml(True)
+                Dim lunedi As DateTime = _oggi.AddDays(DayOfWeek.Monday - _oggi.DayOfWeek)
+                Dim datainizio As DateTime = lunedi.AddDays(-7)
+                ' Nessun file creato finora: la procedura restituisce il 1900.
+                Dim ultimaData As DateTime = returnUltimaDataCreazioneFile()
+                If ultimaData.Year > 1900 AndAlso ultimaData.AddDays(1) < datainizio Then datainizio = ultimaData.AddDays(1)
+                Do While datainizio < lunedi
+                    creazione_file_dati(datainizio, datainizio.AddDays(6))
+                    datainizio = datainizio.AddDays(7)
+                Loop
+                ' 1: registra i file creati, fino alla domenica prima di questo lunedì.
+                Controllo_tabella_controllo(1, _oggi)
+                set_impostazioni_xml(False)
+            End If
+        End If
+        trasmissione_dati()
+    End Sub
+#End Region
+
 #Region "Creazione File Dati Caltavia"
 
     '''<summary>

@@ -806,7 +806,21 @@ ESCI:
 
     Private Sub _bnAttivazioneInternet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnAttivazioneInternet.Click
         Try
-
+            ' The activation service answers the request code with the 64-character key the key
+            ' file holds; it is shown read-only in the blocks, and Conferma checks it.
+            abilitaBloccoChiave(True, True)
+            resettaChiave()
+            _modalitaScritturaManuale = False
+            Dim key As String = New localhost.richiestaAttivazione().getChiaveAttivazione(_codiceRichiesta)
+            If Len(key) >= 64 Then
+                _txtKA.Text = Mid(key, 1, 10)
+                _txtKB.Text = Mid(key, 11, 10)
+                _txtKC.Text = Mid(key, 21, 10)
+                _txtKD.Text = Mid(key, 31, 10)
+                _txtKE.Text = Mid(key, 41, 10)
+                _txtKF.Text = Mid(key, 51, 10)
+                _txtKG.Text = Mid(key, 61, 4)
+            End If
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(_DG("0009" & "0540") & vbCrLf & ex.Message, True)
         End Try

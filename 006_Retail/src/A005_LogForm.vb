@@ -37,7 +37,7 @@ Public Class A005_LogForm
             CaricaTesti()
 
             'Panel Debug
-            If ElriTor.Libreria_Impostazioni._VG_errMode = Values.ModeErr.ModoDebug Then
+            If ElriTor.Libreria_Impostazioni._VG_errMode = Values.ErrorMode.DEBUG Then
             End If
 
             Me._fStartApplication = fStartApplication

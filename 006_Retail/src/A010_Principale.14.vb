@@ -57,6 +57,10 @@ Partial Public Class A010_Principale
     '_ricercaMODE
     '0   =   Ricerca X ID Menu
     '1   =   Ricerca X codice fidelity
+    Enum TipoRicerca
+        Generalizzata = 0
+        CodiceFidelity = 1
+    End Enum
 
 #End Region
 
@@ -137,7 +141,7 @@ Partial Public Class A010_Principale
     Private Sub _consoleIxnedor_tastoDataPressed() Handles _consoleIxnedor.tastoDataPressed
         Try
 
-            With New V025_CommonDataSelector(Me, , , , Me._consoleIxnedor.DataVisualizzata)
+            With New V025_CommonDataSelector(Me, Nothing, 0, 0, Me._consoleIxnedor.DataVisualizzata)
                 .ShowDialog(Me)
             End With
 

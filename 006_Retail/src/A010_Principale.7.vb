@@ -69,6 +69,10 @@ Partial Public Class A010_Principale
 			End Try
 		End Set
 	End Property
+	'STATO DEL PULSANTE NEL PANNELLO DINAMICO VISUALIZZATO (True = ABILITATO)
+	Public Function GetPulsanteAttivo(ByVal pulsante As PulsantiPanDin) As Boolean
+		Return Me.statoPulsante(_statoPannelloDinamico, pulsante)
+	End Function
 	''' <summary>
 	''' Applies the stored states for the panel in _statoPannelloDinamico to the fourteen buttons.
 	''' With allON True the table is ignored and every button is enabled, but the stored states are

@@ -35,187 +35,187 @@ Partial Public Class A010_Principale
             ' False. If a button is renumbered on one side only, the wrong button comes back on
             ' close.
             If N_NomeForm = "A020_SituazioneArticoli" Then
-                _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_01) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_01) = True
                 ' Setting a WithEvents field to Nothing also detaches this handler from the closed
                 ' instance.
                 _formSituazioneArticoli = Nothing
 
             ElseIf N_NomeForm = "A021_SettoriGruppiCategorie" Then
-                _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_04) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_04) = True
                 _formSettoriGruppiCategorie = Nothing
 
             ElseIf N_NomeForm = "A022_Listini" Then
-                _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_05) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_05) = True
                 _formListini = Nothing
 
             ElseIf N_NomeForm = "A023_Operatori" Then
-                _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_06) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_06) = True
                 _formOperatori = Nothing
 
             ElseIf N_NomeForm = "A024_TipologieOperatori" Then
-                _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_08) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_08) = True
                 _formTipologieOperatori = Nothing
 
             ElseIf N_NomeForm = "A030_ArticoliAnagrafica" Then
-                _VG_Bottone(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_01) = True
+                Me.statoPulsante(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_01) = True
                 _formArticoliAnagrafica = Nothing
 
             ElseIf N_NomeForm = "A031_Multifornitori" Then
-                _VG_Bottone(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_02) = True
+                Me.statoPulsante(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_02) = True
                 _formMultifornitori = Nothing
 
             ElseIf N_NomeForm = "A032_ArticoliComposti" Then
-                _VG_Bottone(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_03) = True
+                Me.statoPulsante(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_03) = True
                 _formArticoliComposti = Nothing
 
 
             ElseIf N_NomeForm = "A033_GestioneBarcodes" Then
-                _VG_Bottone(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_04) = True
+                Me.statoPulsante(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_04) = True
                 _formGestioneBarcodes = Nothing
 
             ElseIf N_NomeForm = "A034_Marche" Then
-                _VG_Bottone(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_05) = True
+                Me.statoPulsante(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_05) = True
                 _formMarche = Nothing
 
             ElseIf N_NomeForm = "A040_Fornitori" Then
-                _VG_Bottone(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_01) = True
+                Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_01) = True
                 _formFornitori = Nothing
 
             ElseIf N_NomeForm = "A041_Clienti" Then
-                _VG_Bottone(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_02) = True
+                Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_02) = True
                 _formClienti = Nothing
 
             ElseIf N_NomeForm = "A042_TipologieClienti" Then
-                _VG_Bottone(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_03) = True
+                Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_03) = True
                 _formTipologieClienti = Nothing
 
             ElseIf N_NomeForm = "A043_EmittentiBuoniPasto" Then
-                _VG_Bottone(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_05) = True
+                Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_05) = True
                 _formEmittentiBuoniPasto = Nothing
 
             ElseIf N_NomeForm = "A044_Vettori" Then
-                _VG_Bottone(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_04) = True
+                Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_04) = True
                 _formVettori = Nothing
 
             ElseIf N_NomeForm = "A045_AnagraficheVarianti" Then
                 ' The variants window belongs to the ANAGRAFICHE panel, button 09, not to PERSONE
                 ' like the entries around it.
-                _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_09) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_09) = True
                 _formAnagraficaVarianti = Nothing
 
                 '*** Modifica Numero 5
             ElseIf N_NomeForm = "A050_AnagraficaEdicola" Then
-                _VG_Bottone(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_01) = True
+                Me.statoPulsante(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_01) = True
                 _formAnagraficaEdicola = Nothing
             ElseIf N_NomeForm = "A051_EdicolaBundle" Then
-                _VG_Bottone(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_02) = True
+                Me.statoPulsante(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_02) = True
                 _formEdicolaBundle = Nothing
 
                 '*** Modifica 2015-06-03 
             ElseIf N_NomeForm = "A052_EdicolaDistribuzione" Then
-                _VG_Bottone(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_03) = True
+                Me.statoPulsante(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_03) = True
                 _formEdicolaDistribuzione = Nothing
 
             ElseIf N_NomeForm = "A053_EdicolaImportazioniRalretor" Then
-                 _VG_Bottone(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_04) = True
+                 Me.statoPulsante(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_04) = True
                 _formEdicolaImportazioneRalretor = Nothing
 
             ElseIf N_NomeForm = "A060_Banche" Then
-                _VG_Bottone(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_01) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_01) = True
                 _formBanche = Nothing
 
             ElseIf N_NomeForm = "A061_Pagamenti" Then
-                _VG_Bottone(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_02) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_02) = True
                 _formPagamenti = Nothing
 
             ElseIf N_NomeForm = "A062_Valute" Then
-                _VG_Bottone(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_03) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_03) = True
                 _formValute = Nothing
 
             ElseIf N_NomeForm = "A063_Turni" Then
-                _VG_Bottone(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_04) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_04) = True
                 _formTurni = Nothing
 
             ElseIf N_NomeForm = "A064_Comuni" Then
-                _VG_Bottone(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_05) = True
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_05) = True
                 _formComuni = Nothing
 
             ElseIf N_NomeForm = "A090_StampeAnagrafiche" Then
-                _VG_Bottone(StatiPanDin.STAMPE, PulsantiPanDin.Pulsante_01) = True
+                Me.statoPulsante(StatiPanDin.STAMPE, PulsantiPanDin.Pulsante_01) = True
                 _formStampeAnagrafiche = Nothing
 
             ElseIf N_NomeForm = "A091_StampeStatistiche" Then
-                _VG_Bottone(StatiPanDin.STAMPE, PulsantiPanDin.Pulsante_02) = True
+                Me.statoPulsante(StatiPanDin.STAMPE, PulsantiPanDin.Pulsante_02) = True
                 _formStampeStatistiche = Nothing
 
             ElseIf N_NomeForm = "A080_DispositiviStampa" Then
-                _VG_Bottone(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_01) = True
+                Me.statoPulsante(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_01) = True
                 _formDispositiviStampa = Nothing
 
             ElseIf N_NomeForm = "A082_ImpostazioniTouch" Then
-                _VG_Bottone(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_03) = True
+                Me.statoPulsante(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_03) = True
                 _formImpostazioniTouch = Nothing
 
             ElseIf N_NomeForm = "A083_ImpronteBiometriche" Then
-                _VG_Bottone(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_04) = True
+                Me.statoPulsante(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_04) = True
                 _formImpronteBiometriche = Nothing
 
                 '*** Modifica Numero 2
             ElseIf N_NomeForm = "A084_StampaCards" Then
-                _VG_Bottone(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_05) = True
+                Me.statoPulsante(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_05) = True
                 _formStampaCards = Nothing
 
                 '*** Modifica Numero 3
             ElseIf N_NomeForm = "A085_AggiornamentoTabacchi" Then
-                _VG_Bottone(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_06) = True
+                Me.statoPulsante(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_06) = True
                 _formAggiornamentoTabacchi = Nothing
 
                 '*** Modifica Numero 3
             ElseIf N_NomeForm = "A110_Ordini" Then
-                _VG_Bottone(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_02) = True
+                Me.statoPulsante(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_02) = True
                 _formOrdini = Nothing
 
             ElseIf N_NomeForm = "A111_OrdiniRicevuti" Then
-                _VG_Bottone(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_04) = True
+                Me.statoPulsante(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_04) = True
                 _formOrdiniRicevuti = Nothing
 
                 '*** Modifica 01/03/2016
             ElseIf N_NomeForm = "A115_OrdiniCreazioneInterni" Then
-                _VG_Bottone(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_06) = True
+                Me.statoPulsante(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_06) = True
                 _formOrdiniCreazioneInterni = Nothing
 
 
             ElseIf N_NomeForm = "A130_Documentistica" Then
-                _VG_Bottone(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_01) = True
+                Me.statoPulsante(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_01) = True
                 _formDocumentistica = Nothing
 
             ElseIf N_NomeForm = "A131_FatturazioneDifferita" Then
-                _VG_Bottone(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_03) = True
+                Me.statoPulsante(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_03) = True
                 _formFatturaDifferita = Nothing
 
                 '*** Modifica Numero 4
             ElseIf N_NomeForm = "A132_FatturazioneBuoniPasto" Then
-                _VG_Bottone(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_05) = True
+                Me.statoPulsante(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_05) = True
                 _formFatturazioneBuoniPasto = Nothing
 
             ElseIf N_NomeForm = "A140_Impostazioni" Then
-                _VG_Bottone(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_07) = True
+                Me.statoPulsante(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_07) = True
                 _formImpostazioni = Nothing
 
 
             ElseIf N_NomeForm = "A185_OrdiniFast" Then
-                _VG_Bottone(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_08) = True
+                Me.statoPulsante(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_08) = True
                 _formOrdiniFast = Nothing
 
 
             ElseIf N_NomeForm = "A186_FatturazioneAutomatica" Then
-                _VG_Bottone(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_07) = True
+                Me.statoPulsante(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_07) = True
                 _formFatturazioneAutomatica = Nothing
 
             ElseIf N_NomeForm = "A187_MultiAzOrdiniRicevuti" Then
                 ' This is the same DOCUMENTI button 04 as A111_OrdiniRicevuti, so closing either
                 ' window re-enables it.
-                _VG_Bottone(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_04) = True
+                Me.statoPulsante(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_04) = True
                 _formMultiazOrdiniRicevuti = Nothing
 
 
@@ -257,7 +257,7 @@ Partial Public Class A010_Principale
                 '*** Modifica Numero 56
                 Me.SuspendLayout()
                 '*** Modifica Numero 57
-                _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_01) = False
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_01) = False
                 ' Only CLOSE_MDI_Form sets this button back to True, when this window closes.
                 ' Unlike the other windows, the second argument here is Nothing instead of Me.
                 _formSituazioneArticoli = New A020_SituazioneArticoli(Me, Nothing, 0D, 0D)
@@ -292,7 +292,7 @@ Partial Public Class A010_Principale
             '*** Modifica Numero 25
             Me.SuspendLayout()
             '*** Modifica Numero 26
-            _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_04) = False
+            Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_04) = False
             _formSettoriGruppiCategorie = New A021_SettoriGruppiCategorie(Me, Me, 0D, 0D)
             ' Shown modeless, so the method returns at once. The FormClosed handler re-enables
             ' ANAGRAFICHE button 04 later.
@@ -326,7 +326,7 @@ Partial Public Class A010_Principale
                 '*** Modifica Numero 25
                 Me.SuspendLayout()
                 '*** Modifica Numero 26
-                _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_05) = False
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_05) = False
                 ' Button 05 stays disabled while this window is open and comes back only through
                 ' CLOSE_MDI_Form.
                 _formListini = New A022_Listini(Me, Me, 0D, 0D)
@@ -362,7 +362,7 @@ Partial Public Class A010_Principale
                 '*** Modifica Numero 73
                 Me.SuspendLayout()
                 '*** Modifica Numero 74
-                _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_06) = False
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_06) = False
                 _formOperatori = New A023_Operatori(Me, Me, 0D, 0D)
                 _formOperatori.Visible = True
 
@@ -394,7 +394,7 @@ Partial Public Class A010_Principale
                 '*** Modifica Numero 25
                 Me.SuspendLayout()
                 '*** Modifica Numero 26
-                _VG_Bottone(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_08) = False
+                Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_08) = False
                 _formTipologieOperatori = New A024_TipologieOperatori(Me, Me, 0D, 0D)
                 _formTipologieOperatori.Visible = True
 
@@ -427,7 +427,7 @@ Partial Public Class A010_Principale
 
                 '*** Modifica Numero 31
                 Me.SuspendLayout()
-                _VG_Bottone(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_01) = False
+                Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_01) = False
                 _formFornitori = New A040_Fornitori(Me, Me, 0D, 0D)
                 _formFornitori.Visible = True
 
@@ -459,7 +459,7 @@ Partial Public Class A010_Principale
 
 
                 '*** Modifica Numero 32
-                _VG_Bottone(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_02) = False
+                Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_02) = False
                 _formClienti = New A041_Clienti(Me, Me, 0D, 0D)
                 _formClienti.Visible = True
 
@@ -493,7 +493,7 @@ Partial Public Class A010_Principale
 
 
             '*** Modifica Numero 30
-            _VG_Bottone(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_03) = False
+            Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_03) = False
             _formTipologieClienti = New A042_TipologieClienti(Me, Me, 0D, 0D)
             _formTipologieClienti.Visible = True
 
@@ -523,7 +523,7 @@ Partial Public Class A010_Principale
                 '*** Modifica Numero 31
                 Me.SuspendLayout()
                 '*** Modifica Numero 32
-                _VG_Bottone(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_04) = False
+                Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_04) = False
                 _formVettori = New A044_Vettori(Me, Me, 0D, 0D)
                 _formVettori.Visible = True
 
@@ -570,7 +570,7 @@ Partial Public Class A010_Principale
 
 
                 '*** Modifica Numero 86
-                _VG_Bottone(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_05) = False
+                Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_05) = False
                 _formEmittentiBuoniPasto = New A043_EmittentiBuoniPasto(Me, Me, 0D, 0D)
                 _formEmittentiBuoniPasto.Visible = True
 
@@ -606,7 +606,7 @@ Partial Public Class A010_Principale
             Me.SuspendLayout()
 
             '*** Modifica Numero 64
-            _VG_Bottone(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_01) = False
+            Me.statoPulsante(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_01) = False
             _formAnagraficaEdicola = New A050_AnagraficaEdicola(Me, Me, 0D, 0D)
             _formAnagraficaEdicola.Visible = True
 
@@ -646,7 +646,7 @@ Partial Public Class A010_Principale
             Me.SuspendLayout()
 
             '*** Modifica Numero 68
-            _VG_Bottone(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_02) = False
+            Me.statoPulsante(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_02) = False
             ' EDICOLA button 02 is disabled just above and is re-enabled only when this window
             ' closes.
             _formEdicolaBundle = New A051_EdicolaBundle(Me, Me, 0D, 0D)

@@ -932,7 +932,6 @@ Partial Class A010_Principale
         'A180_MapTouch1
         '
         Me.A180_MapTouch1.BackColor = System.Drawing.SystemColors.ControlDarkDark
-        Me.A180_MapTouch1.DATA_ATTUALE = New Date(2013, 10, 4, 17, 46, 2, 570)
         Me.A180_MapTouch1.Location = New System.Drawing.Point(263, 403)
         Me.A180_MapTouch1.Name = "A180_MapTouch1"
         Me.A180_MapTouch1.Size = New System.Drawing.Size(200, 120)

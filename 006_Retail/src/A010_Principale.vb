@@ -48,7 +48,7 @@ Partial Public Class A010_Principale
     Private Const MSGPREFX As String = "0040"
 
     'Dispositivi
-    Private WithEvents _AZZURRA_Device As DISPOSITIVO_GQ8CardsReader
+    Friend WithEvents _AZZURRA_Device As DISPOSITIVO_GQ8CardsReader
     '-------------------------------------------------------------------------------------------------
     ' VARIABILI MODULO
     '-------------------------------------------------------------------------------------------------

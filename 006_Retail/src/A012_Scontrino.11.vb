@@ -7,16 +7,7 @@ Imports System.Data.SqlClient
 Partial Public Class A012_Scontrino
     Inherits System.Windows.Forms.UserControl
 
-    Private Property _idCA As Long
-    Public Property emissioneDocumento As Boolean
-    Public Property TxtCodArticolo As System.Windows.Forms.TextBox
-        Get
-            Return _txtCodArticolo
-        End Get
-        Set(value As System.Windows.Forms.TextBox)
-            _txtCodArticolo = value
-        End Set
-    End Property
+    ' _idCA, emissioneDocumento and TxtCodArticolo are declared in A012_Scontrino.2/.6/.7.vb
 
     Private Sub _txtCodArticolo_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles _txtCodArticolo.KeyUp
 

@@ -92,7 +92,7 @@ Partial Public Class A012_Scontrino
                             ' The device reports the deposit in cents and is divided by 100, so
                             ' 1250 becomes 12.50. A negative result stops the close with no
                             ' message. This check runs only when the diagnostic value is 3.
-                            Dim deposito As Decimal = SafePay_DEPOSITO() / 100
+                            Dim deposito As Decimal = DISPOSITIVO_SafePay.SafePay_DEPOSITO() / 100
 
                             If deposito < 0 Then
                                 Exit Sub
@@ -146,7 +146,7 @@ Partial Public Class A012_Scontrino
                     ' The primary close runs when the station is not attached or meal vouchers are
                     ' present. Otherwise the secondary close runs, and on this path the drawer is
                     ' opened here.
-                    If Not GESTIONEDBSECONDARIO.getAttachState(Postazione) Or CheckIsPresentBuoniPasto() Then
+                    If Not GESTIONEDBSECONDARIO.getAttachState(AppParameters.Postazione) Or CheckIsPresentBuoniPasto() Then
                         ' A talking receipt is issued only outside returns mode. A return always
                         ' produces a DC document.
                         If CheckIsScontrinoParlante() And _nuovaGestioneResi = False Then
@@ -256,11 +256,11 @@ Partial Public Class A012_Scontrino
                     Exit Sub
                 End If
 
-                If Not getAttachState(Postazione) Then
+                If Not getAttachState(AppParameters.Postazione) Then
 
                     ' The station is attached before closing. Document issuing follows the attach
                     ' result, then is forced back to True after the close.
-                    Dim attachState As Boolean = setAttachDetach(Postazione)
+                    Dim attachState As Boolean = setAttachDetach(AppParameters.Postazione)
 
                     _picCliente_OFF.Visible = Not (attachState)
                     _picCliente_ON.Visible = attachState
@@ -391,7 +391,7 @@ Partial Public Class A012_Scontrino
             If _VG_SafePay_state AndAlso Mid(codPagamento.Trim.ToUpper(), 6) = "A012" AndAlso _VG_SafePay_diagnostic = 3 Then
                 ' Errors while showing the change message are ignored, so they never block the
                 ' close.
-                Dim txtMSG As String = SafePay_Message()
+                Dim txtMSG As String = DISPOSITIVO_SafePay.SafePay_Message()
                 If txtMSG.Trim <> "" Then MSG_INFO("SafePay" & vbCrLf & txtMSG, True)
             End If
         Catch ex As Exception
@@ -542,7 +542,7 @@ Partial Public Class A012_Scontrino
                 _txtArticoliNumber.Text = CaricaUltimaVendita()
 
                 If documentCode <> "" Then
-                    CheckDocTypeForRegistratori(docType, _idCA, _VG_UTENTE_codice, Postazione, resiBuoniPasto, DescResiduoBuonoPasto, _resto, _txtPiva.Text, _txtCodFisc.Text, _nonFiscaleOnDemand, _duplicazioneScontrino)
+                    CheckDocTypeForRegistratori(docType, _idCA, _VG_UTENTE_codice, AppParameters.Postazione, resiBuoniPasto, DescResiduoBuonoPasto, _resto, _txtPiva.Text, _txtCodFisc.Text, _nonFiscaleOnDemand, _duplicazioneScontrino)
 
                     VisualizzaMessaggioDisplay(TOTCONTO, _matriceConti(_idCA).restoConto, True)
                 End If
@@ -563,7 +563,7 @@ Partial Public Class A012_Scontrino
             If _codiceFidelityPassata <> "" And _okCardForSell = True Then
                 Dim CodiceMovimentazione As Integer = movimentoFidelity(_codiceFidelityPassata, Resto, True, 3, documentCode, False)
                 If (CodiceMovimentazione <> 0) And (CodiceMovimentazione <> 5) Then MSG_ERR(codificaErroreMovimentoFidelity(CodiceMovimentazione), True)
-                If _stampaFidelity = True Then InviaStampaDatiFidelity(Postazione, _denominazioneClienteFidelity, _barcodeFidelity, _unitaFidelity, _tipologiaFidelity, _residuoFidelity, Resto)
+                If _stampaFidelity = True Then InviaStampaDatiFidelity(AppParameters.Postazione, _denominazioneClienteFidelity, _barcodeFidelity, _unitaFidelity, _tipologiaFidelity, _residuoFidelity, Resto)
                 If _IDimprontaAssociataFidelity <> 0 Then movimentoConImpronta(_IDimprontaAssociataFidelity, Resto)
             End If
 

@@ -50,7 +50,7 @@ Partial Public Class A012_Scontrino
     ''' <param name="codiceCliente">
     ''' IF codiceCliente = "" THEN RICARICA CUSTOMER GENERICA
     ''' </param>
-    Public Sub SetClienteCorrente(codiceCliente As String, ricaricaComunque As Boolean, Optional ByVal callFromFillConto As Boolean = False)
+    Public Sub SetClienteCorrente(Optional codiceCliente As String = "", Optional ricaricaComunque As Boolean = False, Optional ByVal callFromFillConto As Boolean = False)
         Try
             ' Unless ricaricaComunque is True, asking again for the same customer code returns at
             ' once. The compare uses the untrimmed code.

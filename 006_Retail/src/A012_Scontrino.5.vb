@@ -66,7 +66,7 @@ Partial Public Class A012_Scontrino
             TOTCONTO = TOTCONTO - _matriceConti(CInt(_idCA)).totaleBuoni
 
             FirstRowSelected()
-            REFOCUS()
+            REFOCUS(Nothing, Nothing)
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
         End Try
@@ -197,7 +197,7 @@ Partial Public Class A012_Scontrino
                 If _matriceConti(CInt(_idCA)).VARCLIApplicata Then
                     ' The variation was already applied, so a rejection removes it and tells the
                     ' cashier.
-                    If ControlloVariazioneSuTotaleConto(TOTCONTO, _idCA, _matriceConti(CInt(_idCA)).VARSUTOTAssoluta + newVariazioneClientePercentuale, isU88pat) = False Then
+                    If ControlloVariazioneSuTotaleConto(TOTCONTO, _idCA, _matriceConti(CInt(_idCA)).VARSUTOTAssoluta + newVariazioneClientePercentuale, isU88pat, False) = False Then
                         ' Sarà resettata quando verrà effttuato il ricalcolo (che la considera cmq 0)
                         _matriceConti(CInt(_idCA)).VARCLIAssoluta = 0
                         _matriceConti(CInt(_idCA)).VARCLIApplicata = False
@@ -241,7 +241,7 @@ Partial Public Class A012_Scontrino
             TOTCONTO = TOTCONTO + (_matriceConti(CInt(_idCA)).VARSUTOTAssoluta + _matriceConti(CInt(_idCA)).VARCLIAssoluta)
 
             FirstRowSelected()
-            REFOCUS()
+            REFOCUS(Nothing, Nothing)
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
@@ -548,7 +548,7 @@ Partial Public Class A012_Scontrino
                     _codListinoOpzionato = "L5"
                     evidenziaListinoSelezionato(5)
             End Select
-            REFOCUS()
+            REFOCUS(Nothing, Nothing)
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
@@ -604,7 +604,7 @@ Partial Public Class A012_Scontrino
                     End If
             End Select
 
-            Me.REFOCUS()
+            Me.REFOCUS(Nothing, Nothing)
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode))

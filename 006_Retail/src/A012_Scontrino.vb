@@ -77,7 +77,6 @@ Partial Public Class A012_Scontrino
     Private _chiamante As Form
 
 
-    Private _offsetMDIY As Decimal
 
     Private _conn As SqlConnection
     Private _da As SqlDataAdapter

@@ -206,7 +206,7 @@ Partial Public Class A013_Touch
                 If longClick Then
                     ' A long click in programming mode edits the group, and the matrix is reloaded
                     ' after the dialog closes.
-                    Dim GruppoATerra As New A014_Touch_GestioneGruppo(Me, , , , numeroGruppo, _matriceGruppi(numeroGruppo), _gruppoPredefinito = numeroGruppo, _gruppoVisualizzato)
+                    Dim GruppoATerra As New A014_Touch_GestioneGruppo(Me, Nothing, 0, 0, numeroGruppo, _matriceGruppi(numeroGruppo), _gruppoPredefinito = numeroGruppo, _gruppoVisualizzato)
                     GruppoATerra.ShowDialog(Me)
                     CaricaMatriceGruppiTouch()
                     ' This checks the group being shown, not the one clicked. If the editor
@@ -225,7 +225,7 @@ Partial Public Class A013_Touch
                         CaricaPulsantiGruppo(numeroGruppo)
                     Else
                         ' A short click on an undefined group opens the editor to create it.
-                        Dim GruppoATerra As New A014_Touch_GestioneGruppo(Me, , , , numeroGruppo, _matriceGruppi(numeroGruppo), _gruppoPredefinito = numeroGruppo, _gruppoVisualizzato)
+                        Dim GruppoATerra As New A014_Touch_GestioneGruppo(Me, Nothing, 0, 0, numeroGruppo, _matriceGruppi(numeroGruppo), _gruppoPredefinito = numeroGruppo, _gruppoVisualizzato)
                         GruppoATerra.ShowDialog(Me)
                         CaricaMatriceGruppiTouch()
                         ' Switch to the group only if the dialog actually gave it a description.
@@ -397,7 +397,7 @@ Partial Public Class A013_Touch
             If _gruppoVisualizzato = 0 Then Exit Sub
 
             frmImpostazioniPulsante = New A015_Touch_GestionePulsante( _
-                Me, , , , _gruppoVisualizzato, _
+                Me, Nothing, 0, 0, _gruppoVisualizzato, _
                 inAggiornamento, pulsante, _
                 forma_00_OK, forma_01_OK, forma_02_OK, forma_03_OK, forma_04_OK, forma_05_OK, forma_06_OK, forma_07_OK, forma_08_OK)
             frmImpostazioniPulsante.ShowDialog(Me)

@@ -92,7 +92,7 @@ Public Class A014_Touch_GestioneGruppo
 
             Const _NOME_SUB As String = "New"
 
-            If _VG_errMode = eCastErrModes.S Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
 
             End If
 

@@ -143,7 +143,7 @@ Public Class A015_Touch_GestionePulsante
             ' TEST DI DEBUG
             ' ****************************
             '
-            If _VG_errMode = ENUM_errMode.DEBUG Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
                 '
             End If
             '

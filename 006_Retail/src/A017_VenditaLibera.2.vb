@@ -118,7 +118,7 @@ Partial Public Class A017_VenditaLibera
                 articoloRicercato = ""
 
                 'apro la maschera di ricerca articolo
-                Dim ric As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", Values.ValueCallerToReturned.articoloSpecificoFromAcquisizioneCodice, Values.ModalityQuery.ArticoliInKit, "", Values.Applicativo.Retail)
+                Dim ric As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", Values.ValueCallerToReturned.Articoli, Values.ModalityQuery.VenditaLibera, "", Values.Applicativo.Retail)
                 ric.ShowDialog(Me)
             Else
                 'gestione procedura velocizzata

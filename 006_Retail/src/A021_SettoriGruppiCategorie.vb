@@ -143,7 +143,7 @@ Public Class A021_SettoriGruppiCategorie
             Me.CaricaTesti()
             ' In test error mode the code labels, hidden in the designer, are shown next to each
             ' list.
-            If _VG_errMode = ElriTor.Values.ErrorMode.TEST Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
                 ' Se in modalita' di test Visualizzo l'Id dei gestionali
                 Me._lblCodiceSettore.Visible = True
                 Me._lblCodiceGruppo.Visible = True

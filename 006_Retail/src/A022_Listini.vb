@@ -1049,7 +1049,7 @@ Public Class A022_Listini
     Private Sub _btnRicercaArticolo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnRicercaArticolo.Click
         Try
             ' This form is passed to the dialog as the caller, and the dialog runs modally.
-            Dim A_ARTICOLI As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", Values.ValueCallerToReturned.A106R_InnerArticle, Values.ModalityQuery.Tutti, "", Values.Applicativo.DBPrincipale)
+            Dim A_ARTICOLI As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", Values.ValueCallerToReturned.Articoli, Values.ModalityQuery.ARTICOLI_IN_LISTINO, "", Values.Applicativo.DBPrincipale)
             A_ARTICOLI.ShowDialog(Me)
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -1058,7 +1058,7 @@ Public Class A022_Listini
 
     Private Sub _btnRicercaConfezione_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnRicercaConfezione.Click
         Try
-            Dim A_CONFEZIONI As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CONFEZIONI", Values.ValueCallerToReturned.A108R_InnerConfezione, Values.ModalityQuery.Tutti, "", Values.Applicativo.DBPrincipale)
+            Dim A_CONFEZIONI As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CONFEZIONI", Values.ValueCallerToReturned.Confezioni, Values.ModalityQuery.ARTICOLI_IN_LISTINO, "", Values.Applicativo.DBPrincipale)
             A_CONFEZIONI.ShowDialog(Me)
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)

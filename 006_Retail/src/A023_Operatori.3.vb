@@ -281,7 +281,7 @@ Partial Public Class A023_Operatori
     Private Sub btnRicerca_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _bnRicerca.Click
         Try
 
-            Dim _obj As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "OPERATORI", Values.ValueCallerToReturned.GetOperatore, Values.ModalityQuery.Normal, "", Values.Applicativo.Retail)
+            Dim _obj As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "OPERATORI", Values.ValueCallerToReturned.Operatori, Values.ModalityQuery.GestioneOperatori, "", Values.Applicativo.Retail)
             _obj.ShowDialog(Me)
 
         Catch ex As Exception

@@ -221,7 +221,7 @@ Partial Public Class A023_Operatori
             ' The category is cleared before the search, so the chosen article is the only target.
             _cmbCategoria.Text = ""
 
-            Dim FormRic As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", ValueCallerToReturned.int_A023Articolo, ModalityQuery.Search, "", Applicativo.Retail)
+            Dim FormRic As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", ValueCallerToReturned.Operatori, ModalityQuery.IncrementoQuantita, "", Applicativo.Retail)
             FormRic.ShowDialog(Me)
 
         Catch Err As Exception

@@ -1,5 +1,6 @@
 Imports ElriTor
 Imports ElriTor.Values
+Imports ElriTor.AppParameters
 
 Partial Public Class A023_Operatori
     Inherits System.Windows.Forms.Form
@@ -129,8 +130,8 @@ Partial Public Class A023_Operatori
             ' Integer.Parse throws on empty or non-numeric hour or minute text, and New Date
             ' throws for hours above 23 or minutes above 59. The handler below shows either error.
             ' Seconds are fixed at 0.
-            dataInizio = New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
-            dataFine = New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
+            dataInizio = New Date(Year(_dtpDalladata.Value), Month(_dtpDalladata.Value), DateAndTime.Day(_dtpDalladata.Value), Integer.Parse(_txtBoxOraIn.Text), Integer.Parse(_txtBoxMinIn.Text), 0)
+            dataFine = New Date(Year(_dtpAlladata.Value), Month(_dtpAlladata.Value), DateAndTime.Day(_dtpAlladata.Value), Integer.Parse(_txtBoxOraFi.Text), Integer.Parse(_txtBoxMinFi.Text), 0)
 
             args(0).NomeCampo = "dataInizioVendita"
             args(0).Valore = dataInizio.ToString

@@ -619,7 +619,7 @@ Public Class A024_TipologieOperatori
     ''' </summary>
     Private Sub btnRicercaTipologieOperatori_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         Try
-            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "TIPOLOGIEOPERATORI", Values.ValueCallerToReturned.CODICETIPOLOGIEOPERATORI, Values.ModalityQuery.ShowEveryFiliale, "", Values.Applicativo.Default)
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "TIPOLOGIEOPERATORI", Values.ValueCallerToReturned.TipologieOperatori, Values.ModalityQuery.ShowEveryFiliale, "", Values.Applicativo.Default)
             ricerca.ShowDialog(Me)
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)

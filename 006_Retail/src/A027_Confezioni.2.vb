@@ -70,7 +70,7 @@ Partial Public Class A027_Confezioni
             CaricaTesti()
 
             ' carica resoconto esplicativo errore generico su bottone e menu (help mode)
-            If _VG_errMode = ErrLevel.DETTAGLIO_DEV Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
                 ' errore utente (help mode)
             End If
 

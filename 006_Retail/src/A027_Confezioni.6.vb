@@ -116,7 +116,7 @@ Partial Public Class A027_Confezioni
 
     Private Sub _bnFornitore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnFornitore.Click
         Try
-            Dim form As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", ValueCallerToReturned.ReturnedListino, ModalityQuery.All, "", Applicativo.Retail)
+            Dim form As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", ValueCallerToReturned.Fornitori, ModalityQuery.Confezioni, "", Applicativo.Retail)
             form.ShowDialog(Me)
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)

@@ -85,7 +85,7 @@ Public Class A028_ConfezioniQuantita
             CaricaTesti()
 
             'attivo l'apparato per la gestione degli errori
-            If _VG_errMode = Values.ErrorMode.ADVANCED Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
             End If
 
             ' The starting quantity kept here is the baseline that Aggiorna compares against to

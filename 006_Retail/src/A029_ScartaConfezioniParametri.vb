@@ -68,7 +68,7 @@ Public Class A029_ScartaConfezioniParametri
             ' Gestione delle lingue
             CaricaTesti()
 
-            If _VG_errMode = err_MODE.DEBUGGING Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
             End If
 
             Me._livelloGiacenza = livGiacenza

@@ -546,7 +546,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
             ' The dialog gets Me as owner and ValueCallerToReturned.Barre as the field to fill for
             ' this form.
-            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "ARTICOLI", ValueCallerToReturned.Barre, ModalityQuery.Ricerca, "", 0)
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "ARTICOLI", ValueCallerToReturned.CodiceABarre, ModalityQuery.IncrementoQuantita, "", 0)
             ' ShowDialog blocks, so the barcode textbox is handled only after the search window
             ' closes.
             Call ricerca.ShowDialog(Me)
@@ -559,7 +559,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
     Private Sub _bnCategoria_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnCategoria.Click
         Try
-            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "CATEGORIE", ValueCallerToReturned.Categoria, ModalityQuery.Ricerca, "", 0)
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "CATEGORIE", ValueCallerToReturned.Categorie, ModalityQuery.IncrementoQuantita, "", 0)
             Call ricerca.ShowDialog(Me)
         Catch ex As Exception
             Call MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -568,7 +568,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
     Private Sub _bnGruppo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnGruppo.Click
         Try
-            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "GRUPPI", ValueCallerToReturned.GruppoMerceologico, ModalityQuery.Ricerca, "", 0)
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "GRUPPI", ValueCallerToReturned.Gruppi, ModalityQuery.IncrementoQuantita, "", 0)
             Call ricerca.ShowDialog(Me)
         Catch ex As Exception
             Call MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -577,7 +577,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
     Private Sub _bnFornitore_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnFornitore.Click
         Try
-            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "FORNITORI", ValueCallerToReturned.Fornitore, ModalityQuery.Ricerca, "", 0)
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "FORNITORI", ValueCallerToReturned.Fornitori, ModalityQuery.IncrementoQuantita, "", 0)
             Call ricerca.ShowDialog(Me)
         Catch ex As Exception
             Call MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)

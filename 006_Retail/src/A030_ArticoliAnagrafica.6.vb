@@ -140,7 +140,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
         Try
             ' apre form in memoria
-            dlgMarca = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", Values.ValueCallerToReturned.fromArticoliMarca, Values.ModalityQuery.TableReload, "", Values.Applicativo.Retail)
+            dlgMarca = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", Values.ValueCallerToReturned.Marche, Values.ModalityQuery.IncrementoQuantita, "", Values.Applicativo.Retail)
             ' lo visualizza
             dlgMarca.ShowDialog(Me)
             ' stoppa l'esecuzione della procedura finchè non ritorno dal metodo precedete

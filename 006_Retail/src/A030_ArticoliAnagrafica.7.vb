@@ -575,7 +575,7 @@ Partial Public Class A030_ArticoliAnagrafica
             'PROVVISORIO
             'Per copiare da PROVVISORIO occorre mettere articoli al posto di non provvisori
             'per portare il provvisorio sul campo mettere ARTICOLI IN VENDITA
-            Dim Z10 As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", ValueCallerToReturned.ARTICOLO, ModalityQuery.UNION_SELECT, "", Applicativo.ADMIN)
+            Dim Z10 As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", ValueCallerToReturned.Articoli, ModalityQuery.NuoviarticolidaSyntesis, "", Applicativo.ADMIN)
             Z10.ShowDialog(Me)
             Clear(_txtCodiceABarre, False)
 

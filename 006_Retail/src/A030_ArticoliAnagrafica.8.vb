@@ -11,7 +11,6 @@ Imports ElriTor.GestioneErrori
 Partial Public Class A030_ArticoliAnagrafica
     Inherits System.Windows.Forms.Form
 
-    Public Delegate Sub AperturaFormArticoliCompostiEventHandler(ByVal codiceArticoloComposto As String)
 
 #Region "Partial 10 variabili dichiarate"
 

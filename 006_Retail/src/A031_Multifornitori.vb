@@ -393,8 +393,8 @@ Partial Public Class A031_Multifornitori
         Try
 
             Dim formRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, _
-                "ARTICOLIFORNITORI", Values.ValueCallerToReturned.Buffer, _
-                CType(22, Values.ModalityQuery), "", CType(0, Values.Applicativo))
+                "ARTICOLIFORNITORI", Values.ValueCallerToReturned.Articoli, _
+                Values.ModalityQuery.MULTIFORNITORI_ARTICOLI, "", CType(0, Values.Applicativo))
 
             formRicerca.ShowDialog(Me)
             ' _codiceTrovato and _descrizioneTrovata are set only through BufferRicerca, which the

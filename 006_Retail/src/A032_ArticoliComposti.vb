@@ -72,7 +72,7 @@ Public Class A032_ArticoliComposti
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = Errors.errModes.DEBUG Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
 
             End If
             '
@@ -428,15 +428,22 @@ Public Class A032_ArticoliComposti
 
 
     Private Sub _bnRicerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
-        Dim CLSricercaGeneralizzata As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI COMPOSTI", Values.ValueCallerToReturned.MODIFICAARTICOLOCOMPOSTO_PADRI, Nothing, "", Nothing)
+        Dim CLSricercaGeneralizzata As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI COMPOSTI", Values.ValueCallerToReturned.ArticoloComposto, Values.ModalityQuery.ACQUISTALBUM, "", Nothing)
         CLSricercaGeneralizzata.ShowDialog(Me)
         '
     End Sub
 
+
+    ' Search filter of the child-article lookup, as Z010 reads it for "ARTICOLI FIGLI".
+    Private Enum TipiFiltroPerRicercaComposti
+        DENOMINAZIONE = 0
+        CODICE = 1
+        BARCODE = 2
+    End Enum
     Private Sub _bnRicercaArticoloFiglio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicercaArticoloFiglio.Click
 
 
-        Dim CLSricercaGeneralizzata As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI FIGLI", Values.ValueCallerToReturned.MODIFICAARTICOLOCOMPOSTO_PADRI, Values.ModalityQuery.ARTICOLICOMPOSTIRADICE, "", Nothing)
+        Dim CLSricercaGeneralizzata As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI FIGLI", Values.ValueCallerToReturned.ArticoloComposto, Values.ModalityQuery.ArticoliComposti, "", Nothing)
 
         ' The three radio buttons share one group box, so at most one is checked. Descrizione
         ' starts checked, so a filter is normally set.

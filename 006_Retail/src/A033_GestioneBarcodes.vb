@@ -338,12 +338,12 @@ Public Class A033_GestioneBarcodes
         Try
             If _rbArticoli.Checked Then
                 Dim ricerca As Z010_RicercaGeneralizzata = _
-                    New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", ValueCallerToReturned.FORM_A033_ART_RICERCA, ModalityQuery.RIC_AR, "", Applicativo.ADMIN)
+                    New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", ValueCallerToReturned.Articoli, ModalityQuery.GestioneBarcode, "", Applicativo.ADMIN)
 
                 ricerca.ShowDialog(Me)
             ElseIf _rbConfezioni.Checked Then
                 Dim ricerca As Z010_RicercaGeneralizzata = _
-                    New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CONFEZIONI", ValueCallerToReturned.FORM_A033_CF_RICERCA, ModalityQuery.RIC_AR, "", Applicativo.ADMIN)
+                    New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CONFEZIONI", ValueCallerToReturned.Confezioni, ModalityQuery.GestioneBarcode, "", Applicativo.ADMIN)
 
                 ricerca.ShowDialog(Me)
             End If
@@ -362,14 +362,14 @@ Public Class A033_GestioneBarcodes
         Try
             If _rbArticoli.Checked Then
                 Dim ricerca As Z010_RicercaGeneralizzata = _
-                    New Z010_RicercaGeneralizzata(Me, Nothing, 0.0, 0.0, "BARCODES", ValueCallerToReturned.BARCODE_RESULT, _
-                        ModalityQuery.RIC_AR, _codArticolo, Applicativo.ADMIN)
+                    New Z010_RicercaGeneralizzata(Me, Nothing, 0.0, 0.0, "BARCODES", ValueCallerToReturned.CodiceABarre, _
+                        ModalityQuery.GestioneBarcode, _codArticolo, Applicativo.ADMIN)
 
                 ricerca.ShowDialog(Me)
             Else
                 Dim ricerca As Z010_RicercaGeneralizzata = _
-                    New Z010_RicercaGeneralizzata(Me, Nothing, 0.0, 0.0, "BARCODES", ValueCallerToReturned.BARCODE_RESULT, _
-                        ModalityQuery.RIC_AR, _codConfezione, Applicativo.ADMIN)
+                    New Z010_RicercaGeneralizzata(Me, Nothing, 0.0, 0.0, "BARCODES", ValueCallerToReturned.CodiceABarre, _
+                        ModalityQuery.GestioneBarcode, _codConfezione, Applicativo.ADMIN)
 
                 ricerca.ShowDialog(Me)
             End If

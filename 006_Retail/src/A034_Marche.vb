@@ -66,7 +66,7 @@ Public Class A034_Marche
             'Caricamento Testi
             CaricaTesti()
 
-            If _VG_errMode = GestioneTrace.TraceModality.DebugModality Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
             End If
 
             Me._ds = New DataSet
@@ -353,7 +353,7 @@ Public Class A034_Marche
     Private Sub _bnRicercaMarca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         Try
             ' The search runs as a modal dialog owned by this window.
-            Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", ElriTor.Values.ValueCallerToReturned.MARCA, ElriTor.Values.ModalityQuery.NOPARAMETER, "")
+            Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", ElriTor.Values.ValueCallerToReturned.Marche, ElriTor.Values.ModalityQuery.NOPARAMETER, "")
             frm.ShowDialog(Me)
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)

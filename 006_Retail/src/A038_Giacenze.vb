@@ -599,8 +599,8 @@ Public Class A038_Giacenze : Inherits System.Windows.Forms.Form
     Private Sub _bnSelectArticolo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnSelectArticolo.Click
 
         Try
-            Dim frmRicGen As New Retail.Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", Values.ValueCallerToReturned.SET_CODART_GESTANAGRAFICHE _
-                                                            , ElriTor.Values.ModalityQuery.SEARCHFOR_CODICEARTICOLO, "", Values.Applicativo.RETAIL)
+            Dim frmRicGen As New Retail.Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", Values.ValueCallerToReturned.Articoli _
+                                                            , ElriTor.Values.ModalityQuery.Giacenze, "", Values.Applicativo.RETAIL)
             frmRicGen.ShowDialog(Me)
 
         Catch ex As Exception

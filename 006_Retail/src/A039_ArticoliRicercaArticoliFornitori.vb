@@ -135,7 +135,7 @@ Public Class A039_ArticoliRicercaArticoliFornitori
       '
       ' -- MODALITA' DI TRATTAMENTO DEGLI ERRORI
       '
-      If (ElriTor.Libreria_Impostazioni._VG_errMode = ElriTor.Values.enumerErrHM.MSG_NODEV) Then
+      If (ElriTor.Libreria_Impostazioni._VG_errMode = Values.ErrorMode.ProductionMode) Then
 
 
       End If

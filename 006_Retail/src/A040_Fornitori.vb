@@ -81,7 +81,7 @@ Public Class A040_Fornitori
 
             CaricaTesti()
 
-            If _VG_errMode = TYPE_LOGWRITE.None Then
+            If _VG_errMode = Values.ErrorMode.ProductionMode Then
             End If
 
             _ds = New DataSet
@@ -555,7 +555,7 @@ Public Class A040_Fornitori
         Try
             ' The search dialog receives this form as caller and opens modally. It also needs the
             ' same connection target as the rest of the form.
-            Dim Ricerca As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", Values.ValueCallerToReturned.Fornitori, Values.ModalityQuery.Ricerca, "", Values.Applicativo.Videoscript)
+            Dim Ricerca As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", Values.ValueCallerToReturned.Fornitori, Values.ModalityQuery.Anagrafica, "", Values.Applicativo.Videoscript)
             Ricerca.ShowDialog(Me)
         Catch ex As Exception
             MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -640,7 +640,7 @@ Public Class A040_Fornitori
     Private Sub _bnBanca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnBanca.Click
 
         Try
-            Dim Ricerca As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "BANCHE", Values.ValueCallerToReturned.Banche, Values.ModalityQuery.Ricerca, "", Values.Applicativo.Videoscript)
+            Dim Ricerca As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "BANCHE", Values.ValueCallerToReturned.Banche, Values.ModalityQuery.Anagrafica, "", Values.Applicativo.Videoscript)
             Ricerca.ShowDialog(Me)
         Catch ex As Exception
             MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -665,7 +665,7 @@ Public Class A040_Fornitori
             ' bank is set.
             If _txtBanca.Text <> "" Then
                 Dim Ricerca As Z010_RicercaGeneralizzata = _
-                  New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", Values.ValueCallerToReturned.Agenzie, Values.ModalityQuery.Ricerca, GetCodBanca(_conn, _txtBanca.Text.ToString()), Values.Applicativo.Videoscript)
+                  New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", Values.ValueCallerToReturned.Agenzie, Values.ModalityQuery.Anagrafica, GetCodBanca(_conn, _txtBanca.Text.ToString()), Values.Applicativo.Videoscript)
                 Ricerca.ShowDialog(Me)
             Else
                 MSG_INFO(WARNING_ON_ISTITUTO_BANCARIO_IN_FORM_FORNITORI, True)

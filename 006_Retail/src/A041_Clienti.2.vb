@@ -33,7 +33,7 @@ Partial Public Class A041_Clienti
     ''' Assigning this WithEvents field detaches its handlers from the previous combo box and
     ''' attaches them to the new one. Setting it to Nothing leaves no combo wired.
     ''' </summary>
-    Private WithEvents _lastActiveCTRL As System.Windows.Forms.ComboBox = Nothing
+    Private WithEvents _lastActiveCTRL As System.Windows.Forms.Control = Nothing
 #End Region
 
     ''' <summary>

@@ -246,7 +246,7 @@ Partial Public Class A041_Clienti
 
         Try
             ' Opened modally, so this form waits until the search closes.
-            Dim fRicercaBanca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "BANCHE", ValueCallerToReturned.Cliente_bnBanca, ModalityQuery.MultipliSelection, "", Applicativo.Gestionale)
+            Dim fRicercaBanca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "BANCHE", ValueCallerToReturned.banche, ModalityQuery.IncrementoQuantita, "", Applicativo.Gestionale)
             fRicercaBanca.ShowDialog(Me)
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -331,7 +331,7 @@ Partial Public Class A041_Clienti
             If _txtBanca.Text <> "" Then
                 'apertura della finestra su ricerca generica: ritorno a _txtAgenzia
 
-                Dim fRicercaAgenzie As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.Cliente_bnAgenzia, ModalityQuery.MultipliSelection, GetCodBanca(_conn, _txtBanca.Text.ToString), Applicativo.Gestionale)
+                Dim fRicercaAgenzie As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.agenzie, ModalityQuery.IncrementoQuantita, GetCodBanca(_conn, _txtBanca.Text.ToString), Applicativo.Gestionale)
                 fRicercaAgenzie.ShowDialog(Me)
 
             Else

@@ -88,7 +88,7 @@ Partial Public Class A041_Clienti
     Private Sub bnRicercaCliente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         Try
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, _
-                                                     "CLIENTI", Values.ValueCallerToReturned.Cliente, Values.ModalityQuery.ricerca)
+                                                     "CLIENTI", Values.ValueCallerToReturned.Clienti, Values.ModalityQuery.GestioneClienti)
             ' The search opens as a modal dialog, so this handler waits until it closes.
             frm.ShowDialog(Me)
         Catch ex As Exception

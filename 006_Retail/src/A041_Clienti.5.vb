@@ -110,6 +110,19 @@ Partial Public Class A041_Clienti
 
 
     End Sub
+    ''' <summary>
+    ''' Fidelity card types by IDTIPOLOGIA, as the till (A012) and the card form (B019) read them:
+    ''' 1 and 6 are value cards (6 the SCALARE PLUS with its tesoretto), 4 and 5 prepaid.
+    ''' </summary>
+    Private Enum eTipologiaFidelity
+        VALORI = 1
+        PUNTI = 2
+        PUNTI_PLUS = 3
+        PREPAGATO = 4
+        PREPAGATO_PLUS = 5
+        VALORI_PLUS = 6
+    End Enum
+
     Private Function getDescrizioneTipologiaById(ByVal id As Integer) As String
         Dim descrizione As String = ""
         ' An id not listed here returns an empty description.

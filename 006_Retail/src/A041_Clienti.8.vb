@@ -176,7 +176,7 @@ Partial Public Class A041_Clienti
 
         Try
 
-            Dim FRM_StampaCard As New ReportViewer(Report.StampaFidelityCliente, Applicativo.Archimede)
+            Dim FRM_StampaCard As New ReportViewer(Report.STAMPAFIDELITYCARDS, Applicativo.Archimede)
 
             ' Start and end of the range are both this customer's name, so the report covers one
             ' customer and one card.

@@ -459,7 +459,7 @@ Public Class A042_TipologieClienti
         Catch ex As Exception
             ' An error with this message from the delete procedure is shown as an information
             ' message rather than traced as an error.
-            If ex.Message = "CLIENTGEST-001" Then
+            If TypeOf ex Is SqlException AndAlso CType(ex, SqlException).Errors(0).Message = "CLIENTGEST-001" Then
                 Call ElriTor.VisualizzazioneMessaggi.MSG_INFO(ElriTor.Libreria_Impostazioni._DG("00660513") & vbCrLf & ElriTor.Libreria_Impostazioni._DG("00660514"), True)
             Else
                 Call MSG_ERR(TraceErr(ex, ElriTor.Libreria_Impostazioni._VG_errRoot, , , ElriTor.Libreria_Impostazioni._VG_errMode), True)

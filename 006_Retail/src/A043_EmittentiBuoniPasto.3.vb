@@ -106,7 +106,7 @@ Partial Public Class A043_EmittentiBuoniPasto
 
     Private Sub bnBanca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnBanca.Click
         Try
-            Dim frmBanca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "BANCHE", ValueCallerToReturned.txtBanca, ModalityQuery.PressF5, "", Applicativo.WinRetail)
+            Dim frmBanca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "BANCHE", ValueCallerToReturned.banche, ModalityQuery.VENDITA_BUONO_PASTO, "", Applicativo.WinRetail)
             frmBanca.ShowDialog(Me)
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -122,7 +122,7 @@ Partial Public Class A043_EmittentiBuoniPasto
             ' The branch search is filtered by the code of the chosen bank, looked up from its
             ' name, so a bank must be chosen first.
             If Me._txtBanca.Text <> "" Then
-                Dim frmAgenzia As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.txtAgenzia, ModalityQuery.PressF5, GetCodBanca(_conn, Me._txtBanca.Text.ToString), Applicativo.WinRetail)
+                Dim frmAgenzia As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.agenzie, ModalityQuery.VENDITA_BUONO_PASTO, GetCodBanca(_conn, Me._txtBanca.Text.ToString), Applicativo.WinRetail)
                 frmAgenzia.ShowDialog(Me)
             Else
                 MSG_INFO(WARNING_ON_ISTITUTO_BANCARIO_IN_FORM_CLIENTI, True)

@@ -250,7 +250,7 @@ Partial Public Class A043_EmittentiBuoniPasto
 
     Private Sub _bnRicerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         Try
-            Dim WinForm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "EMITTENTIBUONIPASTO", Values.ValueCallerToReturned.ID_PROGRESSIVO_ANAGR_BUONIPASTO, Values.ModalityQuery.NoModality, "", Values.Applicativo.Retail)
+            Dim WinForm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "EMITTENTIBUONIPASTO", Values.ValueCallerToReturned.EmittentiBuoniPasto, Values.ModalityQuery.VENDITA_BUONO_PASTO, "", Values.Applicativo.Retail)
             WinForm.ShowDialog(Me)
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)

@@ -49,7 +49,7 @@ Public Class A045_AnagraficheVarianti
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = ElriTor.Values.ErrLevel.TestDralavex Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
 
             End If
             _txtdenominazioneVariante.Focus()

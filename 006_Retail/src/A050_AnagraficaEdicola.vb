@@ -79,7 +79,7 @@ Public Class A050_AnagraficaEdicola
             '*** carica i testi della form
             CaricaTesti()
 
-            If ElriTor.Libreria_Impostazioni._VG_errMode = ElriTor.Values.ModalityErr.ModalitaDebug Then
+            If ElriTor.Libreria_Impostazioni._VG_errMode = Values.ErrorMode.DEBUG Then
             End If
 
             _ds = New DataSet
@@ -371,7 +371,7 @@ Public Class A050_AnagraficaEdicola
             _dgv_lista.DataSource = Nothing
 
             _txtCodiceABarre.Select()
-            Dim FRM As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI_EDICOLA", ElriTor.Values.ValueCallerToReturned.RETURN_ARTICOLO_EDICOLA, ElriTor.Values.ModalityQuery.PER_CODICE, "")
+            Dim FRM As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI_EDICOLA", ElriTor.Values.ValueCallerToReturned.ArticoloEdicola, ElriTor.Values.ModalityQuery.AnagraficaEdicola, "")
             ' The dialog is modal and owned by this form, so focus returns here only after it
             ' closes.
             FRM.ShowDialog(Me)

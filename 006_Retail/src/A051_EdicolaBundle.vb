@@ -54,7 +54,7 @@ Public Class A051_EdicolaBundle
             CaricaImmagini()
             CaricaTesti()
             'begin delle variabili modulo
-            If ElriTor.Libreria_Impostazioni._VG_errMode = ElriTor.Values.Modalita.DEBUG Then
+            If ElriTor.Libreria_Impostazioni._VG_errMode = Values.ErrorMode.DEBUG Then
             End If
             '/////////////////////////////////////////////////////////////////////////////
 

@@ -307,7 +307,7 @@ Partial Public Class A052_EdicolaDistribuzione
     End Sub
 
     ''' <summary>
-    ''' A product with CodVeltadex Nothing means "no product". Assigning the same real product again
+    ''' A product with CodInforete Nothing means "no product". Assigning the same real product again
     ''' does nothing, so the search in deliveries is not run twice.
     ''' </summary>
     Private Property prodottoSelezionato() As ProdottoInt
@@ -315,12 +315,12 @@ Partial Public Class A052_EdicolaDistribuzione
             Return _prodottoSelezionato
         End Get
         Set(ByVal value As ProdottoInt)
-            If IsNothing(value.CodVeltadex) = False And value.Equals(_prodottoSelezionato) Then
+            If IsNothing(value.CodInforete) = False And value.Equals(_prodottoSelezionato) Then
                 Exit Property
             End If
 
             _prodottoSelezionato = value
-            If IsNothing(value.CodVeltadex) Then
+            If IsNothing(value.CodInforete) Then
                 _lblCodiceProdotto.Text = ""
                 _lblDenominazioneProdotto.Text = ""
                 _txtRicercaProdotto.BackColor = SystemColors.Window
@@ -477,7 +477,7 @@ Partial Public Class A052_EdicolaDistribuzione
                 Dim c As DataRow = Nothing
                 For Each c In riga
                     Call aggiungiElementoMatriceProdotti(_matriceProdotti)
-                    _matriceProdotti(UBound(_matriceProdotti)).CodVeltadex = Trim(c(1).ToString)
+                    _matriceProdotti(UBound(_matriceProdotti)).CodInforete = Trim(c(1).ToString)
                     _matriceProdotti(UBound(_matriceProdotti)).Barcode = RTrim(c(2).ToString)
                     _matriceProdotti(UBound(_matriceProdotti)).BarcodeUscita = Trim(c(3).ToString)
                     _matriceProdotti(UBound(_matriceProdotti)).Titolo = RTrim(c(4).ToString)

@@ -440,7 +440,7 @@ Partial Public Class A052_EdicolaDistribuzione
             Cursor.Current = Cursors.WaitCursor
             ' The delivery note is printed before the operator confirms saving, so a printed note
             ' can exist for a distribution that is never stored.
-            _Stampa_bolla(1, mycmd, )
+            _Stampa_bolla(1, mycmd)
             Cursor.Current = Cursors.Default
 
             If MSG_QUESTION(_DG("00240527"), True) Then

@@ -111,7 +111,7 @@ Public Partial Class A055_EdicolaBundleDati
             '*******************************************************************************
             ' Verifiche di congruità 
             '*******************************************************************************
-            If _VG_errMode = VG_ERR_MODE.TRACE Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
             End If
 
             Me._ds = New DataSet
@@ -603,6 +603,47 @@ Public Partial Class A055_EdicolaBundleDati
                 .ExecuteNonQuery()
             End With
 
+        Catch ex As Exception
+            Throw ex
+        Finally
+            CheckConnection(_conn)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Loads the stored validity of the bundle _codBoundle into the form state: weekdays, and the
+    ''' end mode (1 permanent, else 3 until the stored end date). With no rows the defaults stay.
+    ''' </summary>
+    Private Sub GetBoundleByCode()
+        Dim _conn As SqlConnection = Nothing
+        Dim _cmd As SqlCommand = Nothing
+        Dim reader As SqlDataReader
+        Try
+            _conn = New SqlConnection
+            _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
+            _conn.Open()
+            _cmd = _conn.CreateCommand
+            With _cmd
+                .CommandText = "SP_SELECT_BOUNDED_BY_CODE"
+                .CommandType = CommandType.StoredProcedure
+                AddParameter(_cmd, "@code", ParameterDirection.Input, Me._codBoundle, SqlDbType.NChar, 16)
+            End With
+
+            reader = _cmd.ExecuteReader()
+            With reader
+                If .Read() Then
+                    Me._dataFine = New Date(CInt(.Item("YYFINE").ToString), CInt(.Item("MMFINE").ToString), CInt(.Item("GGFINE").ToString))
+                    Me._lunSel = Boolean.Parse(.Item("LUN").ToString)
+                    Me._marSel = Boolean.Parse(.Item("MAR").ToString)
+                    Me._merSel = Boolean.Parse(.Item("MER").ToString)
+                    Me._gioSel = Boolean.Parse(.Item("GIO").ToString)
+                    Me._venSel = Boolean.Parse(.Item("VEN").ToString)
+                    Me._sabSel = Boolean.Parse(.Item("SAB").ToString)
+                    Me._domSel = Boolean.Parse(.Item("DOM").ToString)
+                    Me._modalitaFine = If(Boolean.Parse(.Item("PERPETUA").ToString), 1, 3)
+                End If
+                .Close()
+            End With
         Catch ex As Exception
             Throw ex
         Finally

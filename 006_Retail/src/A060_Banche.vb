@@ -1,5 +1,6 @@
 Imports ElriTor
 Imports ElriTor.Values
+Imports ElriTor.AppParameters
 Imports System.ComponentModel
 
 Public Class A060_Banche
@@ -72,7 +73,7 @@ Public Class A060_Banche
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = ModalityError.MD_DEBUG Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
 
             End If
             ' If an earlier step throws, _ds stays Nothing.
@@ -651,7 +652,7 @@ Public Class A060_Banche
     ''' </summary>
     Private Sub _bnAgenzia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnAgenzia.Click
         Try
-            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.AGENZIE, ModalityQuery.RICERCA, "", Applicativo.RETAIL)
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.AGENZIE, ModalityQuery.GestioneAgenzie, "", Applicativo.RETAIL)
             ricerca.ShowDialog(Me)
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)

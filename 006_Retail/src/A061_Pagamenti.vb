@@ -74,7 +74,7 @@ Public Class A061_Pagamenti
             ' *************** carica le traduzioni
             Call CaricaTesti()
 
-            If _VG_errMode = eElriTorLogMode.Collaudo Then 'Modalità collaudo
+            If _VG_errMode = Values.ErrorMode.DEBUG Then 'Modalità collaudo
 
             End If
 
@@ -444,7 +444,7 @@ Public Class A061_Pagamenti
         Try
 
             ' apertura della form di ricerca
-            Dim formRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "PAGAMENTI", ValueCallerToReturned.TIPOLOGIEPAGAMENTI, ModalityQuery.NoQuery, "", Applicativo.Retail)
+            Dim formRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "PAGAMENTI", ValueCallerToReturned.TipologiePagamento, ModalityQuery.NoQuery, "", Applicativo.Retail)
 
             ' visualizzazione del form
             formRicerca.ShowDialog(Me)

@@ -125,7 +125,7 @@ Public Class A064_Comuni
 
             '   specific
 
-            If Libreria_Impostazioni._VG_errMode = Values.ErrMode.inputBox Then
+            If Libreria_Impostazioni._VG_errMode = Values.ErrorMode.DEBUG Then
             End If
 
             ' This is the last step, so if an earlier step throws, the error is shown and _ds
@@ -454,15 +454,15 @@ Public Class A064_Comuni
             Catch ex As SqlClient.SqlException
 
                 ' Stored procedure errors whose message is exactly one of these tokens are shown
-                ' as information with a localized text. Any other SQL error goes through the
+                ' as information with a localized text (Errors(0): Mono's ex.Message repeats the text). Any other SQL error goes through the
                 ' normal error trace.
-                If ex.Message = "CODICERID" Then
+                If ex.Errors(0).Message = "CODICERID" Then
                     VisualizzazioneMessaggi.MSG_INFO(_DG("00160510"), True)
-                ElseIf ex.Message = "DESCRIZIONERID" Then
+                ElseIf ex.Errors(0).Message = "DESCRIZIONERID" Then
                     VisualizzazioneMessaggi.MSG_INFO(_DG("00160512"), True)
-                ElseIf ex.Message = "CAPRID" Then
+                ElseIf ex.Errors(0).Message = "CAPRID" Then
                     VisualizzazioneMessaggi.MSG_INFO(_DG("00160514"), True)
-                ElseIf ex.Message = "PREFRID" Then
+                ElseIf ex.Errors(0).Message = "PREFRID" Then
                     VisualizzazioneMessaggi.MSG_INFO(_DG("00160516"), True)
                 Else
                     'gestione errori
@@ -516,7 +516,7 @@ Public Class A064_Comuni
 
         ' The search is shown modally with this form as owner, so this form stays blocked until
         ' the search closes.
-        Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "COMUNI", Values.ValueCallerToReturned.comune, Values.ModalityQuery.none, "", Values.Applicativo.Retail)
+        Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "COMUNI", Values.ValueCallerToReturned.Comuni, Values.ModalityQuery.GestioneComuni, "", Values.Applicativo.Retail)
         ricerca.ShowDialog(Me)
 
     End Sub

@@ -314,7 +314,7 @@ Public Class A065_Agenzie
     End Sub
     Private Sub _bnRicerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         Try
-            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.ANAGRAFICA_APPENDI_AGENZIABANCARIA_A_FORNITORE, _
+            Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.agenzie, _
                                                          ModalityQuery.Tutti, "", Applicativo.BO)
             ricerca.ShowDialog(Me)
         Catch ex As Exception

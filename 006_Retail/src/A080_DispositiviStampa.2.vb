@@ -76,8 +76,8 @@ Partial Public Class A080_DispositiviStampa
 
 
             'Gestione della multilingua
-            If _VG_errMode = enErrMode.LAN Then
-            End If '_VG_errMode = enErrMode.LAN
+            If _VG_errMode = Values.ErrorMode.ProductionMode Then
+            End If '_VG_errMode = Values.ErrorMode.ProductionMode
 
             ' This must be set before Inizializzazione, which reads it for the summary list and
             ' the code text box.

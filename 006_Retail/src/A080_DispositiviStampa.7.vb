@@ -13,6 +13,9 @@ Partial Public Class A080_DispositiviStampa
 #End Region
 
 #Region " Types "
+    ' Device ids of the station's serial readers, as A080.2 asks getIfDispositivoIsPresent for them.
+    Private Const PHOTO_EURO_3 As Integer = 0
+    Private Const GQ8CARDSREADER_AZZURRA As Integer = 1
 #End Region
 
     Private Function getIfDispositivoIsPresent(IDDisp As Integer) As Integer

@@ -85,7 +85,7 @@ Public Class A082_ImpostazioniTouch
             CaricaTesti()
             '_____________________________
 
-            If _VG_errMode = Enum_tipoerrore.MODALITA_GRAFICA Then
+            If _VG_errMode = Values.ErrorMode.ProductionMode Then
 
             End If
 

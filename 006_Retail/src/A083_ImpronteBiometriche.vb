@@ -63,7 +63,7 @@ Public Class A083_ImpronteBiometriche
 
             'RIMEMBER: impostare nelle costanti del modulo impostazioni se visualizzare o meno la form prima di
             'renderlo disponibile:
-            If _VG_errMode = Values.ErrMode.DEBUG Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
                 'Test parametri e presenza immagine/caricamenti. Consentire caricamento forms con errori solo in fase di test.
             End If
 

@@ -223,8 +223,8 @@ Public Class A084_StampaCards
             _dalClientePress = True
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, _
                                                            "CLIENTI", _
-                                                           ElriTor.Values.ValueCallerToReturned.Z010_RicercaGeneralizzata_CONTROL_TXTRagSocD, _
-                                                           ElriTor.Values.ModalityQuery.ByString, _
+                                                           ElriTor.Values.ValueCallerToReturned.Clienti, _
+                                                           ElriTor.Values.ModalityQuery.StampaCards, _
                                                            "", _
                                                            ElriTor.Values.Applicativo.RETAIL)
             ' lancio come dialog per accentrare tutto il lavoro
@@ -241,8 +241,8 @@ Public Class A084_StampaCards
             _dalClientePress = False
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, _
                                                            "CLIENTI", _
-                                                           ElriTor.Values.ValueCallerToReturned.Z010_RicercaGeneralizzata_CONTROL_TXTRagSocD, _
-                                                           ElriTor.Values.ModalityQuery.ByString, _
+                                                           ElriTor.Values.ValueCallerToReturned.Clienti, _
+                                                           ElriTor.Values.ModalityQuery.StampaCards, _
                                                            "", _
                                                            ElriTor.Values.Applicativo.RETAIL)
             ' lancio come dialog per accentrare tutto il lavoro
@@ -256,7 +256,7 @@ Public Class A084_StampaCards
 
     Private Sub _bnEsegui_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnEsegui.Click
         Try
-            Dim frmReport As New ReportViewer(ElriTor.Values.Report.StampaFidelity, ElriTor.Values.Applicativo.RETAIL)
+            Dim frmReport As New ReportViewer(ElriTor.Values.Report.STAMPAFIDELITYCARDS, ElriTor.Values.Applicativo.RETAIL)
             Dim dirCurrente As String
 
             ' Only indexes 0 to 5 pass, one for each of the six entries in the designer list. Text

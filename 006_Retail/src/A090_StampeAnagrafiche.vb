@@ -402,7 +402,7 @@ Public Class A090_StampeAnagrafiche
             _rbSettore.Checked = True
 
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "SETTORI", _
-                                     ValueCallerToReturned.Settori, ModalityQuery.LuogoStampaAnagrafiche, "", Applicativo.Retail)
+                                     ValueCallerToReturned.Settori, ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI, "", Applicativo.Retail)
             frm.ShowDialog(Me)
 
             ' After an earlier uncheck the buffer holds "", not Nothing. If the search is then
@@ -423,7 +423,7 @@ Public Class A090_StampeAnagrafiche
             _rbGruppo.Checked = True
 
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "GRUPPI", _
-                                     ValueCallerToReturned.Gruppi, ModalityQuery.LuogoStampaAnagrafiche, "", Applicativo.Retail)
+                                     ValueCallerToReturned.Gruppi, ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI, "", Applicativo.Retail)
             frm.ShowDialog(Me)
 
             If Not IsNothing(_codiceTrovato) Then _codGruppo = _codiceTrovato
@@ -440,7 +440,7 @@ Public Class A090_StampeAnagrafiche
             _rbCategoria.Checked = True
 
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CATEGORIE", _
-                                     ValueCallerToReturned.Categorie, ModalityQuery.LuogoStampaAnagrafiche, "", Applicativo.Retail)
+                                     ValueCallerToReturned.Categorie, ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI, "", Applicativo.Retail)
             frm.ShowDialog(Me)
 
             If Not IsNothing(_codiceTrovato) Then _codCategoria = _codiceTrovato
@@ -459,7 +459,7 @@ Public Class A090_StampeAnagrafiche
             ' Products are searched in the supplier-article list, and the description picked here
             ' is also sent to the viewer as descProdotto.
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLIFORNITORI", _
-                                     ValueCallerToReturned.ArticoliFornitori, ModalityQuery.LuogoStampaAnagrafiche, "", Applicativo.Retail)
+                                     ValueCallerToReturned.Articoli, ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI, "", Applicativo.Retail)
             frm.ShowDialog(Me)
 
             If Not IsNothing(_codiceTrovato) Then _codProdotto = _codiceTrovato
@@ -476,7 +476,7 @@ Public Class A090_StampeAnagrafiche
             _rbFornitore.Checked = True
 
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", _
-                                     ValueCallerToReturned.Fornitori, ModalityQuery.LuogoStampaAnagrafiche, "", Applicativo.Retail)
+                                     ValueCallerToReturned.Fornitori, ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI, "", Applicativo.Retail)
             frm.ShowDialog(Me)
 
             If Not IsNothing(_codiceTrovato) Then _codFornitore = _codiceTrovato
@@ -493,7 +493,7 @@ Public Class A090_StampeAnagrafiche
             _rbReparti.Checked = True
 
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "REPARTI", _
-                                     ValueCallerToReturned.Reparti, ModalityQuery.LuogoStampaAnagrafiche, "", Applicativo.Retail)
+                                     ValueCallerToReturned.Reparti, ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI, "", Applicativo.Retail)
             frm.ShowDialog(Me)
 
             If Not IsNothing(_codiceTrovato) Then _codReparto = _codiceTrovato
@@ -510,7 +510,7 @@ Public Class A090_StampeAnagrafiche
             _rbAliquoteIva.Checked = True
 
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ALIQUOTE", _
-                                     ValueCallerToReturned.AliquoteIva, ModalityQuery.LuogoStampaAnagrafiche, "", Applicativo.Retail)
+                                     ValueCallerToReturned.Aliquote, ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI, "", Applicativo.Retail)
             frm.ShowDialog(Me)
 
             If Not IsNothing(_codiceTrovato) Then _codAliquotaIva = _codiceTrovato
@@ -527,7 +527,7 @@ Public Class A090_StampeAnagrafiche
             _rbMarca.Checked = True
 
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", _
-                                     ValueCallerToReturned.Marche, ModalityQuery.LuogoStampaAnagrafiche, "", Applicativo.Retail)
+                                     ValueCallerToReturned.Marche, ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI, "", Applicativo.Retail)
             frm.ShowDialog(Me)
 
             If Not IsNothing(_codiceTrovato) Then _codMarca = _codiceTrovato
@@ -544,7 +544,7 @@ Public Class A090_StampeAnagrafiche
             _rbEdicola.Checked = True
 
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "TESTATE", _
-                                     ValueCallerToReturned.Testate, ModalityQuery.LuogoStampaAnagrafiche, "", Applicativo.Retail)
+                                     ValueCallerToReturned.Testate, ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI, "", Applicativo.Retail)
             frm.ShowDialog(Me)
 
             If Not IsNothing(_codiceTrovato) Then _codMarca = _codiceTrovato
@@ -1320,33 +1320,33 @@ Public Class A090_StampeAnagrafiche
             Dim codiceReport As Integer = getCodiceStatisticaRichiesta()
 
             If codiceReport = 10 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_ARTICOLI, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_ARTICOLI, Applicativo.Retail)
             ElseIf codiceReport = 20 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_CONFEZIONI, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_CONFEZIONI, Applicativo.Retail)
             ElseIf codiceReport = 30 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_MARCHE, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_MARCHE, Applicativo.Retail)
             ElseIf codiceReport = 40 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_FORNITORI, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_FORNITORI, Applicativo.Retail)
             ElseIf codiceReport = 50 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_CATEGORIE, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_CATEGORIE, Applicativo.Retail)
             ElseIf codiceReport = 60 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_GRUPPI, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_GRUPPI, Applicativo.Retail)
             ElseIf codiceReport = 70 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_SETTORI, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_SETTORI, Applicativo.Retail)
             ElseIf codiceReport = 80 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_CLIENTI, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_CLIENTI, Applicativo.Retail)
             ElseIf codiceReport = 90 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_VETTORI, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_VETTORI, Applicativo.Retail)
             ElseIf codiceReport = 100 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_EMITTENTI_BUONI_PASTO, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_EMITTENTIBP, Applicativo.Retail)
             ElseIf codiceReport = 110 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_BANCHE_AGENZIE, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_BANCHEAGENZIE, Applicativo.Retail)
             ElseIf codiceReport = 120 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_TURNI, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_TURNI, Applicativo.Retail)
             ElseIf codiceReport = 130 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_OPERATORI, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_OPERATORI, Applicativo.Retail)
             ElseIf codiceReport = 140 Then
-                frmViewer = New ReportViewer(Report.REPORTS_ANAGRAFICA_EDICOLA, Applicativo.Retail)
+                frmViewer = New ReportViewer(Report.ANAGRAFICA_EDICOLA, Applicativo.Retail)
             Else
                 MSG_ERR(_DG("00630503"), True)
                 Exit Sub

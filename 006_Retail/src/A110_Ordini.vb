@@ -632,8 +632,8 @@ Public Class A110_Ordini
                                                            0, _
                                                            0, _
                                                            "FORNITORI", _
-                                                           Values.ValueCallerToReturned.CODICEFORNITORE, _
-                                                           Values.ModalityQuery.PER_DENOMINAZIONE, _
+                                                           Values.ValueCallerToReturned.Fornitori, _
+                                                           Values.ModalityQuery.GestioneOrdini, _
                                                            "", _
                                                            ElriTor.Values.Applicativo.ORDINI)
                         fr.ShowDialog(Me)
@@ -645,8 +645,8 @@ Public Class A110_Ordini
                                                                0, _
                                                                0, _
                                                                "ARTICOLIFORNITORI", _
-                                                               Values.ValueCallerToReturned.MATRICOLALUNGAARTICOLO, _
-                                                               Values.ModalityQuery.PER_DENOMINAZIONE, _
+                                                               Values.ValueCallerToReturned.Articoli, _
+                                                               Values.ModalityQuery.GestioneOrdini, _
                                                                Me._ordiniCompilazioneControl.DenominazioneFornitoreOnCombo, _
                                                                ElriTor.Values.Applicativo.ORDINI)
                             fr.ShowDialog(Me)
@@ -664,8 +664,8 @@ Public Class A110_Ordini
                                                         0, _
                                                         0, _
                                                         "FORNITORI", _
-                                                        Values.ValueCallerToReturned.CODICEFORNITORE, _
-                                                        Values.ModalityQuery.PER_DENOMINAZIONE, _
+                                                        Values.ValueCallerToReturned.Fornitori, _
+                                                        Values.ModalityQuery.GestioneOrdini, _
                                                         "", _
                                                         ElriTor.Values.Applicativo.ORDINI)
                         fr.ShowDialog(Me)
@@ -677,8 +677,8 @@ Public Class A110_Ordini
                                                                 0, _
                                                                 0, _
                                                                 "ARTICOLIFORNITORI", _
-                                                                Values.ValueCallerToReturned.MATRICOLALUNGAARTICOLO, _
-                                                                Values.ModalityQuery.PER_DENOMINAZIONE, _
+                                                                Values.ValueCallerToReturned.Articoli, _
+                                                                Values.ModalityQuery.GestioneOrdini, _
                                                                 Me._ordiniRicezioneControl.DenominazioneFornitoreOnCombo, _
                                                                 ElriTor.Values.Applicativo.ORDINI)
                             fr.ShowDialog(Me)
@@ -694,8 +694,8 @@ Public Class A110_Ordini
                                                         0, _
                                                         0, _
                                                         "FORNITORI", _
-                                                        Values.ValueCallerToReturned.CODICEFORNITORE, _
-                                                        Values.ModalityQuery.PER_DENOMINAZIONE, _
+                                                        Values.ValueCallerToReturned.Fornitori, _
+                                                        Values.ModalityQuery.GestioneOrdini, _
                                                         "", _
                                                         ElriTor.Values.Applicativo.ORDINI)
                         fr.ShowDialog(Me)
@@ -707,8 +707,8 @@ Public Class A110_Ordini
                                                                 0, _
                                                                 0, _
                                                                 "ARTICOLIFORNITORI", _
-                                                                Values.ValueCallerToReturned.MATRICOLALUNGAARTICOLO, _
-                                                                Values.ModalityQuery.PER_DENOMINAZIONE, _
+                                                                Values.ValueCallerToReturned.Articoli, _
+                                                                Values.ModalityQuery.GestioneOrdini, _
                                                                 Me._ordiniDaSaldareControl.DenominazioneFornitoreOnCombo, _
                                                                 ElriTor.Values.Applicativo.ORDINI)
                             fr.ShowDialog(Me)

@@ -103,7 +103,7 @@ Public Class A111_OrdiniRicevuti
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = ModalitaErrore.ERROR_COMPATIBILITY Then
+            If _VG_errMode = Values.ErrorMode.ProductionMode Then
 
 
             End If
@@ -1211,7 +1211,7 @@ Public Class A111_OrdiniRicevuti
     Private Sub _bnRicerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         Dim Ricerca As Z010_RicercaGeneralizzata
         Try
-            Ricerca = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ORDINIRICEVUTI", ValueCallerToReturned.A009_RICERCA_CATALOGO, ModalityQuery.Oggetto, "", Applicativo.TURISMO)
+            Ricerca = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ORDINIRICEVUTI", ValueCallerToReturned.OrdiniRicevuti, ModalityQuery.Oggetto, "", Applicativo.TURISMO)
             Ricerca.ShowDialog(Me)
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -1358,7 +1358,7 @@ Public Class A111_OrdiniRicevuti
 
     Private Sub _bnStampaDDTs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnStampaDDTs.Click
         Try
-            Dim ricerca As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "DDT_ORDINI_INTERNI", ValueCallerToReturned.A111_ORDINIRICEVUTI_select_DDT, ModalityQuery.Oggetto, "", Applicativo.TURISMO)
+            Dim ricerca As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "DDT_ORDINI_INTERNI", ValueCallerToReturned.RicercaDDT, ModalityQuery.RicercaDDT, "", Applicativo.TURISMO)
             ricerca.ShowDialog(Me)
 
             ' Printing needs both a document code and stampaDDT True after the search dialog. Both

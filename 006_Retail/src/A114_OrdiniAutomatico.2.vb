@@ -116,7 +116,7 @@ Partial Public Class A114_OrdiniAutomatico
 
             ' Remote debug widens the form to 980 to show the _Par parameter fields. This runs
             ' after the rescale object was built with a base width of 576.
-            If (_VG_errMode = ElriTor.ModalitaErr.RemoteDebug) Then
+            If (_VG_errMode = Values.ErrorMode.DEBUG) Then
                 Me.Width = 980
             End If
 

@@ -32,9 +32,9 @@ Partial Public Class A114_OrdiniAutomatico
             ' Rebuilding the date at midnight drops the picker's time of day, so the sales period
             ' always runs from whole day to whole day.
             Dim dataI As New DateTime(Year(_dtpDataInizio.Value), Month(_dtpDataInizio.Value), _
-                                      Day(_dtpDataInizio.Value), 0, 0, 0)
+                                      DateAndTime.Day(_dtpDataInizio.Value), 0, 0, 0)
             Dim dataF As New DateTime(Year(_dtpDataFine.Value), Month(_dtpDataFine.Value), _
-                                      Day(_dtpDataFine.Value), 0, 0, 0)
+                                      DateAndTime.Day(_dtpDataFine.Value), 0, 0, 0)
 
             .CommandText = "SP_CREATE_ORDINE_AUTOMATICO_BY_AZIENDA_AND_DEPOSITO"
             .CommandType = CommandType.StoredProcedure
@@ -111,9 +111,9 @@ Partial Public Class A114_OrdiniAutomatico
 
 
             Dim dataI As New DateTime(Year(_dtpDataInizio.Value), Month(_dtpDataInizio.Value), _
-                                      Day(_dtpDataInizio.Value), 0, 0, 0)
+                                      DateAndTime.Day(_dtpDataInizio.Value), 0, 0, 0)
             Dim dataF As New DateTime(Year(_dtpDataFine.Value), Month(_dtpDataFine.Value), _
-                                      Day(_dtpDataFine.Value), 0, 0, 0)
+                                      DateAndTime.Day(_dtpDataFine.Value), 0, 0, 0)
 
             .CommandText = "SP_SELECT_VENDITE_BY_DATA"
             .CommandType = CommandType.StoredProcedure

@@ -3,6 +3,7 @@ Imports System.Threading
 
 Imports ElriTor
 Imports LIBOrdini
+Imports LIBOrdini.Funzioni
 
 Public Class A115_OrdiniCreazioneInterni
     ' *** GESTIONE RIDIMENSIONAMENTO FORM AL VOLO ***

@@ -70,7 +70,7 @@ Public Class A117_OrdiniRicevutiDatiRicerca
             Me.CaricaTesti()
 
             'CARICAMENTO Direttive grafiche e di sistema
-            If ElriTor.Libreria_Impostazioni._VG_errMode = ElriTor.Values.DisplayMessageMode.GRAPHIC_MODE Then
+            If ElriTor.Libreria_Impostazioni._VG_errMode = Values.ErrorMode.ProductionMode Then
             Else
             End If
             ' Closing writes through this reference, so it must be assigned before the dialog can
@@ -139,7 +139,7 @@ Public Class A117_OrdiniRicevutiDatiRicerca
             _formRicerca.Azienda = azienda
             ' The date is read back from the picker's displayed text, so it is parsed using the
             ' current culture's date format.
-            _formRicerca.Giorno = Day(_calendario.Text)
+            _formRicerca.Giorno = DateAndTime.Day(_calendario.Text)
             _formRicerca.Mese = Month(_calendario.Text)
             _formRicerca.Anno = Year(_calendario.Text)
 

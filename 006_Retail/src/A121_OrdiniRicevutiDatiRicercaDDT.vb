@@ -82,7 +82,7 @@ Public Class A121_OrdiniRicevutiDatiRicercaDDT
       '*Caricamento dei testi
       CaricaTesti()
 
-      If _VG_errMode = ElriTor.Values.EnumErrMode.T Then
+      If _VG_errMode = Values.ErrorMode.DEBUG Then
       End If
 
       ' This is assigned after the other setup steps. If an earlier step throws, it stays Nothing

@@ -41,25 +41,25 @@ Partial Public Class A130_Documentistica
                 Case ValueDocumentType.DDT_EMESSI
                     ' The keys do not follow the enum names (RICEVUTE, SCONTRINOPARLANTE,
                     ' "ATTESTATI EMESSI" with a space), so copy them exactly as written.
-                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "DDT_EMESSI", ValueCallerToReturned.DDT_EMESSI, ModalityQuery.DataDocumentoNumeroDocumento, "", Applicativo.Retail)
+                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "DDT_EMESSI", ValueCallerToReturned.ddtemessi, ModalityQuery.Documentistica, "", Applicativo.Retail)
                     Ricerca.ShowDialog(Me)
                 Case ValueDocumentType.FATTURE_EMESSE
-                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FATTURE_EMESSE", ValueCallerToReturned.FATTURE_EMESSE, ModalityQuery.DataDocumentoNumeroDocumento, "", Applicativo.Retail)
+                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FATTURE_EMESSE", ValueCallerToReturned.fattureemesse, ModalityQuery.Documentistica, "", Applicativo.Retail)
                     Ricerca.ShowDialog(Me)
                 Case ValueDocumentType.RICEVUTE_EMESSE
-                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "RICEVUTE", ValueCallerToReturned.RICEVUTE, ModalityQuery.DataDocumentoNumeroDocumento, "", Applicativo.Retail)
+                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "RICEVUTE", ValueCallerToReturned.ricevute, ModalityQuery.Documentistica, "", Applicativo.Retail)
                     Ricerca.ShowDialog(Me)
                 Case ValueDocumentType.SCONTRINI_PARLANTI_EMESSI
                     Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "SCONTRINOPARLANTE", ValueCallerToReturned.SCONTRINOPARLANTE, ModalityQuery.DataDocumentoNumeroDocumento, "", Applicativo.Retail)
                     Ricerca.ShowDialog(Me)
                 Case ValueDocumentType.U88_PATENTINO
-                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "U88_PATENTINO", ValueCallerToReturned.U88_PATENTINO, ModalityQuery.DataDocumentoNumeroDocumento, "", Applicativo.Retail)
+                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "U88_PATENTINO", ValueCallerToReturned.u88pat, ModalityQuery.Documentistica, "", Applicativo.Retail)
                     Ricerca.ShowDialog(Me)
                 Case ValueDocumentType.VENDITE_CARTE_VALORI_EMESSE
-                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "VENDITECARTEVALORI", ValueCallerToReturned.VENDITE_CARTE_VALORI_EMESSE, ModalityQuery.DataDocumentoNumeroDocumento, "", Applicativo.Retail)
+                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "VENDITECARTEVALORI", ValueCallerToReturned.Cartevalori, ModalityQuery.Documentistica, "", Applicativo.Retail)
                     Ricerca.ShowDialog(Me)
                 Case ValueDocumentType.ATTESTATI_EMESSI
-                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ATTESTATI EMESSI", ValueCallerToReturned.ATTESTATI_EMESSI, ModalityQuery.DataDocumentoNumeroDocumento, "", Applicativo.Retail)
+                    Dim Ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ATTESTATI EMESSI", ValueCallerToReturned.AttestatiEmessi, ModalityQuery.Documentistica, "", Applicativo.Retail)
                     Ricerca.ShowDialog(Me)
                 Case ValueDocumentType.CorrNonRisc
 

@@ -39,7 +39,7 @@ Partial Public Class A131_FatturazioneDifferita
 	''' A Nothing container leaves the form standalone, and both MDI offsets are then forced to 0
 	''' before they feed the rescaling.
 	''' </summary>
-	Public Sub New(ByVal chiamante As Object, ByVal contenitoreMDI As Form, ByVal offsetMDIX As Decimal, ByVal offsetMDIY As Decimal)
+	Public Sub New(ByVal chiamante As Object, Optional ByVal contenitoreMDI As Form = Nothing, Optional ByVal offsetMDIX As Decimal = 0, Optional ByVal offsetMDIY As Decimal = 0)
 		MyBase.New()
 		Try
 			InitializeComponent()

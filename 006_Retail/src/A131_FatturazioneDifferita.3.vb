@@ -85,7 +85,7 @@ Partial Public Class A131_FatturazioneDifferita
 
     Private Sub _bnRicProdotto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicProdotto.Click
         Try
-            Dim newRicGen As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", Values.ValueCallerToReturned.DocumentazioneFiscale, Values.ModalityQuery.CercaRicevuti, "", Values.Applicativo.backOffice)
+            Dim newRicGen As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", Values.ValueCallerToReturned.Clienti, Values.ModalityQuery.FatturazioneDifferita, "", Values.Applicativo.backOffice)
             newRicGen.ShowDialog(Me)
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)

@@ -303,7 +303,7 @@ Public Class A132_FatturazioneBuoniPasto
     ''' </summary>
     Private Sub _bnRicEmettitore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicEmettitore.Click
         Try
-            Dim frmRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, Decimal.Zero, Decimal.Zero, "EMITTENTIBUONIPASTO", ElriTor.Values.ValueCallerToReturned.valueCallerToreturned_a, ElriTor.Values.ModalityQuery.MODALITY_QUERY_SIMPLE, "", ElriTor.Values.Applicativo.Retail)
+            Dim frmRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, Decimal.Zero, Decimal.Zero, "EMITTENTIBUONIPASTO", ElriTor.Values.ValueCallerToReturned.EmittentiBuoniPasto, ElriTor.Values.ModalityQuery.FATTURAZIONE_BUONI_PASTO, "", ElriTor.Values.Applicativo.Retail)
             frmRicerca.ShowDialog(Me)
 
         Catch ex As Exception

@@ -71,7 +71,7 @@ Public Class A133_FatturazioneBuoniPastoDati
             CaricaImmagini()
             CaricaTesti()
 
-            If _VG_errMode = ERR_MODE.QUIET_MODE_ON Then
+            If _VG_errMode = Values.ErrorMode.ProductionMode Then
             End If
 
             _codScontrino = codscontrino

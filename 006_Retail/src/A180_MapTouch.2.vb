@@ -3,10 +3,24 @@ Imports ElriTor
 Partial Public Class A180_MapTouch
     Inherits System.Windows.Forms.UserControl
 
-    Public ReadOnly Property DATA_ATTUALE() As Date
+    ''' <summary>
+    ''' Day shown on the map. Setting it moves the booking window to that day, from 06:00 to 06:00
+    ''' of the next day, shows the date and reloads the states of rooms and tables.
+    ''' </summary>
+    Public Property DATA_ATTUALE() As Date
         Get
             Return _dataAttuale
         End Get
+        Set(ByVal value As Date)
+            _dataAttuale = value
+            _prenotazioniDAL = New Date(value.Year, value.Month, value.Day, 6, 0, 0)
+            _prenotazioniAL = _prenotazioniDAL.AddDays(1)
+            _lblData.Text = value.Day & " " & GetNomeMese(CByte(value.Month)) & " " & value.Year
+            If Libreria_Impostazioni._VG_inizializzazioneAvvenuta AndAlso Me.IsHandleCreated Then
+                AggiornaStatoGruppi()
+                AggiornaStatoPulsanti()
+            End If
+        End Set
     End Property
 
     Private Sub _timerOGGI_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _timerOGGI.Tick

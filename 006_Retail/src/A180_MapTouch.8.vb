@@ -44,7 +44,7 @@ Partial Public Class A180_MapTouch
 
             Dim NumeroConto As Long = Get_NumeroContoByNomeTavolo(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, valoreNew.label2)
 
-            Dim CodiceTavolo As String = Concludi_Prenotazione(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, NumeroConto)
+            Concludi_Prenotazione(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, NumeroConto)
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)

@@ -85,7 +85,7 @@ Public Class A181_MapTouch_GestioneGruppo
             'Caricamento testi
             CaricaTesti()
 
-            If _VG_errMode = ErrorMode.DEBUG Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
             End If
 
             'Inizializzo le variabili locali

@@ -61,7 +61,7 @@ Public Class A186_FatturazioneAutomatica
 
             CaricaTesti()
 
-            If _VG_errMode = _GEST_ERR.MESSAGEBOX Then
+            If _VG_errMode = Values.ErrorMode.ProductionMode Then
             End If
             _dgv_riepilogo.DataSource = Nothing
         Catch ex As Exception

@@ -130,7 +130,7 @@ Public Class B011_ListaArticoliEdicola
             '
             ' imposta le variabili per la gestione errori specifica del modulo
             '
-            If _VG_errMode = ERR_MODE.CONDIVISO Then
+            If _VG_errMode = Values.ErrorMode.ProductionMode Then
 
             End If
 

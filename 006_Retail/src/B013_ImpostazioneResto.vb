@@ -116,7 +116,7 @@ Public Class B013_ImpostazioneResto
             Me.CaricaTesti()
 
             '   Modalita di lavoro...
-            If Libreria_Impostazioni._VG_errMode = errModeENUM.BACKOFFICE Then
+            If Libreria_Impostazioni._VG_errMode = Values.ErrorMode.ProductionMode Then
             End If
 
             ' Going through text avoids Single widening artefacts. 12.3 converted directly gives

@@ -393,7 +393,7 @@ Public Class B018_SelezioneBuoniPastoEmittenti
     ''' </summary>
     Private Sub _bnBanca_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnBanca.Click
         Try
-            Dim F As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "BANCHE", ValueCallerToReturned.RicercaGeneralizzata_01, ModalityQuery.FreeSearch, "", Applicativo.PuntoCassa)
+            Dim F As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "BANCHE", ValueCallerToReturned.banche, ModalityQuery.GestioneBuoniPasto, "", Applicativo.PuntoCassa)
             F.ShowDialog(Me)
 
         Catch ex As Exception
@@ -414,7 +414,7 @@ Public Class B018_SelezioneBuoniPastoEmittenti
             ' Agencies are filtered by the code of the chosen bank, so a bank name is required
             ' first. The name is resolved to its code on the connection opened just above.
             If Me._txtBanca.Text <> "" Then
-                Dim F As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.RicercaGeneralizzata_02, ModalityQuery.FreeSearch, GetCodBanca(_conn, Me._txtBanca.Text.ToString), Applicativo.PuntoCassa)
+                Dim F As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.agenzie, ModalityQuery.GestioneBuoniPasto, GetCodBanca(_conn, Me._txtBanca.Text.ToString), Applicativo.PuntoCassa)
                 F.ShowDialog(Me)
             Else
                 MSG_INFO(WARNING_ON_ISTITUTO_BANCARIO_IN_FORM_CLIENTI, True)

@@ -505,6 +505,21 @@ Public Class B026_MenuAnagrafica
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Date chosen in the date picker opened by _lblGiornoData: it becomes the configured date and
+    ''' the lists are reloaded, as after the day buttons.
+    ''' </summary>
+    Public Sub ImpostaDataDaRemoto(ByVal data As Date)
+        Try
+            _configurazioneDATA = data.Date
+            _PORTATA2 = Nothing
+            _PORTATA2 = New Entita_PORTATA("")
+            AGGIORNA_DATI_2()
+        Catch ex As Exception
+            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        End Try
+    End Sub
+
     Private Sub _btnINC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnINC.Click
         Try
             Select Case _VG_MENU_ModalitaConfigurazione

@@ -100,7 +100,7 @@ Public Class B040_DispositivoAzzurra
             CaricaTesti()
 
             ' RESPONSABILITA DEL FORM
-            If Libreria_Impostazioni._VG_errMode = TipoErrorMode.GestioneErrori Then
+            If Libreria_Impostazioni._VG_errMode = Values.ErrorMode.ProductionMode Then
                 ' <STANDARD>
             End If
 

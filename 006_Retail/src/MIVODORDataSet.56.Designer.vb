@@ -110,6 +110,8 @@ Partial Public Class MIVODORDataSet
     
     Public Delegate Sub SP_STAT_MOVIMENTI_FIDELITY_BY_CLIENTERowChangeEventHandler(ByVal sender As Object, ByVal e As SP_STAT_MOVIMENTI_FIDELITY_BY_CLIENTERowChangeEvent)
     
+    Public Delegate Sub SP_STAT_VENDITE_WITH_FIDELITYRowChangeEventHandler(ByVal sender As Object, ByVal e As SP_STAT_VENDITE_WITH_FIDELITYRowChangeEvent)
+    
     Partial Public Class SP_STATISTICA_VENDITE_SEMPLIFICATA_SPIAGGIA_IN_RANGE_DATERowChangeEvent
         Inherits Global.System.EventArgs
         

@@ -55,6 +55,10 @@ Public Class P050_SpiaggiaStampe
     Private _ORA_RICHIESTA As Integer
 #End Region ' Const. & Var.
 
+    Public Sub New(ByVal chiamante As Form)
+        Me.New()
+    End Sub
+
     Public Sub New()
         InitializeComponent()
         ' The clear button is wired here rather than with a Handles clause. Adding Handles as well
@@ -242,6 +246,19 @@ Public Class P050_SpiaggiaStampe
     ''' hour and minute are padded to two digits: hour 9, minute 5 gives "09:05". GetNomeMese takes
     ''' a Byte, and months 1 to 12 always fit.
     ''' </summary>
+    ''' <summary>
+    ''' Clears the chosen period back to today, from 00:00 to 23:59.
+    ''' </summary>
+    Private Sub _btnCancella_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            _dataInizioStampa = Today
+            _dataFineStampa = Today.AddDays(1).AddMinutes(-1)
+            AGGIORNA_DATI()
+        Catch ex As Exception
+            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        End Try
+    End Sub
+
     Private Sub AGGIORNA_DATI()
         Try
             _lblDataInizio.Text = _dataInizioStampa.Day & " " & GetNomeMese(CByte(_dataInizioStampa.Month)) & " " & _dataInizioStampa.Year
@@ -689,6 +706,24 @@ Public Class P050_SpiaggiaStampe
             End Select
             AGGIORNA_DATI()
             _DATA_RICHIESTA = -1
+        Catch ex As Exception
+            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Public entry for a chosen time, the counterpart of RiceviDataDaRemoto: _ORA_RICHIESTA picks
+    ''' the start or end field, whose date is kept and whose hour and minute are replaced.
+    ''' </summary>
+    Public Sub RiceviOraDaRemoto(ByVal ore As Integer, ByVal minuti As Integer)
+        Try
+            Select Case _ORA_RICHIESTA
+                Case 0
+                    Me._dataInizioStampa = Me._dataInizioStampa.Date.AddHours(ore).AddMinutes(minuti)
+                Case 1
+                    Me._dataFineStampa = Me._dataFineStampa.Date.AddHours(ore).AddMinutes(minuti)
+            End Select
+            AGGIORNA_DATI()
+            _ORA_RICHIESTA = -1
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try

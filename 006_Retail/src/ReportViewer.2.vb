@@ -26,14 +26,14 @@ Partial Public Class ReportViewer
             ' case in the other.
             If ElriTor.Libreria_Impostazioni._VG_PRECISIONEPREZZI_Attivo = True Then
                 Select Case _reportToView
-                    Case ElriTor.Values.Report.ArticoliConfedzioniInData, ElriTor.Values.Report.ConfezioniInData
+                    Case ElriTor.Values.Report.ArticoliConfedzioniInData, ElriTor.Values.Report.ConfezioniInData, ElriTor.Values.Report.LISTAARTICOLICONFEZIONIINDATA
                         ' Every path is AppParameters.Path, then the folder attribute read from
                         ' the XML handler, then "\" and the file name. No separator is added after
                         ' AppParameters.Path, so it must end with one. For example, "C:\App\" and
                         ' "Reports" give "C:\App\Reports\ListaArticoliConfezioniInData0000.rpt".
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/reporttemplates/@path") & "\" & "ListaArticoliConfezioniInData0000.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.ArticoliGiacenza, ElriTor.Values.Report.ConfezioniGiacenza
+                    Case ElriTor.Values.Report.ArticoliGiacenza, ElriTor.Values.Report.ConfezioniGiacenza, ElriTor.Values.Report.LISTAGIACENZEINDATA
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/reporttemplates/@path") & "\" & "Lista_Giacenze0000.rpt"
                         _report.Load(path)
                     Case ElriTor.Values.Report.Doc_Generico
@@ -115,52 +115,52 @@ Partial Public Class ReportViewer
                     Case ElriTor.Values.Report.MovimentiMagazzinoPulitoXls
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/movimenti/@path") & "\" & "Movimenti0000.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaArticoli
+                    Case ElriTor.Values.Report.ANAGRAFICA_ARTICOLI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Articoli0000.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaConfezioni
+                    Case ElriTor.Values.Report.ANAGRAFICA_CONFEZIONI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Confezioni0000.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaMarche
+                    Case ElriTor.Values.Report.ANAGRAFICA_MARCHE
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Marche.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaFornitori
+                    Case ElriTor.Values.Report.ANAGRAFICA_FORNITORI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Fornitori.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaCategorie
+                    Case ElriTor.Values.Report.ANAGRAFICA_CATEGORIE
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Categorie.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaGruppi
+                    Case ElriTor.Values.Report.ANAGRAFICA_GRUPPI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Gruppi.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaSettori
+                    Case ElriTor.Values.Report.ANAGRAFICA_SETTORI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Settori.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaClienti
+                    Case ElriTor.Values.Report.ANAGRAFICA_CLIENTI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Clienti.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaVettori
+                    Case ElriTor.Values.Report.ANAGRAFICA_VETTORI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Vettori.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaEmittentiBP
+                    Case ElriTor.Values.Report.ANAGRAFICA_EMITTENTIBP
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_EmittentiBP.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaBancheAgenzie
+                    Case ElriTor.Values.Report.ANAGRAFICA_BANCHEAGENZIE
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Banche-Agenzie.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaTurni
+                    Case ElriTor.Values.Report.ANAGRAFICA_TURNI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Turni.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaOperatori
+                    Case ElriTor.Values.Report.ANAGRAFICA_OPERATORI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Operatori.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaEdicola
+                    Case ElriTor.Values.Report.ANAGRAFICA_EDICOLA
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Edicola.rpt"
                         _report.Load(path)
                     Case ElriTor.Values.Report.StampaPerXls
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/reporttemplates/@path") & "\" & "StampaPerXls.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.GestioneFidelityCards
+                    Case ElriTor.Values.Report.GestioneFidelityCards, ElriTor.Values.Report.STAMPAFIDELITYCARDS
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/stampeFidelity/@path") & "\" & "StampaFidelityCards0000.rpt"
                         _report.Load(path)
                     Case ElriTor.Values.Report.SaldoFidelity
@@ -210,10 +210,10 @@ Partial Public Class ReportViewer
                 ' Precision off: standard templates, plus the extra variant choices for
                 ' FattureEmesse, RicevuteFiscali and U88DataFAX.
                 Select Case _reportToView
-                    Case ElriTor.Values.Report.ArticoliConfedzioniInData, ElriTor.Values.Report.ConfezioniInData
+                    Case ElriTor.Values.Report.ArticoliConfedzioniInData, ElriTor.Values.Report.ConfezioniInData, ElriTor.Values.Report.LISTAARTICOLICONFEZIONIINDATA
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/reporttemplates/@path") & "\" & "ListaArticoliConfezioniInData.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.ArticoliGiacenza, ElriTor.Values.Report.ConfezioniGiacenza
+                    Case ElriTor.Values.Report.ArticoliGiacenza, ElriTor.Values.Report.ConfezioniGiacenza, ElriTor.Values.Report.LISTAGIACENZEINDATA
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/reporttemplates/@path") & "\" & "Lista_Giacenze.rpt"
                         _report.Load(path)
                     Case ElriTor.Values.Report.Doc_Generico
@@ -320,52 +320,52 @@ Partial Public Class ReportViewer
                     Case ElriTor.Values.Report.MovimentiMagazzinoPulitoXls
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/movimenti/@path") & "\" & "Movimenti.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaArticoli
+                    Case ElriTor.Values.Report.ANAGRAFICA_ARTICOLI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Articoli.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaConfezioni
+                    Case ElriTor.Values.Report.ANAGRAFICA_CONFEZIONI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Confezioni.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaMarche
+                    Case ElriTor.Values.Report.ANAGRAFICA_MARCHE
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Marche.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaFornitori
+                    Case ElriTor.Values.Report.ANAGRAFICA_FORNITORI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Fornitori.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaCategorie
+                    Case ElriTor.Values.Report.ANAGRAFICA_CATEGORIE
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Categorie.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaGruppi
+                    Case ElriTor.Values.Report.ANAGRAFICA_GRUPPI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Gruppi.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaSettori
+                    Case ElriTor.Values.Report.ANAGRAFICA_SETTORI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Settori.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaClienti
+                    Case ElriTor.Values.Report.ANAGRAFICA_CLIENTI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Clienti.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaVettori
+                    Case ElriTor.Values.Report.ANAGRAFICA_VETTORI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Vettori.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaEmittentiBP
+                    Case ElriTor.Values.Report.ANAGRAFICA_EMITTENTIBP
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_EmittentiBP.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaBancheAgenzie
+                    Case ElriTor.Values.Report.ANAGRAFICA_BANCHEAGENZIE
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Banche-Agenzie.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaTurni
+                    Case ElriTor.Values.Report.ANAGRAFICA_TURNI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Turni.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaOperatori
+                    Case ElriTor.Values.Report.ANAGRAFICA_OPERATORI
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Operatori.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.AnagraficaEdicola
+                    Case ElriTor.Values.Report.ANAGRAFICA_EDICOLA
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/anagrafiche/@path") & "\" & "Anagrafica_Edicola.rpt"
                         _report.Load(path)
                     Case ElriTor.Values.Report.StampaPerXls
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/reporttemplates/@path") & "\" & "StampaPerXls.rpt"
                         _report.Load(path)
-                    Case ElriTor.Values.Report.GestioneFidelityCards
+                    Case ElriTor.Values.Report.GestioneFidelityCards, ElriTor.Values.Report.STAMPAFIDELITYCARDS
                         path = ElriTor.AppParameters.Path & _handFileXmlApp.GetValue("//pathReports/stampeFidelity/@path") & "\" & "StampaFidelityCards.rpt"
                         _report.Load(path)
                     Case ElriTor.Values.Report.SaldoFidelity

@@ -29,7 +29,7 @@ Partial Public Class ReportViewer
         Dim errCode As Short = 0
 
         Select Case _reportToView
-            Case ElriTor.Values.Report.VenditaArticoliConfezioni, ElriTor.Values.Report.VenditaArticoliConfezioni_ALL
+            Case ElriTor.Values.Report.VenditaArticoliConfezioni, ElriTor.Values.Report.VenditaArticoliConfezioni_ALL, ElriTor.Values.Report.LISTAARTICOLICONFEZIONIINDATA
 
                 '--------------------------------------------------------------------------------------------------------------
                 _bufferTableNames = Nothing
@@ -74,7 +74,7 @@ Partial Public Class ReportViewer
                 '--------------------------------------------------------------------------------------------------------------
 
                 '-----------------------------------------------------------------------------------------------------------
-            Case ElriTor.Values.Report.GiacenzePezzo, ElriTor.Values.Report.GiacenzePezzo_ALL
+            Case ElriTor.Values.Report.GiacenzePezzo, ElriTor.Values.Report.GiacenzePezzo_ALL, ElriTor.Values.Report.LISTAGIACENZEINDATA
 
                 _bufferTableNames = Nothing
                 ReDim Preserve _bufferTableNames(0)
@@ -314,6 +314,14 @@ Partial Public Class ReportViewer
 
 
             ' These reports call FillReport only.
+            Case ElriTor.Values.Report.ANAGRAFICA_ARTICOLI, ElriTor.Values.Report.ANAGRAFICA_CONFEZIONI, ElriTor.Values.Report.ANAGRAFICA_MARCHE, _
+                 ElriTor.Values.Report.ANAGRAFICA_FORNITORI, ElriTor.Values.Report.ANAGRAFICA_CATEGORIE, ElriTor.Values.Report.ANAGRAFICA_GRUPPI, _
+                 ElriTor.Values.Report.ANAGRAFICA_SETTORI, ElriTor.Values.Report.ANAGRAFICA_CLIENTI, ElriTor.Values.Report.ANAGRAFICA_VETTORI, _
+                 ElriTor.Values.Report.ANAGRAFICA_EMITTENTIBP, ElriTor.Values.Report.ANAGRAFICA_BANCHEAGENZIE, ElriTor.Values.Report.ANAGRAFICA_TURNI, _
+                 ElriTor.Values.Report.ANAGRAFICA_OPERATORI, ElriTor.Values.Report.ANAGRAFICA_EDICOLA, ElriTor.Values.Report.STAMPAFIDELITYCARDS
+
+                Call FillReport()
+
             Case ElriTor.Values.Report.ContainerDiTrasferimento
 
                 Call FillReport()
@@ -469,7 +477,7 @@ Partial Public Class ReportViewer
     ''' the Try and is traced the same way as a SQL error. An empty array still opens the
     ''' connection, but sends no command.
     ''' </summary>
-    Private Sub DropTablesBuffer(ByVal tables As String(), ByVal pErrCode As Short)
+    Private Sub DropTablesBuffer(ByVal tables As String(), ByRef pErrCode As Short)
         Dim cmd As SqlClient.SqlCommand
         Dim myTab As String
 

@@ -38,14 +38,14 @@ Partial Public Class ReportViewer
 
                 ' Both sale listings use the same procedure and table. _suddividi_vendite is the
                 ' only argument passed.
-                Case Values.Report.ElencoVenditaProdotto, Values.Report.ElencoVenditaConfezione
+                Case Values.Report.ElencoVenditaProdotto, Values.Report.ElencoVenditaConfezione, Values.Report.LISTAARTICOLICONFEZIONIINDATA
 
                     Dim AdapterVenditaArticoliConfezioni As New MIVODORDataSetTableAdapters.SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATETableAdapter
                     AdapterVenditaArticoliConfezioni.Connection = cn
                     AdapterVenditaArticoliConfezioni.Fill(Me._dsMivoDor.SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE, _suddividi_vendite)
 
                 ' Both stock listings share one procedure. _filtra_giacenze is its only argument.
-                Case Values.Report.ElencoGiacenzaProdotto, Values.Report.ElencoGiacenzaConfezione
+                Case Values.Report.ElencoGiacenzaProdotto, Values.Report.ElencoGiacenzaConfezione, Values.Report.LISTAGIACENZEINDATA
 #Region "CARICO DATI IN REFTEGDATASET"
                     Dim Adapter_giacenze As New MIVODORDataSetTableAdapters.SP_READ_GIACENZETableAdapter
                     Adapter_giacenze.Connection = cn
@@ -140,9 +140,9 @@ Partial Public Class ReportViewer
                     adapter_ordini_interno_in_evasione.Fill(Me._dsMivoDor.SP_READ_ORDINI_INTERNI_IN_EVASIONE)
 
                 Case Values.Report.Ordine_Interno_DA_Saldare
-                    Dim adapter_ordini_esterni_DA_Saldare As New MIVODORDataSetTableAdapters.SP_READ_ORDINI_ESTERNI_DA_SALDARETableAdapter
-                    adapter_ordini_esterni_DA_Saldare.Connection = cn
-                    adapter_ordini_esterni_DA_Saldare.Fill(Me._dsMivoDor.SP_READ_ORDINI_ESTERNI_DA_SALDARE)
+                    Dim adapter_ordini_interni_DA_Saldare As New MIVODORDataSetTableAdapters.SP_READ_ORDINI_INTERNI_DA_SALDARETableAdapter
+                    adapter_ordini_interni_DA_Saldare.Connection = cn
+                    adapter_ordini_interni_DA_Saldare.Fill(Me._dsMivoDor.SP_READ_ORDINI_INTERNI_DA_SALDARE)
 
                 Case Values.Report.FatturazioneBuoniPasto
 
@@ -166,59 +166,59 @@ Partial Public Class ReportViewer
                     ' _azienda.
                     adapter_movimenti_giacenze.Fill(Me._dsMivoDor.SP_READ_MOVIMENTI_GIACENZE, Me._codProdotto, Me._azienda)
 
-                Case Values.Report.AnagraficaProdotto
+                Case Values.Report.ANAGRAFICA_ARTICOLI
                     Dim adapter_anagrafica_articoli As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_ARTICOLITableAdapter
                     adapter_anagrafica_articoli.Connection = cn
                     ' Product and package master data take the same eight filter codes in the same
                     ' order. Keep the two calls in step if the filters change.
                     adapter_anagrafica_articoli.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_ARTICOLI, Me._codSettore, Me._codGruppo, Me._codCategoria, Me._codProdotto, Me._codFornitore, Me._codReparto, Me._codAliquotaIva, Me._codMarca)
 
-                Case Values.Report.AnagraficaConfezione
+                Case Values.Report.ANAGRAFICA_CONFEZIONI
                     Dim adapter_anagrafica_confezioni As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_CONFEZIONITableAdapter
                     adapter_anagrafica_confezioni.Connection = cn
                     adapter_anagrafica_confezioni.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_CONFEZIONI, Me._codSettore, Me._codGruppo, Me._codCategoria, Me._codProdotto, Me._codFornitore, Me._codReparto, Me._codAliquotaIva, Me._codMarca)
 
-                Case Values.Report.AnagraficaMarca
+                Case Values.Report.ANAGRAFICA_MARCHE
                     Dim adapter_anagrafica_marche As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_MARCHETableAdapter
                     adapter_anagrafica_marche.Connection = cn
                     adapter_anagrafica_marche.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_MARCHE)
 
-                Case Values.Report.AnagraficaFornitori
+                Case Values.Report.ANAGRAFICA_FORNITORI
                     Dim adapter_anagrafica_fornitori As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_FORNITORITableAdapter
                     adapter_anagrafica_fornitori.Connection = cn
                     adapter_anagrafica_fornitori.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_FORNITORI)
 
-                Case Values.Report.AnagraficaCategorie
+                Case Values.Report.ANAGRAFICA_CATEGORIE
                     Dim adapter_anagrafica_categorie As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_CATEGORIETableAdapter
                     adapter_anagrafica_categorie.Connection = cn
                     adapter_anagrafica_categorie.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_CATEGORIE)
 
-                Case Values.Report.AnagraficaGruppi
+                Case Values.Report.ANAGRAFICA_GRUPPI
                     Dim adapter_anagrafica_gruppi As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_GRUPPITableAdapter
                     adapter_anagrafica_gruppi.Connection = cn
                     adapter_anagrafica_gruppi.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_GRUPPI)
 
-                Case Values.Report.AnagraficaSettori
+                Case Values.Report.ANAGRAFICA_SETTORI
                     Dim adapter_anagrafica_settori As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_SETTORITableAdapter
                     adapter_anagrafica_settori.Connection = cn
                     adapter_anagrafica_settori.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_SETTORI)
 
-                Case Values.Report.AnagraficaClienti
+                Case Values.Report.ANAGRAFICA_CLIENTI
                     Dim adapter_anagrafica_cliente As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_CLIENTITableAdapter
                     adapter_anagrafica_cliente.Connection = cn
                     adapter_anagrafica_cliente.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_CLIENTI)
 
-                Case Values.Report.AnagraficaVettori
+                Case Values.Report.ANAGRAFICA_VETTORI
                     Dim adapter_anagrafica_vettori As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_VETTORITableAdapter
                     adapter_anagrafica_vettori.Connection = cn
                     adapter_anagrafica_vettori.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_VETTORI)
 
-                Case Values.Report.AnagraficaEmittenti
+                Case Values.Report.ANAGRAFICA_EMITTENTIBP
                     Dim adapter_anagrafica_emittenti As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_EMITTENTIBPTableAdapter
                     adapter_anagrafica_emittenti.Connection = cn
                     adapter_anagrafica_emittenti.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_EMITTENTIBP)
 
-                Case Values.Report.AnagraficaBanca
+                Case Values.Report.ANAGRAFICA_BANCHEAGENZIE
                     Dim adapter_anagrafica_banca As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_BANCHETableAdapter
                     adapter_anagrafica_banca.Connection = cn
                     adapter_anagrafica_banca.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_BANCHE)
@@ -230,17 +230,17 @@ Partial Public Class ReportViewer
                     adapter_anagrafica_agenzie.Connection = cn
                     adapter_anagrafica_agenzie.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_AGENZIE)
 
-                Case Values.Report.AnagraficaTurni
+                Case Values.Report.ANAGRAFICA_TURNI
                     Dim adapter_anagrafica_turni As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_TURNITableAdapter
                     adapter_anagrafica_turni.Connection = cn
                     adapter_anagrafica_turni.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_TURNI)
 
-                Case Values.Report.AnagraficaOperatori
+                Case Values.Report.ANAGRAFICA_OPERATORI
                     Dim adapter_anagrafica_operatori As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_OPERATORITableAdapter
                     adapter_anagrafica_operatori.Connection = cn
                     adapter_anagrafica_operatori.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_OPERATORI)
 
-                Case Values.Report.AnagraficaArticoliEdicola
+                Case Values.Report.ANAGRAFICA_EDICOLA
                     Dim adapter_Articoli_Edicola As New MIVODORDataSetTableAdapters.SP_REPORT_ANAGRAFICA_ARTICOLI_EDICOLATableAdapter
                     adapter_Articoli_Edicola.Connection = cn
                     adapter_Articoli_Edicola.Fill(Me._dsMivoDor.SP_REPORT_ANAGRAFICA_ARTICOLI_EDICOLA)
@@ -250,7 +250,7 @@ Partial Public Class ReportViewer
                     adapter_Ordine_Logista.Connection = cn
                     adapter_Ordine_Logista.Fill(Me._dsMivoDor.SP_READ_ORDINE_LOGISTA)
 
-                Case Values.Report.StampaCodiceFidelity
+                Case Values.Report.StampaCodiceFidelity, Values.Report.STAMPAFIDELITYCARDS
                     Dim Adapter_Stampa_fidelity As New MIVODORDataSetTableAdapters.SP_REPORT_STAMPA_FIDELITYTableAdapter
                     Adapter_Stampa_fidelity.Connection = cn
                     ' Fidelity printing passes the from/to customer range, the number and the type

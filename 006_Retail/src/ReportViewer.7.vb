@@ -462,7 +462,7 @@ Partial Public Class ReportViewer
             Dim cmd As SqlCommand = _conn.CreateCommand()
             With cmd
                 'Imposto comando
-                .CommandText = ""
+                .CommandText = "SP_PRE_GET_ORDINI_INTERNI_IN_RICEZIONE"
                 .CommandType = CommandType.StoredProcedure
 
                 'parametri

@@ -73,7 +73,7 @@ Public Class SpiaggiaAccessori
 
 #Region "New"
 
-    Public Sub New(ByVal chiamante As Form, ByVal contenitoreMDI As Form, ByVal offsetMDIX As Decimal, ByVal offsetMDIY As Decimal)
+    Public Sub New(ByVal chiamante As Form, Optional ByVal contenitoreMDI As Form = Nothing, Optional ByVal offsetMDIX As Decimal = 0, Optional ByVal offsetMDIY As Decimal = 0)
 
         Try
 
@@ -116,7 +116,7 @@ Public Class SpiaggiaAccessori
             'Carica le form principali con testo 
             CaricaTesti()
 
-            If _VG_errMode = VGerrMode.Debug Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
 
             End If
 
@@ -462,7 +462,7 @@ Public Class SpiaggiaAccessori
 
     Private Sub _bnRicerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
 
-        Dim form As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ACCESSORI", ValueCallerToReturned.Accessori, ModalityQuery.sqlClause, "", Applicativo.Retail)
+        Dim form As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ACCESSORI", ValueCallerToReturned.SpiaggiaAccessori, ModalityQuery.SpiaggiaAccessori, "", Applicativo.Retail)
         form.ShowDialog(Me)
 
     End Sub

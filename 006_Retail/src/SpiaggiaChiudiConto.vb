@@ -384,7 +384,7 @@ Public Class SpiaggiaChiudiConto
         End Try
     End Sub
     'costruttore di base richiamato da tutti
-    Public Sub New(ByVal caller As Form, ByVal fcontainer As Form)
+    Public Sub New(ByVal caller As Form, Optional ByVal fcontainer As Form = Nothing)
 
         Dim errCode As Short = 0
         Try

@@ -148,7 +148,7 @@ Public Class SpiaggiaConfiguraMappa
 
 #Region "COSTRUTTORE"
 
-    Public Sub New(ByVal caller As Form, ByVal fcontainer As Form)
+    Public Sub New(ByVal caller As Form, Optional ByVal fcontainer As Form = Nothing)
 
         Dim errCode As Int16
 

@@ -683,7 +683,7 @@ Public Class SpiaggiaContatti
    
     Private Sub _bnRicerca_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         ' The search dialog is modal with this form as owner, so this form waits until it closes.
-        Dim rc As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", Values.ValueCallerToReturned.SpiaggiaClienti, Values.ModalityQuery.Input, "", Values.Applicativo.GestionePalmare)
+        Dim rc As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CLIENTI", Values.ValueCallerToReturned.SpiaggiaContatti, Values.ModalityQuery.SpiaggiaContatti, "", Values.Applicativo.GestionePalmare)
         rc.ShowDialog(Me)
     End Sub
 

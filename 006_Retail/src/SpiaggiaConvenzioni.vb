@@ -132,7 +132,7 @@ Public Class SpiaggiaConvenzioni
     End Sub
 #End Region
 #Region "Sub New"
-    Public Sub New(ByVal caller As Form, ByVal fcontainer As Form)
+    Public Sub New(ByVal caller As Form, Optional ByVal fcontainer As Form = Nothing)
         Dim errCode As Short
         Try
             errCode = NESSUN_ERRORE
@@ -472,7 +472,7 @@ Public Class SpiaggiaConvenzioni
         Return False
     End Function
     Private Sub _bnRicerca_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
-        Dim ric As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CONVENZIONI", Values.ValueCallerToReturned.Convenzioni, Values.ModalityQuery.Expanded, "", Values.Applicativo.Movimenti)
+        Dim ric As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CONVENZIONI", Values.ValueCallerToReturned.SpiaggiaConvenzioni, Values.ModalityQuery.SpiaggiaConvenzioni, "", Values.Applicativo.Movimenti)
         ric.ShowDialog(Me)
     End Sub
 

@@ -113,7 +113,7 @@ Public Class SpiaggiaIngressi
 
 #Region "New"
 
-  Public Sub New(ByVal caller As Form, ByVal fcontainer As Form)
+  Public Sub New(ByVal caller As Form, Optional ByVal fcontainer As Form = Nothing)
     Dim errCode As Short
     Dim ex As Exception
     Try

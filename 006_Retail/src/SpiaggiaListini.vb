@@ -282,7 +282,7 @@ Public Class SpiaggiaListini
 
 #Region "Constructors"
 
-    Public Sub New(ByVal caller As Windows.Forms.Form, ByVal fcontainer As Windows.Forms.Form)
+    Public Sub New(ByVal caller As Windows.Forms.Form, Optional ByVal fcontainer As Windows.Forms.Form = Nothing)
         Dim err As Short
 
         Try

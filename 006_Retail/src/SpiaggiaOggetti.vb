@@ -254,7 +254,7 @@ Public Class SpiaggiaOggetti
     ''' Order matters: _handFileXml and _schermo must exist before Init and RidisegnaForm read them,
     ''' and InitializeComponent must run before any control is touched.
     ''' </summary>
-    Public Sub New(ByVal caller As Form, ByVal fcontainer As Form)
+    Public Sub New(ByVal caller As Form, Optional ByVal fcontainer As Form = Nothing)
 
         Dim errCode As Int16
 
@@ -938,13 +938,13 @@ Public Class SpiaggiaOggetti
     ''' </summary>
     Private Sub _bnRicerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         If _tabOggetti.SelectedIndex = 0 Then
-            Dim f As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "OMBRELLONI", Values.ValueCallerToReturned.Spiaggia_Ombrellone, Values.ModalityQuery.SimpleFind, "", Values.Applicativo.Retail)
+            Dim f As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "OMBRELLONI", Values.ValueCallerToReturned.SpiaggiaOmbrelloni, Values.ModalityQuery.SpiaggiaOggetti, "", Values.Applicativo.Retail)
             f.ShowDialog(Me)
         ElseIf _tabOggetti.SelectedIndex = 1 Then
-            Dim f As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "CABINE", Values.ValueCallerToReturned.Spiaggia_Cabina, Values.ModalityQuery.SimpleFind, "", Values.Applicativo.Retail)
+            Dim f As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "CABINE", Values.ValueCallerToReturned.SpiaggiaCabine, Values.ModalityQuery.SpiaggiaOggetti, "", Values.Applicativo.Retail)
             f.ShowDialog(Me)
         ElseIf _tabOggetti.SelectedIndex = 2 Then
-            Dim f As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "SITI", Values.ValueCallerToReturned.Spiaggia_Sito, Values.ModalityQuery.SimpleFind, "", Values.Applicativo.Retail)
+            Dim f As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "SITI", Values.ValueCallerToReturned.SpiaggiaSiti, Values.ModalityQuery.SpiaggiaOggetti, "", Values.Applicativo.Retail)
             f.ShowDialog(Me)
         End If
     End Sub

@@ -172,7 +172,7 @@ Partial Public Class SpiaggiaPrenotazioni
 
 #Region "Constructors"
 
-    Public Sub New(ByVal caller As Form, ByVal fcontainer As Form)
+    Public Sub New(ByVal caller As Form, Optional ByVal fcontainer As Form = Nothing)
         MyBase.New()
 
         Dim m_ErrorCode As Short = 0

@@ -442,7 +442,7 @@ Partial Public Class SpiaggiaPrenotazioni
         Try
             ' Customer search is not offered in read-only mode.
             If _modOperate <> Values.Modality.S903_MODE_READONLY Then
-                Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "CLIENTI", Values.ValueCallerToReturned.S300, Values.ModalityQuery.A26_SQL_Q_CLIENTI, "", Values.Applicativo.RETAIL)
+                Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "CLIENTI", Values.ValueCallerToReturned.SpiaggiaContatti, Values.ModalityQuery.SpiaggiaPrenotazioni_Contatti, "", Values.Applicativo.RETAIL)
                 frm.ShowDialog(Me)
             End If
         Catch ex As Exception

@@ -12,7 +12,7 @@ Partial Public Class SpiaggiaPrenotazioni
 
 
             Dim CF As Retail.Z010_RicercaGeneralizzata
-            CF = New Retail.Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "IMPEGNI", Values.ValueCallerToReturned.ImpegniSpiaggia, Values.ModalityQuery.Ordinario, "", Values.Applicativo.CRMRetail)
+            CF = New Retail.Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "IMPEGNI", Values.ValueCallerToReturned.SpiaggiaPrenotazioni, Values.ModalityQuery.SpiaggiaPrenotazioni, "", Values.Applicativo.CRMRetail)
             ' Modal dialog; this form waits until the search closes.
             CF.ShowDialog(Me)
 
@@ -20,6 +20,20 @@ Partial Public Class SpiaggiaPrenotazioni
             ' Errors are shown to the user instead of being passed up to the caller.
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Empties the booking being edited: no code (so saving inserts a new one), no customer or
+    ''' objects, one day from today, and the calendars moved to that day.
+    ''' </summary>
+    Private Sub inizializzaStrutturaIMPEGNO()
+        _structIMPEGNO = New ElriTor.CostantiSpiaggia.Prenotazione_Spiaggia
+        _structIMPEGNO.Codice = ""
+        _structIMPEGNO.InizioPrenotazione = Today
+        _structIMPEGNO.FinePrenotazione = Today.AddDays(1)
+        _calInizioPeriodo.SelectionStart = _structIMPEGNO.InizioPrenotazione
+        _calFinePeriodo.SelectionStart = _structIMPEGNO.InizioPrenotazione
+        _txtPerGiorni.Text = "1"
     End Sub
 
     Public WriteOnly Property PrenotazioneSpiaggia() As ElriTor.CostantiSpiaggia.Prenotazione_Spiaggia

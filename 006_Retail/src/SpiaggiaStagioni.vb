@@ -136,7 +136,7 @@ Public Class SpiaggiaStagioni
     ''' it creates. Errors from either are shown, but construction goes on and the texts are still
     ''' loaded.
     ''' </summary>
-    Public Sub New(ByVal caller As Form, ByVal fcontainer As Form)
+    Public Sub New(ByVal caller As Form, Optional ByVal fcontainer As Form = Nothing)
         Dim errCode As Short
         Try
             errCode = NESSUN_ERRORE ' reset della varibile degli errori
@@ -492,7 +492,7 @@ Public Class SpiaggiaStagioni
 
     Private Sub _bnRicerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         ' The search form opens modally with this form as its caller.
-        Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "STAGIONI", Values.ValueCallerToReturned.CodiceUnivocoStagioneSpiaggia, Values.ModalityQuery.StandardFilterQuery, "", Values.Applicativo.Retail)
+        Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "STAGIONI", Values.ValueCallerToReturned.SpiaggiaStagioni, Values.ModalityQuery.SpiaggiaStagioni, "", Values.Applicativo.Retail)
 
         frm.ShowDialog(Me)
     End Sub

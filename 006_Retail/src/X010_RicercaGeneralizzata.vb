@@ -20,6 +20,20 @@ Public Class X010_RicercaGeneralizzata
     Private _offsetMDIY As Decimal = 0
 
 
+    ' Entity codes passed by the callers (A010, B026), the same as in X011.
+    Private Enum GetEnum_EntitaDaCercare
+        ent_PORTATE = 1
+        ent_MENU = 2
+        ent_ARTICOLO = 100
+        ent_FIDELITY = 150
+    End Enum
+    Private Enum GetEnum_RicercheEntita
+        ricPerDenominazione = 1
+    End Enum
+    Private Enum GetEnum_Applicativo
+        ENUM_ctrlStudio = Values.Applicativo.Retail
+    End Enum
+
     Private _entitaDaCercare As Int32 = 0
     Private _ricercaPer As Int32 = 0                                                 ' Specifica se effettuare la ricerca per denominazione o per codice o altro
     Private _nomeCampoRicercaPer As String = ""                                      ' Nome della colonna su cui effettuare la ricerca

@@ -586,6 +586,14 @@ Partial Public Class Z010_RicercaGeneralizzata
                                     GetFullArticoloCompostoFiglioByCode(_codeItemSelected)
                             End If
 
+                        Case ValueCallerToReturned.Reparti, ValueCallerToReturned.Testate
+                            If _modToOpen = ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI Then
+                                Dim app As ElriTor.Values.RisultatiRicercaGenerica
+                                app.Codice = _codeItemSelected
+                                app.Descrizione = _descrizioneItemSelected
+                                CType(_chiamante, A090_StampeAnagrafiche).BufferRicerca = app
+                            End If
+
                         Case ValueCallerToReturned.Comuni
 
                             If _modToOpen = ModalityQuery.GestioneComuni Then

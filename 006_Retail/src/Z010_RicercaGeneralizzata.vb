@@ -165,12 +165,12 @@ Partial Public Class Z010_RicercaGeneralizzata
 
 
     Sub New(ByVal chiamante As Object, _
-            ByVal contenitoreMDI As Windows.Forms.Form, _
-            ByVal offsetMDIX As Decimal, ByVal offsetMDIY As Decimal, _
-            ByVal nomeTabella As String, _
-            ByVal valueToReturned As ValueCallerToReturned, _
-            ByVal modalita As ModalityQuery, _
-            ByVal kFiltroRicerca As String, Optional ByVal appChiamante As Applicativo = Applicativo.Retail)
+            Optional ByVal contenitoreMDI As Windows.Forms.Form = Nothing, _
+            Optional ByVal offsetMDIX As Decimal = 0, Optional ByVal offsetMDIY As Decimal = 0, _
+            Optional ByVal nomeTabella As String = "", _
+            Optional ByVal valueToReturned As ValueCallerToReturned = Nothing, _
+            Optional ByVal modalita As ModalityQuery = Nothing, _
+            Optional ByVal kFiltroRicerca As String = "", Optional ByVal appChiamante As Applicativo = Applicativo.Retail)
 
         ' This call is required by the Windows Form Designer.
         Try

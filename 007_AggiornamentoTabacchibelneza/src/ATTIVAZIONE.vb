@@ -1,5 +1,6 @@
 Imports Aggiornamento_Tabacchi_belneza.GestioneErrori
 Imports Aggiornamento_Tabacchi_belneza.GestioneFiles
+Imports Aggiornamento_Tabacchi_belneza.GestioneInformazioniSistema
 Public Class ATTIVAZIONE
     Private Const _NomeFileAtt As String = "BELNEZAKeyManager.kat"
     Private Const _NomeFileContatore As String = "T_g_s_@2009@.kcr"

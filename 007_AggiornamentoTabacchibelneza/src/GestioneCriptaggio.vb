@@ -31,4 +31,13 @@ Public Module GestioneCriptaggio
             Return S
         End Try
     End Function
+    ''' <summary>
+    ''' Decodifica dei campi della chiave di attivazione (P.IVA, moduli, data). La codifica di
+    ''' questi campi non è disponibile e non viene ricostruita: la funzione non restituisce
+    ''' nulla di utilizzabile e solleva un errore, così CTRL_KEYATT e GETDATA_KEYATT falliscono
+    ''' (nessuna chiave viene mai accettata).
+    ''' </summary>
+    Public Function DecodificaStringa(ByVal S As String) As String
+        Throw New NotSupportedException("DecodificaStringa: codifica dei campi della chiave non disponibile")
+    End Function
 End Module

@@ -472,6 +472,17 @@ Partial Public Class mainForm
         Return flag_ok
     End Function
 
+    'estrae da una riga della lista aggiornamenti (Data del file<spazio>nome del file, data nella
+    'forma gg/mm/aaaa) la data e il nome del file. Restituisce False per una riga che non ha questa
+    'forma (es. la riga vuota in fondo al file).
+    Private Function EstrazioneStringaValida(ByVal stringa As String, ByRef data As Date, ByRef nomeFile As String) As Boolean
+        Dim parti() As String = stringa.Trim.Split(New Char() {" "c}, 2, StringSplitOptions.RemoveEmptyEntries)
+        If parti.Length <> 2 Then Return False
+        If Not Date.TryParse(parti(0), New Globalization.CultureInfo("it-IT"), Globalization.DateTimeStyles.None, data) Then Return False
+        nomeFile = parti(1).Trim
+        Return True
+    End Function
+
     'inserisce in TBAGGTAB_lista_aggiornamenti l'aggiornamento disponibile. Se l'aggiornamento
     'è già stato inserito allora restituisce 0, 1 per indicare che l'aggiornamneto è stato
     'effettuato con successo

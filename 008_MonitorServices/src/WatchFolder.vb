@@ -191,6 +191,46 @@ Partial Public Class WatchFolder
 
     Friend WithEvents _orologio As Timers.Timer
 
+    ' Ogni 2 minuti: importa Catalogo.DAT e Update.DAT e scrive Vendite.DAT.
+    ' Each job runs in its own Try, so a missing or faulty file does not stop the others.
+    Private Sub _orologio_Elapsed(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs) Handles _orologio.Elapsed
+        ' Salta il giro se il precedente è ancora in corso.
+        If Me._fOccupato Then Return
+        Me._fOccupato = True
+        Try
+            Dim errCode As Short = NESSUN_ERRORE
+            ' Date of this run, sent as the last-update date of every row written.
+            Me._Variabiledata = DateTime.Now
+
+            Try
+                ReadCatalogoDat(errCode)
+            Catch ex As Exception
+                LogEvent(TestoErrore(ex, "ReadCatalogoDat()"), EventLogEntryType.Error)
+            End Try
+            Try
+                ReadUpdateDat(errCode)
+            Catch ex As Exception
+                LogEvent(TestoErrore(ex, "ReadUpdateDat()"), EventLogEntryType.Error)
+            End Try
+            Try
+                WriteVenditeDat(errCode)
+            Catch ex As Exception
+                LogEvent(TestoErrore(ex, "WriteVenditeDat()"), EventLogEntryType.Error)
+            End Try
+        Finally
+            Me._fOccupato = False
+        End Try
+    End Sub
+
+    Private Shared Function TestoErrore(ByVal ex As Exception, ByVal routine As String) As String
+        Dim sb As New Text.StringBuilder("")
+        sb.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append("\n")
+        sb.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append("\n")
+        sb.Append("ROUTINE IN ERRORE :      ").Append(routine).Append("\n")
+        sb.Append("IL                :      ").Append(DateTime.Now.ToString).Append("\n")
+        Return sb.ToString
+    End Function
+
 #End Region
 
 #End Region
@@ -317,8 +357,10 @@ Partial Public Class WatchFolder
                 Throw New Exception("File Catalogo.DAT not found")
             End If
         Catch ex As Exception
-            ' Closes the reader so the file is not left open before the error propagates.
+            ' Closes the reader so the file is not left open before the error propagates, and the
+            ' connection (rolling back the pending transaction) so the next run can open it again.
             If Not IsNothing(_catalog) Then _catalog.Close()
+            CloseConnection()
             Throw ex
         End Try
     End Sub
@@ -557,6 +599,7 @@ Partial Public Class WatchFolder
             End If
         Catch ex As Exception
             If Not IsNothing(_catalog) Then _catalog.Close()
+            CloseConnection()
             Throw ex
         End Try
     End Sub
@@ -828,6 +871,7 @@ Partial Public Class WatchFolder
                 fStream.Close()
                 fStream = Nothing
             End If
+            CloseConnection()
             Throw ex
         End Try
     End Sub

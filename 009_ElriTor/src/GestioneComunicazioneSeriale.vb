@@ -35,9 +35,8 @@ Public Module GestioneComunicazioneSeriale
 				.Parity = CType(parita, Ports.Parity)		' Setto la parita'
 				.DataBits = dataBit							' definisco data bit
 				.StopBits = CType(stopBit, Ports.StopBits)	' definisco stop bit
-				' With a threshold of 1, DataReceived fires for each byte, so _datiRicevuti grows
-				' as bytes arrive.
-				.ReceivedBytesThreshold = 1					' setto il trigger degli eventi ad un solo carattere
+				' ReceivedBytesThreshold keeps its default of 1 (Mono has no setter for it), so
+				' DataReceived fires for each byte and _datiRicevuti grows as bytes arrive.
 				.Handshake = IO.Ports.Handshake.XOnXOff
 			End With
 

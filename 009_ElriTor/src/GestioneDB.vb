@@ -268,7 +268,7 @@ Public Module GestioneDB
     ''' <returns>SqlParameter Input</returns>
     ''' <remarks></remarks>
     ''' -------------------------------------------------------------------------------------------
-    Public Function GetPar__IN(nome As String, valore As Object, tipo As SqlDbType, Optional lunghezza As Integer = 0) As SqlParameter
+    Public Function GetPar__IN(nome As String, valore As Object, Optional tipo As SqlDbType? = Nothing, Optional lunghezza As Integer = 0) As SqlParameter
 
         'Setta
         Dim valRitorno As New SqlParameter
@@ -278,7 +278,8 @@ Public Module GestioneDB
             .Direction = ParameterDirection.Input
             ' Nothing as a value leaves the parameter unsent; DBNull.Value sends SQL NULL.
             .Value = valore
-            .SqlDbType = tipo
+            ' Without tipo the type is inferred from the value.
+            If tipo.HasValue Then .SqlDbType = tipo.Value
             ' With Size 0, an input parameter's length is taken from its value. Variable-length
             ' output parameters need a real lunghezza, or execution fails.
             .Size = lunghezza
@@ -299,7 +300,7 @@ Public Module GestioneDB
     ''' <returns>SqlParameter OUT</returns>
     ''' <remarks></remarks>
     ''' -------------------------------------------------------------------------------------------
-    Public Function GetPar_OUT(nome As String, valore As Object, tipo As SqlDbType, Optional lunghezza As Integer = 0) As SqlParameter
+    Public Function GetPar_OUT(nome As String, valore As Object, Optional tipo As SqlDbType? = Nothing, Optional lunghezza As Integer = 0) As SqlParameter
 
         'Setta
         Dim valRitorno As New SqlParameter
@@ -310,7 +311,8 @@ Public Module GestioneDB
             ' read from Value after execution.
             .Direction = ParameterDirection.Output
             .Value = valore
-            .SqlDbType = tipo
+            ' Without tipo the type is inferred from the value.
+            If tipo.HasValue Then .SqlDbType = tipo.Value
             .Size = lunghezza
         End With
 
@@ -330,7 +332,7 @@ Public Module GestioneDB
     ''' <returns>SqlParameter Decimal INPUT coi parametro passati</returns>
     ''' <remarks></remarks>
     ''' -------------------------------------------------------------------------------------------
-    Public Function GetParDecimal__IN(nome As String, valore As Decimal, precisione As Integer, scala As Integer, Optional lunghezza As Integer = 0) As SqlParameter
+    Public Function GetParDecimal__IN(nome As String, Optional valore As Decimal = 0, Optional precisione As Integer = 0, Optional scala As Integer = 0, Optional lunghezza As Integer = 0) As SqlParameter
 
         'Setta
         Dim valRitorno As New SqlParameter
@@ -341,7 +343,7 @@ Public Module GestioneDB
             .Value = valore
             .SqlDbType = SqlDbType.Decimal
             ' CByte throws OverflowException outside 0..255. Precision 10 with scale 2 holds
-            ' values up to 99,999,999.99.
+            ' values up to 99,999,999.99; precision and scale 0 take them from the value.
             .Precision = CByte(precisione)
             .Scale = CByte(scala)
             .Size = lunghezza
@@ -363,7 +365,7 @@ Public Module GestioneDB
     ''' <returns>SqlParameter Decimal OUT coi parametro passati</returns>
     ''' <remarks></remarks>
     ''' -------------------------------------------------------------------------------------------
-    Public Function GetParDecimal_OUT(nome As String, valore As Decimal, precisione As Integer, scala As Integer, Optional lunghezza As Integer = 0) As SqlParameter
+    Public Function GetParDecimal_OUT(nome As String, Optional valore As Decimal = 0, Optional precisione As Integer = 0, Optional scala As Integer = 0, Optional lunghezza As Integer = 0) As SqlParameter
 
         'Setta
         Dim valRitorno As New SqlParameter
@@ -389,18 +391,18 @@ Public Module GestioneDB
     ''' <param name="applicativo"></param>
     ''' <returns>La stringa di connessione</returns>
     ''' <remarks></remarks>
-    Public Function getStringConnection(ByVal applicativo As Values.Applicativo) As String
+    Public Function getStringConnection(Optional ByVal applicativo As Values.Applicativo = Values.Applicativo.Retail) As String
 
         'Dichiara
         Dim valRitorno As String = ""
 
-        ' Any other Applicativo value falls through and returns an empty string.
+        ' The beach-console applications use IxnedorDb, every other one the database of the settings.
         Select Case applicativo
-            Case Values.Applicativo.Retail
-                valRitorno = "SERVER=" + AppParameters.Server + ";DATABASE=" + AppParameters.Database + ";UID=" + AppParameters.Utente + ";PWD=" + AppParameters.Password + ";"
-            Case Values.Applicativo.Ixnedor
+            Case Values.Applicativo.Ixnedor, Values.Applicativo.ResVenIxnedor, Values.Applicativo.ConsoleIxnedor, Values.Applicativo.MagentoBE
                 ' Same server and credentials as Retail; only the database name is fixed.
                 valRitorno = "SERVER=" + AppParameters.Server + ";DATABASE=IxnedorDb;UID=" + AppParameters.Utente + ";PWD=" + AppParameters.Password + ";"
+            Case Else
+                valRitorno = "SERVER=" + AppParameters.Server + ";DATABASE=" + AppParameters.Database + ";UID=" + AppParameters.Utente + ";PWD=" + AppParameters.Password + ";"
         End Select
 
         'Restituisce

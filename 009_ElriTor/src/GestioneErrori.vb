@@ -18,7 +18,7 @@ Public Module GestioneErrori
    ''' <returns>Stringa contenente il messaggio con le informazioni sull'errore</returns>
    ''' <remarks>Se il parametro Messaggio il parametro resituito corrisponde al valore del parametro ricevuto.
    ''' in caso di messaggio non valorizzato il parametro restituito sarà pari al valore dell'eccezione</remarks>
-   Public Function TraceErr(ByVal eccezione As Exception, ByVal pathFileTrace As String, ByVal messaggio As String, ByVal addInfo As String, Optional ByVal debugMode As Integer = 0) As String
+   Public Function TraceErr(ByVal eccezione As Exception, Optional ByVal pathFileTrace As String = "", Optional ByVal messaggio As String = "", Optional ByVal addInfo As String = "", Optional ByVal debugMode As Integer = 0) As String
       ' Stays empty if anything fails before it is assigned, because the Catch below swallows the
       ' error and this value is returned.
       Dim e As String = ""
@@ -126,7 +126,7 @@ Public Module GestioneErrori
    ''' <param name="messaggio">Messaggio principale da trascrivere</param>
    ''' <param name="addinfo">Informazioni aggiuntive da trascrivere </param>
    ''' <remarks></remarks>
-   Public Sub TraceMsg(ByVal pathFileTrace As String, ByVal messaggio As String, ByVal addInfo As String, Optional ByVal onlyMsg As Boolean = False)
+   Public Sub TraceMsg(ByVal pathFileTrace As String, ByVal messaggio As String, Optional ByVal addInfo As String = "", Optional ByVal onlyMsg As Boolean = False)
       Try
          ' Same folder rule as TraceErr: the path must end in "\" because it is joined directly to
          ' "Trace.log".

@@ -7,7 +7,7 @@ Imports Neurotec.Images
 Imports Neurotec.IO
 Imports Neurotec.Licensing
 Imports System.IO
-Imports System.Data.SQLite
+Imports Mono.Data.Sqlite
 
 ''' <summary>
 ''' Extracts a template from each scanner image and compares it against every template in the

@@ -73,11 +73,12 @@ Public Module OLD_FUNCTION
 
     Public Function AddParameter(ByVal pCmd As SqlCommand, ByVal pName As String, _
                                   ByVal pDirection As ParameterDirection, ByVal pValue As Object, _
-                                  ByVal pType As SqlDbType, Optional ByVal pLength As Integer = 0) As SqlParameter
+                                  Optional ByVal pType As SqlDbType? = Nothing, Optional ByVal pLength As Integer = 0) As SqlParameter
         Dim pPar As New SqlParameter
         With pPar
             .ParameterName = pName
-            .SqlDbType = pType
+            ' Without pType the type is inferred from the value.
+            If pType.HasValue Then .SqlDbType = pType.Value
             ' Size 0 lets the length be inferred from the value.
             .Size = pLength
             .Direction = pDirection
@@ -122,7 +123,7 @@ Public Module OLD_FUNCTION
     ''' is by exact type name, so subclasses are skipped. ComboBoxes lose all their items, not just
     ''' the selection.
     ''' </summary>
-    Public Sub ClearInput(ByRef FormToClean As Form)
+    Public Sub ClearInput(ByVal FormToClean As Control)
         For Each ctrl As Control In FormToClean.Controls
             'SE INTERNO AL TABCONTROL
             If ctrl.GetType.ToString.Equals("System.Windows.Forms.TabControl") Then

@@ -57,7 +57,7 @@ Public Class Schermo
 	''' <summary>
 	''' Proprieta per accedere alle informazioni relative alla risoluzione dello schermo
 	''' </summary>
-	Public Property l() As Values.Risoluzione
+	Public Property Schermo() As Values.Risoluzione
 		Get
 			Return _risoluzioneSchermo
 		End Get
@@ -74,7 +74,7 @@ Public Class Schermo
 		' unchanged and raises nothing.
 		If (System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width = 1024 And System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height = 768) Then
 			If (_risoluzioneSchermo <> Values.Risoluzione._1024x768) Then
-				' Raised before the field is updated, so handlers reading l still see the old
+				' Raised before the field is updated, so handlers reading Schermo still see the old
 				' value. If a handler throws, the update below is skipped.
 				RaiseEvent ChangedScreenResolution(Me, New ChangedScreenResolutionEventArgs(_risoluzioneSchermo, Values.Risoluzione._1024x768))
 			End If

@@ -524,6 +524,9 @@ Partial Public Class TastieraAlfanumerica
         F10 = 37
         F11 = 38
         F12 = 39
+        'nomi letti da V014_CommonKeyboard
+        INVIO = ENTER
+        CLEAR_ALL = 40
     End Enum
     Public Delegate Sub SpecialKeyClickEventHandler(ByVal tasto As SPECIAL_KEYS)
 

@@ -105,7 +105,7 @@ Public Class TastierinoNumericoNEW
 
 #Region "Costruttori"
 
-    Public Sub New(ByVal caller As Form, ByVal descrizione As String, ByVal valoreIniziale As Decimal, ByVal consentiNegativi As Boolean, ByVal consentiVirgola As Boolean, ByVal consentiPercentuale As Boolean, ByVal maxDecimaliConsentiti As Integer, Optional ByVal cleanAtFirstClick As Boolean = True)
+    Public Sub New(ByVal caller As Form, ByVal descrizione As String, ByVal valoreIniziale As Decimal, Optional ByVal consentiNegativi As Boolean = False, Optional ByVal consentiVirgola As Boolean = False, Optional ByVal consentiPercentuale As Boolean = False, Optional ByVal maxDecimaliConsentiti As Integer = 0, Optional ByVal cleanAtFirstClick As Boolean = True)
 
         ' No sign or percentage preset, scope buttons hidden, unmasked entry, no virgolaMobile
         ' mode.

@@ -132,7 +132,7 @@ Public Class TastierinoNumericoPWD
                                     CType(Me, Control), _
                                     1024, 768, _VG_SCALING_titoloHeightFTW + Me._offsetMDIY, _VG_SCALING_bordoWidthFTW + Me._offsetMDIX, _VG_SCALING_bordoHeightFTW, _VG_SCALING_offsetFonts, _VG_SCALING_antisbordo, 374, 362)
 
-            If _VG_errMode = errModalita.developer Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
             End If
             ' ----------------------------------------------------------------------
             ' Descrizione operazione

@@ -12,6 +12,74 @@ Public Class Values
     Public Enum Applicativo
         Retail
         Ixnedor
+        ECR
+        ' nomi usati dai chiamanti
+        A186_FatturazioneAutomatica
+        ACCESSO
+        ADMIN
+        All
+        Archimede
+        BACKOFFICE
+        BO
+        BagnoOmbrelli
+        Basista
+        BoTouch
+        CL_I
+        CRM
+        CRMRetail
+        Centrale
+        DBPrincipale
+        DOCUMENTALE
+        [Default]
+        ElectronicJournal
+        GESTIONALE
+        GestionePalmare
+        HeadQuarter
+        INTEPROD
+        LibPos
+        Locale
+        MAPPATOUCH
+        Magazzino
+        Main
+        Master
+        ModuloCassa
+        Movimenti
+        NORMALE
+        ORDINI
+        PalmareConsole
+        PuntoCassa
+        RIS
+        RetialWincor
+        SCONTRINO
+        STR_connectionRetail
+        Spiaggia
+        SpiaggiaRetail
+        TURISMO
+        TorreCentrale
+        Touch
+        Videoscript
+        WinRetail
+        CentroServizi
+        ConsoleIxnedor
+        DECISIONALE
+        LaFamigliaDB
+        LibOrdini
+        MagentoBE
+        NEGOZIO
+        OrdinoImmediato
+        ResVenIxnedor
+        SHARED_RETAIL
+        Server
+        Web
+    End Enum
+
+    ''' <summary>
+    ''' Modes of _VG_errMode (//errMode in Impostazioni.xml), passed to TraceErr as debugMode:
+    ''' 0 gives only the message, 144 also the type, date and position of the error.
+    ''' </summary>
+    Public Enum ErrorMode
+        ProductionMode = 0
+        DEBUG = 144
     End Enum
 
     ''' <summary>
@@ -24,6 +92,56 @@ Public Class Values
         Update
         Query
         Total
+        ' nomi usati dai chiamanti
+        All
+        CancellazioneRecord
+        CancellazioneVendita
+        DETAIL
+        ESCIDOPOAVERFATTOOPERAZIONE
+        E_DEL
+        E_INS
+        E_MOD
+        E_SEL
+        E_SELINS
+        GESTIONEFULL
+        GHOST
+        InserimentoNuovoCassiere
+        InserimentoRecord
+        InserimentoRespoSicurezza
+        InserimentoVendita
+        InserisciStd
+        ModificaRespoSicurezza
+        ModificaStd
+        ModificaVendita
+        NOGENERAZIONEMOVIMENTI
+        NOGENERAZIONEMOVIMENTI_NOCARRELLO
+        PAGAMENTOELASCIATORNANELOSTATOCUISEIENTRATO
+        PrimoInserimento
+        READY_TO_INSERT
+        READY_TO_UPDATE
+        RECORD_NOTVALID
+        Ricerca
+        S903_MODE_READONLY
+        Search
+        UPD
+        UPDINS
+        View
+        ZERO
+        add
+        agg
+        answer
+        cta
+        del
+        ins
+        nessuna
+        remove
+        search_answer
+        vis
+        [MOD]
+        NAVIGATION
+        NEW_OBJECT
+        SINC
+        Show
     End Enum
 
     ''' <summary>
@@ -59,6 +177,55 @@ Public Class Values
         VenditaLiberaReparti
         ArticoliComposti
         Spiaggia_ClientiPrenotazioni
+        ' nomi usati dai chiamanti
+        ACQUISTALBUM
+        ARTICOLI_IN_LISTINO
+        Anagrafica
+        AnagraficaEdicola
+        Confezioni
+        DIRECT_QUERY
+        DataDocumentoNumeroDocumento
+        Documentistica
+        FATTURAZIONE_BUONI_PASTO
+        FatturazioneDifferita
+        FatturazioneOrdine
+        Generic
+        GestioneAgenzie
+        GestioneBarcode
+        GestioneBuoniPasto
+        GestioneClienti
+        GestioneComuni
+        GestioneOperatori
+        GestioneOrdini
+        Giacenze
+        IncrementoQuantita
+        LettoreCodiceAzienda
+        Load
+        MULTIFORNITORI_ARTICOLI
+        NESSUNO
+        NOPARAMETER
+        NoQuery
+        NuoviarticolidaSyntesis
+        Oggetto
+        RICERCA
+        RicercaDDT
+        STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI
+        STANDARD
+        ShowEveryFiliale
+        SingleSelection
+        SpiaggiaAccessori
+        SpiaggiaContatti
+        SpiaggiaConvenzioni
+        SpiaggiaOggetti
+        SpiaggiaPrenotazioni
+        SpiaggiaPrenotazioni_Contatti
+        SpiaggiaStagioni
+        StampaCards
+        StampeStatistiche
+        Starts_With
+        Tutti
+        VENDITA_BUONO_PASTO
+        VenditaLibera
     End Enum
 
     Public Enum ModalityRegistratori
@@ -74,6 +241,14 @@ Public Class Values
         InsertContatore
         SelectProgId
         SelectNumDoc
+        ' nomi usati dai chiamanti
+        Documento
+        GetProgId
+        Import
+        Insert
+        NextInsert
+        ProgIdAdd
+        Progressivo
     End Enum
 
     ''' <summary>
@@ -83,6 +258,12 @@ Public Class Values
     Public Enum ModalityConfezioni
         Insert
         Update
+        ' nomi usati dai chiamanti
+        ADD
+        CONFEZIONI_ACQUISTO
+        EDIT
+        TEMPORANEA
+        effettiva
     End Enum
 
     ''' <summary>
@@ -93,6 +274,12 @@ Public Class Values
         General
         ArticoloForm
         ArticoloFormInsert
+        ' nomi usati dai chiamanti
+        OPEN_FROM_GESTARTICOLI
+        OPEN_FROM_GESTTRASF
+        OPEN_VALUE_ARTICOLO
+        inserisciART
+        modificaART
     End Enum
     Public Enum ModalityParametriArticolo
         General
@@ -106,6 +293,15 @@ Public Class Values
     Public Enum ModalityIsPresent
         Barcode
         CodArtFornitore
+        ' nomi usati dai chiamanti
+        ByArticoloFornitore
+        ByBarCode
+        COD_BARREC
+        IS_PRESENT_BARCODE_PR
+        IS_PRESENT_FORNITORE_PR
+        NO_CODE_NO_BARCODE_CODFORNCODSUPPLIER
+        USEBARCODE
+        USEFORNITORE
     End Enum
     ''' <summary>
     ''' Members take 0 to 11 in declaration order, so Gennaio is 0 while Date.Month for January is
@@ -149,6 +345,15 @@ Public Class Values
         Ricezione
         Evasi
         DaSaldare
+        ' nomi usati dai chiamanti
+        ORDINE
+        ORDINE_DA_SALDARE
+        ORDINE_EVASO
+        ORDINE_IN_CARICO
+        NONE
+        Normale
+        Ordine_di_Acquisto
+        SaldoFornitore
     End Enum
 
     ''' <summary>
@@ -168,6 +373,53 @@ Public Class Values
         Scontrino
         FatturaImmediata
         AttestatoVendita
+        ' nomi usati dai chiamanti
+        ATTESTATI_EMESSI
+        ATTESTATO
+        CARTEVALORI
+        CARTE_VALORI
+        CASHINVOICE
+        CLIENTI
+        CarteValoreImmediata
+        CorrNonRisc
+        DDT_EMESSI
+        DELIVERYNOTE
+        FATTURA_IMMEDIATA
+        FATTURE
+        FATTURE_EMESSE
+        FatturaDifferita
+        FatturaPendente
+        FatturaRicevuta
+        FatturaRiordinoReg
+        FatturaSemplificata
+        Fattura_Differita
+        Fattura_Istantanea
+        INVOICE
+        NC
+        NONRISCOSSO
+        NotaDiCredito
+        [Nothing]
+        ORDINI
+        OrdineMerce
+        PATENTINO
+        RICEVUTE
+        RICEVUTE_EMESSE
+        SCONTRINI_PARLANTI_EMESSI
+        TICKET
+        TicketFiscalePerAzienda
+        U88_PATENTINO
+        U88_To_PAT
+        VENDITE_CARTE_VALORI_EMESSE
+        ValBC
+        ValDC
+        ValDI
+        ValDT
+        ValFC
+        ValFT
+        ValNC
+        ValOL
+        ValRF
+        ValSC
     End Enum
 
     ''' <summary>
@@ -233,6 +485,49 @@ Public Class Values
         Siti_Spiaggia
         Impegni_Spiaggia
         Convenzioni_Spiaggia
+        ' nomi usati dai chiamanti
+        AGENZIE
+        ARTICOLI
+        Aliquote
+        BANCHE
+        CONFEZIONI
+        Cartevalori
+        Categorie
+        Clienti
+        Codiceabarreletto
+        Codicefiscale
+        Comuni
+        DeleteCodCliente
+        EmittentiBuoniPasto
+        Fornitori
+        Gruppi
+        Listini
+        LogModalitaDiPagamento
+        Marche
+        NESSUNO
+        NotDefined
+        Null
+        Operatori
+        OrdiniRicevuti
+        Report
+        RicercaDDT
+        RiferimentoOrdine
+        Settori
+        SpiaggiaAccessori
+        SpiaggiaCabine
+        SpiaggiaContatti
+        SpiaggiaConvenzioni
+        SpiaggiaOmbrelloni
+        SpiaggiaPrenotazioni
+        SpiaggiaSiti
+        SpiaggiaStagioni
+        Testate
+        TipologieOperatori
+        TipologiePagamento
+        Turni
+        VETTORI
+        composizioneCustomer
+        postazioni
     End Enum
 
     ''' <summary>
@@ -289,6 +584,162 @@ Public Class Values
         STATISTICA_VENDITE_SUDDIVISE_DINAMICAMENTE
         STAMPA_ATTESTATO_VENDITA_SEMPLIFICATO
         STAMPA_ATTESTATO_VENDITA_DETTAGLIATO
+        ' nomi usati dai chiamanti
+        ATTESTATO_VENDITA_EMESSO
+        ATTESTATO_VENDITA_EMESSO_NORD
+        ArticoliConfedzioniInData
+        ArticoliGiacenza
+        Attestati_Vendita_Dettagliati
+        Attestati_Vendita_Semplificati
+        AttestatoVendita
+        AttestatoVenditaDettagliato
+        AttestatoVenditaSemplificato
+        AttestatoVendita_Cliente_Dettagliato
+        AttestatoVendita_Cliente_Semplificato
+        AttestatoVendita_Dettagliato
+        AttestatoVendita_Semplificato
+        Bilancio_ComboMagazzino
+        Bilancio_ComboMagazzino_PeriodoControllo
+        Bilancio_ComboMagazzino_Totalizzatori
+        Bilancio_Periodo_Controllo
+        CARTAVALORI_EMESSA
+        CARTA_DI_VALORE_Emesso
+        CARTE_VALORI_EMESSE
+        CaricoMissioneEsterno
+        CarteAccreditoEmesse
+        ConfezioniGiacenza
+        ConfezioniInData
+        ContainerDiTrasferimento
+        DDT
+        DDTEMESSI
+        DDT_EMESSI
+        DDT_EMESSO
+        DDT_RIEPILOGO_ORDINI_INTERNI_RICEVUTI
+        DOCUMENTO_DI_TRASPORTO_EMESSO
+        DOCUMENTO_GENERICO
+        DUTY_FREE_MOD_U88_DATA_FAX
+        DdtInterni
+        Doc_Generico
+        ElencoDDT
+        ElencoGiacenzaConfezione
+        ElencoGiacenzaProdotto
+        ElencoPreOrdine
+        ElencoVenditaConfezione
+        ElencoVenditaProdotto
+        Estrazione_Vendite_ArticoliConfezionati
+        FATTURA_DIFFERITA_DETTAGLIATA
+        FATTURA_DIFFERITA_SEMPLIFICATA
+        FATTURA_EMESSA
+        FATTUREDIFFERITEDETTAGLIATE
+        FATTUREDIFFERITESEMPLIFICATE
+        FATTURE_EMESSE
+        FatturaDifferita_STAMPA_D
+        FatturaDifferita_STAMPA_S
+        Fattura_Buoni_Pasto
+        FatturazioneBuoniPasto
+        FatturazioneMensileFornitoriBuoniPasto
+        FattureEmesse
+        GIACENZE_ALLA_DATA
+        GIACENZE_ALLA_DATA_DETTAGLIATE
+        GIACENZE_ALLA_DATA_DETTAGLIATE_FILTRATO
+        GIACENZE_ALLA_DATA_FILTRATO
+        GIACENZE_PEZZI_MANCANTI
+        GIACENZE_PEZZI_MANCANTI_FILTRO
+        GestioneFidelityCards
+        GiacenzePezzo
+        GiacenzePezzoOLD
+        GiacenzePezzo_ALL
+        IngressiUsciteOperatoriXls
+        MOVIMENTI_DI_CARICO_MANUALI
+        MOVIMENTI_DI_CARICO_MANUALI_DETTAGLIATI
+        MOVIMENTI_DI_CARICO_MANUALI_DETTAGLIATI_FILTRATO
+        MOVIMENTI_DI_CARICO_MANUALI_FILTRATO
+        MOVIMENTI_DI_CARICO_MANUALI_PREVENTIVO
+        MovimentiGiacenze
+        MovimentiMagazzinoPulitoXls
+        ORDINE_LOGISTA
+        Ordine
+        OrdineEsterno
+        OrdineInterno
+        OrdineLogistaInterno
+        Ordine_Esterno_DA_Saldare
+        Ordine_Esterno_In_Compilazione
+        Ordine_Esterno_In_Evasione
+        Ordine_Esterno_In_Spedizione
+        Ordine_Interno_DA_Saldare
+        Ordine_Interno_In_Compilazione
+        Ordine_Interno_In_Evasione
+        Ordine_Interno_In_Spedizione
+        OrdiniEsterniDaSaldare
+        OrdiniEsterniInCompilazione
+        OrdiniEsterniInEvasione
+        OrdiniEsterniInSpedizione
+        OrdiniInterniDaSaldare
+        OrdiniInterniInCompilazione
+        OrdiniInterniInEvasione
+        OrdiniInterniInRicezione
+        OrdiniInterniInSpedizione
+        PARANCHINO
+        PARANCHINO_ANNULL
+        PARANCHINO_ORDINI
+        PATENTINO_Carico
+        PreGetFatturaDettagliata
+        PreGetFatturaSemplificata
+        PreGetOrdiniEsterniDaSaldare
+        PreGetOrdiniEsterniInCompilazione
+        PreGetOrdiniEsterniInEvasione
+        PreGetOrdiniEsterniInSpedizione
+        PreGetOrdiniInterniDaSaldare
+        PreGetOrdiniInterniInCompilazione
+        PreGetOrdiniInterniInEvasione
+        PreGetOrdiniInterniInRicezione
+        PreGetOrdiniInterniInSpedizione
+        PreGetStatistica_Movimenti
+        Preddtinterno
+        Preget88
+        ProntaPerLaVendita
+        ProspettoStoricoDocumenti
+        ProspettoStoricoDocumenti_Magazzino
+        ProspettoStoricoDocumenti_Sottocategoria
+        ProspettoStoricoDocumenti_SottocategoriaPromo
+        Prospetto_PickingRiassortimento_Modelli
+        Prospetto_Prezzi_Modelli
+        Prospetto_Riassortimenti_Capi_RangeData
+        Prospetto_Riassortimenti_Modelli
+        Prospetto_Riassortimenti_Modelli_DataFissa
+        Prospetto_Riassortimenti_Modelli_RangeData
+        RICEVUTE_FISCALI
+        ResendeAttestatoVendita
+        RicevutaFiscale
+        RigheRientroSpedizione
+        STAMPACHIUSURAFONDOCASSA
+        STAMPA_BUONI_PASTO
+        STAMPA_FATTURATO
+        STAMPA_FATTURATO_DETTAGLIATO
+        STORICOCHIUSURE
+        SaldoFideCards
+        SaldoFidelity
+        SituazioneMagazzino_Seleziona_Modello
+        SituazioneMagazzino_Seleziona_Sotto_Categoria
+        StampaCodiceFidelity
+        StampaOrdineXLS
+        StampaPerXls
+        StatisticaDinamica
+        StatisticaFidelityOperatoriFidelity
+        StatisticaFidelityPerTipoCliente
+        StoricoIngressiUscite
+        U88PATENTINO_ORDINIINTERNI
+        U88_Carico
+        U88_DATA_FAX
+        U88_PATENTINO
+        U88_Scarico
+        VENDITE_IN_CODA
+        VENDITE_IN_CODA_DATA
+        VenditaAllaData
+        VenditaArticoliConfezioni
+        VenditaArticoliConfezioni_ALL
+        VenditeCatSuddiviseDinamicamente
+        preget88_data_fax
     End Enum
 
     Public Enum TipoAccessorio

@@ -742,6 +742,8 @@ Implements IDisposable
                 _parity = parita
                 _dataBit = bitDati
                 _stopBit = bitStop
+                _bufferInputSize = inputBuffer
+                _bufferOutputSize = outputBuffer
                 OPEN()
             Catch ex As Exception
                 Throw ex
@@ -862,7 +864,7 @@ Implements IDisposable
             Dim gch_R As GCHandle
             Dim bytesLetti, ris, bytesTrasferiti As Integer
             bytesTrasferiti = 0
-            ' A count of 0 means "use _bufferOutputSize". That field is set only through the
+            ' A count of 0 means "use _bufferOutputSize", set by OPEN or through the
             ' BUFFEROUTPUTSIZE property.
             If (bytesDaLeggere = 0) Then
                 bytesDaLeggere = _bufferOutputSize

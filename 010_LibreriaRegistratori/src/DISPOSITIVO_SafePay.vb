@@ -79,7 +79,7 @@ Public Class DISPOSITIVO_SafePay
             End Select
 
             Dim _riga As String = "Version: 2." & minor
-            SafePay_ProtocolStart = Hex(CCC_ProtocolStartV(2, minor))
+            SafePay_ProtocolStart = CCC_ProtocolStartV(2, minor)
         Catch ex As Exception
             Throw ex
         End Try
@@ -245,7 +245,7 @@ Public Class DISPOSITIVO_SafePay
             Dim c As Byte = CByte(numeroCassetto.Substring(0, 1))
             Dim md As Short = CShort(mode.Substring(0, 2))
 
-            ValoreRitorno = Hex(CCC_NoteTransfer(c, md))
+            ValoreRitorno = CCC_NoteTransfer(c, md)
             SafePay_NoteTransfer = ValoreRitorno
         Catch ex As Exception
             Throw ex

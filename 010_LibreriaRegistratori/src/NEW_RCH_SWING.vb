@@ -83,7 +83,7 @@ Public Class NEW_RCH_SWING
             Dim t1 As Date = Now
             Dim found As Boolean = False
             ' This waits up to 20 seconds for the last file written by COM_OPEN to disappear,
-            ' checking repeatedly with no pause. It returns 0 when the file is gone and 250
+            ' checking repeatedly with no pause. It returns 0 when the file is gone and 200
             ' when it is still there. Before any COM_OPEN it checks Scontrino_001.txt.
             While DateDiff(DateInterval.Second, t1, Now) < 20
                 If Not System.IO.File.Exists(_PERCORSO & NOME_FILE) Then
@@ -92,7 +92,7 @@ Public Class NEW_RCH_SWING
                 End If
             End While
             If Not found Then
-                oer = 250
+                oer = 200
             End If
         Catch ex As Exception : Throw ex
         End Try

@@ -251,13 +251,15 @@ Public Class Plancia
                     If portaDesc <> Riga("PORTA").ToString Then
                         If portaDesc <> "" Then
                             ' The closing order for each receipt is: whole-receipt variation, then
-                            ' close, then the NFIS_RESBP slip when it applies.
-                            Call IfG.FIS_ADDSCOMAG(Decimal.Parse(Riga("VARIAZIONESUTOT")), True, -1)
+                            ' close, then the NFIS_RESBP slip when it applies. The totals come from
+                            ' the previous row, the last one of the port being closed.
+                            Dim RigaPrec As DataRow = selectedRows(Array.IndexOf(selectedRows, Riga) - 1)
+                            Call IfG.FIS_ADDSCOMAG(Decimal.Parse(RigaPrec("VARIAZIONESUTOT")), True, -1)
                             Call IfG.FIS_CLOSE(numeroOrdinazione)
                             ' Not binds before And, so this reads (version is not GUARDIAN_V2) And
                             ' (RESTOTICKET > 0). And evaluates both sides, so RESTOTICKET is
                             ' parsed even on V2.
-                            If Not GUARDIAN._Versione = GUARDIAN.Versioni.GUARDIAN_V2 And Decimal.Parse(Riga("RESTOTICKET")) > 0 Then
+                            If Not GUARDIAN._Versione = GUARDIAN.Versioni.GUARDIAN_V2 And Decimal.Parse(RigaPrec("RESTOTICKET")) > 0 Then
                                 Call IfG.NFIS_RESBP()
                             End If
                         End If
@@ -329,7 +331,7 @@ Public Class Plancia
                             ' stampa still holds the previous port's decision here, because it is
                             ' recomputed only after this close.
                             If stampa Then
-                                Call IfG.NFIS_ADDSCOMAG(Decimal.Parse(Riga("VARIAZIONESUTOT")), True, -1)
+                                Call IfG.NFIS_ADDSCOMAG(Decimal.Parse(selectedRows(Array.IndexOf(selectedRows, Riga) - 1)("VARIAZIONESUTOT")), True, -1)
                                 Call IfG.DISP_LOADTOTRES()
                                 Call IfG.NFIS_CLOSE(numeroOrdinazione)
                             End If
@@ -397,7 +399,7 @@ Public Class Plancia
                 For Each Riga In selectedRows
                     If portaDesc <> Riga("PORTA").ToString Then
                         If portaDesc <> "" Then
-                            Call IfG.DOC_ADDSCOMAG(Decimal.Parse(Riga("VARIAZIONESUTOT")), True, -1)
+                            Call IfG.DOC_ADDSCOMAG(Decimal.Parse(selectedRows(Array.IndexOf(selectedRows, Riga) - 1)("VARIAZIONESUTOT")), True, -1)
                             Call IfG.DOC_CLOSE()
                         End If
                         Call IMPLEMENTA_INTERFACCIA(Riga("MISURATORE").ToString)
@@ -510,14 +512,15 @@ Public Class Plancia
                 For Each Riga In selectedRows
                     If portaDesc <> Riga("PORTA").ToString Then
                         If portaDesc <> "" Then
-                            Call IfG.NFIS_ADDSCOMAGPROS(Decimal.Parse(Riga("VARIAZIONESUTOT")), True, -1)
+                            Dim RigaPrec As DataRow = selectedRows(Array.IndexOf(selectedRows, Riga) - 1)
+                            Call IfG.NFIS_ADDSCOMAGPROS(Decimal.Parse(RigaPrec("VARIAZIONESUTOT")), True, -1)
                             Dim coperto As String = ""
                             ' A per-cover total is added only for more than one cover. For
                             ' example, TOTALESCONTRINO 60.00 over 4 covers adds "Tot. a coperto: "
                             ' followed by the formatted 15. The check also rules out dividing by
                             ' zero.
                             If ArticoloCoperto > 1 Then
-                                coperto = ControlChars.NewLine & "Tot. a coperto: " & GestioneMatematica.stdFRM(Decimal.Parse(Riga("TOTALESCONTRINO")) / ArticoloCoperto)
+                                coperto = ControlChars.NewLine & "Tot. a coperto: " & GestioneMatematica.stdFRM(Decimal.Parse(RigaPrec("TOTALESCONTRINO")) / ArticoloCoperto)
                             End If
                             Call IfG.NFIS_CLOSEPROS(Coda & coperto)
                         End If

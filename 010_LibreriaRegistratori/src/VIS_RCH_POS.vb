@@ -1,5 +1,5 @@
 REM.....Libreria 5
-Imports LibreriaRegistratori.InterfacciaGenerale
+Imports LibreriaRegistratori
 
 ''' <summary>
 ''' Driver whose only output is the 20-column, two-row customer display. The receipt, document,

@@ -27,6 +27,7 @@ Namespace localhost
         ''' </summary>
         Public Sub New()
             MyBase.New
+            Me.Url = Global.Retail.My.MySettings.Default.Retail_localhost_SampleService
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
                 Me.UseDefaultCredentials = true
                 Me.useDefaultCredentialsSetExplicitly = false
@@ -70,7 +71,7 @@ Namespace localhost
         
         Public Event getChiaveAttivazioneCompleted As getChiaveAttivazioneCompletedEventHandler
         
-        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/getChiaveAttivazione", RequestNamingStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare, ResponseNamingStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare)>  _
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/getChiaveAttivazione", ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Bare)>  _
         Public Function getChiaveAttivazione(ByVal CodiceAttivazione As String) As String
             ' The first element of results is the service's return value.
             Dim results() As Object = Me.Invoke("getChiaveAttivazione", New Object() {CodiceAttivazione})
@@ -117,4 +118,23 @@ Namespace localhost
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5420")>  _
     Public Delegate Sub getChiaveAttivazioneCompletedEventHandler(ByVal sender As Object, ByVal e As getChiaveAttivazioneCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "2.0.50727.5420")>  _
+    Public Class getChiaveAttivazioneCompletedEventArgs
+        Inherits System.ComponentModel.AsyncCompletedEventArgs
+        
+        Private results() As Object
+        
+        Friend Sub New(ByVal results() As Object, ByVal exception As System.Exception, ByVal cancelled As Boolean, ByVal userState As Object)
+            MyBase.New(exception, cancelled, userState)
+            Me.results = results
+        End Sub
+        
+        Public ReadOnly Property Result() As String
+            Get
+                Me.RaiseExceptionIfNecessary
+                Return CType(Me.results(0),String)
+            End Get
+        End Property
+    End Class
 End Namespace

@@ -1,0 +1,190 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' The order jobs through LIBOrdini's controls as Retail's A110_Ordini joins them (and A115 for
+''' the mail), against the SQL Server stand-in.
+''' </summary>
+Public Class OrdiniTests
+    Implements IDisposable
+
+    Private ReadOnly _host As New List(Of Form)
+
+    Public Sub New()
+        Banco.Prepara()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In _host
+            f.Dispose()
+        Next
+    End Sub
+
+    Private Function Nuovo(Of T As {Control, New})() As T
+        Dim c As New T
+        _host.Add(Banco.Ospita(c))
+        Return c
+    End Function
+
+    Private Shared Function Num(ByVal t As TextBox) As Double
+        Return Double.Parse(t.Text)
+    End Function
+
+    <Fact>
+    Public Sub CompilaOrdine_IntestazioneRigheETotaliPerAliquota()
+        Banco.Anagrafiche()
+        Dim c = Nuovo(Of OrdiniCompilazione)()
+        Dim cod = Banco.CompilaOrdine(c, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"}, {"1A0000000000001", 5, "Bar"})
+
+        Dim ordine = Banco.Sql("SELECT NUMEROORDINE, DENOMINAZIONEFORNITORE, STATO FROM ORDINI WHERE CODICE = @p0", cod)
+        Assert.Equal(7, CInt(ordine.Rows(0)("NUMEROORDINE")))
+        Assert.Equal(0, CInt(ordine.Rows(0)("STATO")))
+        ' The second customer of the water joins its line: two lines, three customer rows.
+        Assert.Equal(2, Banco.Sql("SELECT CODICE FROM VOCIINORDINE WHERE CODORDINE = @p0", cod).Rows.Count)
+        Assert.Equal(3, Banco.Sql("SELECT c.CODICE FROM VOCIINORDINE_CLIENTI c JOIN VOCIINORDINE v ON v.CODICE = c.CODVOCE WHERE v.CODORDINE = @p0", cod).Rows.Count)
+
+        c.TabControl.SelectedIndex = 3
+        Banco.Campo(Of ComboBox)(c, "_cmbTotaliOrdineSelezionato").SelectedIndex = 0
+        Assert.Equal(30.0, Num(Banco.Campo(Of TextBox)(c, "_txtImponibileVenti")), 2)
+        Assert.Equal(6.6, Num(Banco.Campo(Of TextBox)(c, "_txtIvaVenti")), 2)
+        Assert.Equal(6.0, Num(Banco.Campo(Of TextBox)(c, "_txtImponibileQuattro")), 2)
+        Assert.Equal(0.24, Num(Banco.Campo(Of TextBox)(c, "_txtIvaQuattro")), 2)
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub SpedisciOrdine_ScriveIlFileOrdEMandaLaMail()
+        Banco.Anagrafiche(interno:=True)
+        Dim c = Nuovo(Of OrdiniCompilazione)()
+        Dim cod = Banco.CompilaOrdine(c, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"})
+        Assert.True(c.Spedisci())
+        Dim cartella = AppParameters.Path & "\ORDINI INTERNI SPEDITI\"
+        Directory.CreateDirectory(cartella)
+
+        Dim errore As Short = 0
+        Using peer As New Banco.PeerSmtp()
+            Assert.True(New InviaOrdine(_host(0), Nothing).SpedisciOrdine(cod, errore, True), String.Join("; ", Banco.Messaggi))
+            Assert.Equal(0S, errore)
+            Dim posta = peer.Ricevuti.Single()
+            Assert.Contains("fornitore@fornitori.local", posta)
+            Dim oggi = Now
+            Dim nome = cartella & "7" & AppParameters.Azienda & oggi.ToString("ddMMyyyy") & ".ord"
+            Assert.True(File.Exists(nome), nome)
+            Dim righe = File.ReadAllLines(nome)
+            Assert.Equal(2, righe.Length)
+            Assert.Equal({67, 67}, righe.Select(Function(r) r.Length))
+            Assert.EndsWith("1A0000000000001         10", righe(0))
+            Assert.Contains(Path.GetFileName(nome), posta)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SpedisciOrdine_ChiedeLaMailMancanteELaUsa()
+        Banco.Anagrafiche(interno:=True, mail:=Nothing)
+        Dim c = Nuovo(Of OrdiniCompilazione)()
+        Dim cod = Banco.CompilaOrdine(c, {"1A0000000000001", 3, "Negozio"})
+        Assert.True(c.Spedisci())
+        Directory.CreateDirectory(AppParameters.Path & "\ORDINI INTERNI SPEDITI\")
+        Banco.Dialogo = Sub(f)
+                            Dim m = Banco.Campo(Of Control)(f, "_ctrlInserisciMail")
+                            Banco.Campo(Of TextBox)(m, "_txtIndirizzoMail").Text = "nuovo@fornitori.local"
+                            Banco.Campo(Of Button)(m, "_bnInserisce").PerformClick()
+                        End Sub
+
+        Dim errore As Short = 0
+        Using peer As New Banco.PeerSmtp()
+            Assert.True(New InviaOrdine(_host(0), Nothing).SpedisciOrdine(cod, errore, True), String.Join("; ", Banco.Messaggi))
+            Assert.Contains("nuovo@fornitori.local", peer.Ricevuti.Single())
+        End Using
+        Assert.Equal("nuovo@fornitori.local", Banco.Sql("SELECT MAIL FROM FORNITORI WHERE CODICE = 'FOR1'").Rows(0)(0).ToString())
+    End Sub
+
+    ''' <summary>A sent order received in OrdiniRicezione: header clicked, delivery note typed, Ricevi.</summary>
+    Private Function Ricevi(ByVal daSaldare As Boolean) As String
+        Dim c = Nuovo(Of OrdiniCompilazione)()
+        Dim cod = Banco.CompilaOrdine(c, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"})
+        Assert.True(c.Spedisci())
+        If daSaldare Then Banco.Sql("UPDATE VOCIRICEVUTE SET DASALDARE = 1, QUANTITAARRIVATA = 1 WHERE CODVOCE IN (SELECT CODICE FROM VOCIINORDINE WHERE CODARTICOLO = '1A0000000000002')")
+        Dim r = Nuovo(Of OrdiniRicezione)()
+        r.InizializzaVariabiliMembro()
+        r.TabControl.SelectedIndex = 0
+        r.CallPopolaGridIntestazioneOrdini()
+        Banco.CliccaRiga(r, "_gridIntestazioni", "_gridIntestazioni_MouseDown", 0)
+        Banco.Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-15"
+        Banco.Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
+        Assert.True(r.Ricevi(), String.Join("; ", Banco.Messaggi))
+        Return cod
+    End Function
+
+    <Fact>
+    Public Sub RiceviOrdine_CaricaLaMerceEChiudeLOrdine()
+        Banco.Anagrafiche()
+        Dim cod = Ricevi(daSaldare:=False)
+        Dim o = Banco.Sql("SELECT STATO, NUMERODDT FROM ORDINI WHERE CODICE = @p0", cod)
+        Assert.Equal(3, CInt(o.Rows(0)("STATO")))
+        Assert.Equal("DDT-15", o.Rows(0)("NUMERODDT").ToString())
+        Assert.Equal(15.0, CDbl(Banco.Sql("SELECT GIACENZA FROM ARTICOLI WHERE CODICE = '1A0000000000001'").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub SaldaOrdine_EvadeLOrdineDaSaldare()
+        Banco.Anagrafiche()
+        Dim cod = Ricevi(daSaldare:=True)
+        Assert.Equal(2, CInt(Banco.Sql("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
+
+        Dim s = Nuovo(Of OrdiniDaSaldare)()
+        s.InizializzaVariabiliMembro()
+        s.TabControl.SelectedIndex = 0
+        s.CallPopolaGridIntestazioneOrdini()
+        Banco.CliccaRiga(s, "_gridIntestazioni", "_gridIntestazioni_MouseDown", 0)
+        Banco.Campo(Of TextBox)(s, "_txtNumeroDDT").Text = "DDT-16"
+        Banco.Campo(Of ComboBox)(s, "_cmbDeposito").Text = "1"
+        Assert.True(s.Salda(), String.Join("; ", Banco.Messaggi))
+        Assert.Equal(3, CInt(Banco.Sql("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub OrdiniEvasi_MostraGliArticoliDellOrdine()
+        Banco.Anagrafiche()
+        Ricevi(daSaldare:=False)
+        Dim e = Nuovo(Of OrdiniEvasi)()
+        e.InizializzaVariabiliMembro()
+        e.TabControl.SelectedIndex = 0
+        e.CallPopolaGridIntestazioneOrdini()
+        e.TabControl.SelectedIndex = 2
+        Banco.Campo(Of ComboBox)(e, "_cmbListaOrdineSelezionato").SelectedIndex = 0
+        Dim lista = CType(Banco.Campo(Of DataGrid)(e, "_gridLista").DataSource, DataTable)
+        Dim articoli = lista.Select("BTNVEDI <> ''").Select(Function(r) r("DENOMINAZIONEARTICOLO_OR_CLIENTE").ToString()).ToList()
+        Assert.Contains("Acqua minerale", articoli)
+        Assert.Contains("Pane", articoli)
+    End Sub
+
+    <Fact>
+    Public Sub ControlloSemplificato_PassaIlCodiceDellOrdineSelezionato()
+        Banco.Anagrafiche()
+        Dim c = Nuovo(Of OrdiniCompilazione)()
+        Dim cod = Banco.CompilaOrdine(c, {"1A0000000000001", 2, "Negozio"})
+        Assert.True(c.Spedisci())
+        Dim r = Nuovo(Of OrdiniRicezione)()
+        r.InizializzaVariabiliMembro()
+        r.TabControl.SelectedIndex = 0
+        r.CallPopolaGridIntestazioneOrdini()
+        Banco.CliccaRiga(r, "_gridIntestazioni", "_gridIntestazioni_MouseDown", 0)
+        Dim ricevuto As String = Nothing
+        AddHandler r.openFormEasyControl, Sub(codice) ricevuto = codice
+        Banco.Campo(Of Button)(r, "_bn_controllo_semplificato").PerformClick()
+        Assert.Equal(cod.Trim(), ricevuto)
+    End Sub
+
+    <Fact>
+    Public Sub EliminaArticoliOrdine_SvuotaLOrdine()
+        Banco.Anagrafiche()
+        Dim c = Nuovo(Of OrdiniCompilazione)()
+        Dim cod = Banco.CompilaOrdine(c, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"})
+        Assert.Equal(1, c.EliminaArticoliOrdine())
+        Assert.Equal(0, Banco.Sql("SELECT CODICE FROM VOCIINORDINE WHERE CODORDINE = @p0", cod).Rows.Count)
+        Assert.Equal(1, Banco.Sql("SELECT CODICE FROM ORDINI WHERE CODICE = @p0", cod).Rows.Count)
+    End Sub
+End Class

@@ -1,0 +1,82 @@
+using System;
+using System.Data.SqlClient;
+using System.Diagnostics;
+using System.IO;
+using System.Linq;
+using System.Runtime.InteropServices;
+using System.Threading;
+using Xunit;
+
+namespace ralreTorService.Tests
+{
+    /// <summary>
+    /// The service under mono-service, from a run folder laid out as 002_ralreTorService/start lays
+    /// it out (the shipped RalreTor.xml and WatchFile.xml, the watched folder inforete/ and the links
+    /// "inforete\\file"). WatchFolder's timer is its own (2 minutes), so the test waits for it.
+    /// </summary>
+    public class ServiceTests
+    {
+        [DllImport("libc")] static extern int symlink(string target, string linkpath);
+
+        static string Src()
+        {
+            var dir = new DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory);
+            while (!Directory.Exists(Path.Combine(dir.FullName, "002_ralreTorService"))) dir = dir.Parent;
+            return Path.Combine(dir.FullName, "002_ralreTorService", "src");
+        }
+
+        static object Valore(string sql, string p0)
+        {
+            using (var cn = new SqlConnection("SERVER=127.0.0.1;DATABASE=dbgestionale;UID=sa;PWD=sa;"))
+            {
+                cn.Open();
+                var cmd = cn.CreateCommand();
+                cmd.CommandText = sql;
+                cmd.Parameters.AddWithValue("@p0", p0);
+                return cmd.ExecuteScalar();
+            }
+        }
+
+        [Fact]
+        public void StartsUnderMonoServiceAndItsWatchFolderImports()
+        {
+            string run = Path.Combine(Path.GetTempPath(), "ralretor-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(Path.Combine(run, "inforete"));
+            foreach (var f in new[] { "RalreTor.xml", "WatchFile.xml" }) File.Copy(Path.Combine(Src(), f), Path.Combine(run, f));
+            foreach (var f in new[] { "Catalogo.DAT", "Update.DAT", "Vendite.DAT" })
+                symlink("inforete/" + f, Path.Combine(run, "inforete\\\\" + f));
+            string codice = new Random().Next(100000, 999999).ToString() + "777777";
+            string riga = codice.PadRight(12) + ("8" + codice).PadRight(13) + "00001" + "RIVISTA DEL SERVIZIO".PadRight(20) +
+                          "".PadRight(20) + "N.1".PadRight(8) + "20261215" + "SET" + "04" + "3".PadLeft(7) + "00" + "".PadRight(13) + "0000004";
+            File.WriteAllText(Path.Combine(run, "inforete", "Update.DAT"), riga + "\n");
+
+            var psi = new ProcessStartInfo("mono-service",
+                "--no-daemon -d:" + run + " -l:" + Path.Combine(run, "service.lock") + " -m:ralreTorTest " +
+                Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ralreTorService.exe"))
+            { UseShellExecute = false };
+            psi.EnvironmentVariables["MONO_EVENTLOG_TYPE"] = "local:" + Path.Combine(run, "eventlog");
+            var service = Process.Start(psi);
+            try
+            {
+                // OnStart writes its entry to the event log once mono-service has started the service
+                var limite = DateTime.Now.AddSeconds(30);
+                Func<bool> avviato = () => Directory.Exists(Path.Combine(run, "eventlog")) &&
+                    Directory.GetFiles(Path.Combine(run, "eventlog"), "*.log", SearchOption.AllDirectories)
+                             .Any(f => File.ReadAllText(f).Contains("RALRETOR avviato"));
+                while (!avviato() && DateTime.Now < limite) Thread.Sleep(200);
+                Assert.True(avviato(), "the service did not start");
+
+                // first tick of WatchFolder's 2-minute timer: Update.DAT imported and emptied
+                limite = DateTime.Now.AddSeconds(150);
+                while (new FileInfo(Path.Combine(run, "inforete", "Update.DAT")).Length > 0 && DateTime.Now < limite) Thread.Sleep(1000);
+                Assert.Equal(0L, new FileInfo(Path.Combine(run, "inforete", "Update.DAT")).Length);
+                Assert.NotNull(Valore("SELECT CODARTICOLO FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = @p0", codice));
+                Assert.False(service.HasExited);
+            }
+            finally
+            {
+                if (!service.HasExited) service.Kill();
+            }
+        }
+    }
+}
