@@ -147,7 +147,7 @@ Partial Public Class OrdiniDaSaldare
 
             CheckIsFornitoreInterno(_isFornInterno)
 
-            _cmbInsertOrdineSelezionato.SelectedItem = _cmbInsertOrdineSelezionato.SelectedIndex
+            _cmbInsertOrdineSelezionato.Text = _cmbInsertOrdineSelezionato.SelectedItem
 
             LoadArticoliInseritiByCodOrdine(_ds.Tables("ORDINI_DA_SALDARE").Rows(_rowOrdini)("CODORDINE").ToString, _gridUltimiArticoli, "ORDINI_DA_SALDARE", _ds, _rowOrdini, _TablesAlreadyAddedGridUltimiArticoli, _isProvByOrdineAutomatico, _codeVoceCliente)
 
@@ -299,7 +299,7 @@ Partial Public Class OrdiniDaSaldare
 
             _rowOrdini = _cmbListaOrdineSelezionato.SelectedIndex
 
-            _cmbListaOrdineSelezionato.SelectedItem = _cmbListaOrdineSelezionato.SelectedIndex
+            _cmbListaOrdineSelezionato.Text = _cmbListaOrdineSelezionato.SelectedItem
 
             LoadArticoliInseritiByCodOrdine(_ds.Tables("ORDINI_DA_SALDARE").Rows(_rowOrdini)("CODORDINE").ToString, _gridUltimiArticoli, "ORDINI_DA_SALDARE", _ds, _rowOrdini, _TablesAlreadyAddedGridUltimiArticoli, _isProvByOrdineAutomatico, _codeVoceCliente)
 
@@ -331,7 +331,7 @@ Partial Public Class OrdiniDaSaldare
 
             _rowOrdini = _cmbTotaliOrdineSelezionato.SelectedIndex
 
-            _cmbTotaliOrdineSelezionato.SelectedItem = _cmbTotaliOrdineSelezionato.SelectedIndex
+            _cmbTotaliOrdineSelezionato.Text = _cmbTotaliOrdineSelezionato.SelectedItem
 
             LoadArticoliInseritiByCodOrdine(_ds.Tables("ORDINI_DA_SALDARE").Rows(_rowOrdini)("CODORDINE").ToString, _gridUltimiArticoli, "ORDINI_DA_SALDARE", _ds, _rowOrdini, _TablesAlreadyAddedGridUltimiArticoli, _isProvByOrdineAutomatico, _codeVoceCliente)
 

@@ -427,7 +427,7 @@ Public Class OrdiniEvasi
             Me._rowOrdini = _cmbListaOrdineSelezionato.SelectedIndex
 
 
-            Me._cmbListaOrdineSelezionato.SelectedItem = Me._cmbListaOrdineSelezionato.SelectedIndex
+            Me._cmbListaOrdineSelezionato.Text = Me._cmbListaOrdineSelezionato.SelectedItem
 
             Call MetodiGriglie.LoadArticoliInseritiByCodOrdine(Me._ds.Tables("ORDINI_EVASI").Rows(Me._rowOrdini).Item("CODORDINE").ToString, _
                                                                Me._gridLista, _
@@ -469,7 +469,7 @@ Public Class OrdiniEvasi
 
             Me._rowOrdini = _cmbTotaliOrdineSelezionato.SelectedIndex
 
-            Me._cmbTotaliOrdineSelezionato.SelectedItem = Me._cmbTotaliOrdineSelezionato.SelectedIndex
+            Me._cmbTotaliOrdineSelezionato.Text = Me._cmbTotaliOrdineSelezionato.SelectedItem
 
             Call MetodiGriglie.LoadArticoliInseritiByCodOrdine(Me._ds.Tables("ORDINI_EVASI").Rows(Me._rowOrdini).Item("CODORDINE").ToString, _
                                                                Me._gridLista, _

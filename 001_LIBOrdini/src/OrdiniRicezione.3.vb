@@ -121,7 +121,7 @@ Partial Public Class OrdiniRicezione
 
             Me.CheckIsFornitoreInterno(flagFornInt)
 
-            _cmbInsertOrdineSelezionato.SelectedItem = _cmbInsertOrdineSelezionato.SelectedIndex
+            _cmbInsertOrdineSelezionato.Text = _cmbInsertOrdineSelezionato.SelectedItem
 
 
             MetodiGriglie.LoadArticoliInseritiByCodOrdine(_ds.Tables("ORDINI_SPEDITI").Rows(_rowOrdini)("CODORDINE").ToString, _gridUltimiArticoli, "ORDINI_SPEDITI", _ds, _rowOrdini, _TablesAlreadyAddedGridUltimiArticoli, _isProvByOrdineAutomatico, _codeVoceCliente)
@@ -226,7 +226,7 @@ Partial Public Class OrdiniRicezione
             ' _rowOrdini is shared by all three order combos and by every lookup on this screen,
             ' so the tab that changed it last decides the order used everywhere.
             _rowOrdini = _cmbListaOrdineSelezionato.SelectedIndex
-            _cmbListaOrdineSelezionato.SelectedItem = _cmbListaOrdineSelezionato.SelectedIndex
+            _cmbListaOrdineSelezionato.Text = _cmbListaOrdineSelezionato.SelectedItem
 
 
             MetodiGriglie.LoadArticoliInseritiByCodOrdine(_ds.Tables("ORDINI_SPEDITI").Rows(_rowOrdini)("CODORDINE").ToString, _gridUltimiArticoli, "ORDINI_SPEDITI", _ds, _rowOrdini, _TablesAlreadyAddedGridUltimiArticoli, _isProvByOrdineAutomatico, _codeVoceCliente)
@@ -257,7 +257,7 @@ Partial Public Class OrdiniRicezione
 
         Try
             _rowOrdini = _cmbTotaliOrdineSelezionato.SelectedIndex
-            _cmbTotaliOrdineSelezionato.SelectedItem = _cmbTotaliOrdineSelezionato.SelectedIndex
+            _cmbTotaliOrdineSelezionato.Text = _cmbTotaliOrdineSelezionato.SelectedItem
 
 
             MetodiGriglie.LoadArticoliInseritiByCodOrdine(_ds.Tables("ORDINI_SPEDITI").Rows(_rowOrdini)("CODORDINE").ToString, _gridUltimiArticoli, "ORDINI_SPEDITI", _ds, _rowOrdini, _TablesAlreadyAddedGridUltimiArticoli, _isProvByOrdineAutomatico, _codeVoceCliente)

@@ -5,7 +5,8 @@ Partial Public Class ControlloConfigurazioneMappa
 
     ''' <summary>
     ''' Reads the layout file, sizes the cells for the screen resolution, allocates the 37 x 22
-    ''' matrices and builds the labels, so the mode and load calls of the host work from the start.
+    ''' matrices and builds the labels, so the mode and load calls of the host work from the start;
+    ''' the day and the period shown start as today.
     ''' </summary>
     Public Sub New()
         Try
@@ -21,6 +22,10 @@ Partial Public Class ControlloConfigurazioneMappa
             ReDim _matriceStatoOccupazionePeriodo(colNumber - 1, rowNumber - 1)
             _listaOggettiPresenti = New List(Of Integer)
             _listaOggettiSelezionati = New List(Of Integer)
+            _dataVisualizzata = Date.Today
+            _inizioPeriodo = Date.Today
+            _finePeriodo = Date.Today
+            _codiceImpegno = ""
 
             colTesto = Color.Black
             colSfondo = Color.White

@@ -532,10 +532,10 @@ Partial Public Class A010_Principale
         ' The timer is paused while this tick is handled, so a slow action such as a resolution
         ' change or closing the bill cannot start again from a later tick.
         Try : _timerTastiera.Enabled = False
-            ' The Escape and resolution shortcuts work only in LogFile and ProductionMode. The F2
+            ' The Escape and resolution shortcuts work only in ProductionMode (errMode 0). The F2
             ' handling further down works in every mode.
             Select Case [_VG_errMode]
-                Case ErrorMode.LogFile, ErrorMode.ProductionMode
+                Case Values.ErrorMode.ProductionMode
 
                     'ESCAPE automatico per il ripristino di tutte le finestre con LABEL risizable
                     If GetAsyncKeyState(Keys.Escape) Then

@@ -514,7 +514,7 @@ Partial Public Class A012_Scontrino
                             With Me
                                 'Quantità: SI -  Prezzo: NO
 
-                                _tastNum = New TastierinoNumericoNEW(.ParentForm, msg, qtaOLD, False, True, False, TastierinoNumericoNEW.TipoTastierino.Pezzi, True)
+                                _tastNum = New TastierinoNumericoNEW(.ParentForm, msg, qtaOLD, False, True, False, 0, True)
                                 _tastNum.ShowDialog()
                                 _tastNum = Nothing
 

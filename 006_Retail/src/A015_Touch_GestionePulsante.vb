@@ -680,7 +680,7 @@ Public Class A015_Touch_GestionePulsante
             Dim parIN(14) As SqlParameter
             '
             ' costruzione della connessione
-            conn.ConnectionString = GestioneDB.getStringConnection(_VG_dbApplicativo)
+            conn.ConnectionString = GestioneDB.getStringConnection(_VG_APPLICATIVO_Applicativo)
             conn.Open()
             '
             ' parametri specifici della stored
@@ -748,7 +748,7 @@ Public Class A015_Touch_GestionePulsante
             Dim parIN(12) As SqlParameter
             '
             ' costruzione della connessione
-            conn.ConnectionString = GestioneDB.getStringConnection(_VG_dbApplicativo)
+            conn.ConnectionString = GestioneDB.getStringConnection(_VG_APPLICATIVO_Applicativo)
             conn.Open()
             '
             ' parametri specifici della stored
@@ -803,7 +803,7 @@ Public Class A015_Touch_GestionePulsante
             Dim parIN(5) As SqlParameter
             '
             ' costruzione della connessione
-            conn.ConnectionString = GestioneDB.getStringConnection(_VG_dbApplicativo)
+            conn.ConnectionString = GestioneDB.getStringConnection(_VG_APPLICATIVO_Applicativo)
             conn.Open()
             '
             ' parametri specifici della stored

@@ -70,7 +70,7 @@ Public Class A028_ConfezioniQuantita
 
             ' Gestione del ridimensionamento automatico del form e dei suoi oggetti
             _CLSrescaleForm = New ElriTor.GestioneRidimensionamentoForm(Me, _
-                Values.FormDimension.Width01024, Values.FormDimension.Hegith768, _
+                _CG_SCALING_risProgettoX, _CG_SCALING_risProgettoY, _
                 _VG_SCALING_titoloHeightFTW + _offsetMDIY, _
                 _VG_SCALING_bordoWidthFTW + _offsetMDIX, _
                 _VG_SCALING_bordoHeightFTW, _

@@ -80,7 +80,7 @@ Partial Public Class A030_ArticoliAnagrafica
             CaricaTesti()
 
             ' Completa la creazione del form
-            If _VG_errMode = Abilitazioni.AbilitazionePieno Then
+            If _VG_errMode = Values.ErrorMode.ProductionMode Then
 
             End If
 

@@ -350,7 +350,7 @@ Public Class A051_EdicolaBundle
         Try
 
             If IsNothing(cConn) Then cConn = New SqlClient.SqlConnection
-            cConn.ConnectionString = ElriTor.GestioneDB.getStringConnection(DbOnLine.AreaCentrale)
+            cConn.ConnectionString = ElriTor.GestioneDB.getStringConnection(Values.Applicativo.Centrale)
             cConn.Open()
             ' inizio transazione 
             trans = cConn.BeginTransaction(IsolationLevel.ReadUncommitted)
@@ -436,7 +436,7 @@ Public Class A051_EdicolaBundle
         Try
             ' apre connessione ed inizia transazione 
             If IsNothing(cConn) Then cConn = New SqlClient.SqlConnection
-            cConn.ConnectionString = ElriTor.GestioneDB.getStringConnection(DbOnLine.AreaCentrale)
+            cConn.ConnectionString = ElriTor.GestioneDB.getStringConnection(Values.Applicativo.Centrale)
             cConn.Open()
             ' inizio transazione 
             trans = cConn.BeginTransaction(IsolationLevel.ReadUncommitted)

@@ -69,7 +69,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
             ' In the test environment the client and product code labels are shown so the loaded
             ' keys can be checked on screen.
-            If _VG_errMode = DALMainForm.enMode.AmbienteDiTest Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
                 _lblCodiceCliente.Visible = True
                 _lblDenominazioneCliente.Visible = True
                 _lblCodiceProdotto.Visible = True

@@ -530,7 +530,7 @@ Public Class A062_Valute
                             OLD_FUNCTION.AddParameter(pCommand, "@eliminato", ParameterDirection.Input, 0, SqlDbType.Bit)
                             OLD_FUNCTION.AddParameter(pCommand, "@image", ParameterDirection.Input, _txtImmagineDivisa.Text, SqlDbType.VarChar)
 
-                            If .ExecuteNonQuery > 1 Then
+                            If .ExecuteNonQuery > 0 Then
                                 Clear(_txtDivisa)
                                 _bnInserisce.Text = _DG("00700515")
                                 _bnAnnulla.Text = _DG("00700516")

@@ -77,7 +77,7 @@ Partial Public Class A080_DispositiviStampa
 
             'Gestione della multilingua
             If _VG_errMode = Values.ErrorMode.ProductionMode Then
-            End If '_VG_errMode = Values.ErrorMode.ProductionMode
+            End If '_VG_errMode = enErrMode.LAN
 
             ' This must be set before Inizializzazione, which reads it for the summary list and
             ' the code text box.
@@ -406,7 +406,7 @@ Partial Public Class A080_DispositiviStampa
             Imp.VISUALIZZA_SUBTOTALE_DISPLAY = _chkVisualizzaSubtotaleDisplay.Checked
             ' Every toggle is saved at once to CONFIG_PREFERENCES, including toggles made while
             ' the form initialises.
-            SETImpostazioniUtentePostazione(Imp, Impostazioni.CONFIG_PREFERENCES)
+            SETImpostazioniUtentePostazione(Imp, 1)
 
         Catch ex As Exception
             Call MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)

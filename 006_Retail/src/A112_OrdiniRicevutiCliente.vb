@@ -186,7 +186,7 @@ Public Class A112_OrdiniRicevutiCliente
             If IsNothing(_conn) Then _conn = New SqlConnection()
             ' The connection object is reused across calls. ConnectionString can only be set while
             ' it is closed, so each use depends on it being closed in the Finally.
-            _conn.ConnectionString = getStringConnection(Retail_PS)
+            _conn.ConnectionString = getStringConnection(Values.Applicativo.Retail)
             _conn.Open()
             command = _conn.CreateCommand()
             With command
@@ -253,7 +253,7 @@ Public Class A112_OrdiniRicevutiCliente
 
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection()
-            _conn.ConnectionString = getStringConnection(Retail_PS)
+            _conn.ConnectionString = getStringConnection(Values.Applicativo.Retail)
             _conn.Open()
 
             ' An empty combo text, from the blank first entry or no choice, skips the lookup and

@@ -885,7 +885,7 @@ Public Class B017_SelezioneBuoniPasto
             Dim errCode As Short = 0
 
             ' The issuer name is read from _txtDescrizione after the keyboard closes.
-            myKeybordForm = New V014_CommonKeyboard(_chiamante, Nothing, Decimal.Zero, Decimal.Zero, _txtDescrizione.Text, "", _txtDescrizione, Enumerations.Tastiere.FULL)
+            myKeybordForm = New V014_CommonKeyboard(_chiamante, Nothing, Decimal.Zero, Decimal.Zero, _txtDescrizione.Text, "", _txtDescrizione, 0)
             With myKeybordForm
                 .ShowDialog()
                 .Dispose()

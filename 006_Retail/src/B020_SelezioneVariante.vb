@@ -94,7 +94,7 @@ Public Class B020_SelezioneVariante
             CaricaTesti()
 
             ' admin mode
-            If _VG_errMode = Admin.modoAdmin Then
+            If _VG_errMode = Values.ErrorMode.DEBUG Then
                 ' ADMIN...
             End If
 
@@ -701,7 +701,7 @@ Public Class B020_SelezioneVariante
     Private Sub _btnKeyboard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnKeyboard.Click
         Try
             ' apro una finestra con tastiera per inserire quel che voglio...
-            Dim keyboard As New V014_CommonKeyboard(_chiamante, Nothing, Decimal.Zero, Decimal.Zero, _txtInsertOnFly.Text, "", _txtInsertOnFly, ElriTor.GestioneStringhe.TipoStringa.NORMALE)
+            Dim keyboard As New V014_CommonKeyboard(_chiamante, Nothing, Decimal.Zero, Decimal.Zero, _txtInsertOnFly.Text, "", _txtInsertOnFly, 0)
             With keyboard
                 .ShowDialog()
 

@@ -83,8 +83,8 @@ Public Class B040_DispositivoAzzurra
 
             ' Inizializza la gestione del ridimensionamento del form
             _CLSrescaleForm = New GestioneRidimensionamentoForm(Me, _
-                                                                    Libreria_Impostazioni._VG_SCALING_minWIDTH, _
-                                                                    Libreria_Impostazioni._VG_SCALING_minHEIGHT, _
+                                                                    Libreria_Impostazioni._CG_SCALING_risProgettoX, _
+                                                                    Libreria_Impostazioni._CG_SCALING_risProgettoY, _
                                                                     Libreria_Impostazioni._VG_SCALING_titoloHeightFTW + _offsetMDIY, _
                                                                     Libreria_Impostazioni._VG_SCALING_bordoWidthFTW + _offsetMDIX, _
                                                                     Libreria_Impostazioni._VG_SCALING_bordoHeightFTW, _

@@ -6,6 +6,23 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Module GestioneDB
 
+    ''' <summary>
+    ''' Error codes the callers' checks return (0: no error, 1: the check itself failed).
+    ''' </summary>
+    Public Enum ErrorCode As Short
+        NO_ERR = 0
+        GENERALERROR = 1
+    End Enum
+
+    ''' <summary>
+    ''' Lengths of stored-procedure parameters shared by the callers: customer/company code (NChar 3),
+    ''' station code (NChar 10), tinyint indexes and the search filter of the stores.
+    ''' </summary>
+    Public Const LEN_codiceClienteAzienda As Integer = 3
+    Public Const LEN_codicePostazione As Integer = 10
+    Public Const LEN_indiceTinyInt As Integer = 1
+    Public Const LEN_storeFILTRO As Integer = 50
+
 #Region "== STORED =="
 
     ''' <summary>

@@ -81,6 +81,54 @@ Public Class GestioneImpronteBiometriche
 
 #End Region
 
+#Region "Costruttore"
+
+    ''' <summary>
+    ''' Creates the template database when missing, hooks every fingerprint scanner the device
+    ''' manager finds and starts the thread that hands each captured image to elaborazioneCattura
+    ''' on the owner form's thread.
+    ''' </summary>
+    Public Sub New(ByVal DBPath As String, ByVal DBFile As String, ByVal owner As Form)
+        Me.DBPath = DBPath
+        Me.DBFile = DBFile
+        Me._container = owner
+
+        Dim gestoreDB As New GestoreDBSQLite
+        gestoreDB.CreazioneDataBase(Me.DBPath, Me.DBFile)
+
+        Me.gestoreScanner = New NDeviceManager(NDeviceType.FScanner, True, False)
+        For Each dispositivo As NDevice In Me.gestoreScanner.Devices
+            Dim scanner As NFScanner = TryCast(dispositivo, NFScanner)
+            If Not IsNothing(scanner) Then
+                AddHandler scanner.Preview, AddressOf scanner_ImmagineScansionata_NEW
+                scanner.StartCapturing()
+            End If
+        Next
+
+        Me._SCAN_STOP = False
+        Me._mioThread = New Threading.Thread(AddressOf AttesaCattura)
+        Me._mioThread.IsBackground = True
+        Me._mioThread.Start()
+    End Sub
+
+    'consegna delle immagini catturate al thread del form
+    Private Sub AttesaCattura()
+        Threading.Interlocked.Increment(Me._threadAperti)
+        Try
+            While Not Me._SCAN_STOP
+                Dim immagine As NGrayscaleImage = Threading.Interlocked.Exchange(Me._CAPTURE_Image, Nothing)
+                If Not IsNothing(immagine) AndAlso Not IsNothing(Me._container) AndAlso Me._container.IsHandleCreated Then
+                    Me._container.BeginInvoke(New elaborazioneCatturaDEL(AddressOf elaborazioneCattura), immagine, Me._CAPTURE_LogText, False)
+                End If
+                Threading.Thread.Sleep(100)
+            End While
+        Finally
+            Threading.Interlocked.Decrement(Me._threadAperti)
+        End Try
+    End Sub
+
+#End Region
+
 #Region "Metodi Pubblici"
 
     'distruttore

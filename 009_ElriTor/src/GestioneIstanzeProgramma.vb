@@ -10,7 +10,10 @@ Public Module GestioneIstanzeProgramma
 
             Dim nomeProcesso As String = currentProcess.ProcessName
 
-            Dim processList() As Process = System.Diagnostics.Process.GetProcessesByName(nomeProcesso)
+            ' Under Mono other managed programs are listed under the host's name (mono, mono-sgen):
+            ' such a host counts only when it runs this same program.
+            If nomeProcesso.StartsWith("mono") Then nomeProcesso = IO.Path.GetFileNameWithoutExtension(Reflection.Assembly.GetEntryAssembly().Location)
+            Dim processList() As Process = Array.FindAll(System.Diagnostics.Process.GetProcesses(), Function(p) NomeProgramma(p) = nomeProcesso OrElse p.Id = currentProcess.Id)
 
 
             If processList.Length = 1 Then
@@ -29,6 +32,25 @@ Public Module GestioneIstanzeProgramma
 
         Catch ex As Exception
             Throw ex
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The process's name; for a Mono host, the name of the program (.exe) it runs, from its
+    ''' command line. "" when the process is gone or can't be read.
+    ''' </summary>
+    Private Function NomeProgramma(ByVal p As Process) As String
+        Try
+            Dim nome As String = p.ProcessName
+            Dim cmdline As String = "/proc/" & p.Id & "/cmdline"
+            If nome.StartsWith("mono") AndAlso IO.File.Exists(cmdline) Then
+                For Each arg As String In IO.File.ReadAllText(cmdline).Split(ChrW(0))
+                    If arg.EndsWith(".exe", StringComparison.OrdinalIgnoreCase) Then Return IO.Path.GetFileNameWithoutExtension(arg)
+                Next
+            End If
+            Return nome
+        Catch ex As Exception
+            Return ""
         End Try
     End Function
 End Module

@@ -270,6 +270,17 @@ Public Module Libreria_Impostazioni
     Public _VG_SCALING_offsetFonts As Decimal = 0
     Public _VG_SCALING_antisbordo As Boolean = False
 
+    'Dimensioni e posizione a 100% del form del dispositivo Azzurra (B040)
+    Public _VG_SCALING_FRMDispositivoAzzurraWidth As Integer = 355
+    Public _VG_SCALING_FRMDispositivoAzzurraHeight As Integer = 276
+    Public _VG_SCALING_FRMDispositivoAzzurraLocationX As Integer = 334
+    Public _VG_SCALING_FRMDispositivoAzzurraLocationY As Integer = 246
+    Public _VG_mobileScrren As Boolean = False
+
+    'Applicativo della connessione al database e voce vuota delle combo
+    Public _VG_APPLICATIVO_Applicativo As Values.Applicativo = Values.Applicativo.Retail
+    Public Const _GENERIC_EMTY_ITEM_COMBOBOX As String = ""
+
     'Aspetto
     Public _VG_ASPETTO_coloriSistema As Boolean = False
     Public _VG_ASPETTO_effettoVetro As Boolean = False

@@ -11,6 +11,13 @@ Public Class MapTouch
     ' Struttura Pulsante
     '##################################################################################################
     Public Structure PULSANTE
+        ''' <summary>
+        ''' Values of statoTavolo read by name (the map draws 0 neutral, 2 yellow).
+        ''' </summary>
+        Public Enum ConstStato
+            TAVOLO_LIBERO = 0
+            TAVOLO_OCCUPATO_PARZIALMENTE = 2
+        End Enum
         Public label1 As String
         Public label2 As String
         Public label3 As String

@@ -19,14 +19,14 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Private _database As String = ""
 
         ''' <summary>Template path given to Load.</summary>
-        Public ReadOnly Property FileName As String
+        Friend ReadOnly Property FileName As String
             Get
                 Return _path
             End Get
         End Property
 
         ''' <summary>Report name: the template's file name without extension (Windows or Unix path).</summary>
-        Public ReadOnly Property Name As String
+        Friend ReadOnly Property Name As String
             Get
                 If _path Is Nothing Then Return ""
                 Dim nome As String = _path.Substring(_path.LastIndexOfAny(New Char() {"\"c, "/"c}) + 1)

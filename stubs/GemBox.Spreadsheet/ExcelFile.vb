@@ -59,12 +59,6 @@ Namespace GemBox.Spreadsheet
             _sheet = sheet
         End Sub
 
-        Public ReadOnly Property Name As String
-            Get
-                Return _sheet.SheetName
-            End Get
-        End Property
-
         ''' <summary>
         ''' Writes the table from startCell ("A1"): the column names first when columnHeaders is True,
         ''' then one row per data row, numbers, dates and booleans as such and the rest as text.

@@ -133,7 +133,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
 
         ''' <summary>Value of the top-left cell; setting it sets every cell of the range.</summary>
-        Public Property Value As Object
+        Friend Property Value As Object
             Get
                 Dim c As ICell = GetCell(Row, Column, False)
                 If c Is Nothing Then Return Nothing

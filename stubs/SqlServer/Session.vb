@@ -410,7 +410,7 @@ Friend Class Session
             Select Case request
                 Case 5 ' TM_BEGIN_XACT
                     Dim iso = r.U8()
-                    Dim level = Select2(iso)
+                    Dim level = IsolationName(iso)
                     If level IsNot Nothing Then Exec("SET TRANSACTION ISOLATION LEVEL " & level)
                     Exec("START TRANSACTION")
                     _inTran = True
@@ -435,7 +435,7 @@ Friend Class Session
         _out.Finish()
     End Sub
 
-    Private Shared Function Select2(iso As Integer) As String
+    Private Shared Function IsolationName(iso As Integer) As String
         Select Case iso
             Case 1 : Return "READ UNCOMMITTED"
             Case 2 : Return "READ COMMITTED"

@@ -123,8 +123,7 @@ Public Class EsportazioneTests
             Assert.Empty(Directory.GetFiles(dati))
             Assert.Equal(2, http.Corpi.Count)
             Dim m = mail.Messaggi.Single()
-            Console.WriteLine(m)
-            Assert.Contains("Subject: Dati settimanali negozio 12345", m)
+            Assert.Contains("Subject: Dati settimanali negozio n.12345", m)
             Assert.Contains("Settimana n: 50", m)
             Assert.Contains("NEWTGS_2026050_0010012345.txt", m)
         Finally

@@ -20,6 +20,11 @@ Friend Module Banco
     Friend Sub Prepara()
         Messaggi.Clear()
         Dialogo = Nothing
+        ' The timer ticks on the thread that made it, the one whose dialogs it answers.
+        If _timer IsNot Nothing Then _timer.Dispose()
+        _timer = New Timer With {.Interval = 50}
+        AddHandler _timer.Tick, AddressOf Rispondi
+        _timer.Start()
         If _pronto Then Return
         Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(Banco).Assembly.Location))
         While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
@@ -29,10 +34,7 @@ Friend Module Banco
         Directory.CreateDirectory(run)
         Environment.CurrentDirectory = run
         AppParameters.Initialize()
-        Libreria_Impostazioni._VG_errRoot = Path.Combine(Path.GetTempPath(), "libordini-tests.trace")
-        _timer = New Timer With {.Interval = 50}
-        AddHandler _timer.Tick, AddressOf Rispondi
-        _timer.Start()
+        Libreria_Impostazioni._VG_errRoot = Path.Combine(Path.GetTempPath(), "libordini-tests") & "\"
         _pronto = True
     End Sub
 

@@ -153,7 +153,7 @@ Public Class OrdiniTests
         e.InizializzaVariabiliMembro()
         e.TabControl.SelectedIndex = 0
         e.CallPopolaGridIntestazioneOrdini()
-        e.TabControl.SelectedIndex = 2
+        e.TabControl.SelectedIndex = 1
         Banco.Campo(Of ComboBox)(e, "_cmbListaOrdineSelezionato").SelectedIndex = 0
         Dim lista = CType(Banco.Campo(Of DataGrid)(e, "_gridLista").DataSource, DataTable)
         Dim articoli = lista.Select("BTNVEDI <> ''").Select(Function(r) r("DENOMINAZIONEARTICOLO_OR_CLIENTE").ToString()).ToList()
@@ -171,7 +171,8 @@ Public Class OrdiniTests
         r.InizializzaVariabiliMembro()
         r.TabControl.SelectedIndex = 0
         r.CallPopolaGridIntestazioneOrdini()
-        Banco.CliccaRiga(r, "_gridIntestazioni", "_gridIntestazioni_MouseDown", 0)
+        r.TabControl.SelectedIndex = 2
+        Banco.Campo(Of ComboBox)(r, "_cmbListaOrdineSelezionato").SelectedIndex = 0
         Dim ricevuto As String = Nothing
         AddHandler r.openFormEasyControl, Sub(codice) ricevuto = codice
         Banco.Campo(Of Button)(r, "_bn_controllo_semplificato").PerformClick()
