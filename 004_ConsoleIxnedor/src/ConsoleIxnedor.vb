@@ -872,6 +872,7 @@ Public Class ConsoleIxnedor
         ' Now carries the time, so each press differs from the stored value and raises
         ' dataCambiata again.
         Me.DataVisualizzata = Now
+        RaiseEvent tastoOggiPressed()
     End Sub
 
     Private Sub _bnAggiorna_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnAggiorna.Click

@@ -163,7 +163,7 @@ Partial Public Class A030_ArticoliAnagrafica
                 ' Any other modality leaves CommandText empty, so ExecuteNonQuery throws and the
                 ' result is False with errCode -1.
                 Select Case modality
-                    Case ModalityIsPresent.IS_PRESENT_BARCODE_PR
+                    Case ModalityIsPresent.IS_PRESENT_BARCODE_PR, ModalityIsPresent.COD_BARREC
                         .CommandText = "SP_SELECT_IS_PRESENT_CODEBARCODE"
                         AddParameter(mySqlCommand, "@codArticolo", ParameterDirection.Input, codArticolo, SqlDbType.NChar, 16)
                         AddParameter(mySqlCommand, "@barcode", ParameterDirection.Input, item, SqlDbType.NChar, 16)
@@ -171,7 +171,7 @@ Partial Public Class A030_ArticoliAnagrafica
                         ' scale-reading setting.
                         AddParameter(mySqlCommand, "@VENDITA_A_PESO_ON", ParameterDirection.Input, Libreria_Impostazioni._VG_leggi_bilance, SqlDbType.Bit, 0)
 
-                    Case ModalityIsPresent.IS_PRESENT_FORNITORE_PR
+                    Case ModalityIsPresent.IS_PRESENT_FORNITORE_PR, ModalityIsPresent.NO_CODE_NO_BARCODE_CODFORNCODSUPPLIER
                         .CommandText = "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA"
                         AddParameter(mySqlCommand, "@codProdotto", ParameterDirection.Input, codArticolo, SqlDbType.NChar, 16)
                         AddParameter(mySqlCommand, "@codartfornitore", ParameterDirection.Input, item, SqlDbType.NChar, 16)

@@ -722,7 +722,37 @@ Partial Public Class A031_Multifornitori
         Return isPresent
     End Function
 
+    ''' <summary>
+    ''' Elimina, dopo la conferma, il codice dell'articolo presso il fornitore scelto nella combo.
+    ''' </summary>
     Private Sub _bnElimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnElimina.Click
+        Dim cmdDelMF As SqlClient.SqlCommand = Nothing
+        ' Index 0 is the blank reset entry of the combo, so a supplier must be chosen.
+        If _txtCodArticolo.Text = "" Or _index <= 0 Then Exit Sub
+        If Not MSG_QUESTION(CANCEL_CONFIRM_REQUEST, True) Then Exit Sub
+        Try
+            If IsNothing(_conn) Then
+                _conn = New System.Data.SqlClient.SqlConnection
+            End If
+            _conn.ConnectionString = getStringConnection(CType(0, Values.Applicativo))
+            _conn.Open()
+            cmdDelMF = _conn.CreateCommand()
+            With cmdDelMF
+                .CommandText = "SP_DELETE_CODICEFORNITORE_PER_ARTICOLO"
+                .CommandType = CommandType.StoredProcedure
+                AddParameter(cmdDelMF, "@codarticolo", ParameterDirection.Input, _txtCodArticolo.Text, SqlDbType.NChar, 16)
+                AddParameter(cmdDelMF, "@codfornitore", ParameterDirection.Input, _codiciFornitori(_index), SqlDbType.NChar, 16)
+                If .ExecuteNonQuery() = 0 Then
+                    MSG_ERR(ERRORONDELETETABLE + " ARTICOLIFORNITORI", True)
+                Else
+                    Clear(_txtDescrizioneArticolo)
+                End If
+            End With
+        Catch ex As Exception
+            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Finally
+            CheckConnection(_conn)
+        End Try
     End Sub
 #End Region
 

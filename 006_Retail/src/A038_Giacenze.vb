@@ -697,6 +697,8 @@ Public Class A038_Giacenze : Inherits System.Windows.Forms.Form
         Catch ex As Exception
 
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            errCode = -1
+            t.Rollback()
 
         End Try
     End Sub

@@ -235,14 +235,13 @@ Public Class A046_CopiaVarianti
 
             'CODICE VARIANTE
             Dim column0 As New DataGridViewTextBoxColumn
-            ' Hidden and zero width, but it must stay: the click handlers read each row's code
+            ' Hidden, but it must stay: the click handlers read each row's code
             ' through the column name "codarticolo".
             With column0
                 .Visible = False
                 .HeaderText = "codarticolo"
                 .DataPropertyName = "codarticolo"
                 .Name = "codarticolo"
-                .Width = 0
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

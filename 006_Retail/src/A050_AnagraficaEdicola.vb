@@ -825,7 +825,6 @@ Public Class A050_AnagraficaEdicola
                 ' The name must stay CODARTICOLO. The grid click handler and the barcode handler
                 ' look the column up by this name.
                 .Name = "CODARTICOLO"
-                .Width = 0
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft

@@ -141,7 +141,7 @@ Partial Public Class A052_EdicolaDistribuzione
     Private _clienteSelezionato As ClienteInt
 
     'per tenere in memoria l'evasione selezionata quando si torna indietro.
-    Private _evasioneSelezionata As Integer
+    Private _evasioneSelezionata As Integer = -1
 
     ''' <summary>
     ''' Until set, this code is Nothing and the date is Date.MinValue, so a default date means no

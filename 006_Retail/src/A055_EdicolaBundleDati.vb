@@ -611,7 +611,7 @@ Public Partial Class A055_EdicolaBundleDati
     End Sub
 
     ''' <summary>
-    ''' Loads the stored validity of the bundle _codBoundle into the form state: weekdays, and the
+    ''' Loads the stored validity of the bundle _codBoundle into the form state: weekdays, days, and the
     ''' end mode (1 permanent, else 3 until the stored end date). With no rows the defaults stay.
     ''' </summary>
     Private Sub GetBoundleByCode()
@@ -633,6 +633,8 @@ Public Partial Class A055_EdicolaBundleDati
             With reader
                 If .Read() Then
                     Me._dataFine = New Date(CInt(.Item("YYFINE").ToString), CInt(.Item("MMFINE").ToString), CInt(.Item("GGFINE").ToString))
+                    ' The duration, start to end, as the closing check compares it.
+                    Me._numGiorni = CInt(DateDiff(DateInterval.Day, New Date(CInt(.Item("YYINIZIO").ToString), CInt(.Item("MMINIZIO").ToString), CInt(.Item("GGINIZIO").ToString)), Me._dataFine))
                     Me._lunSel = Boolean.Parse(.Item("LUN").ToString)
                     Me._marSel = Boolean.Parse(.Item("MAR").ToString)
                     Me._merSel = Boolean.Parse(.Item("MER").ToString)

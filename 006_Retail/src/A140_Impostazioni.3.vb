@@ -74,26 +74,26 @@ Partial Public Class A140_Impostazioni
         ' copies are skipped.
         Try
 
-            _txt_rag_soc.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//cliente/text()")
-            _txt_via.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//cliente/@indirizzo")
-            _txt_prov.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//cliente/@provincia")
-            _txt_cap.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//cliente/@cap")
-            _txt_citta.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//cliente/@citta")
-            _txt_deposito.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//u88/export/@deposito")
-            _txt_codcliente.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//u88DataFax/export/@codiceCliente")
-            _txt_comune.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//u88/export/@comune")
-            _txt_riv.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//u88/export/@numriv")
-            _txt_tel.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//u88DataFax/export/@Tel")
-            _txt_cognome.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//u88DataFax/export/@Cognome")
-            _txt_nome.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//u88DataFax/export/@Nome")
-            _txt_percorso_xls.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//logista/export/@path")
-            _txt_nome_file_xls.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//logista/export/@nomefile")
-            _txt_livello_giac.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//scartaConfezioni_livelloGiacenzaPerScarto/text()")
-            _txt_n_conf.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//scartaConfezioni_confezioniDaScartare/text()")
-            _txt_vb_cell.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//cellulare/text()")
-            _txt_vb_mail.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//mailvaloribollati/text()")
-            _txt_vbcodicecliente.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//poste_codiceCliente/text()")
-            _txt_vbfax.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//fax/text()")
+            _txt_rag_soc.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//cliente/text()")
+            _txt_via.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//cliente/@indirizzo")
+            _txt_prov.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//cliente/@provincia")
+            _txt_cap.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//cliente/@cap")
+            _txt_citta.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//cliente/@citta")
+            _txt_deposito.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//u88/export/@deposito")
+            _txt_codcliente.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//u88DataFax/export/@codiceCliente")
+            _txt_comune.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//u88/export/@comune")
+            _txt_riv.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//u88/export/@numriv")
+            _txt_tel.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//u88DataFax/export/@Tel")
+            _txt_cognome.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//u88DataFax/export/@Cognome")
+            _txt_nome.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//u88DataFax/export/@Nome")
+            _txt_percorso_xls.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//logista/export/@path")
+            _txt_nome_file_xls.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//logista/export/@nomefile")
+            _txt_livello_giac.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//scartaConfezioni_livelloGiacenzaPerScarto/text()")
+            _txt_n_conf.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//scartaConfezioni_confezioniDaScartare/text()")
+            _txt_vb_cell.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//cellulare/text()")
+            _txt_vb_mail.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//mailvaloribollati/text()")
+            _txt_vbcodicecliente.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//poste_codiceCliente/text()")
+            _txt_vbfax.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//fax/text()")
 
             ' The postal code, fax, mail and mobile number are kept in fields as well as in the
             ' text boxes.
@@ -172,8 +172,8 @@ Partial Public Class A140_Impostazioni
 
             ' The shift and the receipt limit are loaded from the file after the global copies
             ' above have been taken.
-            _cmb_turno.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//turni/predefinito/@valore")
-            _txt_limite_scontrino.Text = GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//LIMITE_IMPORTO_SCONTRINO/text()")
+            _cmb_turno.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//turni/predefinito/@valore")
+            _txt_limite_scontrino.Text = GetValoreXML("..\..\Configs\Impostazioni.xml", "//LIMITE_IMPORTO_SCONTRINO/text()")
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
@@ -193,9 +193,7 @@ Partial Public Class A140_Impostazioni
             update_lingua()
             update_documento()
 
-            ' This path is resolved against the process's current directory, while read_xml uses
-            ' an absolute path. Both point at the same file only when the current directory is two
-            ' levels below C:\PROGETTI_RETAIL\MASTER.
+            ' The same settings file read_xml reads, resolved against the current directory.
             Dim x As New ElriTor.SostitutoHandlerXml("..\..\Configs\Impostazioni.xml")
 
             With x

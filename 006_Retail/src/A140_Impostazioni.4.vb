@@ -56,9 +56,9 @@ Partial Public Class A140_Impostazioni
             _conn.ConnectionString = GestioneDB.getStringConnection()
             _conn.Open()
 
-            ' The default document code comes from a fixed path on disk, not from the database.
+            ' The default document code comes from the settings file, not from the database.
             ' The procedure below turns that code into the description shown in the combo.
-            _COD_documento = GestioneXml.GetValoreXML("C:\PROGETTI_RETAIL\MASTER\Configs\Impostazioni.xml", "//documentoDefault/text()")
+            _COD_documento = GestioneXml.GetValoreXML("..\..\Configs\Impostazioni.xml", "//documentoDefault/text()")
 
             Dim _descrizione As SqlClient.SqlParameter = Nothing
 

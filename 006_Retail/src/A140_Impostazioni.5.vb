@@ -27,7 +27,6 @@ Partial Public Class A140_Impostazioni
                 ' column stays empty.
                 .DataPropertyName = "id"
                 .Name = "id"
-                .Width = 0
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

@@ -242,11 +242,6 @@ Public Class P050_SpiaggiaStampe
         End Try
     End Sub
     ''' <summary>
-    ''' Rewrites the four labels from the two DateTime fields. Day and year are not padded, while
-    ''' hour and minute are padded to two digits: hour 9, minute 5 gives "09:05". GetNomeMese takes
-    ''' a Byte, and months 1 to 12 always fit.
-    ''' </summary>
-    ''' <summary>
     ''' Clears the chosen period back to today, from 00:00 to 23:59.
     ''' </summary>
     Private Sub _btnCancella_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -259,6 +254,11 @@ Public Class P050_SpiaggiaStampe
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Rewrites the four labels from the two DateTime fields. Day and year are not padded, while
+    ''' hour and minute are padded to two digits: hour 9, minute 5 gives "09:05". GetNomeMese takes
+    ''' a Byte, and months 1 to 12 always fit.
+    ''' </summary>
     Private Sub AGGIORNA_DATI()
         Try
             _lblDataInizio.Text = _dataInizioStampa.Day & " " & GetNomeMese(CByte(_dataInizioStampa.Month)) & " " & _dataInizioStampa.Year

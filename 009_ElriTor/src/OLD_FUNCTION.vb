@@ -31,7 +31,8 @@ Public Module OLD_FUNCTION
                 myPath.Append(tokens(token))
             End If
         Next
-        Return myPath.ToString
+        ' The image loaders (libgdiplus) don't map Windows separators: give the path in this system's form.
+        Return myPath.ToString.Replace("\"c, IO.Path.DirectorySeparatorChar)
     End Function
 
     ''' <summary>

@@ -243,12 +243,13 @@ Public Class Values
         SelectNumDoc
         ' nomi usati dai chiamanti
         Documento
-        GetProgId
         Import
-        Insert
         NextInsert
-        ProgIdAdd
         Progressivo
+        ' the callers' names of the same steps (A130_Documentistica.4)
+        Insert = Documento
+        GetProgId = Progressivo
+        ProgIdAdd = Import
     End Enum
 
     ''' <summary>
@@ -278,8 +279,8 @@ Public Class Values
         OPEN_FROM_GESTARTICOLI
         OPEN_FROM_GESTTRASF
         OPEN_VALUE_ARTICOLO
-        inserisciART
-        modificaART
+        inserisciART = OPEN_FROM_GESTARTICOLI
+        modificaART = OPEN_VALUE_ARTICOLO
     End Enum
     Public Enum ModalityParametriArticolo
         General

@@ -125,9 +125,11 @@ Public Class AggiornamentoTests
             {"Date_Agg_Tabacchi.txt", "riga non valida" & vbCrLf & Date.Today.ToString("dd/MM/yyyy") & " " & nomeFile & vbCrLf},
             {nomeFile, "INSERT INTO TBAGGTAB_BUFFER (CODARTFORNITORE, PREZZO) VALUES ('" & codice & "', 5.80)" & vbCrLf & "GO" & vbCrLf &
                        "INSERT INTO TBAGGTAB_BUFFER (CODARTFORNITORE, PREZZO) VALUES ('" & assente & "', 4.00)" & vbCrLf & "GO" & vbCrLf}})
+        Dim f = DietroIlControllo(d)
         Try
-            Chiama(DietroIlControllo(d), "esegui_aggiornamento", sito.Url)
+            Chiama(f, "esegui_aggiornamento", sito.Url)
         Finally
+            f.Dispose() ' its tray icon must not outlive the test (Mono ends the run on its finalizer)
             sito.Ferma()
         End Try
         Assert.Equal(5.8, CDbl(Valore("SELECT PREZZOVENDITA FROM ARTICOLI WHERE CODICE = @p0", "T" & codice)), 3)
@@ -158,6 +160,7 @@ Public Class AggiornamentoTests
         Try
             Chiama(f, "esegui_inserimento", sito.Url)
         Finally
+            f.Dispose()
             sito.Ferma()
         End Try
         Dim codice = CStr(Valore("SELECT CODICE FROM ARTICOLI WHERE CODARTFORNITORE = @p0", nuovo))

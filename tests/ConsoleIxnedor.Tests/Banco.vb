@@ -6,8 +6,8 @@ Imports ElriTor
 
 ''' <summary>
 ''' What Retail sets up after its licence check before A010_Principale shows the beach console: the
-''' run folder (006_Retail/src/bin/Debug, so ..\..\Configs is found) and AppParameters from
-''' Impostazioni.xml. A WinForms timer answers message boxes and hands other modal dialogs on.
+''' run folder (006_Retail/src/bin/Debug, so ..\..\Configs is found), AppParameters from
+''' Impostazioni.xml and the dictionary. A WinForms timer answers message boxes and hands other modal dialogs on.
 ''' </summary>
 Friend Module Banco
     Friend ReadOnly Messaggi As New List(Of String)
@@ -32,6 +32,8 @@ Friend Module Banco
         Directory.CreateDirectory(run)
         Environment.CurrentDirectory = run
         AppParameters.Initialize()
+        Libreria_Impostazioni._VG_linguaRoot = Path.Combine(dir.FullName, "006_Retail", "src", "LINGUE", "ITALIANO.xml")
+        Libreria_Impostazioni.CaricoDizionarioLocalizzazione()
         Libreria_Impostazioni._VG_errRoot = Path.Combine(Path.GetTempPath(), "consoleixnedor-tests") & "\"
         _pronto = True
     End Sub
@@ -39,7 +41,7 @@ Friend Module Banco
     Private Sub Rispondi(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If TypeOf f Is VisoreMessaggi AndAlso f.Visible Then
-                Messaggi.Add(String.Join(" | ", From c As Control In f.Controls Select c.Text))
+                Messaggi.Add(String.Join(" | ", Testi(f)))
                 f.DialogResult = DialogResult.OK
             ElseIf f.Modal AndAlso f.Visible AndAlso Dialogo IsNot Nothing Then
                 Dim d = Dialogo
@@ -48,6 +50,15 @@ Friend Module Banco
             End If
         Next
     End Sub
+
+    Private Iterator Function Testi(ByVal c As Control) As IEnumerable(Of String)
+        For Each x As Control In c.Controls
+            If x.Text <> "" Then Yield x.Text
+            For Each t In Testi(x)
+                Yield t
+            Next
+        Next
+    End Function
 
     Friend Function Ospita(ByVal controllo As Control) As Form
         Dim f As New Form With {.Width = 1024, .Height = 768}

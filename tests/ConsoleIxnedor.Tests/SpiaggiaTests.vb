@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Windows.Forms
 Imports ElriTor
 Imports Xunit
@@ -54,6 +55,11 @@ Public Class SpiaggiaTests
         Assert.Equal("", Banco.Campo(Of Label)(c, "_lblCliente").Text)
         Banco.Campo(Of Button)(c, "_bnIndietro").PerformClick()
         Assert.Equal("Rossi Mario", Banco.Campo(Of Label)(c, "_lblCliente").Text)
+        Dim oggi As Integer = 0
+        AddHandler c.tastoOggiPressed, Sub() oggi += 1
+        Banco.Campo(Of Button)(c, "_bnOggi").PerformClick()
+        Assert.Equal(Date.Today, c.DataVisualizzata.Date)
+        Assert.Equal(1, oggi)
         Assert.Empty(Banco.Messaggi)
     End Sub
 

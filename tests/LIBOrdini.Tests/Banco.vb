@@ -3,13 +3,15 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Data.SqlClient
+Imports System.Drawing
 Imports System.Windows.Forms
 Imports ElriTor
 
 ''' <summary>
 ''' What Retail sets up after its licence check before A110_Ordini opens: the run folder
 ''' (006_Retail/src/bin/Debug, so ..\..\Configs is found), AppParameters from Impostazioni.xml,
-''' an error-trace file. A WinForms timer answers the message boxes (OK) and records their text.
+''' the dictionary, an error-trace folder. A WinForms timer answers the message boxes (OK) and records
+''' their text.
 ''' </summary>
 Friend Module Banco
     Friend ReadOnly Messaggi As New List(Of String)
@@ -34,6 +36,8 @@ Friend Module Banco
         Directory.CreateDirectory(run)
         Environment.CurrentDirectory = run
         AppParameters.Initialize()
+        Libreria_Impostazioni._VG_linguaRoot = Path.Combine(dir.FullName, "006_Retail", "src", "LINGUE", "ITALIANO.xml")
+        Libreria_Impostazioni.CaricoDizionarioLocalizzazione()
         Libreria_Impostazioni._VG_errRoot = Path.Combine(Path.GetTempPath(), "libordini-tests") & "\"
         _pronto = True
     End Sub
@@ -88,8 +92,17 @@ Friend Module Banco
     ''' <summary>A click on a row of one of the control's grids, through its mouse handler.</summary>
     Friend Sub CliccaRiga(ByVal controllo As Object, ByVal griglia As String, ByVal gestore As String, ByVal riga As Integer)
         Dim g As DataGrid = Campo(Of DataGrid)(controllo, griglia)
-        Dim r As Rectangle = g.GetCellBounds(riga, 1)
-        Dim e As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        Application.DoEvents()
+        Dim punto As Point = Nothing
+        For y = 0 To g.Height - 1 Step 2
+            For x = 0 To g.Width - 1 Step 8
+                Dim h = g.HitTest(x, y)
+                If h.Row = riga AndAlso h.Column > 0 Then punto = New Point(x, y) : Exit For
+            Next
+            If punto <> Nothing Then Exit For
+        Next
+        If punto = Nothing Then Throw New Exception("row " & riga & " of " & griglia & " not shown")
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, punto.X, punto.Y, 0)
         controllo.GetType().GetMethod(gestore, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(controllo, {g, e})
     End Sub
 
@@ -167,7 +180,7 @@ Friend Module Banco
                 While True
                     Using cl = _ascolto.AcceptTcpClient(), s = cl.GetStream(),
                           r As New StreamReader(s), w As New StreamWriter(s) With {.AutoFlush = True, .NewLine = vbCrLf}
-                        Dim posta As New Text.StringBuilder
+                        Dim posta As New System.Text.StringBuilder
                         w.WriteLine("220 localhost")
                         Do
                             Dim riga = r.ReadLine()

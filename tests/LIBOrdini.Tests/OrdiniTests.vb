@@ -180,6 +180,20 @@ Public Class OrdiniTests
     End Sub
 
     <Fact>
+    Public Sub CancellaRigaCliente_RiduceQuantitaETotaleDellArticolo()
+        Banco.Anagrafiche()
+        Dim c = Nuovo(Of OrdiniCompilazione)()
+        Banco.CompilaOrdine(c, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000001", 5, "Bar"})
+        Dim ultimi = Banco.Campo(Of DataSet)(c, "_ds").Tables("ULTIMI_ARTICOLI")
+        Dim bar = ultimi.Rows.IndexOf(ultimi.Select("DENOMINAZIONEARTICOLO_OR_CLIENTE = 'Bar'")(0))
+        c.GetType().GetField("_rowUltArtIns", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(c, bar)
+        c.Cancella()
+        Dim padre = ultimi.Select("BTNVEDI <> ''").Single()
+        Assert.Equal(10.0, CDbl(padre("QUANTITAARTICOLO_OR_CLIENTE")))
+        Assert.Equal(20.0, CDbl(padre("PREZZOTOTALE")))
+    End Sub
+
+    <Fact>
     Public Sub EliminaArticoliOrdine_SvuotaLOrdine()
         Banco.Anagrafiche()
         Dim c = Nuovo(Of OrdiniCompilazione)()

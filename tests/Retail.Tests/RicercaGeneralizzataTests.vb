@@ -1,71 +1,96 @@
+Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
+Imports ElriTor
 Imports Retail
 Imports Xunit
 
 ''' <summary>
-''' The general search dialog Z010 hands the picked row back to the form that opened it, by the
-''' value/mode pair that form passes. Driven through A090's own brand-filter button: the dialog is
-''' opened modally by the form, a row is put in its grid (the query itself is the database's job)
-''' and clicked; A090 must end with the brand's code and name.
+''' Jobs that rest on a value passed under one name and read under the same name further on: the
+''' general search dialog Z010 hands the picked row back to the form that opened it (by the
+''' value/mode pair that form passes), and the print chosen in A090 travels through ReportViewer's
+''' stages. Set up as Main sets up after the licence check (run folder, settings); a timer answers
+''' the message boxes and keeps their texts.
 ''' </summary>
 Public Class RicercaGeneralizzataTests
+    Implements IDisposable
 
-    Private Shared Function Campo(ByVal oggetto As Object, ByVal nome As String) As Object
-        Dim t As Type = oggetto.GetType()
-        Do
-            Dim f As FieldInfo = t.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-            If f IsNot Nothing Then Return f.GetValue(oggetto)
-            t = t.BaseType
-        Loop While t IsNot Nothing
-        Throw New MissingFieldException(nome)
-    End Function
+    Private ReadOnly _messaggi As New List(Of String)
+    Private ReadOnly _timer As New Timer With {.Interval = 50}
+    Private Shared _pronto As Boolean
 
-    Private Shared Sub Chiama(ByVal oggetto As Object, ByVal nome As String, ByVal ParamArray argomenti() As Object)
-        oggetto.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(oggetto, argomenti)
-    End Sub
+    ''' <summary>Run each time the timer finds the search dialog open (modal loop).</summary>
+    Private _suRicerca As Action(Of Z010_RicercaGeneralizzata)
 
-    <Fact>
-    Public Sub LaMarcaScelta_TornaAlleStampeAnagrafiche()
-        Dim inattesi As New List(Of String)
-        Dim cliccato As Boolean = False
-        ' While the dialog is modal its message loop runs this timer: it fills and clicks the grid
-        ' once, and closes any other window (an error message) so the test cannot hang on it.
-        Dim regia As New Timer With {.Interval = 100}
-        AddHandler regia.Tick, _
+    Public Sub New()
+        If Not _pronto Then
+            Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(RicercaGeneralizzataTests).Assembly.Location))
+            While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
+                dir = dir.Parent
+            End While
+            Dim run As String = Path.Combine(dir.FullName, "006_Retail", "src", "bin", "Debug")
+            Environment.CurrentDirectory = run
+            AppParameters.Initialize()
+            Libreria_Impostazioni._VG_startupPath = run & "\"
+            Libreria_Impostazioni._VG_mainRoot = Path.Combine(dir.FullName, "006_Retail", "src") & "\"
+            Libreria_Impostazioni.InizializzaVariabiliGlobali(Libreria_Impostazioni._VG_mainRoot & "Configs\Impostazioni.xml")
+            _pronto = True
+        End If
+        AddHandler _timer.Tick,
             Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If TypeOf f Is Z010_RicercaGeneralizzata Then
-                        If cliccato Then Continue For
-                        cliccato = True
-                        Dim griglia As DataGrid = CType(Campo(f, "_gridData"), DataGrid)
-                        Dim marche As New DataTable("MARCHE")
-                        marche.Columns.Add("CODICE")
-                        marche.Columns.Add("DENOMINAZIONE")
-                        marche.Rows.Add("M01", "MARCA UNO")
-                        griglia.DataSource = marche
-                        Dim cella As Drawing.Rectangle = griglia.GetCellBounds(0, 0)
-                        Chiama(f, "_gridData_MouseDown", griglia,
-                               New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0))
-                        If f.Visible Then f.Close()
-                    ElseIf f.Modal Then
-                        inattesi.Add(f.GetType().Name & ": " & f.Text)
-                        f.Close()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
+                        _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
+                        f.DialogResult = DialogResult.OK
+                    ElseIf f.Visible AndAlso TypeOf f Is Z010_RicercaGeneralizzata AndAlso _suRicerca IsNot Nothing Then
+                        Dim azione = _suRicerca
+                        _suRicerca = Nothing
+                        azione(CType(f, Z010_RicercaGeneralizzata))
                     End If
                 Next
             End Sub
-        regia.Start()
-        Try
-            Using stampe As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
-                Chiama(stampe, "_bnMarche_Click", Nothing, EventArgs.Empty)
-                Assert.True(cliccato, "the search dialog was not opened")
-                Assert.Empty(inattesi)
-                Assert.Equal("M01", CStr(Campo(stampe, "_codMarca")))
-                Assert.Equal("MARCA UNO", CType(Campo(stampe, "_txtMarche"), TextBox).Text)
-            End Using
-        Finally
-            regia.Stop()
-        End Try
+        _timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Dispose()
+    End Sub
+
+    Private Shared Function Campo(ByVal o As Object, ByVal nome As String) As Object
+        ' Controls declared WithEvents are properties; plain variables are fields.
+        Const tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim p As PropertyInfo = o.GetType().GetProperty(nome, tutti)
+        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
+        Return o.GetType().GetField(nome, tutti).GetValue(o)
+    End Function
+
+    ''' <summary>
+    ''' Brand filter of the registry prints (I01): A090's button opens the search on MARCHE; the row
+    ''' clicked there (the list itself comes from the database's query) ends in A090's brand filter.
+    ''' </summary>
+    <Fact>
+    Public Sub LaMarcaScelta_TornaAlFiltroDelleStampeAnagrafiche()
+        _suRicerca =
+            Sub(ricerca)
+                Dim griglia As DataGrid = CType(Campo(ricerca, "_gridData"), DataGrid)
+                Dim marche As New DataTable("MARCHE")
+                marche.Columns.Add("CODICE")
+                marche.Columns.Add("DENOMINAZIONE")
+                marche.Rows.Add("M01", "MARCA UNO")
+                griglia.DataSource = marche
+                Dim cella As Drawing.Rectangle = griglia.GetCellBounds(0, 0)
+                ricerca.GetType().GetMethod("_gridData_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ricerca,
+                    New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+                If ricerca.Visible Then ricerca.Close()
+            End Sub
+        Using stampe As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
+            stampe.Show()
+            CType(Campo(stampe, "_bnMarche"), Button).PerformClick()
+            Assert.Null(_suRicerca)
+            Assert.Empty(_messaggi)
+            Assert.Equal("M01", CStr(Campo(stampe, "_codMarca")))
+            Assert.Equal("MARCA UNO", CType(Campo(stampe, "_txtMarche"), TextBox).Text)
+        End Using
     End Sub
 
 End Class

@@ -52,7 +52,7 @@ Public Class SetupTutorTests
 
         Assert.Null(Valore("SELECT TABLE_NAME FROM information_schema.TABLES WHERE TABLE_SCHEMA = 'dbgestionale' AND TABLE_NAME = 'setuptutor_prova'"))
         Assert.Equal("ADMIN", CStr(Valore("SELECT UTENTE FROM OPERATORI WHERE UTENTE = 'ADMIN'")))
-        Assert.Contains(Directory.GetDirectories(run), Function(c) Path.GetFileName(c) = "c:\dbgestionale\")
+        Assert.Contains(Directory.GetDirectories(run), Function(c) c.EndsWith("/c:\dbgestionale\"))
         ' the program ends at the service step, after the database
         Assert.Contains("ServiceController.get_CanStop", uscita)
     End Sub
