@@ -527,7 +527,7 @@ Public Class A090_StampeAnagrafiche
             _rbMarca.Checked = True
 
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", _
-                                     ValueCallerToReturned.Marche, ModalityQuery.Anagrafica, "", Applicativo.Retail)
+                                     ValueCallerToReturned.Marche, ModalityQuery.STAMPECUSTOMER_LISTINO_ARTICOLI_DA_PRENDERE_ORDINI, "", Applicativo.Retail)
             frm.ShowDialog(Me)
 
             If Not IsNothing(_codiceTrovato) Then _codMarca = _codiceTrovato

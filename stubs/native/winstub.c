@@ -47,6 +47,19 @@ intptr_t SendMessage(void *hwnd, int32_t msg, intptr_t wparam, void *lparam)
     return 0;
 }
 
+/* Display modes (CambioRisoluzione): a PC whose display driver can't list or change modes. */
+BOOL EnumDisplaySettingsA(const char *device, int32_t mode, void *devmode)
+{
+    (void)device; (void)mode; (void)devmode;
+    return 0;
+}
+
+int32_t ChangeDisplaySettingsA(void *devmode, uint32_t flags)
+{
+    (void)devmode; (void)flags;
+    return -1; /* DISP_CHANGE_FAILED */
+}
+
 #define N_SYSCOLORS 31
 /* Windows default colours (COLORREF 0x00BBGGRR), COLOR_SCROLLBAR (0) .. COLOR_MENUBAR (30). */
 static uint32_t syscolors[N_SYSCOLORS] = {

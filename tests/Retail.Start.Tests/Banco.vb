@@ -1,3 +1,4 @@
+Imports System.Configuration
 Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
@@ -49,6 +50,13 @@ Friend Module Banco
             _VG_mainRoot = Directory.GetParent(_VG_startupPath).Parent.FullName & "\"
             _VG_mainRoot = Directory.GetParent(_VG_mainRoot).Parent.FullName & "\"
             InizializzaVariabiliGlobali(_VG_mainRoot & "Configs\Impostazioni.xml")
+            ' Mono gives application settings from the entry program's config (here the test
+            ' runner's): Retail's take the values of this test's App.config, as Retail.exe.config.
+            Dim sezione = CType(ConfigurationManager.GetSection("applicationSettings/Retail.My.MySettings"), ClientSettingsSection)
+            Dim impostazioni = CType(GetType(A010_Principale).Assembly.GetType("Retail.My.MySettings").GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing), ApplicationSettingsBase)
+            For Each voce As SettingElement In sezione.Settings
+                impostazioni(voce.Name) = voce.Value.ValueXml.InnerText
+            Next
             _pronto = True
         End If
         _VG_UTENTE_connesso = False
@@ -70,9 +78,10 @@ Friend Module Banco
             ElseIf f.Name = Lascia Then
                 If Not Finestre.Contains(f.Name) Then Finestre.Add(f.Name)
             ElseIf Dialogo IsNot Nothing Then
+                ' run from the form's message loop, so the dialogs it opens are answered too
                 Dim d = Dialogo
                 Dialogo = Nothing
-                d(f)
+                f.BeginInvoke(d, f)
             Else
                 Finestre.Add(f.Name)
                 f.DialogResult = DialogResult.Cancel

@@ -1,3 +1,4 @@
+Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
@@ -43,9 +44,12 @@ Public Class RicercaGeneralizzataTests
                         _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
                         f.DialogResult = DialogResult.OK
                     ElseIf f.Visible AndAlso TypeOf f Is Z010_RicercaGeneralizzata AndAlso _suRicerca IsNot Nothing Then
+                        ' Run from the message loop, not inside Tick, so that the timer keeps
+                        ' answering any message box the action opens.
                         Dim azione = _suRicerca
+                        Dim ricerca = CType(f, Z010_RicercaGeneralizzata)
                         _suRicerca = Nothing
-                        azione(CType(f, Z010_RicercaGeneralizzata))
+                        f.BeginInvoke(New MethodInvoker(Sub() azione(ricerca)))
                     End If
                 Next
             End Sub
@@ -90,6 +94,36 @@ Public Class RicercaGeneralizzataTests
             Assert.Empty(_messaggi)
             Assert.Equal("M01", CStr(Campo(stampe, "_codMarca")))
             Assert.Equal("MARCA UNO", CType(Campo(stampe, "_txtMarche"), TextBox).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Registry prints (I01): the brands print chosen in A090 is loaded by ReportViewer as its own
+    ''' template, filled from its stored procedure into the typed table and carried on to the export
+    ''' step with no error on the way.
+    ''' </summary>
+    <Fact>
+    Public Sub LaStampaSceltaInA090_ArrivaAllEsportazione()
+        Dim marca As String = "MARCA " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Using cn As New SqlConnection(GestioneDB.getStringConnection())
+            cn.Open()
+            Using cmd As New SqlCommand("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", cn)
+                cmd.Parameters.AddWithValue("@p0", marca.Substring(6))
+                cmd.Parameters.AddWithValue("@p1", marca)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Using stampe As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
+            stampe.Show()
+            CType(Campo(stampe, "_rbMarche"), RadioButton).Checked = True
+            CType(Campo(stampe, "_bnEsegui"), Button).PerformClick()
+            Using viewer As Form = CType(Campo(stampe, "frmViewer"), Form)
+                Dim modello As String = CStr(Campo(Campo(viewer, "_report"), "_path"))
+                Dim dati = CType(Campo(viewer, "_dsMivoDor"), MIVODORDataSet)
+                Assert.Empty(_messaggi)
+                Assert.EndsWith("\Anagrafica_Marche.rpt", modello)
+                Assert.Contains(dati.SP_REPORT_ANAGRAFICA_MARCHE.Rows.Cast(Of DataRow)(), Function(r) CStr(r("DENOMINAZIONE")) = marca)
+            End Using
         End Using
     End Sub
 
