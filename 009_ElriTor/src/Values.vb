@@ -732,7 +732,6 @@ Public Class Values
         U88PATENTINO_ORDINIINTERNI
         U88_Carico
         U88_DATA_FAX
-        U88_PATENTINO
         U88_Scarico
         VENDITE_IN_CODA
         VENDITE_IN_CODA_DATA
@@ -741,6 +740,8 @@ Public Class Values
         VenditaArticoliConfezioni_ALL
         VenditeCatSuddiviseDinamicamente
         preget88_data_fax
+        ' the same report under a caller's name (A130 and ExportReport); last, so no member after it is renumbered
+        U88_PATENTINO = U88PATENTINO
     End Enum
 
     Public Enum TipoAccessorio
