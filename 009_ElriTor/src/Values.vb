@@ -32,7 +32,6 @@ Public Class Values
         DOCUMENTALE
         [Default]
         ElectronicJournal
-        GESTIONALE
         GestionePalmare
         HeadQuarter
         INTEPROD
@@ -57,8 +56,6 @@ Public Class Values
         TURISMO
         TorreCentrale
         Touch
-        Videoscript
-        WinRetail
         CentroServizi
         ConsoleIxnedor
         DECISIONALE
@@ -71,6 +68,11 @@ Public Class Values
         SHARED_RETAIL
         Server
         Web
+        ' the Retail program under the names its back-office forms use (Z010 styles its grid for
+        ' Retail); last, so that no other member's value moves
+        GESTIONALE = Retail
+        Videoscript = Retail
+        WinRetail = Retail
     End Enum
 
     ''' <summary>

@@ -35,6 +35,8 @@ Friend Module Procedures
     Public Function Find(db As MySqlConnection, name As String) As ProcInfo
         Dim parts = name.Split(";"c)(0).Split("."c).Select(Function(p) p.Trim().Trim("["c, "]"c)).ToArray()
         Dim routine = parts(parts.Length - 1)
+        ' MariaDB names hold at most 64 characters: a longer T-SQL name stands under its first 64.
+        If routine.Length > 64 Then routine = routine.Substring(0, 64)
         Dim schema As String = If(parts.Length >= 3 AndAlso parts(0) <> "", parts(0), Nothing)
         If schema Is Nothing Then
             Using cmd As New MySqlCommand("SELECT DATABASE()", db)
