@@ -605,9 +605,7 @@ Public Class Values
         Bilancio_ComboMagazzino_PeriodoControllo
         Bilancio_ComboMagazzino_Totalizzatori
         Bilancio_Periodo_Controllo
-        CARTAVALORI_EMESSA
         CARTA_DI_VALORE_Emesso
-        CARTE_VALORI_EMESSE
         CaricoMissioneEsterno
         CarteAccreditoEmesse
         ConfezioniGiacenza
@@ -615,14 +613,9 @@ Public Class Values
         ContainerDiTrasferimento
         DDT
         DDTEMESSI
-        DDT_EMESSI
-        DDT_EMESSO
         DDT_RIEPILOGO_ORDINI_INTERNI_RICEVUTI
-        DOCUMENTO_DI_TRASPORTO_EMESSO
-        DOCUMENTO_GENERICO
         DUTY_FREE_MOD_U88_DATA_FAX
         DdtInterni
-        Doc_Generico
         ElencoDDT
         ElencoGiacenzaConfezione
         ElencoGiacenzaProdotto
@@ -632,10 +625,8 @@ Public Class Values
         Estrazione_Vendite_ArticoliConfezionati
         FATTURA_DIFFERITA_DETTAGLIATA
         FATTURA_DIFFERITA_SEMPLIFICATA
-        FATTURA_EMESSA
         FATTUREDIFFERITEDETTAGLIATE
         FATTUREDIFFERITESEMPLIFICATE
-        FATTURE_EMESSE
         FatturaDifferita_STAMPA_D
         FatturaDifferita_STAMPA_S
         Fattura_Buoni_Pasto
@@ -711,7 +702,6 @@ Public Class Values
         Prospetto_Riassortimenti_Modelli
         Prospetto_Riassortimenti_Modelli_DataFissa
         Prospetto_Riassortimenti_Modelli_RangeData
-        RICEVUTE_FISCALI
         ResendeAttestatoVendita
         RicevutaFiscale
         RigheRientroSpedizione
@@ -744,6 +734,17 @@ Public Class Values
         preget88_data_fax
         ' the same report under a caller's name (A130 and ExportReport); last, so no member after it is renumbered
         U88_PATENTINO = U88PATENTINO
+        ' the same document reports under the names their callers and ReportViewer's stages use
+        DOCUMENTO_GENERICO = DOCUMENTOGENERICO
+        Doc_Generico = DOCUMENTOGENERICO
+        DDT_EMESSI = DDTEMESSI
+        DDT_EMESSO = DDTEMESSI
+        DOCUMENTO_DI_TRASPORTO_EMESSO = DDTEMESSI
+        FATTURE_EMESSE = FattureEmesse
+        FATTURA_EMESSA = FattureEmesse
+        CARTE_VALORI_EMESSE = CarteAccreditoEmesse
+        CARTAVALORI_EMESSA = CarteAccreditoEmesse
+        RICEVUTE_FISCALI = RICEVUTEFISCALI
     End Enum
 
     Public Enum TipoAccessorio
