@@ -9,8 +9,8 @@ Partial Public Class A012_Scontrino
     ''' </summary>
     Private Sub CheckDocTypeForRegistratori(ByVal docType As ElriTor.Values.ValueDocumentType, ByVal IDConto As Long, ByVal CodOperatore As String, ByVal CodPostazione As String, ByVal residuoTicket As Decimal, ByVal descrizioneResiduoBuoniPasto As String, ByVal restoConto As Decimal, ByVal PIVA As String, ByVal CFIS As String, ByVal nonFiscaleOnDemand As Boolean, ByVal duplicaScontrino_inibisciStampaInfoSecondarie As Boolean)
         Select Case docType
-            Case ElriTor.Values.ValueDocumentType.Scontrino
-                Me.NuovaInviaScontrino(IDConto, CodOperatore, CodPostazione, False, residuoTicket, descrizioneResiduoBuoniPasto, restoConto, "", "", nonFiscaleOnDemand, duplicaScontrino_inibisciStampaInfoSecondarie, False)
+            Case ElriTor.Values.ValueDocumentType.Scontrino, ElriTor.Values.ValueDocumentType.ValDC, ElriTor.Values.ValueDocumentType.ValSC
+                Me.NuovaInviaScontrino(IDConto, CodOperatore, CodPostazione, False, residuoTicket, descrizioneResiduoBuoniPasto, restoConto, PIVA, CFIS, nonFiscaleOnDemand, duplicaScontrino_inibisciStampaInfoSecondarie, False)
 
             Case ElriTor.Values.ValueDocumentType.Fattura
                 ' With the TM86 flag off, an invoice goes out through NuovaInviaScontrino with
@@ -217,7 +217,7 @@ Partial Public Class A012_Scontrino
         ' receipt, with True as the last argument. This covers Fattura_Differita, DDT,
         ' NotaDiCredito (even when the TM86 flag is off) and any type without a Case. A new
         ' document type lands here unless it is added to this test.
-        If docType <> ElriTor.Values.ValueDocumentType.Scontrino And docType <> ElriTor.Values.ValueDocumentType.Fattura_Istantanea And docType <> ElriTor.Values.ValueDocumentType.Fattura Then
+        If docType <> ElriTor.Values.ValueDocumentType.Scontrino And docType <> ElriTor.Values.ValueDocumentType.ValDC And docType <> ElriTor.Values.ValueDocumentType.ValSC And docType <> ElriTor.Values.ValueDocumentType.Fattura_Istantanea And docType <> ElriTor.Values.ValueDocumentType.Fattura Then
             Call Me.NuovaInviaScontrino(IDConto, CodOperatore, CodPostazione, False, residuoTicket, descrizioneResiduoBuoniPasto, restoConto, "", "", nonFiscaleOnDemand, duplicaScontrino_inibisciStampaInfoSecondarie, True)
         End If
 

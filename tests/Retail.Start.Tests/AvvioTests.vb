@@ -45,12 +45,12 @@ Public Class AvvioTests
 
     <Fact>
     Public Sub Splash_SiMostraESiChiudeDaSolo()
-        Banco.Lascia = "A003_SplashScreen"
+        Banco.Lascia = "SplashScreen"
         Dim sf As New A003_SplashScreen(AppParameters.Proprietario, "", "", False)
         Dim inizio As Date = Now
         sf.ShowDialog()
 
-        Assert.Contains("A003_SplashScreen", Banco.Finestre)
+        Assert.Contains("SplashScreen", Banco.Finestre)
         Assert.InRange((Now - inizio).TotalSeconds, 4, 20)
         Assert.Equal(_DG("00600507") & AppParameters.Proprietario, Banco.Campo(Of Label)(sf, "_lblCliente").Text)
         sf.Dispose()
@@ -74,6 +74,7 @@ Public Class AvvioTests
 
     <Fact>
     Public Sub Login_PasswordErrataRifiutata()
+        Banco.Lascia = "A005_LogForm"
         Dim rimasta As Boolean
         Dim f = Banco.Accesso(Sub(d)
                                   Banco.Entra(d, "9999")
@@ -108,16 +109,14 @@ Public Class AvvioTests
     <InlineData("_pbp_X01 A10", "D01=A060_Banche D02=A061_Pagamenti D03=A062_Valute D04=A063_Turni D05=A064_Comuni")>
     <InlineData("_pbp_X01 A07", "E01=- E02=- E03=- E04=-")>
     <InlineData("_pbp_X03", "G01=A080_DispositiviStampa G03=A082_ImpostazioniTouch G04=A083_ImpronteBiometriche G05=A084_StampaCards G06=A085_AggiornamentoTabacchi G07=A140_Impostazioni")>
-    <InlineData("_pbp_X04", "H01=A130_Documentistica H02=A110_Ordini H03=A131_FatturazioneDifferita H04=A111_OrdiniRicevuti H05=- H06=A115_OrdiniCreazioneInterni H07=- H08=A185_OrdiniFast")>
+    <InlineData("_pbp_X04", "H01=A130_Documentistica H02=A110_Ordini H03=A131_FatturazioneDifferita H04=A111_OrdiniRicevuti H05=- H06=A115_OrdiniCreazioneInterni H07=A186_FatturazioneAutomatica H08=A185_OrdiniFast")>
     <InlineData("_pbp_X05", "I01=A090_StampeAnagrafiche I02=A091_StampeStatistiche")>
     Public Sub FinestraPrincipale_OgniTesseraApreLaSuaFinestra(ByVal percorso As String, ByVal tessere As String)
         _principale = Banco.Principale()
         Assert.True(_principale.Visible)
         Assert.Equal(A010_Principale.StatiPanDin.VENDITA, _principale._statoPannelloDinamico)
-        For Each passo In percorso.Split(" "c)
-            If passo.StartsWith("_") Then Banco.Clic(_principale, passo) Else Banco.Clic(_principale, Tessera(passo))
-            Application.DoEvents()
-        Next
+        Assert.Empty(Banco.Messaggi)
+        Vai(percorso)
 
         Dim esiti As New List(Of String)
         For Each voce In tessere.Split(" "c)
@@ -125,6 +124,8 @@ Public Class AvvioTests
             Dim prima = Application.OpenForms.Cast(Of Form)().ToList()
             Banco.Messaggi.Clear()
             Banco.Finestre.Clear()
+            ' a form that closes the section (A090) leaves it to be reached again
+            If Tessera(codice) Is Nothing Then Vai(percorso)
             Banco.Clic(_principale, Tessera(codice))
             Banco.Attendi(Function() False, 300)
             Dim aperte = Application.OpenForms.Cast(Of Form)().Except(prima).Where(Function(f) Not TypeOf f Is VisoreMessaggi).ToList()
@@ -141,13 +142,21 @@ Public Class AvvioTests
         Assert.Equal(tessere, String.Join(" ", esiti))
     End Sub
 
-    ''' <summary>The tile of the current section that carries this code.</summary>
+    ''' <summary>The section reached by these buttons and tiles, clicked in turn.</summary>
+    Private Sub Vai(ByVal percorso As String)
+        For Each passo In percorso.Split(" "c)
+            If passo.StartsWith("_") Then Banco.Clic(_principale, passo) Else Banco.Clic(_principale, Tessera(passo))
+            Application.DoEvents()
+        Next
+    End Sub
+
+    ''' <summary>The tile of the current section that carries this code (Nothing: not shown).</summary>
     Private Function Tessera(ByVal codice As String) As PictureBoxPlus
         For i = 1 To 14
             Dim t = Banco.Campo(Of PictureBoxPlus)(_principale, "_pbp_S" & i.ToString("00"))
             If t.CODE = codice AndAlso t.Visible Then Return t
         Next
-        Throw New InvalidOperationException("tile " & codice & " not in section " & _principale._statoPannelloDinamico.ToString())
+        Return Nothing
     End Function
 
     <Fact>

@@ -75,13 +75,13 @@ Friend Module Banco
                 Messaggi.Add(testo)
                 If AlMessaggio IsNot Nothing Then AlMessaggio(testo)
                 f.DialogResult = If(Campo(Of Button)(f, "_btnCancella").Visible, RispostaDomanda, DialogResult.OK)
-            ElseIf f.Name = Lascia Then
-                If Not Finestre.Contains(f.Name) Then Finestre.Add(f.Name)
             ElseIf Dialogo IsNot Nothing Then
                 ' run from the form's message loop, so the dialogs it opens are answered too
                 Dim d = Dialogo
                 Dialogo = Nothing
                 f.BeginInvoke(d, f)
+            ElseIf f.Name = Lascia Then
+                If Not Finestre.Contains(f.Name) Then Finestre.Add(f.Name)
             Else
                 Finestre.Add(f.Name)
                 f.DialogResult = DialogResult.Cancel

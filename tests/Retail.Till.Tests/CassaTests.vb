@@ -9,7 +9,8 @@ Imports Xunit
 ''' The till A012_Scontrino as the main window embeds it, behind the licence gate (what Main sets up
 ''' after the check: run folder 006_Retail/src/bin/Debug, AppParameters, main root,
 ''' InizializzaVariabiliGlobali, the operator's auto-login), against the SQL Server stand-in.
-''' ElriTor's message boxes are recorded and closed from a timer.
+''' ElriTor's message boxes are recorded and closed from a timer. The receipt goes to the station's
+''' fiscal printer (a driver that writes its receipts to a folder).
 ''' </summary>
 Public Class CassaTests
     Private ReadOnly _messaggi As New List(Of String)
@@ -28,6 +29,8 @@ Public Class CassaTests
         While ty IsNot Nothing
             Dim fi = ty.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
             If fi IsNot Nothing Then Return CType(fi.GetValue(o), T)
+            Dim pi = ty.GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+            If pi IsNot Nothing Then Return CType(pi.GetValue(o), T)
             ty = ty.BaseType
         End While
         Throw New MissingFieldException(o.GetType().Name, nome)
@@ -42,7 +45,7 @@ Public Class CassaTests
     End Sub
 
     <Fact>
-    Public Sub Vendita_ArticoloPerBarcode_ChiusuraInContanti_ScontrinoSalvato()
+    Public Sub Vendita_ArticoloPerBarcodeEPerCodice_ChiusuraInContanti_ScontrinoSalvato()
         Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(CassaTests).Assembly.Location))
         While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
             dir = dir.Parent
@@ -56,6 +59,18 @@ Public Class CassaTests
         InizializzaVariabiliGlobali(_VG_mainRoot & "Configs\Impostazioni.xml")
         _VG_UTENTE_permessi = GETEMPTY_tipologiaOperatore()
         Assert.True(ACCESSOUTENTE_LOGIN("ADMIN", "1234"))
+        Esegui("DELETE FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)
+        Esegui("DELETE FROM ARTICOLI WHERE CODICE = @c", "@c", "TILL000000000001")
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, PREZZOVENDITA) VALUES (@c, @d, @b, 2.5)",
+               "@c", "TILL000000000001", "@d", "ACQUA NATURALE", "@b", "8001234567890")
+        Esegui("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @c", "@c", "0CONTANTI")
+        Esegui("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@c, @d)", "@c", "0CONTANTI", "@d", "CONTANTI")
+        Dim prima = CLng(Esegui("SELECT COUNT(*) FROM SCONTRINI"))
+        ' the station's fiscal printer, as A080 stores it: one that takes its receipts in a folder
+        Dim stampante As String = Path.Combine(Path.GetTempPath(), "cassa-" & Guid.NewGuid().ToString("N")) & "/"
+        Directory.CreateDirectory(stampante)
+        Esegui("INSERT INTO REGISTRATORI_POSTAZIONE (CODPOSTAZIONE, NOMEPORTA, DESCRIZIONE, FLUSSO, PERCORSO, REGDEFAULT) VALUES (@p, 'COM1', 'OLIVETTI PRT 100F', 'HARDWARE', @s, 1)",
+               "@p", AppParameters.Postazione, "@s", stampante)
 
         Using timer As New Timer With {.Interval = 50}
             AddHandler timer.Tick, AddressOf Chiudi
@@ -65,14 +80,37 @@ Public Class CassaTests
                 principale.Show()
                 Application.DoEvents()
                 Dim cassa = Campo(Of A012_Scontrino)(principale, "A012_Scontrino1")
+                ' by barcode, then by code (a leading space): one line of two pieces
                 Digita(cassa, "8001234567890")
-                Assert.Equal(1, Campo(Of DataTable)(cassa, "_tbScontrino").Rows.Count)
+                Digita(cassa, " TILL000000000001")
+                Assert.True(1 = Campo(Of DataTable)(cassa, "_tbScontrino").Rows.Count, String.Join(" | ", _messaggi))
                 Digita(cassa, "TOT")
             Finally
                 principale.Dispose()
+                Esegui("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p AND PERCORSO = @s", "@p", AppParameters.Postazione, "@s", stampante)
             End Try
         End Using
 
-        Assert.Empty(_messaggi)
+        Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+        Dim codice = CStr(Esegui("SELECT MAX(CODICE) FROM SCONTRINI"))
+        Assert.Equal(prima + 1, CLng(Esegui("SELECT COUNT(*) FROM SCONTRINI")))
+        Assert.Equal(5D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
+        Assert.Equal("0CONTANTI", CStr(Esegui("SELECT CODPAGAMENTO FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
+        Assert.Equal("TILL000000000001 2 5", CStr(Esegui("SELECT CONCAT(CODARTICOLO, ' ', CAST(QUANTITA AS SIGNED), ' ', CAST(IMPORTO AS DOUBLE)) FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", codice)))
+        Dim ricevute = Directory.GetFiles(stampante, "Scontrino_*.txt")
+        Assert.Single(ricevute)
+        Assert.Contains("ACQUA NATURALE;2.50;2", File.ReadAllText(ricevute(0)))
+        Directory.Delete(stampante, True)
+        Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
     End Sub
+
+    Private Shared Function Esegui(ByVal sql As String, ByVal ParamArray valori() As Object) As Object
+        Using cn As New SqlConnection(GestioneDB.getStringConnection(Values.Applicativo.Retail)), cmd As New SqlCommand(sql, cn)
+            For i = 0 To valori.Length - 1 Step 2
+                cmd.Parameters.AddWithValue(CStr(valori(i)), valori(i + 1))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
 End Class
