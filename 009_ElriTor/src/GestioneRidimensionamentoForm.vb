@@ -130,7 +130,9 @@ Public Class GestioneRidimensionamentoForm
             'AGGIUNGO L'EVENTO DI CAMBIAMENTO DI RISOLUZIONE
             AddHandler Global.Microsoft.Win32.SystemEvents.DisplaySettingsChanged, AddressOf SCALAFORM
             'AGGIUNGO L'EVENTO DI RESIZE DELLA PARENT FORM
-            AddHandler _formToResize.TopLevelControl.Resize, AddressOf SCALAFORM
+            ' kept, because a closing MDI child no longer has its top-level form under Mono
+            _topLevelResize = _formToResize.TopLevelControl
+            AddHandler _topLevelResize.Resize, AddressOf SCALAFORM
 
         Catch ex As Exception
             Throw ex
@@ -531,6 +533,8 @@ Public Class GestioneRidimensionamentoForm
         Return item
     End Function
 
+    Private _topLevelResize As System.Windows.Forms.Control
+
     ''' <summary>
     ''' Both handlers must be removed before the references are cleared, because removal reads
     ''' _formToResize.
@@ -538,7 +542,7 @@ Public Class GestioneRidimensionamentoForm
     Public Sub Dispose()
         Try
             RemoveHandler Global.Microsoft.Win32.SystemEvents.DisplaySettingsChanged, AddressOf SCALAFORM
-            RemoveHandler _formToResize.TopLevelControl.Resize, AddressOf SCALAFORM
+            RemoveHandler _topLevelResize.Resize, AddressOf SCALAFORM
 
             _matrixProperties = Nothing
             _formToResize = Nothing

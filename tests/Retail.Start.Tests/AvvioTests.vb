@@ -29,6 +29,8 @@ Public Class AvvioTests
     <Fact>
     Public Sub SenzaChiave_IlServizioRifiutaLAttivazioneEIlControlloFallisce()
         ' Main: no key, so the activation dialog; the internet activation goes to the service.
+        ' (Its button is enabled once a request code exists; GUARDIAN makes none here, so the
+        ' test gives the click the button would give.)
         Assert.False(GUARDIAN.CTRL_KEYATT(AppParameters.ProprietarioPIVA))
         Dim attivazione As New A002_Attivazione(Nothing, Nothing, 0, 0)
         Banco.Dialogo = Sub(f)
@@ -197,17 +199,24 @@ Public Class AvvioTests
         Dim metodo = MethodBase.GetCurrentMethod()
         Dim psi As New ProcessStartInfo("mono", """" & Environment.GetCommandLineArgs()(0) & """ """ & GetType(AvvioTests).Assembly.Location &
                                         """ -noshadow -method " & metodo.DeclaringType.FullName & "." & metodo.Name) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True}
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         psi.EnvironmentVariables("RETAIL_TEST_FIGLIO") = uscita
         Using p = Process.Start(psi)
-            p.StandardOutput.ReadToEnd()
-            Assert.True(p.WaitForExit(120000))
+            p.BeginOutputReadLine()
+            p.BeginErrorReadLine()
+            ' Under the test runner Mono may not finish the End (its worker threads): the child is
+            ' stopped once it has shown the message and started closing.
+            Dim fine As Date = Now.AddSeconds(90)
+            While Not p.WaitForExit(500) AndAlso Now < fine AndAlso Not File.ReadAllText(uscita).Contains("Chiudere")
+            End While
+            If Not p.WaitForExit(5000) Then p.Kill()
         End Using
         Dim righe = File.ReadAllLines(uscita)
         File.Delete(uscita)
 
         Assert.Equal("True 60000", righe(0))
-        Assert.Equal({_DG("00400571") & " " & _DG("00400572")}, righe.Skip(1).ToArray())
+        ' the licence message, then the closing of the main window that Application.Exit starts
+        Assert.Equal({_DG("00400571") & " " & _DG("00400572"), "Chiudere l'applicazione?"}, righe.Skip(1).ToArray())
         Assert.EndsWith("Rapporto_Guardia.CONTATORE_NON_VALIDO", File.ReadAllLines(_VG_errRoot & "Trace.log").Last(Function(l) l.Contains("Rapporto_Guardia")).Trim())
     End Sub
 End Class
