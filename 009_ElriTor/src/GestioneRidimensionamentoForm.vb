@@ -537,7 +537,7 @@ Public Class GestioneRidimensionamentoForm
 
     ''' <summary>
     ''' Both handlers must be removed before the references are cleared, because removal reads
-    ''' _formToResize.
+    ''' _topLevelResize, the form the Resize handler was added to.
     ''' </summary>
     Public Sub Dispose()
         Try
