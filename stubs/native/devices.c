@@ -4,9 +4,15 @@
  * winscard.dll (PC/SC card readers) and the kernel32 serial-port calls of the GQ8 card reader.
  * Under Mono, LibreriaRegistratori.dll.config maps those DLL names to libdevices.so (<dllmap>).
  * It does what Linux can and answers as a PC without the device would:
- *   - CCC_*: a PC with no recycler attached. ProtocolSelect checks and keeps the connection string;
- *     ProtocolStart finds no recycler (CCC_E_NODEVICE) and every session call fails with
- *     CCC_E_NOTSTARTED; CCC_Message tells the state.
+ *   - CCC_*: one SafePay recycler, attached when the folder $SAFEPAY_DIR exists (else a PC with no
+ *     recycler: ProtocolStart gives CCC_E_NODEVICE). The folder holds its state as "value:count"
+ *     lists in cents (coins ';' notes): "cassa" the stock it pays out from, "cassetta" the notes
+ *     moved to the cassette, "inserito" the cash a customer has put in and not yet taken (written
+ *     by whoever puts the cash in). ProtocolStart gives the version (0x202 for 2.2); LogIn/LogOut;
+ *     Deposit reads what was put in, GetDeposit takes it into the stock; Dispense pays an amount
+ *     (largest pieces first) or a list of pieces, whole or not at all (CCC_E_NOCHANGE); cash count,
+ *     note transfer, cassette state, open cover; session calls before a start give
+ *     CCC_E_NOTSTARTED. CCC_Message tells the last result.
  *   - VbCEF*: no CUSTOM printer on the serial ports; VbCEFOpenEth connects to host:port over TCP
  *     (a network printer) and VbCEFWrite sends the command text there.
  *   - SCard*: the readers are the files in $PCSC_READERS (default /tmp/pcsc); each file's content
@@ -44,9 +50,117 @@ typedef int32_t BOOL;
 #define CCC_E_PARAM (-1)
 #define CCC_E_NODEVICE (-2)
 #define CCC_E_NOTSTARTED (-3)
+#define CCC_E_NOTLOGGED (-4)
+#define CCC_E_NOCHANGE (-5)
+#define CCC_E_STATE (-6)
+
+/* The denominations in cents: coins, then notes (a ';' parts them in the lists). */
+static const int ccc_units[15] = {1, 2, 5, 10, 20, 50, 100, 200, 500, 1000, 2000, 5000, 10000, 20000, 50000};
+#define CCC_FIRST_NOTE 8
 
 static char ccc_connection[512];
 static char ccc_message[256] = "Protocollo non selezionato";
+static int ccc_started, ccc_logged, ccc_cover;
+static char ccc_operator[64];
+static int ccc_cassette_state[10];
+
+static const char *ccc_dir(void)
+{
+    const char *d = getenv("SAFEPAY_DIR");
+    return d && *d ? d : NULL;
+}
+
+/* Reads a "value:count" list (',' and ';' between pairs) into counts per denomination. */
+static int ccc_parse(const char *list, int counts[15])
+{
+    const char *p = list;
+    memset(counts, 0, 15 * sizeof(int));
+    while (p && *p) {
+        int value, count, i, n = 0;
+        if (sscanf(p, "%d:%d%n", &value, &count, &n) != 2 || count < 0)
+            return -1;
+        for (i = 0; i < 15 && ccc_units[i] != value; i++)
+            ;
+        if (i == 15)
+            return -1;
+        counts[i] += count;
+        p += n;
+        while (*p == ',' || *p == ';' || *p == '\r' || *p == '\n' || *p == ' ')
+            p++;
+    }
+    return 0;
+}
+
+/* Writes counts as the device lists them: only the denominations held, coins ';' notes. */
+static void ccc_format(const int counts[15], char *out, size_t size)
+{
+    size_t n = 0;
+    int i, coins = 0;
+    out[0] = 0;
+    for (i = 0; i < 15 && n < size; i++) {
+        if (counts[i] <= 0)
+            continue;
+        n += snprintf(out + n, size - n, "%s%d:%d", n == 0 ? "" : (i >= CCC_FIRST_NOTE && coins ? ";" : ","), ccc_units[i], counts[i]);
+        if (i < CCC_FIRST_NOTE)
+            coins = 1;
+        else
+            coins = 0;
+    }
+}
+
+static int ccc_total(const int counts[15])
+{
+    int i, t = 0;
+    for (i = 0; i < 15; i++)
+        t += ccc_units[i] * counts[i];
+    return t;
+}
+
+/* The state files: <dir>/cassa (the recycler's stock), <dir>/cassetta (notes moved to the
+   cassette), <dir>/inserito (the cash put in and not yet taken, written by whoever puts it in). */
+static void ccc_path(char *path, size_t size, const char *name)
+{
+    snprintf(path, size, "%s/%s", ccc_dir(), name);
+}
+
+static void ccc_load(const char *name, int counts[15])
+{
+    char path[1024], list[1536] = "";
+    FILE *f;
+    ccc_path(path, sizeof path, name);
+    if ((f = fopen(path, "r"))) {
+        if (!fgets(list, sizeof list, f))
+            list[0] = 0;
+        fclose(f);
+    }
+    if (ccc_parse(list, counts) != 0)
+        memset(counts, 0, 15 * sizeof(int));
+}
+
+static void ccc_save(const char *name, const int counts[15])
+{
+    char path[1024], list[1536];
+    FILE *f;
+    ccc_path(path, sizeof path, name);
+    ccc_format(counts, list, sizeof list);
+    if ((f = fopen(path, "w"))) {
+        fprintf(f, "%s\n", list);
+        fclose(f);
+    }
+}
+
+static int ccc_session(int need_login)
+{
+    if (!ccc_started) {
+        snprintf(ccc_message, sizeof ccc_message, "Protocollo non avviato");
+        return CCC_E_NOTSTARTED;
+    }
+    if (need_login && !ccc_logged) {
+        snprintf(ccc_message, sizeof ccc_message, "Nessun operatore collegato");
+        return CCC_E_NOTLOGGED;
+    }
+    return CCC_OK;
+}
 
 int32_t CCC_ProtocolSelect(const char *connection)
 {
@@ -60,15 +174,27 @@ int32_t CCC_ProtocolSelect(const char *connection)
     return CCC_OK;
 }
 
+/* Started: returns the protocol version (major in the high byte, 0x202 for 2.2). */
 int32_t CCC_ProtocolStartV(int16_t major, int16_t minor)
 {
+    struct stat st;
     if (!ccc_connection[0])
         return CCC_E_PARAM;
-    snprintf(ccc_message, sizeof ccc_message, "Nessun SafePay collegato (%s, v%d.%d)", ccc_connection, major, minor);
-    return CCC_E_NODEVICE;
+    if (!ccc_dir() || stat(ccc_dir(), &st) != 0 || !S_ISDIR(st.st_mode)) {
+        snprintf(ccc_message, sizeof ccc_message, "Nessun SafePay collegato (%s, v%d.%d)", ccc_connection, major, minor);
+        return CCC_E_NODEVICE;
+    }
+    ccc_started = 1;
+    snprintf(ccc_message, sizeof ccc_message, "SafePay pronto (v%d.%d)", major, minor);
+    return (major << 8) | minor;
 }
 
-int32_t CCC_ProtocolStop(void) { return CCC_OK; }
+int32_t CCC_ProtocolStop(void)
+{
+    ccc_started = ccc_logged = 0;
+    return CCC_OK;
+}
+
 void CCC_LoggingStart(uint8_t level, const char *file) { (void)level; (void)file; }
 void CCC_LoggingStop(void) {}
 
@@ -79,22 +205,255 @@ int32_t CCC_Message(char *buf)
     return CCC_OK;
 }
 
-#define CCC_SESSION(name, params) int32_t name params { return CCC_E_NOTSTARTED; }
-CCC_SESSION(CCC_LogIn, (const char *op, const char *dt))
-CCC_SESSION(CCC_LogOut, (void))
-CCC_SESSION(CCC_Deposit, (int32_t *amount))
-CCC_SESSION(CCC_GetDeposit, (int32_t *amount, uint8_t type, char *cnt, char *iso))
-CCC_SESSION(CCC_Dispense, (int32_t *amount, uint8_t type, char *cnt, char *iso, uint8_t mode))
-CCC_SESSION(CCC_Status, (int32_t *status))
-CCC_SESSION(CCC_FullStatus, (int32_t *status))
-CCC_SESSION(CCC_EmptyStatus, (int32_t *status))
-CCC_SESSION(CCC_OpenCover, (uint8_t cover))
-CCC_SESSION(CCC_NoteTransfer, (uint8_t cassette, int16_t mode))
-CCC_SESSION(CCC_SetCassetteState, (uint8_t cassette, uint8_t state))
-CCC_SESSION(CCC_GetCurrencyInfo, (char *support, char *accept))
-CCC_SESSION(CCC_GetCurrencyUnitInfo, (const char *iso, char *support, char *accept))
-CCC_SESSION(CCC_GetCashCount, (char *iso, char *cnt))
-CCC_SESSION(SP_Deposit, (int32_t *amount, char *cnt, char *iso))
+int32_t CCC_LogIn(const char *op, const char *dt)
+{
+    int r = ccc_session(0);
+    if (r != CCC_OK)
+        return r;
+    if (!op || !*op || !dt || strlen(dt) != 14) {
+        snprintf(ccc_message, sizeof ccc_message, "Operatore o data non validi");
+        return CCC_E_PARAM;
+    }
+    snprintf(ccc_operator, sizeof ccc_operator, "%s", op);
+    ccc_logged = 1;
+    snprintf(ccc_message, sizeof ccc_message, "Operatore %s collegato", ccc_operator);
+    return CCC_OK;
+}
+
+int32_t CCC_LogOut(void)
+{
+    int r = ccc_session(1);
+    if (r != CCC_OK)
+        return r;
+    ccc_logged = 0;
+    snprintf(ccc_message, sizeof ccc_message, "Operatore %s scollegato", ccc_operator);
+    return CCC_OK;
+}
+
+/* The cash put in so far (not yet taken into the stock). */
+int32_t CCC_Deposit(int32_t *amount)
+{
+    int inserted[15], r = ccc_session(1);
+    if (r != CCC_OK)
+        return r;
+    ccc_load("inserito", inserted);
+    if (amount)
+        *amount = ccc_total(inserted);
+    return CCC_OK;
+}
+
+int32_t SP_Deposit(int32_t *amount, char *cnt, char *iso)
+{
+    int inserted[15], r = ccc_session(1);
+    if (r != CCC_OK)
+        return r;
+    ccc_load("inserito", inserted);
+    if (amount)
+        *amount = ccc_total(inserted);
+    if (cnt)
+        ccc_format(inserted, cnt, 1536);
+    if (iso)
+        strcpy(iso, "EUR");
+    return CCC_OK;
+}
+
+/* Ends the deposit: the cash put in goes into the stock. */
+int32_t CCC_GetDeposit(int32_t *amount, uint8_t type, char *cnt, char *iso)
+{
+    int inserted[15], stock[15], i, r = ccc_session(1);
+    char path[1024];
+    if (r != CCC_OK)
+        return r;
+    ccc_load("inserito", inserted);
+    ccc_load("cassa", stock);
+    for (i = 0; i < 15; i++)
+        stock[i] += inserted[i];
+    ccc_save("cassa", stock);
+    ccc_path(path, sizeof path, "inserito");
+    unlink(path);
+    if (amount)
+        *amount = ccc_total(inserted);
+    if (cnt)
+        ccc_format(inserted, cnt, 1536);
+    if (iso)
+        strcpy(iso, "EUR");
+    snprintf(ccc_message, sizeof ccc_message, "Deposito (%d): %d.%02d EUR", type, ccc_total(inserted) / 100, ccc_total(inserted) % 100);
+    return CCC_OK;
+}
+
+/* Pays out an amount (the device picks the pieces, largest first) or, with amount 0, the pieces
+   listed in cnt. Nothing leaves the stock unless the whole payout can be made. */
+int32_t CCC_Dispense(int32_t *amount, uint8_t type, char *cnt, char *iso, uint8_t mode)
+{
+    int stock[15], out[15], i, left, r = ccc_session(1);
+    (void)iso; (void)mode;
+    if (r != CCC_OK)
+        return r;
+    if (!amount || *amount < 0)
+        return CCC_E_PARAM;
+    ccc_load("cassa", stock);
+    if (*amount == 0) {
+        if (!cnt || ccc_parse(cnt, out) != 0) {
+            snprintf(ccc_message, sizeof ccc_message, "Elenco pezzi non valido");
+            return CCC_E_PARAM;
+        }
+        for (i = 0; i < 15; i++)
+            if (out[i] > stock[i]) {
+                snprintf(ccc_message, sizeof ccc_message, "Pezzi da %d.%02d EUR non disponibili", ccc_units[i] / 100, ccc_units[i] % 100);
+                return CCC_E_NOCHANGE;
+            }
+    } else {
+        memset(out, 0, sizeof out);
+        left = *amount;
+        for (i = 14; i >= 0; i--) {
+            out[i] = left / ccc_units[i] < stock[i] ? left / ccc_units[i] : stock[i];
+            left -= out[i] * ccc_units[i];
+        }
+        if (left != 0) {
+            snprintf(ccc_message, sizeof ccc_message, "Resto di %d.%02d EUR non erogabile", *amount / 100, *amount % 100);
+            return CCC_E_NOCHANGE;
+        }
+        if (cnt)
+            ccc_format(out, cnt, 1536);
+    }
+    for (i = 0; i < 15; i++)
+        stock[i] -= out[i];
+    ccc_save("cassa", stock);
+    *amount = ccc_total(out);
+    snprintf(ccc_message, sizeof ccc_message, "Erogati (%d): %d.%02d EUR", type, *amount / 100, *amount % 100);
+    return CCC_OK;
+}
+
+/* Bit 0 started, 1 operator logged in, 2 cover open, 3 cash put in and not yet taken. */
+int32_t CCC_Status(int32_t *status)
+{
+    int inserted[15], r = ccc_session(0);
+    if (r != CCC_OK)
+        return r;
+    ccc_load("inserito", inserted);
+    if (status)
+        *status = 1 | (ccc_logged ? 2 : 0) | (ccc_cover ? 4 : 0) | (ccc_total(inserted) ? 8 : 0);
+    return CCC_OK;
+}
+
+/* Two bits per cassette (0-9): 1 holds notes, 2 out of service (state set to a nonzero value). */
+int32_t CCC_FullStatus(int32_t *status)
+{
+    int held[15], i, r = ccc_session(0);
+    if (r != CCC_OK)
+        return r;
+    ccc_load("cassetta", held);
+    *status = 0;
+    for (i = 0; i < 10; i++)
+        if (ccc_cassette_state[i])
+            *status |= 2 << (2 * i);
+    for (i = CCC_FIRST_NOTE; i < 15; i++)
+        if (held[i] && !ccc_cassette_state[0])
+            *status |= 1;
+    return CCC_OK;
+}
+
+/* Three bits per denomination of the stock, coins first: 4 when none are left. */
+int32_t CCC_EmptyStatus(int32_t *status)
+{
+    int stock[15], i, r = ccc_session(0);
+    if (r != CCC_OK)
+        return r;
+    ccc_load("cassa", stock);
+    *status = 0;
+    for (i = 0; i < CCC_FIRST_NOTE; i++)
+        if (stock[i] == 0)
+            *status |= 4 << (3 * i);
+    return CCC_OK;
+}
+
+int32_t CCC_OpenCover(uint8_t cover)
+{
+    int r = ccc_session(1);
+    if (r != CCC_OK)
+        return r;
+    if (cover < 1 || cover > 2)
+        return CCC_E_PARAM;
+    ccc_cover = cover;
+    snprintf(ccc_message, sizeof ccc_message, "Sportello %d aperto", cover);
+    return CCC_OK;
+}
+
+/* Moves every note of the stock to the cassette (dump mode 1 and above). */
+int32_t CCC_NoteTransfer(uint8_t cassette, int16_t mode)
+{
+    int stock[15], held[15], i, moved = 0, r = ccc_session(1);
+    if (r != CCC_OK)
+        return r;
+    if (cassette > 9 || mode < 1)
+        return CCC_E_PARAM;
+    if (ccc_cassette_state[cassette]) {
+        snprintf(ccc_message, sizeof ccc_message, "Cassetta %d fuori servizio", cassette);
+        return CCC_E_STATE;
+    }
+    ccc_load("cassa", stock);
+    ccc_load("cassetta", held);
+    for (i = CCC_FIRST_NOTE; i < 15; i++) {
+        moved += stock[i] * ccc_units[i];
+        held[i] += stock[i];
+        stock[i] = 0;
+    }
+    ccc_save("cassa", stock);
+    ccc_save("cassetta", held);
+    snprintf(ccc_message, sizeof ccc_message, "Trasferiti in cassetta %d: %d.%02d EUR", cassette, moved / 100, moved % 100);
+    return CCC_OK;
+}
+
+/* State 0 puts the cassette in service (emptied: its notes are taken away), any other out. */
+int32_t CCC_SetCassetteState(uint8_t cassette, uint8_t state)
+{
+    int held[15], r = ccc_session(1);
+    if (r != CCC_OK)
+        return r;
+    if (cassette > 9)
+        return CCC_E_PARAM;
+    ccc_cassette_state[cassette] = state;
+    if (state == 0) {
+        memset(held, 0, sizeof held);
+        ccc_save("cassetta", held);
+    }
+    snprintf(ccc_message, sizeof ccc_message, "Cassetta %d %s", cassette, state ? "fuori servizio" : "in servizio");
+    return CCC_OK;
+}
+
+#define CCC_UNITS_LIST "1,2,5,10,20,50,100,200;500,1000,2000,5000,10000,20000,50000"
+
+int32_t CCC_GetCurrencyInfo(char *support, char *accept)
+{
+    int r = ccc_session(0);
+    if (r != CCC_OK)
+        return r;
+    if (support) strcpy(support, "EUR");
+    if (accept) strcpy(accept, "EUR");
+    return CCC_OK;
+}
+
+int32_t CCC_GetCurrencyUnitInfo(char *iso, char *support, char *accept)
+{
+    int r = ccc_session(0);
+    if (r != CCC_OK)
+        return r;
+    if (iso) strcpy(iso, "EUR");
+    if (support) strcpy(support, CCC_UNITS_LIST);
+    if (accept) strcpy(accept, CCC_UNITS_LIST);
+    return CCC_OK;
+}
+
+int32_t CCC_GetCashCount(char *iso, char *cnt)
+{
+    int stock[15], r = ccc_session(0);
+    if (r != CCC_OK)
+        return r;
+    ccc_load("cassa", stock);
+    if (iso) strcpy(iso, "EUR");
+    if (cnt) ccc_format(stock, cnt, 1536);
+    return CCC_OK;
+}
 
 /* ------------------------------------------------------------- CeFdll.dll (CUSTOM) ---- */
 
