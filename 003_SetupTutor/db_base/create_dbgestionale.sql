@@ -6641,3 +6641,37 @@ BEGIN
                          OR NOT EXISTS (SELECT 1 FROM TESTATE WHERE CODICEINFORETE = TRIM(p_codarticolo));
 END
 GO
+-- ==== 006 Retail devices ====
+-- Fingerprint at the till (A012.6): the fidelity card of an identified print. p_esito 0: the
+-- card's barcode; 10: no card linked to the print; 20: the bill (p_variazioneRichiesta) goes past
+-- the print's limit (MOVMASSIMO) or its daily limit (MOVMASSIMOG); a limit of 0 is none.
+CREATE PROCEDURE SP_IMPRONTEBIOMETRICHE_SELECT_DATIFIDELITY(IN p_IDimpronta INT, IN p_variazioneRichiesta DOUBLE,
+    OUT p_barcodeFidelity VARCHAR(50), OUT p_esito INT)
+BEGIN
+    DECLARE v_fidelity VARCHAR(50) DEFAULT NULL;
+    DECLARE v_massimo, v_corrente, v_massimoG, v_correnteG DOUBLE DEFAULT 0;
+    SELECT FIDELITY, MOVMASSIMO, MOVCORRENTE, MOVMASSIMOG,
+           IF(DATE(DATAULTIMOAGGIORNAMENTO) = CURDATE(), MOVCORRENTEG, 0)
+      INTO v_fidelity, v_massimo, v_corrente, v_massimoG, v_correnteG
+      FROM IMPRONTEBIOMETRICHE WHERE IDIMPRONTA = p_IDimpronta AND FIDELITY <> '' LIMIT 1;
+    SET p_barcodeFidelity = '';
+    IF v_fidelity IS NULL THEN
+        SET p_esito = 10;
+    ELSEIF (v_massimo > 0 AND v_corrente + IFNULL(p_variazioneRichiesta, 0) > v_massimo)
+        OR (v_massimoG > 0 AND v_correnteG + IFNULL(p_variazioneRichiesta, 0) > v_massimoG) THEN
+        SET p_esito = 20;
+    ELSE
+        SET p_esito = 0;
+        SET p_barcodeFidelity = v_fidelity;
+    END IF;
+END
+GO
+-- a bill closed with the card of a print: its movement counts towards the print's limits
+CREATE PROCEDURE SP_IMPRONTEBIOMETRICHE_INSERT_MOVIMENTO(IN p_IDimpronta INT, IN p_variazione DOUBLE)
+BEGIN
+    UPDATE IMPRONTEBIOMETRICHE
+       SET MOVCORRENTEG = IF(DATE(DATAULTIMOAGGIORNAMENTO) = CURDATE(), MOVCORRENTEG, 0) + IFNULL(p_variazione, 0),
+           MOVCORRENTE = MOVCORRENTE + IFNULL(p_variazione, 0), DATAULTIMOAGGIORNAMENTO = NOW(3)
+     WHERE IDIMPRONTA = p_IDimpronta;
+END
+GO

@@ -1,8 +1,10 @@
 ' Stand-in for the Neurotec fingerprint SDK (scanner device, extractor, matcher, licensing), which no
 ' registry serves. Only the members ElriTor's GestioneImpronteBiometriche calls. The device manager
-' finds the scanners a PC without a fingerprint reader would: none. The extractor turns a grayscale
-' image into a template (its size and pixels); the matcher scores two templates 100 when they are
-' the same and 0 otherwise. Component licences are not handled: the caller obtains none.
+' finds one fingerprint scanner when the folder $FSCANNER_DIR exists (else none, as on a PC without a
+' reader): each file put there is a finger on the scanner, a plain grayscale image (binary PGM, "P5"),
+' taken in name order, raised as a Preview and then deleted. The extractor turns a grayscale image
+' into a template (its size and pixels); the matcher scores two templates 100 when they are the same
+' and 0 otherwise. Component licences are not handled: the caller obtains none.
 
 Namespace Neurotec.IO
     ''' <summary>A block of bytes.</summary>
@@ -29,6 +31,32 @@ Namespace Neurotec.Images
         End Sub
         Public Function Clone() As Object Implements ICloneable.Clone
             Return New NGrayscaleImage(Width, Height, CType(Pixels.Clone(), Byte()))
+        End Function
+        ''' <summary>Reads a binary PGM (P5, 8 bits); Nothing when the data is not one.</summary>
+        Public Shared Function FromPgm(ByVal dati As Byte()) As NGrayscaleImage
+            Dim campi As New List(Of String)
+            Dim i As Integer = 0
+            While campi.Count < 4 AndAlso i < dati.Length
+                If dati(i) = 35 Then
+                    While i < dati.Length AndAlso dati(i) <> 10
+                        i += 1
+                    End While
+                ElseIf dati(i) > 32 Then
+                    Dim inizio = i
+                    While i < dati.Length AndAlso dati(i) > 32
+                        i += 1
+                    End While
+                    campi.Add(System.Text.Encoding.ASCII.GetString(dati, inizio, i - inizio))
+                    Continue While
+                End If
+                i += 1
+            End While
+            Dim w, h, massimo As Integer
+            If campi.Count < 4 OrElse campi(0) <> "P5" OrElse Not Integer.TryParse(campi(1), w) OrElse Not Integer.TryParse(campi(2), h) _
+               OrElse Not Integer.TryParse(campi(3), massimo) OrElse massimo > 255 OrElse dati.Length - (i + 1) < w * h Then Return Nothing
+            Dim pixel(w * h - 1) As Byte
+            Array.Copy(dati, i + 1, pixel, 0, pixel.Length)
+            Return New NGrayscaleImage(w, h, pixel)
         End Function
         ''' <summary>Writes the image as a binary PGM.</summary>
         Public Sub Save(ByVal stream As System.IO.Stream)
@@ -68,22 +96,63 @@ Namespace Neurotec.Devices
     Public Class NFScanner
         Inherits NDevice
         Public Event Preview As EventHandler(Of NFScannerPreviewEventArgs)
+        Private ReadOnly _cartella As String
+        Private _lettura As Threading.Thread
+        Private _attivo As Boolean
+
+        Friend Sub New(ByVal cartella As String)
+            _cartella = cartella
+            Id = "FSCANNER " & cartella
+        End Sub
+
+        ''' <summary>Reads each image put in the folder, on a thread of its own (as the device does).</summary>
         Public Sub StartCapturing()
+            If _attivo Then Return
+            _attivo = True
+            _lettura = New Threading.Thread(AddressOf Leggi) With {.IsBackground = True}
+            _lettura.Start()
         End Sub
+
         Public Sub StopCapturing()
+            _attivo = False
         End Sub
+
+        Private Sub Leggi()
+            While _attivo
+                Dim file = If(System.IO.Directory.Exists(_cartella), System.IO.Directory.GetFiles(_cartella).OrderBy(Function(f) f, StringComparer.Ordinal).FirstOrDefault(), Nothing)
+                If file IsNot Nothing Then
+                    Dim immagine As Neurotec.Images.NGrayscaleImage
+                    Try
+                        immagine = Neurotec.Images.NGrayscaleImage.FromPgm(System.IO.File.ReadAllBytes(file))
+                        System.IO.File.Delete(file)
+                    Catch ex As System.IO.IOException
+                        immagine = Nothing
+                    End Try
+                    If immagine IsNot Nothing Then OnPreview(immagine)
+                End If
+                Threading.Thread.Sleep(100)
+            End While
+        End Sub
+
         Protected Sub OnPreview(ByVal image As Neurotec.Images.NGrayscaleImage)
             RaiseEvent Preview(Me, New NFScannerPreviewEventArgs(image))
         End Sub
     End Class
 
-    ''' <summary>Lists the attached devices of a type; this machine has no fingerprint scanner.</summary>
+    ''' <summary>Lists the attached devices of a type: the scanner of $FSCANNER_DIR, when it exists.</summary>
     Public Class NDeviceManager
         Implements IDisposable
         Public ReadOnly Property Devices As New List(Of NDevice)
         Public Sub New(ByVal deviceTypes As NDeviceType, ByVal autoPlug As Boolean, ByVal enablePluginsEvents As Boolean)
+            Dim cartella = Environment.GetEnvironmentVariable("FSCANNER_DIR")
+            If deviceTypes = NDeviceType.FScanner AndAlso Not String.IsNullOrEmpty(cartella) AndAlso System.IO.Directory.Exists(cartella) Then
+                Devices.Add(New NFScanner(cartella))
+            End If
         End Sub
         Public Sub Dispose() Implements IDisposable.Dispose
+            For Each scanner In Devices.OfType(Of NFScanner)()
+                scanner.StopCapturing()
+            Next
             Devices.Clear()
         End Sub
     End Class
