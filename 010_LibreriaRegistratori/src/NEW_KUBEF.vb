@@ -45,11 +45,11 @@ Public Class NEW_KUBEF
     '(x3000) cassetto
 
     Private Declare Function VbCEFOpen Lib "CeFdll.dll" (ByVal intCom As Integer, ByVal dwBaudRate As Integer, ByVal byParity As Byte, ByVal byDataBit As Byte, ByVal byStopBit As Byte, ByVal byFlowControl As Byte, ByRef lpdwSysError As Integer) As Integer
-    Private Declare Function VbCEFWrite Lib "CeFdll.dll" (ByRef textcmd As String, ByRef lpdwSysError As Integer) As Integer
+    Private Declare Function VbCEFWrite Lib "CeFdll.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef textcmd As String, ByRef lpdwSysError As Integer) As Integer
     Private Declare Function VbCEFRead Lib "CeFdll.dll" (ByRef RetData As Byte(), ByRef pdwByteRead As Integer, ByRef lpdwSysError As Integer) As Integer
     Private Declare Function VbCEFGetVersion Lib "CeFdll.dll" (ByRef RetData As Byte(), ByRef lpdwSysError As Integer) As Integer
     Private Declare Function VbCEFClose Lib "CeFdll.dll" (ByRef lpdwSysError As Integer) As Integer
-    Private Declare Function VbCEFOpenEth Lib "CeFdll.dll" (ByRef textIp As String, ByVal dwPort As Integer, ByRef lpdwSysError As Integer) As Integer
+    Private Declare Function VbCEFOpenEth Lib "CeFdll.dll" (<MarshalAs(UnmanagedType.LPStr)> ByRef textIp As String, ByVal dwPort As Integer, ByRef lpdwSysError As Integer) As Integer
 #End Region
 
 #Region "Property della classe"

@@ -13,8 +13,10 @@
  *     (largest pieces first) or a list of pieces, whole or not at all (CCC_E_NOCHANGE); cash count,
  *     note transfer, cassette state, open cover; session calls before a start give
  *     CCC_E_NOTSTARTED. CCC_Message tells the last result.
- *   - VbCEF*: no CUSTOM printer on the serial ports; VbCEFOpenEth connects to host:port over TCP
- *     (a network printer) and VbCEFWrite sends the command text there.
+ *   - VbCEF*: a CUSTOM printer on a serial port (VbCEFOpen opens $COMPORTS_DIR/COMn, as the
+ *     kernel32 calls below do; no such file: no printer on that port) or on the network
+ *     (VbCEFOpenEth connects to host:port over TCP); VbCEFWrite sends each command text there,
+ *     ended by CR, so the peer on the other end keeps the journal.
  *   - SCard*: the readers are the files in $PCSC_READERS (default /tmp/pcsc); each file's content
  *     is the hex UID of the card in that reader, an empty file a reader with no card. No folder or
  *     no file: no reader attached (SCARD_E_NO_READERS_AVAILABLE).
@@ -457,14 +459,41 @@ int32_t CCC_GetCashCount(char *iso, char *cnt)
 
 /* ------------------------------------------------------------- CeFdll.dll (CUSTOM) ---- */
 
+static speed_t speed_of(int32_t baud);
+
+/* the printer's link: a socket (network mode) or the serial port's file (serial mode) */
 static int cef_socket = -1;
 
+/* Serial mode: COMn is $COMPORTS_DIR/COMn (default ./COMn, the serial peer's pseudo-terminal link,
+   as the kernel32 calls below open it), set raw at the given speed, parity, data and stop bits. */
 int32_t VbCEFOpen(int32_t com, int32_t baud, uint8_t parity, uint8_t data, uint8_t stop, uint8_t flow, int32_t *syserr)
 {
-    (void)com; (void)baud; (void)parity; (void)data; (void)stop; (void)flow;
+    const char *dir = getenv("COMPORTS_DIR");
+    char path[1024];
+    struct termios t;
+    (void)flow;
     if (syserr)
-        *syserr = 2; /* ERROR_FILE_NOT_FOUND: no CUSTOM printer on that port */
-    return 1;
+        *syserr = 0;
+    if (cef_socket >= 0)
+        close(cef_socket);
+    snprintf(path, sizeof path, "%s/COM%d", dir && *dir ? dir : ".", com);
+    cef_socket = open(path, O_RDWR | O_NOCTTY);
+    if (cef_socket < 0) {
+        if (syserr) *syserr = 2; /* ERROR_FILE_NOT_FOUND: no CUSTOM printer on that port */
+        return 1;
+    }
+    if (tcgetattr(cef_socket, &t) == 0) {
+        cfmakeraw(&t);
+        cfsetispeed(&t, speed_of(baud));
+        cfsetospeed(&t, speed_of(baud));
+        t.c_cflag &= ~(CSIZE | PARENB | PARODD | CSTOPB);
+        t.c_cflag |= CLOCAL | CREAD | (data == 7 ? CS7 : CS8);
+        if (parity == 1) t.c_cflag |= PARENB | PARODD;
+        if (parity == 2) t.c_cflag |= PARENB;
+        if (stop == 2) t.c_cflag |= CSTOPB;
+        tcsetattr(cef_socket, TCSANOW, &t);
+    }
+    return 0;
 }
 
 int32_t VbCEFOpenEth(char **ip, int32_t port, int32_t *syserr)
