@@ -32,12 +32,16 @@ Public Module GestioneCriptaggio
         End Try
     End Function
     ''' <summary>
-    ''' Decodifica dei campi della chiave di attivazione (P.IVA, moduli, data). La codifica di
-    ''' questi campi non è disponibile e non viene ricostruita: la funzione non restituisce
-    ''' nulla di utilizzabile e solleva un errore, così CTRL_KEYATT e GETDATA_KEYATT falliscono
-    ''' (nessuna chiave viene mai accettata).
+    ''' Reads back the digits of a numeric field of the key (P.IVA, modules, date): two digits to a
+    ''' character (ChrW(17 + nn)), an odd last digit alone (ChrW(117 + n)), as Retail's
+    ''' GUARDIAN.CodificaNumero packs them.
     ''' </summary>
     Public Function DecodificaStringa(ByVal S As String) As String
-        Throw New NotSupportedException("DecodificaStringa: codifica dei campi della chiave non disponibile")
+        Dim res As New StringBuilder()
+        For Each c As Char In S
+            Dim v As Integer = AscW(c) - 17
+            If v < 100 Then res.Append(v.ToString("00")) Else res.Append(v - 100)
+        Next
+        Return res.ToString()
     End Function
 End Module

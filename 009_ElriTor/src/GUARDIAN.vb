@@ -8,8 +8,7 @@ Imports System.Text
 ''' counter under _PathFileAttivazione, and gives the edition (_Versione), the purchased modules
 ''' (_Mod_*) and the days left. It is the licence scheme of 007's ATTIVAZIONE (with its
 ''' GestioneCriptaggio and GestioneInformazioniSistema), under the names ElriTor's callers use.
-''' The packing of the key's fields (CodificaNumero / DecodificaStringa) is not in the
-''' repository: both refuse, so no key is read or requested and the product stays not activated.
+''' CodificaNumero / DecodificaStringa pack the numeric fields of the request and key files.
 ''' </summary>
 Public Module GUARDIAN
     Private Const _NomeFileAtt As String = "BELNEZAKeyManager.kat"
@@ -514,18 +513,32 @@ fineGuardia:
 
 #Region "Codifica della chiave"
     ''' <summary>
-    ''' Packs a number (the VAT number) into the key's field form. The packing is not in the
-    ''' repository, so it refuses and no activation request is made.
+    ''' Packs a number (the VAT number) into the field form of the request and key files: a
+    ''' leading digit 1 (callers drop it, Mid(..., 2)) and the number's digits, two digits to a
+    ''' character (ChrW(17 + nn)), an odd last digit alone (ChrW(117 + n)).
     ''' </summary>
     Public Function CodificaNumero(ByVal numero As String) As String
-        Throw New NotSupportedException("GUARDIAN.CodificaNumero: codifica dei campi della chiave non disponibile")
+        Dim cifre As String = "1" & numero
+        Dim res As New StringBuilder()
+        For i As Integer = 1 To Len(cifre) Step 2
+            If i < Len(cifre) Then
+                res.Append(ChrW(17 + CInt(Mid$(cifre, i, 2))))
+            Else
+                res.Append(ChrW(117 + CInt(Mid$(cifre, i, 1))))
+            End If
+        Next
+        Return res.ToString()
     End Function
     ''' <summary>
-    ''' Reads back a field packed by CodificaNumero. The packing is not in the repository, so it
-    ''' refuses: the key is never read and the check fails (not activated).
+    ''' Reads back the digits of a field packed as CodificaNumero packs it.
     ''' </summary>
     Private Function DecodificaStringa(ByVal stringa As String) As String
-        Throw New NotSupportedException("GUARDIAN.DecodificaStringa: codifica dei campi della chiave non disponibile")
+        Dim res As New StringBuilder()
+        For Each c As Char In stringa
+            Dim v As Integer = AscW(c) - 17
+            If v < 100 Then res.Append(v.ToString("00")) Else res.Append(v - 100)
+        Next
+        Return res.ToString()
     End Function
 
     Const chiaveCriptaggio As String = "XfIlEs130478ErOs"

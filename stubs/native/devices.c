@@ -16,6 +16,12 @@
  *     the pseudo-terminal link a serial peer made), set up with termios. A pty has no line timing,
  *     so ReadFile returns what has arrived once the line is quiet (first byte awaited up to
  *     ReadTotalTimeoutConstant, 500 ms when 0). I/O completes at once, also on overlapped handles.
+ *   - kernel32 disk IDENTIFY (the licence's machine serial, GUARDIAN.GetHWSerial): CreateFileA on
+ *     "\\.\PhysicalDrive0" or "\\.\Smartvsd" opens the first disk, DeviceIoControl
+ *     DFP_RECEIVE_DRIVE_DATA with IDENTIFY (0xEC) answers its serial: the first line of the file
+ *     $DISK_SERIAL_FILE (default /etc/machine-id), padded with spaces or cut to the 20 characters
+ *     of an IDENTIFY block, bytes swapped in each word as a disk gives them. No file or an empty
+ *     one: no disk (ERROR_FILE_NOT_FOUND).
  * Built by stubs/native/native.targets (gcc -shared -fPIC) as bin/libdevices.so.
  */
 #include <stdint.h>
@@ -353,6 +359,7 @@ int32_t SCardTransmit(int32_t card, IO_REQUEST *send_pci, const uint8_t *send, i
 #define WAIT_TIMEOUT 258
 #define EV_RXCHAR 1
 #define EVENT_BASE 0x4000
+#define DISK_HANDLE 0x5000
 
 #pragma pack(push, 1)
 typedef struct {
@@ -446,6 +453,8 @@ intptr_t CreateFile(const char *name, int32_t access, int32_t share, int32_t sec
 BOOL CloseHandle(intptr_t h)
 {
     event_t *e = event_of(h);
+    if (h == DISK_HANDLE)
+        return 1;
     if (e) {
         pthread_mutex_destroy(&e->lock);
         pthread_cond_destroy(&e->cond);
@@ -767,4 +776,79 @@ int32_t WaitForSingleObject(intptr_t h, int32_t ms)
     r = (r == 0) ? WAIT_OBJECT_0 : WAIT_TIMEOUT;
     pthread_mutex_unlock(&e->lock);
     return r;
+}
+
+/* ------------------------------------------------------------- kernel32 disk IDENTIFY ---- */
+
+#define ERROR_INVALID_FUNCTION 1
+#define DFP_RECEIVE_DRIVE_DATA 0x7C088
+#define IDE_IDENTIFY_DEVICE 0xEC
+#define SERIAL_LEN 20
+
+/* The disk's serial (20 characters, space padded); 0 when there is none. */
+static int disk_serial(char *serial)
+{
+    const char *name = getenv("DISK_SERIAL_FILE");
+    char line[256];
+    size_t n;
+    FILE *f = fopen(name && *name ? name : "/etc/machine-id", "r");
+    if (!f)
+        return 0;
+    if (!fgets(line, sizeof line, f))
+        line[0] = 0;
+    fclose(f);
+    n = strcspn(line, "\r\n");
+    if (n == 0)
+        return 0;
+    memset(serial, ' ', SERIAL_LEN);
+    memcpy(serial, line, n < SERIAL_LEN ? n : SERIAL_LEN);
+    return 1;
+}
+
+intptr_t CreateFileA(const char *name, int32_t access, int32_t share, int32_t security, int32_t creation, int32_t flags, int32_t template_file)
+{
+    char serial[SERIAL_LEN];
+    if (name && (strstr(name, "PhysicalDrive0") || strstr(name, "Smartvsd"))) {
+        if (!disk_serial(serial)) {
+            errno = ERROR_FILE_NOT_FOUND;
+            return -1;
+        }
+        return DISK_HANDLE;
+    }
+    return CreateFile(name, access, share, security, creation, flags, template_file);
+}
+
+/* SENDCMDINPARAMS: command register at byte 10, drive number at 12. SENDCMDOUTPARAMS: buffer
+   size, 12-byte driver status, then the 512-byte IDENTIFY block (serial at its byte 20). */
+BOOL DeviceIoControl(intptr_t h, int32_t code, const uint8_t *in, int32_t in_size, uint8_t *out, int32_t out_size,
+                     int32_t *returned, void *overlapped)
+{
+    char serial[SERIAL_LEN];
+    int i;
+    (void)overlapped;
+    if (returned)
+        *returned = 0;
+    if (h != DISK_HANDLE) {
+        errno = ERROR_INVALID_HANDLE;
+        return 0;
+    }
+    if (code != DFP_RECEIVE_DRIVE_DATA || !in || in_size < 13 || in[10] != IDE_IDENTIFY_DEVICE || in[12] != 0) {
+        errno = ERROR_INVALID_FUNCTION;
+        return 0;
+    }
+    if (!out || out_size < 16 + 20 + SERIAL_LEN) {
+        errno = ERROR_INVALID_PARAMETER;
+        return 0;
+    }
+    if (!disk_serial(serial)) {
+        errno = ERROR_FILE_NOT_FOUND;
+        return 0;
+    }
+    memset(out, 0, out_size);
+    *(int32_t *)out = 512;
+    for (i = 0; i < SERIAL_LEN; i++)
+        out[16 + 20 + (i ^ 1)] = (uint8_t)serial[i];
+    if (returned)
+        *returned = out_size < 16 + 512 ? out_size : 16 + 512;
+    return 1;
 }

@@ -1,5 +1,6 @@
 Imports System.Drawing
 Imports System.IO
+Imports System.Reflection
 Imports System.Windows.Forms
 Imports ElriTor
 ' The test namespace Guardian.Tests hides the module's name, hence the alias.
@@ -25,6 +26,19 @@ Public Class GuardianTests
         Assert.Equal(-1L, G._TempoResiduo)
         Assert.True(File.Exists(cartella & "Trace.log"))
         Assert.Empty(Directory.GetFiles(cartella, "*.kcr"))
+    End Sub
+
+    ' The numeric fields of the request and key files: A002 packs the VAT number, the key's are
+    ' read back as a leading digit and the number, one byte a character (A002's 44-character code).
+    <Fact>
+    Public Sub CampiNumerici_AndataERitorno()
+        Dim leggi = GetType(G).GetMethod("DecodificaStringa", BindingFlags.NonPublic Or BindingFlags.Static)
+        For Each n In {"01234567890", "31122026", "7"}
+            Dim campo As String = G.CodificaNumero(n)
+            Assert.Equal((n.Length + 2) \ 2, campo.Length)
+            Assert.All(campo, Sub(c) Assert.InRange(AscW(c), 1, 127))
+            Assert.Equal("1" & n, leggi.Invoke(Nothing, {campo}))
+        Next
     End Sub
 
 End Class

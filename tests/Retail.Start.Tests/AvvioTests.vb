@@ -5,7 +5,7 @@ Imports ElriTor
 Imports Xunit
 
 ''' <summary>
-''' Retail's start as Main runs it: the licence gate with no key, then (behind the gate) the
+''' Retail's start as Main runs it (the licence gate with no key: Attivazione.vb), behind the gate the
 ''' splash, the operator login, the main window with its sections and tiles, the periodic licence
 ''' check and the logout, against the SQL Server stand-in and the licence-service stand-in.
 ''' </summary>
@@ -24,25 +24,6 @@ Public Class AvvioTests
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
-    End Sub
-
-    <Fact>
-    Public Sub SenzaChiave_IlServizioRifiutaLAttivazioneEIlControlloFallisce()
-        ' Main: no key, so the activation dialog; the internet activation goes to the service.
-        ' (Its button is enabled once a request code exists; GUARDIAN makes none here, so the
-        ' test gives the click the button would give.)
-        Assert.False(GUARDIAN.CTRL_KEYATT(AppParameters.ProprietarioPIVA))
-        Dim attivazione As New A002_Attivazione(Nothing, Nothing, 0, 0)
-        Banco.Dialogo = Sub(f)
-                            Banco.Clic(f, "_bnAttivazioneInternet")
-                            f.Close()
-                        End Sub
-        attivazione.ShowDialog()
-
-        Assert.Contains(Banco.Messaggi, Function(m) m.StartsWith(_DG("00090540")) AndAlso m.Contains("refused"))
-        ' Main checks again and, still with no key, shows its message and ends.
-        Assert.False(GUARDIAN.CTRL_KEYATT(AppParameters.ProprietarioPIVA))
-        Assert.Empty(Directory.GetFiles(Path.Combine(Banco.Radice, "006_Retail", "src", "License"), "*.kat"))
     End Sub
 
     <Fact>
