@@ -42,8 +42,11 @@ Public Class AttivazioneTests
     Private Sub Attivazione(ByVal passo As Action(Of Form))
         Dim f As New A002_Attivazione(Nothing, Nothing, 0, 0)
         Banco.Dialogo = Sub(d)
-                            passo(d)
-                            d.Close()
+                            Try
+                                passo(d)
+                            Finally
+                                d.Close()
+                            End Try
                         End Sub
         f.ShowDialog()
     End Sub
