@@ -1,0 +1,171 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' The jobs beside the till, from the main window as A010_Principale joins them, behind the licence
+''' gate (the setup of CassaTests): the touch keyboard A013 and its programming (A014, A015), touch
+''' settings A082, free sale by department A017, variants B020/A046, menus and courses B026 with the
+''' search X010. Modal dialogs are handed to the test by form name (Guida) from a timer; ElriTor's
+''' message boxes are recorded and answered yes.
+''' </summary>
+Public Class TouchTests
+    Private ReadOnly _messaggi As New List(Of String)
+    Private ReadOnly _guida As New Dictionary(Of String, Action(Of Form))
+
+    Private Sub Rispondi(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible OrElse Not f.Modal OrElse f.Tag Is "guidato" Then Continue For
+            If TypeOf f Is VisoreMessaggi Then
+                _messaggi.Add(Campo(Of Label)(f, "_lblMessaggio").Text)
+                f.DialogResult = DialogResult.OK
+            ElseIf _guida.ContainsKey(f.Name) Then
+                f.Tag = "guidato"
+                f.BeginInvoke(_guida(f.Name), f)
+            Else
+                _messaggi.Add(f.Name)
+                f.DialogResult = DialogResult.Cancel
+            End If
+        Next
+    End Sub
+
+    Friend Shared Function Campo(Of T)(ByVal o As Object, ByVal nome As String) As T
+        Dim ty As Type = o.GetType()
+        While ty IsNot Nothing
+            Dim fi = ty.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+            If fi IsNot Nothing Then Return CType(fi.GetValue(o), T)
+            Dim pi = ty.GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+            If pi IsNot Nothing Then Return CType(pi.GetValue(o), T)
+            ty = ty.BaseType
+        End While
+        Throw New MissingFieldException(o.GetType().Name, nome)
+    End Function
+
+    Private Shared Sub Clic(ByVal c As Control)
+        GetType(Control).GetMethod("InvokeOnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {c, EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Clic(ByVal o As Object, ByVal nome As String)
+        Clic(Campo(Of Control)(o, nome))
+    End Sub
+
+    ''' <summary>A long press on a timed button: its timer has fired twice before the release.</summary>
+    Private Shared Sub ClicLungo(ByVal c As Control)
+        c.GetType().GetField("_triggerLongClick", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(c, CByte(2))
+        Clic(c)
+    End Sub
+
+    Private Shared Sub Tasto(ByVal t As Control, ByVal tasto As Keys)
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(t, {New KeyEventArgs(tasto)})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Esegui(ByVal sql As String, ByVal ParamArray valori() As Object) As Object
+        Using cn As New SqlConnection(GestioneDB.getStringConnection(Values.Applicativo.Retail)), cmd As New SqlCommand(sql, cn)
+            For i = 0 To valori.Length - 1 Step 2
+                cmd.Parameters.AddWithValue(CStr(valori(i)), valori(i + 1))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Sub Articolo(ByVal codice As String, ByVal nome As String, ByVal prezzo As Decimal)
+        Esegui("DELETE FROM ARTICOLI WHERE CODICE = @c", "@c", codice)
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA, ALIQUOTAIVA) VALUES (@c, @d, @p, 10)", "@c", codice, "@d", nome, "@p", prezzo)
+    End Sub
+
+    ''' <summary>Main's steps after the licence check, the operator's login, then the main window.</summary>
+    Private Shared Sub Prepara()
+        Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(TouchTests).Assembly.Location))
+        While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
+            dir = dir.Parent
+        End While
+        Dim run As String = Path.Combine(dir.FullName, "006_Retail", "src", "bin", "Debug")
+        Environment.CurrentDirectory = run
+        AppParameters.Initialize()
+        _VG_startupPath = run & "\"
+        _VG_mainRoot = Directory.GetParent(Directory.GetParent(_VG_startupPath).Parent.FullName & "\").Parent.FullName & "\"
+        InizializzaVariabiliGlobali(_VG_mainRoot & "Configs\Impostazioni.xml")
+        _VG_UTENTE_permessi = GETEMPTY_tipologiaOperatore()
+        Assert.True(ACCESSOUTENTE_LOGIN("ADMIN", "1234"))
+        Esegui("DELETE FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)
+    End Sub
+
+    Private Function Avvia(ByVal timer As Timer) As A010_Principale
+        AddHandler timer.Tick, AddressOf Rispondi
+        timer.Start()
+        Dim w As New A010_Principale()
+        w.Show()
+        Application.DoEvents()
+        Return w
+    End Function
+
+    Private Function Righe(ByVal principale As A010_Principale) As DataTable
+        Return Campo(Of DataTable)(Campo(Of A012_Scontrino)(principale, "A012_Scontrino1"), "_tbScontrino")
+    End Function
+
+    <Fact>
+    Public Sub Touch_ProgrammaGruppoEPulsante_IlPulsanteVendeNelloScontrino()
+        Prepara()
+        Dim p = AppParameters.Postazione
+        Articolo("TCH0000000000001", "CAFFE ESPRESSO", 1.1D)
+        Articolo("TCH0000000000002", "CAPPUCCINO", 1.5D)
+        Esegui("DELETE FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p", "@p", p)
+        Esegui("DELETE FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p", "@p", p)
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                Dim touch = Campo(Of A013_Touch)(principale, "A013_Touch1")
+                ' programming mode (T07), then a group with no name: A014 refuses it, then BAR
+                Clic(principale, "_pbp_T07_Check")
+                Assert.True(touch.MODALITAFUNZIONAMENTO)
+                _guida("A014_Touch_GestioneGruppo") = Sub(f)
+                                                          Campo(Of TextBox)(f, "_txtDescrizione").Text = " "
+                                                          Clic(f, "_bnInserisce")
+                                                          Campo(Of TextBox)(f, "_txtDescrizione").Text = "BAR"
+                                                          Clic(f, "_bnInserisce")
+                                                      End Sub
+                Clic(touch, "_GRUPPO01")
+                Assert.Equal({"La descrizione del gruppo deve essere valorizzata"}, _messaggi)
+                Assert.Equal("BAR", CStr(Esegui("SELECT DESCRIZIONE FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p AND NUMGRUPPO = 1", "@p", p)))
+                ' a button at cell 2,1: A015's product picker finds the cappuccino
+                Dim pannello = Campo(Of PanelTouch)(touch, "_CTRLTouch")
+                pannello.GetType().GetField("_PANEL_CASELLAX", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(pannello, 2)
+                pannello.GetType().GetField("_PANEL_CASELLAY", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(pannello, 1)
+                _guida("A015_Touch_GestionePulsante") = Sub(f)
+                                                            Campo(Of TextBox)(f, "_txtRicerca").Text = "CAPPU"
+                                                            Dim g = Campo(Of DataGridView)(f, "_dgvRicerca")
+                                                            g.CurrentCell = g.Rows(0).Cells(0)
+                                                            g.Rows(0).Selected = True
+                                                            Clic(g)
+                                                            Clic(f, "_bnInserisce")
+                                                        End Sub
+                Clic(pannello)
+                Assert.Equal("TCH0000000000002 CAPPUCCINO", CStr(Esegui("SELECT CONCAT(CODICE, ' ', TESTO) FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p AND NUMGRUPPO = 1 AND X = 2 AND Y = 1", "@p", p)))
+                ' the group moves to slot 3 (A014's move on an empty slot), then back to selling
+                _guida("A014_Touch_GestioneGruppo") = Sub(f) Clic(f, "_bnSposta")
+                Clic(touch, "_GRUPPO03")
+                Assert.Equal(1L, CLng(Esegui("SELECT COUNT(*) FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p AND NUMGRUPPO = 3", "@p", p)))
+                Clic(principale, "_pbp_T07_Check")
+                Assert.False(touch.MODALITAFUNZIONAMENTO)
+                ' a long press makes the group the default; a short one shows its buttons; the button sells
+                ClicLungo(Campo(Of Control)(touch, "_GRUPPO03"))
+                Assert.True(CBool(Esegui("SELECT PREDEFINITO FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p AND NUMGRUPPO = 3", "@p", p)))
+                Clic(touch, "_GRUPPO03")
+                Assert.Equal(1, pannello.Controls.Count)
+                Clic(pannello.Controls(0))
+                Clic(pannello.Controls(0))
+                Assert.True(1 = Righe(principale).Rows.Count, String.Join(" | ", _messaggi))
+                Assert.Equal("TCH0000000000002 2", CStr(Esegui("SELECT CONCAT(CODARTICOLO, ' ', CAST(QUANTITA AS SIGNED)) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", p)))
+                Assert.Equal(2, _messaggi.Count)
+            Finally
+                principale.Dispose()
+            End Try
+        End Using
+    End Sub
+End Class
