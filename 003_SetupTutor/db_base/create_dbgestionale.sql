@@ -7113,6 +7113,7 @@ BEGIN
 END
 GO
 -- the articles of a bundle (A016's grid, A012's sale of a bundle): CODICE the article, its heading's titles
+-- (also on the till's list, issue 15: one copy stays at the merge)
 CREATE PROCEDURE SP_SELECT_ANAARTICOLI_BOUNDED_BYCODE(IN p_codbounded VARCHAR(16), IN p_codpostazione VARCHAR(10))
 BEGIN
     SELECT ab.CODARTICOLO AS CODICE, IFNULL(t.TITOLO, a.DENOMINAZIONE) AS TITOLO, IFNULL(t.SOTTOTITOLO, '') AS SOTTOTITOLO
@@ -7123,7 +7124,8 @@ BEGIN
      ORDER BY TITOLO;
 END
 GO
--- whether the till's article belongs to a bundle of the station that is in force today
+-- whether the till's article belongs to a bundle of the station that is in force today (the touch
+-- keyboard's sale passes here; also on the till's list, issue 15: one copy stays at the merge)
 CREATE PROCEDURE SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO(IN p_codarticolo VARCHAR(16), IN p_codpostazione VARCHAR(10),
     OUT p_isInBoundle BOOL)
 BEGIN
@@ -7176,5 +7178,11 @@ BEGIN
     UPDATE BARCODESTESTATE SET BARCODE = LEFT(TRIM(p_barcode), 13), BARCODEUSCITA = IFNULL(TRIM(p_uscita), ''),
            CODAZIENDA = IFNULL(TRIM(p_codazienda), ''), DATAULTIMOAGGIORNAMENTO = NOW(3)
      WHERE BARCODE = v_barcode AND BARCODEUSCITA = v_uscita;
+END
+GO
+-- the price A017's free sale gives the line it rings (also on the till's list, issue 15: one copy stays at the merge)
+CREATE PROCEDURE SP_UPDATE_PREUNI_RIGA(IN p_IDRiga BIGINT, IN p_prezzounitario DECIMAL(19,4))
+BEGIN
+    UPDATE CONTISCONTRINO SET PREZZOUNITARIO = p_prezzounitario WHERE IDRIGA = p_IDRiga;
 END
 GO

@@ -168,4 +168,96 @@ Public Class TouchTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub VenditaLibera_TastoProgrammatoConLaRicerca_VendeAlPrezzoDigitato()
+        Prepara()
+        Dim p = AppParameters.Postazione
+        Articolo("TCH0000000000003", "REPARTO ALIMENTARI", 0D)
+        Articolo("TCH0000000000004", "REPARTO BEVANDE", 0D)
+        Esegui("DELETE FROM PULSANTI_VENDITALIBERAREPARTI WHERE CODPOSTAZIONE = @p", "@p", p)
+        Esegui("INSERT INTO PULSANTI_VENDITALIBERAREPARTI VALUES (@p, @a, 2, 'TCH0000000000004')", "@p", p, "@a", AppParameters.Azienda)
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                Dim libera = Campo(Of A017_VenditaLibera)(principale, "A017_VenditaLibera1")
+                If Not libera.Visible Then Clic(principale, "_pbp_T09")
+                Assert.True(libera.Visible)
+                Assert.Equal("REPARTO BEVANDE", Campo(Of Label)(libera, "_lblArt02").Text)
+                ' programming mode: key 1 gets the article picked in the search (Z010)
+                Clic(principale, "_pbp_T07_Check")
+                _guida("Z010_RicercaGeneralizzata") =
+                    Sub(ricerca)
+                        Dim griglia = Campo(Of DataGrid)(ricerca, "_gridData")
+                        Dim articoli As New DataTable("ARTICOLI")
+                        articoli.Columns.Add("CODICE")
+                        articoli.Columns.Add("DENOMINAZIONE")
+                        articoli.Rows.Add("TCH0000000000003", "REPARTO ALIMENTARI")
+                        griglia.DataSource = articoli
+                        Dim cella As Drawing.Rectangle = griglia.GetCellBounds(0, 0)
+                        ricerca.GetType().GetMethod("_gridData_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ricerca,
+                            {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+                        If ricerca.Visible Then ricerca.Close()
+                    End Sub
+                Dim tasto1 = Campo(Of Control)(libera, "_pan01")
+                Dim suTasto = GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic)
+                suTasto.Invoke(tasto1, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                Application.DoEvents()
+                Assert.Equal("TCH0000000000003", CStr(Esegui("SELECT CODARTICOLO FROM PULSANTI_VENDITALIBERAREPARTI WHERE CODPOSTAZIONE = @p AND NUMERO = 1", "@p", p)))
+                Assert.Equal("REPARTO ALIMENTARI", Campo(Of Label)(libera, "_lblArt01").Text)
+                Assert.Equal("IVA 10%", Campo(Of Label)(libera, "_lblIva01").Text)
+                ' selling: 4 on the keypad, then key 1
+                Clic(principale, "_pbp_T07_Check")
+                Clic(libera, "_bn4")
+                suTasto.Invoke(tasto1, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                Application.DoEvents()
+                Assert.True(1 = Righe(principale).Rows.Count, String.Join(" | ", _messaggi))
+                Assert.Equal("TCH0000000000003 4", CStr(Esegui("SELECT CONCAT(CODARTICOLO, ' ', CAST(PREZZOUNITARIO AS DOUBLE)) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", p)))
+                Assert.Empty(_messaggi)
+            Finally
+                principale.Dispose()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ImpostazioniTouch_DuplicaEdEliminaLaTastieraDiUnaPostazione()
+        Prepara()
+        Esegui("DELETE FROM POSTAZIONI WHERE CODICE IN ('TCHA', 'TCHB')")
+        Esegui("INSERT INTO POSTAZIONI VALUES ('TCHA', 'TOUCH A'), ('TCHB', 'TOUCH B')")
+        For Each t In {"TOUCH_PULSANTI", "TOUCH_GRUPPI"}
+            Esegui("DELETE FROM " & t & " WHERE CODPOSTAZIONE IN ('TCHA', 'TCHB')")
+        Next
+        Esegui("INSERT INTO TOUCH_GRUPPI VALUES ('A', 'B', 'TCHA', 1, 'PIZZE', 1), ('A', 'B', 'TCHA', 2, 'BIBITE', 0)")
+        Esegui("INSERT INTO TOUCH_PULSANTI (KCLI, KAZI, CODPOSTAZIONE, NUMGRUPPO, X, Y, CODICE, TESTO) VALUES ('A', 'B', 'TCHA', 1, 1, 1, 'X', 'MARGHERITA')")
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                principale.OPEN_ImpostazioniTouch()
+                Dim f = Campo(Of Form)(principale, "_formImpostazioniTouch")
+                Dim lista = Campo(Of Array)(f, "listaPostazioni").Cast(Of Object)().Select(Function(x) CStr(Campo(Of String)(x, "codice"))).ToList()
+                Dim sorgente = Campo(Of ComboBox)(f, "_cmbSorgente"), destinazione = Campo(Of ComboBox)(f, "_cmbDestinazione")
+                ' the same station both ways is refused; A to B copies; again, B is no longer empty
+                sorgente.SelectedIndex = lista.IndexOf("TCHA")
+                destinazione.SelectedIndex = lista.IndexOf("TCHA")
+                Clic(f, "_bnDuplica")
+                Assert.Equal({_DG("00350506")}, _messaggi)
+                sorgente.SelectedIndex = lista.IndexOf("TCHA")
+                destinazione.SelectedIndex = lista.IndexOf("TCHB")
+                Clic(f, "_bnDuplica")
+                Assert.Equal("2 1", CStr(Esegui("SELECT CONCAT((SELECT COUNT(*) FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = 'TCHB'), ' ', (SELECT COUNT(*) FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = 'TCHB' AND TESTO = 'MARGHERITA'))")))
+                sorgente.SelectedIndex = lista.IndexOf("TCHA")
+                destinazione.SelectedIndex = lista.IndexOf("TCHB")
+                Clic(f, "_bnDuplica")
+                Assert.Equal(_DG("00350508") & vbCrLf & _DG("00350509"), _messaggi.Last())
+                Campo(Of ComboBox)(f, "_cmbDaEliminare").SelectedIndex = lista.IndexOf("TCHB")
+                Clic(f, "_bnElimina")
+                Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = 'TCHB'")))
+                Assert.Equal(2L, CLng(Esegui("SELECT COUNT(*) FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = 'TCHA'")))
+                Assert.Equal(3, _messaggi.Count)
+            Finally
+                principale.Dispose()
+            End Try
+        End Using
+    End Sub
 End Class
