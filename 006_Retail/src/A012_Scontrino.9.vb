@@ -514,8 +514,13 @@ Partial Public Class A012_Scontrino
     Private Sub FirstRowSelected()
         Try
             With _gridDataNEW
-                ' Selects nothing when the grid is empty.
-                If .RowCount > 0 Then .Rows(0).Selected = True
+                ' Selects nothing when the grid is empty. The first row is also made current, as the
+                ' bound grid does by itself on Windows (Mono leaves no current cell): the edits of
+                ' "the current article" (price, quantity, description) read CurrentRow.
+                If .RowCount > 0 Then
+                    .CurrentCell = .Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+                    .Rows(0).Selected = True
+                End If
             End With
             _bufferSelezioneCambiata = False
         Catch ex As Exception
