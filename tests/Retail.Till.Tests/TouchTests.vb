@@ -260,4 +260,55 @@ Public Class TouchTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>X010 as the caller opens it: a filter with one match, confirmed with Enter.</summary>
+    Private Shared Sub Cerca(ByVal ricerca As Form, ByVal filtro As String)
+        Campo(Of TextBox)(ricerca, "_txtRicerca").Text = filtro
+        Application.DoEvents()
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Campo(Of TextBox)(ricerca, "_txtRicerca"), {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    <Fact>
+    Public Sub Menu_PortateOrdinateEMenuComposto_LaRicercaRestituisceIlMenu()
+        Prepara()
+        For Each t In {"MENU_COMPONENTI", "MENU", "PORTATE"}
+            Esegui("DELETE FROM " & t)
+        Next
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                _guida("B026_MenuAnagrafica") =
+                    Sub(f)
+                        ' courses: a blank name is refused, then two, the second moved up
+                        Dim nome = Campo(Of TextBox)(f, "_txtDenominazione")
+                        Clic(f, "_btnInserisciPortata")
+                        For Each portata In {"PRIMI PIATTI", "ANTIPASTI"}
+                            nome.Text = portata
+                            Clic(f, "_btnInserisciPortata")
+                        Next
+                        Campo(Of ListBox)(f, "_lsbPortate").SelectedIndex = 1
+                        Clic(f, "_btnUP")
+                        ' a menu of 12 euro with one course picked in the search
+                        _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRIMI")
+                        Clic(f, "_btnAggiungiPortataMenu")
+                        Campo(Of TextBox)(f, "_txtMenu").Text = "MENU PRANZO"
+                        Campo(Of Label)(f, "_lblPrezzo").Text = "12"
+                        Clic(f, "_btnInserisciMenu")
+                        Clic(f, "_btnChiudi")
+                    End Sub
+                ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
+                Assert.Equal({"Inserire una DENOMINAZIONE valida per il fornitore"}, _messaggi)
+                Assert.Equal("ANTIPASTI 1 PRIMI PIATTI 2", CStr(Esegui("SELECT GROUP_CONCAT(DENOMINAZIONE, ' ', ORDINE ORDER BY ORDINE SEPARATOR ' ') FROM PORTATE")))
+                Dim menu = CStr(Esegui("SELECT ID FROM MENU WHERE DENOMINAZIONE = 'MENU PRANZO' AND PREZZOVENDITA = 12"))
+                Assert.Equal("PRIMI PIATTI 1", CStr(Esegui("SELECT CONCAT(p.DENOMINAZIONE, ' ', c.QTA) FROM MENU_COMPONENTI c JOIN PORTATE p ON p.ID = c.IDPORTATA WHERE c.IDMENU = @m", "@m", menu)))
+                ' the sale panel's menu search (X09) hands the chosen menu to the till
+                _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRANZO")
+                Clic(principale, "_pbp_X09")
+                Assert.Equal(menu, Campo(Of String)(principale, "_IDMenuFromRicerca"))
+                Assert.Single(_messaggi)
+            Finally
+                principale.Dispose()
+            End Try
+        End Using
+    End Sub
 End Class
