@@ -7186,3 +7186,9 @@ BEGIN
     UPDATE CONTISCONTRINO SET PREZZOUNITARIO = p_prezzounitario WHERE IDRIGA = p_IDRiga;
 END
 GO
+-- the line's description with the variants B020 gives it (also on the till's list, issue 15: one copy stays at the merge)
+CREATE PROCEDURE SP_UPDATE_DESC_RIGA(IN p_IDRiga BIGINT, IN p_descrizione VARCHAR(1000))
+BEGIN
+    UPDATE CONTISCONTRINO SET DESCRIZIONE = p_descrizione WHERE IDRIGA = p_IDRiga;
+END
+GO

@@ -311,4 +311,44 @@ Public Class TouchTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Varianti_PiuUnaVarianteEUnaNuova_RigaDelloScontrinoConDescrizioneEPrezzo()
+        Prepara()
+        Dim p = AppParameters.Postazione
+        Articolo("TCH0000000000005", "CAFFE", 1D)
+        Esegui("DELETE FROM VARIANTI_ARTICOLI WHERE CODARTICOLO = 'TCH0000000000005'")
+        Esegui("DELETE FROM VARIANTI WHERE CODVARIANTE IN ('VARTCH0000000001', 'VARTCH0000000002') OR DENOMINAZIONE = 'TIEPIDO'")
+        Esegui("INSERT INTO VARIANTI (CODVARIANTE, DENOMINAZIONE, PREZZOPOSITIVO, PREZZONEGATIVO) VALUES ('VARTCH0000000001', 'CON PANNA', 0.5, 0), ('VARTCH0000000002', 'DECAFFEINATO', 0.2, 0.1)")
+        Esegui("INSERT INTO VARIANTI_ARTICOLI (CODARTICOLO, CODVARIANTE) VALUES ('TCH0000000000005', 'VARTCH0000000001'), ('TCH0000000000005', 'VARTCH0000000002')")
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                Dim cassa = Campo(Of A012_Scontrino)(principale, "A012_Scontrino1")
+                Dim codice = Campo(Of TextBox)(cassa, "_txtCodArticolo")
+                codice.Text = " TCH0000000000005"
+                GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(codice, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+                Application.DoEvents()
+                ' B020 as the till's variants key opens it (that key needs the restaurant module of the licence)
+                _guida("B020_SelezioneVariante") =
+                    Sub(f)
+                        Dim griglia = Campo(Of DataGridView)(f, "_dgvVarianti")
+                        Dim n = griglia.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Column5").Value).Trim = "VARTCH0000000001").Index
+                        f.GetType().GetMethod("_dgvVarianti_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {griglia, New DataGridViewCellEventArgs(1, n)})
+                        Campo(Of TextBox)(f, "_txtInsertOnFly").Text = "TIEPIDO"
+                        Tasto(Campo(Of TextBox)(f, "_txtInsertOnFly"), Keys.Return)
+                        Clic(f, "_bnAnnulla")
+                    End Sub
+                Using varianti As New B020_SelezioneVariante(cassa, Nothing, 0, 0, "TCH0000000000005", "CAFFE")
+                    varianti.ShowDialog(cassa)
+                End Using
+                Dim nuova = CStr(Esegui("SELECT v.CODVARIANTE FROM VARIANTI v JOIN VARIANTI_ARTICOLI va ON va.CODVARIANTE = v.CODVARIANTE WHERE v.DENOMINAZIONE = 'TIEPIDO' AND va.CODARTICOLO = 'TCH0000000000005'"))
+                Dim riga = CStr(Esegui("SELECT CONCAT(DESCRIZIONE, '|', CAST(PREZZOUNITARIO AS DOUBLE)) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", p))
+                Assert.Equal("CAFFE§VARTCH0000000001+100050§" & nuova.PadRight(16) & "+100000|1.5", riga)
+                Assert.Empty(_messaggi)
+            Finally
+                principale.Dispose()
+            End Try
+        End Using
+    End Sub
 End Class
