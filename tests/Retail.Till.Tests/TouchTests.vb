@@ -351,4 +351,39 @@ Public Class TouchTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CopiaVarianti_SulleBevandeDiUnGruppoTouch()
+        Prepara()
+        Articolo("TCH0000000000006", "TE CALDO", 1.2D)
+        Articolo("TCH0000000000007", "CAMOMILLA", 1.2D)
+        Articolo("TCH0000000000008", "ORZO", 1.2D)
+        Esegui("DELETE FROM VARIANTI_ARTICOLI WHERE CODARTICOLO IN ('TCH0000000000006', 'TCH0000000000007', 'TCH0000000000008')")
+        Esegui("DELETE FROM VARIANTI WHERE CODVARIANTE = 'VARTCH0000000003'")
+        Esegui("INSERT INTO VARIANTI (CODVARIANTE, DENOMINAZIONE) VALUES ('VARTCH0000000003', 'CON LIMONE')")
+        Esegui("INSERT INTO VARIANTI_ARTICOLI (CODARTICOLO, CODVARIANTE) VALUES ('TCH0000000000006', 'VARTCH0000000003')")
+        Esegui("DELETE FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = 'TCHC'")
+        Esegui("DELETE FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = 'TCHC'")
+        Esegui("INSERT INTO TOUCH_GRUPPI VALUES ('A', 'B', 'TCHC', 1, 'INFUSI TCH', 0), ('A', 'B', 'TCHC', 2, 'ALTRO TCH', 0)")
+        Esegui("INSERT INTO TOUCH_PULSANTI (KCLI, KAZI, CODPOSTAZIONE, NUMGRUPPO, X, Y, CODICE, TESTO) VALUES ('A', 'B', 'TCHC', 1, 1, 1, 'TCH0000000000007', 'CAMOMILLA'), ('A', 'B', 'TCHC', 2, 1, 1, 'TCH0000000000008', 'ORZO')")
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            ' as A045 (variants' master data, behind the licence's bar/restaurant modules) opens it for its article
+            Dim copia As New A046_CopiaVarianti(principale, Nothing, 0, 0, "TCH0000000000006")
+            Try
+                copia.Show()
+                Dim gruppi = Campo(Of ComboBox)(copia, "_cmb_GruppoTouch")
+                GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(gruppi, {EventArgs.Empty})
+                gruppi.SelectedIndex = gruppi.Items.IndexOf("INFUSI TCH")
+                Application.DoEvents()
+                Assert.Equal(1, Campo(Of DataGridView)(copia, "_dgv_lista").Rows.Count)
+                Clic(copia, "_bnAssocia")
+                Assert.Equal("TCH0000000000006 TCH0000000000007", CStr(Esegui("SELECT GROUP_CONCAT(CODARTICOLO ORDER BY CODARTICOLO SEPARATOR ' ') FROM VARIANTI_ARTICOLI WHERE CODVARIANTE = 'VARTCH0000000003'")))
+                Assert.Empty(_messaggi)
+            Finally
+                copia.Dispose()
+                principale.Dispose()
+            End Try
+        End Using
+    End Sub
 End Class
