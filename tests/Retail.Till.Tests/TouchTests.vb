@@ -386,4 +386,56 @@ Public Class TouchTests
             End Try
         End Using
     End Sub
+
+    Private Shared Sub Testata(ByVal codice As String, ByVal inforete As String, ByVal titolo As String, ByVal barcode As String, ByVal uscita As String)
+        Articolo(codice, titolo, 1.5D)
+        Esegui("DELETE FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = @i", "@i", inforete)
+        Esegui("DELETE FROM TESTATE WHERE CODICEINFORETE = @i", "@i", inforete)
+        Esegui("DELETE FROM BARCODESTESTATE WHERE CODINFORETE = @i OR BARCODE = @b", "@i", inforete, "@b", barcode)
+        Esegui("INSERT INTO ANAARTICOLI_RALRETOR (CODINFORETE, CODARTICOLO) VALUES (@i, @c)", "@i", inforete, "@c", codice)
+        Esegui("INSERT INTO TESTATE VALUES (@i, @t, 'QUOTIDIANO')", "@i", inforete, "@t", titolo)
+        Esegui("INSERT INTO BARCODESTESTATE (BARCODE, BARCODEUSCITA, CODINFORETE, DATAPUBBLICAZIONE, PREZZO) VALUES (@b, @u, @i, '20261215', 1.5)", "@b", barcode, "@u", uscita, "@i", inforete)
+    End Sub
+
+    <Fact>
+    Public Sub Edicola_BundleDiDueTestate_ELaListaDelBarcodeAggiornaLUscita()
+        Prepara()
+        Testata("TCHE000000000001", "TCHINF000001", "CORRIERE TCH", "9771234500001", "51215")
+        Testata("TCHE000000000002", "TCHINF000002", "GAZZETTA TCH", "9771234500002", "51215")
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                ' the bundle panel as T05 shows it (with the licence's newsstand module); touch buttons add to it
+                Dim bundle = Campo(Of A016_EdicolaBoundleTouch)(principale, "A016_EdicolaBoundleTouch1")
+                bundle.Visible = True
+                Assert.Equal("", bundle.CodiceBoundle)
+                For Each edicola In {"TCHE000000000001", "TCHE000000000002", "TCHE000000000001"}
+                    bundle.Add(edicola)
+                Next
+                Dim codice = bundle.CodiceBoundle
+                Assert.Equal(1L, CLng(Esegui("SELECT COUNT(*) FROM BOUNDED WHERE CODICE = @c AND ELIMINATO = 0", "@c", codice)))
+                Assert.Equal("TCHE000000000001 TCHE000000000002", CStr(Esegui("SELECT GROUP_CONCAT(CODARTICOLO ORDER BY CODARTICOLO SEPARATOR ' ') FROM ANAARTICOLI_BOUNDED WHERE CODBOUNDED = @c", "@c", codice)))
+                ' a tap on a row takes it out
+                Dim griglia = Campo(Of DataGrid)(bundle, "_mainGrid")
+                Dim cella = griglia.GetCellBounds(0, 1)
+                GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(griglia, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
+                Assert.Equal(1L, CLng(Esegui("SELECT COUNT(*) FROM ANAARTICOLI_BOUNDED WHERE CODBOUNDED = @c", "@c", codice)))
+                Assert.Equal(1, CType(griglia.DataSource, DataTable).Rows.Count)
+                ' B011 as the till opens it for a barcode with its issue code: the issue picked takes the code read
+                _guida("B011_ListaArticoliEdicola") =
+                    Sub(f)
+                        Dim g = Campo(Of DataGrid)(f, "_gridData")
+                        Dim c = g.GetCellBounds(0, 1)
+                        GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, c.X + 2, c.Y + 2, 0)})
+                    End Sub
+                Dim lista As New B011_ListaArticoliEdicola(Nothing, Nothing, 0, 0, "977123450000151216", "01")
+                lista.ShowDialog(principale)
+                Assert.Equal("TCHE000000000001", lista.CodiceArticolo.Trim)
+                Assert.Equal("51216", CStr(Esegui("SELECT BARCODEUSCITA FROM BARCODESTESTATE WHERE CODINFORETE = 'TCHINF000001'")))
+                Assert.Single(_messaggi)
+            Finally
+                principale.Dispose()
+            End Try
+        End Using
+    End Sub
 End Class
