@@ -9,8 +9,10 @@ Imports Xunit
 ''' The jobs beside the till, from the main window as A010_Principale joins them, behind the licence
 ''' gate (the setup of CassaTests): the touch keyboard A013 and its programming (A014, A015), touch
 ''' settings A082, free sale by department A017, variants B020/A046, menus and courses B026 with the
-''' search X010. Modal dialogs are handed to the test by form name (Guida) from a timer; ElriTor's
-''' message boxes are recorded and answered yes.
+''' search X010, newsstand bundles A016 and list B011. The keys that open B020, A045 (A046) and A016
+''' need modules of the licence (restaurant, bar, newsstand) that no key gives here: those forms are
+''' opened as their callers open them. Modal dialogs are handed to the test by form type (_guida)
+''' from a timer; ElriTor's message boxes are recorded and answered yes.
 ''' </summary>
 Public Class TouchTests
     Private ReadOnly _messaggi As New List(Of String)
@@ -22,11 +24,11 @@ Public Class TouchTests
             If TypeOf f Is VisoreMessaggi Then
                 _messaggi.Add(Campo(Of Label)(f, "_lblMessaggio").Text)
                 f.DialogResult = DialogResult.OK
-            ElseIf _guida.ContainsKey(f.Name) Then
+            ElseIf _guida.ContainsKey(f.GetType().Name) Then
                 f.Tag = "guidato"
-                f.BeginInvoke(_guida(f.Name), f)
+                f.BeginInvoke(_guida(f.GetType().Name), f)
             Else
-                _messaggi.Add(f.Name)
+                _messaggi.Add(f.GetType().Name)
                 f.DialogResult = DialogResult.Cancel
             End If
         Next
@@ -305,7 +307,25 @@ Public Class TouchTests
                 _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRANZO")
                 Clic(principale, "_pbp_X09")
                 Assert.Equal(menu, Campo(Of String)(principale, "_IDMenuFromRicerca"))
-                Assert.Single(_messaggi)
+                ' the menu found by B026's own search is printed on the station's printer
+                Dim spool = Environment.GetEnvironmentVariable("WINSTUB_SPOOL")
+                Dim stampante = Directory.CreateDirectory(Path.Combine(spool, "Test-" & Guid.NewGuid().ToString("N").Substring(0, 8)))
+                Dim prima = Directory.GetFiles(spool, "*.ps", SearchOption.AllDirectories).Length
+                _guida("B026_MenuAnagrafica") =
+                    Sub(f)
+                        _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRANZO")
+                        Clic(f, "_btnRicercaMenu")
+                        Assert.Equal("MENU PRANZO", Campo(Of TextBox)(f, "_txtMenu").Text)
+                        ' the print dialog (Mono's DialogForm), confirmed
+                        _guida("DialogForm") = Sub(d) CType(d.AcceptButton, Button).PerformClick()
+                        Clic(f, "_btnMenuStampa")
+                        Clic(f, "_btnChiudi")
+                    End Sub
+                ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
+                Dim dopo = Directory.GetFiles(spool, "*.ps", SearchOption.AllDirectories).Length
+                stampante.Delete(True)
+                Assert.Equal(prima + 1, dopo)
+                Assert.True(1 = _messaggi.Count, String.Join(" | ", _messaggi))
             Finally
                 principale.Dispose()
             End Try
