@@ -164,7 +164,25 @@ Public Class TouchTests
                 Clic(pannello.Controls(0))
                 Assert.True(1 = Righe(principale).Rows.Count, String.Join(" | ", _messaggi))
                 Assert.Equal("TCH0000000000002 2", CStr(Esegui("SELECT CONCAT(CODARTICOLO, ' ', CAST(QUANTITA AS SIGNED)) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", p)))
-                Assert.Equal(2, _messaggi.Count)
+                ' programming again: the button's caption edited (A015), a long press renames the group,
+                ' another deletes it with its buttons
+                Clic(principale, "_pbp_T07_Check")
+                _guida("A015_Touch_GestionePulsante") = Sub(f)
+                                                            Campo(Of TextBox)(f, "_txtTesto").Text = "CAPPUCCIO"
+                                                            Clic(f, "_bnInserisce")
+                                                        End Sub
+                Clic(pannello.Controls(0))
+                Assert.Equal("CAPPUCCIO", CStr(Esegui("SELECT TESTO FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p AND NUMGRUPPO = 3 AND X = 2 AND Y = 1", "@p", p)))
+                _guida("A014_Touch_GestioneGruppo") = Sub(f)
+                                                          Campo(Of TextBox)(f, "_txtDescrizione").Text = "CAFFETTERIA"
+                                                          Clic(f, "_bnInserisce")
+                                                      End Sub
+                ClicLungo(Campo(Of Control)(touch, "_GRUPPO03"))
+                Assert.Equal("CAFFETTERIA", CStr(Esegui("SELECT DESCRIZIONE FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p AND NUMGRUPPO = 3", "@p", p)))
+                _guida("A014_Touch_GestioneGruppo") = Sub(f) Clic(f, "_bnElimina")
+                ClicLungo(Campo(Of Control)(touch, "_GRUPPO03"))
+                Assert.Equal(0L, CLng(Esegui("SELECT (SELECT COUNT(*) FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p) + (SELECT COUNT(*) FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p)", "@p", p)))
+                Assert.Equal(3, _messaggi.Count)
             Finally
                 principale.Dispose()
             End Try
