@@ -325,7 +325,7 @@ Public Class TouchTests
                 _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRANZO")
                 Clic(principale, "_pbp_X09")
                 Assert.Equal(menu, Campo(Of String)(principale, "_IDMenuFromRicerca"))
-                ' the menu found by B026's own search is printed on the station's printer
+                ' the menu found by B026's own search is printed on the station's printer, then its price changed
                 Dim spool = Environment.GetEnvironmentVariable("WINSTUB_SPOOL")
                 Dim stampante = Directory.CreateDirectory(Path.Combine(spool, "Test-" & Guid.NewGuid().ToString("N").Substring(0, 8)))
                 Dim prima = Directory.GetFiles(spool, "*.ps", SearchOption.AllDirectories).Length
@@ -337,12 +337,15 @@ Public Class TouchTests
                         ' the print dialog (Mono's DialogForm), confirmed
                         _guida("DialogForm") = Sub(d) CType(d.AcceptButton, Button).PerformClick()
                         Clic(f, "_btnMenuStampa")
+                        Campo(Of Label)(f, "_lblPrezzo").Text = "15"
+                        Clic(f, "_btnInserisciMenu")
                         Clic(f, "_btnChiudi")
                     End Sub
                 ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
                 Dim dopo = Directory.GetFiles(spool, "*.ps", SearchOption.AllDirectories).Length
                 stampante.Delete(True)
                 Assert.Equal(prima + 1, dopo)
+                Assert.Equal("15 1", CStr(Esegui("SELECT CONCAT(CAST(m.PREZZOVENDITA AS SIGNED), ' ', COUNT(c.ID)) FROM MENU m JOIN MENU_COMPONENTI c ON c.IDMENU = m.ID AND c.ELIMINATO = 0 WHERE m.ID = @m GROUP BY m.ID", "@m", menu)))
                 Assert.True(1 = _messaggi.Count, String.Join(" | ", _messaggi))
             Finally
                 principale.Dispose()
