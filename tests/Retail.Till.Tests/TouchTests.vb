@@ -296,6 +296,8 @@ Public Class TouchTests
         Next
         Using timer As New Timer With {.Interval = 50}
             Dim principale = Avvia(timer)
+            ' B026 writes its configuration mode into the settings file: the shipped one is put back
+            Dim impostazioni = File.ReadAllBytes(_VG_fileConfigurazione)
             Try
                 _guida("B026_MenuAnagrafica") =
                     Sub(f)
@@ -349,6 +351,7 @@ Public Class TouchTests
                 Assert.True(1 = _messaggi.Count, String.Join(" | ", _messaggi))
             Finally
                 principale.Dispose()
+                File.WriteAllBytes(_VG_fileConfigurazione, impostazioni)
             End Try
         End Using
     End Sub
