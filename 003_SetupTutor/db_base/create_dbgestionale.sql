@@ -6673,6 +6673,9 @@ BEGIN
        SET MOVCORRENTEG = IF(DATE(DATAULTIMOAGGIORNAMENTO) = CURDATE(), MOVCORRENTEG, 0) + IFNULL(p_variazione, 0),
            MOVCORRENTE = MOVCORRENTE + IFNULL(p_variazione, 0), DATAULTIMOAGGIORNAMENTO = NOW(3)
      WHERE IDIMPRONTA = p_IDimpronta;
+END
+GO
+
 -- ==== 006 Retail touch, newsstand, variants, menus ====
 -- ---- A013-A015 touch keyboard: groups (TOUCH_GRUPPI, block A012-A029) and their buttons; A082 copies a station's layout ----
 -- A button sits at X,Y of its group; CODICE is the article it sells, TESTO its caption, IMMAGINE its picture.
