@@ -6641,3 +6641,271 @@ BEGIN
                          OR NOT EXISTS (SELECT 1 FROM TESTATE WHERE CODICEINFORETE = TRIM(p_codarticolo));
 END
 GO
+
+-- ==== 006 Retail documents and reports ====
+-- A130 issued documents (DDT, invoice, receipt, U88 licence form, value cards, sales certificates,
+-- uncollected takings), A131 deferred invoicing, A132/A133 meal-voucher invoices, A140's
+-- cancellation, ExportSigla and the ReportViewer tables they print. One table holds every issued
+-- document (TIPO tells them apart); its sales are the till's SCONTRINI whose CODDOCUMENTO is the
+-- document's CODICE (A012 closes the bill with it), or, while the bill is still open, the bill's
+-- CONTISCONTRINO rows. Numbers run per type, company and year; CONTATORI_DOCUMENTI keeps the
+-- progressive id of each type's codes.
+CREATE TABLE DOCUMENTI_EMESSI (
+    CODICE VARCHAR(16) NOT NULL PRIMARY KEY,
+    TIPO VARCHAR(20) NOT NULL,
+    KEYAZ VARCHAR(3) NOT NULL DEFAULT '',
+    PROGID INT NOT NULL DEFAULT 0,
+    CODAZIENDA VARCHAR(16) NOT NULL DEFAULT '',
+    CODVETTORE VARCHAR(16) NOT NULL DEFAULT '',
+    IBAN VARCHAR(50) NOT NULL DEFAULT '',
+    NUMERO INT NOT NULL,
+    DATA DATETIME(3) NOT NULL,
+    CODOPERATORE VARCHAR(16) NOT NULL DEFAULT '',
+    ELIMINATO BOOL NOT NULL DEFAULT 0,
+    RIFERIMENTOSCONTRINO VARCHAR(50) NOT NULL DEFAULT '',
+    NOTE VARCHAR(255) NOT NULL DEFAULT '',
+    CODCLIENTE VARCHAR(16) NOT NULL DEFAULT '',
+    CODFATTURA VARCHAR(16) NULL,
+    PROTOCOLLO INT NULL,
+    ESPORTATO BOOL NOT NULL DEFAULT 0
+)
+GO
+CREATE TABLE CONTATORI_DOCUMENTI (
+    TIPO VARCHAR(20) NOT NULL PRIMARY KEY,
+    PROGID INT NOT NULL DEFAULT 0
+)
+GO
+-- the next number of a type for the company, this year
+CREATE PROCEDURE DOC_NEXT_NUMERO(IN p_tipo VARCHAR(20), IN p_codAzienda VARCHAR(16), OUT p_nextId INT)
+BEGIN
+    SET p_nextId = IFNULL((SELECT MAX(NUMERO) FROM DOCUMENTI_EMESSI WHERE TIPO = p_tipo AND CODAZIENDA = TRIM(IFNULL(p_codAzienda, ''))
+                           AND YEAR(DATA) = YEAR(NOW()) AND ELIMINATO = 0), 0) + 1;
+END
+GO
+CREATE PROCEDURE DOC_PROGID(IN p_tipo VARCHAR(20), OUT p_progid INT)
+BEGIN
+    SET p_progid = IFNULL((SELECT PROGID FROM CONTATORI_DOCUMENTI WHERE TIPO = p_tipo), 0) + 1;
+END
+GO
+CREATE PROCEDURE DOC_CONTATORE(IN p_tipo VARCHAR(20), IN p_count INT)
+BEGIN
+    INSERT INTO CONTATORI_DOCUMENTI (TIPO, PROGID) VALUES (p_tipo, p_count) ON DUPLICATE KEY UPDATE PROGID = p_count;
+END
+GO
+-- the document's code: radix, company, progressive id (3 + 3 + 10 characters)
+CREATE FUNCTION DOC_CODICE(p_key VARCHAR(3), p_keyaz VARCHAR(3), p_progid INT) RETURNS VARCHAR(16) DETERMINISTIC
+RETURN CONCAT(RTRIM(IFNULL(p_key, '')), RTRIM(IFNULL(p_keyaz, '')), LPAD(p_progid, 10, '0'))
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_DDT(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('DDT', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('FATTURA', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_RICEVUTEFISCALI(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('RICEVUTA', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_U88PATENTINO(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('U88', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_VENDITECARTEVALORI(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('CARTEVALORI', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_ATTESTATOVENDITA(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('ATTESTATO', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_DDT_EMESSI(OUT p_progid INT) BEGIN CALL DOC_PROGID('DDT', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_FATTURE_EMESSE(OUT p_progid INT) BEGIN CALL DOC_PROGID('FATTURA', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_RICEVUTEFISCALI(OUT p_progid INT) BEGIN CALL DOC_PROGID('RICEVUTA', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_U88PATENTINO(OUT p_progid INT) BEGIN CALL DOC_PROGID('U88', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_VENDITECARTEVALORI(OUT p_progid INT) BEGIN CALL DOC_PROGID('CARTEVALORI', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_ATTESTATIVENDITA(OUT p_progid INT) BEGIN CALL DOC_PROGID('ATTESTATO', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_ATTESTATIVENDITA_EMESSI(OUT p_progid INT) BEGIN CALL DOC_PROGID('ATTESTATO_EMESSO', p_progid); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATOREDDT_EMESSI(IN p_count INT) BEGIN CALL DOC_CONTATORE('DDT', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATOREFATTURE_EMESSE(IN p_count INT) BEGIN CALL DOC_CONTATORE('FATTURA', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATORERICEVUTEFISCALI(IN p_count INT) BEGIN CALL DOC_CONTATORE('RICEVUTA', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATOREU88PATENTINO(IN p_count INT) BEGIN CALL DOC_CONTATORE('U88', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATOREVENDITECARTEVALORI(IN p_count INT) BEGIN CALL DOC_CONTATORE('CARTEVALORI', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATORE_ATTESTATIVENDITA(IN p_count INT) BEGIN CALL DOC_CONTATORE('ATTESTATO', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATORE_ATTESTATIVENDITA_EMESSI(IN p_count INT) BEGIN CALL DOC_CONTATORE('ATTESTATO_EMESSO', p_count); END
+GO
+-- the document headers; the DDT's (A130, A187) also carry the receipt reference and a note
+CREATE PROCEDURE SP_INSERT_DDT_EMESSI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, IN p_riferimentoscontrino VARCHAR(50), IN p_note VARCHAR(255), OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO, RIFERIMENTOSCONTRINO, NOTE)
+    VALUES (p_code, 'DDT', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0), IFNULL(p_riferimentoscontrino, ''), IFNULL(p_note, ''));
+END
+GO
+CREATE PROCEDURE SP_INSERT_FATTURE_EMESSE(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'FATTURA', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_RICEVUTEFISCALI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'RICEVUTA', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_VENDITECARTEVALORI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'CARTEVALORI', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_ATTESTATIVENDITA(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'ATTESTATO', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_ATTESTATIVENDITA_EMESSI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'ATTESTATO_EMESSO', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero,
+            p_data, TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_U88PATENTINO(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'U88', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_CORRISPETTIVINONRISCOSSI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, IN p_riferimentoscontrino VARCHAR(50), IN p_note VARCHAR(255), OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO, RIFERIMENTOSCONTRINO, NOTE)
+    VALUES (p_code, 'CNR', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0), IFNULL(p_riferimentoscontrino, ''), IFNULL(p_note, ''));
+END
+GO
+-- ---- A130 form lists: payment code by name, carriers, the company's banks; invoice from the till ----
+CREATE PROCEDURE SP_GET_CODEPAGAMENTO_FROM_DESCRIZIONE(IN p_descrizione VARCHAR(100), OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = IFNULL((SELECT CODICE FROM TIPOLOGIEPAGAMENTI WHERE DENOMINAZIONE = TRIM(p_descrizione) LIMIT 1), '');
+END
+GO
+CREATE PROCEDURE SP_SELECT_VETTORE()
+BEGIN
+    SELECT DENOMINAZIONE FROM VETTORI WHERE ELIMINATO = 0 ORDER BY DENOMINAZIONE;
+END
+GO
+CREATE PROCEDURE SP_SELECT_FULL_VETTORE_FROM_DENOMINAZIONE(IN p_denominazione VARCHAR(100))
+BEGIN
+    SELECT CODICE AS CODVETTORE, COGNOME, NOME, TARIFFAVETTORE, VIA, COMUNE, PIVA FROM VETTORI WHERE DENOMINAZIONE = TRIM(p_denominazione);
+END
+GO
+CREATE PROCEDURE SP_BANCHEAPPOGGIO_FROM_CODAZIENDA(IN p_code VARCHAR(16))
+BEGIN
+    SELECT DENOMINAZIONE FROM BANCHE WHERE ELIMINATO = 0 AND (KEYAZ = '' OR KEYAZ = TRIM(p_code)) ORDER BY DENOMINAZIONE;
+END
+GO
+-- an invoice can be made from a till's bill that has goods on it and a positive total
+CREATE PROCEDURE SP_REGISTRATORI_CHECK_EMISSIONE_FATTURA_POSSIBILE(IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), OUT p_result BOOL)
+BEGIN
+    SET p_result = IFNULL((SELECT SUM(ROUND(QUANTITA * PREZZOUNITARIO, 2) + VARIAZIONE) > 0 FROM CONTISCONTRINO
+                           WHERE IDCONTO = p_idConto AND CODPOSTAZIONE = TRIM(p_codPostazione)), 0);
+END
+GO
+-- ---- A130 totals and printed rows of the open bill ----
+-- Prices include VAT. Each VAT band (exempt, 4, 10, 20/22) gives its taxable amount and tax; the
+-- total variation is spread over the lines in proportion (over the exempt ones too only when
+-- @modalityEsente), rounded to @decimali.
+CREATE PROCEDURE SP_CALCOLO_TOTALI_BY_CONTOATTIVO(IN p_contoAttivo BIGINT, IN p_codOperatore VARCHAR(16), IN p_codPostazione VARCHAR(10),
+    IN p_modalityEsente BOOL, IN p_decimali TINYINT UNSIGNED, IN p_variazioneTotale DECIMAL(18,9),
+    OUT p_imponibileEsente DECIMAL(18,9), OUT p_ivaEsente DECIMAL(18,9), OUT p_imponibileDieci DECIMAL(18,9), OUT p_ivaDieci DECIMAL(18,9),
+    OUT p_imponibileVenti DECIMAL(18,9), OUT p_ivaVenti DECIMAL(18,9), OUT p_imponibileQuattro DECIMAL(18,9), OUT p_ivaQuattro DECIMAL(18,9),
+    OUT p_totaleMerce DECIMAL(18,9))
+BEGIN
+    DECLARE v_base DECIMAL(19,4);
+    DECLARE v_d INT DEFAULT IFNULL(p_decimali, 2);
+    DROP TEMPORARY TABLE IF EXISTS DOC_RIGHE_TOT;
+    CREATE TEMPORARY TABLE DOC_RIGHE_TOT AS
+        SELECT IFNULL(a.ALIQUOTAIVA, 22) AS IVA, ROUND(c.QUANTITA * c.PREZZOUNITARIO, 2) + c.VARIAZIONE AS LORDO
+          FROM CONTISCONTRINO c LEFT JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO
+         WHERE c.IDCONTO = p_contoAttivo AND c.CODPOSTAZIONE = TRIM(p_codPostazione);
+    SET p_totaleMerce = ROUND(IFNULL((SELECT SUM(LORDO) FROM DOC_RIGHE_TOT), 0), v_d);
+    SET v_base = IFNULL((SELECT SUM(LORDO) FROM DOC_RIGHE_TOT WHERE IVA > 0 OR IFNULL(p_modalityEsente, 0) = 1), 0);
+    IF v_base <> 0 AND IFNULL(p_variazioneTotale, 0) <> 0 THEN
+        UPDATE DOC_RIGHE_TOT SET LORDO = LORDO * (1 + p_variazioneTotale / v_base) WHERE IVA > 0 OR IFNULL(p_modalityEsente, 0) = 1;
+    END IF;
+    SELECT ROUND(IFNULL(SUM(CASE WHEN IVA = 0 THEN LORDO END), 0), v_d), 0,
+           ROUND(IFNULL(SUM(CASE WHEN IVA = 4 THEN LORDO / 1.04 END), 0), v_d), ROUND(IFNULL(SUM(CASE WHEN IVA = 4 THEN LORDO - LORDO / 1.04 END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA = 10 THEN LORDO / 1.10 END), 0), v_d), ROUND(IFNULL(SUM(CASE WHEN IVA = 10 THEN LORDO - LORDO / 1.10 END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA >= 20 THEN LORDO / (1 + IVA / 100) END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA >= 20 THEN LORDO - LORDO / (1 + IVA / 100) END), 0), v_d)
+      INTO p_imponibileEsente, p_ivaEsente, p_imponibileQuattro, p_ivaQuattro, p_imponibileDieci, p_ivaDieci, p_imponibileVenti, p_ivaVenti
+      FROM DOC_RIGHE_TOT;
+    DROP TEMPORARY TABLE DOC_RIGHE_TOT;
+END
+GO
+-- the open bill's lines as the DDT, invoice and receipt print them (RIGO: line amount, PIVA: VAT rate)
+CREATE PROCEDURE DOC_RIGHE_CONTO(IN p_contoAttivo BIGINT, IN p_codicePostazione VARCHAR(10))
+BEGIN
+    SELECT c.CODARTICOLO, c.DESCRIZIONE, c.QUANTITA, IFNULL(a.MODEVENDITA, 'PZ') AS UNITA, c.PREZZOUNITARIO AS PREZZO, c.VARIAZIONE,
+           ROUND(c.QUANTITA * c.PREZZOUNITARIO, 2) + c.VARIAZIONE AS RIGO, IFNULL(a.ALIQUOTAIVA, 22) AS PIVA
+      FROM CONTISCONTRINO c LEFT JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO
+     WHERE c.IDCONTO = p_contoAttivo AND c.CODPOSTAZIONE = TRIM(p_codicePostazione)
+     ORDER BY c.IDRIGA;
+END
+GO
+CREATE PROCEDURE SP_GET_DDT_EMESSI(IN p_contoAttivo BIGINT, IN p_codiceOperatore VARCHAR(16), IN p_codicePostazione VARCHAR(10))
+BEGIN
+    CALL DOC_RIGHE_CONTO(p_contoAttivo, p_codicePostazione);
+END
+GO
+CREATE PROCEDURE SP_GET_FATTURA_EMESSA(IN p_contoAttivo BIGINT, IN p_codiceOperatore VARCHAR(16), IN p_codicePostazione VARCHAR(10))
+BEGIN
+    CALL DOC_RIGHE_CONTO(p_contoAttivo, p_codicePostazione);
+END
+GO
+CREATE PROCEDURE SP_GET_RICEVUTA_FISCALE(IN p_contoAttivo BIGINT, IN p_codiceOperatore VARCHAR(16), IN p_codicePostazione VARCHAR(10))
+BEGIN
+    CALL DOC_RIGHE_CONTO(p_contoAttivo, p_codicePostazione);
+END
+GO
+CREATE PROCEDURE SP_GET_CARTA_VALORI_EMESSA(IN p_contoAttivo BIGINT, IN p_codiceOperatore VARCHAR(16), IN p_codicePostazione VARCHAR(10))
+BEGIN
+    SELECT c.QUANTITA, c.DESCRIZIONE, c.PREZZOUNITARIO AS VALOREUNITARIO, ROUND(c.QUANTITA * c.PREZZOUNITARIO, 2) + c.VARIAZIONE AS IMPORTO
+      FROM CONTISCONTRINO c WHERE c.IDCONTO = p_contoAttivo AND c.CODPOSTAZIONE = TRIM(p_codicePostazione) ORDER BY c.IDRIGA;
+END
+GO

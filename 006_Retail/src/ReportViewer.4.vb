@@ -322,6 +322,12 @@ Partial Public Class ReportViewer
 
                 Call FillReport()
 
+            ' The issued documents read their rows in FillReport only.
+            Case ElriTor.Values.Report.DDTEMESSI, ElriTor.Values.Report.FATTURAEMESSA, ElriTor.Values.Report.RICEVUTEFISCALI, _
+                 ElriTor.Values.Report.CARTAVALORIEMESSA, ElriTor.Values.Report.BUONIPASTO
+
+                Call FillReport()
+
             Case ElriTor.Values.Report.ContainerDiTrasferimento
 
                 Call FillReport()

@@ -377,42 +377,19 @@ Public Class Values
         FatturaImmediata
         AttestatoVendita
         ' nomi usati dai chiamanti
-        ATTESTATI_EMESSI
-        ATTESTATO
-        CARTEVALORI
-        CARTE_VALORI
-        CASHINVOICE
         CLIENTI
         CarteValoreImmediata
-        CorrNonRisc
-        DDT_EMESSI
-        DELIVERYNOTE
-        FATTURA_IMMEDIATA
-        FATTURE
-        FATTURE_EMESSE
         FatturaDifferita
         FatturaPendente
         FatturaRicevuta
         FatturaRiordinoReg
-        FatturaSemplificata
         Fattura_Differita
-        Fattura_Istantanea
-        INVOICE
         NC
-        NONRISCOSSO
         NotaDiCredito
-        [Nothing]
         ORDINI
         OrdineMerce
-        PATENTINO
-        RICEVUTE
-        RICEVUTE_EMESSE
         SCONTRINI_PARLANTI_EMESSI
-        TICKET
         TicketFiscalePerAzienda
-        U88_PATENTINO
-        U88_To_PAT
-        VENDITE_CARTE_VALORI_EMESSE
         ValBC
         ValDC
         ValDI
@@ -423,6 +400,30 @@ Public Class Values
         ValOL
         ValRF
         ValSC
+        ' one document type under the names A130_Documentistica's steps use (button, procedures, print)
+        DELIVERYNOTE = DDT
+        DDT_EMESSI = DDT
+        [Nothing] = DDT
+        INVOICE = Fattura
+        FATTURE_EMESSE = Fattura
+        FATTURE = Fattura
+        CASHINVOICE = FatturaImmediata
+        FATTURA_IMMEDIATA = FatturaImmediata
+        FatturaSemplificata = FatturaImmediata
+        Fattura_Istantanea = FatturaImmediata
+        TICKET = Ricevuta
+        RICEVUTE_EMESSE = Ricevuta
+        RICEVUTE = Ricevuta
+        PATENTINO = U88_PAT
+        U88_PATENTINO = U88_PAT
+        U88_To_PAT = U88_PAT
+        CARTEVALORI = VenditaCarteValori
+        VENDITE_CARTE_VALORI_EMESSE = VenditaCarteValori
+        CARTE_VALORI = VenditaCarteValori
+        NONRISCOSSO = CorrispettivoNonRiscosso
+        CorrNonRisc = CorrispettivoNonRiscosso
+        ATTESTATO = AttestatoVendita
+        ATTESTATI_EMESSI = AttestatoVendita
     End Enum
 
     ''' <summary>
@@ -605,16 +606,13 @@ Public Class Values
         Bilancio_ComboMagazzino_PeriodoControllo
         Bilancio_ComboMagazzino_Totalizzatori
         Bilancio_Periodo_Controllo
-        CARTA_DI_VALORE_Emesso
         CaricoMissioneEsterno
-        CarteAccreditoEmesse
         ConfezioniGiacenza
         ConfezioniInData
         ContainerDiTrasferimento
         DDT
         DDTEMESSI
         DDT_RIEPILOGO_ORDINI_INTERNI_RICEVUTI
-        DUTY_FREE_MOD_U88_DATA_FAX
         DdtInterni
         ElencoDDT
         ElencoGiacenzaConfezione
@@ -629,10 +627,7 @@ Public Class Values
         FATTUREDIFFERITESEMPLIFICATE
         FatturaDifferita_STAMPA_D
         FatturaDifferita_STAMPA_S
-        Fattura_Buoni_Pasto
-        FatturazioneBuoniPasto
         FatturazioneMensileFornitoriBuoniPasto
-        FattureEmesse
         GIACENZE_ALLA_DATA
         GIACENZE_ALLA_DATA_DETTAGLIATE
         GIACENZE_ALLA_DATA_DETTAGLIATE_FILTRATO
@@ -676,7 +671,6 @@ Public Class Values
         PARANCHINO
         PARANCHINO_ANNULL
         PARANCHINO_ORDINI
-        PATENTINO_Carico
         PreGetFatturaDettagliata
         PreGetFatturaSemplificata
         PreGetOrdiniEsterniDaSaldare
@@ -690,7 +684,6 @@ Public Class Values
         PreGetOrdiniInterniInSpedizione
         PreGetStatistica_Movimenti
         Preddtinterno
-        Preget88
         ProntaPerLaVendita
         ProspettoStoricoDocumenti
         ProspettoStoricoDocumenti_Magazzino
@@ -703,7 +696,6 @@ Public Class Values
         Prospetto_Riassortimenti_Modelli_DataFissa
         Prospetto_Riassortimenti_Modelli_RangeData
         ResendeAttestatoVendita
-        RicevutaFiscale
         RigheRientroSpedizione
         STAMPACHIUSURAFONDOCASSA
         STAMPA_BUONI_PASTO
@@ -722,16 +714,12 @@ Public Class Values
         StatisticaFidelityPerTipoCliente
         StoricoIngressiUscite
         U88PATENTINO_ORDINIINTERNI
-        U88_Carico
-        U88_DATA_FAX
-        U88_Scarico
         VENDITE_IN_CODA
         VENDITE_IN_CODA_DATA
         VenditaAllaData
         VenditaArticoliConfezioni
         VenditaArticoliConfezioni_ALL
         VenditeCatSuddiviseDinamicamente
-        preget88_data_fax
         ' the same report under a caller's name (A130 and ExportReport); last, so no member after it is renumbered
         U88_PATENTINO = U88PATENTINO
         ' the same document reports under the names their callers and ReportViewer's stages use
@@ -740,11 +728,25 @@ Public Class Values
         DDT_EMESSI = DDTEMESSI
         DDT_EMESSO = DDTEMESSI
         DOCUMENTO_DI_TRASPORTO_EMESSO = DDTEMESSI
-        FATTURE_EMESSE = FattureEmesse
-        FATTURA_EMESSA = FattureEmesse
-        CARTE_VALORI_EMESSE = CarteAccreditoEmesse
-        CARTAVALORI_EMESSA = CarteAccreditoEmesse
+        FATTURE_EMESSE = FATTURAEMESSA
+        FATTURA_EMESSA = FATTURAEMESSA
+        CARTE_VALORI_EMESSE = CARTAVALORIEMESSA
+        CARTAVALORI_EMESSA = CARTAVALORIEMESSA
         RICEVUTE_FISCALI = RICEVUTEFISCALI
+        ' one document report under the names ReportViewer's load, procedure, fill and export steps use
+        FattureEmesse = FATTURAEMESSA
+        CARTA_DI_VALORE_Emesso = CARTAVALORIEMESSA
+        CarteAccreditoEmesse = CARTAVALORIEMESSA
+        RicevutaFiscale = RICEVUTEFISCALI
+        PATENTINO_Carico = U88PATENTINO
+        U88_Carico = U88PATENTINO
+        Preget88 = U88PATENTINO
+        U88_Scarico = U88DATAFAX
+        preget88_data_fax = U88DATAFAX
+        U88_DATA_FAX = U88DATAFAX
+        DUTY_FREE_MOD_U88_DATA_FAX = U88DATAFAX
+        Fattura_Buoni_Pasto = BUONIPASTO
+        FatturazioneBuoniPasto = BUONIPASTO
     End Enum
 
     Public Enum TipoAccessorio

@@ -1,0 +1,89 @@
+Imports System.IO
+Imports System.Text
+Imports System.Windows.Forms
+Imports System.Data.SqlClient
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' Documents issued from the till's bill (A130_Documentistica as A012_Scontrino opens it, in
+''' insert mode with the customer and the bill), printed through ReportViewer and exported to PDF.
+''' </summary>
+Public Class DocumentiTests
+
+    Private Shared _chiudiVisori As Timer
+
+    ''' <summary>Closes each print preview once it has loaded (the user closing the viewer).</summary>
+    Friend Shared Sub ChiudiAnteprime()
+        If _chiudiVisori IsNot Nothing Then Return
+        _chiudiVisori = New Timer With {.Interval = 100}
+        AddHandler _chiudiVisori.Tick, Sub()
+                                           For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                               If f.Visible AndAlso f.Modal AndAlso (TypeOf f Is ReportViewer OrElse TypeOf f Is NuovaReportViewer) Then f.Close()
+                                           Next
+                                       End Sub
+        _chiudiVisori.Start()
+    End Sub
+
+    ''' <summary>A customer and a bill of two lines (22% and 10% VAT) on this workstation.</summary>
+    Friend Shared Function ContoConDueRighe(ByRef cliente As String) As Long
+        Dim n As Long = Now.Ticks Mod 1000000000L
+        cliente = "CLD" & n
+        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, VIA) VALUES (@p0, @p1, 'Via Roma 1')", cliente, "Bar Centrale " & n)
+        For Each a In {New Object() {"ADA" & n, "Caffe in grani", 22, 2, 5.5}, New Object() {"ADB" & n, "Brioche", 10, 3, 1.2}}
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ALIQUOTAIVA) VALUES (@p0, @p1, @p2)", a(0), a(1), a(2))
+            Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODOPERATORE, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO) " &
+                      "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)", n, AppParameters.Postazione, Libreria_Impostazioni._VG_UTENTE_codice, a(0), a(1), a(3), a(4))
+        Next
+        Return n
+    End Function
+
+    Friend Shared Function Valore(ByVal testo As String, ParamArray valori() As Object) As Object
+        Using cn As New SqlConnection(GestioneDB.getStringConnection())
+            cn.Open()
+            Using cmd As New SqlCommand(testo, cn)
+                For i As Integer = 0 To valori.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valori(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    Private Shared Function Documentistica(ByVal cliente As String, ByVal conto As Long) As A130_Documentistica
+        Dim f As New A130_Documentistica(Nothing, Nothing, 0, 0, True)
+        f.CodCliente = cliente
+        f.ContoAttivo = CInt(conto)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub DdtDalConto_RegistraNumeroContatoreEPdf()
+        Banco.Prepara()
+        ChiudiAnteprime()
+        Dim cliente As String = Nothing
+        Dim conto As Long = ContoConDueRighe(cliente)
+        Dim f As A130_Documentistica = Documentistica(cliente, conto)
+        Banco.Clic(f, "_rbDDT")
+        Dim numero As String = Campo(Of TextBox)(f, "_txtNumeroDoc").Text
+        Banco.Clic(f, "_bnRegistra")
+        Assert.True(f.IsMakeDocument, String.Join(" | ", Banco.Messaggi))
+        Assert.Equal(CLng(numero), CLng(Valore("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0 AND TIPO = 'DDT'", f.CodDocumento)))
+        Assert.Equal(CInt(Valore("SELECT PROGID FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", f.CodDocumento)), CInt(Valore("SELECT PROGID FROM CONTATORI_DOCUMENTI WHERE TIPO = 'DDT'")))
+        Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "DDT_EMESSI", numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")
+        Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+        File.Delete(pdf)
+        Assert.Contains("SP_GET_DDT_EMESSI \(2 rows\)", testo)
+        Assert.Contains("Brioche | 3 | PZ | 1.2 | 0 | 3.6 | 10", testo)
+        Assert.Contains("DestinatarioR1 = Bar Centrale", testo)
+        Assert.Contains("TotaleImponibile = 12.29", testo)
+
+        ' the next DDT of the same bill takes the next number
+        Using g As A130_Documentistica = Documentistica(cliente, conto)
+            Banco.Clic(g, "_rbDDT")
+            Assert.Equal(CLng(numero) + 1, CLng(Campo(Of TextBox)(g, "_txtNumeroDoc").Text))
+        End Using
+    End Sub
+End Class
