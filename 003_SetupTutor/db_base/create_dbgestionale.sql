@@ -5174,13 +5174,19 @@ BEGIN
     SELECT CODICE, DESCRIZIONE, CAP, PROV, PREF FROM COMUNE WHERE CODICE = RTRIM(p_code);
 END
 GO
--- the customer as the documents print it (CLIENTI.COMUNE holds the town's code)
+-- the customer as the documents print it (CLIENTI.COMUNE holds the town's code) and as ElriTor's
+-- Entita_Cliente reads it (with its bank agency and type)
 CREATE PROCEDURE SP_SELECT_FULL_CLIENTE_FROM_CODICE(IN p_code VARCHAR(16))
 BEGIN
-    SELECT CODICE, DENOMINAZIONE, COGNOME, NOME, NOMEBREVE, CODFISC AS CODICEFISCALE, MAIL AS INDIRIZZOMAIL, COMUNE AS CODICECOMUNE,
-           PIVA, CODPAGAMENTO AS CODICEPAGAMENTO, VIA, '' AS FRAZIONE, SCONTO, MAGGIORAZIONE, ALIQSCONTO, ALIQMAGGIORAZIONE,
-           ANNOTAZIONI AS NOTE, TELEFONO, FAX, IBAN
-    FROM CLIENTI WHERE CODICE = RTRIM(p_code);
+    SELECT c.CODICE, c.DENOMINAZIONE, c.COGNOME, c.NOME, c.NOMEBREVE, c.CODFISC AS CODICEFISCALE, c.MAIL AS INDIRIZZOMAIL, c.COMUNE AS CODICECOMUNE,
+           c.PIVA, c.CODPAGAMENTO AS CODICEPAGAMENTO, c.VIA, '' AS FRAZIONE, c.SCONTO, c.MAGGIORAZIONE, c.ALIQSCONTO, c.ALIQMAGGIORAZIONE,
+           c.ANNOTAZIONI AS NOTE, c.TELEFONO, c.FAX, c.IBAN, c.INRIORDINO AS INORDINE, c.NONINAUTOMATICO, c.NUMEROCELLULARE, c.CONTOCORRENTE,
+           c.CIN, c.WEB, c.BBAN, c.CODAGENZIA, IFNULL(b.ABI, '') AS ABI, IFNULL(b.CODICE, '') AS CODBANCA, IFNULL(ag.CAB, '') AS CAB,
+           IFNULL(t.DENOMINAZIONE, '') AS TIPOLOGIECLIENTI, c.DATADINASCITA
+    FROM CLIENTI c LEFT JOIN AGENZIEBANCARIE ag ON ag.CODICE = c.CODAGENZIA
+         LEFT JOIN BANCHE b ON b.CODICE = (SELECT MIN(CODBANCA) FROM BANCHE_AGENZIE WHERE CODAGENZIA = c.CODAGENZIA)
+         LEFT JOIN TIPOLOGIECLIENTI t ON t.CODICE = c.CODTIPOLOGIA
+    WHERE c.CODICE = RTRIM(p_code);
 END
 GO
 -- the bank of a customer's agency, printed on invoices
@@ -6692,9 +6698,10 @@ BEGIN
     INSERT INTO CONTATORI_DOCUMENTI (TIPO, PROGID) VALUES (p_tipo, p_count) ON DUPLICATE KEY UPDATE PROGID = p_count;
 END
 GO
--- the document's code: radix, company, progressive id (3 + 3 + 10 characters)
-CREATE FUNCTION DOC_CODICE(p_key VARCHAR(3), p_keyaz VARCHAR(3), p_progid INT) RETURNS VARCHAR(16) DETERMINISTIC
-RETURN CONCAT(RTRIM(IFNULL(p_key, '')), RTRIM(IFNULL(p_keyaz, '')), LPAD(p_progid, 10, '0'))
+-- the document's code: radix, company, the type's initial, progressive id (3 + 3 + 1 + 9 characters)
+CREATE FUNCTION DOC_CODICE(p_key VARCHAR(3), p_keyaz VARCHAR(3), p_tipo VARCHAR(20), p_progid INT) RETURNS VARCHAR(16) DETERMINISTIC
+RETURN CONCAT(RTRIM(IFNULL(p_key, '')), RTRIM(IFNULL(p_keyaz, '')), IF(p_tipo = 'ATTESTATO_EMESSO', 'E', IF(p_tipo = 'CNR', 'N', LEFT(p_tipo, 1))),
+              LPAD(p_progid, 9, '0'))
 GO
 CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_DDT(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('DDT', p_codAzienda, p_nextId); END
 GO
@@ -6741,7 +6748,7 @@ CREATE PROCEDURE SP_INSERT_DDT_EMESSI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3)
     IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
     IN p_eliminato BOOL, IN p_riferimentoscontrino VARCHAR(50), IN p_note VARCHAR(255), OUT p_code VARCHAR(16))
 BEGIN
-    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'DDT', p_progid);
     INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO, RIFERIMENTOSCONTRINO, NOTE)
     VALUES (p_code, 'DDT', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
             TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0), IFNULL(p_riferimentoscontrino, ''), IFNULL(p_note, ''));
@@ -6751,7 +6758,7 @@ CREATE PROCEDURE SP_INSERT_FATTURE_EMESSE(IN p_key VARCHAR(3), IN p_keyaz VARCHA
     IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
     IN p_eliminato BOOL, OUT p_code VARCHAR(16))
 BEGIN
-    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'FATTURA', p_progid);
     INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
     VALUES (p_code, 'FATTURA', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
             TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
@@ -6761,7 +6768,7 @@ CREATE PROCEDURE SP_INSERT_RICEVUTEFISCALI(IN p_key VARCHAR(3), IN p_keyaz VARCH
     IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
     IN p_eliminato BOOL, OUT p_code VARCHAR(16))
 BEGIN
-    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'RICEVUTA', p_progid);
     INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
     VALUES (p_code, 'RICEVUTA', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
             TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
@@ -6771,7 +6778,7 @@ CREATE PROCEDURE SP_INSERT_VENDITECARTEVALORI(IN p_key VARCHAR(3), IN p_keyaz VA
     IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
     IN p_eliminato BOOL, OUT p_code VARCHAR(16))
 BEGIN
-    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'CARTEVALORI', p_progid);
     INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
     VALUES (p_code, 'CARTEVALORI', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
             TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
@@ -6781,7 +6788,7 @@ CREATE PROCEDURE SP_INSERT_ATTESTATIVENDITA(IN p_key VARCHAR(3), IN p_keyaz VARC
     IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
     IN p_eliminato BOOL, OUT p_code VARCHAR(16))
 BEGIN
-    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'ATTESTATO', p_progid);
     INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
     VALUES (p_code, 'ATTESTATO', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
             TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
@@ -6791,7 +6798,7 @@ CREATE PROCEDURE SP_INSERT_ATTESTATIVENDITA_EMESSI(IN p_key VARCHAR(3), IN p_key
     IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
     IN p_eliminato BOOL, OUT p_code VARCHAR(16))
 BEGIN
-    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'ATTESTATO_EMESSO', p_progid);
     INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
     VALUES (p_code, 'ATTESTATO_EMESSO', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero,
             p_data, TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
@@ -6801,7 +6808,7 @@ CREATE PROCEDURE SP_INSERT_U88PATENTINO(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(
     IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
     IN p_eliminato BOOL, OUT p_code VARCHAR(16))
 BEGIN
-    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'U88', p_progid);
     INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
     VALUES (p_code, 'U88', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
             TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
@@ -6811,7 +6818,7 @@ CREATE PROCEDURE SP_INSERT_CORRISPETTIVINONRISCOSSI(IN p_key VARCHAR(3), IN p_ke
     IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
     IN p_eliminato BOOL, IN p_riferimentoscontrino VARCHAR(50), IN p_note VARCHAR(255), OUT p_code VARCHAR(16))
 BEGIN
-    SET p_code = DOC_CODICE(p_key, p_keyaz, p_progid);
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'CNR', p_progid);
     INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO, RIFERIMENTOSCONTRINO, NOTE)
     VALUES (p_code, 'CNR', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
             TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0), IFNULL(p_riferimentoscontrino, ''), IFNULL(p_note, ''));
@@ -6907,5 +6914,36 @@ CREATE PROCEDURE SP_GET_CARTA_VALORI_EMESSA(IN p_contoAttivo BIGINT, IN p_codice
 BEGIN
     SELECT c.QUANTITA, c.DESCRIZIONE, c.PREZZOUNITARIO AS VALOREUNITARIO, ROUND(c.QUANTITA * c.PREZZOUNITARIO, 2) + c.VARIAZIONE AS IMPORTO
       FROM CONTISCONTRINO c WHERE c.IDCONTO = p_contoAttivo AND c.CODPOSTAZIONE = TRIM(p_codicePostazione) ORDER BY c.IDRIGA;
+END
+GO
+-- ---- U88 licence form of the open bill: ReportViewer's pre-get fills the buffer (totals out),
+-- SP_GET_U88_PATENTINO prints it three articles to a row (DENn, KGn, IMPn) ----
+CREATE TABLE U88_PATENTINO_BUFFER (
+    N INT NOT NULL PRIMARY KEY,
+    DEN VARCHAR(1000) NOT NULL,
+    KG DOUBLE NOT NULL DEFAULT 0,
+    IMP DOUBLE NOT NULL DEFAULT 0
+)
+GO
+CREATE PROCEDURE SP_PREGET_U88_PATENTINO(IN p_idconto BIGINT, IN p_codOperatore VARCHAR(16), IN p_codPostazione VARCHAR(10),
+    OUT p_qTotKg DOUBLE, OUT p_impTot DOUBLE)
+BEGIN
+    DELETE FROM U88_PATENTINO_BUFFER;
+    INSERT INTO U88_PATENTINO_BUFFER (N, DEN, KG, IMP)
+    SELECT ROW_NUMBER() OVER (ORDER BY c.IDRIGA), c.DESCRIZIONE, ROUND(c.QUANTITA * IFNULL(a.PESO, 0), 3),
+           ROUND(c.QUANTITA * c.PREZZOUNITARIO, 2) + c.VARIAZIONE
+      FROM CONTISCONTRINO c LEFT JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO
+     WHERE c.IDCONTO = p_idconto AND c.CODPOSTAZIONE = TRIM(p_codPostazione);
+    SELECT ROUND(IFNULL(SUM(KG), 0), 3), ROUND(IFNULL(SUM(IMP), 0), 2) INTO p_qTotKg, p_impTot FROM U88_PATENTINO_BUFFER;
+END
+GO
+CREATE PROCEDURE SP_GET_U88_PATENTINO()
+BEGIN
+    SELECT MAX(CASE WHEN MOD(N - 1, 3) = 0 THEN DEN END) AS DEN1, MAX(CASE WHEN MOD(N - 1, 3) = 0 THEN CAST(KG AS CHAR) END) AS KG1,
+           MAX(CASE WHEN MOD(N - 1, 3) = 0 THEN CAST(IMP AS CHAR) END) AS IMP1, MAX(CASE WHEN MOD(N - 1, 3) = 1 THEN DEN END) AS DEN2,
+           MAX(CASE WHEN MOD(N - 1, 3) = 1 THEN CAST(KG AS CHAR) END) AS KG2, MAX(CASE WHEN MOD(N - 1, 3) = 1 THEN CAST(IMP AS CHAR) END) AS IMP2,
+           MAX(CASE WHEN MOD(N - 1, 3) = 2 THEN DEN END) AS DEN3, MAX(CASE WHEN MOD(N - 1, 3) = 2 THEN CAST(KG AS CHAR) END) AS KG3,
+           MAX(CASE WHEN MOD(N - 1, 3) = 2 THEN CAST(IMP AS CHAR) END) AS IMP3
+      FROM U88_PATENTINO_BUFFER GROUP BY FLOOR((N - 1) / 3) ORDER BY FLOOR((N - 1) / 3);
 END
 GO

@@ -86,4 +86,39 @@ Public Class DocumentiTests
             Assert.Equal(CLng(numero) + 1, CLng(Campo(Of TextBox)(g, "_txtNumeroDoc").Text))
         End Using
     End Sub
+    ''' <summary>Invoice and fiscal receipt of the same kind of bill: each its own numbering, rows and folder.</summary>
+    <Fact>
+    Public Sub FatturaERicevuta_RegistranoEStampanoIlConto()
+        Banco.Prepara()
+        ChiudiAnteprime()
+        For Each doc In {New String() {"_rbFattura", "FATTURA", "FATTURE_EMESSE", "SP_GET_FATTURA_EMESSA"}, New String() {"_rbRicevuta", "RICEVUTA", "RICEVUTE_FISCALI", "SP_GET_RICEVUTA_FISCALE"}}
+            Dim cliente As String = Nothing
+            Dim conto As Long = ContoConDueRighe(cliente)
+            Dim f As A130_Documentistica = Documentistica(cliente, conto)
+            Banco.Clic(f, doc(0))
+            Dim numero As String = Campo(Of TextBox)(f, "_txtNumeroDoc").Text
+            Banco.Clic(f, "_bnRegistra")
+            Assert.True(f.IsMakeDocument, doc(1) & ": " & String.Join(" | ", Banco.Messaggi))
+            Assert.Equal(doc(1), CStr(Valore("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0 AND NUMERO = @p1", f.CodDocumento, CInt(numero))))
+            Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", doc(2), numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")
+            Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+            File.Delete(pdf)
+            Assert.Contains(doc(3) & " \(2 rows\)", testo)
+            Assert.Contains("Caffe in grani | 2 | PZ | 5.5 | 0 | 11 | 22", testo)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub NumeroInferioreAllUltimo_NonRegistra()
+        Banco.Prepara()
+        Dim cliente As String = Nothing
+        Dim conto As Long = ContoConDueRighe(cliente)
+        Using f As A130_Documentistica = Documentistica(cliente, conto)
+            Banco.Clic(f, "_rbDDT")
+            Campo(Of TextBox)(f, "_txtNumeroDoc").Text = "0"
+            Banco.Clic(f, "_bnRegistra")
+            Assert.False(f.IsMakeDocument)
+            Assert.Contains("Numero Documento Inferiore all'Ultimo Emesso.", Banco.Messaggi)
+        End Using
+    End Sub
 End Class
