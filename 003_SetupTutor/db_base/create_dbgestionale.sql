@@ -6947,3 +6947,177 @@ BEGIN
       FROM U88_PATENTINO_BUFFER GROUP BY FLOOR((N - 1) / 3) ORDER BY FLOOR((N - 1) / 3);
 END
 GO
+-- ---- A131 deferred invoicing of a customer's DDTs (and A010's automatic invoicing) ----
+-- A DDT's goods are the sale the till closed with the DDT's code (SCONTRINI.CODDOCUMENTO), the
+-- customer is that sale's. ESCLUSO keeps a DDT out of the next invoice; CODFATTURA is the invoice
+-- that took it.
+ALTER TABLE DOCUMENTI_EMESSI ADD COLUMN ESCLUSO BOOL NOT NULL DEFAULT 0
+GO
+CREATE VIEW V_RIGHE_DOCUMENTI AS
+SELECT d.CODICE AS CODDOCUMENTO, d.TIPO, d.NUMERO, d.DATA, d.CODAZIENDA, d.ESCLUSO, d.ELIMINATO, d.CODFATTURA,
+       s.CODCLIENTE, r.ID AS IDRIGA, r.CODARTICOLO, r.DESCRIZIONE, r.QUANTITA, IFNULL(a.MODEVENDITA, 'PZ') AS UDM, r.PREZZOUNITARIO,
+       r.VARIAZIONE, r.IMPORTO, IFNULL(a.ALIQUOTAIVA, 22) AS IVA
+  FROM DOCUMENTI_EMESSI d JOIN SCONTRINI s ON s.CODDOCUMENTO = d.CODICE
+       JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE LEFT JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO
+GO
+-- the documents of a type still to be invoiced for a customer and period (@esclusi: the excluded too)
+CREATE PROCEDURE DOC_DA_FATTURARE(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3),
+    IN p_esclusi BOOL, IN p_codcliente VARCHAR(16))
+BEGIN
+    SELECT d.CODICE, d.NUMERO, d.DATA, d.ESCLUSO, IFNULL(SUM(r.IMPORTO), 0) AS TOTALE
+      FROM DOCUMENTI_EMESSI d JOIN SCONTRINI s ON s.CODDOCUMENTO = d.CODICE LEFT JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE
+     WHERE d.TIPO = p_tipo AND d.CODAZIENDA = TRIM(p_codazienda) AND d.ELIMINATO = 0 AND d.CODFATTURA IS NULL
+       AND s.CODCLIENTE = TRIM(p_codcliente) AND DATE(d.DATA) BETWEEN DATE(p_dataInizio) AND DATE(p_dataFine)
+       AND (d.ESCLUSO = 0 OR IFNULL(p_esclusi, 0) = 1)
+     GROUP BY d.CODICE, d.NUMERO, d.DATA, d.ESCLUSO ORDER BY d.NUMERO;
+END
+GO
+CREATE PROCEDURE SP_SELECT_DDT_EMESSI_FOR_FATTURA_DIFFERITA(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3), IN p_esclusi BOOL, IN p_codcliente VARCHAR(16))
+BEGIN
+    CALL DOC_DA_FATTURARE('DDT', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_esclusi, p_codcliente);
+END
+GO
+CREATE PROCEDURE SP_SELECT_ATTESTATIPARZIALI_FOR_EMISSIONEATTESTATI(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3), IN p_esclusi BOOL, IN p_codcliente VARCHAR(16))
+BEGIN
+    CALL DOC_DA_FATTURARE('ATTESTATO', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_esclusi, p_codcliente);
+END
+GO
+-- totals per VAT band of the documents DOC_DA_FATTURARE selects (not the excluded ones);
+-- @IVA2122: 1 with goods at 21%, 2 at 22%, 3 with both
+CREATE PROCEDURE DOC_TOTALI_DA_FATTURARE(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3),
+    IN p_codcliente VARCHAR(16), IN p_decimali TINYINT UNSIGNED,
+    OUT p_imponibileEsente DECIMAL(18,9), OUT p_ivaEsente DECIMAL(18,9), OUT p_imponibileDieci DECIMAL(18,9), OUT p_ivaDieci DECIMAL(18,9),
+    OUT p_imponibileVenti DECIMAL(18,9), OUT p_ivaVenti DECIMAL(18,9), OUT p_imponibileQuattro DECIMAL(18,9), OUT p_ivaQuattro DECIMAL(18,9),
+    OUT p_totaleMerce DECIMAL(18,9), OUT p_varSuTotale DECIMAL(18,9), OUT p_IVA2122 TINYINT UNSIGNED)
+BEGIN
+    DECLARE v_d INT DEFAULT IFNULL(p_decimali, 2);
+    SELECT ROUND(IFNULL(SUM(CASE WHEN IVA = 0 THEN IMPORTO END), 0), v_d), 0,
+           ROUND(IFNULL(SUM(CASE WHEN IVA = 4 THEN IMPORTO / 1.04 END), 0), v_d), ROUND(IFNULL(SUM(CASE WHEN IVA = 4 THEN IMPORTO - IMPORTO / 1.04 END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA = 10 THEN IMPORTO / 1.10 END), 0), v_d), ROUND(IFNULL(SUM(CASE WHEN IVA = 10 THEN IMPORTO - IMPORTO / 1.10 END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA >= 20 THEN IMPORTO / (1 + IVA / 100) END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA >= 20 THEN IMPORTO - IMPORTO / (1 + IVA / 100) END), 0), v_d),
+           ROUND(IFNULL(SUM(IMPORTO), 0), v_d), ROUND(IFNULL(SUM(VARIAZIONE), 0), v_d),
+           IF(SUM(IVA = 21) > 0, 1, 0) + IF(SUM(IVA = 22) > 0, 2, 0)
+      INTO p_imponibileEsente, p_ivaEsente, p_imponibileQuattro, p_ivaQuattro, p_imponibileDieci, p_ivaDieci, p_imponibileVenti, p_ivaVenti,
+           p_totaleMerce, p_varSuTotale, p_IVA2122
+      FROM V_RIGHE_DOCUMENTI
+     WHERE TIPO = p_tipo AND CODAZIENDA = TRIM(p_codazienda) AND ELIMINATO = 0 AND ESCLUSO = 0 AND CODFATTURA IS NULL
+       AND CODCLIENTE = TRIM(p_codcliente) AND DATE(DATA) BETWEEN DATE(p_dataInizio) AND DATE(p_dataFine);
+    SET p_IVA2122 = IFNULL(p_IVA2122, 0);
+END
+GO
+CREATE PROCEDURE SP_CALCOLO_TOTALI_FOR_FATTURA_DIFFERITA(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3),
+    IN p_modalityEsente BOOL, IN p_codcliente VARCHAR(16), IN p_decimali TINYINT UNSIGNED,
+    OUT p_imponibileEsente DECIMAL(18,9), OUT p_ivaEsente DECIMAL(18,9), OUT p_imponibileDieci DECIMAL(18,9), OUT p_ivaDieci DECIMAL(18,9),
+    OUT p_imponibileVenti DECIMAL(18,9), OUT p_ivaVenti DECIMAL(18,9), OUT p_imponibileQuattro DECIMAL(18,9), OUT p_ivaQuattro DECIMAL(18,9),
+    OUT p_totaleMerce DECIMAL(18,9), OUT p_varSuTotale DECIMAL(18,9), OUT p_IVA2122 TINYINT UNSIGNED)
+BEGIN
+    CALL DOC_TOTALI_DA_FATTURARE('DDT', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_codcliente, p_decimali, p_imponibileEsente,
+        p_ivaEsente, p_imponibileDieci, p_ivaDieci, p_imponibileVenti, p_ivaVenti, p_imponibileQuattro, p_ivaQuattro, p_totaleMerce, p_varSuTotale, p_IVA2122);
+END
+GO
+CREATE PROCEDURE SP_CALCOLO_TOTALI_FOR_EMISSIONEATTESTATO(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3),
+    IN p_modalityEsente BOOL, IN p_codcliente VARCHAR(16), IN p_decimali TINYINT UNSIGNED,
+    OUT p_imponibileEsente DECIMAL(18,9), OUT p_ivaEsente DECIMAL(18,9), OUT p_imponibileDieci DECIMAL(18,9), OUT p_ivaDieci DECIMAL(18,9),
+    OUT p_imponibileVenti DECIMAL(18,9), OUT p_ivaVenti DECIMAL(18,9), OUT p_imponibileQuattro DECIMAL(18,9), OUT p_ivaQuattro DECIMAL(18,9),
+    OUT p_totaleMerce DECIMAL(18,9), OUT p_varSuTotale DECIMAL(18,9))
+BEGIN
+    DECLARE v_iva2122 TINYINT UNSIGNED;
+    CALL DOC_TOTALI_DA_FATTURARE('ATTESTATO', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_codcliente, p_decimali, p_imponibileEsente,
+        p_ivaEsente, p_imponibileDieci, p_ivaDieci, p_imponibileVenti, p_ivaVenti, p_imponibileQuattro, p_ivaQuattro, p_totaleMerce, p_varSuTotale, v_iva2122);
+END
+GO
+-- excluding / including one document (A131's buttons)
+CREATE PROCEDURE SP_UPDATE_DDT_EMESSI(IN p_codazienda VARCHAR(16), IN p_codDdt VARCHAR(16), IN p_codOpertore VARCHAR(16), IN p_codFattura VARCHAR(16),
+    IN p_escluso BOOL, IN p_fatturato BOOL, IN p_eliminato BOOL)
+BEGIN
+    UPDATE DOCUMENTI_EMESSI SET ESCLUSO = IFNULL(p_escluso, 0), ELIMINATO = IFNULL(p_eliminato, 0)
+     WHERE CODICE = TRIM(p_codDdt) AND TIPO = 'DDT' AND CODFATTURA IS NULL;
+END
+GO
+CREATE PROCEDURE SP_UPDATE_ATTESTATIVENDITA(IN p_codazienda VARCHAR(16), IN p_codDdt VARCHAR(16), IN p_codOpertore VARCHAR(16), IN p_codFattura VARCHAR(16),
+    IN p_escluso BOOL, IN p_fatturato BOOL, IN p_eliminato BOOL)
+BEGIN
+    UPDATE DOCUMENTI_EMESSI SET ESCLUSO = IFNULL(p_escluso, 0), ELIMINATO = IFNULL(p_eliminato, 0)
+     WHERE CODICE = TRIM(p_codDdt) AND TIPO = 'ATTESTATO' AND CODFATTURA IS NULL;
+END
+GO
+-- the invoice (or issued certificate) @codFattura takes the documents still to invoice of the
+-- customer and period; it gets their customer
+CREATE PROCEDURE DOC_FATTURA_DOCUMENTI(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3),
+    IN p_codFattura VARCHAR(16), IN p_codcliente VARCHAR(16))
+BEGIN
+    UPDATE DOCUMENTI_EMESSI d SET d.CODFATTURA = TRIM(p_codFattura)
+     WHERE d.TIPO = p_tipo AND d.CODAZIENDA = TRIM(p_codazienda) AND d.ELIMINATO = 0 AND d.ESCLUSO = 0 AND d.CODFATTURA IS NULL
+       AND DATE(d.DATA) BETWEEN DATE(p_dataInizio) AND DATE(p_dataFine)
+       AND EXISTS (SELECT 1 FROM SCONTRINI s WHERE s.CODDOCUMENTO = d.CODICE AND s.CODCLIENTE = TRIM(p_codcliente));
+    UPDATE DOCUMENTI_EMESSI SET CODCLIENTE = TRIM(p_codcliente) WHERE CODICE = TRIM(p_codFattura);
+END
+GO
+CREATE PROCEDURE SP_UPDATE_DDT_EMESSI_FROM_CODFATTURA(IN p_codazienda VARCHAR(16), IN p_codOpertore VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3), IN p_escluso BOOL, IN p_fatturato BOOL, IN p_codFattura VARCHAR(16), IN p_eliminato BOOL, IN p_codcliente VARCHAR(16))
+BEGIN
+    CALL DOC_FATTURA_DOCUMENTI('DDT', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_codFattura, p_codcliente);
+END
+GO
+CREATE PROCEDURE SP_UPDATE_ATTESTATIVENDITA_FROM_CODATTESTATOEMESSO(IN p_codazienda VARCHAR(16), IN p_codOpertore VARCHAR(16),
+    IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3), IN p_escluso BOOL, IN p_fatturato BOOL, IN p_codFattura VARCHAR(16),
+    IN p_eliminato BOOL, IN p_codcliente VARCHAR(16))
+BEGIN
+    CALL DOC_FATTURA_DOCUMENTI('ATTESTATO', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_codFattura, p_codcliente);
+END
+GO
+CREATE PROCEDURE SP_FATTURAZIONE_AUTOMATICA_CHECK_ESISTENZA_DDT(IN p_codcliente VARCHAR(16), IN p_codAzienda VARCHAR(16), IN p_datainizio DATETIME(3),
+    IN p_datafine DATETIME(3), OUT p_esito INT)
+BEGIN
+    SET p_esito = (SELECT COUNT(*) FROM DOCUMENTI_EMESSI d
+                    WHERE d.TIPO = 'DDT' AND d.CODAZIENDA = TRIM(p_codAzienda) AND d.ELIMINATO = 0 AND d.ESCLUSO = 0 AND d.CODFATTURA IS NULL
+                      AND DATE(d.DATA) BETWEEN DATE(p_datainizio) AND DATE(p_datafine)
+                      AND EXISTS (SELECT 1 FROM SCONTRINI s WHERE s.CODDOCUMENTO = d.CODICE AND s.CODCLIENTE = TRIM(p_codcliente)));
+END
+GO
+-- the deferred invoice's rows (SETDATI RPT_FATTURASEMPLIFICATA / RPT_FATTURADETTAGLIATA, MIVODOR
+-- SP_READ_FATTURA_DIFFERITA): simplified sums each article over the DDTs, detailed lists each DDT's
+-- lines under the DDT (NOTE); amounts as text with @decimali decimals
+CREATE TABLE FATTURA_DIFFERITA_BUFFER (
+    N INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    CODICE VARCHAR(16) NOT NULL, DESCRIZIONE VARCHAR(1000) NOT NULL DEFAULT '', QUANTITA VARCHAR(30) NOT NULL DEFAULT '',
+    UDM VARCHAR(5) NOT NULL DEFAULT '', PREUNI VARCHAR(30) NOT NULL DEFAULT '', VARRIGO VARCHAR(30) NOT NULL DEFAULT '',
+    TOTRIGO VARCHAR(30) NOT NULL DEFAULT '', IVA VARCHAR(10) NOT NULL DEFAULT '', NOTE VARCHAR(255) NOT NULL DEFAULT ''
+)
+GO
+CREATE PROCEDURE SP_PRE_GET_STAMPA_FATTURA_DIFFERITA_SEMPLIFICATA(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3), IN p_codcliente VARCHAR(16), IN p_decimali TINYINT UNSIGNED)
+BEGIN
+    DECLARE v_d INT DEFAULT IFNULL(p_decimali, 2);
+    DELETE FROM FATTURA_DIFFERITA_BUFFER;
+    INSERT INTO FATTURA_DIFFERITA_BUFFER (CODICE, DESCRIZIONE, QUANTITA, UDM, PREUNI, VARRIGO, TOTRIGO, IVA)
+    SELECT CODARTICOLO, MAX(DESCRIZIONE), CAST(SUM(QUANTITA) + 0 AS CHAR), MAX(UDM), CAST(ROUND(PREZZOUNITARIO, v_d) AS CHAR),
+           CAST(ROUND(SUM(VARIAZIONE), v_d) AS CHAR), CAST(ROUND(SUM(IMPORTO), v_d) AS CHAR), CAST(IVA + 0 AS CHAR)
+      FROM V_RIGHE_DOCUMENTI
+     WHERE TIPO = 'DDT' AND CODAZIENDA = TRIM(p_codazienda) AND ELIMINATO = 0 AND ESCLUSO = 0 AND CODFATTURA IS NULL
+       AND CODCLIENTE = TRIM(p_codcliente) AND DATE(DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca)
+     GROUP BY CODARTICOLO, PREZZOUNITARIO, IVA ORDER BY MAX(DESCRIZIONE);
+END
+GO
+CREATE PROCEDURE SP_PRE_GET_STAMPA_FATTURA_DIFFERITA_DETTAGLIATA(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3), IN p_codcliente VARCHAR(16), IN p_decimali TINYINT UNSIGNED)
+BEGIN
+    DECLARE v_d INT DEFAULT IFNULL(p_decimali, 2);
+    DELETE FROM FATTURA_DIFFERITA_BUFFER;
+    INSERT INTO FATTURA_DIFFERITA_BUFFER (CODICE, DESCRIZIONE, QUANTITA, UDM, PREUNI, VARRIGO, TOTRIGO, IVA, NOTE)
+    SELECT CODARTICOLO, DESCRIZIONE, CAST(QUANTITA + 0 AS CHAR), UDM, CAST(ROUND(PREZZOUNITARIO, v_d) AS CHAR), CAST(ROUND(VARIAZIONE, v_d) AS CHAR),
+           CAST(ROUND(IMPORTO, v_d) AS CHAR), CAST(IVA + 0 AS CHAR), CONCAT('DDT n. ', NUMERO, ' del ', DATE_FORMAT(DATA, '%d/%m/%Y'))
+      FROM V_RIGHE_DOCUMENTI
+     WHERE TIPO = 'DDT' AND CODAZIENDA = TRIM(p_codazienda) AND ELIMINATO = 0 AND ESCLUSO = 0 AND CODFATTURA IS NULL
+       AND CODCLIENTE = TRIM(p_codcliente) AND DATE(DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca)
+     ORDER BY NUMERO, IDRIGA;
+END
+GO
+CREATE PROCEDURE SP_READ_FATTURA_DIFFERITA()
+BEGIN
+    SELECT CODICE, DESCRIZIONE, QUANTITA, UDM, PREUNI, VARRIGO, TOTRIGO, IVA, NOTE FROM FATTURA_DIFFERITA_BUFFER ORDER BY N;
+END
+GO
