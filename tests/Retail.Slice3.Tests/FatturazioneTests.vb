@@ -67,4 +67,83 @@ Public Class FatturazioneTests
         End Using
         Assert.Equal(prima, DocumentiTests.Valore("SELECT COUNT(*) FROM DOCUMENTI_EMESSI WHERE TIPO = 'FATTURA'"))
     End Sub
+
+    ''' <summary>
+    ''' The unattended invoicing A010's timer starts for a scheduled customer: invoice, its PDF in the
+    ''' customer's folder, the PDF mailed through the local SMTP peer, a history row.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturazioneAutomatica_FatturaMandaIlPdfEScriveLoStorico()
+        Banco.Prepara()
+        Dim ddt() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Dim cartella As String = Path.Combine(Path.GetTempPath(), "fatt-auto-" & cliente) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(cartella)
+        Libreria_Impostazioni._VG_MAIL_MITTENTE_FATTURAZIONE_AUTOMATICA = "negozio@example.test"
+        Libreria_Impostazioni._VG_SMTP_FATTURAZIONE_AUTOMATICA = "127.0.0.1"
+        Libreria_Impostazioni._VG_CRED_USER_FATTURAZIONE_AUTOMATICA = "negozio"
+        Libreria_Impostazioni._VG_CRED_PWD_FATTURAZIONE_AUTOMATICA = "segreta"
+        Using smtp As New PeerSmtp()
+            Call New A131_FatturazioneDifferita(Nothing).fatturaAutomatica(15, Today.AddDays(-30), Today, cliente, False, "albergo@example.test", cartella)
+            Dim fattura As String = CStr(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1)))
+            Assert.False(String.IsNullOrEmpty(fattura), String.Join(" | ", Banco.Messaggi))
+            Dim pdf As String = Directory.GetFiles(cartella).Single()
+            Assert.Contains("RPT_FATTURASEMPLIFICATA", Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf)))
+            Assert.Contains(smtp.Ricevuti, Function(m) m.Contains("RCPT TO:<albergo@example.test>") AndAlso m.Contains(Path.GetFileName(pdf)))
+            Assert.Equal(pdf, CStr(DocumentiTests.Valore("SELECT PDF FROM FATTURAZIONE_AUTOMATICA_STORICO WHERE CODCLIENTE = @p0", cliente)))
+        End Using
+        Directory.Delete(cartella, True)
+    End Sub
+
+    ''' <summary>A local SMTP peer (port 25) that keeps each session it receives.</summary>
+    Friend Class PeerSmtp
+        Implements IDisposable
+        Private ReadOnly _ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 25)
+        Friend ReadOnly Ricevuti As New List(Of String)
+
+        Friend Sub New()
+            _ascolto.Start()
+            Dim t As New Threading.Thread(AddressOf Servi) With {.IsBackground = True}
+            t.Start()
+        End Sub
+
+        Private Sub Servi()
+            Try
+                While True
+                    Using cl = _ascolto.AcceptTcpClient(), s = cl.GetStream(), r As New StreamReader(s), w As New StreamWriter(s) With {.AutoFlush = True, .NewLine = vbCrLf}
+                        Dim posta As New StringBuilder
+                        w.WriteLine("220 localhost")
+                        Do
+                            Dim riga = r.ReadLine()
+                            If riga Is Nothing Then Exit Do
+                            posta.AppendLine(riga)
+                            Dim cmd = riga.ToUpperInvariant()
+                            If cmd = "DATA" Then
+                                w.WriteLine("354 go on")
+                                Do
+                                    riga = r.ReadLine()
+                                    If riga Is Nothing OrElse riga = "." Then Exit Do
+                                    posta.AppendLine(riga)
+                                Loop
+                                w.WriteLine("250 accepted")
+                            ElseIf cmd = "QUIT" Then
+                                w.WriteLine("221 bye")
+                                Exit Do
+                            Else
+                                w.WriteLine("250 ok")
+                            End If
+                        Loop
+                        SyncLock Ricevuti
+                            Ricevuti.Add(posta.ToString())
+                        End SyncLock
+                    End Using
+                End While
+            Catch ex As Exception
+            End Try
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _ascolto.Stop()
+        End Sub
+    End Class
 End Class
