@@ -7121,3 +7121,98 @@ BEGIN
     SELECT CODICE, DESCRIZIONE, QUANTITA, UDM, PREUNI, VARRIGO, TOTRIGO, IVA, NOTE FROM FATTURA_DIFFERITA_BUFFER ORDER BY N;
 END
 GO
+-- ---- A132/A133 meal-voucher invoices: the vouchers a closed sale took (the till writes them with
+-- SP_INSERT_SCONTRINI_BUONIPASTO), how many of each sale's are invoiced or left out, and the
+-- invoice that took them ----
+CREATE TABLE IF NOT EXISTS SCONTRINI_BUONIPASTO (
+    ID BIGINT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    CODSCONTRINO VARCHAR(16) NOT NULL,
+    CODEMITTENTE VARCHAR(16) NOT NULL,
+    TAGLIO DOUBLE NOT NULL DEFAULT 0,
+    QTA DOUBLE NOT NULL DEFAULT 0
+)
+GO
+ALTER TABLE SCONTRINI_BUONIPASTO ADD COLUMN IF NOT EXISTS QTAESCLUSI DOUBLE NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS QTADAFATTURARE DOUBLE NULL, ADD COLUMN IF NOT EXISTS CODFATTURA VARCHAR(16) NULL
+GO
+CREATE TABLE FATTUREEMESSE_BUONIPASTO (
+    ID BIGINT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    KEYAZ VARCHAR(3) NOT NULL DEFAULT '',
+    CODFATTURA VARCHAR(16) NOT NULL,
+    CODSCONTRINO VARCHAR(16) NOT NULL,
+    CODEMITTENTE VARCHAR(16) NOT NULL,
+    TAGLIO DOUBLE NOT NULL DEFAULT 0,
+    QTAINIZIALE DOUBLE NOT NULL DEFAULT 0,
+    QTAESCLUSI DOUBLE NOT NULL DEFAULT 0,
+    QTADAFATTURARE DOUBLE NOT NULL DEFAULT 0,
+    CODOPERATORE VARCHAR(16) NOT NULL DEFAULT '',
+    CODAZIENDA VARCHAR(16) NOT NULL DEFAULT ''
+)
+GO
+-- an issuer's vouchers of the period's sales not yet invoiced (to invoice: all but the excluded)
+CREATE VIEW V_BUONIPASTO_DA_FATTURARE AS
+SELECT b.ID, b.CODSCONTRINO, b.CODEMITTENTE, b.TAGLIO, b.QTA AS QTAINIZIALE, b.QTAESCLUSI,
+       IFNULL(b.QTADAFATTURARE, b.QTA - b.QTAESCLUSI) AS QTADAFATTURARE, s.DATA
+  FROM SCONTRINI_BUONIPASTO b JOIN SCONTRINI s ON s.CODICE = b.CODSCONTRINO
+ WHERE b.CODFATTURA IS NULL
+GO
+CREATE PROCEDURE SP_SELECT_BUONIPASTO_FOR_FATTURAZIONE_BYCODEMETTITORE(IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3),
+    IN p_codemittente VARCHAR(16))
+BEGIN
+    SELECT CODSCONTRINO, DATA, TAGLIO, QTAINIZIALE, QTAESCLUSI, QTADAFATTURARE FROM V_BUONIPASTO_DA_FATTURARE
+     WHERE CODEMITTENTE = TRIM(p_codemittente) AND DATE(DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca)
+     ORDER BY DATA, CODSCONTRINO, TAGLIO;
+END
+GO
+-- A133: how many of a sale's vouchers of one denomination are left out and how many invoiced
+CREATE PROCEDURE SP_UPDATE_SCONTRINI_BUONIPASTO(IN p_codscontrino VARCHAR(16), IN p_codemittente VARCHAR(16), IN p_taglio DOUBLE,
+    IN p_esclusi DOUBLE, IN p_dafatturare DOUBLE)
+BEGIN
+    UPDATE SCONTRINI_BUONIPASTO SET QTAESCLUSI = p_esclusi, QTADAFATTURARE = p_dafatturare
+     WHERE CODSCONTRINO = TRIM(p_codscontrino) AND CODEMITTENTE = TRIM(p_codemittente) AND TAGLIO = p_taglio AND CODFATTURA IS NULL;
+END
+GO
+-- The invoice to the issuer: the vouchers' value, less the issuer's discount (amount or %) or plus
+-- its surcharge, with 10% VAT included.
+CREATE PROCEDURE SP_CALCOLO_TOTALI_FOR_FATTURAZIONE_BUONIPASTO(IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3),
+    IN p_codemittente VARCHAR(16), IN p_sconto DOUBLE, IN p_maggiorazione DOUBLE, IN p_aliqsconto DOUBLE, IN p_aliqmaggiorazione DOUBLE,
+    OUT p_imponibileEsente DOUBLE, OUT p_ivaEsente DOUBLE, OUT p_imponibileDieci DOUBLE, OUT p_ivaDieci DOUBLE, OUT p_imponibileVenti DOUBLE,
+    OUT p_ivaVenti DOUBLE, OUT p_imponibileQuattro DOUBLE, OUT p_ivaQuattro DOUBLE, OUT p_totaleMerce DOUBLE, OUT p_varSuTotale DOUBLE,
+    OUT p_totScontato DOUBLE, OUT p_totScorporato DOUBLE)
+BEGIN
+    SET p_totaleMerce = ROUND(IFNULL((SELECT SUM(TAGLIO * QTADAFATTURARE) FROM V_BUONIPASTO_DA_FATTURARE
+                                       WHERE CODEMITTENTE = TRIM(p_codemittente)
+                                         AND DATE(DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca)), 0), 2);
+    SET p_varSuTotale = ROUND(CASE WHEN IFNULL(p_sconto, 0) <> 0 THEN -ABS(p_sconto)
+                                   WHEN IFNULL(p_aliqsconto, 0) <> 0 THEN -p_totaleMerce * ABS(p_aliqsconto) / 100
+                                   WHEN IFNULL(p_maggiorazione, 0) <> 0 THEN ABS(p_maggiorazione)
+                                   WHEN IFNULL(p_aliqmaggiorazione, 0) <> 0 THEN p_totaleMerce * ABS(p_aliqmaggiorazione) / 100
+                                   ELSE 0 END, 2);
+    SET p_totScontato = p_totaleMerce + p_varSuTotale;
+    SET p_totScorporato = ROUND(p_totScontato / 1.10, 2);
+    SET p_imponibileDieci = p_totScorporato, p_ivaDieci = p_totScontato - p_totScorporato;
+    SET p_imponibileEsente = 0, p_ivaEsente = 0, p_imponibileVenti = 0, p_ivaVenti = 0, p_imponibileQuattro = 0, p_ivaQuattro = 0;
+END
+GO
+CREATE PROCEDURE SP_INSERT_SCONTRINI_BUONIPASTO_FATTUREEMESSE(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_codefattura VARCHAR(16),
+    IN p_codescontrino VARCHAR(16), IN p_codeemittente VARCHAR(16), IN p_taglio DOUBLE, IN p_qtaIniziale DOUBLE, IN p_qtaEsclusi DOUBLE,
+    IN p_qtaDaFatturare DOUBLE, IN p_codeoperatore VARCHAR(16), IN p_codeazienda VARCHAR(16))
+BEGIN
+    INSERT INTO FATTUREEMESSE_BUONIPASTO (KEYAZ, CODFATTURA, CODSCONTRINO, CODEMITTENTE, TAGLIO, QTAINIZIALE, QTAESCLUSI, QTADAFATTURARE,
+                                          CODOPERATORE, CODAZIENDA)
+    VALUES (TRIM(p_keyaz), TRIM(p_codefattura), TRIM(p_codescontrino), TRIM(p_codeemittente), p_taglio, p_qtaIniziale, p_qtaEsclusi,
+            p_qtaDaFatturare, TRIM(IFNULL(p_codeoperatore, '')), TRIM(IFNULL(p_codeazienda, '')));
+    UPDATE SCONTRINI_BUONIPASTO SET CODFATTURA = TRIM(p_codefattura), QTAESCLUSI = p_qtaEsclusi, QTADAFATTURARE = p_qtaDaFatturare
+     WHERE CODSCONTRINO = TRIM(p_codescontrino) AND CODEMITTENTE = TRIM(p_codeemittente) AND TAGLIO = p_taglio AND CODFATTURA IS NULL;
+    UPDATE DOCUMENTI_EMESSI SET CODCLIENTE = TRIM(p_codeemittente) WHERE CODICE = TRIM(p_codefattura);
+END
+GO
+-- the meal-voucher invoice's lines: each denomination, how many, their value
+CREATE PROCEDURE SP_READ_FOR_FATTURAZIONE_BUONIPASTO(IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3), IN p_codiceEmittente VARCHAR(16))
+BEGIN
+    SELECT TAGLIO, CAST(SUM(QTADAFATTURARE) AS INT) AS QTATAGLIO, ROUND(SUM(TAGLIO * QTADAFATTURARE), 2) AS TOTRIGO
+      FROM V_BUONIPASTO_DA_FATTURARE
+     WHERE CODEMITTENTE = TRIM(p_codiceEmittente) AND DATE(DATA) BETWEEN DATE(p_dataInizio) AND DATE(p_dataFine) AND QTADAFATTURARE > 0
+     GROUP BY TAGLIO ORDER BY TAGLIO;
+END
+GO

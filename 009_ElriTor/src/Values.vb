@@ -627,7 +627,7 @@ Public Class Values
         FATTUREDIFFERITESEMPLIFICATE
         FatturaDifferita_STAMPA_D
         FatturaDifferita_STAMPA_S
-        FatturazioneMensileFornitoriBuoniPasto
+        FatturazioneBuoniPasto
         GIACENZE_ALLA_DATA
         GIACENZE_ALLA_DATA_DETTAGLIATE
         GIACENZE_ALLA_DATA_DETTAGLIATE_FILTRATO
@@ -746,7 +746,7 @@ Public Class Values
         U88_DATA_FAX = U88DATAFAX
         DUTY_FREE_MOD_U88_DATA_FAX = U88DATAFAX
         Fattura_Buoni_Pasto = BUONIPASTO
-        FatturazioneBuoniPasto = BUONIPASTO
+        FatturazioneMensileFornitoriBuoniPasto = BUONIPASTO
     End Enum
 
     Public Enum TipoAccessorio

@@ -1,0 +1,33 @@
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>Meal-voucher invoicing per issuer and period (A132, as A010 opens it for H05).</summary>
+Public Class BuoniPastoTests
+
+    <Fact>
+    Public Sub FatturaAllEmittente_PrendeIBuoniDelPeriodo()
+        Banco.Prepara()
+        DocumentiTests.ChiudiAnteprime()
+        Dim n As Long = Now.Ticks Mod 1000000000L
+        Dim emittente As String = "EBP" & n
+        Banco.Sql("INSERT INTO EMITTENTIBUONIPASTO (CODICE, DENOMINAZIONE) VALUES (@p0, 'Ticket Sud')", emittente)
+        For Each b In {New Object() {"SBA" & n, 5.29, 4}, New Object() {"SBB" & n, 7.0, 2}}
+            Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, NOW(), 0)", b(0))
+            Banco.Sql("INSERT INTO SCONTRINI_BUONIPASTO (CODSCONTRINO, CODEMITTENTE, TAGLIO, QTA) VALUES (@p0, @p1, @p2, @p3)", b(0), emittente, b(1), b(2))
+        Next
+        Using f As New A132_FatturazioneBuoniPasto(Nothing, Nothing, 0, 0)
+            f.Show()
+            f.Emettitore = New Values.EmittenteBuoniPasto With {.codice = emittente, .denominazione = "Ticket Sud", .Sconto = "0", .Maggiorazione = "0", .AliqSconto = "0", .AliqMaggiorazione = "0"}
+            Banco.Clic(f, "_bnQuery")
+            Assert.Equal(2, CType(Campo(Of DataGrid)(f, "_gridBuoni").DataSource, DataTable).Rows.Count)
+            Banco.Clic(f, "_bnRegistra")
+            Dim stampa = Campo(Of MIVODORDataSet)(Campo(Of ReportViewer)(f, "_frmViewer"), "_dsMivoDor").SP_READ_FOR_FATTURAZIONE_BUONIPASTO
+            Assert.Equal({"5.29x4=21.16", "7x2=14"}, stampa.Rows.Cast(Of DataRow)().Select(Function(r) r("TAGLIO").ToString() & "x" & r("QTATAGLIO").ToString() & "=" & r("TOTRIGO").ToString()))
+        End Using
+        Dim fattura As String = CStr(DocumentiTests.Valore("SELECT CODICE FROM DOCUMENTI_EMESSI WHERE TIPO = 'FATTURA' AND CODCLIENTE = @p0", emittente))
+        Assert.False(String.IsNullOrEmpty(fattura), String.Join(" | ", Banco.Messaggi))
+        Assert.Equal(2L, CLng(DocumentiTests.Valore("SELECT COUNT(*) FROM SCONTRINI_BUONIPASTO WHERE CODEMITTENTE = @p0 AND CODFATTURA = @p1", emittente, fattura)))
+        Assert.Equal(35.16, CDbl(DocumentiTests.Valore("SELECT SUM(TAGLIO * QTADAFATTURARE) FROM FATTUREEMESSE_BUONIPASTO WHERE CODFATTURA = @p0", fattura)), 2)
+    End Sub
+End Class
