@@ -7216,3 +7216,15 @@ BEGIN
      GROUP BY TAGLIO ORDER BY TAGLIO;
 END
 GO
+-- ---- A140: cancelling an issued invoice or receipt (type as SP_SELECT_DOCUMENTI names it, number
+-- of this year); the DDTs and meal vouchers it took can be invoiced again ----
+CREATE PROCEDURE SP_ANNULLA_DOCUMENTO(IN p_documento VARCHAR(100), IN p_numero INT, IN p_keyaz VARCHAR(3))
+BEGIN
+    DECLARE v_codice VARCHAR(16);
+    SET v_codice = (SELECT CODICE FROM DOCUMENTI_EMESSI WHERE TIPO = TRIM(p_documento) AND NUMERO = p_numero AND KEYAZ = TRIM(p_keyaz)
+                       AND ELIMINATO = 0 AND YEAR(DATA) = YEAR(NOW()) ORDER BY DATA DESC LIMIT 1);
+    UPDATE DOCUMENTI_EMESSI SET CODFATTURA = NULL WHERE CODFATTURA = v_codice;
+    UPDATE SCONTRINI_BUONIPASTO SET CODFATTURA = NULL WHERE CODFATTURA = v_codice;
+    UPDATE DOCUMENTI_EMESSI SET ELIMINATO = 1 WHERE CODICE = v_codice;
+END
+GO

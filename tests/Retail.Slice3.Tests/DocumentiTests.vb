@@ -121,4 +121,28 @@ Public Class DocumentiTests
             Assert.Contains("Numero Documento Inferiore all'Ultimo Emesso.", Banco.Messaggi)
         End Using
     End Sub
+
+    ''' <summary>A140's cancellation of an issued invoice: the invoice is cancelled, its DDT can be invoiced again.</summary>
+    <Fact>
+    Public Sub AnnullaFatturaDaImpostazioni_LiberaIDdt()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000L
+        Dim numero As Integer = CInt(n Mod 100000) + 500000
+        Banco.Sql("INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, CODAZIENDA, NUMERO, DATA) VALUES (@p0, 'FATTURA', @p1, @p2, @p3, NOW())", "FAN" & n, AppParameters.Azienda.ToUpper, AppParameters.Azienda, numero)
+        Banco.Sql("INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, CODAZIENDA, NUMERO, DATA, CODFATTURA) VALUES (@p0, 'DDT', @p1, 1, NOW(), @p2)", "DAN" & n, AppParameters.Azienda, "FAN" & n)
+        Dim config As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Configs", "Impostazioni.xml")
+        Dim salvata As Byte() = File.ReadAllBytes(config)
+        Try
+            Using f As New A140_Impostazioni(Nothing, Nothing, 0, 0)
+                f.Show()
+                Campo(Of ComboBox)(f, "_cmb_tipoDoc").Text = "FATTURA"
+                Campo(Of TextBox)(f, "_txt_numero_doc").Text = CStr(numero)
+                Banco.Clic(f, "_bnAggiorna")
+            End Using
+        Finally
+            File.WriteAllBytes(config, salvata)
+        End Try
+        Assert.True(CBool(Valore("SELECT ELIMINATO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", "FAN" & n)), String.Join(" | ", Banco.Messaggi))
+        Assert.IsType(Of DBNull)(Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", "DAN" & n))
+    End Sub
 End Class
