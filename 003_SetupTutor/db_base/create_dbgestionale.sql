@@ -7228,3 +7228,91 @@ BEGIN
     UPDATE DOCUMENTI_EMESSI SET ELIMINATO = 1 WHERE CODICE = v_codice;
 END
 GO
+-- ---- ReportViewer: sales by date range (A091 I02) and stock. The SP_REPORT_* step writes the
+-- buffer table the viewer drops before and after; SP_READ_* fills the typed table from it. An
+-- empty (or NULL) code filters nothing; list AL is every price list. ----
+CREATE PROCEDURE DOC_REPORT_VENDITE(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3), IN p_enddate DATETIME(3), IN p_codProdotto VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), IN p_codOperatore VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16),
+    IN p_codCliente VARCHAR(16), IN p_codFornitore VARCHAR(16), IN p_codTurno VARCHAR(16), IN p_codScontrino VARCHAR(16),
+    IN p_codListino VARCHAR(2), IN p_codMarca VARCHAR(16))
+BEGIN
+    DROP TABLE IF EXISTS REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE;
+    CREATE TABLE REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE AS
+    SELECT r.CODARTICOLO, r.DESCRIZIONE, IFNULL(a.MODEVENDITA, 'PZ') AS UDM, r.QUANTITA, r.PREZZOUNITARIO, r.IMPORTO,
+           IFNULL(a.ALIQUOTAIVA, 22) AS IVA, IFNULL(r.CODLISTINO, '') AS CODLISTINO
+      FROM SCONTRINI s JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE LEFT JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO
+     WHERE s.DATA BETWEEN p_initdate AND p_enddate
+       AND (TRIM(IFNULL(p_codazienda, '')) = '' OR s.KEYAZ = TRIM(p_codazienda))
+       AND (TRIM(IFNULL(p_codProdotto, '')) = '' OR r.CODARTICOLO = TRIM(p_codProdotto))
+       AND (TRIM(IFNULL(p_codPostazione, '')) = '' OR s.CODPOSTAZIONE = TRIM(p_codPostazione))
+       AND (TRIM(IFNULL(p_codOperatore, '')) = '' OR s.CODOPERATORE = TRIM(p_codOperatore))
+       AND (TRIM(IFNULL(p_codGruppo, '')) = '' OR a.CODGRUPPO = TRIM(p_codGruppo))
+       AND (TRIM(IFNULL(p_codCategoria, '')) = '' OR a.CODCATEGORIA = TRIM(p_codCategoria))
+       AND (TRIM(IFNULL(p_codCliente, '')) = '' OR s.CODCLIENTE = TRIM(p_codCliente))
+       AND (TRIM(IFNULL(p_codFornitore, '')) = '' OR a.CODFORNITORE = TRIM(p_codFornitore))
+       AND (TRIM(IFNULL(p_codTurno, '')) = '' OR s.CODTURNO = TRIM(p_codTurno))
+       AND (TRIM(IFNULL(p_codScontrino, '')) = '' OR s.CODICE = TRIM(p_codScontrino))
+       AND (TRIM(IFNULL(p_codListino, '')) IN ('', 'AL') OR r.CODLISTINO = TRIM(p_codListino))
+       AND (TRIM(IFNULL(p_codMarca, '')) = '' OR a.CODMARCA = TRIM(p_codMarca));
+END
+GO
+CREATE PROCEDURE SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3), IN p_enddate DATETIME(3),
+    IN p_codSettore VARCHAR(16), IN p_codProdotto VARCHAR(16), IN p_codPostazione VARCHAR(10), IN p_codOperatore VARCHAR(16),
+    IN p_codAliquotaIva VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16), IN p_codCliente VARCHAR(16),
+    IN p_codFornitore VARCHAR(16), IN p_codReparto VARCHAR(16), IN p_codTurno VARCHAR(16), IN p_codScontrino VARCHAR(16),
+    IN p_codListino VARCHAR(2), IN p_codMarca VARCHAR(16))
+BEGIN
+    CALL DOC_REPORT_VENDITE(p_codazienda, p_initdate, p_enddate, p_codProdotto, p_codPostazione, p_codOperatore, p_codGruppo, p_codCategoria,
+        p_codCliente, p_codFornitore, p_codTurno, p_codScontrino, p_codListino, p_codMarca);
+END
+GO
+CREATE PROCEDURE SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE_ALL_LISTINI(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3),
+    IN p_enddate DATETIME(3), IN p_codSettore VARCHAR(16), IN p_codProdotto VARCHAR(16), IN p_codPostazione VARCHAR(10), IN p_codOperatore VARCHAR(16),
+    IN p_codAliquotaIva VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16), IN p_codCliente VARCHAR(16),
+    IN p_codFornitore VARCHAR(16), IN p_codReparto VARCHAR(16), IN p_codTurno VARCHAR(16), IN p_codScontrino VARCHAR(16),
+    IN p_codListino VARCHAR(2), IN p_codMarca VARCHAR(16))
+BEGIN
+    CALL DOC_REPORT_VENDITE(p_codazienda, p_initdate, p_enddate, p_codProdotto, p_codPostazione, p_codOperatore, p_codGruppo, p_codCategoria,
+        p_codCliente, p_codFornitore, p_codTurno, p_codScontrino, 'AL', p_codMarca);
+END
+GO
+-- each article sold (@suddividi_vendite: each article at each unit price apart)
+CREATE PROCEDURE SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE(IN p_suddividi_vendite BOOL)
+BEGIN
+    SELECT CODARTICOLO AS "CODICE PRODOTTO", MAX(DESCRIZIONE) AS DESCRIZIONE, MAX(UDM) AS "U_M_ VENDITA", SUM(QUANTITA) AS QTAVENDUTA,
+           ROUND(SUM(IMPORTO) / NULLIF(SUM(QUANTITA), 0), 2) AS "PREZZO IVATO",
+           ROUND(SUM(IMPORTO / (1 + IVA / 100)) / NULLIF(SUM(QUANTITA), 0), 2) AS "PREZZO NETTO", ROUND(SUM(IMPORTO), 2) AS "PREZZO QUANTITA"
+      FROM REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE
+     GROUP BY CODARTICOLO, IF(IFNULL(p_suddividi_vendite, 0) = 1, PREZZOUNITARIO, 0)
+     ORDER BY MAX(DESCRIZIONE);
+END
+GO
+-- stock of the articles (filters as above); @modalita 1 counts only articles sold in the period
+CREATE PROCEDURE SP_REPORT_GIACENZE(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3), IN p_enddate DATETIME(3), IN p_codSettore VARCHAR(16),
+    IN p_codProdotto VARCHAR(16), IN p_codAliquotaIva VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16),
+    IN p_codFornitore VARCHAR(16), IN p_codReparto VARCHAR(16), IN p_modalita INT)
+BEGIN
+    DROP TABLE IF EXISTS REPORT_GIACENZE;
+    CREATE TABLE REPORT_GIACENZE AS
+    SELECT a.CODICE, a.DENOMINAZIONE, a.GIACENZA, a.PESO, a.PREZZO, a.PREZZOVENDITA, a.ALIQUOTAIVA
+      FROM ARTICOLI a
+     WHERE (TRIM(IFNULL(p_codProdotto, '')) = '' OR a.CODICE = TRIM(p_codProdotto))
+       AND (TRIM(IFNULL(p_codGruppo, '')) = '' OR a.CODGRUPPO = TRIM(p_codGruppo))
+       AND (TRIM(IFNULL(p_codCategoria, '')) = '' OR a.CODCATEGORIA = TRIM(p_codCategoria))
+       AND (TRIM(IFNULL(p_codFornitore, '')) = '' OR a.CODFORNITORE = TRIM(p_codFornitore))
+       AND (IFNULL(p_modalita, 0) <> 1 OR EXISTS (SELECT 1 FROM SCONTRINI s JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE
+                                                  WHERE r.CODARTICOLO = a.CODICE AND s.DATA BETWEEN p_initdate AND p_enddate));
+END
+GO
+-- @filtra_giacenze 1: only articles in stock, 2: only those at zero or below
+CREATE PROCEDURE SP_READ_GIACENZE(IN p_filtra_giacenze INT)
+BEGIN
+    SELECT CODICE AS "CODICE PRODOTTO", DENOMINAZIONE AS DESCRIZIONE, GIACENZA AS TOT_GIAC_IN_SINGOLI, GIACENZA AS GIAC_SINGOLI, 0 AS GIAC_CONF,
+           0 AS GIAC_SFUSO, GIACENZA * PESO AS GIAC_IN_PESO, PREZZO AS PRZ_ACQ_NETTO, CAST(PREZZOVENDITA AS DECIMAL(19,4)) AS PRZ_VEN_LORDO,
+           CAST(PREZZO * GIACENZA AS DECIMAL(19,4)) AS PRZ_ACQ_NETTOXQTA, CAST(PREZZOVENDITA * GIACENZA AS DECIMAL(19,4)) AS PRZ_VEN_LORDOXQTA,
+           CODICE AS CODICE_ARTICOLO
+      FROM REPORT_GIACENZE
+     WHERE IFNULL(p_filtra_giacenze, 0) = 0 OR (p_filtra_giacenze = 1 AND GIACENZA > 0) OR (p_filtra_giacenze = 2 AND GIACENZA <= 0)
+     ORDER BY DENOMINAZIONE;
+END
+GO
