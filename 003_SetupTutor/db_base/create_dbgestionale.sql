@@ -7316,3 +7316,25 @@ BEGIN
      ORDER BY DENOMINAZIONE;
 END
 GO
+-- ---- ReportViewer: fidelity card labels (A041, A084) and the newsstand registry (A090) ----
+-- @stampaFidelityNumero labels for each card of the customers named from .. to (by name);
+-- @stampaFidelityTipologia 0 is every card type, else the type's id
+CREATE PROCEDURE SP_REPORT_STAMPA_FIDELITY(IN p_stampaFidelityDalCliente VARCHAR(100), IN p_stampaFidelityAlCliente VARCHAR(100),
+    IN p_stampaFidelityNumero INT, IN p_stampaFidelityTipologia INT)
+BEGIN
+    WITH RECURSIVE COPIE AS (SELECT 1 AS N UNION ALL SELECT N + 1 FROM COPIE WHERE N < IFNULL(p_stampaFidelityNumero, 1))
+    SELECT f.BARCODE, c.NOME, c.COGNOME
+      FROM CLIENTI c JOIN FIDELITY_CLIENTI fc ON fc.CODCLIENTE = c.CODICE JOIN FIDELITY f ON f.CODICE = fc.CODFIDELITY JOIN COPIE
+     WHERE c.DENOMINAZIONE BETWEEN TRIM(p_stampaFidelityDalCliente) AND TRIM(p_stampaFidelityAlCliente) AND f.ELIMINATO = 0
+       AND (IFNULL(p_stampaFidelityTipologia, 0) = 0 OR f.IDTIPOLOGIA = p_stampaFidelityTipologia)
+     ORDER BY c.DENOMINAZIONE, f.BARCODE, COPIE.N;
+END
+GO
+CREATE PROCEDURE SP_REPORT_ANAGRAFICA_ARTICOLI_EDICOLA()
+BEGIN
+    SELECT t.CODICEINFORETE AS CODINFORETE, t.TITOLO AS DENOMINAZIONE, t.SOTTOTITOLO, b.BARCODE, b.NUMEROCOPERTINA AS USCITA,
+           b.PREZZO AS PRZVEN, b.DATAPUBBLICAZIONE
+      FROM TESTATE t JOIN BARCODESTESTATE b ON b.CODINFORETE = t.CODICEINFORETE
+     ORDER BY t.TITOLO, b.DATAPUBBLICAZIONE;
+END
+GO

@@ -47,4 +47,27 @@ Public Class StatisticheTests
             Assert.Contains("La data iniziale segue la data finale.", Banco.Messaggi)
         End Using
     End Sub
+
+    ''' <summary>A084 (card labels): the chosen number of labels for each card of the customers in the name range.</summary>
+    <Fact>
+    Public Sub EtichetteFidelity_UnaPerCopiaDiOgniCarta()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000L
+        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, NOME, COGNOME) VALUES (@p0, @p1, 'Mario', 'Bianchi')", "CFE" & n, "ZZ Bianchi " & n)
+        Banco.Sql("INSERT INTO FIDELITY (CODICE, BARCODE, IDTIPOLOGIA) VALUES (@p0, @p1, 2)", "FID" & n, "BC" & n)
+        Banco.Sql("INSERT INTO FIDELITY_CLIENTI (CODCLIENTE, CODFIDELITY) VALUES (@p0, @p1)", "CFE" & n, "FID" & n)
+        Using f As New A084_StampaCards(Nothing, Nothing, 0, 0)
+            f.Show()
+            Campo(Of TextBox)(f, "_txtDalCliente").Text = "ZZ Bianchi " & n
+            Campo(Of TextBox)(f, "_txtAlCliente").Text = "ZZ Bianchi " & n
+            Campo(Of ComboBox)(f, "_cmbTipoFidelity").SelectedIndex = 0
+            Banco.Clic(f, "_bnPiu")
+            Banco.Clic(f, "_bnEsegui")
+            Using v As ReportViewer = Application.OpenForms.OfType(Of ReportViewer)().Single()
+                Dim etichette = Campo(Of MIVODORDataSet)(v, "_dsMivoDor").SP_REPORT_STAMPA_FIDELITY
+                Assert.Equal({"BC" & n, "BC" & n}, etichette.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("BARCODE"))))
+                Assert.Equal("Bianchi", CStr(etichette.Rows(0)("COGNOME")))
+            End Using
+        End Using
+    End Sub
 End Class
