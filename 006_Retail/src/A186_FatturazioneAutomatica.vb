@@ -517,7 +517,6 @@ Public Class A186_FatturazioneAutomatica
                 .HeaderText = "id"
                 .DataPropertyName = "id"
                 .Name = "id"
-                .Width = 0
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""
@@ -531,7 +530,6 @@ Public Class A186_FatturazioneAutomatica
                 .HeaderText = "codCliente"
                 .DataPropertyName = "codCliente"
                 .Name = "codCliente"
-                .Width = 0
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

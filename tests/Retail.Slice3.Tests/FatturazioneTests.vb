@@ -95,6 +95,48 @@ Public Class FatturazioneTests
         Directory.Delete(cartella, True)
     End Sub
 
+    ''' <summary>
+    ''' A186 (H07): a customer's schedule is saved, and an invoice PDF of its history is mailed again
+    ''' (double click on the history row), which adds a history row.
+    ''' </summary>
+    <Fact>
+    Public Sub ProgrammazioneEReinvioPdf_DaFatturazioneAutomatica()
+        Banco.Prepara()
+        Dim ddt() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Dim pdf As String = Path.Combine(Path.GetTempPath(), cliente & ".pdf")
+        File.WriteAllText(pdf, "%PDF-1.4")
+        Banco.Sql("INSERT INTO FATTURAZIONE_AUTOMATICA_STORICO (CODCLIENTE, DAYFATTURAZIONE, DATACREAZIONE, DATAINVIO, PDF, MAIL) VALUES (@p0, 15, NOW(), NOW(), @p1, 'albergo@example.test')", cliente, pdf)
+        Libreria_Impostazioni._VG_MAIL_MITTENTE_FATTURAZIONE_AUTOMATICA = "negozio@example.test"
+        Libreria_Impostazioni._VG_SMTP_FATTURAZIONE_AUTOMATICA = "127.0.0.1"
+        Libreria_Impostazioni._VG_CRED_USER_FATTURAZIONE_AUTOMATICA = "negozio"
+        Libreria_Impostazioni._VG_CRED_PWD_FATTURAZIONE_AUTOMATICA = "segreta"
+        Using smtp As New PeerSmtp(), f As New A186_FatturazioneAutomatica(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim clienti = Campo(Of ComboBox)(f, "_cmbDenominazioneCliente")
+            Dim scegli = Sub()
+                             GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(clienti, {EventArgs.Empty})
+                             clienti.SelectedIndex = clienti.Items.Cast(Of String)().ToList().FindIndex(Function(c) c.StartsWith("Albergo Sole"))
+                         End Sub
+            scegli()
+            Campo(Of TextBox)(f, "_txtDayFatturazione").Text = "15"
+            Campo(Of TextBox)(f, "_txt_PDF").Text = Path.GetTempPath()
+            Campo(Of TextBox)(f, "_txt_mail").Text = "albergo@example.test"
+            Banco.Clic(f, "_bn_inserisci")
+            Assert.Equal(15, CInt(DocumentiTests.Valore("SELECT DAYFATTURAZIONE FROM FATTURAZIONE_AUTOMATICA WHERE CODCLIENTE = @p0", cliente)))
+
+            scegli()
+            Assert.Equal("15", Campo(Of TextBox)(f, "_txtDayFatturazione").Text)
+            Dim storico = Campo(Of DataGridView)(f, "_dgv_riepilogo")
+            Dim cella = storico.GetCellDisplayRectangle(storico.Columns("dayFatturazione").Index, 0, False)
+            GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(storico,
+                {New MouseEventArgs(MouseButtons.Left, 2, cella.X + 2, cella.Y + 2, 0)})
+            Assert.True(smtp.Ricevuti.Any(Function(m) m.Contains("RCPT TO:<albergo@example.test>")), storico.Rows.Count & ": " & String.Join(" | ", Banco.Messaggi))
+            Assert.Equal(2L, CLng(DocumentiTests.Valore("SELECT COUNT(*) FROM FATTURAZIONE_AUTOMATICA_STORICO WHERE CODCLIENTE = @p0", cliente)))
+        End Using
+        File.Delete(pdf)
+    End Sub
+
     ''' <summary>A local SMTP peer (port 25) that keeps each session it receives.</summary>
     Friend Class PeerSmtp
         Implements IDisposable
