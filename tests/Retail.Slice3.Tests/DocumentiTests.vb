@@ -10,6 +10,17 @@ Imports Xunit
 ''' insert mode with the customer and the bill), printed through ReportViewer and exported to PDF.
 ''' </summary>
 Public Class DocumentiTests
+    Implements IDisposable
+
+    Private Shared ReadOnly _conti As New List(Of Long)
+
+    ''' <summary>The bills a test opened are emptied, as the till does when it closes them.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each c In _conti
+            Banco.Sql("DELETE FROM CONTISCONTRINO WHERE IDCONTO = @p0", c)
+        Next
+        _conti.Clear()
+    End Sub
 
     Private Shared _chiudiVisori As Timer
 
@@ -28,6 +39,7 @@ Public Class DocumentiTests
     ''' <summary>A customer and a bill of two lines (22% and 10% VAT) on this workstation.</summary>
     Friend Shared Function ContoConDueRighe(ByRef cliente As String) As Long
         Dim n As Long = Now.Ticks Mod 1000000000L
+        _conti.Add(n)
         cliente = "CLD" & n
         Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, VIA) VALUES (@p0, @p1, 'Via Roma 1')", cliente, "Bar Centrale " & n)
         For Each a In {New Object() {"ADA" & n, "Caffe in grani", 22, 2, 5.5}, New Object() {"ADB" & n, "Brioche", 10, 3, 1.2}}
