@@ -439,7 +439,8 @@ Partial Public Class ReportViewer
                 '--------------------------------------------------------------------------------------------------------------
 
 
-            Case ElriTor.Values.Report.AttestatoVendita, ElriTor.Values.Report.ResendeAttestatoVendita
+            Case ElriTor.Values.Report.AttestatoVendita, ElriTor.Values.Report.ResendeAttestatoVendita, ElriTor.Values.Report.AttestatoVenditaDettagliato, _
+                 ElriTor.Values.Report.AttestatoVenditaSemplificato
 
                 '--------------------------------------------------------------------------------------------------------------
                 _bufferTableNames = Nothing

@@ -593,8 +593,6 @@ Public Class Values
         ATTESTATO_VENDITA_EMESSO_NORD
         ArticoliConfedzioniInData
         ArticoliGiacenza
-        Attestati_Vendita_Dettagliati
-        Attestati_Vendita_Semplificati
         AttestatoVendita
         AttestatoVenditaDettagliato
         AttestatoVenditaSemplificato
@@ -747,6 +745,8 @@ Public Class Values
         DUTY_FREE_MOD_U88_DATA_FAX = U88DATAFAX
         Fattura_Buoni_Pasto = BUONIPASTO
         FatturazioneMensileFornitoriBuoniPasto = BUONIPASTO
+        Attestati_Vendita_Dettagliati = AttestatoVenditaDettagliato
+        Attestati_Vendita_Semplificati = AttestatoVenditaSemplificato
     End Enum
 
     Public Enum TipoAccessorio

@@ -12,7 +12,7 @@ Public Class BuoniPastoTests
         Dim n As Long = Now.Ticks Mod 1000000000L
         Dim emittente As String = "EBP" & n
         Banco.Sql("INSERT INTO EMITTENTIBUONIPASTO (CODICE, DENOMINAZIONE) VALUES (@p0, 'Ticket Sud')", emittente)
-        For Each b In {New Object() {"SBA" & n, 5.29, 4}, New Object() {"SBB" & n, 7.0, 2}}
+        For Each b In {New Object() {"0SBA" & n, 5.29, 4}, New Object() {"0SBB" & n, 7.0, 2}}
             Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, NOW(), 0)", b(0))
             Banco.Sql("INSERT INTO SCONTRINI_BUONIPASTO (CODSCONTRINO, CODEMITTENTE, TAGLIO, QTA) VALUES (@p0, @p1, @p2, @p3)", b(0), emittente, b(1), b(2))
         Next

@@ -8,16 +8,17 @@ Imports Xunit
 Public Class FatturazioneTests
 
     ''' <summary>A customer and two DDTs of today, each closed by the till on a sale of that customer.</summary>
-    Friend Shared Function ClienteConDueDdt(ByRef ddt() As String) As String
+    Friend Shared Function ClienteConDueDdt(ByRef ddt() As String, Optional ByVal tipo As String = "DDT") As String
         Dim n As Long = Now.Ticks Mod 1000000000L
         Dim cliente As String = "CLF" & n
         Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, VIA) VALUES (@p0, @p1, 'Via Po 2')", cliente, "Albergo Sole " & n)
         Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ALIQUOTAIVA) VALUES (@p0, 'Acqua minerale', 22)", "AFA" & n)
         ddt = {"DDA" & n, "DDB" & n}
+        ' sale codes below the till's own, which its test finds as MAX(CODICE)
         For i As Integer = 0 To 1
-            Banco.Sql("INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, CODAZIENDA, NUMERO, DATA) VALUES (@p0, 'DDT', @p1, @p2, NOW())", ddt(i), AppParameters.Azienda, 900 + i)
-            Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODDOCUMENTO, CODCLIENTE, TOTALE) VALUES (@p0, NOW(), 0, @p1, @p2, 12.2)", "S" & ddt(i), ddt(i), cliente)
-            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, @p1, 'Acqua minerale', 10, 1.22, 12.2)", "S" & ddt(i), "AFA" & n)
+            Banco.Sql("INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, CODAZIENDA, NUMERO, DATA) VALUES (@p0, @p3, @p1, @p2, NOW())", ddt(i), AppParameters.Azienda, 900 + i, tipo)
+            Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODDOCUMENTO, CODCLIENTE, TOTALE) VALUES (@p0, NOW(), 0, @p1, @p2, 12.2)", "0S" & ddt(i), ddt(i), cliente)
+            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, @p1, 'Acqua minerale', 10, 1.22, 12.2)", "0S" & ddt(i), "AFA" & n)
         Next
         Return cliente
     End Function
@@ -135,6 +136,29 @@ Public Class FatturazioneTests
             Assert.Equal(2L, CLng(DocumentiTests.Valore("SELECT COUNT(*) FROM FATTURAZIONE_AUTOMATICA_STORICO WHERE CODCLIENTE = @p0", cliente)))
         End Using
         File.Delete(pdf)
+    End Sub
+
+    ''' <summary>A customer's partial sales certificates of the period become one issued certificate (detailed print).</summary>
+    <Fact>
+    Public Sub AttestatoDiVendita_RaccoglieGliAttestatiParziali()
+        Banco.Prepara()
+        DocumentiTests.ChiudiAnteprime()
+        Dim parziali() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(parziali, "ATTESTATO")
+        Using f As A131_FatturazioneDifferita = Differita(cliente)
+            Campo(Of RadioButton)(f, "_rbAttestati").Checked = True
+            Banco.Clic(f, "_bnQuery")
+            Assert.Equal(2, CType(Campo(Of DataGrid)(f, "_gridDdt").DataSource, DataTable).Rows.Count)
+            Banco.Clic(f, "_bnRegistra")
+        End Using
+        Dim emesso As String = CStr(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", parziali(1)))
+        Assert.Equal("ATTESTATO_EMESSO", CStr(DocumentiTests.Valore("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", emesso)))
+        Dim numero As Integer = CInt(DocumentiTests.Valore("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", emesso))
+        Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "ATTESTATI_VENDITA_DETTAGLIATI", numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")
+        Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+        File.Delete(pdf)
+        Assert.Contains("SP_READ_ATTESTATO_VENDITA_DETTAGLIATO \(2 rows\)", testo)
+        Assert.Contains("SP_READ_ATTESTATO_VENDITA_GENERALE \(2 rows\)", testo)
     End Sub
 
     ''' <summary>A local SMTP peer (port 25) that keeps each session it receives.</summary>

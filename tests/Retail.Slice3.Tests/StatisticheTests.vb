@@ -11,9 +11,9 @@ Public Class StatisticheTests
         Dim n As Long = Now.Ticks Mod 1000000000L
         Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ALIQUOTAIVA, GIACENZA, PREZZOVENDITA) VALUES (@p0, 'Penne biro', 22, 7, 1.22)", "AST" & n)
         For i As Integer = 0 To 1
-            Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, NOW(), 0)", "SST" & i & n)
+            Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, NOW(), 0)", "0SST" & i & n)
             Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, @p1, 'Penne biro', @p2, 1.22, @p3)",
-                      "SST" & i & n, "AST" & n, i + 2, (i + 2) * 1.22)
+                      "0SST" & i & n, "AST" & n, i + 2, (i + 2) * 1.22)
         Next
         Using f As New A091_StampeStatistiche(Nothing, Nothing, 0, 0)
             f.Show()
