@@ -404,6 +404,9 @@ Public Class Values
         DELIVERYNOTE = DDT
         DDT_EMESSI = DDT
         [Nothing] = DDT
+        ' uncollected takings: a DDT with the next fiscal receipt's number as reference (InsertDocument, StampaReportCorrNonRisc)
+        NONRISCOSSO = DDT
+        CorrNonRisc = DDT
         INVOICE = Fattura
         FATTURE_EMESSE = Fattura
         FATTURE = Fattura
@@ -420,8 +423,6 @@ Public Class Values
         CARTEVALORI = VenditaCarteValori
         VENDITE_CARTE_VALORI_EMESSE = VenditaCarteValori
         CARTE_VALORI = VenditaCarteValori
-        NONRISCOSSO = CorrispettivoNonRiscosso
-        CorrNonRisc = CorrispettivoNonRiscosso
         ATTESTATO = AttestatoVendita
         ATTESTATI_EMESSI = AttestatoVendita
     End Enum

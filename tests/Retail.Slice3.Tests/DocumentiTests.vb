@@ -157,4 +157,37 @@ Public Class DocumentiTests
         Assert.True(CBool(Valore("SELECT ELIMINATO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", "FAN" & n)), String.Join(" | ", Banco.Messaggi))
         Assert.IsType(Of DBNull)(Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", "DAN" & n))
     End Sub
+
+    ''' <summary>
+    ''' Uncollected takings from the bill: issued as a DDT after the station's fiscal printer (a folder
+    ''' printer on its stand-in) is checked through Plancia for the next receipt number.
+    ''' </summary>
+    <Fact>
+    Public Sub CorrispettivoNonRiscosso_DdtDopoIlControlloDellaStampante()
+        Banco.Prepara()
+        ChiudiAnteprime()
+        Dim cliente As String = Nothing
+        Dim conto As Long = ContoConDueRighe(cliente)
+        Dim stampante As String = Path.Combine(Path.GetTempPath(), "cnr-" & conto) & "/"
+        Directory.CreateDirectory(stampante)
+        Banco.Sql("INSERT INTO REGISTRATORI_POSTAZIONE (CODPOSTAZIONE, NOMEPORTA, DESCRIZIONE, FLUSSO, PERCORSO, REGDEFAULT) VALUES (@p0, 'COM1', 'OLIVETTI PRT 100F', 'HARDWARE', @p1, 1)",
+                  AppParameters.Postazione, stampante)
+        Try
+            Dim f As A130_Documentistica = Documentistica(cliente, conto)
+            Campo(Of RadioButton)(f, "_rbNonRiscosso").Checked = True
+            Banco.Clic(f, "_rbNonRiscosso")
+            Banco.Clic(f, "_bnRegistra")
+            Assert.True(f.IsMakeDocument, String.Join(" | ", Banco.Messaggi))
+            Assert.Equal("DDT", CStr(Valore("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", f.CodDocumento)))
+            ' this printer's driver gives no receipt number (only the file-exchange ones do): the DDT stands without reference
+            Assert.Equal(A130_Documentistica._prossimoNumeroScontrino, CStr(Valore("SELECT RIFERIMENTOSCONTRINO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0 AND TIPO = 'DDT'", f.CodDocumento)))
+            Dim numero As String = CStr(Valore("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", f.CodDocumento))
+            Assert.True(File.Exists(Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "DDT_EMESSI", numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")))
+        Finally
+            Banco.Sql("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0 AND PERCORSO = @p1", AppParameters.Postazione, stampante)
+            For Each pdf In Directory.GetFiles(Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "DDT_EMESSI"), "*.pdf")
+                File.Delete(pdf)
+            Next
+        End Try
+    End Sub
 End Class
