@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports ElriTor
 Imports Xunit
 
-''' <summary>Meal-voucher invoicing per issuer and period (A132, as A010 opens it for H05).</summary>
+''' <summary>Meal-voucher invoicing per issuer and period (A132, as A010 opens it for H05; A133 for the vouchers left out).</summary>
 Public Class BuoniPastoTests
 
     <Fact>
@@ -20,14 +20,30 @@ Public Class BuoniPastoTests
             f.Show()
             f.Emettitore = New Values.EmittenteBuoniPasto With {.codice = emittente, .denominazione = "Ticket Sud", .Sconto = "0", .Maggiorazione = "0", .AliqSconto = "0", .AliqMaggiorazione = "0"}
             Banco.Clic(f, "_bnQuery")
-            Assert.Equal(2, CType(Campo(Of DataGrid)(f, "_gridBuoni").DataSource, DataTable).Rows.Count)
+            Dim griglia = Campo(Of DataGrid)(f, "_gridBuoni")
+            Assert.Equal(2, CType(griglia.DataSource, DataTable).Rows.Count)
+            ' one of the sale's four 5.29 vouchers left out in A133, opened from the grid row
+            Using t As New Timer With {.Interval = 100}
+                AddHandler t.Tick, Sub()
+                                       For Each d In Application.OpenForms.OfType(Of A133_FatturazioneBuoniPastoDati)().Where(Function(x) x.Visible).ToList()
+                                           t.Stop()
+                                           Campo(Of TextBox)(d, "_txtBuoniEsclusi").Text = "1"
+                                           Campo(Of TextBox)(d, "_txtBuoniDaFatturare").Text = "3"
+                                           Banco.Clic(d, "_bnConferma")
+                                       Next
+                                   End Sub
+                t.Start()
+                Dim cella = griglia.GetCellBounds(0, 0)
+                GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(griglia,
+                    {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
+            End Using
             Banco.Clic(f, "_bnRegistra")
             Dim stampa = Campo(Of MIVODORDataSet)(Campo(Of ReportViewer)(f, "_frmViewer"), "_dsMivoDor").SP_READ_FOR_FATTURAZIONE_BUONIPASTO
-            Assert.Equal({"5.29x4=21.16", "7x2=14"}, stampa.Rows.Cast(Of DataRow)().Select(Function(r) r("TAGLIO").ToString() & "x" & r("QTATAGLIO").ToString() & "=" & r("TOTRIGO").ToString()))
+            Assert.Equal({"5.29x3=15.87", "7x2=14"}, stampa.Rows.Cast(Of DataRow)().Select(Function(r) r("TAGLIO").ToString() & "x" & r("QTATAGLIO").ToString() & "=" & r("TOTRIGO").ToString()))
         End Using
         Dim fattura As String = CStr(DocumentiTests.Valore("SELECT CODICE FROM DOCUMENTI_EMESSI WHERE TIPO = 'FATTURA' AND CODCLIENTE = @p0", emittente))
         Assert.False(String.IsNullOrEmpty(fattura), String.Join(" | ", Banco.Messaggi))
         Assert.Equal(2L, CLng(DocumentiTests.Valore("SELECT COUNT(*) FROM SCONTRINI_BUONIPASTO WHERE CODEMITTENTE = @p0 AND CODFATTURA = @p1", emittente, fattura)))
-        Assert.Equal(35.16, CDbl(DocumentiTests.Valore("SELECT SUM(TAGLIO * QTADAFATTURARE) FROM FATTUREEMESSE_BUONIPASTO WHERE CODFATTURA = @p0", fattura)), 2)
+        Assert.Equal(29.87, CDbl(DocumentiTests.Valore("SELECT SUM(TAGLIO * QTADAFATTURARE) FROM FATTUREEMESSE_BUONIPASTO WHERE CODFATTURA = @p0", fattura)), 2)
     End Sub
 End Class
