@@ -134,9 +134,9 @@ Public Class DocumentiTests
         End Using
     End Sub
 
-    ''' <summary>A140's cancellation of an issued invoice: the invoice is cancelled, its DDT can be invoiced again.</summary>
+    ''' <summary>A140's confirm: the company name is saved in the settings file, an issued invoice is cancelled and its DDT can be invoiced again.</summary>
     <Fact>
-    Public Sub AnnullaFatturaDaImpostazioni_LiberaIDdt()
+    Public Sub ConfermaImpostazioni_SalvaLAziendaEAnnullaLaFattura()
         Banco.Prepara()
         Dim n As Long = Now.Ticks Mod 1000000000L
         Dim numero As Integer = CInt(n Mod 100000) + 500000
@@ -149,8 +149,11 @@ Public Class DocumentiTests
                 f.Show()
                 Campo(Of ComboBox)(f, "_cmb_tipoDoc").Text = "FATTURA"
                 Campo(Of TextBox)(f, "_txt_numero_doc").Text = CStr(numero)
+                Campo(Of TextBox)(f, "_txt_rag_soc").Text = "Negozio " & n
                 Banco.Clic(f, "_bnAggiorna")
             End Using
+            ' the company name saved where the settings are read from
+            Assert.Equal("Negozio " & n, GestioneXml.GetValoreXML("..\..\Configs\Impostazioni.xml", "//cliente/text()"))
         Finally
             File.WriteAllBytes(config, salvata)
         End Try
