@@ -322,9 +322,10 @@ Partial Public Class ReportViewer
 
                 Call FillReport()
 
-            ' The issued documents read their rows in FillReport only.
+            ' The issued documents and the fidelity statistics read their rows in FillReport only.
             Case ElriTor.Values.Report.DDTEMESSI, ElriTor.Values.Report.FATTURAEMESSA, ElriTor.Values.Report.RICEVUTEFISCALI, _
-                 ElriTor.Values.Report.CARTAVALORIEMESSA, ElriTor.Values.Report.BUONIPASTO
+                 ElriTor.Values.Report.CARTAVALORIEMESSA, ElriTor.Values.Report.BUONIPASTO, _
+                 ElriTor.Values.Report.STATISTICA_VENDITE_FIDELITY, ElriTor.Values.Report.STATISTICA_MOVIMENTI_FIDELITY
 
                 Call FillReport()
 

@@ -701,16 +701,12 @@ Public Class Values
         STAMPA_FATTURATO
         STAMPA_FATTURATO_DETTAGLIATO
         STORICOCHIUSURE
-        SaldoFideCards
-        SaldoFidelity
         SituazioneMagazzino_Seleziona_Modello
         SituazioneMagazzino_Seleziona_Sotto_Categoria
         StampaCodiceFidelity
         StampaOrdineXLS
         StampaPerXls
         StatisticaDinamica
-        StatisticaFidelityOperatoriFidelity
-        StatisticaFidelityPerTipoCliente
         StoricoIngressiUscite
         U88PATENTINO_ORDINIINTERNI
         VENDITE_IN_CODA
@@ -748,6 +744,10 @@ Public Class Values
         FatturazioneMensileFornitoriBuoniPasto = BUONIPASTO
         Attestati_Vendita_Dettagliati = AttestatoVenditaDettagliato
         Attestati_Vendita_Semplificati = AttestatoVenditaSemplificato
+        SaldoFidelity = STATISTICA_VENDITE_FIDELITY
+        StatisticaFidelityPerTipoCliente = STATISTICA_VENDITE_FIDELITY
+        SaldoFideCards = STATISTICA_MOVIMENTI_FIDELITY
+        StatisticaFidelityOperatoriFidelity = STATISTICA_MOVIMENTI_FIDELITY
     End Enum
 
     Public Enum TipoAccessorio

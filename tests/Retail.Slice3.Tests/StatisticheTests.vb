@@ -70,4 +70,36 @@ Public Class StatisticheTests
             End Using
         End Using
     End Sub
+
+    ''' <summary>A083's fidelity statistics (reports 43 and 44, opened as A083 opens them): a card's purchases and movements.</summary>
+    <Fact>
+    Public Sub StatisticheFidelity_AcquistiEMovimentiDellaCarta()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000L
+        Dim impronta As Integer = CInt(n Mod 100000) + 1
+        Banco.Sql("INSERT INTO FIDELITY (CODICE, BARCODE, IMPRONTABIOMETRICA, VALORECORRENTE) VALUES (@p0, @p1, @p2, 20)", "FST" & n, "BF" & n, CStr(impronta))
+        Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ALIQUOTAIVA) VALUES (@p0, 'Gelato', 10)", "AFS" & n)
+        Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, TOTALE) VALUES (@p0, NOW(), 0, 4.4)", "0SF" & n)
+        Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, @p1, 'Gelato', 2, 2.2, 4.4)", "0SF" & n, "AFS" & n)
+        Banco.Sql("INSERT INTO MOVIMENTI_FIDELITY (CODFIDELITY, DATAMOVIMENTO, VARIAZIONE, VALOREDOPO) VALUES (@p0, NOW(), 25, 25)", "FST" & n)
+        Banco.Sql("INSERT INTO MOVIMENTI_FIDELITY (CODFIDELITY, DATAMOVIMENTO, VARIAZIONE, VALOREDOPO, CODSCONTRINO) VALUES (@p0, NOW(), -5, 20, @p1)", "FST" & n, "0SF" & n)
+        For Each report In {43, 44}
+            Using v As New ReportViewer(CType(report, Values.Report), Values.Applicativo.Retail)
+                v.Azienda = ""
+                v.DataInizioVendita = New Date(1990, 1, 1)
+                v.DataFineVendita = Now.AddMinutes(1)
+                v.codCliente = ""
+                v.codFidelity = "FST" & n
+                v.idImpronta = impronta
+                v.Visible = True
+                Dim ds = Campo(Of MIVODORDataSet)(v, "_dsMivoDor")
+                If report = 43 Then
+                    Assert.Equal(4.4D, CDec(ds.SP_STAT_FIDELITY_BY_CLIENTE_WITH_DATE.Rows(0)("TOTALEACQUISTI")))
+                    Assert.Equal("Gelato 2 4.4", String.Join(" ", ds.SP_STAT_VENDITE_WITH_FIDELITY.Rows.Cast(Of DataRow)().Select(Function(r) $"{r("DESCRIZIONE")} {r("QTAVENDUTA")} {r("PREZZO QUANTITA")}")))
+                Else
+                    Assert.Equal({"RICARICA 0 25", "SCARICO 25 -5"}, ds.SP_STAT_MOVIMENTI_FIDELITY_BY_CLIENTE.Rows.Cast(Of DataRow)().Select(Function(r) $"{r("DESCRIZIONE")} {r("VALOREPRECEDENTE")} {r("VARIAZIONE")}"))
+                End If
+            End Using
+        Next
+    End Sub
 End Class
