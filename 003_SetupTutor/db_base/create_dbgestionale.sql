@@ -5174,13 +5174,19 @@ BEGIN
     SELECT CODICE, DESCRIZIONE, CAP, PROV, PREF FROM COMUNE WHERE CODICE = RTRIM(p_code);
 END
 GO
--- the customer as the documents print it (CLIENTI.COMUNE holds the town's code)
+-- the customer as the documents print it (CLIENTI.COMUNE holds the town's code) and as ElriTor's
+-- Entita_Cliente reads it (with its bank agency and type)
 CREATE PROCEDURE SP_SELECT_FULL_CLIENTE_FROM_CODICE(IN p_code VARCHAR(16))
 BEGIN
-    SELECT CODICE, DENOMINAZIONE, COGNOME, NOME, NOMEBREVE, CODFISC AS CODICEFISCALE, MAIL AS INDIRIZZOMAIL, COMUNE AS CODICECOMUNE,
-           PIVA, CODPAGAMENTO AS CODICEPAGAMENTO, VIA, '' AS FRAZIONE, SCONTO, MAGGIORAZIONE, ALIQSCONTO, ALIQMAGGIORAZIONE,
-           ANNOTAZIONI AS NOTE, TELEFONO, FAX, IBAN
-    FROM CLIENTI WHERE CODICE = RTRIM(p_code);
+    SELECT c.CODICE, c.DENOMINAZIONE, c.COGNOME, c.NOME, c.NOMEBREVE, c.CODFISC AS CODICEFISCALE, c.MAIL AS INDIRIZZOMAIL, c.COMUNE AS CODICECOMUNE,
+           c.PIVA, c.CODPAGAMENTO AS CODICEPAGAMENTO, c.VIA, '' AS FRAZIONE, c.SCONTO, c.MAGGIORAZIONE, c.ALIQSCONTO, c.ALIQMAGGIORAZIONE,
+           c.ANNOTAZIONI AS NOTE, c.TELEFONO, c.FAX, c.IBAN, c.INRIORDINO AS INORDINE, c.NONINAUTOMATICO, c.NUMEROCELLULARE, c.CONTOCORRENTE,
+           c.CIN, c.WEB, c.BBAN, c.CODAGENZIA, IFNULL(b.ABI, '') AS ABI, IFNULL(b.CODICE, '') AS CODBANCA, IFNULL(ag.CAB, '') AS CAB,
+           IFNULL(t.DENOMINAZIONE, '') AS TIPOLOGIECLIENTI, c.DATADINASCITA
+    FROM CLIENTI c LEFT JOIN AGENZIEBANCARIE ag ON ag.CODICE = c.CODAGENZIA
+         LEFT JOIN BANCHE b ON b.CODICE = (SELECT MIN(CODBANCA) FROM BANCHE_AGENZIE WHERE CODAGENZIA = c.CODAGENZIA)
+         LEFT JOIN TIPOLOGIECLIENTI t ON t.CODICE = c.CODTIPOLOGIA
+    WHERE c.CODICE = RTRIM(p_code);
 END
 GO
 -- the bank of a customer's agency, printed on invoices
@@ -5788,7 +5794,7 @@ END
 GO
 CREATE PROCEDURE SP_FATTURAZIONE_AUTOMATICA_SELECT_STORICO(IN p_codcliente VARCHAR(16))
 BEGIN
-    SELECT ID AS id, CODCLIENTE AS codCliente, DAYFATTURAZIONE AS dayFatturazione, TIPOFATTURAZIONE AS tipoFatturazione,
+    SELECT ID AS id, CODCLIENTE AS codCliente, DAYFATTURAZIONE AS dayFatturazione, IF(TIPOFATTURAZIONE, 'SI', 'NO') AS tipoFatturazione,
            DATACREAZIONE AS dataCreazione, DATAINVIO AS dataInvio, PDF AS pdf, MAIL AS mail
     FROM FATTURAZIONE_AUTOMATICA_STORICO WHERE CODCLIENTE = RTRIM(p_codcliente) ORDER BY DATACREAZIONE DESC;
 END
@@ -7225,5 +7231,858 @@ GO
 CREATE PROCEDURE SP_UPDATE_DESC_RIGA(IN p_IDRiga BIGINT, IN p_descrizione VARCHAR(1000))
 BEGIN
     UPDATE CONTISCONTRINO SET DESCRIZIONE = p_descrizione WHERE IDRIGA = p_IDRiga;
+END
+GO
+
+-- ==== 006 Retail documents and reports ====
+-- A130 issued documents (DDT, invoice, receipt, U88 licence form, value cards, sales certificates,
+-- uncollected takings), A131 deferred invoicing, A132/A133 meal-voucher invoices, A140's
+-- cancellation, ExportSigla and the ReportViewer tables they print. One table holds every issued
+-- document (TIPO tells them apart); its sales are the till's SCONTRINI whose CODDOCUMENTO is the
+-- document's CODICE (A012 closes the bill with it), or, while the bill is still open, the bill's
+-- CONTISCONTRINO rows. Numbers run per type, company and year; CONTATORI_DOCUMENTI keeps the
+-- progressive id of each type's codes.
+CREATE TABLE DOCUMENTI_EMESSI (
+    CODICE VARCHAR(16) NOT NULL PRIMARY KEY,
+    TIPO VARCHAR(20) NOT NULL,
+    KEYAZ VARCHAR(3) NOT NULL DEFAULT '',
+    PROGID INT NOT NULL DEFAULT 0,
+    CODAZIENDA VARCHAR(16) NOT NULL DEFAULT '',
+    CODVETTORE VARCHAR(16) NOT NULL DEFAULT '',
+    IBAN VARCHAR(50) NOT NULL DEFAULT '',
+    NUMERO INT NOT NULL,
+    DATA DATETIME(3) NOT NULL,
+    CODOPERATORE VARCHAR(16) NOT NULL DEFAULT '',
+    ELIMINATO BOOL NOT NULL DEFAULT 0,
+    RIFERIMENTOSCONTRINO VARCHAR(50) NOT NULL DEFAULT '',
+    NOTE VARCHAR(255) NOT NULL DEFAULT '',
+    CODCLIENTE VARCHAR(16) NOT NULL DEFAULT '',
+    CODFATTURA VARCHAR(16) NULL,
+    PROTOCOLLO INT NULL,
+    ESPORTATO BOOL NOT NULL DEFAULT 0
+)
+GO
+CREATE TABLE CONTATORI_DOCUMENTI (
+    TIPO VARCHAR(20) NOT NULL PRIMARY KEY,
+    PROGID INT NOT NULL DEFAULT 0
+)
+GO
+-- the next number of a type for the company, this year
+CREATE PROCEDURE DOC_NEXT_NUMERO(IN p_tipo VARCHAR(20), IN p_codAzienda VARCHAR(16), OUT p_nextId INT)
+BEGIN
+    SET p_nextId = IFNULL((SELECT MAX(NUMERO) FROM DOCUMENTI_EMESSI WHERE TIPO = p_tipo AND CODAZIENDA = TRIM(IFNULL(p_codAzienda, ''))
+                           AND YEAR(DATA) = YEAR(NOW()) AND ELIMINATO = 0), 0) + 1;
+END
+GO
+CREATE PROCEDURE DOC_PROGID(IN p_tipo VARCHAR(20), OUT p_progid INT)
+BEGIN
+    SET p_progid = IFNULL((SELECT PROGID FROM CONTATORI_DOCUMENTI WHERE TIPO = p_tipo), 0) + 1;
+END
+GO
+CREATE PROCEDURE DOC_CONTATORE(IN p_tipo VARCHAR(20), IN p_count INT)
+BEGIN
+    INSERT INTO CONTATORI_DOCUMENTI (TIPO, PROGID) VALUES (p_tipo, p_count) ON DUPLICATE KEY UPDATE PROGID = p_count;
+END
+GO
+-- the document's code: radix, company, the type's initial, progressive id (3 + 3 + 1 + 9 characters)
+CREATE FUNCTION DOC_CODICE(p_key VARCHAR(3), p_keyaz VARCHAR(3), p_tipo VARCHAR(20), p_progid INT) RETURNS VARCHAR(16) DETERMINISTIC
+RETURN CONCAT(RTRIM(IFNULL(p_key, '')), RTRIM(IFNULL(p_keyaz, '')), IF(p_tipo = 'ATTESTATO_EMESSO', 'E', IF(p_tipo = 'CNR', 'N', LEFT(p_tipo, 1))),
+              LPAD(p_progid, 9, '0'))
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_DDT(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('DDT', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_FATTURE_EMESSE(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('FATTURA', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_RICEVUTEFISCALI(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('RICEVUTA', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_U88PATENTINO(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('U88', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_VENDITECARTEVALORI(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('CARTEVALORI', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_ATTESTATOVENDITA(IN p_codAzienda VARCHAR(16), OUT p_nextId INT) BEGIN CALL DOC_NEXT_NUMERO('ATTESTATO', p_codAzienda, p_nextId); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_DDT_EMESSI(OUT p_progid INT) BEGIN CALL DOC_PROGID('DDT', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_FATTURE_EMESSE(OUT p_progid INT) BEGIN CALL DOC_PROGID('FATTURA', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_RICEVUTEFISCALI(OUT p_progid INT) BEGIN CALL DOC_PROGID('RICEVUTA', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_U88PATENTINO(OUT p_progid INT) BEGIN CALL DOC_PROGID('U88', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_VENDITECARTEVALORI(OUT p_progid INT) BEGIN CALL DOC_PROGID('CARTEVALORI', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_ATTESTATIVENDITA(OUT p_progid INT) BEGIN CALL DOC_PROGID('ATTESTATO', p_progid); END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_ATTESTATIVENDITA_EMESSI(OUT p_progid INT) BEGIN CALL DOC_PROGID('ATTESTATO_EMESSO', p_progid); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATOREDDT_EMESSI(IN p_count INT) BEGIN CALL DOC_CONTATORE('DDT', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATOREFATTURE_EMESSE(IN p_count INT) BEGIN CALL DOC_CONTATORE('FATTURA', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATORERICEVUTEFISCALI(IN p_count INT) BEGIN CALL DOC_CONTATORE('RICEVUTA', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATOREU88PATENTINO(IN p_count INT) BEGIN CALL DOC_CONTATORE('U88', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATOREVENDITECARTEVALORI(IN p_count INT) BEGIN CALL DOC_CONTATORE('CARTEVALORI', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATORE_ATTESTATIVENDITA(IN p_count INT) BEGIN CALL DOC_CONTATORE('ATTESTATO', p_count); END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATORE_ATTESTATIVENDITA_EMESSI(IN p_count INT) BEGIN CALL DOC_CONTATORE('ATTESTATO_EMESSO', p_count); END
+GO
+-- the document headers; the DDT's (A130, A187) also carry the receipt reference and a note
+CREATE PROCEDURE SP_INSERT_DDT_EMESSI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, IN p_riferimentoscontrino VARCHAR(50), IN p_note VARCHAR(255), OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'DDT', p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO, RIFERIMENTOSCONTRINO, NOTE)
+    VALUES (p_code, 'DDT', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0), IFNULL(p_riferimentoscontrino, ''), IFNULL(p_note, ''));
+END
+GO
+CREATE PROCEDURE SP_INSERT_FATTURE_EMESSE(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'FATTURA', p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'FATTURA', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_RICEVUTEFISCALI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'RICEVUTA', p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'RICEVUTA', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_VENDITECARTEVALORI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'CARTEVALORI', p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'CARTEVALORI', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_ATTESTATIVENDITA(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'ATTESTATO', p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'ATTESTATO', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_ATTESTATIVENDITA_EMESSI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'ATTESTATO_EMESSO', p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'ATTESTATO_EMESSO', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero,
+            p_data, TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_U88PATENTINO(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'U88', p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO)
+    VALUES (p_code, 'U88', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0));
+END
+GO
+CREATE PROCEDURE SP_INSERT_CORRISPETTIVINONRISCOSSI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codAzienda VARCHAR(16),
+    IN p_codVettore VARCHAR(16), IN p_iban VARCHAR(50), IN p_numero INT, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_eliminato BOOL, IN p_riferimentoscontrino VARCHAR(50), IN p_note VARCHAR(255), OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = DOC_CODICE(p_key, p_keyaz, 'CNR', p_progid);
+    INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, KEYAZ, PROGID, CODAZIENDA, CODVETTORE, IBAN, NUMERO, DATA, CODOPERATORE, ELIMINATO, RIFERIMENTOSCONTRINO, NOTE)
+    VALUES (p_code, 'CNR', TRIM(p_keyaz), p_progid, TRIM(p_codAzienda), TRIM(IFNULL(p_codVettore, '')), IFNULL(p_iban, ''), p_numero, p_data,
+            TRIM(IFNULL(p_codOperatore, '')), IFNULL(p_eliminato, 0), IFNULL(p_riferimentoscontrino, ''), IFNULL(p_note, ''));
+END
+GO
+-- ---- A130 form lists: payment code by name, carriers, the company's banks; invoice from the till ----
+CREATE PROCEDURE SP_GET_CODEPAGAMENTO_FROM_DESCRIZIONE(IN p_descrizione VARCHAR(100), OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = IFNULL((SELECT CODICE FROM TIPOLOGIEPAGAMENTI WHERE DENOMINAZIONE = TRIM(p_descrizione) LIMIT 1), '');
+END
+GO
+CREATE PROCEDURE SP_SELECT_VETTORE()
+BEGIN
+    SELECT DENOMINAZIONE FROM VETTORI WHERE ELIMINATO = 0 ORDER BY DENOMINAZIONE;
+END
+GO
+CREATE PROCEDURE SP_SELECT_FULL_VETTORE_FROM_DENOMINAZIONE(IN p_denominazione VARCHAR(100))
+BEGIN
+    SELECT CODICE AS CODVETTORE, COGNOME, NOME, TARIFFAVETTORE, VIA, COMUNE, PIVA FROM VETTORI WHERE DENOMINAZIONE = TRIM(p_denominazione);
+END
+GO
+CREATE PROCEDURE SP_BANCHEAPPOGGIO_FROM_CODAZIENDA(IN p_code VARCHAR(16))
+BEGIN
+    SELECT DENOMINAZIONE FROM BANCHE WHERE ELIMINATO = 0 AND (KEYAZ = '' OR KEYAZ = TRIM(p_code)) ORDER BY DENOMINAZIONE;
+END
+GO
+-- an invoice can be made from a till's bill that has goods on it and a positive total
+CREATE PROCEDURE SP_REGISTRATORI_CHECK_EMISSIONE_FATTURA_POSSIBILE(IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), OUT p_result BOOL)
+BEGIN
+    SET p_result = IFNULL((SELECT SUM(ROUND(QUANTITA * PREZZOUNITARIO, 2) + VARIAZIONE) > 0 FROM CONTISCONTRINO
+                           WHERE IDCONTO = p_idConto AND CODPOSTAZIONE = TRIM(p_codPostazione)), 0);
+END
+GO
+-- ---- A130 totals and printed rows of the open bill ----
+-- Prices include VAT. Each VAT band (exempt, 4, 10, 20/22) gives its taxable amount and tax; the
+-- total variation is spread over the lines in proportion (over the exempt ones too only when
+-- @modalityEsente), rounded to @decimali.
+CREATE PROCEDURE SP_CALCOLO_TOTALI_BY_CONTOATTIVO(IN p_contoAttivo BIGINT, IN p_codOperatore VARCHAR(16), IN p_codPostazione VARCHAR(10),
+    IN p_modalityEsente BOOL, IN p_decimali TINYINT UNSIGNED, IN p_variazioneTotale DECIMAL(18,9),
+    OUT p_imponibileEsente DECIMAL(18,9), OUT p_ivaEsente DECIMAL(18,9), OUT p_imponibileDieci DECIMAL(18,9), OUT p_ivaDieci DECIMAL(18,9),
+    OUT p_imponibileVenti DECIMAL(18,9), OUT p_ivaVenti DECIMAL(18,9), OUT p_imponibileQuattro DECIMAL(18,9), OUT p_ivaQuattro DECIMAL(18,9),
+    OUT p_totaleMerce DECIMAL(18,9))
+BEGIN
+    DECLARE v_base DECIMAL(19,4);
+    DECLARE v_d INT DEFAULT IFNULL(p_decimali, 2);
+    DROP TEMPORARY TABLE IF EXISTS DOC_RIGHE_TOT;
+    CREATE TEMPORARY TABLE DOC_RIGHE_TOT AS
+        SELECT IFNULL(a.ALIQUOTAIVA, 22) AS IVA, ROUND(c.QUANTITA * c.PREZZOUNITARIO, 2) + c.VARIAZIONE AS LORDO
+          FROM CONTISCONTRINO c LEFT JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO
+         WHERE c.IDCONTO = p_contoAttivo AND c.CODPOSTAZIONE = TRIM(p_codPostazione);
+    SET p_totaleMerce = ROUND(IFNULL((SELECT SUM(LORDO) FROM DOC_RIGHE_TOT), 0), v_d);
+    SET v_base = IFNULL((SELECT SUM(LORDO) FROM DOC_RIGHE_TOT WHERE IVA > 0 OR IFNULL(p_modalityEsente, 0) = 1), 0);
+    IF v_base <> 0 AND IFNULL(p_variazioneTotale, 0) <> 0 THEN
+        UPDATE DOC_RIGHE_TOT SET LORDO = LORDO * (1 + p_variazioneTotale / v_base) WHERE IVA > 0 OR IFNULL(p_modalityEsente, 0) = 1;
+    END IF;
+    SELECT ROUND(IFNULL(SUM(CASE WHEN IVA = 0 THEN LORDO END), 0), v_d), 0,
+           ROUND(IFNULL(SUM(CASE WHEN IVA = 4 THEN LORDO / 1.04 END), 0), v_d), ROUND(IFNULL(SUM(CASE WHEN IVA = 4 THEN LORDO - LORDO / 1.04 END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA = 10 THEN LORDO / 1.10 END), 0), v_d), ROUND(IFNULL(SUM(CASE WHEN IVA = 10 THEN LORDO - LORDO / 1.10 END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA >= 20 THEN LORDO / (1 + IVA / 100) END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA >= 20 THEN LORDO - LORDO / (1 + IVA / 100) END), 0), v_d)
+      INTO p_imponibileEsente, p_ivaEsente, p_imponibileQuattro, p_ivaQuattro, p_imponibileDieci, p_ivaDieci, p_imponibileVenti, p_ivaVenti
+      FROM DOC_RIGHE_TOT;
+    DROP TEMPORARY TABLE DOC_RIGHE_TOT;
+END
+GO
+-- the open bill's lines as the DDT, invoice and receipt print them (RIGO: line amount, PIVA: VAT rate)
+CREATE PROCEDURE DOC_RIGHE_CONTO(IN p_contoAttivo BIGINT, IN p_codicePostazione VARCHAR(10))
+BEGIN
+    SELECT c.CODARTICOLO, c.DESCRIZIONE, c.QUANTITA, IFNULL(a.MODEVENDITA, 'PZ') AS UNITA, c.PREZZOUNITARIO AS PREZZO, c.VARIAZIONE,
+           ROUND(c.QUANTITA * c.PREZZOUNITARIO, 2) + c.VARIAZIONE AS RIGO, IFNULL(a.ALIQUOTAIVA, 22) AS PIVA
+      FROM CONTISCONTRINO c LEFT JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO
+     WHERE c.IDCONTO = p_contoAttivo AND c.CODPOSTAZIONE = TRIM(p_codicePostazione)
+     ORDER BY c.IDRIGA;
+END
+GO
+CREATE PROCEDURE SP_GET_DDT_EMESSI(IN p_contoAttivo BIGINT, IN p_codiceOperatore VARCHAR(16), IN p_codicePostazione VARCHAR(10))
+BEGIN
+    CALL DOC_RIGHE_CONTO(p_contoAttivo, p_codicePostazione);
+END
+GO
+CREATE PROCEDURE SP_GET_FATTURA_EMESSA(IN p_contoAttivo BIGINT, IN p_codiceOperatore VARCHAR(16), IN p_codicePostazione VARCHAR(10))
+BEGIN
+    CALL DOC_RIGHE_CONTO(p_contoAttivo, p_codicePostazione);
+END
+GO
+CREATE PROCEDURE SP_GET_RICEVUTA_FISCALE(IN p_contoAttivo BIGINT, IN p_codiceOperatore VARCHAR(16), IN p_codicePostazione VARCHAR(10))
+BEGIN
+    CALL DOC_RIGHE_CONTO(p_contoAttivo, p_codicePostazione);
+END
+GO
+CREATE PROCEDURE SP_GET_CARTA_VALORI_EMESSA(IN p_contoAttivo BIGINT, IN p_codiceOperatore VARCHAR(16), IN p_codicePostazione VARCHAR(10))
+BEGIN
+    SELECT c.QUANTITA, c.DESCRIZIONE, c.PREZZOUNITARIO AS VALOREUNITARIO, ROUND(c.QUANTITA * c.PREZZOUNITARIO, 2) + c.VARIAZIONE AS IMPORTO
+      FROM CONTISCONTRINO c WHERE c.IDCONTO = p_contoAttivo AND c.CODPOSTAZIONE = TRIM(p_codicePostazione) ORDER BY c.IDRIGA;
+END
+GO
+-- ---- U88 licence form of the open bill: ReportViewer's pre-get fills the buffer (totals out),
+-- SP_GET_U88_PATENTINO prints it three articles to a row (DENn, KGn, IMPn) ----
+CREATE TABLE U88_PATENTINO_BUFFER (
+    N INT NOT NULL PRIMARY KEY,
+    DEN VARCHAR(1000) NOT NULL,
+    KG DOUBLE NOT NULL DEFAULT 0,
+    IMP DOUBLE NOT NULL DEFAULT 0
+)
+GO
+CREATE PROCEDURE SP_PREGET_U88_PATENTINO(IN p_idconto BIGINT, IN p_codOperatore VARCHAR(16), IN p_codPostazione VARCHAR(10),
+    OUT p_qTotKg DOUBLE, OUT p_impTot DOUBLE)
+BEGIN
+    DELETE FROM U88_PATENTINO_BUFFER;
+    INSERT INTO U88_PATENTINO_BUFFER (N, DEN, KG, IMP)
+    SELECT ROW_NUMBER() OVER (ORDER BY c.IDRIGA), c.DESCRIZIONE, ROUND(c.QUANTITA * IFNULL(a.PESO, 0), 3),
+           ROUND(c.QUANTITA * c.PREZZOUNITARIO, 2) + c.VARIAZIONE
+      FROM CONTISCONTRINO c LEFT JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO
+     WHERE c.IDCONTO = p_idconto AND c.CODPOSTAZIONE = TRIM(p_codPostazione);
+    SELECT ROUND(IFNULL(SUM(KG), 0), 3), ROUND(IFNULL(SUM(IMP), 0), 2) INTO p_qTotKg, p_impTot FROM U88_PATENTINO_BUFFER;
+END
+GO
+CREATE PROCEDURE SP_GET_U88_PATENTINO()
+BEGIN
+    SELECT MAX(CASE WHEN MOD(N - 1, 3) = 0 THEN DEN END) AS DEN1, MAX(CASE WHEN MOD(N - 1, 3) = 0 THEN CAST(KG AS CHAR) END) AS KG1,
+           MAX(CASE WHEN MOD(N - 1, 3) = 0 THEN CAST(IMP AS CHAR) END) AS IMP1, MAX(CASE WHEN MOD(N - 1, 3) = 1 THEN DEN END) AS DEN2,
+           MAX(CASE WHEN MOD(N - 1, 3) = 1 THEN CAST(KG AS CHAR) END) AS KG2, MAX(CASE WHEN MOD(N - 1, 3) = 1 THEN CAST(IMP AS CHAR) END) AS IMP2,
+           MAX(CASE WHEN MOD(N - 1, 3) = 2 THEN DEN END) AS DEN3, MAX(CASE WHEN MOD(N - 1, 3) = 2 THEN CAST(KG AS CHAR) END) AS KG3,
+           MAX(CASE WHEN MOD(N - 1, 3) = 2 THEN CAST(IMP AS CHAR) END) AS IMP3
+      FROM U88_PATENTINO_BUFFER GROUP BY FLOOR((N - 1) / 3) ORDER BY FLOOR((N - 1) / 3);
+END
+GO
+-- ---- A131 deferred invoicing of a customer's DDTs (and A010's automatic invoicing) ----
+-- A DDT's goods are the sale the till closed with the DDT's code (SCONTRINI.CODDOCUMENTO), the
+-- customer is that sale's. ESCLUSO keeps a DDT out of the next invoice; CODFATTURA is the invoice
+-- that took it.
+ALTER TABLE DOCUMENTI_EMESSI ADD COLUMN ESCLUSO BOOL NOT NULL DEFAULT 0
+GO
+CREATE VIEW V_RIGHE_DOCUMENTI AS
+SELECT d.CODICE AS CODDOCUMENTO, d.TIPO, d.NUMERO, d.DATA, d.CODAZIENDA, d.ESCLUSO, d.ELIMINATO, d.CODFATTURA,
+       s.CODCLIENTE, r.ID AS IDRIGA, r.CODARTICOLO, r.DESCRIZIONE, r.QUANTITA, IFNULL(a.MODEVENDITA, 'PZ') AS UDM, r.PREZZOUNITARIO,
+       r.VARIAZIONE, r.IMPORTO, IFNULL(a.ALIQUOTAIVA, 22) AS IVA
+  FROM DOCUMENTI_EMESSI d JOIN SCONTRINI s ON s.CODDOCUMENTO = d.CODICE
+       JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE LEFT JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO
+GO
+-- the documents of a type still to be invoiced for a customer and period (@esclusi: the excluded too)
+CREATE PROCEDURE DOC_DA_FATTURARE(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3),
+    IN p_esclusi BOOL, IN p_codcliente VARCHAR(16))
+BEGIN
+    SELECT d.CODICE, d.NUMERO, d.DATA, d.ESCLUSO, IFNULL(SUM(r.IMPORTO), 0) AS TOTALE
+      FROM DOCUMENTI_EMESSI d JOIN SCONTRINI s ON s.CODDOCUMENTO = d.CODICE LEFT JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE
+     WHERE d.TIPO = p_tipo AND d.CODAZIENDA = TRIM(p_codazienda) AND d.ELIMINATO = 0 AND d.CODFATTURA IS NULL
+       AND s.CODCLIENTE = TRIM(p_codcliente) AND DATE(d.DATA) BETWEEN DATE(p_dataInizio) AND DATE(p_dataFine)
+       AND (d.ESCLUSO = 0 OR IFNULL(p_esclusi, 0) = 1)
+     GROUP BY d.CODICE, d.NUMERO, d.DATA, d.ESCLUSO ORDER BY d.NUMERO;
+END
+GO
+CREATE PROCEDURE SP_SELECT_DDT_EMESSI_FOR_FATTURA_DIFFERITA(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3), IN p_esclusi BOOL, IN p_codcliente VARCHAR(16))
+BEGIN
+    CALL DOC_DA_FATTURARE('DDT', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_esclusi, p_codcliente);
+END
+GO
+CREATE PROCEDURE SP_SELECT_ATTESTATIPARZIALI_FOR_EMISSIONEATTESTATI(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3), IN p_esclusi BOOL, IN p_codcliente VARCHAR(16))
+BEGIN
+    CALL DOC_DA_FATTURARE('ATTESTATO', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_esclusi, p_codcliente);
+END
+GO
+-- totals per VAT band of the documents DOC_DA_FATTURARE selects (not the excluded ones);
+-- @IVA2122: 1 with goods at 21%, 2 at 22%, 3 with both
+CREATE PROCEDURE DOC_TOTALI_DA_FATTURARE(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3),
+    IN p_codcliente VARCHAR(16), IN p_decimali TINYINT UNSIGNED,
+    OUT p_imponibileEsente DECIMAL(18,9), OUT p_ivaEsente DECIMAL(18,9), OUT p_imponibileDieci DECIMAL(18,9), OUT p_ivaDieci DECIMAL(18,9),
+    OUT p_imponibileVenti DECIMAL(18,9), OUT p_ivaVenti DECIMAL(18,9), OUT p_imponibileQuattro DECIMAL(18,9), OUT p_ivaQuattro DECIMAL(18,9),
+    OUT p_totaleMerce DECIMAL(18,9), OUT p_varSuTotale DECIMAL(18,9), OUT p_IVA2122 TINYINT UNSIGNED)
+BEGIN
+    DECLARE v_d INT DEFAULT IFNULL(p_decimali, 2);
+    SELECT ROUND(IFNULL(SUM(CASE WHEN IVA = 0 THEN IMPORTO END), 0), v_d), 0,
+           ROUND(IFNULL(SUM(CASE WHEN IVA = 4 THEN IMPORTO / 1.04 END), 0), v_d), ROUND(IFNULL(SUM(CASE WHEN IVA = 4 THEN IMPORTO - IMPORTO / 1.04 END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA = 10 THEN IMPORTO / 1.10 END), 0), v_d), ROUND(IFNULL(SUM(CASE WHEN IVA = 10 THEN IMPORTO - IMPORTO / 1.10 END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA >= 20 THEN IMPORTO / (1 + IVA / 100) END), 0), v_d),
+           ROUND(IFNULL(SUM(CASE WHEN IVA >= 20 THEN IMPORTO - IMPORTO / (1 + IVA / 100) END), 0), v_d),
+           ROUND(IFNULL(SUM(IMPORTO), 0), v_d), ROUND(IFNULL(SUM(VARIAZIONE), 0), v_d),
+           IF(SUM(IVA = 21) > 0, 1, 0) + IF(SUM(IVA = 22) > 0, 2, 0)
+      INTO p_imponibileEsente, p_ivaEsente, p_imponibileQuattro, p_ivaQuattro, p_imponibileDieci, p_ivaDieci, p_imponibileVenti, p_ivaVenti,
+           p_totaleMerce, p_varSuTotale, p_IVA2122
+      FROM V_RIGHE_DOCUMENTI
+     WHERE TIPO = p_tipo AND CODAZIENDA = TRIM(p_codazienda) AND ELIMINATO = 0 AND ESCLUSO = 0 AND CODFATTURA IS NULL
+       AND CODCLIENTE = TRIM(p_codcliente) AND DATE(DATA) BETWEEN DATE(p_dataInizio) AND DATE(p_dataFine);
+    SET p_IVA2122 = IFNULL(p_IVA2122, 0);
+END
+GO
+CREATE PROCEDURE SP_CALCOLO_TOTALI_FOR_FATTURA_DIFFERITA(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3),
+    IN p_modalityEsente BOOL, IN p_codcliente VARCHAR(16), IN p_decimali TINYINT UNSIGNED,
+    OUT p_imponibileEsente DECIMAL(18,9), OUT p_ivaEsente DECIMAL(18,9), OUT p_imponibileDieci DECIMAL(18,9), OUT p_ivaDieci DECIMAL(18,9),
+    OUT p_imponibileVenti DECIMAL(18,9), OUT p_ivaVenti DECIMAL(18,9), OUT p_imponibileQuattro DECIMAL(18,9), OUT p_ivaQuattro DECIMAL(18,9),
+    OUT p_totaleMerce DECIMAL(18,9), OUT p_varSuTotale DECIMAL(18,9), OUT p_IVA2122 TINYINT UNSIGNED)
+BEGIN
+    CALL DOC_TOTALI_DA_FATTURARE('DDT', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_codcliente, p_decimali, p_imponibileEsente,
+        p_ivaEsente, p_imponibileDieci, p_ivaDieci, p_imponibileVenti, p_ivaVenti, p_imponibileQuattro, p_ivaQuattro, p_totaleMerce, p_varSuTotale, p_IVA2122);
+END
+GO
+CREATE PROCEDURE SP_CALCOLO_TOTALI_FOR_EMISSIONEATTESTATO(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3),
+    IN p_modalityEsente BOOL, IN p_codcliente VARCHAR(16), IN p_decimali TINYINT UNSIGNED,
+    OUT p_imponibileEsente DECIMAL(18,9), OUT p_ivaEsente DECIMAL(18,9), OUT p_imponibileDieci DECIMAL(18,9), OUT p_ivaDieci DECIMAL(18,9),
+    OUT p_imponibileVenti DECIMAL(18,9), OUT p_ivaVenti DECIMAL(18,9), OUT p_imponibileQuattro DECIMAL(18,9), OUT p_ivaQuattro DECIMAL(18,9),
+    OUT p_totaleMerce DECIMAL(18,9), OUT p_varSuTotale DECIMAL(18,9))
+BEGIN
+    DECLARE v_iva2122 TINYINT UNSIGNED;
+    CALL DOC_TOTALI_DA_FATTURARE('ATTESTATO', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_codcliente, p_decimali, p_imponibileEsente,
+        p_ivaEsente, p_imponibileDieci, p_ivaDieci, p_imponibileVenti, p_ivaVenti, p_imponibileQuattro, p_ivaQuattro, p_totaleMerce, p_varSuTotale, v_iva2122);
+END
+GO
+-- excluding / including one document (A131's buttons)
+CREATE PROCEDURE SP_UPDATE_DDT_EMESSI(IN p_codazienda VARCHAR(16), IN p_codDdt VARCHAR(16), IN p_codOpertore VARCHAR(16), IN p_codFattura VARCHAR(16),
+    IN p_escluso BOOL, IN p_fatturato BOOL, IN p_eliminato BOOL)
+BEGIN
+    UPDATE DOCUMENTI_EMESSI SET ESCLUSO = IFNULL(p_escluso, 0), ELIMINATO = IFNULL(p_eliminato, 0)
+     WHERE CODICE = TRIM(p_codDdt) AND TIPO = 'DDT' AND CODFATTURA IS NULL;
+END
+GO
+CREATE PROCEDURE SP_UPDATE_ATTESTATIVENDITA(IN p_codazienda VARCHAR(16), IN p_codDdt VARCHAR(16), IN p_codOpertore VARCHAR(16), IN p_codFattura VARCHAR(16),
+    IN p_escluso BOOL, IN p_fatturato BOOL, IN p_eliminato BOOL)
+BEGIN
+    UPDATE DOCUMENTI_EMESSI SET ESCLUSO = IFNULL(p_escluso, 0), ELIMINATO = IFNULL(p_eliminato, 0)
+     WHERE CODICE = TRIM(p_codDdt) AND TIPO = 'ATTESTATO' AND CODFATTURA IS NULL;
+END
+GO
+-- the invoice (or issued certificate) @codFattura takes the documents still to invoice of the
+-- customer and period; it gets their customer
+CREATE PROCEDURE DOC_FATTURA_DOCUMENTI(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3),
+    IN p_codFattura VARCHAR(16), IN p_codcliente VARCHAR(16))
+BEGIN
+    UPDATE DOCUMENTI_EMESSI d SET d.CODFATTURA = TRIM(p_codFattura)
+     WHERE d.TIPO = p_tipo AND d.CODAZIENDA = TRIM(p_codazienda) AND d.ELIMINATO = 0 AND d.ESCLUSO = 0 AND d.CODFATTURA IS NULL
+       AND DATE(d.DATA) BETWEEN DATE(p_dataInizio) AND DATE(p_dataFine)
+       AND EXISTS (SELECT 1 FROM SCONTRINI s WHERE s.CODDOCUMENTO = d.CODICE AND s.CODCLIENTE = TRIM(p_codcliente));
+    UPDATE DOCUMENTI_EMESSI SET CODCLIENTE = TRIM(p_codcliente) WHERE CODICE = TRIM(p_codFattura);
+END
+GO
+CREATE PROCEDURE SP_UPDATE_DDT_EMESSI_FROM_CODFATTURA(IN p_codazienda VARCHAR(16), IN p_codOpertore VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3), IN p_escluso BOOL, IN p_fatturato BOOL, IN p_codFattura VARCHAR(16), IN p_eliminato BOOL, IN p_codcliente VARCHAR(16))
+BEGIN
+    CALL DOC_FATTURA_DOCUMENTI('DDT', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_codFattura, p_codcliente);
+END
+GO
+CREATE PROCEDURE SP_UPDATE_ATTESTATIVENDITA_FROM_CODATTESTATOEMESSO(IN p_codazienda VARCHAR(16), IN p_codOpertore VARCHAR(16),
+    IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3), IN p_escluso BOOL, IN p_fatturato BOOL, IN p_codFattura VARCHAR(16),
+    IN p_eliminato BOOL, IN p_codcliente VARCHAR(16))
+BEGIN
+    CALL DOC_FATTURA_DOCUMENTI('ATTESTATO', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca, p_codFattura, p_codcliente);
+END
+GO
+CREATE PROCEDURE SP_FATTURAZIONE_AUTOMATICA_CHECK_ESISTENZA_DDT(IN p_codcliente VARCHAR(16), IN p_codAzienda VARCHAR(16), IN p_datainizio DATETIME(3),
+    IN p_datafine DATETIME(3), OUT p_esito INT)
+BEGIN
+    SET p_esito = (SELECT COUNT(*) FROM DOCUMENTI_EMESSI d
+                    WHERE d.TIPO = 'DDT' AND d.CODAZIENDA = TRIM(p_codAzienda) AND d.ELIMINATO = 0 AND d.ESCLUSO = 0 AND d.CODFATTURA IS NULL
+                      AND DATE(d.DATA) BETWEEN DATE(p_datainizio) AND DATE(p_datafine)
+                      AND EXISTS (SELECT 1 FROM SCONTRINI s WHERE s.CODDOCUMENTO = d.CODICE AND s.CODCLIENTE = TRIM(p_codcliente)));
+END
+GO
+-- the deferred invoice's rows (SETDATI RPT_FATTURASEMPLIFICATA / RPT_FATTURADETTAGLIATA, MIVODOR
+-- SP_READ_FATTURA_DIFFERITA): simplified sums each article over the DDTs, detailed lists each DDT's
+-- lines under the DDT (NOTE); amounts as text with @decimali decimals
+CREATE TABLE FATTURA_DIFFERITA_BUFFER (
+    N INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    CODICE VARCHAR(16) NOT NULL, DESCRIZIONE VARCHAR(1000) NOT NULL DEFAULT '', QUANTITA VARCHAR(30) NOT NULL DEFAULT '',
+    UDM VARCHAR(5) NOT NULL DEFAULT '', PREUNI VARCHAR(30) NOT NULL DEFAULT '', VARRIGO VARCHAR(30) NOT NULL DEFAULT '',
+    TOTRIGO VARCHAR(30) NOT NULL DEFAULT '', IVA VARCHAR(10) NOT NULL DEFAULT '', NOTE VARCHAR(255) NOT NULL DEFAULT ''
+)
+GO
+CREATE PROCEDURE SP_PRE_GET_STAMPA_FATTURA_DIFFERITA_SEMPLIFICATA(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3), IN p_codcliente VARCHAR(16), IN p_decimali TINYINT UNSIGNED)
+BEGIN
+    DECLARE v_d INT DEFAULT IFNULL(p_decimali, 2);
+    DELETE FROM FATTURA_DIFFERITA_BUFFER;
+    INSERT INTO FATTURA_DIFFERITA_BUFFER (CODICE, DESCRIZIONE, QUANTITA, UDM, PREUNI, VARRIGO, TOTRIGO, IVA)
+    SELECT CODARTICOLO, MAX(DESCRIZIONE), CAST(SUM(QUANTITA) + 0 AS CHAR), MAX(UDM), CAST(ROUND(PREZZOUNITARIO, v_d) AS CHAR),
+           CAST(ROUND(SUM(VARIAZIONE), v_d) AS CHAR), CAST(ROUND(SUM(IMPORTO), v_d) AS CHAR), CAST(IVA + 0 AS CHAR)
+      FROM V_RIGHE_DOCUMENTI
+     WHERE TIPO = 'DDT' AND CODAZIENDA = TRIM(p_codazienda) AND ELIMINATO = 0 AND ESCLUSO = 0 AND CODFATTURA IS NULL
+       AND CODCLIENTE = TRIM(p_codcliente) AND DATE(DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca)
+     GROUP BY CODARTICOLO, PREZZOUNITARIO, IVA ORDER BY MAX(DESCRIZIONE);
+END
+GO
+CREATE PROCEDURE SP_PRE_GET_STAMPA_FATTURA_DIFFERITA_DETTAGLIATA(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3), IN p_codcliente VARCHAR(16), IN p_decimali TINYINT UNSIGNED)
+BEGIN
+    DECLARE v_d INT DEFAULT IFNULL(p_decimali, 2);
+    DELETE FROM FATTURA_DIFFERITA_BUFFER;
+    INSERT INTO FATTURA_DIFFERITA_BUFFER (CODICE, DESCRIZIONE, QUANTITA, UDM, PREUNI, VARRIGO, TOTRIGO, IVA, NOTE)
+    SELECT CODARTICOLO, DESCRIZIONE, CAST(QUANTITA + 0 AS CHAR), UDM, CAST(ROUND(PREZZOUNITARIO, v_d) AS CHAR), CAST(ROUND(VARIAZIONE, v_d) AS CHAR),
+           CAST(ROUND(IMPORTO, v_d) AS CHAR), CAST(IVA + 0 AS CHAR), CONCAT('DDT n. ', NUMERO, ' del ', DATE_FORMAT(DATA, '%d/%m/%Y'))
+      FROM V_RIGHE_DOCUMENTI
+     WHERE TIPO = 'DDT' AND CODAZIENDA = TRIM(p_codazienda) AND ELIMINATO = 0 AND ESCLUSO = 0 AND CODFATTURA IS NULL
+       AND CODCLIENTE = TRIM(p_codcliente) AND DATE(DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca)
+     ORDER BY NUMERO, IDRIGA;
+END
+GO
+CREATE PROCEDURE SP_READ_FATTURA_DIFFERITA()
+BEGIN
+    SELECT CODICE, DESCRIZIONE, QUANTITA, UDM, PREUNI, VARRIGO, TOTRIGO, IVA, NOTE FROM FATTURA_DIFFERITA_BUFFER ORDER BY N;
+END
+GO
+-- ---- A132/A133 meal-voucher invoices: the vouchers a closed sale took (the till writes them with
+-- SP_INSERT_SCONTRINI_BUONIPASTO), how many of each sale's are invoiced or left out, and the
+-- invoice that took them ----
+CREATE TABLE IF NOT EXISTS SCONTRINI_BUONIPASTO (
+    ID BIGINT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    CODSCONTRINO VARCHAR(16) NOT NULL,
+    CODEMITTENTE VARCHAR(16) NOT NULL,
+    TAGLIO DOUBLE NOT NULL DEFAULT 0,
+    QTA DOUBLE NOT NULL DEFAULT 0
+)
+GO
+ALTER TABLE SCONTRINI_BUONIPASTO ADD COLUMN IF NOT EXISTS QTAESCLUSI DOUBLE NOT NULL DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS QTADAFATTURARE DOUBLE NULL, ADD COLUMN IF NOT EXISTS CODFATTURA VARCHAR(16) NULL
+GO
+CREATE TABLE FATTUREEMESSE_BUONIPASTO (
+    ID BIGINT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    KEYAZ VARCHAR(3) NOT NULL DEFAULT '',
+    CODFATTURA VARCHAR(16) NOT NULL,
+    CODSCONTRINO VARCHAR(16) NOT NULL,
+    CODEMITTENTE VARCHAR(16) NOT NULL,
+    TAGLIO DOUBLE NOT NULL DEFAULT 0,
+    QTAINIZIALE DOUBLE NOT NULL DEFAULT 0,
+    QTAESCLUSI DOUBLE NOT NULL DEFAULT 0,
+    QTADAFATTURARE DOUBLE NOT NULL DEFAULT 0,
+    CODOPERATORE VARCHAR(16) NOT NULL DEFAULT '',
+    CODAZIENDA VARCHAR(16) NOT NULL DEFAULT ''
+)
+GO
+-- an issuer's vouchers of the period's sales not yet invoiced (to invoice: all but the excluded)
+CREATE VIEW V_BUONIPASTO_DA_FATTURARE AS
+SELECT b.ID, b.CODSCONTRINO, b.CODEMITTENTE, b.TAGLIO, b.QTA AS QTAINIZIALE, b.QTAESCLUSI,
+       IFNULL(b.QTADAFATTURARE, b.QTA - b.QTAESCLUSI) AS QTADAFATTURARE, s.DATA
+  FROM SCONTRINI_BUONIPASTO b JOIN SCONTRINI s ON s.CODICE = b.CODSCONTRINO
+ WHERE b.CODFATTURA IS NULL
+GO
+CREATE PROCEDURE SP_SELECT_BUONIPASTO_FOR_FATTURAZIONE_BYCODEMETTITORE(IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3),
+    IN p_codemittente VARCHAR(16))
+BEGIN
+    SELECT CODSCONTRINO, DATA, TAGLIO, QTAINIZIALE, QTAESCLUSI, QTADAFATTURARE FROM V_BUONIPASTO_DA_FATTURARE
+     WHERE CODEMITTENTE = TRIM(p_codemittente) AND DATE(DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca)
+     ORDER BY DATA, CODSCONTRINO, TAGLIO;
+END
+GO
+-- A133: how many of a sale's vouchers of one denomination are left out and how many invoiced
+CREATE PROCEDURE SP_UPDATE_SCONTRINI_BUONIPASTO(IN p_codscontrino VARCHAR(16), IN p_codemittente VARCHAR(16), IN p_taglio DOUBLE,
+    IN p_esclusi DOUBLE, IN p_dafatturare DOUBLE)
+BEGIN
+    UPDATE SCONTRINI_BUONIPASTO SET QTAESCLUSI = p_esclusi, QTADAFATTURARE = p_dafatturare
+     WHERE CODSCONTRINO = TRIM(p_codscontrino) AND CODEMITTENTE = TRIM(p_codemittente) AND TAGLIO = p_taglio AND CODFATTURA IS NULL;
+END
+GO
+-- The invoice to the issuer: the vouchers' value, less the issuer's discount (amount or %) or plus
+-- its surcharge, with 10% VAT included.
+CREATE PROCEDURE SP_CALCOLO_TOTALI_FOR_FATTURAZIONE_BUONIPASTO(IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3),
+    IN p_codemittente VARCHAR(16), IN p_sconto DOUBLE, IN p_maggiorazione DOUBLE, IN p_aliqsconto DOUBLE, IN p_aliqmaggiorazione DOUBLE,
+    OUT p_imponibileEsente DOUBLE, OUT p_ivaEsente DOUBLE, OUT p_imponibileDieci DOUBLE, OUT p_ivaDieci DOUBLE, OUT p_imponibileVenti DOUBLE,
+    OUT p_ivaVenti DOUBLE, OUT p_imponibileQuattro DOUBLE, OUT p_ivaQuattro DOUBLE, OUT p_totaleMerce DOUBLE, OUT p_varSuTotale DOUBLE,
+    OUT p_totScontato DOUBLE, OUT p_totScorporato DOUBLE)
+BEGIN
+    SET p_totaleMerce = ROUND(IFNULL((SELECT SUM(TAGLIO * QTADAFATTURARE) FROM V_BUONIPASTO_DA_FATTURARE
+                                       WHERE CODEMITTENTE = TRIM(p_codemittente)
+                                         AND DATE(DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca)), 0), 2);
+    SET p_varSuTotale = ROUND(CASE WHEN IFNULL(p_sconto, 0) <> 0 THEN -ABS(p_sconto)
+                                   WHEN IFNULL(p_aliqsconto, 0) <> 0 THEN -p_totaleMerce * ABS(p_aliqsconto) / 100
+                                   WHEN IFNULL(p_maggiorazione, 0) <> 0 THEN ABS(p_maggiorazione)
+                                   WHEN IFNULL(p_aliqmaggiorazione, 0) <> 0 THEN p_totaleMerce * ABS(p_aliqmaggiorazione) / 100
+                                   ELSE 0 END, 2);
+    SET p_totScontato = p_totaleMerce + p_varSuTotale;
+    SET p_totScorporato = ROUND(p_totScontato / 1.10, 2);
+    SET p_imponibileDieci = p_totScorporato, p_ivaDieci = p_totScontato - p_totScorporato;
+    SET p_imponibileEsente = 0, p_ivaEsente = 0, p_imponibileVenti = 0, p_ivaVenti = 0, p_imponibileQuattro = 0, p_ivaQuattro = 0;
+END
+GO
+CREATE PROCEDURE SP_INSERT_SCONTRINI_BUONIPASTO_FATTUREEMESSE(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_codefattura VARCHAR(16),
+    IN p_codescontrino VARCHAR(16), IN p_codeemittente VARCHAR(16), IN p_taglio DOUBLE, IN p_qtaIniziale DOUBLE, IN p_qtaEsclusi DOUBLE,
+    IN p_qtaDaFatturare DOUBLE, IN p_codeoperatore VARCHAR(16), IN p_codeazienda VARCHAR(16))
+BEGIN
+    INSERT INTO FATTUREEMESSE_BUONIPASTO (KEYAZ, CODFATTURA, CODSCONTRINO, CODEMITTENTE, TAGLIO, QTAINIZIALE, QTAESCLUSI, QTADAFATTURARE,
+                                          CODOPERATORE, CODAZIENDA)
+    VALUES (TRIM(p_keyaz), TRIM(p_codefattura), TRIM(p_codescontrino), TRIM(p_codeemittente), p_taglio, p_qtaIniziale, p_qtaEsclusi,
+            p_qtaDaFatturare, TRIM(IFNULL(p_codeoperatore, '')), TRIM(IFNULL(p_codeazienda, '')));
+    UPDATE SCONTRINI_BUONIPASTO SET CODFATTURA = TRIM(p_codefattura), QTAESCLUSI = p_qtaEsclusi, QTADAFATTURARE = p_qtaDaFatturare
+     WHERE CODSCONTRINO = TRIM(p_codescontrino) AND CODEMITTENTE = TRIM(p_codeemittente) AND TAGLIO = p_taglio AND CODFATTURA IS NULL;
+    UPDATE DOCUMENTI_EMESSI SET CODCLIENTE = TRIM(p_codeemittente) WHERE CODICE = TRIM(p_codefattura);
+END
+GO
+-- the meal-voucher invoice's lines: each denomination, how many, their value
+CREATE PROCEDURE SP_READ_FOR_FATTURAZIONE_BUONIPASTO(IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3), IN p_codiceEmittente VARCHAR(16))
+BEGIN
+    SELECT TAGLIO, CAST(SUM(QTADAFATTURARE) AS INT) AS QTATAGLIO, ROUND(SUM(TAGLIO * QTADAFATTURARE), 2) AS TOTRIGO
+      FROM V_BUONIPASTO_DA_FATTURARE
+     WHERE CODEMITTENTE = TRIM(p_codiceEmittente) AND DATE(DATA) BETWEEN DATE(p_dataInizio) AND DATE(p_dataFine) AND QTADAFATTURARE > 0
+     GROUP BY TAGLIO ORDER BY TAGLIO;
+END
+GO
+-- ---- A140: cancelling an issued invoice or receipt (type as SP_SELECT_DOCUMENTI names it, number
+-- of this year); the DDTs and meal vouchers it took can be invoiced again ----
+CREATE PROCEDURE SP_ANNULLA_DOCUMENTO(IN p_documento VARCHAR(100), IN p_numero INT, IN p_keyaz VARCHAR(3))
+BEGIN
+    DECLARE v_codice VARCHAR(16);
+    SET v_codice = (SELECT CODICE FROM DOCUMENTI_EMESSI WHERE TIPO = TRIM(p_documento) AND NUMERO = p_numero AND KEYAZ = TRIM(p_keyaz)
+                       AND ELIMINATO = 0 AND YEAR(DATA) = YEAR(NOW()) ORDER BY DATA DESC LIMIT 1);
+    UPDATE DOCUMENTI_EMESSI SET CODFATTURA = NULL WHERE CODFATTURA = v_codice;
+    UPDATE SCONTRINI_BUONIPASTO SET CODFATTURA = NULL WHERE CODFATTURA = v_codice;
+    UPDATE DOCUMENTI_EMESSI SET ELIMINATO = 1 WHERE CODICE = v_codice;
+END
+GO
+-- ---- ReportViewer: sales by date range (A091 I02) and stock. The SP_REPORT_* step writes the
+-- buffer table the viewer drops before and after; SP_READ_* fills the typed table from it. An
+-- empty (or NULL) code filters nothing; list AL is every price list. ----
+CREATE PROCEDURE DOC_REPORT_VENDITE(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3), IN p_enddate DATETIME(3), IN p_codProdotto VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), IN p_codOperatore VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16),
+    IN p_codCliente VARCHAR(16), IN p_codFornitore VARCHAR(16), IN p_codTurno VARCHAR(16), IN p_codScontrino VARCHAR(16),
+    IN p_codListino VARCHAR(2), IN p_codMarca VARCHAR(16))
+BEGIN
+    DROP TABLE IF EXISTS REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE;
+    CREATE TABLE REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE AS
+    SELECT r.CODARTICOLO, r.DESCRIZIONE, IFNULL(a.MODEVENDITA, 'PZ') AS UDM, r.QUANTITA, r.PREZZOUNITARIO, r.IMPORTO,
+           IFNULL(a.ALIQUOTAIVA, 22) AS IVA, IFNULL(r.CODLISTINO, '') AS CODLISTINO
+      FROM SCONTRINI s JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE LEFT JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO
+     WHERE s.DATA BETWEEN p_initdate AND p_enddate
+       AND (TRIM(IFNULL(p_codazienda, '')) = '' OR s.KEYAZ = TRIM(p_codazienda))
+       AND (TRIM(IFNULL(p_codProdotto, '')) = '' OR r.CODARTICOLO = TRIM(p_codProdotto))
+       AND (TRIM(IFNULL(p_codPostazione, '')) = '' OR s.CODPOSTAZIONE = TRIM(p_codPostazione))
+       AND (TRIM(IFNULL(p_codOperatore, '')) = '' OR s.CODOPERATORE = TRIM(p_codOperatore))
+       AND (TRIM(IFNULL(p_codGruppo, '')) = '' OR a.CODGRUPPO = TRIM(p_codGruppo))
+       AND (TRIM(IFNULL(p_codCategoria, '')) = '' OR a.CODCATEGORIA = TRIM(p_codCategoria))
+       AND (TRIM(IFNULL(p_codCliente, '')) = '' OR s.CODCLIENTE = TRIM(p_codCliente))
+       AND (TRIM(IFNULL(p_codFornitore, '')) = '' OR a.CODFORNITORE = TRIM(p_codFornitore))
+       AND (TRIM(IFNULL(p_codTurno, '')) = '' OR s.CODTURNO = TRIM(p_codTurno))
+       AND (TRIM(IFNULL(p_codScontrino, '')) = '' OR s.CODICE = TRIM(p_codScontrino))
+       AND (TRIM(IFNULL(p_codListino, '')) IN ('', 'AL') OR r.CODLISTINO = TRIM(p_codListino))
+       AND (TRIM(IFNULL(p_codMarca, '')) = '' OR a.CODMARCA = TRIM(p_codMarca));
+END
+GO
+CREATE PROCEDURE SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3), IN p_enddate DATETIME(3),
+    IN p_codSettore VARCHAR(16), IN p_codProdotto VARCHAR(16), IN p_codPostazione VARCHAR(10), IN p_codOperatore VARCHAR(16),
+    IN p_codAliquotaIva VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16), IN p_codCliente VARCHAR(16),
+    IN p_codFornitore VARCHAR(16), IN p_codReparto VARCHAR(16), IN p_codTurno VARCHAR(16), IN p_codScontrino VARCHAR(16),
+    IN p_codListino VARCHAR(2), IN p_codMarca VARCHAR(16))
+BEGIN
+    CALL DOC_REPORT_VENDITE(p_codazienda, p_initdate, p_enddate, p_codProdotto, p_codPostazione, p_codOperatore, p_codGruppo, p_codCategoria,
+        p_codCliente, p_codFornitore, p_codTurno, p_codScontrino, p_codListino, p_codMarca);
+END
+GO
+CREATE PROCEDURE SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE_ALL_LISTINI(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3),
+    IN p_enddate DATETIME(3), IN p_codSettore VARCHAR(16), IN p_codProdotto VARCHAR(16), IN p_codPostazione VARCHAR(10), IN p_codOperatore VARCHAR(16),
+    IN p_codAliquotaIva VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16), IN p_codCliente VARCHAR(16),
+    IN p_codFornitore VARCHAR(16), IN p_codReparto VARCHAR(16), IN p_codTurno VARCHAR(16), IN p_codScontrino VARCHAR(16),
+    IN p_codListino VARCHAR(2), IN p_codMarca VARCHAR(16))
+BEGIN
+    CALL DOC_REPORT_VENDITE(p_codazienda, p_initdate, p_enddate, p_codProdotto, p_codPostazione, p_codOperatore, p_codGruppo, p_codCategoria,
+        p_codCliente, p_codFornitore, p_codTurno, p_codScontrino, 'AL', p_codMarca);
+END
+GO
+-- each article sold (@suddividi_vendite: each article at each unit price apart)
+CREATE PROCEDURE SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE(IN p_suddividi_vendite BOOL)
+BEGIN
+    SELECT CODARTICOLO AS "CODICE PRODOTTO", MAX(DESCRIZIONE) AS DESCRIZIONE, MAX(UDM) AS "U_M_ VENDITA", SUM(QUANTITA) AS QTAVENDUTA,
+           ROUND(SUM(IMPORTO) / NULLIF(SUM(QUANTITA), 0), 2) AS "PREZZO IVATO",
+           ROUND(SUM(IMPORTO / (1 + IVA / 100)) / NULLIF(SUM(QUANTITA), 0), 2) AS "PREZZO NETTO", ROUND(SUM(IMPORTO), 2) AS "PREZZO QUANTITA"
+      FROM REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE
+     GROUP BY CODARTICOLO, IF(IFNULL(p_suddividi_vendite, 0) = 1, PREZZOUNITARIO, 0)
+     ORDER BY MAX(DESCRIZIONE);
+END
+GO
+-- stock of the articles (filters as above); @modalita 1 counts only articles sold in the period
+CREATE PROCEDURE SP_REPORT_GIACENZE(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3), IN p_enddate DATETIME(3), IN p_codSettore VARCHAR(16),
+    IN p_codProdotto VARCHAR(16), IN p_codAliquotaIva VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16),
+    IN p_codFornitore VARCHAR(16), IN p_codReparto VARCHAR(16), IN p_modalita INT)
+BEGIN
+    DROP TABLE IF EXISTS REPORT_GIACENZE;
+    CREATE TABLE REPORT_GIACENZE AS
+    SELECT a.CODICE, a.DENOMINAZIONE, a.GIACENZA, a.PESO, a.PREZZO, a.PREZZOVENDITA, a.ALIQUOTAIVA
+      FROM ARTICOLI a
+     WHERE (TRIM(IFNULL(p_codProdotto, '')) = '' OR a.CODICE = TRIM(p_codProdotto))
+       AND (TRIM(IFNULL(p_codGruppo, '')) = '' OR a.CODGRUPPO = TRIM(p_codGruppo))
+       AND (TRIM(IFNULL(p_codCategoria, '')) = '' OR a.CODCATEGORIA = TRIM(p_codCategoria))
+       AND (TRIM(IFNULL(p_codFornitore, '')) = '' OR a.CODFORNITORE = TRIM(p_codFornitore))
+       AND (IFNULL(p_modalita, 0) <> 1 OR EXISTS (SELECT 1 FROM SCONTRINI s JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE
+                                                  WHERE r.CODARTICOLO = a.CODICE AND s.DATA BETWEEN p_initdate AND p_enddate));
+END
+GO
+-- @filtra_giacenze 1: only articles in stock, 2: only those at zero or below
+CREATE PROCEDURE SP_READ_GIACENZE(IN p_filtra_giacenze INT)
+BEGIN
+    SELECT CODICE AS "CODICE PRODOTTO", DENOMINAZIONE AS DESCRIZIONE, GIACENZA AS TOT_GIAC_IN_SINGOLI, GIACENZA AS GIAC_SINGOLI, 0 AS GIAC_CONF,
+           0 AS GIAC_SFUSO, GIACENZA * PESO AS GIAC_IN_PESO, PREZZO AS PRZ_ACQ_NETTO, CAST(PREZZOVENDITA AS DECIMAL(19,4)) AS PRZ_VEN_LORDO,
+           CAST(PREZZO * GIACENZA AS DECIMAL(19,4)) AS PRZ_ACQ_NETTOXQTA, CAST(PREZZOVENDITA * GIACENZA AS DECIMAL(19,4)) AS PRZ_VEN_LORDOXQTA,
+           CODICE AS CODICE_ARTICOLO
+      FROM REPORT_GIACENZE
+     WHERE IFNULL(p_filtra_giacenze, 0) = 0 OR (p_filtra_giacenze = 1 AND GIACENZA > 0) OR (p_filtra_giacenze = 2 AND GIACENZA <= 0)
+     ORDER BY DENOMINAZIONE;
+END
+GO
+-- ---- ReportViewer: fidelity card labels (A041, A084) and the newsstand registry (A090) ----
+-- @stampaFidelityNumero labels for each card of the customers named from .. to (by name);
+-- @stampaFidelityTipologia 0 is every card type, else the type's id
+CREATE PROCEDURE SP_REPORT_STAMPA_FIDELITY(IN p_stampaFidelityDalCliente VARCHAR(100), IN p_stampaFidelityAlCliente VARCHAR(100),
+    IN p_stampaFidelityNumero INT, IN p_stampaFidelityTipologia INT)
+BEGIN
+    WITH RECURSIVE COPIE AS (SELECT 1 AS N UNION ALL SELECT N + 1 FROM COPIE WHERE N < IFNULL(p_stampaFidelityNumero, 1))
+    SELECT f.BARCODE, c.NOME, c.COGNOME
+      FROM CLIENTI c JOIN FIDELITY_CLIENTI fc ON fc.CODCLIENTE = c.CODICE JOIN FIDELITY f ON f.CODICE = fc.CODFIDELITY JOIN COPIE
+     WHERE c.DENOMINAZIONE BETWEEN TRIM(p_stampaFidelityDalCliente) AND TRIM(p_stampaFidelityAlCliente) AND f.ELIMINATO = 0
+       AND (IFNULL(p_stampaFidelityTipologia, 0) = 0 OR f.IDTIPOLOGIA = p_stampaFidelityTipologia)
+     ORDER BY c.DENOMINAZIONE, f.BARCODE, COPIE.N;
+END
+GO
+CREATE PROCEDURE SP_REPORT_ANAGRAFICA_ARTICOLI_EDICOLA()
+BEGIN
+    SELECT t.CODICEINFORETE AS CODINFORETE, t.TITOLO AS DENOMINAZIONE, t.SOTTOTITOLO, b.BARCODE, b.NUMEROCOPERTINA AS USCITA,
+           b.PREZZO AS PRZVEN, b.DATAPUBBLICAZIONE
+      FROM TESTATE t JOIN BARCODESTESTATE b ON b.CODINFORETE = t.CODICEINFORETE
+     ORDER BY t.TITOLO, b.DATAPUBBLICAZIONE;
+END
+GO
+-- ---- Z010 + A134: the issued documents of a type, company and period, to reprint one from its
+-- PDF (A130 in search mode) ----
+CREATE PROCEDURE DOC_EMESSI_BY_AZIENDA_DATE(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
+    IN p_dataFineRicerca DATETIME(3))
+BEGIN
+    SELECT d.NUMERO, d.DATA, d.TIPO AS DOCTYPE, d.CODICE,
+           IFNULL((SELECT c.DENOMINAZIONE FROM SCONTRINI s JOIN CLIENTI c ON c.CODICE = s.CODCLIENTE WHERE s.CODDOCUMENTO = d.CODICE LIMIT 1),
+                  IFNULL((SELECT c.DENOMINAZIONE FROM CLIENTI c WHERE c.CODICE = d.CODCLIENTE), '')) AS CLIENTE
+      FROM DOCUMENTI_EMESSI d
+     WHERE d.TIPO = p_tipo AND d.ELIMINATO = 0 AND d.CODAZIENDA = TRIM(p_codazienda)
+       AND DATE(d.DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca)
+     ORDER BY d.DATA DESC, d.NUMERO DESC;
+END
+GO
+CREATE PROCEDURE SP_SELECT_DDT_EMESSI_BY_AZIENDA_DATE(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3))
+BEGIN
+    CALL DOC_EMESSI_BY_AZIENDA_DATE('DDT', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca);
+END
+GO
+CREATE PROCEDURE SP_SELECT_FATTURE_EMESSE_BY_AZIENDA_DATE(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3))
+BEGIN
+    CALL DOC_EMESSI_BY_AZIENDA_DATE('FATTURA', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca);
+END
+GO
+CREATE PROCEDURE SP_SELECT_U88PATENTINO_BY_AZIENDA_DATE(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3))
+BEGIN
+    CALL DOC_EMESSI_BY_AZIENDA_DATE('U88', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca);
+END
+GO
+CREATE PROCEDURE SP_SELECT_RICEVUTEFISCALI_BY_AZIENDA_DATE(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3))
+BEGIN
+    CALL DOC_EMESSI_BY_AZIENDA_DATE('RICEVUTA', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca);
+END
+GO
+CREATE PROCEDURE SP_SELECT_VENDITECARTEVALORI_BY_AZIENDA_DATE(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3))
+BEGIN
+    CALL DOC_EMESSI_BY_AZIENDA_DATE('CARTEVALORI', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca);
+END
+GO
+CREATE PROCEDURE SP_SELECT_ATTESTATI_EMESSI_BY_AZIENDA_DATE(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3))
+BEGIN
+    CALL DOC_EMESSI_BY_AZIENDA_DATE('ATTESTATO_EMESSO', p_codazienda, p_dataInizioRicerca, p_dataFineRicerca);
+END
+GO
+-- ---- A131 sales certificates: a customer's partial certificates (A130 ATTESTATO) of a period
+-- become one issued certificate; the buffer the viewer prints them from ----
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_ATTESTATIVENDITA_EMESSI(IN p_codAzienda VARCHAR(16), OUT p_nextId INT)
+BEGIN
+    CALL DOC_NEXT_NUMERO('ATTESTATO_EMESSO', p_codAzienda, p_nextId);
+END
+GO
+CREATE PROCEDURE SP_PRE_GET_STAMPA_ATTESTATO_VENDITA(IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3), IN p_dataFineRicerca DATETIME(3),
+    IN p_codcliente VARCHAR(16))
+BEGIN
+    DROP TABLE IF EXISTS STAMPA_ATTESTATO_VENDITA;
+    CREATE TABLE STAMPA_ATTESTATO_VENDITA AS
+    SELECT CODDOCUMENTO AS CODICE, DATA, IDRIGA, DESCRIZIONE, UDM AS UNITA, PREZZOUNITARIO AS PREZZO, QUANTITA, IMPORTO AS TOTRIGO
+      FROM V_RIGHE_DOCUMENTI
+     WHERE TIPO = 'ATTESTATO' AND CODAZIENDA = TRIM(p_codazienda) AND ELIMINATO = 0 AND ESCLUSO = 0 AND CODFATTURA IS NULL
+       AND CODCLIENTE = TRIM(p_codcliente) AND DATE(DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca);
+END
+GO
+CREATE PROCEDURE SP_READ_ATTESTATO_VENDITA_GENERALE()
+BEGIN
+    SELECT CODICE, DATA, DESCRIZIONE, UNITA, PREZZO, QUANTITA, TOTRIGO FROM STAMPA_ATTESTATO_VENDITA ORDER BY DATA, CODICE, IDRIGA;
+END
+GO
+CREATE PROCEDURE SP_READ_ATTESTATO_VENDITA_DETTAGLIATO()
+BEGIN
+    SELECT CODICE, MIN(DATA) AS DATA, SUM(TOTRIGO) AS TOTRIGO FROM STAMPA_ATTESTATO_VENDITA GROUP BY CODICE ORDER BY MIN(DATA), CODICE;
+END
+GO
+CREATE PROCEDURE SP_READ_ATTESTATO_VENDITA_SEMPLIFICATO()
+BEGIN
+    SELECT MAX(DESCRIZIONE) AS DESCRIZIONE, MAX(UNITA) AS UNITA, PREZZO, SUM(QUANTITA) AS QUANTITA, SUM(TOTRIGO) AS TOTRIGO
+      FROM STAMPA_ATTESTATO_VENDITA GROUP BY DESCRIZIONE, PREZZO ORDER BY MAX(DESCRIZIONE);
+END
+GO
+-- ---- uncollected takings (A130 and the till's immediate CNR): numbering and counter of the
+-- documents SP_INSERT_CORRISPETTIVINONRISCOSSI writes ----
+CREATE PROCEDURE SP_SELECT_NEXT_ID_FOR_CORRISPETTIVINONRISCOSSI(IN p_codAzienda VARCHAR(16), OUT p_nextId INT)
+BEGIN
+    CALL DOC_NEXT_NUMERO('CNR', p_codAzienda, p_nextId);
+END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_CORRISPETTIVINONRISCOSSI(OUT p_progid INT)
+BEGIN
+    CALL DOC_PROGID('CNR', p_progid);
+END
+GO
+CREATE PROCEDURE SP_INSERT_CONTATORECORRISPETTIVINONRISCOSSI(IN p_count INT)
+BEGIN
+    CALL DOC_CONTATORE('CNR', p_count);
+END
+GO
+-- ---- ReportViewer: fidelity statistics (A083: sales with a card, a card's movements). A card is
+-- chosen by its code (or barcode) and/or its fingerprint id (-1: any); its sales are the ones its
+-- movements name (MOVIMENTI_FIDELITY.CODSCONTRINO) ----
+CREATE PROCEDURE DOC_STAT_CARTE(IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3), IN p_codCliente VARCHAR(16), IN p_codFidelity VARCHAR(50))
+BEGIN
+    SELECT IFNULL(c.DENOMINAZIONE, '') AS DENOMINAZIONE, f.CODICE AS CODFIDELITYCARDS, f.BARCODE, f.BARCODE2D, f.IMPRONTABIOMETRICA,
+           f.VALORECORRENTE, f.FIDOMASSIMO, IFNULL(u.DENOMINAZIONE, '') AS UNITA, IFNULL(t.DENOMINAZIONE, '') AS TIPO,
+           CAST(IFNULL((SELECT SUM(s.TOTALE) FROM SCONTRINI s WHERE s.DATA BETWEEN p_dataInizio AND p_dataFine
+                          AND s.CODICE IN (SELECT m.CODSCONTRINO FROM MOVIMENTI_FIDELITY m WHERE m.CODFIDELITY = f.CODICE)), 0) AS DECIMAL(19,4)) AS TOTALEACQUISTI
+      FROM FIDELITY f LEFT JOIN FIDELITY_CLIENTI fc ON fc.CODFIDELITY = f.CODICE LEFT JOIN CLIENTI c ON c.CODICE = fc.CODCLIENTE
+           LEFT JOIN UNITAMISURAFIDELITY u ON u.CODICE = f.IDUNITA LEFT JOIN TIPOLOGIEFIDELITY t ON t.CODICE = f.IDTIPOLOGIA
+     WHERE f.ELIMINATO = 0 AND (TRIM(IFNULL(p_codCliente, '')) = '' OR fc.CODCLIENTE = TRIM(p_codCliente))
+       AND (TRIM(IFNULL(p_codFidelity, '')) = '' OR f.CODICE = TRIM(p_codFidelity) OR f.BARCODE = TRIM(p_codFidelity))
+     ORDER BY c.DENOMINAZIONE, f.CODICE;
+END
+GO
+CREATE PROCEDURE SP_STAT_FIDELITY_BY_CLIENTE_WITH_DATE(IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3), IN p_codCliente VARCHAR(16),
+    IN p_codFidelity VARCHAR(50))
+BEGIN
+    CALL DOC_STAT_CARTE(p_dataInizio, p_dataFine, p_codCliente, p_codFidelity);
+END
+GO
+CREATE PROCEDURE SP_STAT_FIDELITY_BY_CLIENTE(IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3), IN p_codCliente VARCHAR(16),
+    IN p_codFidelity VARCHAR(50))
+BEGIN
+    CALL DOC_STAT_CARTE(p_dataInizio, p_dataFine, p_codCliente, p_codFidelity);
+END
+GO
+-- the articles bought with the card, per article and day
+CREATE PROCEDURE SP_STAT_VENDITE_WITH_FIDELITY(IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3), IN p_codFidelity VARCHAR(50), IN p_idImpronta INT)
+BEGIN
+    DECLARE v_impronta VARCHAR(50) DEFAULT p_idImpronta;
+    SELECT f.CODICE AS CODFIDELITY, r.CODARTICOLO AS "CODICE PRODOTTO", MAX(r.DESCRIZIONE) AS DESCRIZIONE,
+           MAX(IFNULL(a.MODEVENDITA, 'PZ')) AS "U_M_ VENDITA", SUM(r.QUANTITA) AS QTAVENDUTA,
+           ROUND(SUM(r.IMPORTO) / NULLIF(SUM(r.QUANTITA), 0), 2) AS "PREZZO IVATO",
+           ROUND(SUM(r.IMPORTO / (1 + IFNULL(a.ALIQUOTAIVA, 22) / 100)) / NULLIF(SUM(r.QUANTITA), 0), 2) AS "PREZZO NETTO",
+           ROUND(SUM(r.IMPORTO), 2) AS "PREZZO QUANTITA", DATE(s.DATA) AS DATA
+      FROM FIDELITY f JOIN (SELECT DISTINCT CODFIDELITY, CODSCONTRINO FROM MOVIMENTI_FIDELITY) m ON m.CODFIDELITY = f.CODICE
+           JOIN SCONTRINI s ON s.CODICE = m.CODSCONTRINO JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE
+           LEFT JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO
+     WHERE s.DATA BETWEEN p_dataInizio AND p_dataFine
+       AND (TRIM(IFNULL(p_codFidelity, '')) = '' OR f.CODICE = TRIM(p_codFidelity) OR f.BARCODE = TRIM(p_codFidelity))
+       AND (IFNULL(p_idImpronta, -1) = -1 OR f.IMPRONTABIOMETRICA = v_impronta)
+     GROUP BY f.CODICE, r.CODARTICOLO, DATE(s.DATA) ORDER BY DATE(s.DATA), MAX(r.DESCRIZIONE);
+END
+GO
+-- the card's loads and unloads in the period (@filtrato: only those of a sale)
+CREATE PROCEDURE SP_STAT_MOVIMENTI_FIDELITY_BY_CLIENTE(IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3), IN p_codFidelity VARCHAR(50),
+    IN p_filtrato BOOL, IN p_idImpronta INT)
+BEGIN
+    DECLARE v_impronta VARCHAR(50) DEFAULT p_idImpronta;
+    SELECT f.CODICE AS CODFIDELITYCARDS, IF(m.VARIAZIONE >= 0, 'RICARICA', 'SCARICO') AS DESCRIZIONE, m.VALOREDOPO - m.VARIAZIONE AS VALOREPRECEDENTE,
+           m.VARIAZIONE, CAST(m.VALOREDOPO AS DECIMAL(18,9)) AS VALORECORRENTE, m.DATAMOVIMENTO AS DATAULTIMOAGGIORNAMENTO
+      FROM MOVIMENTI_FIDELITY m JOIN FIDELITY f ON f.CODICE = m.CODFIDELITY
+     WHERE m.DATAMOVIMENTO BETWEEN p_dataInizio AND p_dataFine
+       AND (TRIM(IFNULL(p_codFidelity, '')) = '' OR f.CODICE = TRIM(p_codFidelity) OR f.BARCODE = TRIM(p_codFidelity))
+       AND (IFNULL(p_idImpronta, -1) = -1 OR f.IMPRONTABIOMETRICA = v_impronta)
+       AND (IFNULL(p_filtrato, 0) = 0 OR m.CODSCONTRINO <> '')
+     ORDER BY m.DATAMOVIMENTO, m.ID;
+END
+GO
+-- ---- A090 registry printout of the sectors (SETTORI: the master-data block's table) ----
+CREATE PROCEDURE SP_REPORT_ANAGRAFICA_SETTORI()
+BEGIN
+    SELECT CODICE, DENOMINAZIONE FROM SETTORI ORDER BY DENOMINAZIONE;
 END
 GO

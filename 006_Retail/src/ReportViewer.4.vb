@@ -322,6 +322,13 @@ Partial Public Class ReportViewer
 
                 Call FillReport()
 
+            ' The issued documents and the fidelity statistics read their rows in FillReport only.
+            Case ElriTor.Values.Report.DDTEMESSI, ElriTor.Values.Report.FATTURAEMESSA, ElriTor.Values.Report.RICEVUTEFISCALI, _
+                 ElriTor.Values.Report.CARTAVALORIEMESSA, ElriTor.Values.Report.BUONIPASTO, _
+                 ElriTor.Values.Report.STATISTICA_VENDITE_FIDELITY, ElriTor.Values.Report.STATISTICA_MOVIMENTI_FIDELITY
+
+                Call FillReport()
+
             Case ElriTor.Values.Report.ContainerDiTrasferimento
 
                 Call FillReport()
@@ -433,7 +440,8 @@ Partial Public Class ReportViewer
                 '--------------------------------------------------------------------------------------------------------------
 
 
-            Case ElriTor.Values.Report.AttestatoVendita, ElriTor.Values.Report.ResendeAttestatoVendita
+            Case ElriTor.Values.Report.AttestatoVendita, ElriTor.Values.Report.ResendeAttestatoVendita, ElriTor.Values.Report.AttestatoVenditaDettagliato, _
+                 ElriTor.Values.Report.AttestatoVenditaSemplificato
 
                 '--------------------------------------------------------------------------------------------------------------
                 _bufferTableNames = Nothing

@@ -1,0 +1,215 @@
+Imports System.IO
+Imports System.Text
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>Deferred invoicing (A131, as A010 opens it for H03) of a customer's DDTs.</summary>
+Public Class FatturazioneTests
+
+    ''' <summary>A customer and two DDTs of today, each closed by the till on a sale of that customer.</summary>
+    Friend Shared Function ClienteConDueDdt(ByRef ddt() As String, Optional ByVal tipo As String = "DDT") As String
+        Dim n As Long = Now.Ticks Mod 1000000000L
+        Dim cliente As String = "CLF" & n
+        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, VIA) VALUES (@p0, @p1, 'Via Po 2')", cliente, "Albergo Sole " & n)
+        Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ALIQUOTAIVA) VALUES (@p0, 'Acqua minerale', 22)", "AFA" & n)
+        ddt = {"DDA" & n, "DDB" & n}
+        ' sale codes below the till's own, which its test finds as MAX(CODICE)
+        For i As Integer = 0 To 1
+            Banco.Sql("INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, CODAZIENDA, NUMERO, DATA) VALUES (@p0, @p3, @p1, @p2, NOW())", ddt(i), AppParameters.Azienda, 900 + i, tipo)
+            Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODDOCUMENTO, CODCLIENTE, TOTALE) VALUES (@p0, NOW(), 0, @p1, @p2, 12.2)", "0S" & ddt(i), ddt(i), cliente)
+            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, @p1, 'Acqua minerale', 10, 1.22, 12.2)", "0S" & ddt(i), "AFA" & n)
+        Next
+        Return cliente
+    End Function
+
+    Private Shared Function Differita(ByVal cliente As String) As A131_FatturazioneDifferita
+        Dim f As New A131_FatturazioneDifferita(Nothing, Nothing, 0, 0)
+        f.Show()
+        f.Cliente = New Values.Cliente With {.codice = cliente, .denominazione = "Albergo Sole"}
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub FatturaDifferitaSemplificata_FaturaIDdtDelClienteEStampa()
+        Banco.Prepara()
+        DocumentiTests.ChiudiAnteprime()
+        Dim ddt() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Using f As A131_FatturazioneDifferita = Differita(cliente)
+            Banco.Clic(f, "_bnQuery")
+            Assert.Equal(2, CType(Campo(Of DataGrid)(f, "_gridDdt").DataSource, DataTable).Rows.Count)
+            Campo(Of RadioButton)(f, "_rbSemplificata").Checked = True
+            Banco.Clic(f, "_bnRegistra")
+        End Using
+        Dim fattura As String = CStr(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(0)))
+        Assert.False(String.IsNullOrEmpty(fattura), String.Join(" | ", Banco.Messaggi))
+        Assert.Equal(fattura, CStr(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1))))
+        Assert.Equal(cliente, CStr(DocumentiTests.Valore("SELECT CODCLIENTE FROM DOCUMENTI_EMESSI WHERE CODICE = @p0 AND TIPO = 'FATTURA'", fattura)))
+        Dim numero As Integer = CInt(DocumentiTests.Valore("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", fattura))
+        Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "FATTURE_DIFFERITE_SEMPLIFICATE", numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")
+        Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+        File.Delete(pdf)
+        ' the two DDTs' water summed on one line
+        Assert.Contains("RPT_FATTURASEMPLIFICATA \(1 rows\)", testo)
+        Assert.Contains("| Acqua minerale | 20", testo)
+        Assert.Contains("| 24.40 | 22", testo)
+    End Sub
+
+    <Fact>
+    Public Sub FatturaDifferitaSenzaCliente_NonRegistraNiente()
+        Banco.Prepara()
+        Dim prima As Object = DocumentiTests.Valore("SELECT COUNT(*) FROM DOCUMENTI_EMESSI WHERE TIPO = 'FATTURA'")
+        Using f As New A131_FatturazioneDifferita(Nothing, Nothing, 0, 0)
+            f.Show()
+            Banco.Clic(f, "_bnQuery")
+            Banco.Clic(f, "_bnRegistra")
+            Assert.Null(Campo(Of DataGrid)(f, "_gridDdt").DataSource)
+        End Using
+        Assert.Equal(prima, DocumentiTests.Valore("SELECT COUNT(*) FROM DOCUMENTI_EMESSI WHERE TIPO = 'FATTURA'"))
+    End Sub
+
+    ''' <summary>
+    ''' The unattended invoicing A010's timer starts for a scheduled customer: invoice, its PDF in the
+    ''' customer's folder, the PDF mailed through the local SMTP peer, a history row.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturazioneAutomatica_FatturaMandaIlPdfEScriveLoStorico()
+        Banco.Prepara()
+        Dim ddt() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Dim cartella As String = Path.Combine(Path.GetTempPath(), "fatt-auto-" & cliente) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(cartella)
+        Libreria_Impostazioni._VG_MAIL_MITTENTE_FATTURAZIONE_AUTOMATICA = "negozio@example.test"
+        Libreria_Impostazioni._VG_SMTP_FATTURAZIONE_AUTOMATICA = "127.0.0.1"
+        Libreria_Impostazioni._VG_CRED_USER_FATTURAZIONE_AUTOMATICA = "negozio"
+        Libreria_Impostazioni._VG_CRED_PWD_FATTURAZIONE_AUTOMATICA = "segreta"
+        Using smtp As New PeerSmtp()
+            Call New A131_FatturazioneDifferita(Nothing).fatturaAutomatica(15, Today.AddDays(-30), Today, cliente, False, "albergo@example.test", cartella)
+            Dim fattura As String = CStr(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1)))
+            Assert.False(String.IsNullOrEmpty(fattura), String.Join(" | ", Banco.Messaggi))
+            Dim pdf As String = Directory.GetFiles(cartella).Single()
+            Assert.Contains("RPT_FATTURASEMPLIFICATA", Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf)))
+            Assert.Contains(smtp.Ricevuti, Function(m) m.Contains("RCPT TO:<albergo@example.test>") AndAlso m.Contains(Path.GetFileName(pdf)))
+            Assert.Equal(pdf, CStr(DocumentiTests.Valore("SELECT PDF FROM FATTURAZIONE_AUTOMATICA_STORICO WHERE CODCLIENTE = @p0", cliente)))
+        End Using
+        Directory.Delete(cartella, True)
+    End Sub
+
+    ''' <summary>
+    ''' A186 (H07): a customer's schedule is saved, and an invoice PDF of its history is mailed again
+    ''' (double click on the history row), which adds a history row.
+    ''' </summary>
+    <Fact>
+    Public Sub ProgrammazioneEReinvioPdf_DaFatturazioneAutomatica()
+        Banco.Prepara()
+        Dim ddt() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Dim pdf As String = Path.Combine(Path.GetTempPath(), cliente & ".pdf")
+        File.WriteAllText(pdf, "%PDF-1.4")
+        Banco.Sql("INSERT INTO FATTURAZIONE_AUTOMATICA_STORICO (CODCLIENTE, DAYFATTURAZIONE, DATACREAZIONE, DATAINVIO, PDF, MAIL) VALUES (@p0, 15, NOW(), NOW(), @p1, 'albergo@example.test')", cliente, pdf)
+        Libreria_Impostazioni._VG_MAIL_MITTENTE_FATTURAZIONE_AUTOMATICA = "negozio@example.test"
+        Libreria_Impostazioni._VG_SMTP_FATTURAZIONE_AUTOMATICA = "127.0.0.1"
+        Libreria_Impostazioni._VG_CRED_USER_FATTURAZIONE_AUTOMATICA = "negozio"
+        Libreria_Impostazioni._VG_CRED_PWD_FATTURAZIONE_AUTOMATICA = "segreta"
+        Using smtp As New PeerSmtp(), f As New A186_FatturazioneAutomatica(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim clienti = Campo(Of ComboBox)(f, "_cmbDenominazioneCliente")
+            Dim scegli = Sub()
+                             GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(clienti, {EventArgs.Empty})
+                             clienti.SelectedIndex = clienti.Items.Cast(Of String)().ToList().FindIndex(Function(c) c.StartsWith("Albergo Sole"))
+                         End Sub
+            scegli()
+            Campo(Of TextBox)(f, "_txtDayFatturazione").Text = "15"
+            Campo(Of TextBox)(f, "_txt_PDF").Text = Path.GetTempPath()
+            Campo(Of TextBox)(f, "_txt_mail").Text = "albergo@example.test"
+            Banco.Clic(f, "_bn_inserisci")
+            Assert.Equal(15, CInt(DocumentiTests.Valore("SELECT DAYFATTURAZIONE FROM FATTURAZIONE_AUTOMATICA WHERE CODCLIENTE = @p0", cliente)))
+
+            scegli()
+            Assert.Equal("15", Campo(Of TextBox)(f, "_txtDayFatturazione").Text)
+            Dim storico = Campo(Of DataGridView)(f, "_dgv_riepilogo")
+            Dim cella = storico.GetCellDisplayRectangle(storico.Columns("dayFatturazione").Index, 0, False)
+            GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(storico,
+                {New MouseEventArgs(MouseButtons.Left, 2, cella.X + 2, cella.Y + 2, 0)})
+            Assert.True(smtp.Ricevuti.Any(Function(m) m.Contains("RCPT TO:<albergo@example.test>")), storico.Rows.Count & ": " & String.Join(" | ", Banco.Messaggi))
+            Assert.Equal(2L, CLng(DocumentiTests.Valore("SELECT COUNT(*) FROM FATTURAZIONE_AUTOMATICA_STORICO WHERE CODCLIENTE = @p0", cliente)))
+        End Using
+        File.Delete(pdf)
+    End Sub
+
+    ''' <summary>A customer's partial sales certificates of the period become one issued certificate (detailed print).</summary>
+    <Fact>
+    Public Sub AttestatoDiVendita_RaccoglieGliAttestatiParziali()
+        Banco.Prepara()
+        DocumentiTests.ChiudiAnteprime()
+        Dim parziali() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(parziali, "ATTESTATO")
+        Using f As A131_FatturazioneDifferita = Differita(cliente)
+            Campo(Of RadioButton)(f, "_rbAttestati").Checked = True
+            Banco.Clic(f, "_bnQuery")
+            Assert.Equal(2, CType(Campo(Of DataGrid)(f, "_gridDdt").DataSource, DataTable).Rows.Count)
+            Banco.Clic(f, "_bnRegistra")
+        End Using
+        Dim emesso As String = CStr(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", parziali(1)))
+        Assert.Equal("ATTESTATO_EMESSO", CStr(DocumentiTests.Valore("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", emesso)))
+        Dim numero As Integer = CInt(DocumentiTests.Valore("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", emesso))
+        Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "ATTESTATI_VENDITA_DETTAGLIATI", numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")
+        Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+        File.Delete(pdf)
+        Assert.Contains("SP_READ_ATTESTATO_VENDITA_DETTAGLIATO \(2 rows\)", testo)
+        Assert.Contains("SP_READ_ATTESTATO_VENDITA_GENERALE \(2 rows\)", testo)
+    End Sub
+
+    ''' <summary>A local SMTP peer (port 25) that keeps each session it receives.</summary>
+    Friend Class PeerSmtp
+        Implements IDisposable
+        Private ReadOnly _ascolto As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 25)
+        Friend ReadOnly Ricevuti As New List(Of String)
+
+        Friend Sub New()
+            _ascolto.Start()
+            Dim t As New Threading.Thread(AddressOf Servi) With {.IsBackground = True}
+            t.Start()
+        End Sub
+
+        Private Sub Servi()
+            Try
+                While True
+                    Using cl = _ascolto.AcceptTcpClient(), s = cl.GetStream(), r As New StreamReader(s), w As New StreamWriter(s) With {.AutoFlush = True, .NewLine = vbCrLf}
+                        Dim posta As New StringBuilder
+                        w.WriteLine("220 localhost")
+                        Do
+                            Dim riga = r.ReadLine()
+                            If riga Is Nothing Then Exit Do
+                            posta.AppendLine(riga)
+                            Dim cmd = riga.ToUpperInvariant()
+                            If cmd = "DATA" Then
+                                w.WriteLine("354 go on")
+                                Do
+                                    riga = r.ReadLine()
+                                    If riga Is Nothing OrElse riga = "." Then Exit Do
+                                    posta.AppendLine(riga)
+                                Loop
+                                w.WriteLine("250 accepted")
+                            ElseIf cmd = "QUIT" Then
+                                w.WriteLine("221 bye")
+                                Exit Do
+                            Else
+                                w.WriteLine("250 ok")
+                            End If
+                        Loop
+                        SyncLock Ricevuti
+                            Ricevuti.Add(posta.ToString())
+                        End SyncLock
+                    End Using
+                End While
+            Catch ex As Exception
+            End Try
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            _ascolto.Stop()
+        End Sub
+    End Class
+End Class
