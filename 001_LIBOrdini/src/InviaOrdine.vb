@@ -54,9 +54,9 @@ Partial Public Class InviaOrdine
         If esegui = True Then
             Try
                 _codiceOrdine = codiceOrdine
-                ' Internal supplier: the address comes from the order and an order file is written
-                ' for attachment. Any other supplier: the supplier code is read first, then its
-                ' address.
+                ' Internal supplier: the address comes from the order. Any other supplier: the
+                ' supplier code is read first, then its address. Either way an order file is written
+                ' for attachment.
                 If IsFornitoreInterno(errCode) Then
                     _codeItemSelected = GetCodeFornitoreByCodeOrdine(errCode)
                     _indirizzoMailSelected = GetIndirizzoMailByCodOrdine(errCode)
@@ -70,6 +70,7 @@ Partial Public Class InviaOrdine
                     If errCode Then Exit Function
                     _indirizzoMailSelected = GetIndirizzoMailByCodFornitore(errCode)
                     If errCode Then Exit Function
+                    CreateFileOrdByCodOrdine(errCode)
                     If errCode Then Exit Function
                 End If
                 SendMail(errCode)

@@ -2324,6 +2324,19 @@ Public Class MetodiGriglie
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The ULTIMI_ARTICOLI row of the customer line at rowLista of LISTA_ARTICOLI (the same
+    ''' CODICEVOCE_OR_VOCECLIENTE, not a header); -1 when it is not shown there.
+    ''' </summary>
+    Public Shared Function RigaUltimiArticoli(ByVal ds As DataSet, ByVal rowLista As Integer) As Integer
+        Dim codice As String = ds.Tables(LISTAARTICOLI).Rows(rowLista)("CODICEVOCE_OR_VOCECLIENTE").ToString
+        For i As Integer = 0 To ds.Tables(GRIGLIAULTIMIARTICOLI).Rows.Count - 1
+            Dim r As DataRow = ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(i)
+            If r("BTNVEDI").ToString.Equals("") AndAlso r("CODICEVOCE_OR_VOCECLIENTE").ToString.Equals(codice) Then Return i
+        Next
+        Return -1
+    End Function
+
     '* Funzione lanciata qdo si clicca su un elemento della riga nella griglia della lista degli articoli
     '* presenti nell'ordine che si sta compilando. Quindi cliccando su un elemento della riga selezionata 
     '* vengono copiate nella griglia degli ultimi articolo inseriti tutte le sue sottovoci

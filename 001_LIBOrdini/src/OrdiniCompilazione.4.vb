@@ -140,7 +140,7 @@ Partial Public Class OrdiniCompilazione
 
                     ' When the line was picked from the article list, that list's current row
                     ' replaces the last selected line, so the update acts on it.
-                    If Me._isProvByListaArticoli Then Me._rowUltArtIns = Me._rowCurrListaArticoli
+                    If Me._isProvByListaArticoli Then Me._rowUltArtIns = MetodiGriglie.RigaUltimiArticoli(Me._ds, Me._rowCurrListaArticoli)
                     Dim codeVoceCliente As Object = Me._ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(Me._rowUltArtIns)("CODICEVOCE_OR_VOCECLIENTE")
 
                     ' codice voce cliente ( in inserimento coincide con il codice voce alla riga 0 )
@@ -306,7 +306,7 @@ Partial Public Class OrdiniCompilazione
 
                     ' The same row substitution as in the update, so delete and update always act
                     ' on the same line.
-                    If Me._isProvByListaArticoli Then Me._rowUltArtIns = Me._rowCurrListaArticoli
+                    If Me._isProvByListaArticoli Then Me._rowUltArtIns = MetodiGriglie.RigaUltimiArticoli(Me._ds, Me._rowCurrListaArticoli)
 
                     If _rowUltArtIns >= 0 Then
 

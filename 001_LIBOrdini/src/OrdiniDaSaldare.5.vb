@@ -187,7 +187,7 @@ Partial Public Class OrdiniDaSaldare
             ' When the edit starts from the article list, that list's current row becomes the row
             ' to update.
             If _isProvByListaArticoli Then
-                _rowUltArtIns = _rowCurrListaArticoli
+                _rowUltArtIns = MetodiGriglie.RigaUltimiArticoli(_ds, _rowCurrListaArticoli)
             End If
 
             ' _rowUltArtIns must index an existing GRIGLIAULTIMIARTICOLI row. A value of -1 throws
@@ -307,7 +307,7 @@ Partial Public Class OrdiniDaSaldare
                         ' As in Modifica, a delete started from the article list acts on that
                         ' list's current row.
                         If _isProvByListaArticoli Then
-                            _rowUltArtIns = _rowCurrListaArticoli
+                            _rowUltArtIns = MetodiGriglie.RigaUltimiArticoli(_ds, _rowCurrListaArticoli)
                         End If
 
                         If _rowUltArtIns >= 0 Then

@@ -186,7 +186,7 @@ Partial Public Class OrdiniRicezione
             ' When the edit starts from the article list, that grid's current row becomes the row
             ' index used below.
             If _isProvByListaArticoli Then
-                _rowUltArtIns = _rowCurrListaArticoli
+                _rowUltArtIns = MetodiGriglie.RigaUltimiArticoli(_ds, _rowCurrListaArticoli)
             End If
 
             ' _rowUltArtIns must be a valid row of ULTIMI_ARTICOLI. A value of -1 raises an
@@ -306,7 +306,7 @@ Partial Public Class OrdiniRicezione
                         ' Same row substitution as in Modifica when the selection comes from the
                         ' article list.
                         If _isProvByListaArticoli Then
-                            _rowUltArtIns = _rowCurrListaArticoli
+                            _rowUltArtIns = MetodiGriglie.RigaUltimiArticoli(_ds, _rowCurrListaArticoli)
                         End If
                         ' -1 means no line is selected, so nothing is deleted.
                         If (_rowUltArtIns >= 0) Then
