@@ -6641,3 +6641,84 @@ BEGIN
                          OR NOT EXISTS (SELECT 1 FROM TESTATE WHERE CODICEINFORETE = TRIM(p_codarticolo));
 END
 GO
+-- ==== 006 Retail orders ====
+-- A114 / A185: the lines of a draft order (company, number, supplier) from the sales of the
+-- supplier's articles between dataI and dataF (whole days). vendutoMediaParametrico: 0 the quantity
+-- sold; 1 the daily average (over giorniPerMediaVenduto days, else the period) times ggFabbisogno;
+-- 2 that average times ggFabbisogno + ggApprovigionamento, less the stock (kept with noScortaSicurezza).
+-- Quantities round up; lines stop before spesaMassima (purchase price) is passed, when it is set.
+CREATE PROCEDURE SP_SELECT_VENDITE_BY_DATA(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_numeroOrdine INT,
+    IN p_denominazioneFornitore VARCHAR(100), IN p_dataI DATETIME(3), IN p_dataF DATETIME(3), IN p_vendutoMediaParametrico TINYINT UNSIGNED,
+    IN p_ggFabbisogno INT, IN p_ggApprovigionamento INT, IN p_spesaMassima INT, OUT p_ERR_DESC VARCHAR(200),
+    IN p_codiceOperatore VARCHAR(16), IN p_giornichiusuraperiodo INT, IN p_noScortaSicurezza BOOL, IN p_giorniPerMediaVenduto INT)
+BEGIN
+    DECLARE v_ordine VARCHAR(16);
+    DECLARE v_fine INT DEFAULT 0;
+    DECLARE v_art VARCHAR(16);
+    DECLARE v_udm VARCHAR(5);
+    DECLARE v_prezzo DOUBLE;
+    DECLARE v_giacenza DOUBLE;
+    DECLARE v_venduto DOUBLE;
+    DECLARE v_qta DOUBLE;
+    DECLARE v_giorni INT;
+    DECLARE v_spesa DOUBLE DEFAULT 0;
+    DECLARE v_progid INT;
+    DECLARE v_voce VARCHAR(16);
+    DECLARE v_id INT;
+    DECLARE cur CURSOR FOR
+        SELECT a.CODICE, a.UDMRIORDINO, a.PREZZO, a.GIACENZA, SUM(r.QUANTITA)
+        FROM RIGHESCONTRINI r JOIN SCONTRINI s ON s.CODICE = r.CODSCONTRINO JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO
+        JOIN FORNITORI f ON f.CODICE = a.CODFORNITORE
+        WHERE f.DENOMINAZIONE = p_denominazioneFornitore AND s.ISRESO = 0
+          AND s.DATA >= p_dataI AND s.DATA < DATE_ADD(p_dataF, INTERVAL 1 DAY)
+        GROUP BY a.CODICE, a.UDMRIORDINO, a.PREZZO, a.GIACENZA ORDER BY a.CODICE;
+    DECLARE CONTINUE HANDLER FOR NOT FOUND SET v_fine = 1;
+    SELECT CODICE INTO v_ordine FROM ORDINI WHERE KEYAZ = p_keyaz AND NUMEROORDINE = p_numeroOrdine
+        AND DENOMINAZIONEFORNITORE = p_denominazioneFornitore AND STATO = 0 LIMIT 1;
+    SET v_fine = 0;
+    IF v_ordine IS NULL THEN
+        SET p_ERR_DESC = 'Ordine non trovato';
+    ELSE
+        SET v_giorni = IFNULL(NULLIF(p_giorniPerMediaVenduto, 0), DATEDIFF(p_dataF, p_dataI) + 1 - IFNULL(p_giornichiusuraperiodo, 0));
+        IF v_giorni < 1 THEN SET v_giorni = 1; END IF;
+        OPEN cur;
+        righe: LOOP
+            FETCH cur INTO v_art, v_udm, v_prezzo, v_giacenza, v_venduto;
+            IF v_fine = 1 THEN LEAVE righe; END IF;
+            IF p_vendutoMediaParametrico = 0 THEN
+                SET v_qta = v_venduto;
+            ELSEIF p_vendutoMediaParametrico = 1 THEN
+                SET v_qta = v_venduto / v_giorni * IFNULL(p_ggFabbisogno, 0);
+            ELSE
+                SET v_qta = v_venduto / v_giorni * (IFNULL(p_ggFabbisogno, 0) + IFNULL(p_ggApprovigionamento, 0));
+                IF IFNULL(p_noScortaSicurezza, 0) = 0 THEN SET v_qta = v_qta - GREATEST(v_giacenza, 0); END IF;
+            END IF;
+            SET v_qta = CEILING(ROUND(v_qta, 4));
+            IF v_qta > 0 THEN
+                IF IFNULL(p_spesaMassima, 0) > 0 AND v_spesa + v_qta * v_prezzo > p_spesaMassima THEN LEAVE righe; END IF;
+                SET v_spesa = v_spesa + v_qta * v_prezzo;
+                SELECT IFNULL(MAX(PROGID), 0) + 1 INTO v_progid FROM CONTATOREVOCIINORDINE;
+                INSERT INTO CONTATOREVOCIINORDINE (PROGID) VALUES (v_progid);
+                SET v_voce = LEFT(CONCAT(RTRIM(IFNULL(p_key, '')), RTRIM(p_keyaz), LPAD(v_progid, 10, '0')), 16);
+                INSERT INTO VOCIINORDINE (CODICE, CODORDINE, CODARTICOLO, UDM, PREZZO, INRICEZIONE, CODOPERATORE)
+                VALUES (v_voce, v_ordine, v_art, v_udm, v_prezzo, 0, p_codiceOperatore);
+                SELECT IFNULL(MAX(ID), 0) + 1 INTO v_id FROM VOCIINORDINE_CLIENTI;
+                INSERT INTO VOCIINORDINE_CLIENTI (ID, CODICE, CODVOCE, DENOMINAZIONECLIENTE, QUANTITA)
+                VALUES (v_id, CONCAT('VC', LPAD(v_id, 14, '0')), v_voce, '', v_qta);
+            END IF;
+        END LOOP;
+        CLOSE cur;
+        SET p_ERR_DESC = 'OK!';
+    END IF;
+END
+GO
+-- The secondary (sales archive) database of a workstation: no file is attached here, the state is
+-- kept per workstation for SP_INFOSEC_GET_STATO; esito 0 = done. (Also on till-a's list: OR REPLACE.)
+CREATE OR REPLACE PROCEDURE SP_INFOSEC_ATTACH_DETACH(IN p_postazione VARCHAR(10), IN p_attach BOOL, IN p_path VARCHAR(260),
+    IN p_filemdf VARCHAR(260), IN p_fileldf VARCHAR(260), OUT p_esito TINYINT UNSIGNED)
+BEGIN
+    INSERT INTO INFOSEC_STATO (CODPOSTAZIONE, ATTACCATO) VALUES (TRIM(p_postazione), IFNULL(p_attach, 0))
+        ON DUPLICATE KEY UPDATE ATTACCATO = IFNULL(p_attach, 0);
+    SET p_esito = 0;
+END
+GO

@@ -92,4 +92,20 @@ Friend Module Banco
             End Using
         End Using
     End Sub
+
+    ''' <summary>Reads rows back from the database the forms use.</summary>
+    Friend Function Tabella(ByVal testo As String, ParamArray valori() As Object) As DataTable
+        Using cn As New SqlConnection(GestioneDB.getStringConnection())
+            Using cmd As New SqlCommand(testo, cn)
+                For i As Integer = 0 To valori.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valori(i))
+                Next
+                Dim t As New DataTable
+                Using da As New SqlDataAdapter(cmd)
+                    da.Fill(t)
+                End Using
+                Return t
+            End Using
+        End Using
+    End Function
 End Module

@@ -1,0 +1,36 @@
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>Orders built from sales (A185 fast orders) and the other order jobs of A110-A187.</summary>
+Public Class OrdiniAutomaticiTests
+
+    ''' <summary>One supplier with two articles, both sold today; returns the supplier's name.</summary>
+    Private Shared Function Vendite(ByVal n As Long) As String
+        Dim fornitore As String = "FORNITORE VENDITE " & n
+        Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "FV" & n, fornitore)
+        Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, @p1, 1)", "SV" & n, Now)
+        For Each a In {New With {.c = "A", .q = 3}, New With {.c = "B", .q = 5}}
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODFORNITORE, PREZZO) VALUES (@p0, @p1, @p2, 2)", a.c & n, "VENDUTO " & a.c, "FV" & n)
+            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, QUANTITA) VALUES (@p0, @p1, @p2)", "SV" & n, a.c & n, a.q)
+        Next
+        Return fornitore
+    End Function
+
+    <Fact>
+    Public Sub OrdineFast_UnPulsanteFaLOrdineDalVendutoDelGiorno()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim fornitore = Vendite(n)
+        Dim pulsante As String = "F" & (n Mod 100000000L)
+        Banco.Sql("INSERT INTO ORDINI_FAST (DENOMINAZIONEFORNITORE, TIPORIORDINO, NOMEPULSANTE, GGSTATISTICA) VALUES (@p0, 0, @p1, 1)", fornitore, pulsante)
+        Using f As New A185_OrdiniFast(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Banco.Tutti(f).First(Function(c) c.Text = pulsante), Button).PerformClick()
+            Assert.Empty(Banco.Messaggi)
+        End Using
+        Dim righe = Banco.Tabella("SELECT v.CODARTICOLO, c.QUANTITA FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE " &
+                                  "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = @p0 ORDER BY v.CODARTICOLO", fornitore)
+        Assert.Equal({"A" & n & ":3", "B" & n & ":5"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & ":" & CDbl(r(1))))
+    End Sub
+End Class
