@@ -270,7 +270,6 @@ Public Class A122_OrdiniControlloSemplificato
                 .HeaderText = "codarticolo"
                 .DataPropertyName = "codarticolo"
                 .Name = "codarticolo"
-                .Width = 0
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
@@ -314,7 +313,6 @@ Public Class A122_OrdiniControlloSemplificato
                 .HeaderText = "Unita"
                 .DataPropertyName = "unita"
                 .Name = "unita"
-                .Width = 0
 
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft

@@ -34,3 +34,39 @@ Public Class OrdiniAutomaticiTests
         Assert.Equal({"A" & n & ":3", "B" & n & ":5"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & ":" & CDbl(r(1))))
     End Sub
 End Class
+
+''' <summary>A122 EasyControl, as A110 opens it for the sent order selected in OrdiniRicezione.</summary>
+Public Class ControlloSemplificatoTests
+
+    <Fact>
+    Public Sub LettureBarcode_AggiornanoLaQuantitaArrivata()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Banco.Sql("INSERT INTO ORDINI (CODICE, KEYAZ, PROGID, NUMEROORDINE, DATACREAZIONE, DENOMINAZIONEFORNITORE, STATO) VALUES (@p0, @p1, 0, 9, @p2, 'SPEDITO', 1)",
+                  "O" & n, AppParameters.Azienda, Now)
+        For Each a In {"A", "B"}
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p1, @p2)", a & n, "CONTROLLATO " & a, "80" & a & n)
+            Banco.Sql("INSERT INTO VOCIINORDINE (CODICE, CODORDINE, CODARTICOLO, UDM) VALUES (@p0, @p1, @p2, 'PZ')", "V" & a & n, "O" & n, a & n)
+            Banco.Sql("INSERT INTO VOCIINORDINE_CLIENTI (ID, CODICE, CODVOCE, QUANTITA) SELECT IFNULL(MAX(ID), 0) + 1, @p0, @p1, 4 FROM VOCIINORDINE_CLIENTI", "C" & a & n, "V" & a & n)
+            Banco.Sql("INSERT INTO VOCIRICEVUTE (ID, CODICE, CODVOCE, CODVOCECLIENTE, QUANTITA) SELECT IFNULL(MAX(ID), 0) + 1, @p0, @p1, @p2, 4 FROM VOCIRICEVUTE",
+                      "R" & a & n, "V" & a & n, "C" & a & n)
+        Next
+        Using f As New A122_OrdiniControlloSemplificato(Nothing, Nothing, 0, 0, "O" & n)
+            f.Show()
+            Application.DoEvents()
+            Dim barcode = Campo(Of TextBox)(f, "_txt_barcode")
+            Dim griglia = Campo(Of DataGridView)(f, "_dgv_lista")
+            For Each letto In {"999", "80B" & n}
+                barcode.Text = letto
+                Banco.Esegui(f, "_txtBarcode_KeyDown", barcode, New KeyEventArgs(Keys.Enter))
+            Next
+            ' The scanned article's arrived quantity is open for editing: the user types it.
+            griglia.EditingControl.Text = "2"
+            griglia.EndEdit()
+            Assert.Equal({"PRODOTTO NON PRESENTE NELL'ANAGRAFICA"}, Banco.Messaggi)
+            Campo(Of Button)(f, "_bn_esci").PerformClick()
+        End Using
+        Dim r = Banco.Tabella("SELECT CODICE, QUANTITAARRIVATA, MODIFICATAEASYCONTROL FROM VOCIRICEVUTE WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "RA" & n, "RB" & n)
+        Assert.Equal({"0:False", "2:True"}, r.Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(1)) & ":" & CBool(x(2))))
+    End Sub
+End Class
