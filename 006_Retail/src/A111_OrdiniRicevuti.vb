@@ -314,11 +314,9 @@ Public Class A111_OrdiniRicevuti
         Set(ByVal value As String)
             ' An empty value only disables full fulfilment and keeps whatever order is loaded.
             If Not value.Equals("") Then
-                _codOrdine = value.Trim
-
-                ' The database reload runs only when the incoming value differs from its trimmed
-                ' copy, that is, when it carries leading or trailing blanks.
-                If Not value.Equals(_codOrdine) Then
+                ' The database reload runs when another order comes in.
+                If Not value.Trim.Equals(_codOrdine) Then
+                    _codOrdine = value.Trim
                     GetOrdineAndFillGrid()
                 End If
 

@@ -11,11 +11,14 @@ Imports ElriTor
 ''' </summary>
 Friend Module Banco
     Friend ReadOnly Messaggi As New List(Of String)
+    ''' <summary>What the user does in the next modal dialogs (other than messages), in turn.</summary>
+    Friend ReadOnly Dialoghi As New Queue(Of Action(Of Form))
     Private _pronto As Boolean
     Private _timer As Timer
 
     Friend Sub Prepara()
         Messaggi.Clear()
+        Dialoghi.Clear()
         If _timer IsNot Nothing Then _timer.Dispose()
         _timer = New Timer With {.Interval = 50}
         AddHandler _timer.Tick, AddressOf Rispondi
@@ -41,6 +44,8 @@ Friend Module Banco
             If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
                 Messaggi.Add(Campo(Of Label)(f, "_lblMessaggio").Text)
                 f.DialogResult = DialogResult.OK
+            ElseIf f.Visible AndAlso f.Modal AndAlso Dialoghi.Count > 0 Then
+                Dialoghi.Dequeue()(f)
             End If
         Next
     End Sub

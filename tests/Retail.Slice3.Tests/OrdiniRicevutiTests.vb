@@ -1,0 +1,87 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' A111: an internal order received as a fixed-width file (A010 H04 opens the form), registered for a
+''' customer (A112), fulfilled at once and its DDT issued.
+''' </summary>
+Public Class OrdiniRicevutiTests
+
+    Private Shared Function Cartella() As String
+        Return AppParameters.Path & "\Ordini interni\"
+    End Function
+
+    ''' <summary>One line of the file: order, company, operator, flag, yyyyMMddHHmm, article, quantity.</summary>
+    Private Shared Function Riga(ByVal ordine As Integer, ByVal articolo As String, ByVal qta As Integer) As String
+        Return ordine.ToString.PadLeft(8) & "Z11" & "OPZ11".PadLeft(16) & "1" & "202612150930" & articolo.PadLeft(16) & qta.ToString.PadLeft(11)
+    End Function
+
+    Private Shared Function Anagrafiche(ByVal n As Long) As String
+        Banco.Sql("DELETE FROM AZIENDE WHERE CODICE = 'Z11'")
+        Banco.Sql("INSERT INTO AZIENDE (CODICE, DENOMINAZIONE) VALUES ('Z11', 'NEGOZIO NORD')")
+        Banco.Sql("DELETE FROM OPERATORI WHERE CODICE = 'OPZ11'")
+        Banco.Sql("INSERT INTO OPERATORI (CODICE, UTENTE, DENOMINAZIONE) VALUES ('OPZ11', 'mario.z11', 'MARIO CASSA')")
+        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CI" & n, "CLIENTE INTERNO " & n)
+        For Each a In {"A", "B"}
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZO, GIACENZA) VALUES (@p0, @p1, 2, 20)", "1A" & a & n, "RICEVUTO " & a)
+        Next
+        Return "CLIENTE INTERNO " & n
+    End Function
+
+    <Fact>
+    Public Sub FileOrdine_RegistratoEvasoConDDT()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 100000000000L
+        Dim cliente = Anagrafiche(n)
+        Dim file = Cartella & "ORDINI INTERNI RICEVUTI\" & n & ".ord"
+        IO.File.WriteAllLines(file, {Riga(41, "1AA" & n, 3), Riga(41, "1AB" & n, 5)})
+        Dim report As String = Nothing
+        Using f As New A111_OrdiniRicevuti(Nothing, Nothing, 0, 0)
+            f.Show()
+            Campo(Of TextBox)(f, "_txtPathFile").Text = file
+            Assert.Equal(2, Campo(Of DataGrid)(f, "_gridData").BindingContext(Campo(Of DataGrid)(f, "_gridData").DataSource).Count)
+            Banco.Dialoghi.Enqueue(Sub(d)
+                                       Dim clienti = Campo(Of ComboBox)(d, "_cmbCliente")
+                                       Banco.Esegui(d, "_cmbCliente_DropDown", clienti, EventArgs.Empty)
+                                       clienti.Text = cliente
+                                       Campo(Of Button)(d, "_bnConferma").PerformClick()
+                                   End Sub)
+            Banco.Clic(f, "_bnRegistra")
+            Assert.Empty(Banco.Messaggi)
+            Dim codice = CStr(Banco.Tabella("SELECT CODICE FROM ORDINIRICEVUTI WHERE CODCLIENTE = @p0", "CI" & n).Rows(0)(0))
+            f.Ordine = codice
+            Banco.Clic(f, "_bnEvadiOrdine")
+            Banco.Dialoghi.Enqueue(Sub(d)
+                                       report = d.GetType().Name
+                                       d.DialogResult = DialogResult.Cancel
+                                   End Sub)
+            Banco.Clic(f, "_bnAnnulla")
+            ' The DDT goes to ReportViewer (its document kinds are issue 18's).
+            Assert.Equal(CONFERMA_EVASIONE_ORDINE_INTERNO, Banco.Messaggi(0))
+            Assert.Equal("ReportViewer", report)
+            Dim righe = Banco.Tabella("SELECT d.CODARTICOLO, d.QTA, d.QTAEVASA, a.GIACENZA FROM DETTAGLIO_ORDINIRICEVUTI d JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO WHERE d.CODORDINE = @p0 ORDER BY 1", codice)
+            Assert.Equal({"3/3/17", "5/5/15"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(1) & "/" & r(2) & "/" & r(3)))
+            Assert.Equal(2, Banco.Tabella("SELECT e.ID FROM EVASIONI_ORDINIRICEVUTI e JOIN DDT_ORDINI_INTERNI t ON t.CODICE = e.CODDDT WHERE t.CODORDINE = @p0", codice).Rows.Count)
+        End Using
+        Assert.False(IO.File.Exists(file))
+        Assert.True(IO.File.Exists(Cartella & "BACKUPS ORDINI INTERNI RICEVUTI\" & n & ".ord"))
+    End Sub
+
+    <Fact>
+    Public Sub FileConUnaRigaSbagliata_NonCaricaNulla()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 100000000000L
+        Anagrafiche(n)
+        Dim file = Cartella & "ORDINI INTERNI RICEVUTI\" & n & ".ord"
+        IO.File.WriteAllLines(file, {Riga(42, "1AA" & n, 3), "42 riga tronca"})
+        Using f As New A111_OrdiniRicevuti(Nothing, Nothing, 0, 0)
+            f.Show()
+            Campo(Of TextBox)(f, "_txtPathFile").Text = file
+            Assert.Equal({ERROR_GENERAL}, Banco.Messaggi)
+            Assert.False(Campo(Of Button)(f, "_bnRegistra").Enabled)
+        End Using
+        IO.File.Delete(file)
+    End Sub
+End Class
