@@ -33,6 +33,35 @@ Public Class OrdiniAutomaticiTests
                                   "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = @p0 ORDER BY v.CODARTICOLO", fornitore)
         Assert.Equal({"A" & n & ":3", "B" & n & ":5"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & ":" & CDbl(r(1))))
     End Sub
+    ''' <summary>A110's Genera on a draft order: A114 fills it from the sales of the period (quantity sold).</summary>
+    <Fact>
+    Public Sub OrdineAutomatico_RiempieLOrdineDalVenduto()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim fornitore = Vendite(n)
+        Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
+            a.Show()
+            Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
+            c.TabControl.SelectedIndex = 0
+            c.Fornitore = fornitore
+            Campo(Of TextBox)(c, "_txtNOrd").Text = "5"
+            Assert.True(c.Inserisci())
+            c.TabControl.SelectedIndex = 1
+            Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
+            ordini.SelectedIndex = ordini.Items.Count - 1
+            Banco.Dialoghi.Enqueue(Sub(d)
+                                       Campo(Of DateTimePicker)(d, "_dtpDataInizio").Value = Today
+                                       Campo(Of DateTimePicker)(d, "_dtpDataFine").Value = Today
+                                       Campo(Of RadioButton)(d, "_rdbVenduto").Checked = True
+                                       Banco.Clic(d, "_bnEsegui")
+                                   End Sub)
+            Banco.Clic(a, "_bnGenera")
+            Assert.Empty(Banco.Messaggi)
+        End Using
+        Dim righe = Banco.Tabella("SELECT v.CODARTICOLO, c.QUANTITA FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE " &
+                                  "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = @p0 AND o.NUMEROORDINE = 5 ORDER BY v.CODARTICOLO", fornitore)
+        Assert.Equal({"A" & n & ":3", "B" & n & ":5"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & ":" & CDbl(r(1))))
+    End Sub
 End Class
 
 ''' <summary>A122 EasyControl, as A110 opens it for the sent order selected in OrdiniRicezione.</summary>
