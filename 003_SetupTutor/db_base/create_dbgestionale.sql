@@ -6992,3 +6992,84 @@ BEGIN
     END IF;
 END
 GO
+-- A118: the draft order (company, number, supplier) takes, for one customer, what remains to be
+-- fulfilled of the internal orders received for that customer (A111/A112), for the supplier's
+-- articles: one customer row per article, its line made when the order lacks it.
+CREATE PROCEDURE SP_ORDINE_AUTO_INTERNI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_numeroOrdine INT,
+    IN p_denominazioneFornitore VARCHAR(100), IN p_denominazioneCliente VARCHAR(100), OUT p_ERR_DESC VARCHAR(200),
+    IN p_codiceOperatore VARCHAR(16))
+BEGIN
+    DECLARE v_ordine VARCHAR(16);
+    DECLARE v_fine INT DEFAULT 0;
+    DECLARE v_art VARCHAR(16);
+    DECLARE v_udm VARCHAR(5);
+    DECLARE v_prezzo DOUBLE;
+    DECLARE v_qta DOUBLE;
+    DECLARE v_progid INT;
+    DECLARE v_voce VARCHAR(16);
+    DECLARE v_id INT;
+    DECLARE cur CURSOR FOR
+        SELECT a.CODICE, a.UDMRIORDINO, a.PREZZO, SUM(d.QTA - d.QTAEVASA)
+        FROM DETTAGLIO_ORDINIRICEVUTI d JOIN ORDINIRICEVUTI r ON r.CODICE = d.CODORDINE
+        JOIN CLIENTI cl ON cl.CODICE = r.CODCLIENTE JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO
+        JOIN FORNITORI f ON f.CODICE = a.CODFORNITORE
+        WHERE cl.DENOMINAZIONE = p_denominazioneCliente AND f.DENOMINAZIONE = p_denominazioneFornitore AND d.QTA > d.QTAEVASA
+        GROUP BY a.CODICE, a.UDMRIORDINO, a.PREZZO ORDER BY a.CODICE;
+    DECLARE CONTINUE HANDLER FOR NOT FOUND SET v_fine = 1;
+    SELECT CODICE INTO v_ordine FROM ORDINI WHERE KEYAZ = p_keyaz AND NUMEROORDINE = p_numeroOrdine
+        AND DENOMINAZIONEFORNITORE = p_denominazioneFornitore AND STATO = 0 LIMIT 1;
+    SET v_fine = 0;
+    IF v_ordine IS NULL THEN
+        SET p_ERR_DESC = 'Ordine non trovato';
+    ELSE
+        OPEN cur;
+        righe: LOOP
+            FETCH cur INTO v_art, v_udm, v_prezzo, v_qta;
+            IF v_fine = 1 THEN LEAVE righe; END IF;
+            SET v_voce = NULL;
+            SELECT CODICE INTO v_voce FROM VOCIINORDINE WHERE CODORDINE = v_ordine AND CODARTICOLO = v_art AND UDM = v_udm LIMIT 1;
+            SET v_fine = 0;
+            IF v_voce IS NULL THEN
+                SELECT IFNULL(MAX(PROGID), 0) + 1 INTO v_progid FROM CONTATOREVOCIINORDINE;
+                INSERT INTO CONTATOREVOCIINORDINE (PROGID) VALUES (v_progid);
+                SET v_voce = LEFT(CONCAT(RTRIM(IFNULL(p_key, '')), RTRIM(p_keyaz), LPAD(v_progid, 10, '0')), 16);
+                INSERT INTO VOCIINORDINE (CODICE, CODORDINE, CODARTICOLO, UDM, PREZZO, INRICEZIONE, CODOPERATORE)
+                VALUES (v_voce, v_ordine, v_art, v_udm, v_prezzo, 0, p_codiceOperatore);
+            END IF;
+            DELETE FROM VOCIINORDINE_CLIENTI WHERE CODVOCE = v_voce AND DENOMINAZIONECLIENTE = p_denominazioneCliente;
+            SELECT IFNULL(MAX(ID), 0) + 1 INTO v_id FROM VOCIINORDINE_CLIENTI;
+            INSERT INTO VOCIINORDINE_CLIENTI (ID, CODICE, CODVOCE, DENOMINAZIONECLIENTE, QUANTITA)
+            VALUES (v_id, CONCAT('VC', LPAD(v_id, 14, '0')), v_voce, p_denominazioneCliente, v_qta);
+        END LOOP;
+        CLOSE cur;
+        SET p_ERR_DESC = 'OK!';
+    END IF;
+END
+GO
+-- A115 -> A114: the workstation's internal-order buffer for one company and deposit, from the
+-- sales of every article between dataI and dataF (quantities as SP_SELECT_VENDITE_BY_DATA's).
+CREATE PROCEDURE SP_CREATE_ORDINE_AUTOMATICO_BY_AZIENDA_AND_DEPOSITO(IN p_codpostazione VARCHAR(10), IN p_denominazioneazienda VARCHAR(100),
+    IN p_denominazionedeposito VARCHAR(200), IN p_dataI DATETIME(3), IN p_dataF DATETIME(3), IN p_vendutoMediaParametrico TINYINT UNSIGNED,
+    IN p_ggFabbisogno INT, IN p_ggApprovigionamento INT, OUT p_ERR_DESC VARCHAR(200), IN p_codoperatore VARCHAR(16),
+    IN p_giornichiusuraperiodo INT, IN p_noScortaSicurezza BOOL, IN p_giorniPerMediaVenduto INT)
+BEGIN
+    DECLARE v_giorni INT;
+    SET v_giorni = GREATEST(IFNULL(NULLIF(p_giorniPerMediaVenduto, 0), DATEDIFF(p_dataF, p_dataI) + 1 - IFNULL(p_giornichiusuraperiodo, 0)), 1);
+    REPLACE INTO ORDINIINTERNIBUFFER (CODPOSTAZIONE, CODARTICOLO, CODARTFORNITORE, DENOMINAZIONE, CONFEZIONE, QTA, GIACENZA, AZIENDA, DEPOSITO, CODOPERATORE)
+    SELECT RTRIM(p_codpostazione), x.CODICE, LEFT(x.CODARTFORNITORE, 16), x.DENOMINAZIONE, 0, x.QTA, x.GIACENZA,
+           IFNULL(p_denominazioneazienda, ''), IFNULL(p_denominazionedeposito, ''), p_codoperatore
+    FROM (SELECT a.CODICE, a.CODARTFORNITORE, a.DENOMINAZIONE, a.GIACENZA,
+                 CEILING(ROUND(CASE IFNULL(p_vendutoMediaParametrico, 0)
+                     WHEN 0 THEN SUM(r.QUANTITA)
+                     WHEN 1 THEN SUM(r.QUANTITA) / v_giorni * IFNULL(p_ggFabbisogno, 0)
+                     ELSE SUM(r.QUANTITA) / v_giorni * (IFNULL(p_ggFabbisogno, 0) + IFNULL(p_ggApprovigionamento, 0))
+                          - IF(IFNULL(p_noScortaSicurezza, 0) = 0, GREATEST(a.GIACENZA, 0), 0) END, 4)) AS QTA
+          FROM RIGHESCONTRINI r JOIN SCONTRINI s ON s.CODICE = r.CODSCONTRINO JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO
+          WHERE s.ISRESO = 0 AND s.DATA >= p_dataI AND s.DATA < DATE_ADD(p_dataF, INTERVAL 1 DAY)
+          GROUP BY a.CODICE, a.CODARTFORNITORE, a.DENOMINAZIONE, a.GIACENZA) x
+    WHERE x.QTA > 0;
+    SET p_ERR_DESC = 'OK!';
+    SELECT CODARTICOLO, DENOMINAZIONE, QTA FROM ORDINIINTERNIBUFFER
+    WHERE CODPOSTAZIONE = RTRIM(p_codpostazione) AND AZIENDA = IFNULL(p_denominazioneazienda, '') AND DEPOSITO = IFNULL(p_denominazionedeposito, '');
+END
+GO
