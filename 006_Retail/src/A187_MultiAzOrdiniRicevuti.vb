@@ -886,7 +886,6 @@ Public Class A187_MultiAzOrdiniRicevuti
                 .HeaderText = "IDRIGA"
                 .DataPropertyName = "IDRIGA"
                 .Name = "IDRIGA"
-                .Width = 0
                 .HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .CellTemplate.Style.Format = ""

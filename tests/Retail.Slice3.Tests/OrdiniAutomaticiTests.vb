@@ -9,10 +9,10 @@ Public Class OrdiniAutomaticiTests
     Private Shared Function Vendite(ByVal n As Long) As String
         Dim fornitore As String = "FORNITORE VENDITE " & n
         Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "FV" & n, fornitore)
-        Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, @p1, 1)", "SV" & n, Now)
+        Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, @p1, 1)", "0V" & n, Now)
         For Each a In {New With {.c = "A", .q = 3}, New With {.c = "B", .q = 5}}
             Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODFORNITORE, PREZZO) VALUES (@p0, @p1, @p2, 2)", a.c & n, "VENDUTO " & a.c, "FV" & n)
-            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, QUANTITA) VALUES (@p0, @p1, @p2)", "SV" & n, a.c & n, a.q)
+            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, QUANTITA) VALUES (@p0, @p1, @p2)", "0V" & n, a.c & n, a.q)
         Next
         Return fornitore
     End Function

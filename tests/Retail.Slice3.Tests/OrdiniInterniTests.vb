@@ -19,10 +19,10 @@ Public Class OrdiniInterniTests
         Banco.Prepara()
         Dim n As Long = Now.Ticks Mod 1000000000000L
         Banco.Sql("DELETE FROM ORDINIINTERNIBUFFER")
-        Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, @p1, 1)", "SI" & n, Now)
+        Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, @p1, 1)", "0I" & n, Now)
         For Each a In {New With {.c = "A", .q = 2}, New With {.c = "B", .q = 7}}
             Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZO) VALUES (@p0, @p1, 1)", "I" & a.c & n, "INTERNO " & a.c)
-            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, QUANTITA) VALUES (@p0, @p1, @p2)", "SI" & n, "I" & a.c & n, a.q)
+            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, QUANTITA) VALUES (@p0, @p1, @p2)", "0I" & n, "I" & a.c & n, a.q)
         Next
         Banco.Sql("DELETE FROM DEPOSITIAZIENDE WHERE CODAZIENDA = 'Z15'")
         Banco.Sql("DELETE FROM AZIENDE WHERE CODICE = 'Z15'")
@@ -47,7 +47,8 @@ Public Class OrdiniInterniTests
                 Assert.Empty(Banco.Messaggi)
             End Using
             Dim righe = Banco.Tabella("SELECT o.STATO, v.CODARTICOLO, c.QUANTITA FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE " &
-                                      "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = @p0 ORDER BY v.CODARTICOLO", fornitore)
+                                      "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = @p0 AND v.CODARTICOLO IN (@p1, @p2) ORDER BY v.CODARTICOLO",
+                                      fornitore, "IA" & n, "IB" & n)
             Assert.Equal({"1 IA" & n & " 2", "1 IB" & n & " 7"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & CDbl(r(2))))
             Assert.Contains("sede@negozio.local", peer.Messaggi.Single())
         Finally

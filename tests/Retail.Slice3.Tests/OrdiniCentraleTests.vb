@@ -1,0 +1,43 @@
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' A187 (A010 H04 in multi-company mode): an order received from the central company listed,
+''' an article scanned into it and its fulfilled quantity typed; an unknown barcode is refused.
+''' </summary>
+Public Class OrdiniCentraleTests
+
+    <Fact>
+    Public Sub OrdineDallaCentrale_LetturaEQuantitaEvasa()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 100000000000L
+        Dim cliente = "CENTRALE " & n
+        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CC" & n, cliente)
+        For Each a In {"A", "B"}
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, PREZZOVENDITA, GIACENZA) VALUES (@p0, @p1, @p2, 2, 10)", "1C" & a & n, "SPEDITO " & a, "87" & a & n)
+        Next
+        Banco.Sql("INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, DATAORDINE, CODCLIENTE) VALUES (@p0, '001', 0, 87, @p1, @p2)", "R" & n, Now, "CC" & n)
+        Banco.Sql("INSERT INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA) VALUES (@p0, @p1, 4)", "R" & n, "1CA" & n)
+        Using f As New A187_MultiAzOrdiniRicevuti(Nothing, Nothing, 0D, 0D)
+            f.Show()
+            Dim ordini = Campo(Of ComboBox)(f, "_cmb_ListaOrdini")
+            Banco.Esegui(f, "_cmb_ListaOrdini_DropDown", ordini, EventArgs.Empty)
+            ordini.SelectedIndex = ordini.Items.Cast(Of String).ToList().FindIndex(Function(x) x.Contains(cliente))
+            Dim griglia = Campo(Of DataGridView)(f, "_dgv_lista")
+            Assert.Equal(1, griglia.RowCount)
+            Dim barcode = Campo(Of TextBox)(f, "_txt_barcode")
+            For Each letto In {"999", "87B" & n}
+                barcode.Text = letto
+                Banco.Esegui(f, "_txtBarcode_KeyDown", barcode, New KeyEventArgs(Keys.Enter))
+            Next
+            ' The scanned line is open on its fulfilled quantity: the user types it.
+            griglia.EditingControl.Text = "2"
+            Banco.Esegui(f, "EditingControl_KeyUP", griglia.EditingControl, New KeyEventArgs(Keys.D2))
+            griglia.EndEdit()
+            Assert.Equal({"Prodotto NON presente nell'anagrafica!"}, Banco.Messaggi)
+        End Using
+        Dim righe = Banco.Tabella("SELECT CODARTICOLO, QTA, QTAEVASA, QTAULTEVASIONE FROM DETTAGLIO_ORDINIRICEVUTI WHERE CODORDINE = @p0 ORDER BY CODARTICOLO", "R" & n)
+        Assert.Equal({"4/0/0", "0/2/2"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(1) & "/" & r(2) & "/" & r(3)))
+    End Sub
+End Class
