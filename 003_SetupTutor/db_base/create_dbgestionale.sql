@@ -602,8 +602,8 @@ BEGIN
     SELECT x.CODICE INTO p_codArticolo FROM (
         SELECT a.CODICE, a.CODEBARCODE AS BARCODE, a.CODFORNITORE FROM ARTICOLI a
         UNION ALL SELECT c.CODICE, c.CODICEABARRE, c.CODFORNITORE FROM CONFEZIONI c) x
-    JOIN FORNITORI f ON f.CODICE = x.CODFORNITORE
-    WHERE x.BARCODE = p_codeBarcode AND f.DENOMINAZIONE = p_denFornitore LIMIT 1;
+    LEFT JOIN FORNITORI f ON f.CODICE = x.CODFORNITORE
+    WHERE x.BARCODE = p_codeBarcode AND (IFNULL(p_denFornitore, '') = '' OR f.DENOMINAZIONE = p_denFornitore) LIMIT 1;
 END
 GO
 CREATE PROCEDURE SP_SELECT_ART_FORN_BYPREFISSO(IN p_denFornitore VARCHAR(100), IN p_prefx VARCHAR(100))
@@ -8084,5 +8084,574 @@ GO
 CREATE PROCEDURE SP_REPORT_ANAGRAFICA_SETTORI()
 BEGIN
     SELECT CODICE, DENOMINAZIONE FROM SETTORI ORDER BY DENOMINAZIONE;
+END
+GO
+
+-- ==== 006 Retail orders ====
+-- A114 / A185: the lines of a draft order (company, number, supplier) from the sales of the
+-- supplier's articles between dataI and dataF (whole days). vendutoMediaParametrico: 0 the quantity
+-- sold; 1 the daily average (over giorniPerMediaVenduto days, else the period) times ggFabbisogno;
+-- 2 that average times ggFabbisogno + ggApprovigionamento, less the stock (kept with noScortaSicurezza).
+-- Quantities round up; lines stop before spesaMassima (purchase price) is passed, when it is set.
+CREATE PROCEDURE SP_SELECT_VENDITE_BY_DATA(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_numeroOrdine INT,
+    IN p_denominazioneFornitore VARCHAR(100), IN p_dataI DATETIME(3), IN p_dataF DATETIME(3), IN p_vendutoMediaParametrico TINYINT UNSIGNED,
+    IN p_ggFabbisogno INT, IN p_ggApprovigionamento INT, IN p_spesaMassima INT, OUT p_ERR_DESC VARCHAR(200),
+    IN p_codiceOperatore VARCHAR(16), IN p_giornichiusuraperiodo INT, IN p_noScortaSicurezza BOOL, IN p_giorniPerMediaVenduto INT)
+BEGIN
+    DECLARE v_ordine VARCHAR(16);
+    DECLARE v_fine INT DEFAULT 0;
+    DECLARE v_art VARCHAR(16);
+    DECLARE v_udm VARCHAR(5);
+    DECLARE v_prezzo DOUBLE;
+    DECLARE v_giacenza DOUBLE;
+    DECLARE v_venduto DOUBLE;
+    DECLARE v_qta DOUBLE;
+    DECLARE v_giorni INT;
+    DECLARE v_spesa DOUBLE DEFAULT 0;
+    DECLARE v_progid INT;
+    DECLARE v_voce VARCHAR(16);
+    DECLARE v_id INT;
+    DECLARE cur CURSOR FOR
+        SELECT a.CODICE, a.UDMRIORDINO, a.PREZZO, a.GIACENZA, SUM(r.QUANTITA)
+        FROM RIGHESCONTRINI r JOIN SCONTRINI s ON s.CODICE = r.CODSCONTRINO JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO
+        JOIN FORNITORI f ON f.CODICE = a.CODFORNITORE
+        WHERE f.DENOMINAZIONE = p_denominazioneFornitore AND s.ISRESO = 0
+          AND s.DATA >= p_dataI AND s.DATA < DATE_ADD(p_dataF, INTERVAL 1 DAY)
+        GROUP BY a.CODICE, a.UDMRIORDINO, a.PREZZO, a.GIACENZA ORDER BY a.CODICE;
+    DECLARE CONTINUE HANDLER FOR NOT FOUND SET v_fine = 1;
+    SELECT CODICE INTO v_ordine FROM ORDINI WHERE KEYAZ = p_keyaz AND NUMEROORDINE = p_numeroOrdine
+        AND DENOMINAZIONEFORNITORE = p_denominazioneFornitore AND STATO = 0 LIMIT 1;
+    SET v_fine = 0;
+    IF v_ordine IS NULL THEN
+        SET p_ERR_DESC = 'Ordine non trovato';
+    ELSE
+        SET v_giorni = IFNULL(NULLIF(p_giorniPerMediaVenduto, 0), DATEDIFF(p_dataF, p_dataI) + 1 - IFNULL(p_giornichiusuraperiodo, 0));
+        IF v_giorni < 1 THEN SET v_giorni = 1; END IF;
+        OPEN cur;
+        righe: LOOP
+            FETCH cur INTO v_art, v_udm, v_prezzo, v_giacenza, v_venduto;
+            IF v_fine = 1 THEN LEAVE righe; END IF;
+            IF p_vendutoMediaParametrico = 0 THEN
+                SET v_qta = v_venduto;
+            ELSEIF p_vendutoMediaParametrico = 1 THEN
+                SET v_qta = v_venduto / v_giorni * IFNULL(p_ggFabbisogno, 0);
+            ELSE
+                SET v_qta = v_venduto / v_giorni * (IFNULL(p_ggFabbisogno, 0) + IFNULL(p_ggApprovigionamento, 0));
+                IF IFNULL(p_noScortaSicurezza, 0) = 0 THEN SET v_qta = v_qta - GREATEST(v_giacenza, 0); END IF;
+            END IF;
+            SET v_qta = CEILING(ROUND(v_qta, 4));
+            IF v_qta > 0 THEN
+                IF IFNULL(p_spesaMassima, 0) > 0 AND v_spesa + v_qta * v_prezzo > p_spesaMassima THEN LEAVE righe; END IF;
+                SET v_spesa = v_spesa + v_qta * v_prezzo;
+                SELECT IFNULL(MAX(PROGID), 0) + 1 INTO v_progid FROM CONTATOREVOCIINORDINE;
+                INSERT INTO CONTATOREVOCIINORDINE (PROGID) VALUES (v_progid);
+                SET v_voce = LEFT(CONCAT(RTRIM(IFNULL(p_key, '')), RTRIM(p_keyaz), LPAD(v_progid, 10, '0')), 16);
+                INSERT INTO VOCIINORDINE (CODICE, CODORDINE, CODARTICOLO, UDM, PREZZO, INRICEZIONE, CODOPERATORE)
+                VALUES (v_voce, v_ordine, v_art, v_udm, v_prezzo, 0, p_codiceOperatore);
+                SELECT IFNULL(MAX(ID), 0) + 1 INTO v_id FROM VOCIINORDINE_CLIENTI;
+                INSERT INTO VOCIINORDINE_CLIENTI (ID, CODICE, CODVOCE, DENOMINAZIONECLIENTE, QUANTITA)
+                VALUES (v_id, CONCAT('VC', LPAD(v_id, 14, '0')), v_voce, '', v_qta);
+            END IF;
+        END LOOP;
+        CLOSE cur;
+        SET p_ERR_DESC = 'OK!';
+    END IF;
+END
+GO
+-- The secondary (sales archive) database of a workstation: no file is attached here, the state is
+-- kept per workstation for SP_INFOSEC_GET_STATO; esito 0 = done. (Also on till-a's list: OR REPLACE.)
+CREATE OR REPLACE PROCEDURE SP_INFOSEC_ATTACH_DETACH(IN p_postazione VARCHAR(10), IN p_attach BOOL, IN p_path VARCHAR(260),
+    IN p_filemdf VARCHAR(260), IN p_fileldf VARCHAR(260), OUT p_esito TINYINT UNSIGNED)
+BEGIN
+    INSERT INTO INFOSEC_STATO (CODPOSTAZIONE, ATTACCATO) VALUES (TRIM(p_postazione), IFNULL(p_attach, 0))
+        ON DUPLICATE KEY UPDATE ATTACCATO = IFNULL(p_attach, 0);
+    SET p_esito = 0;
+END
+GO
+-- A122 EasyControl: the received lines of a sent order, one row per customer line, in the order of
+-- the form's grid columns (0 article ... 15 modified flag).
+ALTER TABLE VOCIRICEVUTE ADD COLUMN MODIFICATAEASYCONTROL BOOL NOT NULL DEFAULT 0;
+GO
+CREATE PROCEDURE SP_SELECT_ORDINI_SPEDITI_FOR_EASYCONTROL(IN p_kazi VARCHAR(3), IN p_codordine VARCHAR(16))
+BEGIN
+    SELECT v.CODARTICOLO AS codarticolo, IFNULL(a.CODARTFORNITORE, '') AS codicefornitore, IFNULL(a.DENOMINAZIONE, '') AS Descrizione,
+           v.UDM AS unita, r.QUANTITA AS QtaRichiesta, r.QUANTITAARRIVATA AS QtaArrivata, r.QUANTITAARRIVATA - r.QUANTITA AS Differenza,
+           IFNULL(NULLIF(c.DENOMINAZIONECLIENTE, ''), 'GENERICO') AS cliente, r.CODICE AS CODVOCERICEVUTA, r.CODVOCECLIENTE AS CODVOCECLIENTE,
+           IFNULL((SELECT cl.CODICE FROM CLIENTI cl WHERE cl.DENOMINAZIONE = c.DENOMINAZIONECLIENTE LIMIT 1), '') AS codcliente,
+           o.CODICE AS codordine, o.NUMEROORDINE AS Nordine, o.DENOMINAZIONEFORNITORE AS fornitore, '' AS messaggi,
+           CASE WHEN r.MODIFICATAEASYCONTROL = 1 THEN 'true' ELSE 'false' END AS rigaModificata
+    FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE JOIN VOCIRICEVUTE r ON r.CODVOCE = v.CODICE
+    LEFT JOIN VOCIINORDINE_CLIENTI c ON c.CODICE = r.CODVOCECLIENTE LEFT JOIN ARTICOLI a ON a.CODICE = v.CODARTICOLO
+    WHERE o.CODICE = TRIM(p_codordine) AND o.KEYAZ = p_kazi
+    ORDER BY a.DENOMINAZIONE, cliente;
+END
+GO
+CREATE PROCEDURE SP_SELECT_CLIENTI_FOR_ORDINE_SPEDITO(IN p_kazi VARCHAR(3), IN p_codordine VARCHAR(16))
+BEGIN
+    SELECT DISTINCT IFNULL(NULLIF(c.DENOMINAZIONECLIENTE, ''), 'GENERICO') AS cliente
+    FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE JOIN VOCIRICEVUTE r ON r.CODVOCE = v.CODICE
+    LEFT JOIN VOCIINORDINE_CLIENTI c ON c.CODICE = r.CODVOCECLIENTE
+    WHERE o.CODICE = TRIM(p_codordine) AND o.KEYAZ = p_kazi ORDER BY cliente;
+END
+GO
+-- The quantity checked for a received line; err 1 when the line is not that article's in that unit.
+CREATE PROCEDURE SP_UPDATE_ORDINI_SPEDITI_FROM_EASYCONTROL(IN p_CODORDINE VARCHAR(16), IN p_CODCLIENTE VARCHAR(16),
+    IN p_CODVOCERICEVUTA VARCHAR(16), IN p_CODVOCECLIENTE VARCHAR(16), IN p_QTAMODIFICATA DOUBLE, IN p_QTAINIZIALE DOUBLE,
+    IN p_UNITA VARCHAR(5), IN p_CODARTICOLO VARCHAR(16), OUT p_err INT)
+BEGIN
+    SET p_err = 1;
+    IF EXISTS (SELECT 1 FROM VOCIRICEVUTE r JOIN VOCIINORDINE v ON v.CODICE = r.CODVOCE WHERE r.CODICE = TRIM(p_CODVOCERICEVUTA)
+               AND v.CODORDINE = TRIM(p_CODORDINE) AND v.CODARTICOLO = TRIM(p_CODARTICOLO) AND v.UDM = TRIM(p_UNITA)) THEN
+        UPDATE VOCIRICEVUTE SET QUANTITAARRIVATA = p_QTAMODIFICATA, MODIFICATAEASYCONTROL = 1 WHERE CODICE = TRIM(p_CODVOCERICEVUTA);
+        SET p_err = 0;
+    END IF;
+END
+GO
+-- A111-A113: internal orders received from another company's file, their lines, each fulfilment
+-- (a row per quantity shipped; the DDT takes those not yet on one) and the DDTs.
+CREATE TABLE ORDINIRICEVUTI (
+    CODICE VARCHAR(16) NOT NULL PRIMARY KEY,
+    KEYAZ VARCHAR(3) NOT NULL,
+    PROGID INT NOT NULL,
+    NUMORDINE INT NOT NULL,
+    CODAZIENDA VARCHAR(3) NOT NULL DEFAULT '',
+    CODOPERATORE VARCHAR(16) NOT NULL DEFAULT '',
+    STATO BOOL NOT NULL DEFAULT 0,
+    DATAORDINE DATETIME(3) NULL,
+    CODCLIENTE VARCHAR(16) NOT NULL DEFAULT '',
+    EVASO BOOL NOT NULL DEFAULT 0
+);
+CREATE TABLE DETTAGLIO_ORDINIRICEVUTI (
+    ID BIGINT NOT NULL AUTO_INCREMENT UNIQUE,
+    CODORDINE VARCHAR(16) NOT NULL,
+    CODARTICOLO VARCHAR(16) NOT NULL,
+    QTA DOUBLE NOT NULL DEFAULT 0,
+    QTAEVASA DOUBLE NOT NULL DEFAULT 0,
+    EVASO BOOL NOT NULL DEFAULT 0,
+    DATAULTIMOAGGIORNAMENTO DATETIME(3) NULL,
+    QTAULTEVASIONE DOUBLE NOT NULL DEFAULT 0,
+    AGGIORNATA BOOL NOT NULL DEFAULT 0,
+    PRIMARY KEY (CODORDINE, CODARTICOLO)
+);
+CREATE TABLE EVASIONI_ORDINIRICEVUTI (
+    ID INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    CODORDINE VARCHAR(16) NOT NULL,
+    CODARTICOLO VARCHAR(16) NOT NULL,
+    QTA DOUBLE NOT NULL DEFAULT 0,
+    RIMANENTE DOUBLE NOT NULL DEFAULT 0,
+    DATA DATETIME(3) NULL,
+    CODOPERATORE VARCHAR(16) NULL,
+    CODDDT VARCHAR(16) NULL
+);
+CREATE TABLE DDT_ORDINI_INTERNI (
+    CODICE VARCHAR(16) NOT NULL PRIMARY KEY,
+    KEYAZ VARCHAR(3) NOT NULL,
+    PROGID INT NOT NULL,
+    CODORDINE VARCHAR(16) NOT NULL,
+    DATA DATETIME(3) NULL
+);
+ALTER TABLE AZIENDE ADD COLUMN IF NOT EXISTS INDIRIZZO VARCHAR(100) NOT NULL DEFAULT '',
+    ADD COLUMN IF NOT EXISTS COMUNE VARCHAR(100) NOT NULL DEFAULT '', ADD COLUMN IF NOT EXISTS PIVA VARCHAR(20) NOT NULL DEFAULT '';
+GO
+CREATE PROCEDURE SP_DESCRIZONEAZIENDA_FROM_CODE(IN p_code VARCHAR(16), OUT p_descrizione VARCHAR(100))
+BEGIN
+    SET p_descrizione = (SELECT DENOMINAZIONE FROM AZIENDE WHERE CODICE = TRIM(p_code));
+END
+GO
+-- Also on till-a's list (A012): OR REPLACE.
+CREATE OR REPLACE PROCEDURE SP_DESCRIZIONEOPERATORE_FROM_CODE(IN p_code VARCHAR(16), OUT p_descrizione VARCHAR(100))
+BEGIN
+    SET p_descrizione = (SELECT IFNULL(NULLIF(DENOMINAZIONE, ''), TRIM(CONCAT(IFNULL(COGNOME, ''), ' ', IFNULL(NOME, ''))))
+                         FROM OPERATORI WHERE CODICE = TRIM(p_code));
+END
+GO
+CREATE PROCEDURE SP_CODOPERATORE_FROM_DESCRIZIONE(IN p_description VARCHAR(100), INOUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = (SELECT CODICE FROM OPERATORI WHERE IFNULL(NULLIF(DENOMINAZIONE, ''), TRIM(CONCAT(IFNULL(COGNOME, ''), ' ', IFNULL(NOME, '')))) = p_description LIMIT 1);
+END
+GO
+CREATE PROCEDURE SP_DESCRIZONEARTICOLO_FROM_CODE(IN p_code VARCHAR(16), OUT p_descrizione VARCHAR(100))
+BEGIN
+    SET p_descrizione = IFNULL((SELECT DENOMINAZIONE FROM ARTICOLI WHERE CODICE = TRIM(p_code)),
+                               (SELECT DENOMINAZIONE FROM CONFEZIONI WHERE CODICE = TRIM(p_code)));
+END
+GO
+CREATE PROCEDURE SP_GET_VALORE_UNITARIORDINO_BYARTICONF(IN p_code VARCHAR(16), OUT p_descrizione VARCHAR(100))
+BEGIN
+    SET p_descrizione = IFNULL((SELECT UDMRIORDINO FROM ARTICOLI WHERE CODICE = TRIM(p_code)),
+                               (SELECT UDMRIORDINO FROM CONFEZIONI WHERE CODICE = TRIM(p_code)));
+END
+GO
+CREATE PROCEDURE SP_SELECT_DISPONIBILITA_A_MAGAZZINO(IN p_codarticolo VARCHAR(16))
+BEGIN
+    SELECT GIACENZA FROM ARTICOLI WHERE CODICE = TRIM(p_codarticolo);
+END
+GO
+CREATE PROCEDURE SP_GET_CODE_ARTICOLOFORNITORE(IN p_codarticolo VARCHAR(16), OUT p_codartfor VARCHAR(16))
+BEGIN
+    SET p_codartfor = IFNULL((SELECT CODARTFORNITORE FROM ARTICOLI WHERE CODICE = TRIM(p_codarticolo)),
+                             (SELECT CODARTFORNITORE FROM CONFEZIONI WHERE CODICE = TRIM(p_codarticolo)));
+END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_ORDINIRICEVUTI(OUT p_progid INT)
+BEGIN
+    SELECT IFNULL(MAX(PROGID), 0) + 1 INTO p_progid FROM ORDINIRICEVUTI;
+END
+GO
+CREATE PROCEDURE SP_INSERT_ORDINI_RICEVUTI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_numord INT,
+    IN p_codazienda VARCHAR(3), IN p_codoperatore VARCHAR(16), IN p_stato BOOL, IN p_dataordine DATETIME(3), IN p_codcliente VARCHAR(16),
+    OUT p_codeordinericevuto VARCHAR(16))
+BEGIN
+    SET p_codeordinericevuto = LEFT(CONCAT(RTRIM(IFNULL(p_key, '')), RTRIM(p_keyaz), LPAD(p_progid, 10, '0')), 16);
+    INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, CODAZIENDA, CODOPERATORE, STATO, DATAORDINE, CODCLIENTE)
+    VALUES (p_codeordinericevuto, p_keyaz, p_progid, p_numord, IFNULL(TRIM(p_codazienda), ''), IFNULL(TRIM(p_codoperatore), ''),
+            IFNULL(p_stato, 0), p_dataordine, IFNULL(TRIM(p_codcliente), ''));
+END
+GO
+CREATE PROCEDURE SP_INSERT_DETTAGLIO_ORDINI_RICEVUTI(IN p_codordine VARCHAR(16), IN p_codarticolo VARCHAR(16), IN p_qta DOUBLE,
+    IN p_evaso BOOL, IN p_dataultimoaggiornamento DATETIME(3))
+BEGIN
+    INSERT INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA, EVASO, DATAULTIMOAGGIORNAMENTO)
+    VALUES (TRIM(p_codordine), TRIM(p_codarticolo), IFNULL(p_qta, 0), IFNULL(p_evaso, 0), p_dataultimoaggiornamento)
+    ON DUPLICATE KEY UPDATE QTA = QTA + IFNULL(p_qta, 0), DATAULTIMOAGGIORNAMENTO = p_dataultimoaggiornamento;
+END
+GO
+-- On registering (update 0) the line's first fulfilment row: nothing shipped, remainder the
+-- quantity. With update 1 (A113) the quantity ships: out of stock, onto the line, the line
+-- fulfilled when nothing remains.
+CREATE PROCEDURE SP_INSERT_DETTAGLIO_EVASIONE_ORDINE_RICEVUTO(IN p_codordine VARCHAR(16), IN p_codarticolo VARCHAR(16),
+    IN p_qtainevasione DOUBLE, IN p_data DATETIME(3), IN p_codOperatore VARCHAR(16), IN p_remainder DOUBLE, IN p_update BOOL,
+    IN p_keyaz VARCHAR(3))
+BEGIN
+    DECLARE v_rim DOUBLE;
+    IF IFNULL(p_update, 0) = 0 THEN
+        INSERT INTO EVASIONI_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA, RIMANENTE, DATA, CODOPERATORE)
+        VALUES (TRIM(p_codordine), TRIM(p_codarticolo), IFNULL(p_qtainevasione, 0), IFNULL(p_remainder, 0), p_data, p_codOperatore);
+    ELSE
+        SELECT QTA - QTAEVASA - IFNULL(p_qtainevasione, 0) INTO v_rim FROM DETTAGLIO_ORDINIRICEVUTI
+        WHERE CODORDINE = TRIM(p_codordine) AND CODARTICOLO = TRIM(p_codarticolo);
+        UPDATE ARTICOLI SET GIACENZA = GIACENZA - IFNULL(p_qtainevasione, 0) WHERE CODICE = TRIM(p_codarticolo);
+        UPDATE DETTAGLIO_ORDINIRICEVUTI SET QTAEVASA = QTAEVASA + IFNULL(p_qtainevasione, 0), EVASO = (v_rim <= 0),
+            DATAULTIMOAGGIORNAMENTO = p_data WHERE CODORDINE = TRIM(p_codordine) AND CODARTICOLO = TRIM(p_codarticolo);
+        INSERT INTO EVASIONI_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA, RIMANENTE, DATA, CODOPERATORE)
+        VALUES (TRIM(p_codordine), TRIM(p_codarticolo), IFNULL(p_qtainevasione, 0), GREATEST(v_rim, 0), p_data, p_codOperatore);
+        UPDATE ORDINIRICEVUTI SET EVASO = NOT EXISTS (SELECT 1 FROM DETTAGLIO_ORDINIRICEVUTI WHERE CODORDINE = TRIM(p_codordine) AND EVASO = 0)
+        WHERE CODICE = TRIM(p_codordine);
+    END IF;
+END
+GO
+-- The order's lines as A111's grid holds them.
+CREATE PROCEDURE SP_SELECT_ORDINIRICEVUTI(IN p_codordine VARCHAR(16))
+BEGIN
+    SELECT o.NUMORDINE AS ORDINE, o.STATO AS STATO, IFNULL(az.DENOMINAZIONE, '') AS AZIENDA,
+           IFNULL((SELECT IFNULL(NULLIF(op.DENOMINAZIONE, ''), TRIM(CONCAT(IFNULL(op.COGNOME, ''), ' ', IFNULL(op.NOME, '')))) FROM OPERATORI op WHERE op.CODICE = o.CODOPERATORE), '') AS OPERATORE,
+           o.DATAORDINE AS DATA, d.CODARTICOLO AS ARTICOLO,
+           IFNULL(IFNULL(a.DENOMINAZIONE, (SELECT c.DENOMINAZIONE FROM CONFEZIONI c WHERE c.CODICE = d.CODARTICOLO)), '') AS DESCRIZIONE,
+           CASE LEFT(d.CODARTICOLO, 2) WHEN '1A' THEN 'Pezzi' WHEN '1O' THEN 'Confezioni' ELSE '' END AS "U.M.",
+           d.QTA AS "QUANTITA' RICHIESTA", d.QTAEVASA AS "QUANTITA' EVASA", IFNULL(a.GIACENZA, 0) AS "DISPONIBILE A MAGAZZINO"
+    FROM ORDINIRICEVUTI o JOIN DETTAGLIO_ORDINIRICEVUTI d ON d.CODORDINE = o.CODICE
+    LEFT JOIN AZIENDE az ON az.CODICE = o.CODAZIENDA LEFT JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO
+    WHERE o.CODICE = TRIM(p_codordine) ORDER BY d.CODARTICOLO;
+END
+GO
+CREATE PROCEDURE SP_DELETE_ORDINIRICEVUTI(IN p_codordine VARCHAR(16))
+BEGIN
+    DELETE FROM EVASIONI_ORDINIRICEVUTI WHERE CODORDINE = TRIM(p_codordine);
+    DELETE FROM DETTAGLIO_ORDINIRICEVUTI WHERE CODORDINE = TRIM(p_codordine);
+    DELETE FROM ORDINIRICEVUTI WHERE CODICE = TRIM(p_codordine);
+END
+GO
+CREATE PROCEDURE SP_ORDINI_RICEVUTI_VERIFICA_PER_EVASIONE_TOTALE(IN p_codiceOrdine VARCHAR(16), OUT p_giacenzaSufficente BOOL)
+BEGIN
+    SET p_giacenzaSufficente = NOT EXISTS (SELECT 1 FROM DETTAGLIO_ORDINIRICEVUTI d LEFT JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO
+        WHERE d.CODORDINE = TRIM(p_codiceOrdine) AND d.QTA - d.QTAEVASA > IFNULL(a.GIACENZA, 0));
+END
+GO
+-- Fulfils every line of the order for what remains of it.
+CREATE PROCEDURE SP_EVADI_ALL_ORDINE_RICEVUTO(IN p_codordine VARCHAR(16), IN p_keyaz VARCHAR(3), IN p_codiceOperatore VARCHAR(16))
+BEGIN
+    INSERT INTO EVASIONI_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA, RIMANENTE, DATA, CODOPERATORE)
+    SELECT CODORDINE, CODARTICOLO, QTA - QTAEVASA, 0, NOW(3), p_codiceOperatore FROM DETTAGLIO_ORDINIRICEVUTI
+    WHERE CODORDINE = TRIM(p_codordine) AND QTA > QTAEVASA;
+    UPDATE ARTICOLI a JOIN DETTAGLIO_ORDINIRICEVUTI d ON d.CODARTICOLO = a.CODICE
+    SET a.GIACENZA = a.GIACENZA - (d.QTA - d.QTAEVASA) WHERE d.CODORDINE = TRIM(p_codordine) AND d.QTA > d.QTAEVASA;
+    UPDATE DETTAGLIO_ORDINIRICEVUTI SET QTAEVASA = QTA, EVASO = 1, DATAULTIMOAGGIORNAMENTO = NOW(3) WHERE CODORDINE = TRIM(p_codordine);
+    UPDATE ORDINIRICEVUTI SET EVASO = 1 WHERE CODICE = TRIM(p_codordine);
+END
+GO
+-- Fulfilments not yet on a DDT (codeDDT empty), or those of the given DDT.
+CREATE PROCEDURE SP_CHECK_DDT_INTERNO_HAS_ROWS(IN p_codOrdine VARCHAR(16), IN p_codeDDT VARCHAR(16))
+BEGIN
+    SELECT CODARTICOLO, QTA FROM EVASIONI_ORDINIRICEVUTI WHERE CODORDINE = TRIM(p_codOrdine) AND QTA > 0
+      AND ((IFNULL(TRIM(p_codeDDT), '') = '' AND CODDDT IS NULL) OR CODDDT = TRIM(p_codeDDT));
+END
+GO
+CREATE PROCEDURE SP_SELECT_PROGID_DDT_ORDINI_INTERNI(OUT p_progid INT)
+BEGIN
+    SELECT IFNULL(MAX(PROGID), 0) + 1 INTO p_progid FROM DDT_ORDINI_INTERNI;
+END
+GO
+CREATE PROCEDURE SP_INSERT_DDT_ORDINI_INTERNI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_codOrdine VARCHAR(16),
+    IN p_data DATETIME(3), OUT p_code VARCHAR(16))
+BEGIN
+    SET p_code = LEFT(CONCAT(RTRIM(IFNULL(p_key, '')), RTRIM(p_keyaz), LPAD(p_progid, 10, '0')), 16);
+    INSERT INTO DDT_ORDINI_INTERNI (CODICE, KEYAZ, PROGID, CODORDINE, DATA) VALUES (p_code, p_keyaz, p_progid, TRIM(p_codOrdine), p_data);
+    UPDATE EVASIONI_ORDINIRICEVUTI SET CODDDT = p_code WHERE CODORDINE = TRIM(p_codOrdine) AND CODDDT IS NULL AND QTA > 0;
+END
+GO
+CREATE PROCEDURE SP_CALCOLO_TOTALI_FOR_DDT_INTERNO_EMESSO(IN p_codOrdine VARCHAR(16), IN p_codeDDT VARCHAR(16), OUT p_numOrdine INT,
+    OUT p_dataOrdine DATETIME(3), OUT p_totaleQtaEvasaInUdmRiord DOUBLE, OUT p_totaleLordo DOUBLE, OUT p_totaleSconto DOUBLE,
+    OUT p_totaleNetto DOUBLE)
+BEGIN
+    SELECT NUMORDINE, DATAORDINE INTO p_numOrdine, p_dataOrdine FROM ORDINIRICEVUTI WHERE CODICE = TRIM(p_codOrdine);
+    SELECT IFNULL(SUM(e.QTA), 0), IFNULL(SUM(e.QTA * IFNULL(a.PREZZO, 0)), 0) INTO p_totaleQtaEvasaInUdmRiord, p_totaleLordo
+    FROM EVASIONI_ORDINIRICEVUTI e LEFT JOIN ARTICOLI a ON a.CODICE = e.CODARTICOLO
+    WHERE e.CODORDINE = TRIM(p_codOrdine) AND e.CODDDT = TRIM(p_codeDDT);
+    SET p_totaleSconto = 0;
+    SET p_totaleNetto = p_totaleLordo;
+END
+GO
+-- Sender: the company running the shop (its KEYAZ); recipient: the company that sent the order.
+CREATE PROCEDURE SP_GET_DATIAZIENDA_BYCODORDINE(IN p_codeOrd VARCHAR(16))
+BEGIN
+    SELECT IFNULL(m.DENOMINAZIONE, '') AS INTESTAZIONEAZIENDA, IFNULL(m.INDIRIZZO, '') AS INDIRIZZOAZIENDA,
+           IFNULL(m.COMUNE, '') AS COMUNEAZIENDA, o.KEYAZ AS CODICEAZIENDA, IFNULL(m.PIVA, '') AS PARTITAIVAAZIENDA,
+           IFNULL(d.DENOMINAZIONE, '') AS INTESTAZIONEAZIENDADEST, IFNULL(d.INDIRIZZO, '') AS INDIRIZZOAZIENDADEST,
+           IFNULL(d.COMUNE, '') AS COMUNEAZIENDADEST
+    FROM ORDINIRICEVUTI o LEFT JOIN AZIENDE m ON m.CODICE = o.KEYAZ LEFT JOIN AZIENDE d ON d.CODICE = o.CODAZIENDA
+    WHERE o.CODICE = TRIM(p_codeOrd);
+END
+GO
+-- A113: packages of the article opened into single pieces until its stock reaches what is asked.
+CREATE PROCEDURE SP_SCARTA_CONFEZIONI_BY_CODARTICOLO_ORDINI_RICEVUTI(IN p_codArticolo VARCHAR(16), IN p_giacenzaRichiesta DOUBLE,
+    IN p_keyAz VARCHAR(3), IN p_codiceOperatore VARCHAR(16))
+BEGIN
+    DECLARE v_conf VARCHAR(16);
+    DECLARE v_pezzi DOUBLE;
+    DECLARE v_disp DOUBLE;
+    DECLARE v_mancano DOUBLE;
+    DECLARE v_aperte DOUBLE;
+    SELECT CODICE, QUANTITA, CONFEZIONI INTO v_conf, v_pezzi, v_disp FROM CONFEZIONI
+    WHERE CODARTICOLO = TRIM(p_codArticolo) AND CONFEZIONI > 0 AND QUANTITA > 0 ORDER BY QUANTITA LIMIT 1;
+    SET v_mancano = IFNULL(p_giacenzaRichiesta, 0) - IFNULL((SELECT GIACENZA FROM ARTICOLI WHERE CODICE = TRIM(p_codArticolo)), 0);
+    IF v_conf IS NOT NULL AND v_mancano > 0 THEN
+        SET v_aperte = LEAST(CEILING(v_mancano / v_pezzi), v_disp);
+        UPDATE CONFEZIONI SET CONFEZIONI = CONFEZIONI - v_aperte WHERE CODICE = v_conf;
+        UPDATE ARTICOLI SET GIACENZA = GIACENZA + v_aperte * v_pezzi WHERE CODICE = TRIM(p_codArticolo);
+    END IF;
+END
+GO
+-- A118: the draft order (company, number, supplier) takes, for one customer, what remains to be
+-- fulfilled of the internal orders received for that customer (A111/A112), for the supplier's
+-- articles: one customer row per article, its line made when the order lacks it.
+CREATE PROCEDURE SP_ORDINE_AUTO_INTERNI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_numeroOrdine INT,
+    IN p_denominazioneFornitore VARCHAR(100), IN p_denominazioneCliente VARCHAR(100), OUT p_ERR_DESC VARCHAR(200),
+    IN p_codiceOperatore VARCHAR(16))
+BEGIN
+    DECLARE v_ordine VARCHAR(16);
+    DECLARE v_fine INT DEFAULT 0;
+    DECLARE v_art VARCHAR(16);
+    DECLARE v_udm VARCHAR(5);
+    DECLARE v_prezzo DOUBLE;
+    DECLARE v_qta DOUBLE;
+    DECLARE v_progid INT;
+    DECLARE v_voce VARCHAR(16);
+    DECLARE v_id INT;
+    DECLARE cur CURSOR FOR
+        SELECT a.CODICE, a.UDMRIORDINO, a.PREZZO, SUM(d.QTA - d.QTAEVASA)
+        FROM DETTAGLIO_ORDINIRICEVUTI d JOIN ORDINIRICEVUTI r ON r.CODICE = d.CODORDINE
+        JOIN CLIENTI cl ON cl.CODICE = r.CODCLIENTE JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO
+        JOIN FORNITORI f ON f.CODICE = a.CODFORNITORE
+        WHERE cl.DENOMINAZIONE = p_denominazioneCliente AND f.DENOMINAZIONE = p_denominazioneFornitore AND d.QTA > d.QTAEVASA
+        GROUP BY a.CODICE, a.UDMRIORDINO, a.PREZZO ORDER BY a.CODICE;
+    DECLARE CONTINUE HANDLER FOR NOT FOUND SET v_fine = 1;
+    SELECT CODICE INTO v_ordine FROM ORDINI WHERE KEYAZ = p_keyaz AND NUMEROORDINE = p_numeroOrdine
+        AND DENOMINAZIONEFORNITORE = p_denominazioneFornitore AND STATO = 0 LIMIT 1;
+    SET v_fine = 0;
+    IF v_ordine IS NULL THEN
+        SET p_ERR_DESC = 'Ordine non trovato';
+    ELSE
+        OPEN cur;
+        righe: LOOP
+            FETCH cur INTO v_art, v_udm, v_prezzo, v_qta;
+            IF v_fine = 1 THEN LEAVE righe; END IF;
+            SET v_voce = NULL;
+            SELECT CODICE INTO v_voce FROM VOCIINORDINE WHERE CODORDINE = v_ordine AND CODARTICOLO = v_art AND UDM = v_udm LIMIT 1;
+            SET v_fine = 0;
+            IF v_voce IS NULL THEN
+                SELECT IFNULL(MAX(PROGID), 0) + 1 INTO v_progid FROM CONTATOREVOCIINORDINE;
+                INSERT INTO CONTATOREVOCIINORDINE (PROGID) VALUES (v_progid);
+                SET v_voce = LEFT(CONCAT(RTRIM(IFNULL(p_key, '')), RTRIM(p_keyaz), LPAD(v_progid, 10, '0')), 16);
+                INSERT INTO VOCIINORDINE (CODICE, CODORDINE, CODARTICOLO, UDM, PREZZO, INRICEZIONE, CODOPERATORE)
+                VALUES (v_voce, v_ordine, v_art, v_udm, v_prezzo, 0, p_codiceOperatore);
+            END IF;
+            DELETE FROM VOCIINORDINE_CLIENTI WHERE CODVOCE = v_voce AND DENOMINAZIONECLIENTE = p_denominazioneCliente;
+            SELECT IFNULL(MAX(ID), 0) + 1 INTO v_id FROM VOCIINORDINE_CLIENTI;
+            INSERT INTO VOCIINORDINE_CLIENTI (ID, CODICE, CODVOCE, DENOMINAZIONECLIENTE, QUANTITA)
+            VALUES (v_id, CONCAT('VC', LPAD(v_id, 14, '0')), v_voce, p_denominazioneCliente, v_qta);
+        END LOOP;
+        CLOSE cur;
+        SET p_ERR_DESC = 'OK!';
+    END IF;
+END
+GO
+-- A115 -> A114: the workstation's internal-order buffer for one company and deposit, from the
+-- sales of every article between dataI and dataF (quantities as SP_SELECT_VENDITE_BY_DATA's).
+CREATE PROCEDURE SP_CREATE_ORDINE_AUTOMATICO_BY_AZIENDA_AND_DEPOSITO(IN p_codpostazione VARCHAR(10), IN p_denominazioneazienda VARCHAR(100),
+    IN p_denominazionedeposito VARCHAR(200), IN p_dataI DATETIME(3), IN p_dataF DATETIME(3), IN p_vendutoMediaParametrico TINYINT UNSIGNED,
+    IN p_ggFabbisogno INT, IN p_ggApprovigionamento INT, OUT p_ERR_DESC VARCHAR(200), IN p_codoperatore VARCHAR(16),
+    IN p_giornichiusuraperiodo INT, IN p_noScortaSicurezza BOOL, IN p_giorniPerMediaVenduto INT)
+BEGIN
+    DECLARE v_giorni INT;
+    SET v_giorni = GREATEST(IFNULL(NULLIF(p_giorniPerMediaVenduto, 0), DATEDIFF(p_dataF, p_dataI) + 1 - IFNULL(p_giornichiusuraperiodo, 0)), 1);
+    REPLACE INTO ORDINIINTERNIBUFFER (CODPOSTAZIONE, CODARTICOLO, CODARTFORNITORE, DENOMINAZIONE, CONFEZIONE, QTA, GIACENZA, AZIENDA, DEPOSITO, CODOPERATORE)
+    SELECT RTRIM(p_codpostazione), x.CODICE, LEFT(x.CODARTFORNITORE, 16), x.DENOMINAZIONE, 0, x.QTA, x.GIACENZA,
+           IFNULL(p_denominazioneazienda, ''), IFNULL(p_denominazionedeposito, ''), p_codoperatore
+    FROM (SELECT a.CODICE, a.CODARTFORNITORE, a.DENOMINAZIONE, a.GIACENZA,
+                 CEILING(ROUND(CASE IFNULL(p_vendutoMediaParametrico, 0)
+                     WHEN 0 THEN SUM(r.QUANTITA)
+                     WHEN 1 THEN SUM(r.QUANTITA) / v_giorni * IFNULL(p_ggFabbisogno, 0)
+                     ELSE SUM(r.QUANTITA) / v_giorni * (IFNULL(p_ggFabbisogno, 0) + IFNULL(p_ggApprovigionamento, 0))
+                          - IF(IFNULL(p_noScortaSicurezza, 0) = 0, GREATEST(a.GIACENZA, 0), 0) END, 4)) AS QTA
+          FROM RIGHESCONTRINI r JOIN SCONTRINI s ON s.CODICE = r.CODSCONTRINO JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO
+          WHERE s.ISRESO = 0 AND s.DATA >= p_dataI AND s.DATA < DATE_ADD(p_dataF, INTERVAL 1 DAY)
+          GROUP BY a.CODICE, a.CODARTFORNITORE, a.DENOMINAZIONE, a.GIACENZA) x
+    WHERE x.QTA > 0;
+    SET p_ERR_DESC = 'OK!';
+    SELECT CODARTICOLO, DENOMINAZIONE, QTA FROM ORDINIINTERNIBUFFER
+    WHERE CODPOSTAZIONE = RTRIM(p_codpostazione) AND AZIENDA = IFNULL(p_denominazioneazienda, '') AND DEPOSITO = IFNULL(p_denominazionedeposito, '');
+END
+GO
+-- A187 (peripheral shop, multi-company): the received internal orders still open, their lines
+-- with what is fulfilled and what ships on the next DDT (QTAULTEVASIONE), lines added by scan.
+CREATE PROCEDURE SP_MULTIAZ_CHECK_ORDINI_FOR_PERIFERICO()
+BEGIN
+    SELECT o.CODICE, CAST(o.NUMORDINE AS CHAR) AS NUMORDINE, IFNULL(az.DENOMINAZIONE, '') AS AZIENDA,
+           DATE_FORMAT(o.DATAORDINE, '%d/%m/%Y') AS DATA, IFNULL(cl.DENOMINAZIONE, '') AS CLIENTE, o.CODCLIENTE
+    FROM ORDINIRICEVUTI o LEFT JOIN AZIENDE az ON az.CODICE = o.CODAZIENDA LEFT JOIN CLIENTI cl ON cl.CODICE = o.CODCLIENTE
+    WHERE o.EVASO = 0 ORDER BY o.DATAORDINE, o.NUMORDINE;
+END
+GO
+-- tipo: 0 every line, 1 those still to fulfil, 2 those fulfilled.
+CREATE PROCEDURE SP_MULTIAZ_SELECT_ORDINI_FOR_PERIFERICO(IN p_codOrdine VARCHAR(16), IN p_tipo INT)
+BEGIN
+    SELECT d.ID AS IDRIGA, d.CODARTICOLO AS CODICE, IFNULL(a.DENOMINAZIONE, '') AS DENOMINAZIONE, IFNULL(a.MODEVENDITA, 'PZ') AS CODUNITA,
+           CAST(d.QTA AS DECIMAL(18,3)) AS QTARICHIESTA, CAST(d.QTAEVASA AS DECIMAL(18,3)) AS QTAEVASA,
+           CAST(d.QTA - d.QTAEVASA AS DECIMAL(18,3)) AS QTADAEVADERE, CAST(d.QTAULTEVASIONE AS DECIMAL(18,3)) AS QTAULTEVASIONE,
+           CASE WHEN d.AGGIORNATA = 1 THEN 'true' ELSE 'false' END AS UPDATED
+    FROM DETTAGLIO_ORDINIRICEVUTI d LEFT JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO
+    WHERE d.CODORDINE = TRIM(p_codOrdine)
+      AND (IFNULL(p_tipo, 0) = 0 OR (p_tipo = 1 AND d.QTA > d.QTAEVASA) OR (p_tipo = 2 AND d.QTA <= d.QTAEVASA))
+    ORDER BY d.ID;
+END
+GO
+-- The fulfilled quantity of a line as typed; the difference from before ships on the next DDT. esito 1 = done.
+CREATE PROCEDURE SP_MULTIAZ_UPDATE_ORDINI_RICEVUTI_DA_CENTRALE(IN p_idriga BIGINT, IN p_qtamodificata DECIMAL(18,3),
+    IN p_qtadaEvadere DECIMAL(18,3), OUT p_esito INT)
+BEGIN
+    SET p_esito = 0;
+    IF EXISTS (SELECT 1 FROM DETTAGLIO_ORDINIRICEVUTI WHERE ID = p_idriga) THEN
+        UPDATE DETTAGLIO_ORDINIRICEVUTI SET QTAULTEVASIONE = QTAULTEVASIONE + p_qtamodificata - QTAEVASA, QTAEVASA = p_qtamodificata,
+            EVASO = (p_qtadaEvadere <= 0), AGGIORNATA = 1, DATAULTIMOAGGIORNAMENTO = NOW(3) WHERE ID = p_idriga;
+        SET p_esito = 1;
+    END IF;
+END
+GO
+CREATE PROCEDURE SP_MULTIAZ_DELETE_ORDINI_RICEVUTI_DA_CENTRALE(IN p_idriga BIGINT, OUT p_esito INT)
+BEGIN
+    DELETE FROM DETTAGLIO_ORDINIRICEVUTI WHERE ID = p_idriga AND QTAEVASA = 0;
+    SET p_esito = ROW_COUNT();
+END
+GO
+-- modalita 1: by the supplier's article code, 2: by description.
+CREATE PROCEDURE SP_MULTIAZ__SELECT_PRODOTTO(IN p_prefx VARCHAR(255), IN p_modalita INT)
+BEGIN
+    SELECT CODICE, CODARTFORNITORE AS CODICEFORNITORE, DENOMINAZIONE AS DESCRIZIONE FROM ARTICOLI
+    WHERE ELIMINATO = 0 AND ((p_modalita = 1 AND CODARTFORNITORE LIKE CONCAT(p_prefx, '%')) OR (p_modalita <> 1 AND DENOMINAZIONE LIKE CONCAT(p_prefx, '%')))
+    ORDER BY 2, 3 LIMIT 50;
+END
+GO
+-- The order's line of the article (made when missing): its id, 0 when the article is unknown.
+CREATE PROCEDURE SP_MULTIAZ_INSERT_PRODOTTO_IN_ORDINE(IN p_codOrdine VARCHAR(16), IN p_codiceProdotto VARCHAR(16), OUT p_idriga BIGINT)
+BEGIN
+    SET p_idriga = 0;
+    IF EXISTS (SELECT 1 FROM ARTICOLI WHERE CODICE = TRIM(p_codiceProdotto)) THEN
+        INSERT IGNORE INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA, DATAULTIMOAGGIORNAMENTO)
+        VALUES (TRIM(p_codOrdine), TRIM(p_codiceProdotto), 0, NOW(3));
+        SET p_idriga = (SELECT ID FROM DETTAGLIO_ORDINIRICEVUTI WHERE CODORDINE = TRIM(p_codOrdine) AND CODARTICOLO = TRIM(p_codiceProdotto));
+    END IF;
+END
+GO
+-- A scanned barcode: the line of its article (-1 unknown barcode, -2 barcode of more than one article).
+CREATE PROCEDURE SP_MULTIAZ__INSERT_PRODOTTO_BY_BARCODE(IN p_prefx VARCHAR(255), OUT p_idriga BIGINT, IN p_codOrdine VARCHAR(16))
+BEGIN
+    DECLARE v_n INT;
+    DECLARE v_art VARCHAR(16);
+    SELECT COUNT(DISTINCT x.CODICE), MIN(x.CODICE) INTO v_n, v_art FROM (
+        SELECT CODICE FROM ARTICOLI WHERE CODEBARCODE = TRIM(p_prefx) AND CODEBARCODE <> ''
+        UNION SELECT CODARTICOLO FROM BARCODES WHERE BARCODE = TRIM(p_prefx) AND ISCONFEZIONE = 0) x;
+    IF v_n = 0 THEN
+        SET p_idriga = -1;
+    ELSEIF v_n > 1 THEN
+        SET p_idriga = -2;
+    ELSE
+        CALL SP_MULTIAZ_INSERT_PRODOTTO_IN_ORDINE(p_codOrdine, v_art, p_idriga);
+    END IF;
+END
+GO
+-- How many lines of the order ship on the next DDT.
+CREATE PROCEDURE SP_MULTIAZ_STAMPA_DDT_PERMESSA(IN p_codordine VARCHAR(16), OUT p_esito INT)
+BEGIN
+    SELECT COUNT(*) INTO p_esito FROM DETTAGLIO_ORDINIRICEVUTI WHERE CODORDINE = TRIM(p_codordine) AND AGGIORNATA = 1 AND QTAULTEVASIONE > 0;
+END
+GO
+-- Totals by VAT rate of what ships on the next DDT, at sale price (VAT included).
+CREATE PROCEDURE SP_MULTIAZ_CALCOLO_TOTALI_BY_ORDINE_RICEVUTO(IN p_codordine VARCHAR(16), IN p_codOperatore VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), IN p_decimali TINYINT UNSIGNED, OUT p_imponibileEsente DECIMAL(19,4), OUT p_ivaEsente DECIMAL(19,4),
+    OUT p_imponibileDieci DECIMAL(19,4), OUT p_ivaDieci DECIMAL(19,4), OUT p_imponibileVenti DECIMAL(19,4), OUT p_ivaVenti DECIMAL(19,4),
+    OUT p_imponibileQuattro DECIMAL(19,4), OUT p_ivaQuattro DECIMAL(19,4), OUT p_totaleMerce DECIMAL(19,4))
+BEGIN
+    DECLARE v_dec INT DEFAULT IFNULL(p_decimali, 2);
+    SELECT ROUND(IFNULL(SUM(CASE WHEN a.ALIQUOTAIVA = 0 THEN l.T END), 0), v_dec),
+           ROUND(IFNULL(SUM(CASE WHEN a.ALIQUOTAIVA = 10 THEN l.T / 1.10 END), 0), v_dec),
+           ROUND(IFNULL(SUM(CASE WHEN a.ALIQUOTAIVA >= 20 THEN l.T / (1 + a.ALIQUOTAIVA / 100) END), 0), v_dec),
+           ROUND(IFNULL(SUM(CASE WHEN a.ALIQUOTAIVA = 4 THEN l.T / 1.04 END), 0), v_dec),
+           ROUND(IFNULL(SUM(l.T), 0), v_dec)
+    INTO p_imponibileEsente, p_imponibileDieci, p_imponibileVenti, p_imponibileQuattro, p_totaleMerce
+    FROM (SELECT d.CODARTICOLO, d.QTAULTEVASIONE * IFNULL(ar.PREZZOVENDITA, 0) AS T FROM DETTAGLIO_ORDINIRICEVUTI d
+          LEFT JOIN ARTICOLI ar ON ar.CODICE = d.CODARTICOLO
+          WHERE d.CODORDINE = TRIM(p_codordine) AND d.AGGIORNATA = 1 AND d.QTAULTEVASIONE > 0) l
+    JOIN ARTICOLI a ON a.CODICE = l.CODARTICOLO;
+    SET p_ivaEsente = 0;
+    SELECT ROUND(IFNULL(SUM(CASE WHEN a.ALIQUOTAIVA = 10 THEN l.T - l.T / 1.10 END), 0), v_dec),
+           ROUND(IFNULL(SUM(CASE WHEN a.ALIQUOTAIVA >= 20 THEN l.T - l.T / (1 + a.ALIQUOTAIVA / 100) END), 0), v_dec),
+           ROUND(IFNULL(SUM(CASE WHEN a.ALIQUOTAIVA = 4 THEN l.T - l.T / 1.04 END), 0), v_dec)
+    INTO p_ivaDieci, p_ivaVenti, p_ivaQuattro
+    FROM (SELECT d.CODARTICOLO, d.QTAULTEVASIONE * IFNULL(ar.PREZZOVENDITA, 0) AS T FROM DETTAGLIO_ORDINIRICEVUTI d
+          LEFT JOIN ARTICOLI ar ON ar.CODICE = d.CODARTICOLO
+          WHERE d.CODORDINE = TRIM(p_codordine) AND d.AGGIORNATA = 1 AND d.QTAULTEVASIONE > 0) l
+    JOIN ARTICOLI a ON a.CODICE = l.CODARTICOLO;
+END
+GO
+-- The receipt behind the DDT (document and customer): one line per article shipped, stock down;
+-- the shipped quantities are then on a DDT and the order closes when every line is fulfilled.
+CREATE PROCEDURE SP_MULTIAZ_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO_FOR_DDT(IN p_codordine VARCHAR(16), IN p_nuovoCodiceScontrino VARCHAR(16),
+    IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_codOperatore VARCHAR(16), IN p_codPostazione VARCHAR(10), IN p_codDocumento VARCHAR(16),
+    IN p_codCliente VARCHAR(16))
+BEGIN
+    INSERT INTO SCONTRINI (CODICE, DATA, KEYAZ, IDCONTO, CODOPERATORE, CODPOSTAZIONE, CODDOCUMENTO, CODCLIENTE, TOTALE)
+    SELECT TRIM(p_nuovoCodiceScontrino), NOW(3), p_keyaz, 0, IFNULL(p_codOperatore, ''), IFNULL(p_codPostazione, ''), IFNULL(p_codDocumento, ''),
+           IFNULL(TRIM(p_codCliente), ''), IFNULL(SUM(d.QTAULTEVASIONE * a.PREZZOVENDITA), 0)
+    FROM DETTAGLIO_ORDINIRICEVUTI d JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO
+    WHERE d.CODORDINE = TRIM(p_codordine) AND d.AGGIORNATA = 1 AND d.QTAULTEVASIONE > 0;
+    INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO)
+    SELECT TRIM(p_nuovoCodiceScontrino), d.CODARTICOLO, a.DENOMINAZIONE, d.QTAULTEVASIONE, a.PREZZOVENDITA, d.QTAULTEVASIONE * a.PREZZOVENDITA
+    FROM DETTAGLIO_ORDINIRICEVUTI d JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO
+    WHERE d.CODORDINE = TRIM(p_codordine) AND d.AGGIORNATA = 1 AND d.QTAULTEVASIONE > 0;
+    UPDATE ARTICOLI a JOIN DETTAGLIO_ORDINIRICEVUTI d ON d.CODARTICOLO = a.CODICE SET a.GIACENZA = a.GIACENZA - d.QTAULTEVASIONE
+    WHERE d.CODORDINE = TRIM(p_codordine) AND d.AGGIORNATA = 1 AND d.QTAULTEVASIONE > 0;
+    UPDATE DETTAGLIO_ORDINIRICEVUTI SET QTAULTEVASIONE = 0, AGGIORNATA = 0 WHERE CODORDINE = TRIM(p_codordine);
+    UPDATE ORDINIRICEVUTI SET EVASO = NOT EXISTS (SELECT 1 FROM DETTAGLIO_ORDINIRICEVUTI WHERE CODORDINE = TRIM(p_codordine) AND QTA > QTAEVASA)
+    WHERE CODICE = TRIM(p_codordine);
 END
 GO

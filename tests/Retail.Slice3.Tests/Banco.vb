@@ -11,11 +11,14 @@ Imports ElriTor
 ''' </summary>
 Friend Module Banco
     Friend ReadOnly Messaggi As New List(Of String)
+    ''' <summary>What the user does in the next modal dialogs (other than messages), in turn.</summary>
+    Friend ReadOnly Dialoghi As New Queue(Of Action(Of Form))
     Private _pronto As Boolean
     Private _timer As Timer
 
     Friend Sub Prepara()
         Messaggi.Clear()
+        Dialoghi.Clear()
         If _timer IsNot Nothing Then _timer.Dispose()
         _timer = New Timer With {.Interval = 50}
         AddHandler _timer.Tick, AddressOf Rispondi
@@ -41,6 +44,8 @@ Friend Module Banco
             If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
                 Messaggi.Add(Campo(Of Label)(f, "_lblMessaggio").Text)
                 f.DialogResult = DialogResult.OK
+            ElseIf f.Visible AndAlso f.Modal AndAlso Dialoghi.Count > 0 Then
+                Dialoghi.Dequeue()(f)
             End If
         Next
     End Sub
@@ -92,4 +97,20 @@ Friend Module Banco
             End Using
         End Using
     End Sub
+
+    ''' <summary>Reads rows back from the database the forms use.</summary>
+    Friend Function Tabella(ByVal testo As String, ParamArray valori() As Object) As DataTable
+        Using cn As New SqlConnection(GestioneDB.getStringConnection())
+            Using cmd As New SqlCommand(testo, cn)
+                For i As Integer = 0 To valori.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valori(i))
+                Next
+                Dim t As New DataTable
+                Using da As New SqlDataAdapter(cmd)
+                    da.Fill(t)
+                End Using
+                Return t
+            End Using
+        End Using
+    End Function
 End Module

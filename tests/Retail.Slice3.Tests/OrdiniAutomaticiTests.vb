@@ -1,0 +1,101 @@
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>Orders built from sales (A185 fast orders) and the other order jobs of A110-A187.</summary>
+Public Class OrdiniAutomaticiTests
+
+    ''' <summary>One supplier with two articles, both sold today; returns the supplier's name.</summary>
+    Private Shared Function Vendite(ByVal n As Long) As String
+        Dim fornitore As String = "FORNITORE VENDITE " & n
+        Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "FV" & n, fornitore)
+        Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, @p1, 1)", "0V" & n, Now)
+        For Each a In {New With {.c = "A", .q = 3}, New With {.c = "B", .q = 5}}
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODFORNITORE, PREZZO) VALUES (@p0, @p1, @p2, 2)", a.c & n, "VENDUTO " & a.c, "FV" & n)
+            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, QUANTITA) VALUES (@p0, @p1, @p2)", "0V" & n, a.c & n, a.q)
+        Next
+        Return fornitore
+    End Function
+
+    <Fact>
+    Public Sub OrdineFast_UnPulsanteFaLOrdineDalVendutoDelGiorno()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim fornitore = Vendite(n)
+        Dim pulsante As String = "F" & (n Mod 100000000L)
+        Banco.Sql("INSERT INTO ORDINI_FAST (DENOMINAZIONEFORNITORE, TIPORIORDINO, NOMEPULSANTE, GGSTATISTICA) VALUES (@p0, 0, @p1, 1)", fornitore, pulsante)
+        Using f As New A185_OrdiniFast(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Banco.Tutti(f).First(Function(c) c.Text = pulsante), Button).PerformClick()
+            Assert.Empty(Banco.Messaggi)
+        End Using
+        Dim righe = Banco.Tabella("SELECT v.CODARTICOLO, c.QUANTITA FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE " &
+                                  "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = @p0 ORDER BY v.CODARTICOLO", fornitore)
+        Assert.Equal({"A" & n & ":3", "B" & n & ":5"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & ":" & CDbl(r(1))))
+    End Sub
+    ''' <summary>A110's Genera on a draft order: A114 fills it from the sales of the period (quantity sold).</summary>
+    <Fact>
+    Public Sub OrdineAutomatico_RiempieLOrdineDalVenduto()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim fornitore = Vendite(n)
+        Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
+            a.Show()
+            Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
+            c.TabControl.SelectedIndex = 0
+            c.Fornitore = fornitore
+            Campo(Of TextBox)(c, "_txtNOrd").Text = "5"
+            Assert.True(c.Inserisci())
+            c.TabControl.SelectedIndex = 1
+            Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
+            ordini.SelectedIndex = ordini.Items.Count - 1
+            Banco.Dialoghi.Enqueue(Sub(d)
+                                       Campo(Of DateTimePicker)(d, "_dtpDataInizio").Value = Today
+                                       Campo(Of DateTimePicker)(d, "_dtpDataFine").Value = Today
+                                       Campo(Of RadioButton)(d, "_rdbVenduto").Checked = True
+                                       Banco.Clic(d, "_bnEsegui")
+                                   End Sub)
+            Banco.Clic(a, "_bnGenera")
+            Assert.Empty(Banco.Messaggi)
+        End Using
+        Dim righe = Banco.Tabella("SELECT v.CODARTICOLO, c.QUANTITA FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE " &
+                                  "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = @p0 AND o.NUMEROORDINE = 5 ORDER BY v.CODARTICOLO", fornitore)
+        Assert.Equal({"A" & n & ":3", "B" & n & ":5"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & ":" & CDbl(r(1))))
+    End Sub
+End Class
+
+''' <summary>A122 EasyControl, as A110 opens it for the sent order selected in OrdiniRicezione.</summary>
+Public Class ControlloSemplificatoTests
+
+    <Fact>
+    Public Sub LettureBarcode_AggiornanoLaQuantitaArrivata()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Banco.Sql("INSERT INTO ORDINI (CODICE, KEYAZ, PROGID, NUMEROORDINE, DATACREAZIONE, DENOMINAZIONEFORNITORE, STATO) VALUES (@p0, @p1, 0, 9, @p2, 'SPEDITO', 1)",
+                  "O" & n, AppParameters.Azienda, Now)
+        For Each a In {"A", "B"}
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p1, @p2)", a & n, "CONTROLLATO " & a, "80" & a & n)
+            Banco.Sql("INSERT INTO VOCIINORDINE (CODICE, CODORDINE, CODARTICOLO, UDM) VALUES (@p0, @p1, @p2, 'PZ')", "V" & a & n, "O" & n, a & n)
+            Banco.Sql("INSERT INTO VOCIINORDINE_CLIENTI (ID, CODICE, CODVOCE, QUANTITA) SELECT IFNULL(MAX(ID), 0) + 1, @p0, @p1, 4 FROM VOCIINORDINE_CLIENTI", "C" & a & n, "V" & a & n)
+            Banco.Sql("INSERT INTO VOCIRICEVUTE (ID, CODICE, CODVOCE, CODVOCECLIENTE, QUANTITA) SELECT IFNULL(MAX(ID), 0) + 1, @p0, @p1, @p2, 4 FROM VOCIRICEVUTE",
+                      "R" & a & n, "V" & a & n, "C" & a & n)
+        Next
+        Using f As New A122_OrdiniControlloSemplificato(Nothing, Nothing, 0, 0, "O" & n)
+            f.Show()
+            Application.DoEvents()
+            Dim barcode = Campo(Of TextBox)(f, "_txt_barcode")
+            Dim griglia = Campo(Of DataGridView)(f, "_dgv_lista")
+            For Each letto In {"999", "80B" & n}
+                barcode.Text = letto
+                Banco.Esegui(f, "_txtBarcode_KeyDown", barcode, New KeyEventArgs(Keys.Enter))
+            Next
+            ' The scanned article's arrived quantity is open for editing: the user types it.
+            griglia.EditingControl.Text = "2"
+            griglia.EndEdit()
+            Assert.Equal({"PRODOTTO NON PRESENTE NELL'ANAGRAFICA"}, Banco.Messaggi)
+            Campo(Of Button)(f, "_bn_esci").PerformClick()
+        End Using
+        Dim r = Banco.Tabella("SELECT CODICE, QUANTITAARRIVATA, MODIFICATAEASYCONTROL FROM VOCIRICEVUTE WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "RA" & n, "RB" & n)
+        Assert.Equal({"0:False", "2:True"}, r.Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(1)) & ":" & CBool(x(2))))
+    End Sub
+End Class
