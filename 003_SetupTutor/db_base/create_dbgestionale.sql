@@ -2627,9 +2627,16 @@ CREATE PROCEDURE SP_INSERT_CLIENTI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), I
     IN p_iban VARCHAR(40), IN p_web VARCHAR(100), IN p_tipologiacliente VARCHAR(500), IN p_sconto DOUBLE,
     IN p_maggiorazione DOUBLE, IN p_aliqsconto DOUBLE, IN p_aliqmaggiorazione DOUBLE, IN p_inriordino BOOL,
     IN p_noninautomatico BOOL, IN p_eliminato BOOL, IN p_note VARCHAR(4000), IN p_datadinascita DATETIME, IN p_image VARCHAR(255),
-    OUT p_code VARCHAR(16))
+    OUT p_code VARCHAR(16),
+    -- the beach forms (SpiaggiaContatti, SpiaggiaPrenotazioni): company name, house number, town,
+    -- agreement by name, mobiles, document; the code comes back in @codice
+    IN p_ragsoc VARCHAR(200), IN p_numero VARCHAR(10), IN p_desccomune VARCHAR(50), IN p_descconvenzione VARCHAR(250),
+    IN p_cellulare VARCHAR(20), IN p_cellulare2 VARCHAR(20), IN p_documento VARCHAR(20), OUT p_codice VARCHAR(16))
 BEGIN
     SET p_code = CONCAT(TRIM(p_key), TRIM(p_keyaz), LPAD(p_progid, 10, '0'));
+    SET p_codice = p_code;
+    SET p_denominazione = IFNULL(p_denominazione, p_ragsoc), p_nomecomune = IFNULL(p_nomecomune, p_desccomune),
+        p_numerocellulare = IFNULL(p_numerocellulare, p_cellulare);
     INSERT INTO CLIENTI (CODICE, KEYAZ, PROGID, DENOMINAZIONE, COGNOME, NOME, VIA, COMUNE, TELEFONO, CODPAGAMENTO, FAX,
            NUMEROCELLULARE, MAIL, CODFISC, PIVA, NOMEBREVE, CODAGENZIA, CONTOCORRENTE, CIN, BBAN, IBAN, WEB, CODTIPOLOGIA,
            SCONTO, MAGGIORAZIONE, ALIQSCONTO, ALIQMAGGIORAZIONE, INRIORDINO, NONINAUTOMATICO, ANNOTAZIONI, DATADINASCITA, IMAGE,
@@ -2644,6 +2651,11 @@ BEGIN
            IFNULL(p_sconto, 0), IFNULL(p_maggiorazione, 0), IFNULL(p_aliqsconto, 0), IFNULL(p_aliqmaggiorazione, 0),
            IFNULL(p_inriordino, 0), IFNULL(p_noninautomatico, 0), IFNULL(p_note, ''), p_datadinascita, IFNULL(p_image, ''),
            IFNULL(p_eliminato, 0));
+    UPDATE CLIENTI SET NUMERO = IFNULL(p_numero, ''), CELLULARE2 = IFNULL(p_cellulare2, ''), DOCUMENTO = IFNULL(p_documento, ''),
+           CODCONVENZIONE = IFNULL((SELECT MIN(CODICE) FROM CONVENZIONI WHERE DENOMINAZIONE = p_descconvenzione), '')
+     WHERE CODICE = p_code;
+    -- the beach console (block 004) names a booking's customer from IxnedorDb.CLIENTI
+    INSERT INTO IxnedorDb.CLIENTI (CODICE, RAGSOC) VALUES (p_code, TRIM(p_denominazione));
 END
 GO
 CREATE PROCEDURE SP_UPDATE_CLIENTI(IN p_code VARCHAR(16), IN p_cognome VARCHAR(100), IN p_nome VARCHAR(100),
@@ -2653,8 +2665,20 @@ CREATE PROCEDURE SP_UPDATE_CLIENTI(IN p_code VARCHAR(16), IN p_cognome VARCHAR(1
     IN p_contocorrente VARCHAR(30), IN p_cin VARCHAR(5), IN p_bban VARCHAR(40), IN p_iban VARCHAR(40), IN p_web VARCHAR(100),
     IN p_tipologiacliente VARCHAR(500), IN p_sconto DOUBLE, IN p_maggiorazione DOUBLE, IN p_aliqsconto DOUBLE,
     IN p_aliqmaggiorazione DOUBLE, IN p_inriordino BOOL, IN p_noninautomatico BOOL, IN p_note VARCHAR(4000),
-    IN p_datadinascita DATETIME, IN p_image VARCHAR(255))
+    IN p_datadinascita DATETIME, IN p_image VARCHAR(255),
+    -- the beach forms' parameters (see SP_INSERT_CLIENTI); they change only the fields they show
+    IN p_ragsoc VARCHAR(200), IN p_numero VARCHAR(10), IN p_desccomune VARCHAR(50), IN p_descconvenzione VARCHAR(250),
+    IN p_cellulare VARCHAR(20), IN p_cellulare2 VARCHAR(20), IN p_documento VARCHAR(20))
 BEGIN
+    IF p_ragsoc IS NOT NULL THEN
+        UPDATE CLIENTI SET DENOMINAZIONE = TRIM(p_ragsoc), COGNOME = IFNULL(TRIM(p_cognome), ''), NOME = IFNULL(p_nome, ''),
+               CODFISC = IFNULL(p_codfisc, ''), PIVA = IFNULL(p_piva, ''), VIA = IFNULL(p_via, ''), NUMERO = IFNULL(p_numero, ''),
+               COMUNE = IFNULL(p_desccomune, ''), TELEFONO = IFNULL(p_telefono, ''), ANNOTAZIONI = IFNULL(p_note, ''),
+               CODCONVENZIONE = IFNULL((SELECT MIN(CODICE) FROM CONVENZIONI WHERE DENOMINAZIONE = p_descconvenzione), ''),
+               NUMEROCELLULARE = IFNULL(p_cellulare, ''), CELLULARE2 = IFNULL(p_cellulare2, ''), DOCUMENTO = IFNULL(p_documento, '')
+         WHERE CODICE = TRIM(p_code);
+        UPDATE IxnedorDb.CLIENTI SET RAGSOC = TRIM(p_ragsoc) WHERE CODICE = TRIM(p_code);
+    ELSE
     UPDATE CLIENTI SET DENOMINAZIONE = TRIM(p_denominazione), COGNOME = IFNULL(TRIM(p_cognome), ''), NOME = IFNULL(p_nome, ''),
            VIA = IFNULL(p_via, ''), COMUNE = IFNULL(p_nomecomune, ''), TELEFONO = IFNULL(p_telefono, ''),
            CODPAGAMENTO = IFNULL((SELECT MIN(CODICE) FROM TIPOLOGIEPAGAMENTI WHERE DENOMINAZIONE = p_tipologiapagamento
@@ -2669,6 +2693,7 @@ BEGIN
            NONINAUTOMATICO = IFNULL(p_noninautomatico, NONINAUTOMATICO), ANNOTAZIONI = IFNULL(p_note, ANNOTAZIONI),
            DATADINASCITA = IFNULL(p_datadinascita, DATADINASCITA), IMAGE = IFNULL(p_image, IMAGE)
      WHERE CODICE = TRIM(p_code);
+    END IF;
 END
 GO
 CREATE PROCEDURE SP_DELETE_CLIENTI(IN p_code VARCHAR(16))
@@ -5179,7 +5204,9 @@ CREATE PROCEDURE SP_SELECT_FULL_CLIENTE_FROM_CODICE(IN p_code VARCHAR(16))
 BEGIN
     SELECT CODICE, DENOMINAZIONE, COGNOME, NOME, NOMEBREVE, CODFISC AS CODICEFISCALE, MAIL AS INDIRIZZOMAIL, COMUNE AS CODICECOMUNE,
            PIVA, CODPAGAMENTO AS CODICEPAGAMENTO, VIA, '' AS FRAZIONE, SCONTO, MAGGIORAZIONE, ALIQSCONTO, ALIQMAGGIORAZIONE,
-           ANNOTAZIONI AS NOTE, TELEFONO, FAX, IBAN
+           ANNOTAZIONI AS NOTE, TELEFONO, FAX, IBAN,
+           DENOMINAZIONE AS RAGSOC, NUMERO, IFNULL((SELECT DENOMINAZIONE FROM CONVENZIONI WHERE CODICE = CODCONVENZIONE), '') AS CONVENZIONE,
+           NUMEROCELLULARE AS CELLULARE, CELLULARE2, DOCUMENTO
     FROM CLIENTI WHERE CODICE = RTRIM(p_code);
 END
 GO
@@ -6639,5 +6666,45 @@ CREATE PROCEDURE SP_CHECK_CODARTICOLO_EDICOLA(IN p_codarticolo VARCHAR(16), OUT 
 BEGIN
     SET p_isNotEdicola = EXISTS (SELECT 1 FROM ARTICOLI WHERE CODICE = TRIM(p_codarticolo))
                          OR NOT EXISTS (SELECT 1 FROM TESTATE WHERE CODICEINFORETE = TRIM(p_codarticolo));
+END
+GO
+
+-- ==== 006 Retail beach, table map, take-away ====
+-- Beach customers (SpiaggiaContatti, SpiaggiaPrenotazioni) are A041's CLIENTI with the fields the
+-- beach forms show; SP_INSERT_CLIENTI/SP_UPDATE_CLIENTI (block 006 Retail A030-A090) serve both.
+ALTER TABLE CLIENTI ADD COLUMN NUMERO VARCHAR(10) NOT NULL DEFAULT '', ADD COLUMN CODCONVENZIONE VARCHAR(16) NOT NULL DEFAULT '',
+    ADD COLUMN CELLULARE2 VARCHAR(20) NOT NULL DEFAULT '', ADD COLUMN DOCUMENTO VARCHAR(20) NOT NULL DEFAULT ''
+GO
+-- the customers' counter after a beach form inserted one (as SP_INSERT_CONTATORECLIENTI)
+CREATE PROCEDURE SP_INSERT_CONTATORE_CLIENTI(IN p_count INT)
+BEGIN
+    CALL SP_INSERT_CONTATORECLIENTI(p_count);
+END
+GO
+-- the customer a booking names (SpiaggiaPrenotazioni: the last of equal names wins)
+CREATE PROCEDURE SP_SELECT_FULL_CLIENTE_FROM_DENOMINAZIONE(IN p_denominazione VARCHAR(200))
+BEGIN
+    SELECT c.CODICE AS CODCLIENTE, c.NOME, c.COGNOME, c.DENOMINAZIONE AS RAGSOC, c.CODFISC, c.PIVA, c.VIA, c.NUMERO, c.COMUNE,
+           c.TELEFONO, IFNULL(v.DENOMINAZIONE, '') AS CONVENZIONE, c.ANNOTAZIONI AS NOTE, c.NUMEROCELLULARE AS CELLULARE,
+           c.CELLULARE2, c.DOCUMENTO
+    FROM CLIENTI c LEFT JOIN CONVENZIONI v ON v.CODICE = c.CODCONVENZIONE
+    WHERE c.DENOMINAZIONE = TRIM(p_denominazione) AND c.ELIMINATO = 0
+    ORDER BY c.CODICE;
+END
+GO
+-- A183's printout (RPT_STAMPA_MAPPE) of the bookings in a period: tipoStampa 1 the bookings, 2 the
+-- place cards (bookings with their table); filtro 1 the tables of map @mappa, 2 table @tavolo, 3 all
+CREATE PROCEDURE SP_MAP_STAMPE(IN p_kcli VARCHAR(3), IN p_kazi VARCHAR(3), IN p_dal DATETIME(3), IN p_al DATETIME(3),
+    IN p_tipoStampa INT, IN p_filtro INT, IN p_tavolo VARCHAR(50), IN p_mappa TINYINT UNSIGNED)
+BEGIN
+    SELECT s.NOMEPRENOTAZIONE, s.NUMEROTAVOLO, CAST(s.POSTIPRENOTATI AS CHAR) AS POSTIPRENOTATI, s.DATAPRENOTAZIONE,
+           CASE s.STATOPRENOTAZIONE WHEN 2 THEN 'OCCUPATO' WHEN 3 THEN 'CONCLUSO' ELSE 'PRENOTATO' END AS STATO
+    FROM MAP_STATO_TAVOLI s
+    WHERE s.KCLI = p_kcli AND s.KAZI = p_kazi AND s.DATAPRENOTAZIONE BETWEEN p_dal AND p_al
+      AND s.STATOPRENOTAZIONE < 3 AND (p_tipoStampa = 1 OR s.NUMEROTAVOLO <> '')
+      AND (p_filtro = 3 OR (p_filtro = 2 AND s.NUMEROTAVOLO = p_tavolo)
+           OR (p_filtro = 1 AND EXISTS (SELECT 1 FROM MAP_TOUCH_PULSANTI p WHERE p.KCLI = s.KCLI AND p.KAZI = s.KAZI
+                                        AND p.NUMGRUPPO = p_mappa AND p.NUMEROTAVOLO = s.NUMEROTAVOLO)))
+    ORDER BY s.DATAPRENOTAZIONE, s.NUMEROTAVOLO;
 END
 GO
