@@ -5,12 +5,13 @@ Imports ElriTor
 ''' <summary>
 ''' The main window behind the licence check (Banco's setup), with the beach (IXNEDOR) and
 ''' restaurant modules on as a key would set them, operator ADMIN logged in through the login
-''' form. A timer hands each modal window (other than a message box, which Banco answers) to the
+''' form. A timer hands each new modal window (other than a message box, which Banco answers) to the
 ''' test's Dialogo, or records its name and closes it.
 ''' </summary>
 Friend Module Sala
     Friend Dialogo As Action(Of Form)
     Friend ReadOnly Finestre As New List(Of String)
+    Private ReadOnly _viste As New List(Of Form)
     Private _timer As Timer
 
     Friend Function Principale() As A010_Principale
@@ -41,12 +42,13 @@ Friend Module Sala
 
     Private Sub Rispondi(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Visible OrElse Not f.Modal OrElse TypeOf f Is VisoreMessaggi Then Continue For
+            If Not f.Visible OrElse Not f.Modal OrElse TypeOf f Is VisoreMessaggi OrElse _viste.Contains(f) Then Continue For
+            _viste.Add(f)
             If Dialogo IsNot Nothing Then
                 Dim d = Dialogo
                 Dialogo = Nothing
                 f.BeginInvoke(d, f)
-            ElseIf Not Finestre.Contains(f.Name) Then
+            Else
                 Finestre.Add(f.Name)
                 f.DialogResult = DialogResult.Cancel
             End If

@@ -1,3 +1,5 @@
+Imports System.IO
+Imports System.Text
 Imports System.Windows.Forms
 Imports ElriTor
 Imports Xunit
@@ -24,6 +26,7 @@ Public Class SpiaggiaPrincipaleTests
 
     <Fact>
     Public Sub P01_ClientiInseritiDallaSpiaggia()
+        Dim messaggi As String() = Nothing
         Sala.Dialogo = Sub(f)
                            For Each nome In {"Rossi", "Verdi"}
                                Testo(Of TextBox)(f, "_txtNome", "Mario")
@@ -37,6 +40,7 @@ Public Class SpiaggiaPrincipaleTests
                            ' a customer with no name is refused with its message
                            Testo(Of TextBox)(f, "_txtRagioneSociale", "Bianchi " & _sigla)
                            Banco.Clic(CType(f, Form), "_bnInserisce")
+                           messaggi = Banco.Messaggi.ToArray()
                            f.Close()
                        End Sub
         Sala.Tessera(_w, "P01")
@@ -47,6 +51,52 @@ Public Class SpiaggiaPrincipaleTests
                                                  Assert.Equal("Rimini|333|CONV00000000000", x(1) & "|" & x(2) & "|" & x(3))
                                                  Assert.Equal(x(0), x(4))
                                              End Sub)
-        Assert.Equal({_DG("06050511")}, Banco.Messaggi)
+        Assert.Equal({_DG("06050511")}, messaggi)
+    End Sub
+
+    ''' <summary>Umbrellas 907 and 908 booked from today by two customers (IxnedorDb, as the map shows them).</summary>
+    Private Sub DuePrenotazioni()
+        For Each n In {7, 8}
+            Dim c = "CL" & _sigla & n
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, @p1)", "OMB" & _sigla & n, 900 + n)
+            Banco.Sql("INSERT INTO IxnedorDb.CLIENTI (CODICE, RAGSOC) VALUES (@p0, @p1)", c, "Cliente" & n & " " & _sigla)
+            Banco.Sql("INSERT INTO IxnedorDb.IMPEGNI (CODICE, CODCLIENTE, DATAINIZIO, DATAFINE, STATO) VALUES (@p0, @p1, @p2, @p3, 0)",
+                      "IMP" & _sigla & n, c, Today, Today.AddDays(3))
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI_CLIENTI (CODIMPEGNO, CODOMBRELLONE) VALUES (@p0, @p1)", "IMP" & _sigla & n, "OMB" & _sigla & n)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub P03_CalendarioPrenotazioni_DalModelloDellInstallazioneAllEsportazione()
+        DuePrenotazioni()
+        Dim pdf As String = Path.Combine(Path.GetTempPath(), "p050-" & _sigla & ".pdf")
+        Sala.Dialogo = Sub(f)
+                           ' the period starts cleared to today (Cancella), then the bookings calendar
+                           Banco.Clic(f, "_btnCancella")
+                           Banco.Clic(f, "_btnCalendarioPrenotazioni")
+                           Sala.Dialogo = Sub(v)
+                                              CType(v, NuovaReportViewer).EsportazioneReport(pdf)
+                                              v.Close()
+                                          End Sub
+                           Banco.Clic(f, "_btnEsegui")
+                           Dim fine = Now.AddSeconds(20)
+                           While Not File.Exists(pdf) AndAlso Now < fine
+                               Application.DoEvents()
+                               Threading.Thread.Sleep(20)
+                           End While
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P03")
+        Try
+            Assert.True(File.Exists(pdf), String.Join(" | ", Banco.Messaggi.Concat(Sala.Finestre)))
+            Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+            Assert.Contains("Report: PrenotazioneOggetti_NEW", testo)
+            Assert.Contains("OMBRELLONE 907 | Cliente7 " & _sigla, testo)
+            Assert.Contains("OMBRELLONE 908 | Cliente8 " & _sigla, testo)
+            ' the installation folder the template names is the shipped main root, from the run folder
+            Assert.True(Directory.Exists("C:/PROGETTI_RETAIL/MASTER/Reports/Effettivi"))
+        Finally
+            File.Delete(pdf)
+        End Try
     End Sub
 End Class
