@@ -139,8 +139,8 @@ Partial Public Class A180_MapTouch
             End With
 
 
-            ' Keeps the full load time, not just the date, and only this load step sets it.
-            _dataAttuale = Now
+            ' Today, with its booking window (the property), as the day buttons and the date picker set it.
+            DATA_ATTUALE = Now.Date
 
             ' Rooms load only after initialization; otherwise the map stays empty.
             If Libreria_Impostazioni._VG_inizializzazioneAvvenuta Then

@@ -1,0 +1,68 @@
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' The restaurant table map (A180 on the main window, button T01) and its reservations and
+''' take-away bookings, logged in behind the licence check with the restaurant module on.
+''' </summary>
+Public Class RistoranteTests
+    Implements IDisposable
+
+    Private ReadOnly _w As A010_Principale
+    Private ReadOnly _kcli As String
+    Private ReadOnly _kazi As String
+
+    ''' <summary>Room 1 (SALA) with tables T1 and T2, no bookings.</summary>
+    Public Sub New()
+        _w = Sala.Principale()
+        _kcli = AppParameters.Radice.ToUpper
+        _kazi = AppParameters.Azienda.ToUpper
+        For Each t In {"MAP_STATO_TAVOLI", "MAP_TOUCH_PULSANTI", "MAP_TOUCH_GRUPPI", "MAP_TAVOLI_UNITI"}
+            Banco.Sql("DELETE FROM " & t)
+        Next
+        Banco.Sql("INSERT INTO MAP_TOUCH_GRUPPI (KCLI, KAZI, NUMGRUPPO, DESCRIZIONE, PREDEFINITO) VALUES (@p0, @p1, 1, 'SALA', 1)", _kcli, _kazi)
+        For Each t In {1, 2}
+            Banco.Sql("INSERT INTO MAP_TOUCH_PULSANTI (KCLI, KAZI, NUMGRUPPO, X, Y, FORMA, POSTI, NUMEROTAVOLO) VALUES (@p0, @p1, 1, @p2, 1, 0, 4, @p3)",
+                      _kcli, _kazi, t * 4, "T" & t)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _w.Dispose()
+    End Sub
+
+    Private ReadOnly Property Mappa As A180_MapTouch
+        Get
+            Return Banco.Campo(Of A180_MapTouch)(_w, "A180_MapTouch1")
+        End Get
+    End Property
+
+    ''' <summary>The table's button on the map, clicked (selected) as the user taps it.</summary>
+    Private Sub Tavolo(ByVal nome As String)
+        Dim touch = Banco.Campo(Of MapTouch)(Mappa, "_CTRLTouch")
+        Dim c = touch.Controls.OfType(Of MapTouch.MapComponent)().FirstOrDefault(Function(x) x.LABEL2 = nome)
+        Assert.True(c IsNot Nothing, "no table " & nome & ": " & String.Join(" | ", Banco.Messaggi))
+        Sala.Clic(touch, c)
+    End Sub
+
+    <Fact>
+    Public Sub A180_OccupaITavoliConICopertiEApreIlConto()
+        For Each t In {"T1", "T2"}
+            Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+            Assert.True(Mappa.Visible)
+            Tavolo(t)
+            ' Occupa: the keypad asks the covers
+            Sala.Dialogo = Sub(k)
+                               Banco.Clic(k, If(t = "T1", "_btn3", "_btn2"))
+                               Banco.Clic(k, "_btnInvio")
+                           End Sub
+            Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S04"))
+            ' the map hands the table's bill to the till and closes
+            Assert.False(Mappa.Visible, String.Join(" | ", Banco.Messaggi.Concat(Sala.Finestre)))
+        Next
+        Dim r = Sala.Righe("SELECT NUMEROTAVOLO, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
+        Assert.Equal({"T1 3 2", "T2 2 2"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+End Class
