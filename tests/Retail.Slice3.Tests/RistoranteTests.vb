@@ -1,3 +1,5 @@
+Imports System.IO
+Imports System.Text
 Imports System.Windows.Forms
 Imports ElriTor
 Imports Xunit
@@ -63,6 +65,46 @@ Public Class RistoranteTests
         Next
         Dim r = Sala.Righe("SELECT NUMEROTAVOLO, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
         Assert.Equal({"T1 3 2", "T2 2 2"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub A183_PrenotazioniDeiTavoliEStampa()
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        For Each t In {"T1", "T2"}
+            Tavolo(t)
+            Sala.Dialogo = Sub(f)
+                               ' name and party as the keyboard and keypad give them
+                               Banco.Campo(Of Label)(f, "_lblNomePrenotazione").Text = "Sig. " & t
+                               Banco.Campo(Of Label)(f, "_lblPersone").Text = "4"
+                               Banco.Clic(f, "_btnInserisciPrenotazione")
+                           End Sub
+            Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T03"))
+        Next
+        Dim r = Sala.Righe("SELECT NUMEROTAVOLO, NOMEPRENOTAZIONE, POSTIPRENOTATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
+        Assert.Equal({"T1 Sig. T1 4 1", "T2 Sig. T2 4 1"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+
+        ' the bookings printout of the whole day (no filter), through the report stand-in
+        Dim pdf As String = Path.Combine(Path.GetTempPath(), "a183-" & Now.Ticks & ".pdf")
+        Sala.Dialogo = Sub(f)
+                           Banco.Campo(Of RadioButton)(f, "_rb_prenotazioni").Checked = True
+                           Banco.Campo(Of RadioButton)(f, "_rdbNessunFiltro").Checked = True
+                           Sala.Dialogo = Sub(v)
+                                              CType(v, NuovaReportViewer).EsportazioneReport(pdf)
+                                              v.Close()
+                                          End Sub
+                           Banco.Clic(f, "_bn_Anteprima")
+                           f.Close()
+                       End Sub
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T03"))
+        Try
+            Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+            Assert.Contains("Report: Mappa_stampe_prenotazioni", testo)
+            Assert.Contains("Sig. T1 | T1 | 4 |", testo)
+            Assert.Contains("Sig. T2 | T2 | 4 |", testo)
+        Finally
+            File.Delete(pdf)
+        End Try
         Assert.Empty(Banco.Messaggi)
     End Sub
 End Class
