@@ -480,8 +480,8 @@ Public Class A184_GestioneAsporto
     End Function
 
     Private Function Insert_Prenotazione(ByVal codiceCliente As String, ByVal codiceAzienda As String, ByVal dataPrenotazione As Date, ByVal nomePrenotazione As String, ByVal codCliente As String, ByVal statoPrenotazione As Byte) As Long
-        ' The function stays at -1 when the procedure returns 0, when @NUMEROCONTO comes back
-        ' null, or when any exception occurs.
+        ' The function stays at -1 when @NUMEROCONTO comes back null, or when any exception occurs
+        ' (EseguiSPInTransazione returns 0 when the procedure ran).
         Dim retValue As Long = -1
         Dim sqlConn As New SqlClient.SqlConnection
         Try
@@ -499,7 +499,7 @@ Public Class A184_GestioneAsporto
             myParams(5) = GestioneDB.GetPar__IN("@STATOPRENOTAZIONE", statoPrenotazione, SqlDbType.TinyInt, 0)
             ' The new bill number comes back through this output parameter.
             myParams(6) = GestioneDB.GetPar_OUT("@NUMEROCONTO", 0, SqlDbType.BigInt, 0)
-            If GestioneDB.EseguiSPInTransazione(sqlConn, Nothing, "SP_MAP_ASPORTO_INSERT", myParams) <> 0 Then
+            If GestioneDB.EseguiSPInTransazione(sqlConn, Nothing, "SP_MAP_ASPORTO_INSERT", myParams) = 0 Then
                 If Not IsDBNull(myParams(6).Value) Then
                     retValue = myParams(6).Value
                 End If

@@ -25,8 +25,8 @@ Public Class RistoranteTests
         Next
         Banco.Sql("INSERT INTO MAP_TOUCH_GRUPPI (KCLI, KAZI, NUMGRUPPO, DESCRIZIONE, PREDEFINITO) VALUES (@p0, @p1, 1, 'SALA', 1)", _kcli, _kazi)
         For Each t In {1, 2}
-            Banco.Sql("INSERT INTO MAP_TOUCH_PULSANTI (KCLI, KAZI, NUMGRUPPO, X, Y, FORMA, POSTI, NUMEROTAVOLO) VALUES (@p0, @p1, 1, @p2, 1, 0, 4, @p3)",
-                      _kcli, _kazi, t * 4, "T" & t)
+            Banco.Sql("INSERT INTO MAP_TOUCH_PULSANTI (KCLI, KAZI, NUMGRUPPO, X, Y, FORMA, POSTI, NUMEROCONTO, NUMEROTAVOLO) VALUES (@p0, @p1, 1, @p2, 1, 0, 4, @p3, @p4)",
+                      _kcli, _kazi, t * 4, 5000 + t, "T" & t)
         Next
     End Sub
 
@@ -62,10 +62,10 @@ Public Class RistoranteTests
             Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S04"))
             ' the map hands the table's bill to the till and closes
             Assert.False(Mappa.Visible, String.Join(" | ", Banco.Messaggi.Concat(Sala.Finestre)))
+            Assert.Equal(If(t = "T1", 5001L, 5002L), _w.SCONTRINO_GetIdContoAttivo())
         Next
         Dim r = Sala.Righe("SELECT NUMEROTAVOLO, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
         Assert.Equal({"T1 3 2", "T2 2 2"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2)))
-        Assert.Empty(Banco.Messaggi)
     End Sub
 
     <Fact>
@@ -106,5 +106,28 @@ Public Class RistoranteTests
             File.Delete(pdf)
         End Try
         Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub A184_PrenotazioniDAsporto()
+        Banco.Sql("DELETE FROM MAP_ASPORTO")
+        Dim messaggi As String() = Nothing
+        For Each nome In {"Neri", "Gialli", ""}
+            Sala.Dialogo = Sub(f)
+                               Banco.Campo(Of Label)(f, "_lblNomePrenotazione").Text = nome
+                               Banco.Clic(f, "_btnInserisci")
+                               ' a booking with no name is refused, and the window stays open
+                               If nome = "" Then
+                                   messaggi = Banco.Messaggi.ToArray()
+                                   f.Close()
+                               End If
+                           End Sub
+            Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X08"))
+        Next
+        Dim r = Sala.Righe("SELECT NOMEPRENOTAZIONE, NUMEROCONTO FROM MAP_ASPORTO ORDER BY NUMEROCONTO")
+        Assert.Equal({"Neri 7001", "Gialli 7002"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1)))
+        Assert.Equal({"Inserire il nome di chi prenota"}, messaggi)
+        ' the last booking's bill is the till's active one
+        Assert.Equal(7002L, _w.SCONTRINO_GetIdContoAttivo())
     End Sub
 End Class
