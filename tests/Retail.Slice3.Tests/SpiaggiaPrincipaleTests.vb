@@ -99,4 +99,38 @@ Public Class SpiaggiaPrincipaleTests
             File.Delete(pdf)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub P04_PrenotazioneDagliOmbrelloniDellaMappa()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        For Each n In {41, 42}
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, @p1)", "OMB" & _sigla & n, 900 + n)
+            Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (@p0, 3, @p1)", n - 36, 1900 + n)
+        Next
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+        Dim celle = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")
+        For Each n In {41, 42}
+            Sala.Dialogo = Sub(f)
+                               Testo(Of TextBox)(f, "_txtNome", "Anna")
+                               Testo(Of TextBox)(f, "_txtCognome", "Spiaggia" & n)
+                               Testo(Of TextBox)(f, "_txtRagioneSociale", "Spiaggia" & n & " " & _sigla)
+                               Testo(Of ComboBox)(f, "_cmbComune", "Riccione")
+                               Testo(Of ComboBox)(f, "_cmbConvenzione", "NESSUNA")
+                               Banco.Clic(CType(f, Form), "_bnInserisce")
+                           End Sub
+            ' the first click selects the umbrella on the console, the second books it
+            For i = 1 To 2
+                GetType(ConsoleIxnedor.ControlloConfigurazioneMappa).GetMethod("LabelClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(mappa, {celle(n - 37, 2), EventArgs.Empty})
+                Application.DoEvents()
+            Next
+        Next
+        Dim r = Sala.Righe("SELECT o.NUMERO, x.RAGSOC, c.COMUNE, i.DATAINIZIO FROM IxnedorDb.IMPEGNI i " &
+                           "JOIN IxnedorDb.OMBRELLONI_CLIENTI oc ON oc.CODIMPEGNO = i.CODICE JOIN IxnedorDb.OMBRELLONI o ON o.CODICE = oc.CODOMBRELLONE " &
+                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = i.CODCLIENTE JOIN CLIENTI c ON c.CODICE = i.CODCLIENTE WHERE o.NUMERO IN (941, 942) ORDER BY 1")
+        Assert.Equal({"941 Spiaggia41 " & _sigla & " Riccione", "942 Spiaggia42 " & _sigla & " Riccione"},
+                     r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2)))
+        Assert.All(r.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(Today, CDate(x(3)).Date))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
 End Class
