@@ -133,4 +133,40 @@ Public Class SpiaggiaPrincipaleTests
         Assert.All(r.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(Today, CDate(x(3)).Date))
         Assert.Empty(Banco.Messaggi)
     End Sub
+
+    <Fact(Skip:="needs Z010's booking look-up procedures (SP_SELECT_FULL_IMPEGNO_FROM_CODICE...), the masterdata branch")>
+    Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante()
+        DuePrenotazioni()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE FROM LISTINI_SPIAGGIA")
+        Banco.Sql("DELETE FROM STAGIONI")
+        Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) VALUES ('ST" & _sigla & "', 'ESTATE', @p0, @p1)", Today.AddDays(-10), Today.AddDays(30))
+        Banco.Sql("INSERT INTO LISTINI_SPIAGGIA (TIPO, CODICESTAGIONE, RIFERIMENTO, PREZZO) VALUES ('OMBRELLONE', 'ST" & _sigla & "', '1', 10)")
+        For Each n In {7, 8}
+            Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (@p0, 2, @p1)", n, 1900 + n)
+        Next
+        ' the receipt printer: a system printer of the stand-in (a folder of its spool)
+        Dim stampante As String = "IXNEDOR" & _sigla
+        Dim spool As String = Path.Combine(If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool"), stampante)
+        Directory.CreateDirectory(spool)
+        Libreria_Impostazioni._VG_IXNEDOR_Printer = stampante
+        Try
+            Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+            Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+            Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
+            For Each n In {7, 8}
+                ' the umbrella chosen on the map shows on the console, whose Chiudi conto opens the bill
+                GetType(ConsoleIxnedor.ControlloConfigurazioneMappa).GetMethod("LabelClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(mappa, {Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(n - 1, 1), EventArgs.Empty})
+                Sala.Dialogo = Sub(f) Banco.Clic(f, "_bnChiudiConto")
+                Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnChiudiConto"))
+            Next
+            Dim r = Sala.Righe("SELECT IMPEGNO, IMPORTO FROM MOVIMENTI_SPIAGGIA WHERE IMPEGNO LIKE @p0 ORDER BY 1", "IMP" & _sigla & "%")
+            Assert.Equal({"IMP" & _sigla & "7 30", "IMP" & _sigla & "8 30"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1)))
+            Assert.Equal(2, Directory.GetFiles(spool, "*.ps").Length)
+            Assert.Empty(Banco.Messaggi)
+        Finally
+            Libreria_Impostazioni._VG_IXNEDOR_Printer = ""
+            Directory.Delete(spool, True)
+        End Try
+    End Sub
 End Class
