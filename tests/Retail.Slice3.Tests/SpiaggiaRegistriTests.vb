@@ -1,0 +1,87 @@
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' The beach registers from the main window's beach section (tiles P06, P07/P08, P09, P10, P11),
+''' behind the licence check; what each saves is read back from the database.
+''' </summary>
+Public Class SpiaggiaRegistriTests
+    Implements IDisposable
+
+    Private ReadOnly _w As A010_Principale = Sala.Principale()
+    Private ReadOnly _sigla As String = (Now.Ticks Mod 1000000L).ToString()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _w.Dispose()
+    End Sub
+
+    ''' <summary>Fills the window's text boxes (name=text) and clicks the button.</summary>
+    Private Shared Sub Compila(ByVal f As Form, ByVal bottone As String, ParamArray campi() As String)
+        For Each c In campi
+            Banco.Campo(Of Control)(f, c.Split("="c)(0)).Text = c.Substring(c.IndexOf("="c) + 1)
+        Next
+        Banco.Clic(f, bottone)
+    End Sub
+
+    Private Shared Function Elenco(ByVal t As DataTable) As String()
+        Return t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub P09_OmbrelloniECabine_ENumeroNonNumericoRifiutato()
+        Dim messaggi As String() = Nothing
+        Sala.Dialogo = Sub(f)
+                           Dim schede = Banco.Campo(Of TabControl)(f, "_tabOggetti")
+                           Compila(f, "_bnInserisce", "_txtDescrizioneOmb=OMB " & _sigla, "_txtNumeroOmb=" & (500 + _sigla Mod 400))
+                           schede.SelectedIndex = 1
+                           Compila(f, "_bnInserisce", "_txtDescrizioneCab=CAB " & _sigla, "_txtNumeroCab=" & (500 + _sigla Mod 400))
+                           Compila(f, "_bnInserisce", "_txtDescrizioneCab=CAB X", "_txtNumeroCab=dieci")
+                           messaggi = Banco.Messaggi.ToArray()
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P09")
+        Assert.Equal({"OMB " & _sigla & " " & (500 + _sigla Mod 400), "CAB " & _sigla & " " & (500 + _sigla Mod 400)},
+                     Elenco(Sala.Righe("SELECT DESCRIZIONE, NUMERO FROM IxnedorDb.OMBRELLONI WHERE DESCRIZIONE = @p0 UNION ALL " &
+                                       "SELECT DESCRIZIONE, NUMERO FROM IxnedorDb.CABINE WHERE DESCRIZIONE = @p1", "OMB " & _sigla, "CAB " & _sigla)))
+        Assert.Equal({_DG("06100539")}, messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P10_Accessori()
+        Sala.Dialogo = Sub(f)
+                           Compila(f, "_bnInserisce", "_txtDescrizione=Lettino " & _sigla, "_txtCodice=L" & _sigla)
+                           Compila(f, "_bnInserisce", "_txtDescrizione=Sdraio " & _sigla, "_txtCodice=S" & _sigla)
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P10")
+        Assert.Equal({"Lettino " & _sigla & " L" & _sigla, "Sdraio " & _sigla & " S" & _sigla},
+                     Elenco(Sala.Righe("SELECT DENOMINAZIONE, CODICEACCESSORIO FROM IxnedorDb.ACCESSORI WHERE DENOMINAZIONE LIKE @p0 ORDER BY 1", "% " & _sigla)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P11_Convenzioni()
+        Sala.Dialogo = Sub(f)
+                           For Each c In {"HOTEL", "CRAL"}
+                               Compila(f, "_bnInserisce", "_txtDescrizione=" & c & " " & _sigla, "_txtSconto=5", "_txtAliqSconto=10",
+                                       "_txtMaggiorazione=0", "_txtAliqMaggiorazione=0", "_txtAllInclusive=0")
+                           Next
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P11")
+        Assert.Equal({"CRAL " & _sigla & " 5 10", "HOTEL " & _sigla & " 5 10"},
+                     Elenco(Sala.Righe("SELECT DENOMINAZIONE, SCONTO, ALIQUOTASCONTO FROM CONVENZIONI WHERE DENOMINAZIONE LIKE @p0 ORDER BY 1", "% " & _sigla)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P06_IntestazioneDelloStabilimento()
+        Sala.Dialogo = Sub(f) Compila(f, "_bnInserisce", "_txtNomeBagno=Bagno " & _sigla, "_txtCitta=Rimini", "_txtProvincia=RN",
+                                      "_txtBagnino=Mario", "_txtTelefono=0541")
+        Sala.Tessera(_w, "P06")
+        Assert.Equal({"Bagno " & _sigla & " Rimini RN Mario 0541"},
+                     Elenco(Sala.Righe("SELECT NOMEBAGNO, CITTA, PROVINCIA, BAGNINO, TELEFONO FROM IxnedorDb.INTESTAZIONE_SPIAGGIA")))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+End Class
