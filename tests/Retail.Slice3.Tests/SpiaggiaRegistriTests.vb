@@ -84,4 +84,27 @@ Public Class SpiaggiaRegistriTests
                      Elenco(Sala.Righe("SELECT NOMEBAGNO, CITTA, PROVINCIA, BAGNINO, TELEFONO FROM IxnedorDb.INTESTAZIONE_SPIAGGIA")))
         Assert.Empty(Banco.Messaggi)
     End Sub
+
+    <Fact>
+    Public Sub P05_DisposizioneDellaMappa()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        For Each n In {1, 2}
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, @p1)", "M" & _sigla & n, 980 + n)
+        Next
+        Sala.Dialogo = Sub(f)
+                           Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(f, "_ctrMappa")
+                           Dim celle = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")
+                           Dim clic = Sub(x As Integer) GetType(ConsoleIxnedor.ControlloConfigurazioneMappa).GetMethod("LabelClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(mappa, {celle(x, 1), EventArgs.Empty})
+                           ' two umbrellas, then a passage, in the second row
+                           Banco.Campo(Of RadioButton)(f, "_rdbOmbrellone").Checked = True
+                           clic(1) : clic(2)
+                           Banco.Campo(Of RadioButton)(f, "_rdbStrada").Checked = True
+                           clic(3)
+                           Banco.Clic(f, "_bnSalva")
+                       End Sub
+        Sala.Tessera(_w, "P05")
+        Dim r = Sala.Righe("SELECT COLONNA, RIGA, CASE WHEN CODICEOGGETTO BETWEEN 1001 AND 1999 THEN 'OMBRELLONE' ELSE CODICEOGGETTO END FROM IxnedorDb.MAPPE ORDER BY 1")
+        Assert.Equal({"2 2 OMBRELLONE", "3 2 OMBRELLONE", "4 2 -1"}, Elenco(r))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
 End Class
