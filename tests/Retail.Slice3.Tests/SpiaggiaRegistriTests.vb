@@ -107,4 +107,34 @@ Public Class SpiaggiaRegistriTests
         Assert.Equal({"2 2 OMBRELLONE", "3 2 OMBRELLONE", "4 2 -1"}, Elenco(r))
         Assert.Empty(Banco.Messaggi)
     End Sub
+
+    <Fact>
+    Public Sub P08_Stagioni_P07_PrezziDiOmbrelloneECabina()
+        Dim stagione As String = "ESTATE " & _sigla
+        Sala.Dialogo = Sub(f)
+                           For Each s In {stagione, "INVERNO " & _sigla}
+                               Banco.Campo(Of DateTimePicker)(f, "_dtpInizio").Value = Today.AddDays(-1)
+                               Banco.Campo(Of DateTimePicker)(f, "_dtpFine").Value = Today.AddDays(30)
+                               Compila(f, "_bnInserisce", "_txtDescrizione=" & s)
+                           Next
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P08")
+        Sala.Dialogo = Sub(f)
+                           Dim schede = Banco.Campo(Of TabControl)(f, "_tbcOggetti")
+                           For Each t In {"OMB", "CAB"}
+                               schede.SelectedIndex = If(t = "OMB", 0, 1)
+                               Dim combo = Banco.Campo(Of ComboBox)(f, "_cmbStagione" & t)
+                               GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(combo, {EventArgs.Empty})
+                               combo.SelectedIndex = combo.Items.IndexOf(stagione)
+                               Compila(f, "_bnInserisce", "_txtPrezzo" & t & "=" & If(t = "OMB", 12, 8))
+                           Next
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P07")
+        Assert.Equal({"CABINA 8", "OMBRELLONE 12"},
+                     Elenco(Sala.Righe("SELECT l.TIPO, l.PREZZO FROM LISTINI_SPIAGGIA l JOIN STAGIONI s ON s.CODICE = l.CODICESTAGIONE WHERE s.DENOMINAZIONE = @p0 ORDER BY 1", stagione)))
+        Assert.Equal(2, Sala.Righe("SELECT 1 FROM STAGIONI WHERE DENOMINAZIONE LIKE @p0", "% " & _sigla).Rows.Count)
+        Assert.Empty(Banco.Messaggi)
+    End Sub
 End Class
