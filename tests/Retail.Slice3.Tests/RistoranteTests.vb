@@ -130,4 +130,29 @@ Public Class RistoranteTests
         ' the last booking's bill is the till's active one
         Assert.Equal(7002L, _w.SCONTRINO_GetIdContoAttivo())
     End Sub
+
+    <Fact>
+    Public Sub A181_A182_ProgrammazioneDiSaleETavoli()
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T07_Check"))
+        ' an empty room slot opens the room's programming (A181)
+        Sala.Dialogo = Sub(f)
+                           Banco.Campo(Of TextBox)(f, "_txtDescrizione").Text = "TERRAZZA"
+                           Banco.Clic(f, "_bnInserisce")
+                       End Sub
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_GRUPPO02"))
+        ' a tap on an empty place of the room opens a new table's programming (A182)
+        Dim touch = Banco.Campo(Of MapTouch)(Mappa, "_CTRLTouch")
+        For Each t In {"T9", "T10"}
+            Sala.Dialogo = Sub(f)
+                               Banco.Campo(Of TextBox)(f, "_txtNomeTavolo").Text = t
+                               Banco.Clic(f, "_bnInserisce")
+                           End Sub
+            GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(touch, {New MouseEventArgs(MouseButtons.None, 0, If(t = "T9", 35, 245), 35, 0)})
+            Sala.Clic(touch, touch)
+        Next
+        Assert.Equal({"1 SALA", "2 TERRAZZA"}, Sala.Righe("SELECT NUMGRUPPO, DESCRIZIONE FROM MAP_TOUCH_GRUPPI ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1)))
+        Assert.Equal({"T10", "T9"}, Sala.Righe("SELECT NUMEROTAVOLO FROM MAP_TOUCH_PULSANTI WHERE NUMGRUPPO = 2 ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
 End Class
