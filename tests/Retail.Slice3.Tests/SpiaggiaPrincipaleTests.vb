@@ -67,37 +67,48 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
-    Public Sub P03_CalendarioPrenotazioni_DalModelloDellInstallazioneAllEsportazione()
+    Public Sub P03_StampeDellaSpiaggia_DalModelloDellInstallazioneAllEsportazione()
         DuePrenotazioni()
-        Dim pdf As String = Path.Combine(Path.GetTempPath(), "p050-" & _sigla & ".pdf")
+        For Each n In {7, 8}
+            Banco.Sql("INSERT INTO MOVIMENTI_SPIAGGIA (CODICE, DATA, IMPORTO, IMPEGNO) VALUES (@p0, @p1, 30, @p2)", "MOV" & _sigla & n, Now, "IMP" & _sigla & n)
+        Next
+        Dim stampe As New Dictionary(Of String, String)
         Sala.Dialogo = Sub(f)
-                           ' the period starts cleared to today (Cancella), then the bookings calendar
-                           Banco.Clic(f, "_btnCancella")
-                           Banco.Clic(f, "_btnCalendarioPrenotazioni")
-                           Sala.Dialogo = Sub(v)
-                                              CType(v, NuovaReportViewer).EsportazioneReport(pdf)
-                                              v.Close()
-                                          End Sub
-                           Banco.Clic(f, "_btnEsegui")
-                           Dim fine = Now.AddSeconds(20)
-                           While Not File.Exists(pdf) AndAlso Now < fine
-                               Application.DoEvents()
-                               Threading.Thread.Sleep(20)
-                           End While
+                           For Each bottone In {"_btnVendite", "_btnVenditeDettagliate", "_btnSituazioneMappa", "_btnCalendarioPrenotazioni"}
+                               Dim pdf As String = Path.Combine(Path.GetTempPath(), "p050-" & _sigla & bottone & ".pdf")
+                               ' the period starts cleared to today (Cancella), then the report's tab
+                               Banco.Clic(f, "_btnCancella")
+                               Banco.Clic(f, bottone)
+                               Sala.Dialogo = Sub(v)
+                                                  CType(v, NuovaReportViewer).EsportazioneReport(pdf)
+                                                  v.Close()
+                                              End Sub
+                               Banco.Clic(f, "_btnEsegui")
+                               Dim fine = Now.AddSeconds(20)
+                               While Not File.Exists(pdf) AndAlso Now < fine
+                                   Application.DoEvents()
+                                   Threading.Thread.Sleep(20)
+                               End While
+                               Threading.Thread.Sleep(100)
+                               If File.Exists(pdf) Then stampe(bottone) = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf)) : File.Delete(pdf)
+                           Next
                            f.Close()
                        End Sub
         Sala.Tessera(_w, "P03")
-        Try
-            Assert.True(File.Exists(pdf), String.Join(" | ", Banco.Messaggi.Concat(Sala.Finestre)))
-            Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
-            Assert.Contains("Report: PrenotazioneOggetti_NEW", testo)
-            Assert.Contains("OMBRELLONE 907 | Cliente7 " & _sigla, testo)
-            Assert.Contains("OMBRELLONE 908 | Cliente8 " & _sigla, testo)
-            ' the installation folder the template names is the shipped main root, from the run folder
-            Assert.True(Directory.Exists("C:/PROGETTI_RETAIL/MASTER/Reports/Effettivi"))
-        Finally
-            File.Delete(pdf)
-        End Try
+        Assert.Equal(4, stampe.Count)
+        Assert.Contains("Report: VenditeSpiaggia_NEW", stampe("_btnVendite"))
+        Assert.Contains("Report: VenditeDettagliateSpiaggia_NEW", stampe("_btnVenditeDettagliate"))
+        Assert.Contains("Report: Spiaggia_Prenotazioni", stampe("_btnSituazioneMappa"))
+        Assert.Contains("Report: PrenotazioneOggetti_NEW", stampe("_btnCalendarioPrenotazioni"))
+        For Each n In {7, 8}
+            Assert.Contains("IMP" & _sigla & n, stampe("_btnVendite"))
+            Assert.Contains("Cliente" & n & " " & _sigla, stampe("_btnVenditeDettagliate"))
+            Assert.Contains("OMBRELLONE 90" & n & " |  | Cliente" & n & " " & _sigla, stampe("_btnSituazioneMappa"))
+            Assert.Contains("OMBRELLONE 90" & n & " | Cliente" & n & " " & _sigla, stampe("_btnCalendarioPrenotazioni"))
+        Next
+        ' the installation folder the templates name is the shipped main root, from the run folder
+        Assert.True(Directory.Exists("C:/PROGETTI_RETAIL/MASTER/Reports/Effettivi"))
+        Assert.Empty(Banco.Messaggi)
     End Sub
 
     <Fact>
