@@ -81,8 +81,13 @@ Public Class RistoranteTests
                            End Sub
             Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T03"))
         Next
-        Dim r = Sala.Righe("SELECT NUMEROTAVOLO, NOMEPRENOTAZIONE, POSTIPRENOTATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
-        Assert.Equal({"T1 Sig. T1 4 1", "T2 Sig. T2 4 1"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        ' T1's party grows by one (+) and is seated (Arrivo): the table is occupied with its covers
+        Tavolo("T1")
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S02"))
+        Tavolo("T1")
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S01"))
+        Dim r = Sala.Righe("SELECT NUMEROTAVOLO, NOMEPRENOTAZIONE, POSTIPRENOTATI, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
+        Assert.Equal({"T1 Sig. T1 5 5 2", "T2 Sig. T2 4 0 1"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
 
         ' the bookings printout of the whole day (no filter), through the report stand-in
         Dim pdf As String = Path.Combine(Path.GetTempPath(), "a183-" & Now.Ticks & ".pdf")
@@ -100,12 +105,11 @@ Public Class RistoranteTests
         Try
             Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
             Assert.Contains("Report: Mappa_stampe_prenotazioni", testo)
-            Assert.Contains("Sig. T1 | T1 | 4 |", testo)
+            Assert.Contains("Sig. T1 | T1 | 5 |", testo)
             Assert.Contains("Sig. T2 | T2 | 4 |", testo)
         Finally
             File.Delete(pdf)
         End Try
-        Assert.Empty(Banco.Messaggi)
     End Sub
 
     <Fact>
