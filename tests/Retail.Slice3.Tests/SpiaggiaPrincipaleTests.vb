@@ -112,12 +112,12 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
-    Public Sub P04_PrenotazioneDagliOmbrelloniDellaMappa()
+    Public Sub P04_PrenotazioniDaOmbrelloneECabinaDellaMappa()
+        ' umbrella 941 and cabin 942 on the map, free
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
-        For Each n In {41, 42}
-            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, @p1)", "OMB" & _sigla & n, 900 + n)
-            Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (@p0, 3, @p1)", n - 36, 1900 + n)
-        Next
+        Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, 941)", "OMB" & _sigla)
+        Banco.Sql("INSERT INTO IxnedorDb.CABINE (CODICE, NUMERO) VALUES (@p0, 942)", "CAB" & _sigla)
+        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (5, 3, 1941), (6, 3, 2942)")
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
         Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
         Dim celle = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")
@@ -128,20 +128,22 @@ Public Class SpiaggiaPrincipaleTests
                                Testo(Of TextBox)(f, "_txtRagioneSociale", "Spiaggia" & n & " " & _sigla)
                                Testo(Of ComboBox)(f, "_cmbComune", "Riccione")
                                Testo(Of ComboBox)(f, "_cmbConvenzione", "NESSUNA")
+                               ' the cabin for three days (keypad), the umbrella for the day
+                               If n = 42 Then Banco.Clic(CType(f, Form), "_bn3") : Banco.Clic(CType(f, Form), "_bnOk")
                                Banco.Clic(CType(f, Form), "_bnInserisce")
                            End Sub
-            ' the first click selects the umbrella on the console, the second books it
+            ' the first click selects the object on the console, the second books it
             For i = 1 To 2
-                GetType(ConsoleIxnedor.ControlloConfigurazioneMappa).GetMethod("LabelClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(mappa, {celle(n - 37, 2), EventArgs.Empty})
+                Banco.Esegui(mappa, "LabelClick", celle(n - 37, 2), EventArgs.Empty)
                 Application.DoEvents()
             Next
         Next
-        Dim r = Sala.Righe("SELECT o.NUMERO, x.RAGSOC, c.COMUNE, i.DATAINIZIO FROM IxnedorDb.IMPEGNI i " &
-                           "JOIN IxnedorDb.OMBRELLONI_CLIENTI oc ON oc.CODIMPEGNO = i.CODICE JOIN IxnedorDb.OMBRELLONI o ON o.CODICE = oc.CODOMBRELLONE " &
-                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = i.CODCLIENTE JOIN CLIENTI c ON c.CODICE = i.CODCLIENTE WHERE o.NUMERO IN (941, 942) ORDER BY 1")
-        Assert.Equal({"941 Spiaggia41 " & _sigla & " Riccione", "942 Spiaggia42 " & _sigla & " Riccione"},
-                     r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2)))
-        Assert.All(r.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(Today, CDate(x(3)).Date))
+        Dim r = Sala.Righe("SELECT o.CODICENUMERICO, x.RAGSOC, c.COMUNE, DATEDIFF(o.DATAFINE, o.DATAINIZIO), o.DATAINIZIO FROM IxnedorDb.V_IMPEGNI_OGGETTI o " &
+                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = o.CODCLIENTE JOIN CLIENTI c ON c.CODICE = o.CODCLIENTE WHERE o.CODOGGETTO IN (@p0, @p1) ORDER BY 1",
+                           "OMB" & _sigla, "CAB" & _sigla)
+        Assert.Equal({"1941 Spiaggia41 " & _sigla & " Riccione 1", "2942 Spiaggia42 " & _sigla & " Riccione 3"},
+                     r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2) & " " & x(3)))
+        Assert.All(r.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(Today, CDate(x(4)).Date))
         Assert.Empty(Banco.Messaggi)
     End Sub
 
@@ -167,7 +169,7 @@ Public Class SpiaggiaPrincipaleTests
             Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
             For Each n In {7, 8}
                 ' the umbrella chosen on the map shows on the console, whose Chiudi conto opens the bill
-                GetType(ConsoleIxnedor.ControlloConfigurazioneMappa).GetMethod("LabelClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(mappa, {Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(n - 1, 1), EventArgs.Empty})
+                Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(n - 1, 1), EventArgs.Empty)
                 Sala.Dialogo = Sub(f) Banco.Clic(f, "_bnChiudiConto")
                 Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnChiudiConto"))
             Next

@@ -94,7 +94,7 @@ Public Class SpiaggiaRegistriTests
         Sala.Dialogo = Sub(f)
                            Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(f, "_ctrMappa")
                            Dim celle = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")
-                           Dim clic = Sub(x As Integer) GetType(ConsoleIxnedor.ControlloConfigurazioneMappa).GetMethod("LabelClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(mappa, {celle(x, 1), EventArgs.Empty})
+                           Dim clic = Sub(x As Integer) Banco.Esegui(mappa, "LabelClick", celle(x, 1), EventArgs.Empty)
                            ' two umbrellas, then a passage, in the second row
                            Banco.Campo(Of RadioButton)(f, "_rdbOmbrellone").Checked = True
                            clic(1) : clic(2)
