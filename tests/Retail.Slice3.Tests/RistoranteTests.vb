@@ -15,7 +15,7 @@ Public Class RistoranteTests
     Private ReadOnly _kcli As String
     Private ReadOnly _kazi As String
 
-    ''' <summary>Room 1 (SALA) with tables T1 and T2, no bookings.</summary>
+    ''' <summary>Room 1 (SALA) with tables T1, T2 and T3, no bookings.</summary>
     Public Sub New()
         _w = Sala.Principale()
         _kcli = AppParameters.Radice.ToUpper
@@ -24,7 +24,7 @@ Public Class RistoranteTests
             Banco.Sql("DELETE FROM " & t)
         Next
         Banco.Sql("INSERT INTO MAP_TOUCH_GRUPPI (KCLI, KAZI, NUMGRUPPO, DESCRIZIONE, PREDEFINITO) VALUES (@p0, @p1, 1, 'SALA', 1)", _kcli, _kazi)
-        For Each t In {1, 2}
+        For Each t In {1, 2, 3}
             Banco.Sql("INSERT INTO MAP_TOUCH_PULSANTI (KCLI, KAZI, NUMGRUPPO, X, Y, FORMA, POSTI, NUMEROCONTO, NUMEROTAVOLO) VALUES (@p0, @p1, 1, @p2, 1, 0, 4, @p3, @p4)",
                       _kcli, _kazi, t * 4, 5000 + t, "T" & t)
         Next
@@ -86,8 +86,13 @@ Public Class RistoranteTests
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S02"))
         Tavolo("T1")
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S01"))
+        ' T2's reservation moves to T3 (Sposta: source, then destination)
+        For Each t In {"T2", "T3"}
+            Tavolo(t)
+            Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S05"))
+        Next
         Dim r = Sala.Righe("SELECT NUMEROTAVOLO, NOMEPRENOTAZIONE, POSTIPRENOTATI, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
-        Assert.Equal({"T1 Sig. T1 5 5 2", "T2 Sig. T2 4 0 1"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Equal({"T1 Sig. T1 5 5 2", "T3 Sig. T2 4 0 1"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
 
         ' the bookings printout of the whole day (no filter), through the report stand-in
         Dim pdf As String = Path.Combine(Path.GetTempPath(), "a183-" & Now.Ticks & ".pdf")
@@ -106,7 +111,7 @@ Public Class RistoranteTests
             Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
             Assert.Contains("Report: Mappa_stampe_prenotazioni", testo)
             Assert.Contains("Sig. T1 | T1 | 5 |", testo)
-            Assert.Contains("Sig. T2 | T2 | 4 |", testo)
+            Assert.Contains("Sig. T2 | T3 | 4 |", testo)
         Finally
             File.Delete(pdf)
         End Try
