@@ -6708,3 +6708,12 @@ BEGIN
     ORDER BY s.DATAPRENOTAZIONE, s.NUMEROTAVOLO;
 END
 GO
+-- the pre-bills printed for a bill (A180's request and A012 write it: ID the bill, CODPOSTAZIONE
+-- 'COMM' + the bill number, then 1), so a table shows its pre-bill was asked
+CREATE TABLE PRECONTIEMESSI_CONTI (
+    ID BIGINT NOT NULL,
+    CODPOSTAZIONE VARCHAR(10) NOT NULL,
+    STAMPATO BOOL NOT NULL DEFAULT 1,
+    PRIMARY KEY (ID, CODPOSTAZIONE)
+)
+GO

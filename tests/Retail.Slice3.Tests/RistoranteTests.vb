@@ -66,6 +66,19 @@ Public Class RistoranteTests
         Next
         Dim r = Sala.Righe("SELECT NUMEROTAVOLO, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
         Assert.Equal({"T1 3 2", "T2 2 2"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2)))
+        ' T1's bill holds an order line: its pre-bill is asked from the map (Preconto)
+        Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODARTICOLO) VALUES (5001, 'COMM005001', 'ART1')")
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        ' the map's timer shows the table occupied
+        Dim touch = Banco.Campo(Of MapTouch)(Mappa, "_CTRLTouch")
+        Dim fine = Now.AddSeconds(5)
+        While touch.Controls.OfType(Of MapTouch.MapComponent)().First(Function(x) x.LABEL2 = "T1").STATO_TAVOLO <> 2 AndAlso Now < fine
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Tavolo("T1")
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T04"))
+        Assert.Equal({"5001 COMM005001 True"}, Sala.Righe("SELECT * FROM PRECONTIEMESSI_CONTI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
     End Sub
 
     <Fact>
