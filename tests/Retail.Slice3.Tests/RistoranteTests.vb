@@ -40,10 +40,18 @@ Public Class RistoranteTests
         End Get
     End Property
 
-    ''' <summary>The table's button on the map, clicked (selected) as the user taps it.</summary>
-    Private Sub Tavolo(ByVal nome As String)
+    ''' <summary>
+    ''' The table's button on the map, clicked (selected) as the user taps it; with a state, once the
+    ''' map's timer shows it in that state.
+    ''' </summary>
+    Private Sub Tavolo(ByVal nome As String, Optional ByVal stato As Integer = -1)
         Dim touch = Banco.Campo(Of MapTouch)(Mappa, "_CTRLTouch")
-        Dim c = touch.Controls.OfType(Of MapTouch.MapComponent)().FirstOrDefault(Function(x) x.LABEL2 = nome)
+        Dim c As MapTouch.MapComponent = Nothing
+        Dim fine = Now.AddSeconds(5)
+        Do
+            Application.DoEvents()
+            c = touch.Controls.OfType(Of MapTouch.MapComponent)().FirstOrDefault(Function(x) x.LABEL2 = nome)
+        Loop While stato >= 0 AndAlso (c Is Nothing OrElse c.STATO_TAVOLO <> stato) AndAlso Now < fine
         Assert.True(c IsNot Nothing, "no table " & nome & ": " & String.Join(" | ", Banco.Messaggi))
         Sala.Clic(touch, c)
     End Sub
@@ -69,14 +77,7 @@ Public Class RistoranteTests
         ' T1's bill holds an order line: its pre-bill is asked from the map (Preconto)
         Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODARTICOLO) VALUES (5001, 'COMM005001', 'ART1')")
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
-        ' the map's timer shows the table occupied
-        Dim touch = Banco.Campo(Of MapTouch)(Mappa, "_CTRLTouch")
-        Dim fine = Now.AddSeconds(5)
-        While touch.Controls.OfType(Of MapTouch.MapComponent)().First(Function(x) x.LABEL2 = "T1").STATO_TAVOLO <> 2 AndAlso Now < fine
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Tavolo("T1")
+        Tavolo("T1", 2)
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T04"))
         Assert.Equal({"5001 COMM005001 True"}, Sala.Righe("SELECT * FROM PRECONTIEMESSI_CONTI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
     End Sub
@@ -95,13 +96,13 @@ Public Class RistoranteTests
             Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T03"))
         Next
         ' T1's party grows by one (+) and is seated (Arrivo): the table is occupied with its covers
-        Tavolo("T1")
+        Tavolo("T1", 1)
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S02"))
-        Tavolo("T1")
+        Tavolo("T1", 1)
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S01"))
         ' T2's reservation moves to T3 (Sposta: source, then destination)
         For Each t In {"T2", "T3"}
-            Tavolo(t)
+            Tavolo(t, If(t = "T2", 1, 0))
             Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S05"))
         Next
         Dim r = Sala.Righe("SELECT NUMEROTAVOLO, NOMEPRENOTAZIONE, POSTIPRENOTATI, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
