@@ -1,0 +1,181 @@
+Imports System.IO
+Imports System.Text
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' The restaurant table map (A180 on the main window, button T01) and its reservations and
+''' take-away bookings, logged in behind the licence check with the restaurant module on.
+''' </summary>
+Public Class RistoranteTests
+    Implements IDisposable
+
+    Private ReadOnly _w As A010_Principale
+    Private ReadOnly _kcli As String
+    Private ReadOnly _kazi As String
+
+    ''' <summary>Room 1 (SALA) with tables T1, T2 and T3, no bookings.</summary>
+    Public Sub New()
+        _w = Sala.Principale()
+        _kcli = AppParameters.Radice.ToUpper
+        _kazi = AppParameters.Azienda.ToUpper
+        For Each t In {"MAP_STATO_TAVOLI", "MAP_TOUCH_PULSANTI", "MAP_TOUCH_GRUPPI", "MAP_TAVOLI_UNITI"}
+            Banco.Sql("DELETE FROM " & t)
+        Next
+        Banco.Sql("INSERT INTO MAP_TOUCH_GRUPPI (KCLI, KAZI, NUMGRUPPO, DESCRIZIONE, PREDEFINITO) VALUES (@p0, @p1, 1, 'SALA', 1)", _kcli, _kazi)
+        For Each t In {1, 2, 3}
+            Banco.Sql("INSERT INTO MAP_TOUCH_PULSANTI (KCLI, KAZI, NUMGRUPPO, X, Y, FORMA, POSTI, NUMEROCONTO, NUMEROTAVOLO) VALUES (@p0, @p1, 1, @p2, 1, 0, 4, @p3, @p4)",
+                      _kcli, _kazi, t * 4, 5000 + t, "T" & t)
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _w.Dispose()
+    End Sub
+
+    Private ReadOnly Property Mappa As A180_MapTouch
+        Get
+            Return Banco.Campo(Of A180_MapTouch)(_w, "A180_MapTouch1")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The table's button on the map, clicked (selected) as the user taps it; with a state, once the
+    ''' map's timer shows it in that state.
+    ''' </summary>
+    Private Sub Tavolo(ByVal nome As String, Optional ByVal stato As Integer = -1)
+        Dim touch = Banco.Campo(Of MapTouch)(Mappa, "_CTRLTouch")
+        Dim c As MapTouch.MapComponent = Nothing
+        Dim fine = Now.AddSeconds(5)
+        Do
+            Application.DoEvents()
+            c = touch.Controls.OfType(Of MapTouch.MapComponent)().FirstOrDefault(Function(x) x.LABEL2 = nome)
+        Loop While stato >= 0 AndAlso (c Is Nothing OrElse c.STATO_TAVOLO <> stato) AndAlso Now < fine
+        Assert.True(c IsNot Nothing, "no table " & nome & ": " & String.Join(" | ", Banco.Messaggi))
+        Sala.Clic(touch, c)
+    End Sub
+
+    <Fact>
+    Public Sub A180_OccupaITavoliConICopertiEApreIlConto()
+        For Each t In {"T1", "T2"}
+            Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+            Assert.True(Mappa.Visible)
+            Tavolo(t)
+            ' Occupa: the keypad asks the covers
+            Sala.Dialogo = Sub(k)
+                               Banco.Clic(k, If(t = "T1", "_btn3", "_btn2"))
+                               Banco.Clic(k, "_btnInvio")
+                           End Sub
+            Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S04"))
+            ' the map hands the table's bill to the till and closes
+            Assert.False(Mappa.Visible, String.Join(" | ", Banco.Messaggi.Concat(Sala.Finestre)))
+            Assert.Equal(If(t = "T1", 5001L, 5002L), _w.SCONTRINO_GetIdContoAttivo())
+        Next
+        Dim r = Sala.Righe("SELECT NUMEROTAVOLO, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
+        Assert.Equal({"T1 3 2", "T2 2 2"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2)))
+        ' T1's bill holds an order line: its pre-bill is asked from the map (Preconto)
+        Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODARTICOLO) VALUES (5001, 'COMM005001', 'ART1')")
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        Tavolo("T1", 2)
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T04"))
+        Assert.Equal({"5001 COMM005001 True"}, Sala.Righe("SELECT * FROM PRECONTIEMESSI_CONTI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+    End Sub
+
+    <Fact>
+    Public Sub A183_PrenotazioniDeiTavoliEStampa()
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        For Each t In {"T1", "T2"}
+            Tavolo(t)
+            Sala.Dialogo = Sub(f)
+                               ' name and party as the keyboard and keypad give them
+                               Banco.Campo(Of Label)(f, "_lblNomePrenotazione").Text = "Sig. " & t
+                               Banco.Campo(Of Label)(f, "_lblPersone").Text = "4"
+                               Banco.Clic(f, "_btnInserisciPrenotazione")
+                           End Sub
+            Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T03"))
+        Next
+        ' T1's party grows by one (+) and is seated (Arrivo): the table is occupied with its covers
+        Tavolo("T1", 1)
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S02"))
+        Tavolo("T1", 1)
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S01"))
+        ' T2's reservation moves to T3 (Sposta: source, then destination)
+        For Each t In {"T2", "T3"}
+            Tavolo(t, If(t = "T2", 1, 0))
+            Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S05"))
+        Next
+        Dim r = Sala.Righe("SELECT NUMEROTAVOLO, NOMEPRENOTAZIONE, POSTIPRENOTATI, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI ORDER BY 1")
+        Assert.Equal({"T1 Sig. T1 5 5 2", "T3 Sig. T2 4 0 1"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+
+        ' the bookings printout of the whole day (no filter), through the report stand-in
+        Dim pdf As String = Path.Combine(Path.GetTempPath(), "a183-" & Now.Ticks & ".pdf")
+        Sala.Dialogo = Sub(f)
+                           Banco.Campo(Of RadioButton)(f, "_rb_prenotazioni").Checked = True
+                           Banco.Campo(Of RadioButton)(f, "_rdbNessunFiltro").Checked = True
+                           Sala.Dialogo = Sub(v)
+                                              CType(v, NuovaReportViewer).EsportazioneReport(pdf)
+                                              v.Close()
+                                          End Sub
+                           Banco.Clic(f, "_bn_Anteprima")
+                           f.Close()
+                       End Sub
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T03"))
+        Try
+            Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+            Assert.Contains("Report: Mappa_stampe_prenotazioni", testo)
+            Assert.Contains("Sig. T1 | T1 | 5 |", testo)
+            Assert.Contains("Sig. T2 | T3 | 4 |", testo)
+        Finally
+            File.Delete(pdf)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A184_PrenotazioniDAsporto()
+        Banco.Sql("DELETE FROM MAP_ASPORTO")
+        Dim messaggi As String() = Nothing
+        For Each nome In {"Neri", "Gialli", ""}
+            Sala.Dialogo = Sub(f)
+                               Banco.Campo(Of Label)(f, "_lblNomePrenotazione").Text = nome
+                               Banco.Clic(f, "_btnInserisci")
+                               ' a booking with no name is refused, and the window stays open
+                               If nome = "" Then
+                                   messaggi = Banco.Messaggi.ToArray()
+                                   f.Close()
+                               End If
+                           End Sub
+            Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X08"))
+        Next
+        Dim r = Sala.Righe("SELECT NOMEPRENOTAZIONE, NUMEROCONTO FROM MAP_ASPORTO ORDER BY NUMEROCONTO")
+        Assert.Equal({"Neri 7001", "Gialli 7002"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1)))
+        Assert.Equal({"Inserire il nome di chi prenota"}, messaggi)
+        ' the last booking's bill is the till's active one
+        Assert.Equal(7002L, _w.SCONTRINO_GetIdContoAttivo())
+    End Sub
+
+    <Fact>
+    Public Sub A181_A182_ProgrammazioneDiSaleETavoli()
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T07_Check"))
+        ' an empty room slot opens the room's programming (A181)
+        Sala.Dialogo = Sub(f)
+                           Banco.Campo(Of TextBox)(f, "_txtDescrizione").Text = "TERRAZZA"
+                           Banco.Clic(f, "_bnInserisce")
+                       End Sub
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_GRUPPO02"))
+        ' a tap on an empty place of the room opens a new table's programming (A182)
+        Dim touch = Banco.Campo(Of MapTouch)(Mappa, "_CTRLTouch")
+        For Each t In {"T9", "T10"}
+            Sala.Dialogo = Sub(f)
+                               Banco.Campo(Of TextBox)(f, "_txtNomeTavolo").Text = t
+                               Banco.Clic(f, "_bnInserisce")
+                           End Sub
+            GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(touch, {New MouseEventArgs(MouseButtons.None, 0, If(t = "T9", 35, 245), 35, 0)})
+            Sala.Clic(touch, touch)
+        Next
+        Assert.Equal({"1 SALA", "2 TERRAZZA"}, Sala.Righe("SELECT NUMGRUPPO, DESCRIZIONE FROM MAP_TOUCH_GRUPPI ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1)))
+        Assert.Equal({"T10", "T9"}, Sala.Righe("SELECT NUMEROTAVOLO FROM MAP_TOUCH_PULSANTI WHERE NUMGRUPPO = 2 ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+End Class

@@ -1,0 +1,185 @@
+Imports System.IO
+Imports System.Text
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' The beach jobs from the main window (section X02, tiles P01-P11), logged in behind the licence
+''' check with the beach module on; results read back from the database.
+''' </summary>
+Public Class SpiaggiaPrincipaleTests
+    Implements IDisposable
+
+    Private ReadOnly _w As A010_Principale = Sala.Principale()
+    Private ReadOnly _sigla As String = (Now.Ticks Mod 100000000L).ToString()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _w.Dispose()
+    End Sub
+
+    Private Shared Function Testo(Of T As Control)(ByVal f As Form, ByVal nome As String, ByVal valore As String) As T
+        Dim c = Banco.Campo(Of T)(f, nome)
+        c.Text = valore
+        Return c
+    End Function
+
+    <Fact>
+    Public Sub P01_ClientiInseritiDallaSpiaggia()
+        Dim messaggi As String() = Nothing
+        Sala.Dialogo = Sub(f)
+                           For Each nome In {"Rossi", "Verdi"}
+                               Testo(Of TextBox)(f, "_txtNome", "Mario")
+                               Testo(Of TextBox)(f, "_txtCognome", nome)
+                               Testo(Of TextBox)(f, "_txtRagioneSociale", nome & " " & _sigla)
+                               Testo(Of TextBox)(f, "_txtCellulare2", "333")
+                               Testo(Of ComboBox)(f, "_cmbComune", "Rimini")
+                               Testo(Of ComboBox)(f, "_cmbConvenzione", "NESSUNA")
+                               Banco.Clic(CType(f, Form), "_bnInserisce")
+                           Next
+                           ' a customer with no name is refused with its message
+                           Testo(Of TextBox)(f, "_txtRagioneSociale", "Bianchi " & _sigla)
+                           Banco.Clic(CType(f, Form), "_bnInserisce")
+                           messaggi = Banco.Messaggi.ToArray()
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P01")
+        Dim r = Sala.Righe("SELECT c.DENOMINAZIONE, c.COMUNE, c.CELLULARE2, c.CODCONVENZIONE, x.RAGSOC FROM CLIENTI c " &
+                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = c.CODICE WHERE c.DENOMINAZIONE LIKE @p0 ORDER BY 1", "% " & _sigla)
+        Assert.Equal({"Rossi " & _sigla, "Verdi " & _sigla}, r.Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
+        Assert.All(r.Rows.Cast(Of DataRow), Sub(x)
+                                                 Assert.Equal("Rimini|333|CONV00000000000", x(1) & "|" & x(2) & "|" & x(3))
+                                                 Assert.Equal(x(0), x(4))
+                                             End Sub)
+        Assert.Equal({_DG("06050511")}, messaggi)
+    End Sub
+
+    ''' <summary>Umbrellas 907 and 908 booked from today by two customers (IxnedorDb, as the map shows them).</summary>
+    Private Sub DuePrenotazioni()
+        For Each n In {7, 8}
+            Dim c = "CL" & _sigla & n
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, @p1)", "OMB" & _sigla & n, 900 + n)
+            Banco.Sql("INSERT INTO IxnedorDb.CLIENTI (CODICE, RAGSOC) VALUES (@p0, @p1)", c, "Cliente" & n & " " & _sigla)
+            Banco.Sql("INSERT INTO IxnedorDb.IMPEGNI (CODICE, CODCLIENTE, DATAINIZIO, DATAFINE, STATO) VALUES (@p0, @p1, @p2, @p3, 0)",
+                      "IMP" & _sigla & n, c, Today, Today.AddDays(3))
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI_CLIENTI (CODIMPEGNO, CODOMBRELLONE) VALUES (@p0, @p1)", "IMP" & _sigla & n, "OMB" & _sigla & n)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub P03_StampeDellaSpiaggia_DalModelloDellInstallazioneAllEsportazione()
+        DuePrenotazioni()
+        For Each n In {7, 8}
+            Banco.Sql("INSERT INTO MOVIMENTI_SPIAGGIA (CODICE, DATA, IMPORTO, IMPEGNO) VALUES (@p0, @p1, 30, @p2)", "MOV" & _sigla & n, Now, "IMP" & _sigla & n)
+        Next
+        Dim stampe As New Dictionary(Of String, String)
+        Sala.Dialogo = Sub(f)
+                           For Each bottone In {"_btnVendite", "_btnVenditeDettagliate", "_btnSituazioneMappa", "_btnCalendarioPrenotazioni"}
+                               Dim pdf As String = Path.Combine(Path.GetTempPath(), "p050-" & _sigla & bottone & ".pdf")
+                               ' the period starts cleared to today (Cancella), then the report's tab
+                               Banco.Clic(f, "_btnCancella")
+                               Banco.Clic(f, bottone)
+                               Sala.Dialogo = Sub(v)
+                                                  CType(v, NuovaReportViewer).EsportazioneReport(pdf)
+                                                  v.Close()
+                                              End Sub
+                               Banco.Clic(f, "_btnEsegui")
+                               Dim fine = Now.AddSeconds(20)
+                               While Not File.Exists(pdf) AndAlso Now < fine
+                                   Application.DoEvents()
+                                   Threading.Thread.Sleep(20)
+                               End While
+                               Threading.Thread.Sleep(100)
+                               If File.Exists(pdf) Then stampe(bottone) = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf)) : File.Delete(pdf)
+                           Next
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P03")
+        Assert.Equal(4, stampe.Count)
+        Assert.Contains("Report: VenditeSpiaggia_NEW", stampe("_btnVendite"))
+        Assert.Contains("Report: VenditeDettagliateSpiaggia_NEW", stampe("_btnVenditeDettagliate"))
+        Assert.Contains("Report: Spiaggia_Prenotazioni", stampe("_btnSituazioneMappa"))
+        Assert.Contains("Report: PrenotazioneOggetti_NEW", stampe("_btnCalendarioPrenotazioni"))
+        For Each n In {7, 8}
+            Assert.Contains("IMP" & _sigla & n, stampe("_btnVendite"))
+            Assert.Contains("Cliente" & n & " " & _sigla, stampe("_btnVenditeDettagliate"))
+            Assert.Contains("OMBRELLONE 90" & n & " |  | Cliente" & n & " " & _sigla, stampe("_btnSituazioneMappa"))
+            Assert.Contains("OMBRELLONE 90" & n & " | Cliente" & n & " " & _sigla, stampe("_btnCalendarioPrenotazioni"))
+        Next
+        ' the installation folder the templates name is the shipped main root, from the run folder
+        Assert.True(Directory.Exists("C:/PROGETTI_RETAIL/MASTER/Reports/Effettivi"))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P04_PrenotazioniDaOmbrelloneECabinaDellaMappa()
+        ' umbrella 941 and cabin 942 on the map, free
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, 941)", "OMB" & _sigla)
+        Banco.Sql("INSERT INTO IxnedorDb.CABINE (CODICE, NUMERO) VALUES (@p0, 942)", "CAB" & _sigla)
+        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (5, 3, 1941), (6, 3, 2942)")
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+        Dim celle = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")
+        For Each n In {41, 42}
+            Sala.Dialogo = Sub(f)
+                               Testo(Of TextBox)(f, "_txtNome", "Anna")
+                               Testo(Of TextBox)(f, "_txtCognome", "Spiaggia" & n)
+                               Testo(Of TextBox)(f, "_txtRagioneSociale", "Spiaggia" & n & " " & _sigla)
+                               Testo(Of ComboBox)(f, "_cmbComune", "Riccione")
+                               Testo(Of ComboBox)(f, "_cmbConvenzione", "NESSUNA")
+                               ' the cabin for three days (keypad), the umbrella for the day
+                               If n = 42 Then Banco.Clic(CType(f, Form), "_bn3") : Banco.Clic(CType(f, Form), "_bnOk")
+                               Banco.Clic(CType(f, Form), "_bnInserisce")
+                           End Sub
+            ' the first click selects the object on the console, the second books it
+            For i = 1 To 2
+                Banco.Esegui(mappa, "LabelClick", celle(n - 37, 2), EventArgs.Empty)
+                Application.DoEvents()
+            Next
+        Next
+        Dim r = Sala.Righe("SELECT o.CODICENUMERICO, x.RAGSOC, c.COMUNE, DATEDIFF(o.DATAFINE, o.DATAINIZIO), o.DATAINIZIO FROM IxnedorDb.V_IMPEGNI_OGGETTI o " &
+                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = o.CODCLIENTE JOIN CLIENTI c ON c.CODICE = o.CODCLIENTE WHERE o.CODOGGETTO IN (@p0, @p1) ORDER BY 1",
+                           "OMB" & _sigla, "CAB" & _sigla)
+        Assert.Equal({"1941 Spiaggia41 " & _sigla & " Riccione 1", "2942 Spiaggia42 " & _sigla & " Riccione 3"},
+                     r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2) & " " & x(3)))
+        Assert.All(r.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(Today, CDate(x(4)).Date))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact(Skip:="needs Z010's booking look-up procedures (SP_SELECT_FULL_IMPEGNO_FROM_CODICE...), the masterdata branch")>
+    Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante()
+        DuePrenotazioni()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE FROM LISTINI_SPIAGGIA")
+        Banco.Sql("DELETE FROM STAGIONI")
+        Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) VALUES ('ST" & _sigla & "', 'ESTATE', @p0, @p1)", Today.AddDays(-10), Today.AddDays(30))
+        Banco.Sql("INSERT INTO LISTINI_SPIAGGIA (TIPO, CODICESTAGIONE, RIFERIMENTO, PREZZO) VALUES ('OMBRELLONE', 'ST" & _sigla & "', '1', 10)")
+        For Each n In {7, 8}
+            Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (@p0, 2, @p1)", n, 1900 + n)
+        Next
+        ' the receipt printer: a system printer of the stand-in (a folder of its spool)
+        Dim stampante As String = "IXNEDOR" & _sigla
+        Dim spool As String = Path.Combine(If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool"), stampante)
+        Directory.CreateDirectory(spool)
+        Libreria_Impostazioni._VG_IXNEDOR_Printer = stampante
+        Try
+            Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+            Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+            Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
+            For Each n In {7, 8}
+                ' the umbrella chosen on the map shows on the console, whose Chiudi conto opens the bill
+                Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(n - 1, 1), EventArgs.Empty)
+                Sala.Dialogo = Sub(f) Banco.Clic(f, "_bnChiudiConto")
+                Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnChiudiConto"))
+            Next
+            Dim r = Sala.Righe("SELECT IMPEGNO, IMPORTO FROM MOVIMENTI_SPIAGGIA WHERE IMPEGNO LIKE @p0 ORDER BY 1", "IMP" & _sigla & "%")
+            Assert.Equal({"IMP" & _sigla & "7 30", "IMP" & _sigla & "8 30"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1)))
+            Assert.Equal(2, Directory.GetFiles(spool, "*.ps").Length)
+            Assert.Empty(Banco.Messaggi)
+        Finally
+            Libreria_Impostazioni._VG_IXNEDOR_Printer = ""
+            Directory.Delete(spool, True)
+        End Try
+    End Sub
+End Class

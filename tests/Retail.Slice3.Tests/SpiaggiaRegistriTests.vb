@@ -1,0 +1,140 @@
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' The beach registers from the main window's beach section (tiles P06, P07/P08, P09, P10, P11),
+''' behind the licence check; what each saves is read back from the database.
+''' </summary>
+Public Class SpiaggiaRegistriTests
+    Implements IDisposable
+
+    Private ReadOnly _w As A010_Principale = Sala.Principale()
+    Private ReadOnly _sigla As String = (Now.Ticks Mod 1000000L).ToString()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _w.Dispose()
+    End Sub
+
+    ''' <summary>Fills the window's text boxes (name=text) and clicks the button.</summary>
+    Private Shared Sub Compila(ByVal f As Form, ByVal bottone As String, ParamArray campi() As String)
+        For Each c In campi
+            Banco.Campo(Of Control)(f, c.Split("="c)(0)).Text = c.Substring(c.IndexOf("="c) + 1)
+        Next
+        Banco.Clic(f, bottone)
+    End Sub
+
+    Private Shared Function Elenco(ByVal t As DataTable) As String()
+        Return t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub P09_OmbrelloniECabine_ENumeroNonNumericoRifiutato()
+        Dim messaggi As String() = Nothing
+        Sala.Dialogo = Sub(f)
+                           Dim schede = Banco.Campo(Of TabControl)(f, "_tabOggetti")
+                           Compila(f, "_bnInserisce", "_txtDescrizioneOmb=OMB " & _sigla, "_txtNumeroOmb=" & (500 + _sigla Mod 400))
+                           schede.SelectedIndex = 1
+                           Compila(f, "_bnInserisce", "_txtDescrizioneCab=CAB " & _sigla, "_txtNumeroCab=" & (500 + _sigla Mod 400))
+                           Compila(f, "_bnInserisce", "_txtDescrizioneCab=CAB X", "_txtNumeroCab=dieci")
+                           messaggi = Banco.Messaggi.ToArray()
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P09")
+        Assert.Equal({"OMB " & _sigla & " " & (500 + _sigla Mod 400), "CAB " & _sigla & " " & (500 + _sigla Mod 400)},
+                     Elenco(Sala.Righe("SELECT DESCRIZIONE, NUMERO FROM IxnedorDb.OMBRELLONI WHERE DESCRIZIONE = @p0 UNION ALL " &
+                                       "SELECT DESCRIZIONE, NUMERO FROM IxnedorDb.CABINE WHERE DESCRIZIONE = @p1", "OMB " & _sigla, "CAB " & _sigla)))
+        Assert.Equal({_DG("06100539")}, messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P10_Accessori()
+        Sala.Dialogo = Sub(f)
+                           Compila(f, "_bnInserisce", "_txtDescrizione=Lettino " & _sigla, "_txtCodice=L" & _sigla)
+                           Compila(f, "_bnInserisce", "_txtDescrizione=Sdraio " & _sigla, "_txtCodice=S" & _sigla)
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P10")
+        Assert.Equal({"Lettino " & _sigla & " L" & _sigla, "Sdraio " & _sigla & " S" & _sigla},
+                     Elenco(Sala.Righe("SELECT DENOMINAZIONE, CODICEACCESSORIO FROM IxnedorDb.ACCESSORI WHERE DENOMINAZIONE LIKE @p0 ORDER BY 1", "% " & _sigla)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P11_Convenzioni()
+        Sala.Dialogo = Sub(f)
+                           For Each c In {"HOTEL", "CRAL"}
+                               Compila(f, "_bnInserisce", "_txtDescrizione=" & c & " " & _sigla, "_txtSconto=5", "_txtAliqSconto=10",
+                                       "_txtMaggiorazione=0", "_txtAliqMaggiorazione=0", "_txtAllInclusive=0")
+                           Next
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P11")
+        Assert.Equal({"CRAL " & _sigla & " 5 10", "HOTEL " & _sigla & " 5 10"},
+                     Elenco(Sala.Righe("SELECT DENOMINAZIONE, SCONTO, ALIQUOTASCONTO FROM CONVENZIONI WHERE DENOMINAZIONE LIKE @p0 ORDER BY 1", "% " & _sigla)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P06_IntestazioneDelloStabilimento()
+        Sala.Dialogo = Sub(f) Compila(f, "_bnInserisce", "_txtNomeBagno=Bagno " & _sigla, "_txtCitta=Rimini", "_txtProvincia=RN",
+                                      "_txtBagnino=Mario", "_txtTelefono=0541")
+        Sala.Tessera(_w, "P06")
+        Assert.Equal({"Bagno " & _sigla & " Rimini RN Mario 0541"},
+                     Elenco(Sala.Righe("SELECT NOMEBAGNO, CITTA, PROVINCIA, BAGNINO, TELEFONO FROM IxnedorDb.INTESTAZIONE_SPIAGGIA")))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P05_DisposizioneDellaMappa()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        For Each n In {1, 2}
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, @p1)", "M" & _sigla & n, 980 + n)
+        Next
+        Sala.Dialogo = Sub(f)
+                           Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(f, "_ctrMappa")
+                           Dim celle = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")
+                           Dim clic = Sub(x As Integer) Banco.Esegui(mappa, "LabelClick", celle(x, 1), EventArgs.Empty)
+                           ' two umbrellas, then a passage, in the second row
+                           Banco.Campo(Of RadioButton)(f, "_rdbOmbrellone").Checked = True
+                           clic(1) : clic(2)
+                           Banco.Campo(Of RadioButton)(f, "_rdbStrada").Checked = True
+                           clic(3)
+                           Banco.Clic(f, "_bnSalva")
+                       End Sub
+        Sala.Tessera(_w, "P05")
+        Dim r = Sala.Righe("SELECT COLONNA, RIGA, CASE WHEN CODICEOGGETTO BETWEEN 1001 AND 1999 THEN 'OMBRELLONE' ELSE CODICEOGGETTO END FROM IxnedorDb.MAPPE ORDER BY 1")
+        Assert.Equal({"2 2 OMBRELLONE", "3 2 OMBRELLONE", "4 2 -1"}, Elenco(r))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P08_Stagioni_P07_PrezziDiOmbrelloneECabina()
+        Dim stagione As String = "ESTATE " & _sigla
+        Sala.Dialogo = Sub(f)
+                           For Each s In {stagione, "INVERNO " & _sigla}
+                               Banco.Campo(Of DateTimePicker)(f, "_dtpInizio").Value = Today.AddDays(-1)
+                               Banco.Campo(Of DateTimePicker)(f, "_dtpFine").Value = Today.AddDays(30)
+                               Compila(f, "_bnInserisce", "_txtDescrizione=" & s)
+                           Next
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P08")
+        Sala.Dialogo = Sub(f)
+                           Dim schede = Banco.Campo(Of TabControl)(f, "_tbcOggetti")
+                           For Each t In {"OMB", "CAB"}
+                               schede.SelectedIndex = If(t = "OMB", 0, 1)
+                               Dim combo = Banco.Campo(Of ComboBox)(f, "_cmbStagione" & t)
+                               GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(combo, {EventArgs.Empty})
+                               combo.SelectedIndex = combo.Items.IndexOf(stagione)
+                               Compila(f, "_bnInserisce", "_txtPrezzo" & t & "=" & If(t = "OMB", 12, 8))
+                           Next
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P07")
+        Assert.Equal({"CABINA 8", "OMBRELLONE 12"},
+                     Elenco(Sala.Righe("SELECT l.TIPO, l.PREZZO FROM LISTINI_SPIAGGIA l JOIN STAGIONI s ON s.CODICE = l.CODICESTAGIONE WHERE s.DENOMINAZIONE = @p0 ORDER BY 1", stagione)))
+        Assert.Equal(2, Sala.Righe("SELECT 1 FROM STAGIONI WHERE DENOMINAZIONE LIKE @p0", "% " & _sigla).Rows.Count)
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+End Class
