@@ -326,6 +326,7 @@ Public Class A060_Banche
                     _binage = True
                 End If
                 _bnInserisce.Text = _DG("00120510")
+                _bnElimina.Enabled = True
                 _bnAnnulla.Text = _DG("00120511")
             Catch ex As Exception
                 MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)

@@ -285,6 +285,7 @@ Public Class A064_Comuni
                     ' Loading a town switches the captions. These texts must stay consistent with
                     ' the ones _bnInserisce_Click compares against, or saving will do nothing.
                     _bnInserisce.Text = _DG("00160501")
+                    _bnElimina.Enabled = True
                     _bnAnnulla.Text = _DG("00160502")
                 End If
 

@@ -22,6 +22,7 @@ Public Class A065_Agenzie
                 ' Loading a branch changes both captions. This caption is what decides the action
                 ' taken by _bnInserisce_Click.
                 _bnInserisce.Text = _DG("00020507")
+                _bnElimina.Enabled = True
                 _bnAnnulla.Text = _DG("00020508")
             Catch ex As Exception
                 Dim err As String

@@ -1,0 +1,263 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Reflection
+Imports System.Text
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Retail
+Imports Xunit
+
+''' <summary>
+''' Registry screens A040-A090 of the panels PERSONE, ANAGRAFICHESECONDARIE, EDICOLA, SETTAGGI and
+''' STAMPE, set up as Main sets up after the licence check and opened as A010_Principale's tiles
+''' open them. Records are loaded into a form as the search (Z010) hands them back: the setter of
+''' the form's property, with the row read from the database. A timer answers the message boxes
+''' (OK / yes) and keeps their texts.
+''' </summary>
+Public Class RegistriTests
+    Implements IDisposable
+
+    Private ReadOnly _messaggi As New List(Of String)
+    Private ReadOnly _timer As New Timer With {.Interval = 50}
+    Private Shared _pronto As Boolean
+
+    Public Sub New()
+        If Not _pronto Then
+            Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(RegistriTests).Assembly.Location))
+            While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
+                dir = dir.Parent
+            End While
+            Dim run As String = Path.Combine(dir.FullName, "006_Retail", "src", "bin", "Debug")
+            Environment.CurrentDirectory = run
+            AppParameters.Initialize()
+            Libreria_Impostazioni._VG_startupPath = run & "\"
+            Libreria_Impostazioni._VG_mainRoot = Path.Combine(dir.FullName, "006_Retail", "src") & "\"
+            Libreria_Impostazioni.InizializzaVariabiliGlobali(Libreria_Impostazioni._VG_mainRoot & "Configs\Impostazioni.xml")
+            Libreria_Impostazioni._VG_UTENTE_codice = "OPE0000000000001"
+            _pronto = True
+        End If
+        AddHandler _timer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
+                                            _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
+                                            f.DialogResult = DialogResult.OK
+                                        End If
+                                    Next
+                                End Sub
+        _timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Dispose()
+    End Sub
+
+    Private Shared Function Campo(ByVal o As Object, ByVal nome As String) As Object
+        Dim t As Type = o.GetType()
+        While t IsNot Nothing
+            Dim f = t.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+            If f IsNot Nothing Then Return f.GetValue(o)
+            Dim p = t.GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+            If p IsNot Nothing AndAlso p.CanRead Then Return p.GetValue(o)
+            t = t.BaseType
+        End While
+        Throw New MissingFieldException(o.GetType().Name, nome)
+    End Function
+
+    Private Shared Sub Scrivi(ByVal f As Form, ByVal ParamArray coppie() As String)
+        For i As Integer = 0 To coppie.Length - 1 Step 2
+            CType(Campo(f, coppie(i)), Control).Text = coppie(i + 1)
+        Next
+    End Sub
+
+    Private Shared Sub Clic(ByVal f As Form, ByVal bottone As String)
+        CType(Campo(f, bottone), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Valore(ByVal sql As String, ParamArray valori() As Object) As Object
+        Using cn As New SqlConnection(GestioneDB.getStringConnection())
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i As Integer = 0 To valori.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valori(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The record as the search hands it to a form's property: each field of the structure takes
+    ''' the column of the same name ("" where the row has none).
+    ''' </summary>
+    Private Shared Function Record(Of T As Structure)(ByVal sql As String, ParamArray valori() As Object) As T
+        ' a ValueType, not an Object: VB copies a boxed structure passed as Object
+        Dim r As ValueType = New T()
+        Using cn As New SqlConnection(GestioneDB.getStringConnection())
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i As Integer = 0 To valori.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valori(i))
+                Next
+                Using rd = cmd.ExecuteReader()
+                    Assert.True(rd.Read(), sql)
+                    Dim colonne = Enumerable.Range(0, rd.FieldCount).ToDictionary(Function(i) rd.GetName(i).ToUpper(), Function(i) rd(i))
+                    For Each fi In GetType(T).GetFields()
+                        Dim v As Object = Nothing
+                        colonne.TryGetValue(fi.Name.ToUpper(), v)
+                        If fi.FieldType Is GetType(Boolean) Then
+                            fi.SetValue(r, v IsNot Nothing AndAlso CBool(v))
+                        ElseIf fi.FieldType Is GetType(String) Then
+                            fi.SetValue(r, If(v Is Nothing OrElse IsDBNull(v), "", CStr(v)))
+                        End If
+                    Next
+                End Using
+            End Using
+        End Using
+        Return CType(r, T)
+    End Function
+
+    Private Shared Function Unico(ByVal prefisso As String) As String
+        Return prefisso & " " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+    End Function
+
+    ''' <summary>Codes of the named rows, in the order of the names.</summary>
+    Private Shared Function Codici(ByVal tabella As String, ByVal ParamArray nomi() As String) As String()
+        Return nomi.Select(Function(n) CStr(Valore("SELECT CODICE FROM " & tabella & " WHERE DENOMINAZIONE = @p0", n))).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Carriers (C04): two carriers added, the first changed, the second deleted; a tariff that is
+    ''' not a number is refused with its message and nothing is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub Vettori_InserisceModificaElimina()
+        Dim a = Unico("VETTORE"), b = Unico("VETTORE")
+        Using f As New A044_Vettori(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenominazione", a, "_txtTariffaVettore", "2") : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenominazione", b) : Clic(f, "_bnInserisce")
+            Dim c = Codici("VETTORI", a, b)
+            f.Vettore = Record(Of Values.Vettore)("SELECT * FROM VETTORI WHERE CODICE = @p0", c(0))
+            Scrivi(f, "_txtVia", "VIA ROMA 1") : Clic(f, "_bnInserisce")
+            f.Vettore = Record(Of Values.Vettore)("SELECT * FROM VETTORI WHERE CODICE = @p0", c(1))
+            Clic(f, "_bnElimina")
+            Assert.Equal("VIA ROMA 1 2 0", CStr(Valore("SELECT CONCAT(VIA, ' ', TARIFFAVETTORE, ' ', ELIMINATO) FROM VETTORI WHERE CODICE = @p0", c(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM VETTORI WHERE CODICE = @p0", c(1))))
+            Assert.Empty(_messaggi)
+
+            Dim d = Unico("VETTORE")
+            Scrivi(f, "_txtDenominazione", d, "_txtTariffaVettore", "X") : Clic(f, "_bnInserisce")
+            Assert.Equal({_DG("00720509")}, _messaggi)
+            Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM VETTORI WHERE DENOMINAZIONE = @p0", d)))
+        End Using
+    End Sub
+
+    ''' <summary>Shifts (D04): two shifts added, the first changed, the second deleted.</summary>
+    <Fact>
+    Public Sub Turni_InserisceModificaElimina()
+        Dim a = Unico("TURNO"), b = Unico("TURNO")
+        Using f As New A063_Turni(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenominazione", a, "_txtorainizio", "08:00", "_txtorafine", "14:00") : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenominazione", b, "_txtorainizio", "14:00", "_txtorafine", "20:00") : Clic(f, "_bnInserisce")
+            Dim c = Codici("TURNI", a, b)
+            f.turni = Record(Of Values.Turno)("SELECT * FROM TURNI WHERE CODICE = @p0", c(0))
+            Scrivi(f, "_txtorafine", "13:00") : Clic(f, "_bnInserisce")
+            f.turni = Record(Of Values.Turno)("SELECT * FROM TURNI WHERE CODICE = @p0", c(1))
+            Clic(f, "_bnElimina")
+            Assert.Equal("08:00 13:00 0", CStr(Valore("SELECT CONCAT(ORAINIZIO, ' ', ORAFINE, ' ', ELIMINATO) FROM TURNI WHERE CODICE = @p0", c(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM TURNI WHERE CODICE = @p0", c(1))))
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>Payment types (D02): two added, the first renamed, the second deleted.</summary>
+    <Fact>
+    Public Sub Pagamenti_InserisceModificaElimina()
+        Dim a = Unico("PAGAMENTO"), b = Unico("PAGAMENTO"), a2 = Unico("PAGAMENTO")
+        Using f As New A061_Pagamenti(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenominazione", a) : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenominazione", b) : Clic(f, "_bnInserisce")
+            Dim c = Codici("TIPOLOGIEPAGAMENTI", a, b)
+            f.TipologiePagamenti = Record(Of Values.TipologiePagamenti)("SELECT * FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", c(0))
+            Scrivi(f, "_txtDenominazione", a2) : Clic(f, "_bnInserisce")
+            f.TipologiePagamenti = Record(Of Values.TipologiePagamenti)("SELECT * FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", c(1))
+            Clic(f, "_bnElimina")
+            Assert.Equal(a2, CStr(Valore("SELECT DENOMINAZIONE FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", c(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", c(1))))
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Towns (D05): two towns added with their own codes, the first changed, the second deleted; a
+    ''' code already used is refused with its message.
+    ''' </summary>
+    <Fact>
+    Public Sub Comuni_InserisceModificaElimina_CodiceDoppioRifiutato()
+        Dim n = CStr(Now.Ticks Mod 1000).PadLeft(3, "0"c)
+        Dim a = Unico("COMUNE"), b = Unico("COMUNE")
+        Using f As New A064_Comuni(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtCodice", "A" & n, "_txtDescrizione", a, "_txtCAP", "00100", "_txtProvincia", "RM", "_txtPrefisso", "06") : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtCodice", "B" & n, "_txtDescrizione", b, "_txtCAP", "20100", "_txtProvincia", "MI", "_txtPrefisso", "02") : Clic(f, "_bnInserisce")
+            f.Comune = Record(Of Values.Comune)("SELECT CODICE, DESCRIZIONE, CAP, PROV AS PROVINCIA, PREF AS PREFISSO FROM COMUNE WHERE CODICE = @p0", "A" & n)
+            Scrivi(f, "_txtCAP", "00118") : Clic(f, "_bnInserisce")
+            f.Comune = Record(Of Values.Comune)("SELECT CODICE, DESCRIZIONE, CAP, PROV AS PROVINCIA, PREF AS PREFISSO FROM COMUNE WHERE CODICE = @p0", "B" & n)
+            Clic(f, "_bnElimina")
+            Assert.Equal("00118 RM", CStr(Valore("SELECT CONCAT(CAP, ' ', PROV) FROM COMUNE WHERE CODICE = @p0", "A" & n)))
+            Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM COMUNE WHERE CODICE = @p0", "B" & n)))
+            Assert.Empty(_messaggi)
+
+            Scrivi(f, "_txtCodice", "A" & n, "_txtDescrizione", Unico("COMUNE"), "_txtCAP", "1", "_txtProvincia", "X", "_txtPrefisso", "1") : Clic(f, "_bnInserisce")
+            Assert.Equal({_DG("00160510")}, _messaggi)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Bank agencies (Z010 "Aggiungi" on AGENZIE) and banks (D01): two agencies added, one changed,
+    ''' one deleted; a bank added with the remaining agency linked, changed, and a second bank deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub BancheEAgenzie_InserisceModificaElimina()
+        Dim ag1 = Unico("AGENZIA"), ag2 = Unico("AGENZIA")
+        Dim ca As String()
+        Using f As New A065_Agenzie(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenomAgenzia", ag1, "_txtCabAgenzia", "03200", "_txtCittaAgenzia", "ROMA") : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenomAgenzia", ag2, "_txtCabAgenzia", "03201") : Clic(f, "_bnInserisce")
+            ca = Codici("AGENZIEBANCARIE", ag1, ag2)
+            f.Agenzia = Record(Of Values.Agenzia)("SELECT * FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(0))
+            Scrivi(f, "_txtViaAgenzia", "VIA PO 2") : Clic(f, "_bnInserisce")
+            f.Agenzia = Record(Of Values.Agenzia)("SELECT * FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(1))
+            Clic(f, "_bnElimina")
+        End Using
+        Assert.Equal("VIA PO 2 ROMA 0", CStr(Valore("SELECT CONCAT(VIA, ' ', CITTA, ' ', ELIMINATO) FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(0))))
+        Assert.True(CBool(Valore("SELECT ELIMINATO FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(1))))
+
+        Dim b1 = Unico("BANCA"), b2 = Unico("BANCA")
+        Dim comune = CStr(Valore("SELECT DESCRIZIONE FROM COMUNE ORDER BY CODICE LIMIT 1"))
+        Using f As New A060_Banche(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenominazionebanca", b1, "_txtAbi", "01005", "_cmbComune", comune)
+            CType(Campo(f, "_chkAgenzia"), CheckBox).Checked = True
+            f.Agenzia = New Values.Agenziaexist With {.codice = ca(0), .denominazione = ag1}
+            Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenominazionebanca", b2, "_txtAbi", "03069", "_cmbComune", comune) : Clic(f, "_bnInserisce")
+            Dim cb = Codici("BANCHE", b1, b2)
+            Assert.Equal(ca(0), CStr(Valore("SELECT CODAGENZIA FROM BANCHE_AGENZIE WHERE CODBANCA = @p0", cb(0))))
+            f.banca = Record(Of Values.Banca)("SELECT CODICE, DENOMINAZIONE, COMUNE AS NOMECOMUNE, ABI, WITHAGENZIA FROM BANCHE WHERE CODICE = @p0", cb(0))
+            Assert.Equal({ag1}, CType(Campo(f, "_lstListaAgenzia"), ListBox).Items.Cast(Of Object).Select(Function(x) CStr(x)).ToArray())
+            Scrivi(f, "_txtAbi", "01030") : Clic(f, "_bnInserisce")
+            f.banca = Record(Of Values.Banca)("SELECT CODICE, DENOMINAZIONE, COMUNE AS NOMECOMUNE, ABI, WITHAGENZIA FROM BANCHE WHERE CODICE = @p0", cb(1))
+            Clic(f, "_bnElimina")
+            Assert.Equal("01030 1 0", CStr(Valore("SELECT CONCAT(ABI, ' ', WITHAGENZIA, ' ', ELIMINATO) FROM BANCHE WHERE CODICE = @p0", cb(0))))
+            Assert.Equal(1, CInt(Valore("SELECT COUNT(*) FROM BANCHE_AGENZIE WHERE CODBANCA = @p0", cb(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM BANCHE WHERE CODICE = @p0", cb(1))))
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+End Class
