@@ -69,6 +69,13 @@ Public Class RegistriTests
         Next
     End Sub
 
+    ''' <summary>A choice from a drop-down list, opened as the user opens it (it loads its items then).</summary>
+    Private Shared Sub Scegli(ByVal f As Form, ByVal combo As String, ByVal testo As String)
+        Dim c = CType(Campo(f, combo), ComboBox)
+        GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+        c.SelectedIndex = Enumerable.Range(0, c.Items.Count).First(Function(i) c.GetItemText(c.Items(i)) = testo)
+    End Sub
+
     Private Shared Sub Clic(ByVal f As Form, ByVal bottone As String)
         CType(Campo(f, bottone), Button).PerformClick()
         Application.DoEvents()
@@ -258,6 +265,132 @@ Public Class RegistriTests
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM BANCHE WHERE CODICE = @p0", cb(1))))
         End Using
         Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' A bank with its agency, a payment type and a town, as the searches and combo boxes of the
+    ''' persons' forms offer them (A040, A041, A043 need all four).
+    ''' </summary>
+    Private Shared Function Appoggi() As (banca As Values.Banca, agenzia As Values.Agenzia, pagamento As String, comune As String)
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Valore("INSERT INTO BANCHE (CODICE, DENOMINAZIONE, ABI) VALUES (@p0, @p1, '01005')", "BA" & n, "BANCA " & n)
+        Valore("INSERT INTO AGENZIEBANCARIE (CODICE, DENOMINAZIONE, CAB) VALUES (@p0, @p1, '03200')", "AG" & n, "AGENZIA " & n)
+        Valore("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "TP" & n, "PAGAMENTO " & n)
+        Valore("INSERT INTO COMUNE (CODICE, DESCRIZIONE) VALUES (@p0, @p1)", n.Substring(0, 5), "COMUNE " & n)
+        Return (New Values.Banca With {.codice = "BA" & n, .denominazione = "BANCA " & n, .abi = "01005"},
+                New Values.Agenzia With {.codice = "AG" & n, .denominazione = "AGENZIA " & n, .cab = "03200", .frazione = ""},
+                "PAGAMENTO " & n, "COMUNE " & n)
+    End Function
+
+    ''' <summary>
+    ''' Suppliers (C01): two suppliers added with bank, agency, payment and town, the first changed,
+    ''' the second deleted (after the confirmation); a supplier with no street is refused with its
+    ''' message.
+    ''' </summary>
+    <Fact>
+    Public Sub Fornitori_InserisceModificaElimina_CampoObbligatorio()
+        Dim ap = Appoggi()
+        Dim a = Unico("FORNITORE"), b = Unico("FORNITORE")
+        Dim sql = "SELECT f.CODICE, f.DENOMINAZIONE, f.VIA, f.COMUNE, f.PIVA, f.CFISC AS CODICEFISCALE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, " &
+                  "@p1 AS BANCA, g.DENOMINAZIONE AS AGENZIA FROM FORNITORI f JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = f.CODPAGAMENTO " &
+                  "JOIN AGENZIEBANCARIE g ON g.CODICE = f.CODAGENZIA WHERE f.CODICE = @p0"
+        Using f As New A040_Fornitori(Nothing, Nothing, 0, 0)
+            f.Show()
+            For Each nome In {a, b}
+                f.Banca = ap.banca : f.Agenzia = ap.agenzia
+                Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", ap.comune, "_txtIva", "01234567890",
+                       "_txtCodFiscale", "01234567890")
+                Scegli(f, "_cmbPagamenti", ap.pagamento)
+                Clic(f, "_bnInserisce")
+            Next
+            Dim c = Codici("FORNITORI", a, b)
+            f.Fornitore = Record(Of Values.Fornitore)(sql, c(0), ap.banca.denominazione)
+            Scrivi(f, "_txtVia", "VIA PO 9") : Clic(f, "_bnInserisce")
+            f.Fornitore = Record(Of Values.Fornitore)(sql, c(1), ap.banca.denominazione)
+            Clic(f, "_bnElimina")
+            Assert.Equal("VIA PO 9 " & ap.comune & " AG" & ap.agenzia.codice.Substring(2) & " 0",
+                         CStr(Valore("SELECT CONCAT(VIA, ' ', COMUNE, ' ', CODAGENZIA, ' ', ELIMINATO) FROM FORNITORI WHERE CODICE = @p0", c(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM FORNITORI WHERE CODICE = @p0", c(1))))
+            Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
+
+            _messaggi.Clear()
+            Dim d = Unico("FORNITORE")
+            f.Banca = ap.banca : f.Agenzia = ap.agenzia
+            Scrivi(f, "_txtDenominazione", d, "_txtVia", "", "_cmbComune", ap.comune, "_txtIva", "1", "_txtCodFiscale", "1")
+            Scegli(f, "_cmbPagamenti", ap.pagamento)
+            Clic(f, "_bnInserisce")
+            Assert.Equal({_DG("00320506")}, _messaggi)
+            Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM FORNITORI WHERE DENOMINAZIONE = @p0", d)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Customer types (C03): a type and two sub-types added under it in the tree, one sub-type
+    ''' renamed, the other deleted; a name already in the tree is refused with its message.
+    ''' </summary>
+    <Fact>
+    Public Sub TipologieClienti_AlberoInserisceRinominaElimina()
+        Dim radice = Unico("TIPO").Replace(" ", "")
+        Using f As New A042_TipologieClienti(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim albero = CType(Campo(f, "_tvcTC"), TreeView)
+            Dim nodo As Func(Of String, TreeNode) =
+                Function(percorso) Enumerable.Range(0, 1).SelectMany(Function(x) albero.Nodes.Find(CStr(Valore("SELECT CODICE FROM TIPOLOGIECLIENTI WHERE DENOMINAZIONE = @p0", percorso)), True)).Single()
+            Scrivi(f, "_txtNomeNodo", radice) : Clic(f, "_bnInserisce")
+            For Each figlio In {"UNO", "DUE"}
+                albero.SelectedNode = nodo(radice)
+                Scrivi(f, "_txtNomeNodo", figlio) : Clic(f, "_bnInserisce")
+            Next
+            albero.SelectedNode = nodo(radice & "\UNO")
+            Scrivi(f, "_txtNomeNodo", "TRE") : Clic(f, "_bnAggiorna")
+            albero.SelectedNode = nodo(radice & "\DUE")
+            Clic(f, "_bnElimina")
+            Assert.Equal(radice & "\TRE", CStr(Valore("SELECT GROUP_CONCAT(DENOMINAZIONE) FROM TIPOLOGIECLIENTI WHERE DENOMINAZIONE LIKE CONCAT(@p0, '\\\\%')", radice)))
+            Assert.Empty(_messaggi)
+
+            albero.SelectedNode = nodo(radice)
+            Scrivi(f, "_txtNomeNodo", "TRE") : Clic(f, "_bnInserisce")
+            Assert.Equal({_DG("00660503")}, _messaggi)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Meal-voucher issuers (C05): two issuers added, the first with two denominations, then
+    ''' changed (one denomination taken off), the second deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub EmittentiBuoniPasto_ConITagli_InserisceModificaElimina()
+        Dim ap = Appoggi()
+        Dim a = Unico("EMITTENTE"), b = Unico("EMITTENTE")
+        Dim sql = "SELECT e.CODICE, e.DENOMINAZIONE, e.VIA, e.COMUNE AS NOMECOMUNE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, @p1 AS BANCA, " &
+                  "g.DENOMINAZIONE AS AGENZIA, '0' AS SCONTO, '0' AS MAGGIORAZIONE, '0' AS ALIQSCONTO, '0' AS ALIQMAGGIORAZIONE " &
+                  "FROM EMITTENTIBUONIPASTO e JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = e.CODPAGAMENTO JOIN AGENZIEBANCARIE g ON g.CODICE = e.CODAGENZIA WHERE e.CODICE = @p0"
+        Using f As New A043_EmittentiBuoniPasto(Nothing, Nothing, 0, 0)
+            f.Show()
+            For Each nome In {a, b}
+                f.Banca = ap.banca : f.Agenzia = ap.agenzia
+                Scrivi(f, "_txtDenominazione", nome, "_cmbComune", ap.comune)
+                Scegli(f, "_cmbPagamenti", ap.pagamento)
+                If nome = a Then
+                    Scrivi(f, "_txtNuovoTaglio", "5,29") : Clic(f, "_bnAggiungiTaglio")
+                    Scrivi(f, "_txtNuovoTaglio", "7") : Clic(f, "_bnAggiungiTaglio")
+                End If
+                Clic(f, "_bnInserisce")
+            Next
+            Dim c = Codici("EMITTENTIBUONIPASTO", a, b)
+            Dim tagli = Function() CStr(Valore("SELECT GROUP_CONCAT(TAGLIO ORDER BY POSIZIONE) FROM EMITTENTI_TAGLIBUONIPASTO WHERE CODEMITTENTE = @p0 AND ELIMINATO = 0", c(0)))
+            Assert.Equal("5.29,7", tagli())
+            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(0), ap.banca.denominazione)
+            Assert.Equal(2, CType(Campo(f, "_lstTagli"), ListBox).Items.Count)
+            Scrivi(f, "_txtVia", "VIA PO 3", "_txtImportoTaglio", CType(Campo(f, "_lstTagli"), ListBox).Items(0).ToString()) : Clic(f, "_bnRimuoviTaglio")
+            Clic(f, "_bnInserisce")
+            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(1), ap.banca.denominazione)
+            Clic(f, "_bnElimina")
+            Assert.Equal("VIA PO 3", CStr(Valore("SELECT VIA FROM EMITTENTIBUONIPASTO WHERE CODICE = @p0", c(0))))
+            Assert.Equal("7", tagli())
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM EMITTENTIBUONIPASTO WHERE CODICE = @p0", c(1))))
+        End Using
+        Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
     End Sub
 
 End Class
