@@ -2484,9 +2484,11 @@ BEGIN
            FAX = IFNULL(p_fax, ''), NUMEROCELLULARE = IFNULL(p_numerocellulare, ''), MAIL = IFNULL(p_mail, ''),
            CODFISC = IFNULL(p_codfisc, ''), PIVA = IFNULL(p_piva, ''), NOMEBREVE = IFNULL(p_nomebreve, ''),
            CODAGENZIA = IFNULL(TRIM(p_codagenzia), ''), CONTOCORRENTE = IFNULL(p_contocorrente, ''), CIN = IFNULL(p_cin, ''),
-           BBAN = IFNULL(p_bban, ''), IBAN = IFNULL(p_iban, ''), WEB = IFNULL(p_web, ''), SCONTO = IFNULL(p_sconto, 0),
-           MAGGIORAZIONE = IFNULL(p_maggiorazione, 0), ALIQSCONTO = IFNULL(p_aliqsconto, 0),
-           ALIQMAGGIORAZIONE = IFNULL(p_aliqmaggiorazione, 0)
+           BBAN = IFNULL(p_bban, ''), IBAN = IFNULL(p_iban, ''), WEB = IFNULL(p_web, '')
+     WHERE CODICE = TRIM(p_code);
+    -- the discounts apart: A043 takes two rows (master data, discounts) as the sign of success
+    UPDATE EMITTENTIBUONIPASTO SET SCONTO = IFNULL(p_sconto, 0), MAGGIORAZIONE = IFNULL(p_maggiorazione, 0),
+           ALIQSCONTO = IFNULL(p_aliqsconto, 0), ALIQMAGGIORAZIONE = IFNULL(p_aliqmaggiorazione, 0)
      WHERE CODICE = TRIM(p_code);
 END
 GO

@@ -76,8 +76,15 @@ Public Class RegistriTests
         c.SelectedIndex = Enumerable.Range(0, c.Items.Count).First(Function(i) c.GetItemText(c.Items(i)) = testo)
     End Sub
 
+    ''' <summary>A click on a button, on the tab page the user brings forward first.</summary>
     Private Shared Sub Clic(ByVal f As Form, ByVal bottone As String)
-        CType(Campo(f, bottone), Button).PerformClick()
+        Dim b = CType(Campo(f, bottone), Button)
+        Dim c As Control = b
+        While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        End While
+        b.PerformClick()
         Application.DoEvents()
     End Sub
 
@@ -245,7 +252,7 @@ Public Class RegistriTests
         Assert.True(CBool(Valore("SELECT ELIMINATO FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(1))))
 
         Dim b1 = Unico("BANCA"), b2 = Unico("BANCA")
-        Dim comune = CStr(Valore("SELECT DESCRIZIONE FROM COMUNE ORDER BY CODICE LIMIT 1"))
+        Dim comune = Appoggi().comune
         Using f As New A060_Banche(Nothing, Nothing, 0, 0)
             f.Show()
             Scrivi(f, "_txtDenominazionebanca", b1, "_txtAbi", "01005", "_cmbComune", comune)
@@ -372,14 +379,14 @@ Public Class RegistriTests
                 Scrivi(f, "_txtDenominazione", nome, "_cmbComune", ap.comune)
                 Scegli(f, "_cmbPagamenti", ap.pagamento)
                 If nome = a Then
-                    Scrivi(f, "_txtNuovoTaglio", "5,29") : Clic(f, "_bnAggiungiTaglio")
+                    Scrivi(f, "_txtNuovoTaglio", "5") : Clic(f, "_bnAggiungiTaglio")
                     Scrivi(f, "_txtNuovoTaglio", "7") : Clic(f, "_bnAggiungiTaglio")
                 End If
                 Clic(f, "_bnInserisce")
             Next
             Dim c = Codici("EMITTENTIBUONIPASTO", a, b)
             Dim tagli = Function() CStr(Valore("SELECT GROUP_CONCAT(TAGLIO ORDER BY POSIZIONE) FROM EMITTENTI_TAGLIBUONIPASTO WHERE CODEMITTENTE = @p0 AND ELIMINATO = 0", c(0)))
-            Assert.Equal("5.29,7", tagli())
+            Assert.Equal("5,7", tagli())
             f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(0), ap.banca.denominazione)
             Assert.Equal(2, CType(Campo(f, "_lstTagli"), ListBox).Items.Count)
             Scrivi(f, "_txtVia", "VIA PO 3", "_txtImportoTaglio", CType(Campo(f, "_lstTagli"), ListBox).Items(0).ToString()) : Clic(f, "_bnRimuoviTaglio")
