@@ -77,7 +77,7 @@ Public Class RegistriTests
     End Sub
 
     ''' <summary>A click on a button, on the tab page the user brings forward first.</summary>
-    Private Shared Sub Clic(ByVal f As Form, ByVal bottone As String)
+    Private Shared Sub Clic(ByVal f As Control, ByVal bottone As String)
         Dim b = CType(Campo(f, bottone), Button)
         Dim c As Control = b
         While c IsNot Nothing
@@ -121,6 +121,8 @@ Public Class RegistriTests
                         colonne.TryGetValue(fi.Name.ToUpper(), v)
                         If fi.FieldType Is GetType(Boolean) Then
                             fi.SetValue(r, v IsNot Nothing AndAlso CBool(v))
+                        ElseIf fi.FieldType Is GetType(Date) Then
+                            fi.SetValue(r, If(v Is Nothing OrElse IsDBNull(v), Date.Today, CDate(v)))
                         ElseIf fi.FieldType Is GetType(String) Then
                             fi.SetValue(r, If(v Is Nothing OrElse IsDBNull(v), "", CStr(v)))
                         End If
@@ -397,6 +399,56 @@ Public Class RegistriTests
             Assert.Equal("7", tagli())
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM EMITTENTIBUONIPASTO WHERE CODICE = @p0", c(1))))
         End Using
+        Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Customers (C02) with their fidelity cards: a customer saved with a new card (its barcode
+    ''' offered by the form) and a second without; the first, loaded again, gets an excluded category,
+    ''' a load of 10 on its card (keypad) and a new street; the second is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Clienti_ConFidelityCategorieEscluseEMovimenti()
+        Dim ap = Appoggi()
+        Dim tipo = Unico("TIPOCLIENTE"), categoria = Unico("CATEGORIA"), a = Unico("CLIENTE"), b = Unico("CLIENTE")
+        Valore("INSERT INTO TIPOLOGIECLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", tipo.Substring(12), tipo)
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", categoria.Substring(10), categoria)
+        For Each nome In {a, b}
+            Using f As New A041_Clienti(Nothing, Nothing, 0, 0)
+                f.Show()
+                f.Banca = ap.banca : f.Agenzia = ap.agenzia
+                Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", ap.comune, "_txtIva", "01234567890")
+                Scegli(f, "_cmbPagamenti", ap.pagamento) : Scegli(f, "_cmbTipologiaCliente", tipo)
+                If nome = a Then
+                    Scegli(f, "_cmbTipologiaFidelity", "PREPAGATO") : Scegli(f, "_cmbUnitaMisuraFidelity", "EURO")
+                    Clic(f, "_bnInserisciFidelity")
+                End If
+                Clic(f, "_bnInserisce")
+                Assert.True(f.IsDisposed, String.Join(" | ", _messaggi))
+            End Using
+        Next
+        Dim c = Codici("CLIENTI", a, b)
+        Dim card = CStr(Valore("SELECT CODFIDELITY FROM FIDELITY_CLIENTI WHERE CODCLIENTE = @p0", c(0)))
+        Assert.StartsWith("PAY", CStr(Valore("SELECT BARCODE FROM FIDELITY WHERE CODICE = @p0", card)))
+        Dim sql = "SELECT x.CODICE, x.DENOMINAZIONE, x.VIA, x.PIVA, x.CODFISC, x.COMUNE AS NOMECOMUNE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, @p1 AS BANCA, " &
+                  "g.DENOMINAZIONE AS AGENZIA, @p2 AS TIPOLOGIACLIENTE, x.INRIORDINO AS INORDINE, x.NONINAUTOMATICO, '0' AS SCONTO, '0' AS MAGGIORAZIONE, '0' AS ALIQSCONTO, '0' AS ALIQMAGGIORAZIONE " &
+                  "FROM CLIENTI x JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = x.CODPAGAMENTO JOIN AGENZIEBANCARIE g ON g.CODICE = x.CODAGENZIA WHERE x.CODICE = @p0"
+        Using f As New A041_Clienti(Nothing, Nothing, 0, 0)
+            f.Show()
+            f.Cliente = Record(Of Values.Cliente)(sql, c(0), ap.banca.denominazione, tipo)
+            Dim carte = CType(Campo(f, "_lstFidelity"), ListView)
+            Assert.True(1 = carte.Items.Count, String.Join(" | ", _messaggi))
+            carte.Items(0).Selected = True
+            Scrivi(f, "_txtRicaricaFidelity", "10") : Clic(CType(Campo(f, "_ctrlTastierinoFidelity"), Control), "_bnInvio")
+            Scegli(f, "_cmb_categorie", categoria)
+            Scrivi(f, "_txtVia", "VIA PO 7") : Clic(f, "_bnInserisce")
+            f.Cliente = Record(Of Values.Cliente)(sql, c(1), ap.banca.denominazione, tipo)
+            Clic(f, "_bnElimina")
+        End Using
+        Assert.Equal("VIA PO 7 0", CStr(Valore("SELECT CONCAT(VIA, ' ', ELIMINATO) FROM CLIENTI WHERE CODICE = @p0", c(0))))
+        Assert.Equal(10.0, CDbl(Valore("SELECT VALORECORRENTE FROM FIDELITY WHERE CODICE = @p0", card)))
+        Assert.Equal(categoria, CStr(Valore("SELECT c.DENOMINAZIONE FROM CATEGORIE_ESCLUSE_FIDELITY e JOIN CATEGORIE c ON c.CODICE = e.CODCATEGORIA WHERE e.CODCLIENTE = @p0", c(0))))
+        Assert.True(CBool(Valore("SELECT ELIMINATO FROM CLIENTI WHERE CODICE = @p0", c(1))))
         Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
     End Sub
 
