@@ -41,6 +41,11 @@ Public Class RegistriTests
                                         If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
                                             _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
                                             f.DialogResult = DialogResult.OK
+                                        ElseIf f.Visible AndAlso f.Modal AndAlso f.GetType().Name = "MessageBoxForm" Then
+                                            ' the framework's MessageBox (A045): its text, then Yes or OK
+                                            _messaggi.Add(CStr(Campo(f, "msgbox_text")))
+                                            Dim bottoni = CType(Campo(f, "msgbox_buttons"), MessageBoxButtons)
+                                            f.DialogResult = If(bottoni = MessageBoxButtons.YesNo OrElse bottoni = MessageBoxButtons.YesNoCancel, DialogResult.Yes, DialogResult.OK)
                                         End If
                                     Next
                                 End Sub
@@ -74,6 +79,13 @@ Public Class RegistriTests
         Dim c = CType(Campo(f, combo), ComboBox)
         GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
         c.SelectedIndex = Enumerable.Range(0, c.Items.Count).First(Function(i) c.GetItemText(c.Items(i)) = testo)
+    End Sub
+
+    ''' <summary>Text typed into a box, key by key as far as the form listens (KeyUp).</summary>
+    Private Shared Sub Digita(ByVal f As Form, ByVal casella As String, ByVal testo As String)
+        Dim t = CType(Campo(f, casella), TextBox)
+        t.Text = testo
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(t, {New KeyEventArgs(Keys.A)})
     End Sub
 
     ''' <summary>A click on a button, on the tab page the user brings forward first.</summary>
@@ -450,6 +462,38 @@ Public Class RegistriTests
         Assert.Equal(categoria, CStr(Valore("SELECT c.DENOMINAZIONE FROM CATEGORIE_ESCLUSE_FIDELITY e JOIN CATEGORIE c ON c.CODICE = e.CODCATEGORIA WHERE e.CODCLIENTE = @p0", c(0))))
         Assert.True(CBool(Valore("SELECT ELIMINATO FROM CLIENTI WHERE CODICE = @p0", c(1))))
         Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Variants (A09): two variants added, the first found again by its name and its prices changed,
+    ''' then given to an article found by its name; the second deleted after the confirmation.
+    ''' </summary>
+    <Fact>
+    Public Sub Varianti_InserisceModificaAssociaElimina()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "AV" & n, "ARTICOLO " & n)
+        Using f As New A045_AnagraficheVarianti(Nothing, Nothing, 0, 0)
+            f.Show()
+            For Each v In {"PIU " & n, "SENZA " & n}
+                Scrivi(f, "_txtdenominazioneVariante", v, "_txtPrezzoPositivo", "1", "_txtPrezzoNegativo", "0") : Clic(f, "_bnInserisce")
+            Next
+            Dim varianti = CType(Campo(f, "_lsbVarianti"), ListBox)
+            Digita(f, "_txtdenominazioneVariante", "PIU " & n)
+            varianti.SelectedIndex = 0
+            Scrivi(f, "_txtPrezzoPositivo", "2") : Clic(f, "_bnInserisce")
+            Digita(f, "_txtdenominazioneVariante", "PIU " & n)
+            varianti.SelectedIndex = 0
+            Digita(f, "_txtDenominazioneArticolo", "ARTICOLO " & n)
+            CType(Campo(f, "_lsbArticoli"), ListBox).SelectedIndex = 0
+            Clic(f, "_bnAssocia")
+            Digita(f, "_txtdenominazioneVariante", "SENZA " & n)
+            varianti.SelectedIndex = 0
+            Clic(f, "_bnElimina")
+        End Using
+        Assert.Equal("2 0 0", CStr(Valore("SELECT CONCAT(PREZZOPOSITIVO, ' ', PREZZONEGATIVO, ' ', ELIMINATO) FROM VARIANTI WHERE DENOMINAZIONE = @p0", "PIU " & n)))
+        Assert.Equal("PIU " & n, CStr(Valore("SELECT v.DENOMINAZIONE FROM VARIANTI_ARTICOLI va JOIN VARIANTI v ON v.CODVARIANTE = va.CODVARIANTE WHERE va.CODARTICOLO = @p0", "AV" & n)))
+        Assert.True(CBool(Valore("SELECT ELIMINATO FROM VARIANTI WHERE DENOMINAZIONE = @p0", "SENZA " & n)))
+        Assert.Single(_messaggi)
     End Sub
 
 End Class
