@@ -6677,3 +6677,47 @@ BEGIN
      WHERE IDIMPRONTA = p_IDimpronta;
 END
 GO
+
+-- ==== 006 Retail registries (A040-A090) ====
+-- Report tables ReportViewer fills for A090's prints of sectors and newsstand articles and for the
+-- card prints of A084 and A041 (columns of MIVODORDataSet's tables of the same names).
+
+-- sectors, as A021 keeps them (made here only where no other block has made the table)
+CREATE TABLE IF NOT EXISTS SETTORI (
+    CODICE VARCHAR(16) NOT NULL PRIMARY KEY,
+    DENOMINAZIONE VARCHAR(100) NOT NULL,
+    ELIMINATO BOOL NOT NULL DEFAULT 0
+)
+GO
+CREATE PROCEDURE SP_REPORT_ANAGRAFICA_SETTORI()
+BEGIN
+    SELECT CODICE, DENOMINAZIONE FROM SETTORI WHERE ELIMINATO = 0 ORDER BY DENOMINAZIONE;
+END
+GO
+-- each issue of a newsstand title: title, subtitle, barcode and issue code, price, publication date
+CREATE PROCEDURE SP_REPORT_ANAGRAFICA_ARTICOLI_EDICOLA()
+BEGIN
+    SELECT t.CODICEINFORETE AS CODINFORETE, t.TITOLO AS DENOMINAZIONE, t.SOTTOTITOLO, b.BARCODE, b.BARCODEUSCITA AS USCITA,
+           CAST(b.PREZZO AS DECIMAL(19,4)) AS PRZVEN, b.DATAPUBBLICAZIONE
+      FROM TESTATE t JOIN BARCODESTESTATE b ON b.CODINFORETE = t.CODICEINFORETE
+     ORDER BY t.TITOLO, b.DATAPUBBLICAZIONE, b.BARCODEUSCITA;
+END
+GO
+-- the cards of the customers named from p_stampaFidelityDalCliente to p_stampaFidelityAlCliente (by
+-- name, as A084 and A041 pass them), of type p_stampaFidelityTipologia (0: every type), each
+-- repeated p_stampaFidelityNumero times (copies); a customer with no surname prints his name
+CREATE PROCEDURE SP_REPORT_STAMPA_FIDELITY(IN p_stampaFidelityDalCliente VARCHAR(100), IN p_stampaFidelityAlCliente VARCHAR(100),
+    IN p_stampaFidelityNumero INT, IN p_stampaFidelityTipologia INT)
+BEGIN
+    WITH RECURSIVE copie (n) AS (
+        SELECT 1 UNION ALL SELECT n + 1 FROM copie WHERE n < IFNULL(p_stampaFidelityNumero, 1)
+    )
+    SELECT f.BARCODE, x.NOME, COALESCE(NULLIF(x.COGNOME, ''), x.DENOMINAZIONE) AS COGNOME
+      FROM CLIENTI x JOIN FIDELITY_CLIENTI fc ON fc.CODCLIENTE = x.CODICE JOIN FIDELITY f ON f.CODICE = fc.CODFIDELITY
+      JOIN copie
+     WHERE x.ELIMINATO = 0 AND f.ELIMINATO = 0
+       AND x.DENOMINAZIONE BETWEEN TRIM(p_stampaFidelityDalCliente) AND TRIM(p_stampaFidelityAlCliente)
+       AND (IFNULL(p_stampaFidelityTipologia, 0) = 0 OR f.IDTIPOLOGIA = p_stampaFidelityTipologia)
+     ORDER BY x.DENOMINAZIONE, f.BARCODE, copie.n;
+END
+GO

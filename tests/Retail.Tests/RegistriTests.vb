@@ -81,6 +81,12 @@ Public Class RegistriTests
         c.SelectedIndex = Enumerable.Range(0, c.Items.Count).First(Function(i) c.GetItemText(c.Items(i)) = testo)
     End Sub
 
+    ''' <summary>What the report engine's stand-in exports of the report a viewer holds (its text lines).</summary>
+    Private Shared Function Stampa(ByVal viewer As Form) As String
+        Dim documento = Campo(viewer, "_report")
+        Return String.Join(vbLf, CType(documento.GetType().GetMethod("RenderLines", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(documento, Nothing), IEnumerable(Of String)))
+    End Function
+
     ''' <summary>Text typed into a box, key by key as far as the form listens (KeyUp).</summary>
     Private Shared Sub Digita(ByVal f As Form, ByVal casella As String, ByVal testo As String)
         Dim t = CType(Campo(f, casella), TextBox)
@@ -494,6 +500,59 @@ Public Class RegistriTests
         Assert.Equal("PIU " & n, CStr(Valore("SELECT v.DENOMINAZIONE FROM VARIANTI_ARTICOLI va JOIN VARIANTI v ON v.CODVARIANTE = va.CODVARIANTE WHERE va.CODARTICOLO = @p0", "AV" & n)))
         Assert.True(CBool(Valore("SELECT ELIMINATO FROM VARIANTI WHERE DENOMINAZIONE = @p0", "SENZA " & n)))
         Assert.Single(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Fidelity-card printing (G05): with no "to" customer the print is refused with its message;
+    ''' from the first to the second customer, two copies, each card comes twice in the exported report.
+    ''' </summary>
+    <Fact>
+    Public Sub StampaCards_DaClienteAClienteInDueCopie()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        For Each x In {"A", "B"}
+            Valore("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, COGNOME, NOME) VALUES (@p0, @p1, 'ROSSI', @p2)", "C" & x & n, "CARD " & n & " " & x, "MARIO " & x)
+            Valore("INSERT INTO FIDELITY (CODICE, BARCODE, IDTIPOLOGIA) VALUES (@p0, @p0, 2)", "F" & x & n)
+            Valore("INSERT INTO FIDELITY_CLIENTI (CODCLIENTE, CODFIDELITY) VALUES (@p0, @p1)", "C" & x & n, "F" & x & n)
+        Next
+        Using f As New A084_StampaCards(Nothing, Nothing, 0, 0)
+            f.Show()
+            f.Cliente = New Values.Cliente With {.codice = "CA" & n, .denominazione = "CARD " & n & " A"}
+            Clic(f, "_bnEsegui")
+            Assert.Equal({_DG("00620504")}, _messaggi)
+            Scrivi(f, "_txtAlCliente", "CARD " & n & " B")
+            Clic(f, "_bnPiu")
+            Dim prima = Application.OpenForms.OfType(Of ReportViewer)().ToList()
+            Clic(f, "_bnEsegui")
+            Using viewer = Application.OpenForms.OfType(Of ReportViewer)().Except(prima).Single()
+                Dim righe = Stampa(viewer).Split(CChar(vbLf))
+                Assert.Equal(2, righe.Count(Function(r) r = "FA" & n & " | MARIO A | ROSSI"))
+                Assert.Equal(2, righe.Count(Function(r) r = "FB" & n & " | MARIO B | ROSSI"))
+            End Using
+        End Using
+        Assert.Single(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Registry printouts (I01): the sectors and the newsstand articles, each to the report engine with
+    ''' its rows read from the database.
+    ''' </summary>
+    <Fact>
+    Public Sub StampeAnagrafiche_SettoriEdEdicola()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "S" & n, "SETTORE " & n)
+        Valore("INSERT INTO TESTATE (CODICEINFORETE, TITOLO, SOTTOTITOLO) VALUES (@p0, @p1, 'SETTIMANALE')", n, "TITOLO " & n)
+        Valore("INSERT INTO BARCODESTESTATE (BARCODE, BARCODEUSCITA, CODINFORETE, PREZZO, DATAPUBBLICAZIONE) VALUES ('977123456789', @p1, @p0, 2.5, '20261215')", n, n.Substring(0, 5))
+        For Each voce In {"_rbSettori=S" & n & " | SETTORE " & n, "_rbAnaEdicola=" & n & " | TITOLO " & n & " | SETTIMANALE | 977123456789 | " & n.Substring(0, 5) & " | " & 2.5D.ToString("0.0000") & " | 20261215"}
+            Using f As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
+                f.Show()
+                CType(Campo(f, voce.Split("="c)(0)), RadioButton).Checked = True
+                Clic(f, "_bnEsegui")
+                Using viewer = CType(Campo(f, "frmViewer"), Form)
+                    Assert.Contains(voce.Split("="c)(1), Stampa(viewer).Split(CChar(vbLf)))
+                End Using
+            End Using
+        Next
+        Assert.Empty(_messaggi)
     End Sub
 
 End Class
