@@ -18,6 +18,8 @@ Public Class RegistriTests
     Implements IDisposable
 
     Private ReadOnly _messaggi As New List(Of String)
+    ''' <summary>What each report shown modally by NuovaReportViewer held, before the timer closed it.</summary>
+    Private ReadOnly _stampe As New List(Of String)
     Private ReadOnly _timer As New Timer With {.Interval = 50}
     Private Shared _pronto As Boolean
 
@@ -41,6 +43,9 @@ Public Class RegistriTests
                                         If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
                                             _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
                                             f.DialogResult = DialogResult.OK
+                                        ElseIf f.Visible AndAlso f.Modal AndAlso TypeOf f Is NuovaReportViewer Then
+                                            _stampe.Add(Stampa(f, "_reportDocument"))
+                                            f.DialogResult = DialogResult.Cancel
                                         ElseIf f.Visible AndAlso f.Modal AndAlso f.GetType().Name = "MessageBoxForm" Then
                                             ' the framework's MessageBox (A045): its text, then Yes or OK
                                             _messaggi.Add(CStr(Campo(f, "msgbox_text")))
@@ -82,8 +87,8 @@ Public Class RegistriTests
     End Sub
 
     ''' <summary>What the report engine's stand-in exports of the report a viewer holds (its text lines).</summary>
-    Private Shared Function Stampa(ByVal viewer As Form) As String
-        Dim documento = Campo(viewer, "_report")
+    Private Shared Function Stampa(ByVal viewer As Form, Optional ByVal documentoNelCampo As String = "_report") As String
+        Dim documento = Campo(viewer, documentoNelCampo)
         Return String.Join(vbLf, CType(documento.GetType().GetMethod("RenderLines", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(documento, Nothing), IEnumerable(Of String)))
     End Function
 
@@ -553,6 +558,35 @@ Public Class RegistriTests
             End Using
         Next
         Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Tobacco updates (G06): a file loaded by the tobacco updater is chosen, its two records set to be
+    ''' done again and applied (the known article takes the new price, the unknown one is marked not
+    ''' present), then printed to the report engine.
+    ''' </summary>
+    <Fact>
+    Public Sub AggiornamentoTabacchi_ReimpostaApplicaStampa()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Dim data = Date.Today.AddMinutes(-(Now.Ticks Mod 1400))
+        Valore("INSERT INTO TBAGGTAB_LISTA_AGGIORNAMENTI (DATA, NOMEFILE, EFFETTUATO) VALUES (@p0, @p1, 1)", data, "TAB" & n)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODARTFORNITORE, PREZZOVENDITA) VALUES (@p0, @p0, @p1, 5)", "AT" & n, "T" & n)
+        Valore("INSERT INTO TBAGGTAB_RECORD_AGGIORNAMENTI (DATA, CODARTFORNITORE, PREZZO, STATO) VALUES (@p0, @p1, 5.5, 10), (@p0, @p2, 3, 4)", data, "T" & n, "X" & n)
+        Dim stati = Function() CStr(Valore("SELECT GROUP_CONCAT(STATO ORDER BY ID) FROM TBAGGTAB_RECORD_AGGIORNAMENTI WHERE DATA = @p0", data))
+        Using f As New A085_AggiornamentoTabacchi(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Campo(f, "_lsvAggiornamenti"), ListView).Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(1).Text = "TAB" & n).Selected = True
+            Assert.Equal(2, CType(Campo(f, "_lsvRecordAggiornamenti"), ListView).Items.Count)
+            Clic(f, "_btnImpostaTuttiDaEseguire")
+            Assert.Equal("0,0", stati())
+            Clic(f, "_btnRichiamaAggiornamento")
+            Assert.Equal("10,4", stati())
+            Assert.Equal(5.5, CDbl(Valore("SELECT PREZZOVENDITA FROM ARTICOLI WHERE CODICE = @p0", "AT" & n)))
+            Clic(f, "_bn_stampa_aggiornamento")
+        End Using
+        Assert.Equal({_DG("00030512")}, _messaggi)
+        Assert.Contains("RPT_AGG_TABACCHI (2 rows)", Assert.Single(_stampe))
+        Assert.Contains("T" & n & " | ", _stampe(0))
     End Sub
 
 End Class
