@@ -82,6 +82,7 @@ Public Class RegistriTests
     ''' <summary>A choice from a drop-down list, opened as the user opens it (it loads its items then).</summary>
     Private Shared Sub Scegli(ByVal f As Form, ByVal combo As String, ByVal testo As String)
         Dim c = CType(Campo(f, combo), ComboBox)
+        c.Focus()
         GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
         c.SelectedIndex = Enumerable.Range(0, c.Items.Count).First(Function(i) c.GetItemText(c.Items(i)) = testo)
     End Sub
@@ -587,6 +588,34 @@ Public Class RegistriTests
         Assert.Equal({_DG("00030512")}, _messaggi)
         Assert.Contains("RPT_AGG_TABACCHI (2 rows)", Assert.Single(_stampe))
         Assert.Contains("T" & n & " | ", _stampe(0))
+    End Sub
+
+    ''' <summary>
+    ''' Devices of a workstation (G01): with no model the device is refused with its message; a fiscal
+    ''' printer and a display added on two free ports, the printer changed to a 56 mm roll, the display
+    ''' deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Dispositivi_InserisceModificaElimina_ModelloObbligatorio()
+        Dim postazione = "T" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Using f As New A080_DispositiviStampa(Nothing, Nothing, 0, 0, postazione)
+            f.Show()
+            Clic(f, "_bnInserisce")
+            Assert.Equal({_DG("00500505")}, _messaggi)
+            For Each dispositivo In {"EPSON FPMATE=COM1", "DISPLAY RCH POS=COM2"}
+                Scegli(f, "_cmbTipoMisuratore", dispositivo.Split("="c)(0)) : Scegli(f, "_CmbPorta", dispositivo.Split("="c)(1))
+                Scrivi(f, "_txtDisplaySize", "20", "_txtDisplayRighe", "2")
+                Clic(f, "_bnInserisce")
+            Next
+            Dim elenco = CType(Campo(f, "_lsvRegCassa"), ListView)
+            elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM1").Selected = True
+            CType(Campo(f, "_rdbMin80mm"), RadioButton).Checked = True
+            Clic(f, "_bnInserisce")
+            elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM2").Selected = True
+            Clic(f, "_bnElimina")
+        End Using
+        Assert.Equal("COM1 EPSON FPMATE 56 1", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(NOMEPORTA, ' ', DESCRIZIONE, ' ', RULLO, ' ', REGDEFAULT)) FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)))
+        Assert.Single(_messaggi)
     End Sub
 
 End Class
