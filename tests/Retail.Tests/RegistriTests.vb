@@ -618,4 +618,44 @@ Public Class RegistriTests
         Assert.Single(_messaggi)
     End Sub
 
+    ''' <summary>
+    ''' Newsstand imported list (E04): the dailies imported on a day, with their totals, and the
+    ''' preview of that list in the report engine.
+    ''' </summary>
+    <Fact>
+    Public Sub EdicolaImportazioni_ListaTotaliEAnteprima()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Dim giorno = New Date(2001, 1, 1).AddDays(Now.Ticks Mod 7000)
+        Valore("INSERT INTO TESTATE (CODICEINFORETE, TITOLO) VALUES (@p0, @p1)", n, "QUOTIDIANO " & n)
+        For Each uscita In {"001", "002"}
+            Valore("INSERT INTO BARCODESTESTATE (BARCODE, BARCODEUSCITA, CODINFORETE, PERIODICITA, FORNITO, PREZZO, DATAULTIMOAGGIORNAMENTO) " &
+                   "VALUES ('977000000001', @p1, @p0, 'Q', '5', 1.5, @p2)", n, uscita & n.Substring(0, 2), giorno)
+        Next
+        Using f As New A053_EdicolaImportazioniRalretor(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Campo(f, "_dtp_data_import"), DateTimePicker).Value = giorno
+            CType(Campo(f, "_chk_quotidiani"), CheckBox).Checked = True
+            CType(Campo(f, "_chk_illustrati"), CheckBox).Checked = False
+            Clic(f, "_bn_esegui")
+            Assert.Equal("2 10", CType(Campo(f, "_txt_ntestate"), TextBox).Text & " " & CType(Campo(f, "_txt_ncopie"), TextBox).Text)
+            Clic(f, "_bnAnteprima")
+        End Using
+        Assert.Contains("RPT_LISTARALRETOR (2 rows)", Assert.Single(_stampe))
+        Assert.Contains("QUOTIDIANO " & n, _stampe(0))
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>Newsstand article edit (E01): a scanned code of a length no issue has is refused with its message.</summary>
+    <Fact>
+    Public Sub AnagraficaEdicola_BarcodeDiLunghezzaNonStandardRifiutato()
+        Using f As New A050_AnagraficaEdicola(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim casella = CType(Campo(f, "_txtCodiceABarre"), TextBox)
+            casella.Text = "9771234567890123"
+            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(casella, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+            Assert.Equal("", casella.Text)
+        End Using
+        Assert.Equal({"barcode di lunghezza non Standard"}, _messaggi)
+    End Sub
+
 End Class
