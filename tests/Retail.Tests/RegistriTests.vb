@@ -658,4 +658,24 @@ Public Class RegistriTests
         Assert.Equal({"barcode di lunghezza non Standard"}, _messaggi)
     End Sub
 
+    ''' <summary>Newsstand bundles (E02): of two bundles in the list, the one chosen in the grid is deleted.</summary>
+    <Fact>
+    Public Sub EdicolaBundle_ElencoEliminaIlScelto()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        For Each x In {"A", "B"}
+            Valore("INSERT INTO BOUNDED (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", "BN" & n & x)
+        Next
+        Using f As New A051_EdicolaBundle(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim griglia = CType(Campo(f, "_gridBoundle"), DataGrid)
+            Dim righe = CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE"))).ToList()
+            Assert.Contains("BN" & n & "A", righe)
+            griglia.CurrentCell = New DataGridCell(righe.IndexOf("BN" & n & "B"), 0)
+            Clic(f, "_bnElimina")
+            Assert.DoesNotContain("BN" & n & "B", CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE"))))
+        End Using
+        Assert.Equal("0 1", CStr(Valore("SELECT GROUP_CONCAT(ELIMINATO ORDER BY CODICE SEPARATOR ' ') FROM BOUNDED WHERE CODICE LIKE CONCAT('BN', @p0, '%')", n)))
+        Assert.Empty(_messaggi)
+    End Sub
+
 End Class
