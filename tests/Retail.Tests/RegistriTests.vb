@@ -678,4 +678,28 @@ Public Class RegistriTests
         Assert.Empty(_messaggi)
     End Sub
 
+    ''' <summary>
+    ''' Treatments of a customer (C02, its history tab): the history loaded with the customer, printed on
+    ''' the system printer chosen (a job in the printer stand-in's spool folder).
+    ''' </summary>
+    <Fact>
+    Public Sub Clienti_CronologiaTrattamentiStampata()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Dim stampante = Path.Combine(If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool"), "Registri-" & n)
+        Directory.CreateDirectory(stampante)
+        Valore("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CT" & n, "CLIENTE " & n)
+        Valore("INSERT INTO TRATTAMENTI_CRONOLOGIA (CODCLIENTE, TRATTAMENTO, OPERATORE, NOTE, DATATRATTAMENTO) VALUES (@p0, 'PIEGA', 'ANNA', 'CAPELLI LUNGHI', NOW())", "CT" & n)
+        Using f As New A041_Clienti(Nothing, Nothing, 0, 0)
+            f.Show()
+            f.Cliente = Record(Of Values.Cliente)("SELECT CODICE, DENOMINAZIONE, '0' AS INORDINE, '0' AS NONINAUTOMATICO FROM CLIENTI WHERE CODICE = @p0", "CT" & n)
+            Dim storia = CType(Campo(f, "_lswCronologiaTrattamenti"), ListView)
+            Assert.Equal("PIEGA ANNA CAPELLI LUNGHI", String.Join(" ", storia.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(3).Select(Function(x) x.Text)))
+            Scegli(f, "_cmbStampantiDiSistema", "Registri-" & n)
+            Clic(f, "_bnStampaCronologia")
+        End Using
+        Assert.Single(Directory.GetFiles(stampante, "*.ps"))
+        Directory.Delete(stampante, True)
+        Assert.Empty(_messaggi)
+    End Sub
+
 End Class
