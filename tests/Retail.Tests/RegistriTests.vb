@@ -593,11 +593,12 @@ Public Class RegistriTests
     ''' <summary>
     ''' Devices of a workstation (G01): with no model the device is refused with its message; a fiscal
     ''' printer and a display added on two free ports, the printer changed to a 56 mm roll, the display
-    ''' deleted.
+    ''' deleted, the categories routed to the printer.
     ''' </summary>
     <Fact>
     Public Sub Dispositivi_InserisceModificaElimina_ModelloObbligatorio()
         Dim postazione = "T" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", postazione)
         Using f As New A080_DispositiviStampa(Nothing, Nothing, 0, 0, postazione)
             f.Show()
             Clic(f, "_bnInserisce")
@@ -613,7 +614,12 @@ Public Class RegistriTests
             Clic(f, "_bnInserisce")
             elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM2").Selected = True
             Clic(f, "_bnElimina")
+            ' every category not yet routed goes to the printer's receipts
+            elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM1").Selected = True
+            Clic(f, "_btnAggiungiATutteCategorieLibere")
         End Using
+        Assert.Equal(CInt(Valore("SELECT COUNT(*) FROM CATEGORIE WHERE ELIMINATO = 0")),
+                     CInt(Valore("SELECT COUNT(*) FROM REGISTRATORI_CATEGORIE WHERE TIPO = 'REGISTRATORI' AND CODPOSTAZIONE = @p0 AND NOMEPORTA = 'COM1'", postazione)))
         Assert.Equal("COM1 EPSON FPMATE 56 1", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(NOMEPORTA, ' ', DESCRIZIONE, ' ', RULLO, ' ', REGDEFAULT)) FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)))
         Assert.Single(_messaggi)
     End Sub
