@@ -2484,9 +2484,11 @@ BEGIN
            FAX = IFNULL(p_fax, ''), NUMEROCELLULARE = IFNULL(p_numerocellulare, ''), MAIL = IFNULL(p_mail, ''),
            CODFISC = IFNULL(p_codfisc, ''), PIVA = IFNULL(p_piva, ''), NOMEBREVE = IFNULL(p_nomebreve, ''),
            CODAGENZIA = IFNULL(TRIM(p_codagenzia), ''), CONTOCORRENTE = IFNULL(p_contocorrente, ''), CIN = IFNULL(p_cin, ''),
-           BBAN = IFNULL(p_bban, ''), IBAN = IFNULL(p_iban, ''), WEB = IFNULL(p_web, ''), SCONTO = IFNULL(p_sconto, 0),
-           MAGGIORAZIONE = IFNULL(p_maggiorazione, 0), ALIQSCONTO = IFNULL(p_aliqsconto, 0),
-           ALIQMAGGIORAZIONE = IFNULL(p_aliqmaggiorazione, 0)
+           BBAN = IFNULL(p_bban, ''), IBAN = IFNULL(p_iban, ''), WEB = IFNULL(p_web, '')
+     WHERE CODICE = TRIM(p_code);
+    -- the discounts apart: A043 takes two rows (master data, discounts) as the sign of success
+    UPDATE EMITTENTIBUONIPASTO SET SCONTO = IFNULL(p_sconto, 0), MAGGIORAZIONE = IFNULL(p_maggiorazione, 0),
+           ALIQSCONTO = IFNULL(p_aliqsconto, 0), ALIQMAGGIORAZIONE = IFNULL(p_aliqmaggiorazione, 0)
      WHERE CODICE = TRIM(p_code);
 END
 GO
@@ -2845,7 +2847,7 @@ END
 GO
 CREATE PROCEDURE SP_SELECT_CATEGORIE_ESCLUSE_FOR_FIDELITY(IN p_codeCliente VARCHAR(16))
 BEGIN
-    SELECT c.DENOMINAZIONE AS CATEGORIA FROM CATEGORIE_ESCLUSE_FIDELITY e JOIN CATEGORIE c ON c.CODICE = e.CODCATEGORIA
+    SELECT c.DENOMINAZIONE FROM CATEGORIE_ESCLUSE_FIDELITY e JOIN CATEGORIE c ON c.CODICE = e.CODCATEGORIA
      WHERE e.CODCLIENTE = TRIM(p_codeCliente) ORDER BY c.DENOMINAZIONE;
 END
 GO
@@ -2949,7 +2951,9 @@ CREATE TABLE DISPOSITIVI_POSTAZIONE (
 GO
 CREATE PROCEDURE SP_REGISTRATORI_DATI_MISURATORE_DEFAULT(IN p_descrizione VARCHAR(100))
 BEGIN
-    SELECT DESCRIZIONE, BAUD, PARITA, DATO, STOP, FLUSSO, PERCORSO FROM REGISTRATORI_MODELLI WHERE DESCRIZIONE = p_descrizione;
+    -- with the roll and display defaults a new device takes (A080 fills those boxes too)
+    SELECT DESCRIZIONE, BAUD, PARITA, DATO, STOP, FLUSSO, PERCORSO, 80 AS RULLO, 20 AS DISPLAYSIZE, 2 AS DISPLAYRIGHE
+      FROM REGISTRATORI_MODELLI WHERE DESCRIZIONE = p_descrizione;
 END
 GO
 -- the serial ports (A080 leaves out those its devices already use)
@@ -2960,7 +2964,8 @@ END
 GO
 CREATE PROCEDURE SP_REGISTRATORI_SELECT_MISURATORI_IN_POSTAZIONE(IN p_CODPOSTAZIONE VARCHAR(10))
 BEGIN
-    SELECT NOMEPORTA, DESCRIZIONE, REGDEFAULT FROM REGISTRATORI_POSTAZIONE
+    -- A080's list shows the second column (the port) first and picks the device by it
+    SELECT DESCRIZIONE, NOMEPORTA, REGDEFAULT FROM REGISTRATORI_POSTAZIONE
      WHERE CODPOSTAZIONE = TRIM(p_CODPOSTAZIONE) ORDER BY NOMEPORTA;
 END
 GO
@@ -7929,28 +7934,6 @@ BEGIN
      ORDER BY DENOMINAZIONE;
 END
 GO
--- ---- ReportViewer: fidelity card labels (A041, A084) and the newsstand registry (A090) ----
--- @stampaFidelityNumero labels for each card of the customers named from .. to (by name);
--- @stampaFidelityTipologia 0 is every card type, else the type's id
-CREATE PROCEDURE SP_REPORT_STAMPA_FIDELITY(IN p_stampaFidelityDalCliente VARCHAR(100), IN p_stampaFidelityAlCliente VARCHAR(100),
-    IN p_stampaFidelityNumero INT, IN p_stampaFidelityTipologia INT)
-BEGIN
-    WITH RECURSIVE COPIE AS (SELECT 1 AS N UNION ALL SELECT N + 1 FROM COPIE WHERE N < IFNULL(p_stampaFidelityNumero, 1))
-    SELECT f.BARCODE, c.NOME, c.COGNOME
-      FROM CLIENTI c JOIN FIDELITY_CLIENTI fc ON fc.CODCLIENTE = c.CODICE JOIN FIDELITY f ON f.CODICE = fc.CODFIDELITY JOIN COPIE
-     WHERE c.DENOMINAZIONE BETWEEN TRIM(p_stampaFidelityDalCliente) AND TRIM(p_stampaFidelityAlCliente) AND f.ELIMINATO = 0
-       AND (IFNULL(p_stampaFidelityTipologia, 0) = 0 OR f.IDTIPOLOGIA = p_stampaFidelityTipologia)
-     ORDER BY c.DENOMINAZIONE, f.BARCODE, COPIE.N;
-END
-GO
-CREATE PROCEDURE SP_REPORT_ANAGRAFICA_ARTICOLI_EDICOLA()
-BEGIN
-    SELECT t.CODICEINFORETE AS CODINFORETE, t.TITOLO AS DENOMINAZIONE, t.SOTTOTITOLO, b.BARCODE, b.NUMEROCOPERTINA AS USCITA,
-           b.PREZZO AS PRZVEN, b.DATAPUBBLICAZIONE
-      FROM TESTATE t JOIN BARCODESTESTATE b ON b.CODINFORETE = t.CODICEINFORETE
-     ORDER BY t.TITOLO, b.DATAPUBBLICAZIONE;
-END
-GO
 -- ---- Z010 + A134: the issued documents of a type, company and period, to reprint one from its
 -- PDF (A130 in search mode) ----
 CREATE PROCEDURE DOC_EMESSI_BY_AZIENDA_DATE(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
@@ -8105,12 +8088,6 @@ BEGIN
        AND (IFNULL(p_idImpronta, -1) = -1 OR f.IMPRONTABIOMETRICA = v_impronta)
        AND (IFNULL(p_filtrato, 0) = 0 OR m.CODSCONTRINO <> '')
      ORDER BY m.DATAMOVIMENTO, m.ID;
-END
-GO
--- ---- A090 registry printout of the sectors (SETTORI: the master-data block's table) ----
-CREATE PROCEDURE SP_REPORT_ANAGRAFICA_SETTORI()
-BEGIN
-    SELECT CODICE, DENOMINAZIONE FROM SETTORI ORDER BY DENOMINAZIONE;
 END
 GO
 
@@ -8730,4 +8707,48 @@ CREATE TABLE PRECONTIEMESSI_CONTI (
     STAMPATO BOOL NOT NULL DEFAULT 1,
     PRIMARY KEY (ID, CODPOSTAZIONE)
 )
+GO
+
+-- ==== 006 Retail registries (A040-A090) ====
+-- Report tables ReportViewer fills for A090's prints of sectors and newsstand articles and for the
+-- card prints of A084 and A041 (columns of MIVODORDataSet's tables of the same names).
+
+-- sectors, as A021 keeps them (made here only where no other block has made the table)
+CREATE TABLE IF NOT EXISTS SETTORI (
+    CODICE VARCHAR(16) NOT NULL PRIMARY KEY,
+    DENOMINAZIONE VARCHAR(100) NOT NULL,
+    ELIMINATO BOOL NOT NULL DEFAULT 0
+)
+GO
+CREATE PROCEDURE SP_REPORT_ANAGRAFICA_SETTORI()
+BEGIN
+    SELECT CODICE, DENOMINAZIONE FROM SETTORI WHERE ELIMINATO = 0 ORDER BY DENOMINAZIONE;
+END
+GO
+-- each issue of a newsstand title: title, subtitle, barcode and issue code, price, publication date
+CREATE PROCEDURE SP_REPORT_ANAGRAFICA_ARTICOLI_EDICOLA()
+BEGIN
+    SELECT t.CODICEINFORETE AS CODINFORETE, t.TITOLO AS DENOMINAZIONE, t.SOTTOTITOLO, b.BARCODE, b.BARCODEUSCITA AS USCITA,
+           CAST(b.PREZZO AS DECIMAL(19,4)) AS PRZVEN, b.DATAPUBBLICAZIONE
+      FROM TESTATE t JOIN BARCODESTESTATE b ON b.CODINFORETE = t.CODICEINFORETE
+     ORDER BY t.TITOLO, b.DATAPUBBLICAZIONE, b.BARCODEUSCITA;
+END
+GO
+-- the cards of the customers named from p_stampaFidelityDalCliente to p_stampaFidelityAlCliente (by
+-- name, as A084 and A041 pass them), of type p_stampaFidelityTipologia (0: every type), each
+-- repeated p_stampaFidelityNumero times (copies); a customer with no surname prints his name
+CREATE PROCEDURE SP_REPORT_STAMPA_FIDELITY(IN p_stampaFidelityDalCliente VARCHAR(100), IN p_stampaFidelityAlCliente VARCHAR(100),
+    IN p_stampaFidelityNumero INT, IN p_stampaFidelityTipologia INT)
+BEGIN
+    WITH RECURSIVE copie (n) AS (
+        SELECT 1 UNION ALL SELECT n + 1 FROM copie WHERE n < IFNULL(p_stampaFidelityNumero, 1)
+    )
+    SELECT f.BARCODE, x.NOME, COALESCE(NULLIF(x.COGNOME, ''), x.DENOMINAZIONE) AS COGNOME
+      FROM CLIENTI x JOIN FIDELITY_CLIENTI fc ON fc.CODCLIENTE = x.CODICE JOIN FIDELITY f ON f.CODICE = fc.CODFIDELITY
+      JOIN copie
+     WHERE x.ELIMINATO = 0 AND f.ELIMINATO = 0
+       AND x.DENOMINAZIONE BETWEEN TRIM(p_stampaFidelityDalCliente) AND TRIM(p_stampaFidelityAlCliente)
+       AND (IFNULL(p_stampaFidelityTipologia, 0) = 0 OR f.IDTIPOLOGIA = p_stampaFidelityTipologia)
+     ORDER BY x.DENOMINAZIONE, f.BARCODE, copie.n;
+END
 GO

@@ -1,0 +1,711 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Reflection
+Imports System.Text
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Retail
+Imports Xunit
+
+''' <summary>
+''' Registry screens A040-A090 of the panels PERSONE, ANAGRAFICHESECONDARIE, EDICOLA, SETTAGGI and
+''' STAMPE, set up as Main sets up after the licence check and opened as A010_Principale's tiles
+''' open them. Records are loaded into a form as the search (Z010) hands them back: the setter of
+''' the form's property, with the row read from the database. A timer answers the message boxes
+''' (OK / yes) and keeps their texts.
+''' </summary>
+Public Class RegistriTests
+    Implements IDisposable
+
+    Private ReadOnly _messaggi As New List(Of String)
+    ''' <summary>What each report shown modally by NuovaReportViewer held, before the timer closed it.</summary>
+    Private ReadOnly _stampe As New List(Of String)
+    Private ReadOnly _timer As New Timer With {.Interval = 50}
+    Private Shared _pronto As Boolean
+
+    Public Sub New()
+        If Not _pronto Then
+            Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(RegistriTests).Assembly.Location))
+            While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
+                dir = dir.Parent
+            End While
+            Dim run As String = Path.Combine(dir.FullName, "006_Retail", "src", "bin", "Debug")
+            Environment.CurrentDirectory = run
+            AppParameters.Initialize()
+            Libreria_Impostazioni._VG_startupPath = run & "\"
+            Libreria_Impostazioni._VG_mainRoot = Path.Combine(dir.FullName, "006_Retail", "src") & "\"
+            Libreria_Impostazioni.InizializzaVariabiliGlobali(Libreria_Impostazioni._VG_mainRoot & "Configs\Impostazioni.xml")
+            Libreria_Impostazioni._VG_UTENTE_codice = "OPE0000000000001"
+            _pronto = True
+        End If
+        AddHandler _timer.Tick, Sub()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
+                                            _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
+                                            f.DialogResult = DialogResult.OK
+                                        ElseIf f.Visible AndAlso f.Modal AndAlso TypeOf f Is NuovaReportViewer Then
+                                            _stampe.Add(Stampa(f, "_reportDocument"))
+                                            f.DialogResult = DialogResult.Cancel
+                                        ElseIf f.Visible AndAlso f.Modal AndAlso f.GetType().Name = "MessageBoxForm" Then
+                                            ' the framework's MessageBox (A045): its text, then Yes or OK
+                                            _messaggi.Add(CStr(Campo(f, "msgbox_text")))
+                                            Dim bottoni = CType(Campo(f, "msgbox_buttons"), MessageBoxButtons)
+                                            f.DialogResult = If(bottoni = MessageBoxButtons.YesNo OrElse bottoni = MessageBoxButtons.YesNoCancel, DialogResult.Yes, DialogResult.OK)
+                                        End If
+                                    Next
+                                End Sub
+        _timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Dispose()
+    End Sub
+
+    Private Shared Function Campo(ByVal o As Object, ByVal nome As String) As Object
+        Dim t As Type = o.GetType()
+        While t IsNot Nothing
+            Dim f = t.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+            If f IsNot Nothing Then Return f.GetValue(o)
+            Dim p = t.GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
+            If p IsNot Nothing AndAlso p.CanRead Then Return p.GetValue(o)
+            t = t.BaseType
+        End While
+        Throw New MissingFieldException(o.GetType().Name, nome)
+    End Function
+
+    Private Shared Sub Scrivi(ByVal f As Form, ByVal ParamArray coppie() As String)
+        For i As Integer = 0 To coppie.Length - 1 Step 2
+            CType(Campo(f, coppie(i)), Control).Text = coppie(i + 1)
+        Next
+    End Sub
+
+    ''' <summary>A choice from a drop-down list, opened as the user opens it (it loads its items then).</summary>
+    Private Shared Sub Scegli(ByVal f As Form, ByVal combo As String, ByVal testo As String)
+        Dim c = CType(Campo(f, combo), ComboBox)
+        c.Focus()
+        GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+        c.SelectedIndex = Enumerable.Range(0, c.Items.Count).First(Function(i) c.GetItemText(c.Items(i)) = testo)
+    End Sub
+
+    ''' <summary>What the report engine's stand-in exports of the report a viewer holds (its text lines).</summary>
+    Private Shared Function Stampa(ByVal viewer As Form, Optional ByVal documentoNelCampo As String = "_report") As String
+        Dim documento = Campo(viewer, documentoNelCampo)
+        Return String.Join(vbLf, CType(documento.GetType().GetMethod("RenderLines", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(documento, Nothing), IEnumerable(Of String)))
+    End Function
+
+    ''' <summary>Text typed into a box, key by key as far as the form listens (KeyUp).</summary>
+    Private Shared Sub Digita(ByVal f As Form, ByVal casella As String, ByVal testo As String)
+        Dim t = CType(Campo(f, casella), TextBox)
+        t.Text = testo
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(t, {New KeyEventArgs(Keys.A)})
+    End Sub
+
+    ''' <summary>A click on a button, on the tab page the user brings forward first.</summary>
+    Private Shared Sub Clic(ByVal f As Control, ByVal bottone As String)
+        Dim b = CType(Campo(f, bottone), Button)
+        Dim c As Control = b
+        While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        End While
+        b.PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Valore(ByVal sql As String, ParamArray valori() As Object) As Object
+        Using cn As New SqlConnection(GestioneDB.getStringConnection())
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i As Integer = 0 To valori.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valori(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The record as the search hands it to a form's property: each field of the structure takes
+    ''' the column of the same name ("" where the row has none).
+    ''' </summary>
+    Private Shared Function Record(Of T As Structure)(ByVal sql As String, ParamArray valori() As Object) As T
+        ' a ValueType, not an Object: VB copies a boxed structure passed as Object
+        Dim r As ValueType = New T()
+        Using cn As New SqlConnection(GestioneDB.getStringConnection())
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i As Integer = 0 To valori.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valori(i))
+                Next
+                Using rd = cmd.ExecuteReader()
+                    Assert.True(rd.Read(), sql)
+                    Dim colonne = Enumerable.Range(0, rd.FieldCount).ToDictionary(Function(i) rd.GetName(i).ToUpper(), Function(i) rd(i))
+                    For Each fi In GetType(T).GetFields()
+                        Dim v As Object = Nothing
+                        colonne.TryGetValue(fi.Name.ToUpper(), v)
+                        If fi.FieldType Is GetType(Boolean) Then
+                            fi.SetValue(r, v IsNot Nothing AndAlso CBool(v))
+                        ElseIf fi.FieldType Is GetType(Date) Then
+                            fi.SetValue(r, If(v Is Nothing OrElse IsDBNull(v), Date.Today, CDate(v)))
+                        ElseIf fi.FieldType Is GetType(String) Then
+                            fi.SetValue(r, If(v Is Nothing OrElse IsDBNull(v), "", CStr(v)))
+                        End If
+                    Next
+                End Using
+            End Using
+        End Using
+        Return CType(r, T)
+    End Function
+
+    Private Shared Function Unico(ByVal prefisso As String) As String
+        Return prefisso & " " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+    End Function
+
+    ''' <summary>Codes of the named rows, in the order of the names.</summary>
+    Private Shared Function Codici(ByVal tabella As String, ByVal ParamArray nomi() As String) As String()
+        Return nomi.Select(Function(n) CStr(Valore("SELECT CODICE FROM " & tabella & " WHERE DENOMINAZIONE = @p0", n))).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Carriers (C04): two carriers added, the first changed, the second deleted; a tariff that is
+    ''' not a number is refused with its message and nothing is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub Vettori_InserisceModificaElimina()
+        Dim a = Unico("VETTORE"), b = Unico("VETTORE")
+        Using f As New A044_Vettori(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenominazione", a, "_txtTariffaVettore", "2") : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenominazione", b) : Clic(f, "_bnInserisce")
+            Dim c = Codici("VETTORI", a, b)
+            f.Vettore = Record(Of Values.Vettore)("SELECT * FROM VETTORI WHERE CODICE = @p0", c(0))
+            Scrivi(f, "_txtVia", "VIA ROMA 1") : Clic(f, "_bnInserisce")
+            f.Vettore = Record(Of Values.Vettore)("SELECT * FROM VETTORI WHERE CODICE = @p0", c(1))
+            Clic(f, "_bnElimina")
+            Assert.Equal("VIA ROMA 1 2 0", CStr(Valore("SELECT CONCAT(VIA, ' ', TARIFFAVETTORE, ' ', ELIMINATO) FROM VETTORI WHERE CODICE = @p0", c(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM VETTORI WHERE CODICE = @p0", c(1))))
+            Assert.Empty(_messaggi)
+
+            Dim d = Unico("VETTORE")
+            Scrivi(f, "_txtDenominazione", d, "_txtTariffaVettore", "X") : Clic(f, "_bnInserisce")
+            Assert.Equal({_DG("00720509")}, _messaggi)
+            Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM VETTORI WHERE DENOMINAZIONE = @p0", d)))
+        End Using
+    End Sub
+
+    ''' <summary>Shifts (D04): two shifts added, the first changed, the second deleted.</summary>
+    <Fact>
+    Public Sub Turni_InserisceModificaElimina()
+        Dim a = Unico("TURNO"), b = Unico("TURNO")
+        Using f As New A063_Turni(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenominazione", a, "_txtorainizio", "08:00", "_txtorafine", "14:00") : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenominazione", b, "_txtorainizio", "14:00", "_txtorafine", "20:00") : Clic(f, "_bnInserisce")
+            Dim c = Codici("TURNI", a, b)
+            f.turni = Record(Of Values.Turno)("SELECT * FROM TURNI WHERE CODICE = @p0", c(0))
+            Scrivi(f, "_txtorafine", "13:00") : Clic(f, "_bnInserisce")
+            f.turni = Record(Of Values.Turno)("SELECT * FROM TURNI WHERE CODICE = @p0", c(1))
+            Clic(f, "_bnElimina")
+            Assert.Equal("08:00 13:00 0", CStr(Valore("SELECT CONCAT(ORAINIZIO, ' ', ORAFINE, ' ', ELIMINATO) FROM TURNI WHERE CODICE = @p0", c(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM TURNI WHERE CODICE = @p0", c(1))))
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>Payment types (D02): two added, the first renamed, the second deleted.</summary>
+    <Fact>
+    Public Sub Pagamenti_InserisceModificaElimina()
+        Dim a = Unico("PAGAMENTO"), b = Unico("PAGAMENTO"), a2 = Unico("PAGAMENTO")
+        Using f As New A061_Pagamenti(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenominazione", a) : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenominazione", b) : Clic(f, "_bnInserisce")
+            Dim c = Codici("TIPOLOGIEPAGAMENTI", a, b)
+            f.TipologiePagamenti = Record(Of Values.TipologiePagamenti)("SELECT * FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", c(0))
+            Scrivi(f, "_txtDenominazione", a2) : Clic(f, "_bnInserisce")
+            f.TipologiePagamenti = Record(Of Values.TipologiePagamenti)("SELECT * FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", c(1))
+            Clic(f, "_bnElimina")
+            Assert.Equal(a2, CStr(Valore("SELECT DENOMINAZIONE FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", c(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", c(1))))
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Towns (D05): two towns added with their own codes, the first changed, the second deleted; a
+    ''' code already used is refused with its message.
+    ''' </summary>
+    <Fact>
+    Public Sub Comuni_InserisceModificaElimina_CodiceDoppioRifiutato()
+        Dim n = CStr(Now.Ticks Mod 1000).PadLeft(3, "0"c)
+        Dim a = Unico("COMUNE"), b = Unico("COMUNE")
+        Using f As New A064_Comuni(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtCodice", "A" & n, "_txtDescrizione", a, "_txtCAP", "00100", "_txtProvincia", "RM", "_txtPrefisso", "06") : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtCodice", "B" & n, "_txtDescrizione", b, "_txtCAP", "20100", "_txtProvincia", "MI", "_txtPrefisso", "02") : Clic(f, "_bnInserisce")
+            f.Comune = Record(Of Values.Comune)("SELECT CODICE, DESCRIZIONE, CAP, PROV AS PROVINCIA, PREF AS PREFISSO FROM COMUNE WHERE CODICE = @p0", "A" & n)
+            Scrivi(f, "_txtCAP", "00118") : Clic(f, "_bnInserisce")
+            f.Comune = Record(Of Values.Comune)("SELECT CODICE, DESCRIZIONE, CAP, PROV AS PROVINCIA, PREF AS PREFISSO FROM COMUNE WHERE CODICE = @p0", "B" & n)
+            Clic(f, "_bnElimina")
+            Assert.Equal("00118 RM", CStr(Valore("SELECT CONCAT(CAP, ' ', PROV) FROM COMUNE WHERE CODICE = @p0", "A" & n)))
+            Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM COMUNE WHERE CODICE = @p0", "B" & n)))
+            Assert.Empty(_messaggi)
+
+            Scrivi(f, "_txtCodice", "A" & n, "_txtDescrizione", Unico("COMUNE"), "_txtCAP", "1", "_txtProvincia", "X", "_txtPrefisso", "1") : Clic(f, "_bnInserisce")
+            Assert.Equal({_DG("00160510")}, _messaggi)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Bank agencies (Z010 "Aggiungi" on AGENZIE) and banks (D01): two agencies added, one changed,
+    ''' one deleted; a bank added with the remaining agency linked, changed, and a second bank deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub BancheEAgenzie_InserisceModificaElimina()
+        Dim ag1 = Unico("AGENZIA"), ag2 = Unico("AGENZIA")
+        Dim ca As String()
+        Using f As New A065_Agenzie(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenomAgenzia", ag1, "_txtCabAgenzia", "03200", "_txtCittaAgenzia", "ROMA") : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenomAgenzia", ag2, "_txtCabAgenzia", "03201") : Clic(f, "_bnInserisce")
+            ca = Codici("AGENZIEBANCARIE", ag1, ag2)
+            f.Agenzia = Record(Of Values.Agenzia)("SELECT * FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(0))
+            Scrivi(f, "_txtViaAgenzia", "VIA PO 2") : Clic(f, "_bnInserisce")
+            f.Agenzia = Record(Of Values.Agenzia)("SELECT * FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(1))
+            Clic(f, "_bnElimina")
+        End Using
+        Assert.Equal("VIA PO 2 ROMA 0", CStr(Valore("SELECT CONCAT(VIA, ' ', CITTA, ' ', ELIMINATO) FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(0))))
+        Assert.True(CBool(Valore("SELECT ELIMINATO FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(1))))
+
+        Dim b1 = Unico("BANCA"), b2 = Unico("BANCA")
+        Dim comune = Appoggi().comune
+        Using f As New A060_Banche(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenominazionebanca", b1, "_txtAbi", "01005", "_cmbComune", comune)
+            CType(Campo(f, "_chkAgenzia"), CheckBox).Checked = True
+            f.Agenzia = New Values.Agenziaexist With {.codice = ca(0), .denominazione = ag1}
+            Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenominazionebanca", b2, "_txtAbi", "03069", "_cmbComune", comune) : Clic(f, "_bnInserisce")
+            Dim cb = Codici("BANCHE", b1, b2)
+            Assert.Equal(ca(0), CStr(Valore("SELECT CODAGENZIA FROM BANCHE_AGENZIE WHERE CODBANCA = @p0", cb(0))))
+            f.banca = Record(Of Values.Banca)("SELECT CODICE, DENOMINAZIONE, COMUNE AS NOMECOMUNE, ABI, WITHAGENZIA FROM BANCHE WHERE CODICE = @p0", cb(0))
+            Assert.Equal({ag1}, CType(Campo(f, "_lstListaAgenzia"), ListBox).Items.Cast(Of Object).Select(Function(x) CStr(x)).ToArray())
+            Scrivi(f, "_txtAbi", "01030") : Clic(f, "_bnInserisce")
+            f.banca = Record(Of Values.Banca)("SELECT CODICE, DENOMINAZIONE, COMUNE AS NOMECOMUNE, ABI, WITHAGENZIA FROM BANCHE WHERE CODICE = @p0", cb(1))
+            Clic(f, "_bnElimina")
+            Assert.Equal("01030 1 0", CStr(Valore("SELECT CONCAT(ABI, ' ', WITHAGENZIA, ' ', ELIMINATO) FROM BANCHE WHERE CODICE = @p0", cb(0))))
+            Assert.Equal(1, CInt(Valore("SELECT COUNT(*) FROM BANCHE_AGENZIE WHERE CODBANCA = @p0", cb(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM BANCHE WHERE CODICE = @p0", cb(1))))
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' A bank with its agency, a payment type and a town, as the searches and combo boxes of the
+    ''' persons' forms offer them (A040, A041, A043 need all four).
+    ''' </summary>
+    Private Shared Function Appoggi() As (banca As Values.Banca, agenzia As Values.Agenzia, pagamento As String, comune As String)
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Valore("INSERT INTO BANCHE (CODICE, DENOMINAZIONE, ABI) VALUES (@p0, @p1, '01005')", "BA" & n, "BANCA " & n)
+        Valore("INSERT INTO AGENZIEBANCARIE (CODICE, DENOMINAZIONE, CAB) VALUES (@p0, @p1, '03200')", "AG" & n, "AGENZIA " & n)
+        Valore("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "TP" & n, "PAGAMENTO " & n)
+        Valore("INSERT INTO COMUNE (CODICE, DESCRIZIONE) VALUES (@p0, @p1)", n.Substring(0, 5), "COMUNE " & n)
+        Return (New Values.Banca With {.codice = "BA" & n, .denominazione = "BANCA " & n, .abi = "01005"},
+                New Values.Agenzia With {.codice = "AG" & n, .denominazione = "AGENZIA " & n, .cab = "03200", .frazione = ""},
+                "PAGAMENTO " & n, "COMUNE " & n)
+    End Function
+
+    ''' <summary>
+    ''' Suppliers (C01): two suppliers added with bank, agency, payment and town, the first changed,
+    ''' the second deleted (after the confirmation); a supplier with no street is refused with its
+    ''' message.
+    ''' </summary>
+    <Fact>
+    Public Sub Fornitori_InserisceModificaElimina_CampoObbligatorio()
+        Dim ap = Appoggi()
+        Dim a = Unico("FORNITORE"), b = Unico("FORNITORE")
+        Dim sql = "SELECT f.CODICE, f.DENOMINAZIONE, f.VIA, f.COMUNE, f.PIVA, f.CFISC AS CODICEFISCALE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, " &
+                  "@p1 AS BANCA, g.DENOMINAZIONE AS AGENZIA FROM FORNITORI f JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = f.CODPAGAMENTO " &
+                  "JOIN AGENZIEBANCARIE g ON g.CODICE = f.CODAGENZIA WHERE f.CODICE = @p0"
+        Using f As New A040_Fornitori(Nothing, Nothing, 0, 0)
+            f.Show()
+            For Each nome In {a, b}
+                f.Banca = ap.banca : f.Agenzia = ap.agenzia
+                Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", ap.comune, "_txtIva", "01234567890",
+                       "_txtCodFiscale", "01234567890")
+                Scegli(f, "_cmbPagamenti", ap.pagamento)
+                Clic(f, "_bnInserisce")
+            Next
+            Dim c = Codici("FORNITORI", a, b)
+            f.Fornitore = Record(Of Values.Fornitore)(sql, c(0), ap.banca.denominazione)
+            Scrivi(f, "_txtVia", "VIA PO 9") : Clic(f, "_bnInserisce")
+            f.Fornitore = Record(Of Values.Fornitore)(sql, c(1), ap.banca.denominazione)
+            Clic(f, "_bnElimina")
+            Assert.Equal("VIA PO 9 " & ap.comune & " AG" & ap.agenzia.codice.Substring(2) & " 0",
+                         CStr(Valore("SELECT CONCAT(VIA, ' ', COMUNE, ' ', CODAGENZIA, ' ', ELIMINATO) FROM FORNITORI WHERE CODICE = @p0", c(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM FORNITORI WHERE CODICE = @p0", c(1))))
+            Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
+
+            _messaggi.Clear()
+            Dim d = Unico("FORNITORE")
+            f.Banca = ap.banca : f.Agenzia = ap.agenzia
+            Scrivi(f, "_txtDenominazione", d, "_txtVia", "", "_cmbComune", ap.comune, "_txtIva", "1", "_txtCodFiscale", "1")
+            Scegli(f, "_cmbPagamenti", ap.pagamento)
+            Clic(f, "_bnInserisce")
+            Assert.Equal({_DG("00320506")}, _messaggi)
+            Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM FORNITORI WHERE DENOMINAZIONE = @p0", d)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Customer types (C03): a type and two sub-types added under it in the tree, one sub-type
+    ''' renamed, the other deleted; a name already in the tree is refused with its message.
+    ''' </summary>
+    <Fact>
+    Public Sub TipologieClienti_AlberoInserisceRinominaElimina()
+        Dim radice = Unico("TIPO").Replace(" ", "")
+        Using f As New A042_TipologieClienti(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim albero = CType(Campo(f, "_tvcTC"), TreeView)
+            Dim nodo As Func(Of String, TreeNode) =
+                Function(percorso) Enumerable.Range(0, 1).SelectMany(Function(x) albero.Nodes.Find(CStr(Valore("SELECT CODICE FROM TIPOLOGIECLIENTI WHERE DENOMINAZIONE = @p0", percorso)), True)).Single()
+            Scrivi(f, "_txtNomeNodo", radice) : Clic(f, "_bnInserisce")
+            For Each figlio In {"UNO", "DUE"}
+                albero.SelectedNode = nodo(radice)
+                Scrivi(f, "_txtNomeNodo", figlio) : Clic(f, "_bnInserisce")
+            Next
+            albero.SelectedNode = nodo(radice & "\UNO")
+            Scrivi(f, "_txtNomeNodo", "TRE") : Clic(f, "_bnAggiorna")
+            albero.SelectedNode = nodo(radice & "\DUE")
+            Clic(f, "_bnElimina")
+            Assert.Equal(radice & "\TRE", CStr(Valore("SELECT GROUP_CONCAT(DENOMINAZIONE) FROM TIPOLOGIECLIENTI WHERE DENOMINAZIONE LIKE CONCAT(@p0, '\\\\%')", radice)))
+            Assert.Empty(_messaggi)
+
+            albero.SelectedNode = nodo(radice)
+            Scrivi(f, "_txtNomeNodo", "TRE") : Clic(f, "_bnInserisce")
+            Assert.Equal({_DG("00660503")}, _messaggi)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Meal-voucher issuers (C05): two issuers added, the first with two denominations, then
+    ''' changed (one denomination taken off), the second deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub EmittentiBuoniPasto_ConITagli_InserisceModificaElimina()
+        Dim ap = Appoggi()
+        Dim a = Unico("EMITTENTE"), b = Unico("EMITTENTE")
+        Dim sql = "SELECT e.CODICE, e.DENOMINAZIONE, e.VIA, e.COMUNE AS NOMECOMUNE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, @p1 AS BANCA, " &
+                  "g.DENOMINAZIONE AS AGENZIA, '0' AS SCONTO, '0' AS MAGGIORAZIONE, '0' AS ALIQSCONTO, '0' AS ALIQMAGGIORAZIONE " &
+                  "FROM EMITTENTIBUONIPASTO e JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = e.CODPAGAMENTO JOIN AGENZIEBANCARIE g ON g.CODICE = e.CODAGENZIA WHERE e.CODICE = @p0"
+        Using f As New A043_EmittentiBuoniPasto(Nothing, Nothing, 0, 0)
+            f.Show()
+            For Each nome In {a, b}
+                f.Banca = ap.banca : f.Agenzia = ap.agenzia
+                Scrivi(f, "_txtDenominazione", nome, "_cmbComune", ap.comune)
+                Scegli(f, "_cmbPagamenti", ap.pagamento)
+                If nome = a Then
+                    Scrivi(f, "_txtNuovoTaglio", "5") : Clic(f, "_bnAggiungiTaglio")
+                    Scrivi(f, "_txtNuovoTaglio", "7") : Clic(f, "_bnAggiungiTaglio")
+                End If
+                Clic(f, "_bnInserisce")
+            Next
+            Dim c = Codici("EMITTENTIBUONIPASTO", a, b)
+            Dim tagli = Function() CStr(Valore("SELECT GROUP_CONCAT(TAGLIO ORDER BY POSIZIONE) FROM EMITTENTI_TAGLIBUONIPASTO WHERE CODEMITTENTE = @p0 AND ELIMINATO = 0", c(0)))
+            Assert.Equal("5,7", tagli())
+            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(0), ap.banca.denominazione)
+            Assert.Equal(2, CType(Campo(f, "_lstTagli"), ListBox).Items.Count)
+            Scrivi(f, "_txtVia", "VIA PO 3", "_txtImportoTaglio", CType(Campo(f, "_lstTagli"), ListBox).Items(0).ToString()) : Clic(f, "_bnRimuoviTaglio")
+            Clic(f, "_bnInserisce")
+            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(1), ap.banca.denominazione)
+            Clic(f, "_bnElimina")
+            Assert.Equal("VIA PO 3", CStr(Valore("SELECT VIA FROM EMITTENTIBUONIPASTO WHERE CODICE = @p0", c(0))))
+            Assert.Equal("7", tagli())
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM EMITTENTIBUONIPASTO WHERE CODICE = @p0", c(1))))
+        End Using
+        Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Customers (C02) with their fidelity cards: a customer saved with a new card (its barcode
+    ''' offered by the form) and a second without; the first, loaded again, gets an excluded category,
+    ''' a load of 10 on its card (keypad) and a new street; the second is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Clienti_ConFidelityCategorieEscluseEMovimenti()
+        Dim ap = Appoggi()
+        Dim tipo = Unico("TIPOCLIENTE"), categoria = Unico("CATEGORIA"), a = Unico("CLIENTE"), b = Unico("CLIENTE")
+        Valore("INSERT INTO TIPOLOGIECLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", tipo.Substring(12), tipo)
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", categoria.Substring(10), categoria)
+        For Each nome In {a, b}
+            Using f As New A041_Clienti(Nothing, Nothing, 0, 0)
+                f.Show()
+                f.Banca = ap.banca : f.Agenzia = ap.agenzia
+                Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", ap.comune, "_txtIva", "01234567890")
+                Scegli(f, "_cmbPagamenti", ap.pagamento) : Scegli(f, "_cmbTipologiaCliente", tipo)
+                If nome = a Then
+                    Scegli(f, "_cmbTipologiaFidelity", "PREPAGATO") : Scegli(f, "_cmbUnitaMisuraFidelity", "EURO")
+                    Clic(f, "_bnInserisciFidelity")
+                End If
+                Clic(f, "_bnInserisce")
+                Assert.True(f.IsDisposed, String.Join(" | ", _messaggi))
+            End Using
+        Next
+        Dim c = Codici("CLIENTI", a, b)
+        Dim card = CStr(Valore("SELECT CODFIDELITY FROM FIDELITY_CLIENTI WHERE CODCLIENTE = @p0", c(0)))
+        Assert.StartsWith("PAY", CStr(Valore("SELECT BARCODE FROM FIDELITY WHERE CODICE = @p0", card)))
+        Dim sql = "SELECT x.CODICE, x.DENOMINAZIONE, x.VIA, x.PIVA, x.CODFISC, x.COMUNE AS NOMECOMUNE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, @p1 AS BANCA, " &
+                  "g.DENOMINAZIONE AS AGENZIA, @p2 AS TIPOLOGIACLIENTE, x.INRIORDINO AS INORDINE, x.NONINAUTOMATICO, '0' AS SCONTO, '0' AS MAGGIORAZIONE, '0' AS ALIQSCONTO, '0' AS ALIQMAGGIORAZIONE " &
+                  "FROM CLIENTI x JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = x.CODPAGAMENTO JOIN AGENZIEBANCARIE g ON g.CODICE = x.CODAGENZIA WHERE x.CODICE = @p0"
+        Using f As New A041_Clienti(Nothing, Nothing, 0, 0)
+            f.Show()
+            f.Cliente = Record(Of Values.Cliente)(sql, c(0), ap.banca.denominazione, tipo)
+            Dim carte = CType(Campo(f, "_lstFidelity"), ListView)
+            Assert.True(1 = carte.Items.Count, String.Join(" | ", _messaggi))
+            carte.Items(0).Selected = True
+            Scrivi(f, "_txtRicaricaFidelity", "10") : Clic(CType(Campo(f, "_ctrlTastierinoFidelity"), Control), "_bnInvio")
+            Scegli(f, "_cmb_categorie", categoria)
+            Scrivi(f, "_txtVia", "VIA PO 7") : Clic(f, "_bnInserisce")
+            f.Cliente = Record(Of Values.Cliente)(sql, c(1), ap.banca.denominazione, tipo)
+            Clic(f, "_bnElimina")
+        End Using
+        Assert.Equal("VIA PO 7 0", CStr(Valore("SELECT CONCAT(VIA, ' ', ELIMINATO) FROM CLIENTI WHERE CODICE = @p0", c(0))))
+        Assert.Equal(10.0, CDbl(Valore("SELECT VALORECORRENTE FROM FIDELITY WHERE CODICE = @p0", card)))
+        Assert.Equal(categoria, CStr(Valore("SELECT c.DENOMINAZIONE FROM CATEGORIE_ESCLUSE_FIDELITY e JOIN CATEGORIE c ON c.CODICE = e.CODCATEGORIA WHERE e.CODCLIENTE = @p0", c(0))))
+        Assert.True(CBool(Valore("SELECT ELIMINATO FROM CLIENTI WHERE CODICE = @p0", c(1))))
+        Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Variants (A09): two variants added, the first found again by its name and its prices changed,
+    ''' then given to an article found by its name; the second deleted after the confirmation.
+    ''' </summary>
+    <Fact>
+    Public Sub Varianti_InserisceModificaAssociaElimina()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "AV" & n, "ARTICOLO " & n)
+        Using f As New A045_AnagraficheVarianti(Nothing, Nothing, 0, 0)
+            f.Show()
+            For Each v In {"PIU " & n, "SENZA " & n}
+                Scrivi(f, "_txtdenominazioneVariante", v, "_txtPrezzoPositivo", "1", "_txtPrezzoNegativo", "0") : Clic(f, "_bnInserisce")
+            Next
+            Dim varianti = CType(Campo(f, "_lsbVarianti"), ListBox)
+            Digita(f, "_txtdenominazioneVariante", "PIU " & n)
+            varianti.SelectedIndex = 0
+            Scrivi(f, "_txtPrezzoPositivo", "2") : Clic(f, "_bnInserisce")
+            Digita(f, "_txtdenominazioneVariante", "PIU " & n)
+            varianti.SelectedIndex = 0
+            Digita(f, "_txtDenominazioneArticolo", "ARTICOLO " & n)
+            CType(Campo(f, "_lsbArticoli"), ListBox).SelectedIndex = 0
+            Clic(f, "_bnAssocia")
+            Digita(f, "_txtdenominazioneVariante", "SENZA " & n)
+            varianti.SelectedIndex = 0
+            Clic(f, "_bnElimina")
+        End Using
+        Assert.Equal("2 0 0", CStr(Valore("SELECT CONCAT(PREZZOPOSITIVO, ' ', PREZZONEGATIVO, ' ', ELIMINATO) FROM VARIANTI WHERE DENOMINAZIONE = @p0", "PIU " & n)))
+        Assert.Equal("PIU " & n, CStr(Valore("SELECT v.DENOMINAZIONE FROM VARIANTI_ARTICOLI va JOIN VARIANTI v ON v.CODVARIANTE = va.CODVARIANTE WHERE va.CODARTICOLO = @p0", "AV" & n)))
+        Assert.True(CBool(Valore("SELECT ELIMINATO FROM VARIANTI WHERE DENOMINAZIONE = @p0", "SENZA " & n)))
+        Assert.Single(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Fidelity-card printing (G05): with no "to" customer the print is refused with its message;
+    ''' from the first to the second customer, two copies, each card comes twice in the exported report.
+    ''' </summary>
+    <Fact>
+    Public Sub StampaCards_DaClienteAClienteInDueCopie()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        For Each x In {"A", "B"}
+            Valore("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, COGNOME, NOME) VALUES (@p0, @p1, 'ROSSI', @p2)", "C" & x & n, "CARD " & n & " " & x, "MARIO " & x)
+            Valore("INSERT INTO FIDELITY (CODICE, BARCODE, IDTIPOLOGIA) VALUES (@p0, @p0, 2)", "F" & x & n)
+            Valore("INSERT INTO FIDELITY_CLIENTI (CODCLIENTE, CODFIDELITY) VALUES (@p0, @p1)", "C" & x & n, "F" & x & n)
+        Next
+        Using f As New A084_StampaCards(Nothing, Nothing, 0, 0)
+            f.Show()
+            f.Cliente = New Values.Cliente With {.codice = "CA" & n, .denominazione = "CARD " & n & " A"}
+            Clic(f, "_bnEsegui")
+            Assert.Equal({_DG("00620504")}, _messaggi)
+            Scrivi(f, "_txtAlCliente", "CARD " & n & " B")
+            Clic(f, "_bnPiu")
+            Dim prima = Application.OpenForms.OfType(Of ReportViewer)().ToList()
+            Clic(f, "_bnEsegui")
+            Using viewer = Application.OpenForms.OfType(Of ReportViewer)().Except(prima).Single()
+                Dim righe = Stampa(viewer).Split(CChar(vbLf))
+                Assert.Equal(2, righe.Count(Function(r) r = "FA" & n & " | MARIO A | ROSSI"))
+                Assert.Equal(2, righe.Count(Function(r) r = "FB" & n & " | MARIO B | ROSSI"))
+            End Using
+        End Using
+        Assert.Single(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Registry printouts (I01): the sectors and the newsstand articles, each to the report engine with
+    ''' its rows read from the database.
+    ''' </summary>
+    <Fact>
+    Public Sub StampeAnagrafiche_SettoriEdEdicola()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "S" & n, "SETTORE " & n)
+        Valore("INSERT INTO TESTATE (CODICEINFORETE, TITOLO, SOTTOTITOLO) VALUES (@p0, @p1, 'SETTIMANALE')", n, "TITOLO " & n)
+        Valore("INSERT INTO BARCODESTESTATE (BARCODE, BARCODEUSCITA, CODINFORETE, PREZZO, DATAPUBBLICAZIONE) VALUES ('977123456789', @p1, @p0, 2.5, '20261215')", n, n.Substring(0, 5))
+        For Each voce In {"_rbSettori=S" & n & " | SETTORE " & n, "_rbAnaEdicola=" & n & " | TITOLO " & n & " | SETTIMANALE | 977123456789 | " & n.Substring(0, 5) & " | " & 2.5D.ToString("0.0000") & " | 20261215"}
+            Using f As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
+                f.Show()
+                CType(Campo(f, voce.Split("="c)(0)), RadioButton).Checked = True
+                Clic(f, "_bnEsegui")
+                Using viewer = CType(Campo(f, "frmViewer"), Form)
+                    Assert.Contains(voce.Split("="c)(1), Stampa(viewer).Split(CChar(vbLf)))
+                End Using
+            End Using
+        Next
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Tobacco updates (G06): a file loaded by the tobacco updater is chosen, its two records set to be
+    ''' done again and applied (the known article takes the new price, the unknown one is marked not
+    ''' present), then printed to the report engine.
+    ''' </summary>
+    <Fact>
+    Public Sub AggiornamentoTabacchi_ReimpostaApplicaStampa()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Dim data = Date.Today.AddMinutes(-(Now.Ticks Mod 1400))
+        Valore("INSERT INTO TBAGGTAB_LISTA_AGGIORNAMENTI (DATA, NOMEFILE, EFFETTUATO) VALUES (@p0, @p1, 1)", data, "TAB" & n)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODARTFORNITORE, PREZZOVENDITA) VALUES (@p0, @p0, @p1, 5)", "AT" & n, "T" & n)
+        Valore("INSERT INTO TBAGGTAB_RECORD_AGGIORNAMENTI (DATA, CODARTFORNITORE, PREZZO, STATO) VALUES (@p0, @p1, 5.5, 10), (@p0, @p2, 3, 4)", data, "T" & n, "X" & n)
+        Dim stati = Function() CStr(Valore("SELECT GROUP_CONCAT(STATO ORDER BY ID) FROM TBAGGTAB_RECORD_AGGIORNAMENTI WHERE DATA = @p0", data))
+        Using f As New A085_AggiornamentoTabacchi(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Campo(f, "_lsvAggiornamenti"), ListView).Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(1).Text = "TAB" & n).Selected = True
+            Assert.Equal(2, CType(Campo(f, "_lsvRecordAggiornamenti"), ListView).Items.Count)
+            Clic(f, "_btnImpostaTuttiDaEseguire")
+            Assert.Equal("0,0", stati())
+            Clic(f, "_btnRichiamaAggiornamento")
+            Assert.Equal("10,4", stati())
+            Assert.Equal(5.5, CDbl(Valore("SELECT PREZZOVENDITA FROM ARTICOLI WHERE CODICE = @p0", "AT" & n)))
+            Clic(f, "_bn_stampa_aggiornamento")
+        End Using
+        Assert.Equal({_DG("00030512")}, _messaggi)
+        Assert.Contains("RPT_AGG_TABACCHI (2 rows)", Assert.Single(_stampe))
+        Assert.Contains("T" & n & " | ", _stampe(0))
+    End Sub
+
+    ''' <summary>
+    ''' Devices of a workstation (G01): with no model the device is refused with its message; a fiscal
+    ''' printer and a display added on two free ports, the printer changed to a 56 mm roll, the display
+    ''' deleted, the categories routed to the printer.
+    ''' </summary>
+    <Fact>
+    Public Sub Dispositivi_InserisceModificaElimina_ModelloObbligatorio()
+        Dim postazione = "T" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", postazione)
+        Using f As New A080_DispositiviStampa(Nothing, Nothing, 0, 0, postazione)
+            f.Show()
+            Clic(f, "_bnInserisce")
+            Assert.Equal({_DG("00500505")}, _messaggi)
+            For Each dispositivo In {"EPSON FPMATE=COM1", "DISPLAY RCH POS=COM2"}
+                Scegli(f, "_cmbTipoMisuratore", dispositivo.Split("="c)(0)) : Scegli(f, "_CmbPorta", dispositivo.Split("="c)(1))
+                Scrivi(f, "_txtDisplaySize", "20", "_txtDisplayRighe", "2")
+                Clic(f, "_bnInserisce")
+            Next
+            Dim elenco = CType(Campo(f, "_lsvRegCassa"), ListView)
+            elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM1").Selected = True
+            CType(Campo(f, "_rdbMin80mm"), RadioButton).Checked = True
+            Clic(f, "_bnInserisce")
+            elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM2").Selected = True
+            Clic(f, "_bnElimina")
+            ' every category not yet routed goes to the printer's receipts
+            elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM1").Selected = True
+            Clic(f, "_btnAggiungiATutteCategorieLibere")
+        End Using
+        Assert.Equal(CInt(Valore("SELECT COUNT(*) FROM CATEGORIE WHERE ELIMINATO = 0")),
+                     CInt(Valore("SELECT COUNT(*) FROM REGISTRATORI_CATEGORIE WHERE TIPO = 'REGISTRATORI' AND CODPOSTAZIONE = @p0 AND NOMEPORTA = 'COM1'", postazione)))
+        Assert.Equal("COM1 EPSON FPMATE 56 1", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(NOMEPORTA, ' ', DESCRIZIONE, ' ', RULLO, ' ', REGDEFAULT)) FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)))
+        Assert.Single(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Newsstand imported list (E04): the dailies imported on a day, with their totals, and the
+    ''' preview of that list in the report engine.
+    ''' </summary>
+    <Fact>
+    Public Sub EdicolaImportazioni_ListaTotaliEAnteprima()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Dim giorno = New Date(2001, 1, 1).AddDays(Now.Ticks Mod 7000)
+        Valore("INSERT INTO TESTATE (CODICEINFORETE, TITOLO) VALUES (@p0, @p1)", n, "QUOTIDIANO " & n)
+        For Each uscita In {"001", "002"}
+            Valore("INSERT INTO BARCODESTESTATE (BARCODE, BARCODEUSCITA, CODINFORETE, PERIODICITA, FORNITO, PREZZO, DATAULTIMOAGGIORNAMENTO) " &
+                   "VALUES ('977000000001', @p1, @p0, 'Q', '5', 1.5, @p2)", n, uscita & n.Substring(0, 2), giorno)
+        Next
+        Using f As New A053_EdicolaImportazioniRalretor(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Campo(f, "_dtp_data_import"), DateTimePicker).Value = giorno
+            CType(Campo(f, "_chk_quotidiani"), CheckBox).Checked = True
+            CType(Campo(f, "_chk_illustrati"), CheckBox).Checked = False
+            Clic(f, "_bn_esegui")
+            Assert.Equal("2 10", CType(Campo(f, "_txt_ntestate"), TextBox).Text & " " & CType(Campo(f, "_txt_ncopie"), TextBox).Text)
+            Clic(f, "_bnAnteprima")
+        End Using
+        Assert.Contains("RPT_LISTARALRETOR (2 rows)", Assert.Single(_stampe))
+        Assert.Contains("QUOTIDIANO " & n, _stampe(0))
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>Newsstand article edit (E01): a scanned code of a length no issue has is refused with its message.</summary>
+    <Fact>
+    Public Sub AnagraficaEdicola_BarcodeDiLunghezzaNonStandardRifiutato()
+        Using f As New A050_AnagraficaEdicola(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim casella = CType(Campo(f, "_txtCodiceABarre"), TextBox)
+            casella.Text = "9771234567890123"
+            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(casella, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+            Assert.Equal("", casella.Text)
+        End Using
+        Assert.Equal({"barcode di lunghezza non Standard"}, _messaggi)
+    End Sub
+
+    ''' <summary>Newsstand bundles (E02): of two bundles in the list, the one chosen in the grid is deleted.</summary>
+    <Fact>
+    Public Sub EdicolaBundle_ElencoEliminaIlScelto()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        For Each x In {"A", "B"}
+            Valore("INSERT INTO BOUNDED (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", "BN" & n & x)
+        Next
+        Using f As New A051_EdicolaBundle(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim griglia = CType(Campo(f, "_gridBoundle"), DataGrid)
+            Dim righe = CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE"))).ToList()
+            Assert.Contains("BN" & n & "A", righe)
+            griglia.CurrentCell = New DataGridCell(righe.IndexOf("BN" & n & "B"), 0)
+            Clic(f, "_bnElimina")
+            Assert.DoesNotContain("BN" & n & "B", CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE"))))
+        End Using
+        Assert.Equal("0 1", CStr(Valore("SELECT GROUP_CONCAT(ELIMINATO ORDER BY CODICE SEPARATOR ' ') FROM BOUNDED WHERE CODICE LIKE CONCAT('BN', @p0, '%')", n)))
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Treatments of a customer (C02, its history tab): the history loaded with the customer, printed on
+    ''' the system printer chosen (a job in the printer stand-in's spool folder).
+    ''' </summary>
+    <Fact>
+    Public Sub Clienti_CronologiaTrattamentiStampata()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Dim stampante = Path.Combine(If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool"), "Registri-" & n)
+        Directory.CreateDirectory(stampante)
+        Valore("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CT" & n, "CLIENTE " & n)
+        Valore("INSERT INTO TRATTAMENTI_CRONOLOGIA (CODCLIENTE, TRATTAMENTO, OPERATORE, NOTE, DATATRATTAMENTO) VALUES (@p0, 'PIEGA', 'ANNA', 'CAPELLI LUNGHI', NOW())", "CT" & n)
+        Using f As New A041_Clienti(Nothing, Nothing, 0, 0)
+            f.Show()
+            f.Cliente = Record(Of Values.Cliente)("SELECT CODICE, DENOMINAZIONE, '0' AS INORDINE, '0' AS NONINAUTOMATICO FROM CLIENTI WHERE CODICE = @p0", "CT" & n)
+            Dim storia = CType(Campo(f, "_lswCronologiaTrattamenti"), ListView)
+            Assert.Equal("PIEGA ANNA CAPELLI LUNGHI", String.Join(" ", storia.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(3).Select(Function(x) x.Text)))
+            Scegli(f, "_cmbStampantiDiSistema", "Registri-" & n)
+            Clic(f, "_bnStampaCronologia")
+        End Using
+        Assert.Single(Directory.GetFiles(stampante, "*.ps"))
+        Directory.Delete(stampante, True)
+        Assert.Empty(_messaggi)
+    End Sub
+
+End Class
