@@ -7895,3 +7895,19 @@ BEGIN
       FROM CONFEZIONI c LEFT JOIN FORNITORI f ON f.CODICE = c.CODFORNITORE WHERE c.CODICE = TRIM(p_code);
 END
 GO
+-- the operator-passage report (A023): rows an operator rang between two dates; @tipoStampa 0 sales,
+-- 1 returns, 2 cancelled rows (none are kept); @xTotali one total row per operator and day instead
+CREATE PROCEDURE SP_REPORT_PASSAGGI_OPERATORI(IN p_datainizio DATETIME(3), IN p_datafine DATETIME(3), IN p_codOperatore VARCHAR(16),
+    IN p_xGiorni BOOL, IN p_xTotali BOOL, IN p_Dettagliata BOOL, IN p_tipoStampa INT)
+BEGIN
+    SELECT IFNULL(o.DENOMINAZIONE, s.CODOPERATORE) AS OPERATORE, IF(IFNULL(p_xTotali, 0), DATE(s.DATA), s.DATA) AS DATA,
+           IF(IFNULL(p_xTotali, 0), '', r.DESCRIZIONE) AS DESCRIZIONE, SUM(r.QUANTITA) AS QTA,
+           IF(IFNULL(p_xTotali, 0), 0, MAX(r.PREZZOUNITARIO)) AS PREZZOUNITARIO, SUM(r.IMPORTO) AS TOTRIGA,
+           s.CODPOSTAZIONE AS POSTAZIONE, s.CODTURNO AS TURNO, SUM(r.IMPORTO) AS TOTALE
+      FROM SCONTRINI s JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE LEFT JOIN OPERATORI o ON o.CODICE = s.CODOPERATORE
+     WHERE s.DATA >= p_datainizio AND s.DATA <= p_datafine AND (IFNULL(TRIM(p_codOperatore), '') = '' OR s.CODOPERATORE = TRIM(p_codOperatore))
+       AND IFNULL(p_tipoStampa, 0) <> 2 AND s.ISRESO = (IFNULL(p_tipoStampa, 0) = 1)
+     GROUP BY OPERATORE, IF(IFNULL(p_xTotali, 0), DATE(s.DATA), r.ID), s.CODPOSTAZIONE, s.CODTURNO
+     ORDER BY OPERATORE, DATA;
+END
+GO
