@@ -6925,10 +6925,12 @@ BEGIN
     SELECT CODICE, DENOMINAZIONE FROM SETTORI WHERE ELIMINATO = 0 ORDER BY DENOMINAZIONE;
 END
 GO
--- @giapresente: another record (not @eccezione) already has the name
+-- @giapresente: another record already has the name; @eccezione is the name of the record being
+-- changed (empty on insert). Both come cut to 16 characters (NChar(16)), and so are compared.
 CREATE PROCEDURE SP_SETTORI_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(16), OUT p_giapresente BOOL)
 BEGIN
-    SET p_giapresente = EXISTS (SELECT 1 FROM SETTORI WHERE ELIMINATO = 0 AND DENOMINAZIONE = TRIM(p_denominazione) AND CODICE <> IFNULL(TRIM(p_eccezione), ''));
+    SET p_giapresente = EXISTS (SELECT 1 FROM SETTORI WHERE ELIMINATO = 0 AND LEFT(DENOMINAZIONE, 16) = LEFT(TRIM(p_denominazione), 16)
+                                 AND LEFT(DENOMINAZIONE, 16) <> LEFT(IFNULL(TRIM(p_eccezione), ''), 16));
 END
 GO
 CREATE PROCEDURE SP_SETTORI_INSERT(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_denominazione VARCHAR(200))
@@ -6961,7 +6963,8 @@ END
 GO
 CREATE PROCEDURE SP_GRUPPI_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(16), OUT p_giapresente BOOL)
 BEGIN
-    SET p_giapresente = EXISTS (SELECT 1 FROM GRUPPI WHERE ELIMINATO = 0 AND DENOMINAZIONE = TRIM(p_denominazione) AND CODICE <> IFNULL(TRIM(p_eccezione), ''));
+    SET p_giapresente = EXISTS (SELECT 1 FROM GRUPPI WHERE ELIMINATO = 0 AND LEFT(DENOMINAZIONE, 16) = LEFT(TRIM(p_denominazione), 16)
+                                 AND LEFT(DENOMINAZIONE, 16) <> LEFT(IFNULL(TRIM(p_eccezione), ''), 16));
 END
 GO
 CREATE PROCEDURE SP_GRUPPI_INSERT(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_denominazione VARCHAR(200), IN p_settore VARCHAR(16))
@@ -7007,7 +7010,8 @@ END
 GO
 CREATE PROCEDURE SP_CATEGORIE_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(16), OUT p_giapresente BOOL)
 BEGIN
-    SET p_giapresente = EXISTS (SELECT 1 FROM CATEGORIE WHERE ELIMINATO = 0 AND DENOMINAZIONE = TRIM(p_denominazione) AND CODICE <> IFNULL(TRIM(p_eccezione), ''));
+    SET p_giapresente = EXISTS (SELECT 1 FROM CATEGORIE WHERE ELIMINATO = 0 AND LEFT(DENOMINAZIONE, 16) = LEFT(TRIM(p_denominazione), 16)
+                                 AND LEFT(DENOMINAZIONE, 16) <> LEFT(IFNULL(TRIM(p_eccezione), ''), 16));
 END
 GO
 CREATE PROCEDURE SP_CATEGORIE_INSERT(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_denominazione VARCHAR(200), IN p_gruppo VARCHAR(16),

@@ -16,7 +16,6 @@ Public Class Values
         ' nomi usati dai chiamanti
         A186_FatturazioneAutomatica
         ACCESSO
-        ADMIN
         All
         Archimede
         BACKOFFICE
@@ -28,9 +27,7 @@ Public Class Values
         CRM
         CRMRetail
         Centrale
-        DBPrincipale
         DOCUMENTALE
-        [Default]
         ElectronicJournal
         GestionePalmare
         HeadQuarter
@@ -39,21 +36,18 @@ Public Class Values
         Locale
         MAPPATOUCH
         Magazzino
-        Main
         Master
         ModuloCassa
         Movimenti
         NORMALE
         ORDINI
         PalmareConsole
-        PuntoCassa
         RIS
         RetialWincor
         SCONTRINO
         STR_connectionRetail
         Spiaggia
         SpiaggiaRetail
-        TURISMO
         TorreCentrale
         Touch
         CentroServizi
@@ -73,6 +67,14 @@ Public Class Values
         GESTIONALE = Retail
         Videoscript = Retail
         WinRetail = Retail
+        ' ... and under the names its forms hand the general search Z010 (its procedure list is
+        ' PuntoCassa's, its connection and grid Retail's)
+        ADMIN = Retail
+        DBPrincipale = Retail
+        [Default] = Retail
+        Main = Retail
+        PuntoCassa = Retail
+        TURISMO = Retail
     End Enum
 
     ''' <summary>

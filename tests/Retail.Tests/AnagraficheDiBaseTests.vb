@@ -1,0 +1,181 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Retail
+Imports Xunit
+
+''' <summary>
+''' Master data behind the back office's registry screens (A020-A029) and the general search Z010,
+''' against the stand-in's database. Set up as Main sets up after the licence check and the login;
+''' a timer answers the message boxes (keeping their texts) and runs the test's steps in the search
+''' dialog when it opens.
+''' </summary>
+Public Class AnagraficheDiBaseTests
+    Implements IDisposable
+
+    Private ReadOnly _messaggi As New List(Of String)
+    Private ReadOnly _timer As New Timer With {.Interval = 50}
+    Private Shared _pronto As Boolean
+    ''' <summary>Run once when the search dialog is open (from its own message loop).</summary>
+    Private _suRicerca As Action(Of Z010_RicercaGeneralizzata)
+
+    Public Sub New()
+        If Not _pronto Then
+            Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(AnagraficheDiBaseTests).Assembly.Location))
+            While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
+                dir = dir.Parent
+            End While
+            Dim run As String = Path.Combine(dir.FullName, "006_Retail", "src", "bin", "Debug")
+            Environment.CurrentDirectory = run
+            AppParameters.Initialize()
+            Libreria_Impostazioni._VG_startupPath = run & "\"
+            Libreria_Impostazioni._VG_mainRoot = Path.Combine(dir.FullName, "006_Retail", "src") & "\"
+            Libreria_Impostazioni.InizializzaVariabiliGlobali(Libreria_Impostazioni._VG_mainRoot & "Configs\Impostazioni.xml")
+            Libreria_Impostazioni._VG_UTENTE_codice = "OPE0000000000001"
+            _pronto = True
+        End If
+        AddHandler _timer.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
+                        _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
+                        f.DialogResult = DialogResult.OK
+                    ElseIf f.Visible AndAlso TypeOf f Is Z010_RicercaGeneralizzata AndAlso _suRicerca IsNot Nothing Then
+                        Dim azione = _suRicerca, ricerca = CType(f, Z010_RicercaGeneralizzata)
+                        _suRicerca = Nothing
+                        f.BeginInvoke(New MethodInvoker(Sub() azione(ricerca)))
+                    End If
+                Next
+            End Sub
+        _timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Dispose()
+    End Sub
+
+    Private Shared Function Campo(ByVal o As Object, ByVal nome As String) As Object
+        Const tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase
+        Dim t As Type = o.GetType()
+        While t IsNot Nothing
+            Dim p As PropertyInfo = t.GetProperty(nome, tutti)
+            If p IsNot Nothing Then Return p.GetValue(o, Nothing)
+            Dim f As FieldInfo = t.GetField(nome, tutti)
+            If f IsNot Nothing Then Return f.GetValue(o)
+            t = t.BaseType
+        End While
+        Throw New MissingFieldException(o.GetType().Name, nome)
+    End Function
+
+    Private Shared Sub Scrivi(ByVal f As Form, ByVal controllo As String, ByVal testo As String)
+        CType(Campo(f, controllo), Control).Text = testo
+    End Sub
+
+    Private Shared Sub Clic(ByVal f As Form, ByVal bottone As String)
+        CType(Campo(f, bottone), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Selects the row of a list box that shows the text (as the user's click does).</summary>
+    Private Shared Sub Scegli(ByVal f As Form, ByVal lista As String, ByVal testo As String)
+        Dim l = CType(Campo(f, lista), ListBox)
+        l.SelectedIndex = l.Items.IndexOf(testo)
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Valore(ByVal sql As String, ParamArray valori() As Object) As Object
+        Using cn As New SqlConnection(GestioneDB.getStringConnection())
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i As Integer = 0 To valori.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valori(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    Private Shared Function Unico(ByVal prefisso As String) As String
+        Return prefisso & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
+    End Function
+
+    ''' <summary>
+    ''' In the search dialog: types the prefix, runs the search (the kind's procedure) and clicks
+    ''' the first row found, as the user does.
+    ''' </summary>
+    Private Shared Sub CercaEScegli(ByVal ricerca As Z010_RicercaGeneralizzata, ByVal prefisso As String)
+        CType(Campo(ricerca, "_txtRadice"), TextBox).Text = prefisso
+        CType(Campo(ricerca, "_bnQuery"), Button).PerformClick()
+        Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)
+        Dim cella As Drawing.Rectangle = griglia.GetCellBounds(0, 0)
+        ricerca.GetType().GetMethod("_gridData_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ricerca,
+            New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+        If ricerca.Visible Then ricerca.Close()
+    End Sub
+
+    ''' <summary>
+    ''' General search (Z010) from the registry prints (I01): for each kind the filter button opens,
+    ''' the record found by its name's prefix comes back as the filter's code and name, each kind
+    ''' through its own list and lookup procedures.
+    ''' </summary>
+    <Theory>
+    <InlineData("SETTORI", "_bnSettore", "_codSettore", "_txtSettore")>
+    <InlineData("GRUPPI", "_bnGruppo", "_codGruppo", "_txtGruppo")>
+    <InlineData("CATEGORIE", "_bnCategoria", "_codCategoria", "_txtCategoria")>
+    <InlineData("FORNITORI", "_bnFornitore", "_codFornitore", "_txtFornitore")>
+    Public Sub Ricerca_IlRecordTrovatoTornaAlFiltroDelleStampe(ByVal tabella As String, ByVal bottone As String, ByVal codice As String, ByVal testo As String)
+        Dim nome = Unico("Z"), cod = Unico("C")
+        Valore("INSERT INTO " & tabella & " (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", cod, nome)
+        _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+        Using stampe As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
+            stampe.Show()
+            Clic(stampe, bottone)
+            Assert.Empty(_messaggi)
+            Assert.Equal(cod, CStr(Campo(stampe, codice)))
+            Assert.Equal(nome, CType(Campo(stampe, testo), TextBox).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Categories (A021, tile of sectors/groups/categories): under a sector and group picked from
+    ''' the lists, two categories are added with their VAT rate; a third with a name already used is
+    ''' refused with its message; a category is renamed in place; one that still has articles is
+    ''' not deleted, the other is.
+    ''' </summary>
+    <Fact>
+    Public Sub Categorie_InserisciModificaEliminaConIControlli()
+        Dim settore = Unico("S"), gruppo = Unico("G"), prima = Unico("CAT"), seconda = Unico("CAT")
+        Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", settore)
+        Valore("INSERT INTO GRUPPI (CODICE, DENOMINAZIONE, CODSETTORE) VALUES (@p0, @p0, @p1)", gruppo, settore)
+        Using f As New A021_SettoriGruppiCategorie(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scegli(f, "_lstSettori", settore)
+            Scegli(f, "_lstGruppi", gruppo)
+            For Each nome In {prima, seconda, prima}
+                Scrivi(f, "_txtDenominazioneCategoria", nome) : Scrivi(f, "_txtAgio", "0") : Scrivi(f, "_txtReparto", "2")
+                CType(Campo(f, "_cmbAliquota"), ComboBox).SelectedIndex = 1
+                Clic(f, "_btnInserisciCategoria")
+            Next
+            Assert.Equal({Libreria_Impostazioni._DG("00570535")}, _messaggi)
+            Dim c1 = CStr(Valore("SELECT CODICE FROM CATEGORIE WHERE DENOMINAZIONE = @p0", prima))
+            Dim c2 = CStr(Valore("SELECT CODICE FROM CATEGORIE WHERE DENOMINAZIONE = @p0", seconda))
+            Assert.Equal("10 2 " & gruppo, CStr(Valore("SELECT CONCAT(a.ALIQUOTA, ' ', c.REPARTOCASSA, ' ', c.CODGRUPPO) FROM CATEGORIE c JOIN ALIQUOTE a ON a.CODICE = c.IDALIQUOTA WHERE c.CODICE = @p0", c1)))
+
+            Scegli(f, "_lstCategorie", prima)
+            Scrivi(f, "_txtDenominazioneCategoria", prima & "X")
+            Clic(f, "_btnInserisciCategoria")
+            Assert.Equal(prima & "X", CStr(Valore("SELECT DENOMINAZIONE FROM CATEGORIE WHERE CODICE = @p0", c1)))
+
+            Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA) VALUES (@p0, @p0, @p1)", Unico("A"), c2)
+            _messaggi.Clear()
+            Scegli(f, "_lstCategorie", seconda) : Clic(f, "_btnEliminaCategoria")
+            Assert.Equal({Libreria_Impostazioni._DG("00570536")}, _messaggi)
+            Scegli(f, "_lstCategorie", prima & "X") : Clic(f, "_btnEliminaCategoria")
+            Assert.Equal("1 0", CStr(Valore("SELECT CONCAT(SUM(CODICE = @p0 AND ELIMINATO), ' ', SUM(CODICE = @p1 AND ELIMINATO)) FROM CATEGORIE", c1, c2)))
+            Assert.Equal(1, CType(Campo(f, "_lstCategorie"), ListBox).Items.Count)
+        End Using
+    End Sub
+
+End Class
