@@ -178,4 +178,102 @@ Public Class AnagraficheDiBaseTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Operator types (A024): two types are added with their permissions; one, loaded back through
+    ''' the general search, is renamed with one more permission and then deleted; a type with no
+    ''' name is refused with its message.
+    ''' </summary>
+    <Fact>
+    Public Sub TipologieOperatori_InserisciModificaElimina()
+        Dim prima = Unico("TIPO"), seconda = Unico("TIPO")
+        Using f As New A024_TipologieOperatori(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim permessi = CType(Campo(f, "_ChkLstPermessiAbilitati"), CheckedListBox)
+            For Each nome In {prima, seconda}
+                Scrivi(f, "_txtDenominazione", nome)
+                permessi.SetItemChecked(permessi.Items.IndexOf("TASTO_ARTICOLI"), True)
+                Clic(f, "_bnInserisce")
+            Next
+            Clic(f, "_bnInserisce")
+            Assert.Single(_messaggi)
+            Dim codice = CStr(Valore("SELECT CODICE FROM TIPOLOGIEOPERATORI WHERE DENOMINAZIONE = @p0 AND TASTO_ARTICOLI AND NOT TASTO_MARCHE", prima))
+            Assert.Equal(1, CInt(Valore("SELECT COUNT(*) FROM TIPOLOGIEOPERATORI WHERE DENOMINAZIONE = @p0 AND TASTO_ARTICOLI", seconda)))
+
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, prima)
+            Clic(f, "_bnRicerca")
+            Scrivi(f, "_txtDenominazione", prima & "X")
+            permessi.SetItemChecked(permessi.Items.IndexOf("TASTO_MARCHE"), True)
+            Clic(f, "_bnInserisce")
+            Assert.Equal(prima & "X 1 1", CStr(Valore("SELECT CONCAT(DENOMINAZIONE, ' ', TASTO_ARTICOLI, ' ', TASTO_MARCHE) FROM TIPOLOGIEOPERATORI WHERE CODICE = @p0", codice)))
+
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, prima & "X")
+            Clic(f, "_bnRicerca")
+            Clic(f, "_bnElimina")
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM TIPOLOGIEOPERATORI WHERE CODICE = @p0", codice)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Price lists (A022): a list is renamed and made the current one; a 10% rise on list 2 for the
+    ''' articles of a category starts from each article's price; the first list is made current again.
+    ''' </summary>
+    <Fact>
+    Public Sub Listini_DenominazioneCorrenteEVariazioneSuCategoria()
+        Dim categoria = Unico("CAT"), articolo = Unico("A"), altro = Unico("A")
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, PREZZOVENDITA) VALUES (@p0, @p0, @p1, 20)", articolo, categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA) VALUES (@p0, @p0, 20)", altro)
+        Using f As New A022_Listini(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Campo(f, "_rdbListino3"), RadioButton).Checked = True
+            Scrivi(f, "_txtDenominazioneListino", "LISTINO ESTATE")
+            Clic(f, "_btnAggiornaDenominazione")
+            Clic(f, "_btnCorrente")
+            Assert.Equal("L3 LISTINO ESTATE", CStr(Valore("SELECT CONCAT(CODICE, ' ', DENOMINAZIONE) FROM LISTINI WHERE CORRENTE")))
+
+            CType(Campo(f, "_rdbCategoria"), RadioButton).Checked = True
+            f.GetType().GetMethod("AggiornaListaCategorie", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+            Dim combo = CType(Campo(f, "_cmbCategoria"), ComboBox)
+            combo.SelectedIndex = combo.Items.IndexOf(categoria)
+            CType(Campo(f, "_rdbListino2"), RadioButton).Checked = True
+            CType(Campo(f, "_rdbIncrementaPrezzo"), RadioButton).Checked = True
+            CType(Campo(f, "_rdbValorePercentuale"), RadioButton).Checked = True
+            Scrivi(f, "_txtVariazione", "10")
+            Clic(f, "_btnAggiorna")
+            Assert.Equal(22.0, CDbl(Valore("SELECT PREZZO FROM LISTINI_PREZZI WHERE CODLISTINO = 'L2' AND CODARTICOLO = @p0", articolo)))
+            Assert.Null(Valore("SELECT PREZZO FROM LISTINI_PREZZI WHERE CODARTICOLO = @p0", altro))
+
+            CType(Campo(f, "_rdbListino1"), RadioButton).Checked = True
+            Clic(f, "_btnCorrente")
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Stock status (A020): the category chosen lists its articles with their stock; zeroing the
+    ''' category's stock (confirmed) sets it to 0 for those articles only and records the correction.
+    ''' </summary>
+    <Fact>
+    Public Sub SituazioneArticoli_AzzeraLaGiacenzaDellaCategoria()
+        Dim categoria = Unico("CAT"), articolo = Unico("A"), altro = Unico("A")
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, GIACENZA) VALUES (@p0, @p0, @p1, 5)", articolo, categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, GIACENZA) VALUES (@p0, @p0, 5)", altro)
+        Using f As New A020_SituazioneArticoli(Nothing, Nothing, 0, 0)
+            f.Show()
+            ' the list is filled when it drops down, then the category is picked
+            f.GetType().GetMethod("_cmbCategorie_DropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+            Scrivi(f, "_cmbCategorie", categoria)
+            ' Mono raises TextChanged of a drop-down list before its Text follows the pick; Windows after
+            f.GetType().GetMethod("_cmbCategorie_TextChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+            Dim righe = CType(CType(Campo(f, "_gridSituazioneArticoli"), DataGrid).DataSource, DataTable).Rows
+            Assert.Equal(1, righe.Count)
+            Assert.Equal(articolo & " 5", CStr(righe(0)("CODARTICOLO")) & " " & CStr(righe(0)("QUANTITATOTALESINGOLO")))
+            Clic(f, "_bnAzzeraGiacenza")
+        End Using
+        Assert.Equal("0 5 1", CStr(Valore("SELECT CONCAT(SUM(IF(CODICE = @p0, GIACENZA, 0)), ' ', SUM(IF(CODICE = @p1, GIACENZA, 0)), ' ', " &
+                                           "(SELECT COUNT(*) FROM REV_GIACENZE_PRODOTTI_STORICO WHERE CODPRODOTTO = @p0 AND RETTIFICA)) FROM ARTICOLI", articolo, altro)))
+        Assert.Single(_messaggi)
+    End Sub
+
 End Class
