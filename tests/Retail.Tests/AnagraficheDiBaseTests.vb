@@ -276,4 +276,48 @@ Public Class AnagraficheDiBaseTests
         Assert.Single(_messaggi)
     End Sub
 
+    ''' <summary>
+    ''' Operators (A023): an operator is added with type, town, cash float and a reward on a
+    ''' category; a second one whose password confirmation differs is refused; the first, loaded
+    ''' back through the general search with its reward, is changed in place and then deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Operatori_InserisciModificaEliminaConCompensi()
+        Dim utente = Unico("U"), categoria = Unico("CAT"), comune = Unico("COM")
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO COMUNE (CODICE, DESCRIZIONE) VALUES (@p0, @p1)", comune.Substring(0, 5), comune)
+        Using f As New A023_Operatori(Nothing, Nothing, 0, 0)
+            f.Show()
+            For Each u In {utente, utente & "B"}
+                Scrivi(f, "_txtDenominazione", "OPERATORE " & u) : Scrivi(f, "_txtUtente", u)
+                Scrivi(f, "_txtPwd", "1234") : Scrivi(f, "_txtConfermaPwd", If(u = utente, "1234", "9999")) : Scrivi(f, "_txt10E", "3")
+                For Each c In {"_cmbComune", "_cmbTipologiaOperatore", "_cmbCategoria"}
+                    f.GetType().GetMethod(c & If(c = "_cmbTipologiaOperatore", "_DropDown1", "_DropDown"), BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+                Next
+                Scrivi(f, "_cmbComune", comune) : Scrivi(f, "_cmbTipologiaOperatore", "AMMINISTRATORE") : Scrivi(f, "_cmbCategoria", categoria)
+                Scrivi(f, "_txtCompensoPercentuale", "5")
+                CType(Campo(f, "_tabOperatori"), TabControl).SelectedIndex = 1
+                Clic(f, "_bnAggiungi")
+                Clic(f, "_bnInserisce")
+            Next
+            Assert.Equal({Libreria_Impostazioni.PASSWORD_UTENTE_NON_CORRETTA}, _messaggi)
+            Assert.Null(Valore("SELECT CODICE FROM OPERATORI WHERE UTENTE = @p0", utente & "B"))
+            Dim codice = CStr(Valore("SELECT o.CODICE FROM OPERATORI o JOIN TIPOLOGIEOPERATORI t ON t.CODICE = o.CODTIPOLOGIAOPERATORE " &
+                                     "WHERE o.UTENTE = @p0 AND o.COMUNE = @p1 AND o.E10 = 3 AND t.DENOMINAZIONE = 'AMMINISTRATORE'", utente, comune))
+            Assert.Equal("5 " & categoria, CStr(Valore("SELECT CONCAT(ALIQBONUS, ' ', DESCRIZIONE) FROM OPERATORI_CATEGORIE WHERE CODOPERATORE = @p0", codice)))
+
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, "OPERATORE " & utente)
+            Clic(f, "_bnRicerca")
+            Assert.Equal(1, CType(Campo(f, "_lstCompensi"), ListBox).Items.Count)
+            Scrivi(f, "_txtTelefono", "0123")
+            Clic(f, "_bnInserisce")
+            Assert.Equal("0123 1", CStr(Valore("SELECT CONCAT(TELEFONO, ' ', (SELECT COUNT(*) FROM OPERATORI_CATEGORIE WHERE CODOPERATORE = @p0)) FROM OPERATORI WHERE CODICE = @p0", codice)))
+
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, "OPERATORE " & utente)
+            Clic(f, "_bnRicerca")
+            Clic(f, "_bnElimina")
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM OPERATORI WHERE CODICE = @p0", codice)))
+        End Using
+    End Sub
+
 End Class
