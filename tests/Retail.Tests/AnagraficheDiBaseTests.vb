@@ -109,6 +109,7 @@ Public Class AnagraficheDiBaseTests
         CType(Campo(ricerca, "_txtRadice"), TextBox).Text = prefisso
         CType(Campo(ricerca, "_bnQuery"), Button).PerformClick()
         Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)
+        If TypeOf griglia.DataSource IsNot DataTable OrElse CType(griglia.DataSource, DataTable).Rows.Count = 0 Then ricerca.Close() : Return
         Dim cella As Drawing.Rectangle = griglia.GetCellBounds(0, 0)
         ricerca.GetType().GetMethod("_gridData_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ricerca,
             New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
@@ -317,6 +318,30 @@ Public Class AnagraficheDiBaseTests
             Clic(f, "_bnRicerca")
             Clic(f, "_bnElimina")
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM OPERATORI WHERE CODICE = @p0", codice)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' General search (Z010) from each registry screen's search button: the record found by its
+    ''' name's prefix is loaded back into the screen that opened the search, each kind through its
+    ''' own list procedure and lookup by code.
+    ''' </summary>
+    <Theory>
+    <InlineData("A034_Marche", "MARCHE", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("A040_Fornitori", "FORNITORI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("A044_Vettori", "VETTORI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("A060_Banche", "BANCHE", "DENOMINAZIONE", "_txtDenominazionebanca")>
+    <InlineData("A062_Valute", "DIVISE", "DENOMINAZIONE", "_txtDivisa")>
+    <InlineData("A064_Comuni", "COMUNE", "DESCRIZIONE", "_txtDescrizione")>
+    Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String)
+        Dim nome = Unico("Z")
+        Valore("INSERT INTO " & tabella & " (CODICE, " & colonna & ") VALUES (@p0, @p1)", nome.Substring(2), nome)
+        _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+        Using f = CType(Activator.CreateInstance(GetType(A034_Marche).Assembly.GetType("Retail." & schermata), New Object() {Nothing, Nothing, 0D, 0D}), Form)
+            f.Show()
+            Clic(f, "_bnRicerca")
+            Assert.Empty(_messaggi)
+            Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text.Trim())
         End Using
     End Sub
 
