@@ -19,7 +19,6 @@ Public Class Values
         All
         Archimede
         BACKOFFICE
-        BO
         BagnoOmbrelli
         Basista
         BoTouch
@@ -70,6 +69,7 @@ Public Class Values
         ' ... and under the names its forms hand the general search Z010 (its procedure list is
         ' PuntoCassa's, its connection and grid Retail's)
         ADMIN = Retail
+        BO = Retail
         DBPrincipale = Retail
         [Default] = Retail
         Main = Retail

@@ -333,6 +333,7 @@ Public Class AnagraficheDiBaseTests
     <InlineData("A060_Banche", "BANCHE", "DENOMINAZIONE", "_txtDenominazionebanca")>
     <InlineData("A062_Valute", "DIVISE", "DENOMINAZIONE", "_txtDivisa")>
     <InlineData("A064_Comuni", "COMUNE", "DESCRIZIONE", "_txtDescrizione")>
+    <InlineData("A065_Agenzie", "AGENZIEBANCARIE", "DENOMINAZIONE", "_txtDenomAgenzia")>
     Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String)
         Dim nome = Unico("Z")
         Valore("INSERT INTO " & tabella & " (CODICE, " & colonna & ") VALUES (@p0, @p1)", nome.Substring(2), nome)
