@@ -18,8 +18,8 @@ Public Class AnagraficheDiBaseTests
     Private ReadOnly _messaggi As New List(Of String)
     Private ReadOnly _timer As New Timer With {.Interval = 50}
     Private Shared _pronto As Boolean
-    ''' <summary>Run once when the search dialog is open (from its own message loop).</summary>
-    Private _suRicerca As Action(Of Z010_RicercaGeneralizzata)
+    ''' <summary>Run once when a dialog (the search, a quantity) is open, from its own message loop.</summary>
+    Private _suRicerca As Action(Of Form)
 
     Public Sub New()
         If Not _pronto Then
@@ -42,8 +42,8 @@ Public Class AnagraficheDiBaseTests
                     If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
                         _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
                         f.DialogResult = DialogResult.OK
-                    ElseIf f.Visible AndAlso TypeOf f Is Z010_RicercaGeneralizzata AndAlso _suRicerca IsNot Nothing Then
-                        Dim azione = _suRicerca, ricerca = CType(f, Z010_RicercaGeneralizzata)
+                    ElseIf f.Visible AndAlso f.Modal AndAlso _suRicerca IsNot Nothing Then
+                        Dim azione = _suRicerca, ricerca = f
                         _suRicerca = Nothing
                         f.BeginInvoke(New MethodInvoker(Sub() azione(ricerca)))
                     End If
@@ -105,7 +105,7 @@ Public Class AnagraficheDiBaseTests
     ''' In the search dialog: types the prefix, runs the search (the kind's procedure) and clicks
     ''' the first row found, as the user does.
     ''' </summary>
-    Private Shared Sub CercaEScegli(ByVal ricerca As Z010_RicercaGeneralizzata, ByVal prefisso As String)
+    Private Shared Sub CercaEScegli(ByVal ricerca As Form, ByVal prefisso As String)
         CType(Campo(ricerca, "_txtRadice"), TextBox).Text = prefisso
         CType(Campo(ricerca, "_bnQuery"), Button).PerformClick()
         Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)
@@ -343,6 +343,25 @@ Public Class AnagraficheDiBaseTests
             Clic(f, "_bnRicerca")
             Assert.Empty(_messaggi)
             Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text.Trim())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' General search (Z010) from the article screen (B01): the category or supplier found
+    ''' by its name's prefix is written into the article's field.
+    ''' </summary>
+    <Theory>
+    <InlineData("CATEGORIE", "_bnCategoria", "_txtCategoria")>
+    <InlineData("FORNITORI", "_bnFornitore", "_txtFornitore")>
+    Public Sub Ricerca_IlRecordTrovatoTornaAllArticolo(ByVal tabella As String, ByVal bottone As String, ByVal testo As String)
+        Dim nome = Unico("Z")
+        Valore("INSERT INTO " & tabella & " (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", nome.Substring(2), nome)
+        _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            f.Show()
+            Clic(f, bottone)
+            Assert.Empty(_messaggi)
+            Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text)
         End Using
     End Sub
 
