@@ -334,9 +334,10 @@ Public Class AnagraficheDiBaseTests
     <InlineData("A062_Valute", "DIVISE", "DENOMINAZIONE", "_txtDivisa")>
     <InlineData("A064_Comuni", "COMUNE", "DESCRIZIONE", "_txtDescrizione")>
     <InlineData("A065_Agenzie", "AGENZIEBANCARIE", "DENOMINAZIONE", "_txtDenomAgenzia")>
-    Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String)
+    <InlineData("A050_AnagraficaEdicola", "TESTATE", "TITOLO", "_txtDenominazione", "CODICEINFORETE")>
+    Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String, Optional ByVal chiave As String = "CODICE")
         Dim nome = Unico("Z")
-        Valore("INSERT INTO " & tabella & " (CODICE, " & colonna & ") VALUES (@p0, @p1)", nome.Substring(2), nome)
+        Valore("INSERT INTO " & tabella & " (" & chiave & ", " & colonna & ") VALUES (@p0, @p1)", nome.Substring(2), nome)
         _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
         Using f = CType(Activator.CreateInstance(GetType(A034_Marche).Assembly.GetType("Retail." & schermata), New Object() {Nothing, Nothing, 0D, 0D}), Form)
             f.Show()
