@@ -366,4 +366,31 @@ Public Class AnagraficheDiBaseTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Barcodes (B04): for a pack found through the general search two more barcodes are added;
+    ''' one already used is refused; a barcode picked back from the pack's barcode search is
+    ''' deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Barcodes_InserisciEliminaPerConfezione()
+        Dim confezione = Unico("CONF"), b1 = "21" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c), b2 = b1 & "9"
+        Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, CODARTFORNITORE) VALUES (@p0, @p0, @p0, @p0)", confezione)
+        Using f As New A033_GestioneBarcodes(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Campo(f, "_rbConfezioni"), RadioButton).Checked = True
+            For Each b In {b1, b2, b1}
+                _suRicerca = Sub(ricerca) CercaEScegli(ricerca, confezione)
+                Clic(f, "_bnRicProdotto")
+                Scrivi(f, "_txtBarcode", b) : Clic(f, "_bnInserisci")
+            Next
+            Assert.Single(_messaggi)
+            Assert.Equal(2, CInt(Valore("SELECT COUNT(*) FROM BARCODES WHERE CODARTICOLO = @p0 AND ISCONFEZIONE", confezione)))
+
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, b2)
+            Clic(f, "_bnRicercaBarcode")
+            Clic(f, "_bnElimina")
+            Assert.Equal(b1, CStr(Valore("SELECT GROUP_CONCAT(BARCODE) FROM BARCODES WHERE CODARTICOLO = @p0", confezione)))
+        End Using
+    End Sub
+
 End Class
