@@ -393,4 +393,29 @@ Public Class AnagraficheDiBaseTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Composite articles (B03): a composite article found through the general search gets two
+    ''' child articles, each found by name, with their quantities; the same child twice is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ArticoliComposti_FigliDelPadreTrovato()
+        Dim padre = Unico("PADRE"), figlio1 = Unico("FIGLIO"), figlio2 = Unico("FIGLIO")
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ARTICOLOCOMPOSTO) VALUES (@p0, @p0, 1)", padre)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", figlio1, figlio2)
+        Using f As New A032_ArticoliComposti(Nothing, Nothing, 0, 0)
+            f.Show()
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, padre)
+            Clic(f, "_bnRicerca")
+            For Each figlio In {figlio1, figlio2, figlio1}
+                _suRicerca = Sub(ricerca) CercaEScegli(ricerca, figlio)
+                Clic(f, "_bnRicercaArticoloFiglio")
+                Scrivi(f, "_txtQuantitaArticoloFiglio", "2") : Scrivi(f, "_txtScartoArticoloFiglio", "0")
+                Clic(f, "_bnInserisciArticoloFiglio")
+            Next
+            Assert.Equal("2 4", CStr(Valore("SELECT CONCAT(COUNT(*), ' ', SUM(QUANTITAINUDMA)) FROM ARTICOLI_COMPOSTI WHERE CODARTICOLOCOMPOSTO = @p0", padre)))
+            ' (Mono's DataGrid.UnSelect also reports an empty child grid's row 0; only the refusal is checked)
+            Assert.Contains(Libreria_Impostazioni._DG("00070514"), _messaggi)
+        End Using
+    End Sub
+
 End Class
