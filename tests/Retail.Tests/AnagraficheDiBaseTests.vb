@@ -1,0 +1,421 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Retail
+Imports Xunit
+
+''' <summary>
+''' Master data behind the back office's registry screens (A020-A029) and the general search Z010,
+''' against the stand-in's database. Set up as Main sets up after the licence check and the login;
+''' a timer answers the message boxes (keeping their texts) and runs the test's steps in the search
+''' dialog when it opens.
+''' </summary>
+Public Class AnagraficheDiBaseTests
+    Implements IDisposable
+
+    Private ReadOnly _messaggi As New List(Of String)
+    Private ReadOnly _timer As New Timer With {.Interval = 50}
+    Private Shared _pronto As Boolean
+    ''' <summary>Run once when a dialog (the search, a quantity) is open, from its own message loop.</summary>
+    Private _suRicerca As Action(Of Form)
+
+    Public Sub New()
+        If Not _pronto Then
+            Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(AnagraficheDiBaseTests).Assembly.Location))
+            While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
+                dir = dir.Parent
+            End While
+            Dim run As String = Path.Combine(dir.FullName, "006_Retail", "src", "bin", "Debug")
+            Environment.CurrentDirectory = run
+            AppParameters.Initialize()
+            Libreria_Impostazioni._VG_startupPath = run & "\"
+            Libreria_Impostazioni._VG_mainRoot = Path.Combine(dir.FullName, "006_Retail", "src") & "\"
+            Libreria_Impostazioni.InizializzaVariabiliGlobali(Libreria_Impostazioni._VG_mainRoot & "Configs\Impostazioni.xml")
+            Libreria_Impostazioni._VG_UTENTE_codice = "OPE0000000000001"
+            _pronto = True
+        End If
+        AddHandler _timer.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
+                        _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
+                        f.DialogResult = DialogResult.OK
+                    ElseIf f.Visible AndAlso f.Modal AndAlso _suRicerca IsNot Nothing Then
+                        Dim azione = _suRicerca, ricerca = f
+                        _suRicerca = Nothing
+                        f.BeginInvoke(New MethodInvoker(Sub() azione(ricerca)))
+                    End If
+                Next
+            End Sub
+        _timer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _timer.Dispose()
+    End Sub
+
+    Private Shared Function Campo(ByVal o As Object, ByVal nome As String) As Object
+        Const tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase
+        Dim t As Type = o.GetType()
+        While t IsNot Nothing
+            Dim p As PropertyInfo = t.GetProperty(nome, tutti)
+            If p IsNot Nothing Then Return p.GetValue(o, Nothing)
+            Dim f As FieldInfo = t.GetField(nome, tutti)
+            If f IsNot Nothing Then Return f.GetValue(o)
+            t = t.BaseType
+        End While
+        Throw New MissingFieldException(o.GetType().Name, nome)
+    End Function
+
+    Private Shared Sub Scrivi(ByVal f As Form, ByVal controllo As String, ByVal testo As String)
+        CType(Campo(f, controllo), Control).Text = testo
+    End Sub
+
+    Private Shared Sub Clic(ByVal f As Form, ByVal bottone As String)
+        CType(Campo(f, bottone), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Selects the row of a list box that shows the text (as the user's click does).</summary>
+    Private Shared Sub Scegli(ByVal f As Form, ByVal lista As String, ByVal testo As String)
+        Dim l = CType(Campo(f, lista), ListBox)
+        l.SelectedIndex = l.Items.IndexOf(testo)
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Valore(ByVal sql As String, ParamArray valori() As Object) As Object
+        Using cn As New SqlConnection(GestioneDB.getStringConnection())
+            cn.Open()
+            Using cmd As New SqlCommand(sql, cn)
+                For i As Integer = 0 To valori.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, valori(i))
+                Next
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    Private Shared Function Unico(ByVal prefisso As String) As String
+        Return prefisso & Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
+    End Function
+
+    ''' <summary>
+    ''' In the search dialog: types the prefix, runs the search (the kind's procedure) and clicks
+    ''' the first row found, as the user does.
+    ''' </summary>
+    Private Shared Sub CercaEScegli(ByVal ricerca As Form, ByVal prefisso As String)
+        CType(Campo(ricerca, "_txtRadice"), TextBox).Text = prefisso
+        CType(Campo(ricerca, "_bnQuery"), Button).PerformClick()
+        Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)
+        If TypeOf griglia.DataSource IsNot DataTable OrElse CType(griglia.DataSource, DataTable).Rows.Count = 0 Then ricerca.Close() : Return
+        Dim cella As Drawing.Rectangle = griglia.GetCellBounds(0, 0)
+        ricerca.GetType().GetMethod("_gridData_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ricerca,
+            New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+        If ricerca.Visible Then ricerca.Close()
+    End Sub
+
+    ''' <summary>
+    ''' General search (Z010) from the registry prints (I01): for each kind the filter button opens,
+    ''' the record found by its name's prefix comes back as the filter's code and name, each kind
+    ''' through its own list and lookup procedures.
+    ''' </summary>
+    <Theory>
+    <InlineData("SETTORI", "_bnSettore", "_codSettore", "_txtSettore")>
+    <InlineData("GRUPPI", "_bnGruppo", "_codGruppo", "_txtGruppo")>
+    <InlineData("CATEGORIE", "_bnCategoria", "_codCategoria", "_txtCategoria")>
+    <InlineData("FORNITORI", "_bnFornitore", "_codFornitore", "_txtFornitore")>
+    Public Sub Ricerca_IlRecordTrovatoTornaAlFiltroDelleStampe(ByVal tabella As String, ByVal bottone As String, ByVal codice As String, ByVal testo As String)
+        Dim nome = Unico("Z"), cod = Unico("C")
+        Valore("INSERT INTO " & tabella & " (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", cod, nome)
+        _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+        Using stampe As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
+            stampe.Show()
+            Clic(stampe, bottone)
+            Assert.Empty(_messaggi)
+            Assert.Equal(cod, CStr(Campo(stampe, codice)))
+            Assert.Equal(nome, CType(Campo(stampe, testo), TextBox).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Categories (A021, tile of sectors/groups/categories): under a sector and group picked from
+    ''' the lists, two categories are added with their VAT rate; a third with a name already used is
+    ''' refused with its message; a category is renamed in place; one that still has articles is
+    ''' not deleted, the other is.
+    ''' </summary>
+    <Fact>
+    Public Sub Categorie_InserisciModificaEliminaConIControlli()
+        Dim settore = Unico("S"), gruppo = Unico("G"), prima = Unico("CAT"), seconda = Unico("CAT")
+        Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", settore)
+        Valore("INSERT INTO GRUPPI (CODICE, DENOMINAZIONE, CODSETTORE) VALUES (@p0, @p0, @p1)", gruppo, settore)
+        Using f As New A021_SettoriGruppiCategorie(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scegli(f, "_lstSettori", settore)
+            Scegli(f, "_lstGruppi", gruppo)
+            For Each nome In {prima, seconda, prima}
+                Scrivi(f, "_txtDenominazioneCategoria", nome) : Scrivi(f, "_txtAgio", "0") : Scrivi(f, "_txtReparto", "2")
+                CType(Campo(f, "_cmbAliquota"), ComboBox).SelectedIndex = 1
+                Clic(f, "_btnInserisciCategoria")
+            Next
+            Assert.Equal({Libreria_Impostazioni._DG("00570535")}, _messaggi)
+            Dim c1 = CStr(Valore("SELECT CODICE FROM CATEGORIE WHERE DENOMINAZIONE = @p0", prima))
+            Dim c2 = CStr(Valore("SELECT CODICE FROM CATEGORIE WHERE DENOMINAZIONE = @p0", seconda))
+            Assert.Equal("10 2 " & gruppo, CStr(Valore("SELECT CONCAT(a.ALIQUOTA, ' ', c.REPARTOCASSA, ' ', c.CODGRUPPO) FROM CATEGORIE c JOIN ALIQUOTE a ON a.CODICE = c.IDALIQUOTA WHERE c.CODICE = @p0", c1)))
+
+            Scegli(f, "_lstCategorie", prima)
+            Scrivi(f, "_txtDenominazioneCategoria", prima & "X")
+            Clic(f, "_btnInserisciCategoria")
+            Assert.Equal(prima & "X", CStr(Valore("SELECT DENOMINAZIONE FROM CATEGORIE WHERE CODICE = @p0", c1)))
+
+            Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA) VALUES (@p0, @p0, @p1)", Unico("A"), c2)
+            _messaggi.Clear()
+            Scegli(f, "_lstCategorie", seconda) : Clic(f, "_btnEliminaCategoria")
+            Assert.Equal({Libreria_Impostazioni._DG("00570536")}, _messaggi)
+            Scegli(f, "_lstCategorie", prima & "X") : Clic(f, "_btnEliminaCategoria")
+            Assert.Equal("1 0", CStr(Valore("SELECT CONCAT(SUM(CODICE = @p0 AND ELIMINATO), ' ', SUM(CODICE = @p1 AND ELIMINATO)) FROM CATEGORIE", c1, c2)))
+            Assert.Equal(1, CType(Campo(f, "_lstCategorie"), ListBox).Items.Count)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Operator types (A024): two types are added with their permissions; one, loaded back through
+    ''' the general search, is renamed with one more permission and then deleted; a type with no
+    ''' name is refused with its message.
+    ''' </summary>
+    <Fact>
+    Public Sub TipologieOperatori_InserisciModificaElimina()
+        Dim prima = Unico("TIPO"), seconda = Unico("TIPO")
+        Using f As New A024_TipologieOperatori(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim permessi = CType(Campo(f, "_ChkLstPermessiAbilitati"), CheckedListBox)
+            For Each nome In {prima, seconda}
+                Scrivi(f, "_txtDenominazione", nome)
+                permessi.SetItemChecked(permessi.Items.IndexOf("TASTO_ARTICOLI"), True)
+                Clic(f, "_bnInserisce")
+            Next
+            Clic(f, "_bnInserisce")
+            Assert.Single(_messaggi)
+            Dim codice = CStr(Valore("SELECT CODICE FROM TIPOLOGIEOPERATORI WHERE DENOMINAZIONE = @p0 AND TASTO_ARTICOLI AND NOT TASTO_MARCHE", prima))
+            Assert.Equal(1, CInt(Valore("SELECT COUNT(*) FROM TIPOLOGIEOPERATORI WHERE DENOMINAZIONE = @p0 AND TASTO_ARTICOLI", seconda)))
+
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, prima)
+            Clic(f, "_bnRicerca")
+            Scrivi(f, "_txtDenominazione", prima & "X")
+            permessi.SetItemChecked(permessi.Items.IndexOf("TASTO_MARCHE"), True)
+            Clic(f, "_bnInserisce")
+            Assert.Equal(prima & "X 1 1", CStr(Valore("SELECT CONCAT(DENOMINAZIONE, ' ', TASTO_ARTICOLI, ' ', TASTO_MARCHE) FROM TIPOLOGIEOPERATORI WHERE CODICE = @p0", codice)))
+
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, prima & "X")
+            Clic(f, "_bnRicerca")
+            Clic(f, "_bnElimina")
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM TIPOLOGIEOPERATORI WHERE CODICE = @p0", codice)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Price lists (A022): a list is renamed and made the current one; a 10% rise on list 2 for the
+    ''' articles of a category starts from each article's price; the first list is made current again.
+    ''' </summary>
+    <Fact>
+    Public Sub Listini_DenominazioneCorrenteEVariazioneSuCategoria()
+        Dim categoria = Unico("CAT"), articolo = Unico("A"), altro = Unico("A")
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, PREZZOVENDITA) VALUES (@p0, @p0, @p1, 20)", articolo, categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA) VALUES (@p0, @p0, 20)", altro)
+        Using f As New A022_Listini(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Campo(f, "_rdbListino3"), RadioButton).Checked = True
+            Scrivi(f, "_txtDenominazioneListino", "LISTINO ESTATE")
+            Clic(f, "_btnAggiornaDenominazione")
+            Clic(f, "_btnCorrente")
+            Assert.Equal("L3 LISTINO ESTATE", CStr(Valore("SELECT CONCAT(CODICE, ' ', DENOMINAZIONE) FROM LISTINI WHERE CORRENTE")))
+
+            CType(Campo(f, "_rdbCategoria"), RadioButton).Checked = True
+            f.GetType().GetMethod("AggiornaListaCategorie", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+            Dim combo = CType(Campo(f, "_cmbCategoria"), ComboBox)
+            combo.SelectedIndex = combo.Items.IndexOf(categoria)
+            CType(Campo(f, "_rdbListino2"), RadioButton).Checked = True
+            CType(Campo(f, "_rdbIncrementaPrezzo"), RadioButton).Checked = True
+            CType(Campo(f, "_rdbValorePercentuale"), RadioButton).Checked = True
+            Scrivi(f, "_txtVariazione", "10")
+            Clic(f, "_btnAggiorna")
+            Assert.Equal(22.0, CDbl(Valore("SELECT PREZZO FROM LISTINI_PREZZI WHERE CODLISTINO = 'L2' AND CODARTICOLO = @p0", articolo)))
+            Assert.Null(Valore("SELECT PREZZO FROM LISTINI_PREZZI WHERE CODARTICOLO = @p0", altro))
+
+            CType(Campo(f, "_rdbListino1"), RadioButton).Checked = True
+            Clic(f, "_btnCorrente")
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Stock status (A020): the category chosen lists its articles with their stock; zeroing the
+    ''' category's stock (confirmed) sets it to 0 for those articles only and records the correction.
+    ''' </summary>
+    <Fact>
+    Public Sub SituazioneArticoli_AzzeraLaGiacenzaDellaCategoria()
+        Dim categoria = Unico("CAT"), articolo = Unico("A"), altro = Unico("A")
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, GIACENZA) VALUES (@p0, @p0, @p1, 5)", articolo, categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, GIACENZA) VALUES (@p0, @p0, 5)", altro)
+        Using f As New A020_SituazioneArticoli(Nothing, Nothing, 0, 0)
+            f.Show()
+            ' the list is filled when it drops down, then the category is picked
+            f.GetType().GetMethod("_cmbCategorie_DropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+            Scrivi(f, "_cmbCategorie", categoria)
+            ' Mono raises TextChanged of a drop-down list before its Text follows the pick; Windows after
+            f.GetType().GetMethod("_cmbCategorie_TextChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+            Dim righe = CType(CType(Campo(f, "_gridSituazioneArticoli"), DataGrid).DataSource, DataTable).Rows
+            Assert.Equal(1, righe.Count)
+            Assert.Equal(articolo & " 5", CStr(righe(0)("CODARTICOLO")) & " " & CStr(righe(0)("QUANTITATOTALESINGOLO")))
+            Clic(f, "_bnAzzeraGiacenza")
+        End Using
+        Assert.Equal("0 5 1", CStr(Valore("SELECT CONCAT(SUM(IF(CODICE = @p0, GIACENZA, 0)), ' ', SUM(IF(CODICE = @p1, GIACENZA, 0)), ' ', " &
+                                           "(SELECT COUNT(*) FROM REV_GIACENZE_PRODOTTI_STORICO WHERE CODPRODOTTO = @p0 AND RETTIFICA)) FROM ARTICOLI", articolo, altro)))
+        Assert.Single(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Operators (A023): an operator is added with type, town, cash float and a reward on a
+    ''' category; a second one whose password confirmation differs is refused; the first, loaded
+    ''' back through the general search with its reward, is changed in place and then deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Operatori_InserisciModificaEliminaConCompensi()
+        Dim utente = Unico("U"), categoria = Unico("CAT"), comune = Unico("COM")
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO COMUNE (CODICE, DESCRIZIONE) VALUES (@p0, @p1)", comune.Substring(0, 5), comune)
+        Using f As New A023_Operatori(Nothing, Nothing, 0, 0)
+            f.Show()
+            For Each u In {utente, utente & "B"}
+                Scrivi(f, "_txtDenominazione", "OPERATORE " & u) : Scrivi(f, "_txtUtente", u)
+                Scrivi(f, "_txtPwd", "1234") : Scrivi(f, "_txtConfermaPwd", If(u = utente, "1234", "9999")) : Scrivi(f, "_txt10E", "3")
+                For Each c In {"_cmbComune", "_cmbTipologiaOperatore", "_cmbCategoria"}
+                    f.GetType().GetMethod(c & If(c = "_cmbTipologiaOperatore", "_DropDown1", "_DropDown"), BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+                Next
+                Scrivi(f, "_cmbComune", comune) : Scrivi(f, "_cmbTipologiaOperatore", "AMMINISTRATORE") : Scrivi(f, "_cmbCategoria", categoria)
+                Scrivi(f, "_txtCompensoPercentuale", "5")
+                CType(Campo(f, "_tabOperatori"), TabControl).SelectedIndex = 1
+                Clic(f, "_bnAggiungi")
+                Clic(f, "_bnInserisce")
+            Next
+            Assert.Equal({Libreria_Impostazioni.PASSWORD_UTENTE_NON_CORRETTA}, _messaggi)
+            Assert.Null(Valore("SELECT CODICE FROM OPERATORI WHERE UTENTE = @p0", utente & "B"))
+            Dim codice = CStr(Valore("SELECT o.CODICE FROM OPERATORI o JOIN TIPOLOGIEOPERATORI t ON t.CODICE = o.CODTIPOLOGIAOPERATORE " &
+                                     "WHERE o.UTENTE = @p0 AND o.COMUNE = @p1 AND o.E10 = 3 AND t.DENOMINAZIONE = 'AMMINISTRATORE'", utente, comune))
+            Assert.Equal("5 " & categoria, CStr(Valore("SELECT CONCAT(ALIQBONUS, ' ', DESCRIZIONE) FROM OPERATORI_CATEGORIE WHERE CODOPERATORE = @p0", codice)))
+
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, "OPERATORE " & utente)
+            Clic(f, "_bnRicerca")
+            Assert.Equal(1, CType(Campo(f, "_lstCompensi"), ListBox).Items.Count)
+            Scrivi(f, "_txtTelefono", "0123")
+            Clic(f, "_bnInserisce")
+            Assert.Equal("0123 1", CStr(Valore("SELECT CONCAT(TELEFONO, ' ', (SELECT COUNT(*) FROM OPERATORI_CATEGORIE WHERE CODOPERATORE = @p0)) FROM OPERATORI WHERE CODICE = @p0", codice)))
+
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, "OPERATORE " & utente)
+            Clic(f, "_bnRicerca")
+            Clic(f, "_bnElimina")
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM OPERATORI WHERE CODICE = @p0", codice)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' General search (Z010) from each registry screen's search button: the record found by its
+    ''' name's prefix is loaded back into the screen that opened the search, each kind through its
+    ''' own list procedure and lookup by code.
+    ''' </summary>
+    <Theory>
+    <InlineData("A034_Marche", "MARCHE", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("A040_Fornitori", "FORNITORI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("A044_Vettori", "VETTORI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("A060_Banche", "BANCHE", "DENOMINAZIONE", "_txtDenominazionebanca")>
+    <InlineData("A062_Valute", "DIVISE", "DENOMINAZIONE", "_txtDivisa")>
+    <InlineData("A064_Comuni", "COMUNE", "DESCRIZIONE", "_txtDescrizione")>
+    <InlineData("A065_Agenzie", "AGENZIEBANCARIE", "DENOMINAZIONE", "_txtDenomAgenzia")>
+    <InlineData("A050_AnagraficaEdicola", "TESTATE", "TITOLO", "_txtDenominazione", "CODICEINFORETE")>
+    Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String, Optional ByVal chiave As String = "CODICE")
+        Dim nome = Unico("Z")
+        Valore("INSERT INTO " & tabella & " (" & chiave & ", " & colonna & ") VALUES (@p0, @p1)", nome.Substring(2), nome)
+        _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+        Using f = CType(Activator.CreateInstance(GetType(A034_Marche).Assembly.GetType("Retail." & schermata), New Object() {Nothing, Nothing, 0D, 0D}), Form)
+            f.Show()
+            Clic(f, "_bnRicerca")
+            Assert.Empty(_messaggi)
+            Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text.Trim())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' General search (Z010) from the article screen (B01): the category or supplier found
+    ''' by its name's prefix is written into the article's field.
+    ''' </summary>
+    <Theory>
+    <InlineData("CATEGORIE", "_bnCategoria", "_txtCategoria")>
+    <InlineData("FORNITORI", "_bnFornitore", "_txtFornitore")>
+    Public Sub Ricerca_IlRecordTrovatoTornaAllArticolo(ByVal tabella As String, ByVal bottone As String, ByVal testo As String)
+        Dim nome = Unico("Z")
+        Valore("INSERT INTO " & tabella & " (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", nome.Substring(2), nome)
+        _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            f.Show()
+            Clic(f, bottone)
+            Assert.Empty(_messaggi)
+            Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Barcodes (B04): for a pack found through the general search two more barcodes are added;
+    ''' one already used is refused; a barcode picked back from the pack's barcode search is
+    ''' deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Barcodes_InserisciEliminaPerConfezione()
+        Dim confezione = Unico("CONF"), b1 = "21" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c), b2 = b1 & "9"
+        Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, CODARTFORNITORE) VALUES (@p0, @p0, @p0, @p0)", confezione)
+        Using f As New A033_GestioneBarcodes(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Campo(f, "_rbConfezioni"), RadioButton).Checked = True
+            For Each b In {b1, b2, b1}
+                _suRicerca = Sub(ricerca) CercaEScegli(ricerca, confezione)
+                Clic(f, "_bnRicProdotto")
+                Scrivi(f, "_txtBarcode", b) : Clic(f, "_bnInserisci")
+            Next
+            Assert.Single(_messaggi)
+            Assert.Equal(2, CInt(Valore("SELECT COUNT(*) FROM BARCODES WHERE CODARTICOLO = @p0 AND ISCONFEZIONE", confezione)))
+
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, b2)
+            Clic(f, "_bnRicercaBarcode")
+            Clic(f, "_bnElimina")
+            Assert.Equal(b1, CStr(Valore("SELECT GROUP_CONCAT(BARCODE) FROM BARCODES WHERE CODARTICOLO = @p0", confezione)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Composite articles (B03): a composite article found through the general search gets two
+    ''' child articles, each found by name, with their quantities; the same child twice is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ArticoliComposti_FigliDelPadreTrovato()
+        Dim padre = Unico("PADRE"), figlio1 = Unico("FIGLIO"), figlio2 = Unico("FIGLIO")
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ARTICOLOCOMPOSTO) VALUES (@p0, @p0, 1)", padre)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", figlio1, figlio2)
+        Using f As New A032_ArticoliComposti(Nothing, Nothing, 0, 0)
+            f.Show()
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, padre)
+            Clic(f, "_bnRicerca")
+            For Each figlio In {figlio1, figlio2, figlio1}
+                _suRicerca = Sub(ricerca) CercaEScegli(ricerca, figlio)
+                Clic(f, "_bnRicercaArticoloFiglio")
+                Scrivi(f, "_txtQuantitaArticoloFiglio", "2") : Scrivi(f, "_txtScartoArticoloFiglio", "0")
+                Clic(f, "_bnInserisciArticoloFiglio")
+            Next
+            Assert.Equal("2 4", CStr(Valore("SELECT CONCAT(COUNT(*), ' ', SUM(QUANTITAINUDMA)) FROM ARTICOLI_COMPOSTI WHERE CODARTICOLOCOMPOSTO = @p0", padre)))
+            ' (Mono's DataGrid.UnSelect also reports an empty child grid's row 0; only the refusal is checked)
+            Assert.Contains(Libreria_Impostazioni._DG("00070514"), _messaggi)
+        End Using
+    End Sub
+
+End Class
