@@ -31,6 +31,11 @@ Public Class GuastiTests
         Dim errore As Short = 0
         Using peer As New Banco.PeerSmtp()
             Assert.True(New InviaOrdine(_host(0), Nothing).SpedisciOrdine(cod, errore, True), String.Join("; ", Banco.Messaggi))
+            ' The peer files a message when its connection closes, just after the client's QUIT.
+            Dim inizio = Now
+            While peer.Ricevuti.Count = 0 AndAlso (Now - inizio).TotalSeconds < 5
+                Threading.Thread.Sleep(50)
+            End While
             Dim posta = peer.Ricevuti.Single()
             Assert.Contains("fornitore@fornitori.local", posta)
             Assert.Contains("7" & AppParameters.Azienda & Now.ToString("ddMMyyyy") & ".ord", posta)
