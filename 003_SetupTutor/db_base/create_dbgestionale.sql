@@ -8660,6 +8660,28 @@ BEGIN
 END
 GO
 
+-- Z010 searches of A111 (criteria from A117 and A121): received internal orders of a company on
+-- a day, and the DDTs of those orders. On masterdata's list too: OR REPLACE.
+CREATE OR REPLACE PROCEDURE SP_SELECT_ORDINIRICEVUTI_BY_AZIENDA_DATE(IN p_codazienda VARCHAR(3), IN p_giornodataordine TINYINT UNSIGNED,
+    IN p_mesedataordine TINYINT UNSIGNED, IN p_annodataordine SMALLINT)
+BEGIN
+    SELECT o.CODICE AS CODORDINE, o.NUMORDINE AS NUMERO, IFNULL(az.DENOMINAZIONE, '') AS AZIENDA, o.DATAORDINE AS DATA,
+           IFNULL(cl.DENOMINAZIONE, '') AS CLIENTE, o.EVASO
+    FROM ORDINIRICEVUTI o LEFT JOIN AZIENDE az ON az.CODICE = o.CODAZIENDA LEFT JOIN CLIENTI cl ON cl.CODICE = o.CODCLIENTE
+    WHERE o.CODAZIENDA = TRIM(p_codazienda) AND DATE(o.DATAORDINE) = MAKEDATE(p_annodataordine, 1) + INTERVAL (p_mesedataordine - 1) MONTH + INTERVAL (p_giornodataordine - 1) DAY
+    ORDER BY o.NUMORDINE;
+END
+GO
+CREATE OR REPLACE PROCEDURE SP_SELECT_DDT_ORDINI_INTERNI(IN p_codAzDDTInterno VARCHAR(3), IN p_giorno TINYINT UNSIGNED,
+    IN p_mese TINYINT UNSIGNED, IN p_anno SMALLINT)
+BEGIN
+    SELECT t.CODICE AS CODDDT, t.CODORDINE, t.DATA, o.NUMORDINE AS NUMEROORDINE, IFNULL(az.DENOMINAZIONE, '') AS AZIENDA
+    FROM DDT_ORDINI_INTERNI t JOIN ORDINIRICEVUTI o ON o.CODICE = t.CODORDINE LEFT JOIN AZIENDE az ON az.CODICE = o.CODAZIENDA
+    WHERE o.CODAZIENDA = TRIM(p_codAzDDTInterno) AND DATE(t.DATA) = MAKEDATE(p_anno, 1) + INTERVAL (p_mese - 1) MONTH + INTERVAL (p_giorno - 1) DAY
+    ORDER BY t.DATA;
+END
+GO
+
 -- ==== 006 Retail beach, table map, take-away ====
 -- Beach customers (SpiaggiaContatti, SpiaggiaPrenotazioni) are A041's CLIENTI with the fields the
 -- beach forms show; SP_INSERT_CLIENTI/SP_UPDATE_CLIENTI (block 006 Retail A030-A090) serve both.
