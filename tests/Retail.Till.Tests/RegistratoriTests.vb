@@ -1,0 +1,157 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>
+''' The till's register jobs from the main window (A010_Principale with its A012), behind the
+''' licence gate as CassaTests sets it up: register functions B014 (reports and closure), split bill
+''' A018, kitchen tickets and pre-bills, menus, search X010. Modal dialogs go to the test by form
+''' type (_guida) from a timer; ElriTor's message boxes are recorded and answered. Printouts go to the
+''' station's device that writes its commands to a folder (OLIVETTI PRT 100F).
+''' </summary>
+Public MustInherit Class Sportello
+    Protected ReadOnly _messaggi As New List(Of String)
+    Protected ReadOnly _guida As New Dictionary(Of String, Action(Of Form))
+    Protected _stampante As String
+
+    Private Sub Rispondi(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible OrElse Not f.Modal OrElse f.Tag Is "guidato" Then Continue For
+            If TypeOf f Is VisoreMessaggi Then
+                _messaggi.Add(TouchTests.Campo(Of Label)(f, "_lblMessaggio").Text)
+                f.DialogResult = DialogResult.OK
+            ElseIf _guida.ContainsKey(f.GetType().Name) Then
+                f.Tag = "guidato"
+                f.BeginInvoke(_guida(f.GetType().Name), f)
+            Else
+                _messaggi.Add(f.GetType().Name)
+                f.DialogResult = DialogResult.Cancel
+            End If
+        Next
+    End Sub
+
+    Protected Shared Function Campo(Of T)(ByVal o As Object, ByVal nome As String) As T
+        Return TouchTests.Campo(Of T)(o, nome)
+    End Function
+
+    Protected Shared Sub Clic(ByVal o As Object, ByVal nome As String)
+        Dim c = Campo(Of Control)(o, nome)
+        GetType(Control).GetMethod("InvokeOnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {c, EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Text typed into the till's code box and Enter, as the scanner sends it.</summary>
+    Protected Shared Sub Digita(ByVal principale As A010_Principale, ByVal testo As String)
+        Dim t As TextBox = Campo(Of TextBox)(Campo(Of A012_Scontrino)(principale, "A012_Scontrino1"), "_txtCodArticolo")
+        t.Text = testo
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(t, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+        Application.DoEvents()
+    End Sub
+
+    Protected Shared Function Esegui(ByVal sql As String, ByVal ParamArray valori() As Object) As Object
+        Using cn As New SqlConnection(GestioneDB.getStringConnection(Values.Applicativo.Retail)), cmd As New SqlCommand(sql, cn)
+            For i = 0 To valori.Length - 1 Step 2
+                cmd.Parameters.AddWithValue(CStr(valori(i)), valori(i + 1))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Main's steps after the licence check and the login; two articles of one category; the
+    ''' station's printer (receipts and reports) in a new folder.</summary>
+    Protected Sub Prepara()
+        Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(Sportello).Assembly.Location))
+        While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
+            dir = dir.Parent
+        End While
+        Dim run As String = Path.Combine(dir.FullName, "006_Retail", "src", "bin", "Debug")
+        Environment.CurrentDirectory = run
+        AppParameters.Initialize()
+        _VG_startupPath = run & "\"
+        _VG_mainRoot = Directory.GetParent(Directory.GetParent(_VG_startupPath).Parent.FullName & "\").Parent.FullName & "\"
+        InizializzaVariabiliGlobali(_VG_mainRoot & "Configs\Impostazioni.xml")
+        _VG_UTENTE_permessi = GETEMPTY_tipologiaOperatore()
+        Assert.True(ACCESSOUTENTE_LOGIN("ADMIN", "1234"))
+        Dim p = AppParameters.Postazione
+        Esegui("DELETE FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", p)
+        Esegui("DELETE FROM CATEGORIE WHERE CODICE = 'REG0000000000001'")
+        Esegui("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES ('REG0000000000001', 'PRIMI PIATTI')")
+        Esegui("DELETE FROM ARTICOLI WHERE CODICE LIKE 'REG00000000000%'")
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA, CODCATEGORIA) VALUES ('REG0000000000001', 'LASAGNE', 8, 'REG0000000000001'), ('REG0000000000002', 'RAVIOLI', 7.5, 'REG0000000000001')")
+        Esegui("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE = '0CONTANTI'")
+        Esegui("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES ('0CONTANTI', 'CONTANTI')")
+        _stampante = Path.Combine(Path.GetTempPath(), "registratori-" & Guid.NewGuid().ToString("N")) & "/"
+        Directory.CreateDirectory(_stampante)
+        Esegui("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p", "@p", p)
+        Esegui("INSERT INTO REGISTRATORI_POSTAZIONE (CODPOSTAZIONE, NOMEPORTA, DESCRIZIONE, FLUSSO, PERCORSO, REGDEFAULT) VALUES (@p, 'COM1', 'OLIVETTI PRT 100F', 'HARDWARE', @s, 3)",
+               "@p", p, "@s", _stampante)
+    End Sub
+
+    ''' <summary>What the printer was sent, all files together.</summary>
+    Protected Function Stampato() As String
+        Return String.Join(vbLf, Directory.GetFiles(_stampante).OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)))
+    End Function
+
+    Protected Function Avvia(ByVal timer As Timer) As A010_Principale
+        AddHandler timer.Tick, AddressOf Rispondi
+        timer.Start()
+        Dim w As New A010_Principale()
+        w.Show()
+        Application.DoEvents()
+        Return w
+    End Function
+
+    Protected Sub Chiudi(ByVal principale As A010_Principale)
+        principale.Dispose()
+        Esegui("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)
+        Directory.Delete(_stampante, True)
+    End Sub
+End Class
+
+Public Class RegistratoriTests
+    Inherits Sportello
+
+    <Fact>
+    Public Sub FunzioniRegistratore_SenzaConteggioAvvisa_ConConteggioRapportiEChiusuraFiscale()
+        Prepara()
+        Dim p = AppParameters.Postazione
+        Esegui("INSERT INTO CHIUSUREFISCALI (CODOPERATORE, CODPOSTAZIONE) VALUES ('', @p)", "@p", p)
+        Dim testo As String
+        _VG_conteggio_cassa = True
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                Digita(principale, " REG0000000000001")
+                Digita(principale, " REG0000000000002")
+                Digita(principale, "TOT")
+                File.Delete(Directory.GetFiles(_stampante).Single())
+                _guida("B014_FunzioniDispositivi") =
+                    Sub(f)
+                        Campo(Of CheckBox)(f, "_chkCFOrdinaria").Checked = True
+                        Campo(Of Button)(f, "_bnChiusuraFiscale").PerformClick()
+                        Campo(Of TextBox)(f, "_txt50E").Text = "1"
+                        Campo(Of Button)(f, "_bnChiusuraFiscale").PerformClick()
+                        f.Close()
+                    End Sub
+                Clic(principale, "_pbp_T14")
+                testo = Stampato()
+            Finally
+                _VG_conteggio_cassa = False
+                Chiudi(principale)
+            End Try
+        End Using
+        Assert.Equal("Per Effettuare le Chiusure, inserire prima il conteggio del cassetto.", _messaggi.FirstOrDefault())
+        Assert.True(_messaggi.Count = 1, String.Join(" | ", _messaggi))
+        Assert.Equal(1L, CLng(Esegui("SELECT COUNT(*) FROM CHIUSUREFISCALI WHERE CODPOSTAZIONE = @p AND CODOPERATORE <> ''", "@p", p)))
+        ' the simplified report (by date) with the drawer count, the ordinary one by category, then Z
+        Assert.Contains("112;RAPPORTO OPERATORE PER DATA", testo)
+        Assert.Contains("112;EURO 50 X 1", testo)
+        Assert.Matches("112;PRIMI PIATTI 2 +15.50;", testo)
+        Assert.Matches("112;DIFFERENZA +34.50;", testo)
+        Assert.Contains("1080;1", testo)
+    End Sub
+End Class
