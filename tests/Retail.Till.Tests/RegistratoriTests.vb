@@ -154,4 +154,40 @@ Public Class RegistratoriTests
         Assert.Matches("112;DIFFERENZA +34.50;", testo)
         Assert.Contains("1080;1", testo)
     End Sub
+
+    <Fact>
+    Public Sub Comande_SoloLaQuantitaNonInviata_PoiIlPreconto()
+        Prepara()
+        Dim p = AppParameters.Postazione
+        Esegui("DELETE FROM REGISTRATORI_CATEGORIE WHERE CODPOSTAZIONE = @p", "@p", p)
+        Esegui("INSERT INTO REGISTRATORI_CATEGORIE VALUES ('COMANDE', @p, 'COM1', 'REG0000000000001'), ('PRECONTI', @p, 'COM1', 'REG0000000000001')", "@p", p)
+        Dim ticket As New List(Of String)
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                Dim cassa = Campo(Of A012_Scontrino)(principale, "A012_Scontrino1")
+                Digita(principale, " REG0000000000001")
+                Digita(principale, " REG0000000000002")
+                Clic(cassa, "_btnStampaComande_Timer")
+                Clic(cassa, "_btnStampaComande_Timer")
+                Digita(principale, " REG0000000000001")
+                Clic(cassa, "_btnStampaComande_Timer")
+                cassa.InviaStampaProspetto(cassa.idContoAttuale, "")
+                ticket.AddRange(Directory.GetFiles(_stampante).OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)))
+            Finally
+                Chiudi(principale)
+                Esegui("DELETE FROM REGISTRATORI_CATEGORIE WHERE CODPOSTAZIONE = @p", "@p", p)
+            End Try
+        End Using
+        Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+        ' two kitchen tickets (nothing new on the second press), then the pre-bill
+        Assert.Equal(3, ticket.Count)
+        Assert.Matches("112;LASAGNE +X 1[.,]00;", ticket(0))
+        Assert.Matches("112;RAVIOLI +X 1[.,]00;", ticket(0))
+        Assert.Matches("112;LASAGNE +X 1[.,]00;", ticket(1))
+        Assert.DoesNotContain("RAVIOLI", ticket(1))
+        Assert.Matches("112;LASAGNE +16[.,]00;", ticket(2))
+        Assert.Matches("112;RAVIOLI +7[.,]50;", ticket(2))
+        Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p AND QUANTITACOMANDA <> QUANTITA", "@p", p)))
+    End Sub
 End Class
