@@ -190,4 +190,43 @@ Public Class RegistratoriTests
         Assert.Matches("112;RAVIOLI +7[.,]50;", ticket(2))
         Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p AND QUANTITACOMANDA <> QUANTITA", "@p", p)))
     End Sub
+
+    <Fact>
+    Public Sub Menu_ScelteConX09_PortateDelGiornoNelContoEScontrinoAlPrezzoDelMenu()
+        Prepara()
+        Dim az = AppParameters.Azienda.ToUpper
+        Esegui("DELETE FROM MENU WHERE ID LIKE 'REGM%'")
+        Esegui("DELETE FROM MENU_COMPONENTI WHERE ID LIKE 'REGM%'")
+        Esegui("DELETE FROM PORTATE WHERE ID LIKE 'REGM%'")
+        Esegui("DELETE FROM PORTATE_CONFIGURAZIONI WHERE ID LIKE 'REGM%'")
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES ('REG0000000000003', 'MENU')")
+        Esegui("INSERT INTO MENU (ID, KAZI, DENOMINAZIONE, PREZZOVENDITA, FROMDATE, TODATE, CREATEDON, LASTMODIFIED) VALUES ('REGM1', @a, 'MENU DEL GIORNO REG', 12, NOW(), NOW(), NOW(), NOW())", "@a", az)
+        Esegui("INSERT INTO PORTATE (ID, KAZI, DENOMINAZIONE, ORDINE, CREATEDON, LASTMODIFIED) VALUES ('REGM1', @a, 'PRIMO', 1, NOW(), NOW()), ('REGM2', @a, 'SECONDO', 2, NOW(), NOW())", "@a", az)
+        Esegui("INSERT INTO MENU_COMPONENTI (ID, KAZI, IDMENU, QTA, IDPORTATA, CREATEDON, LASTMODIFIED) VALUES ('REGM1', @a, 'REGM1', 1, 'REGM1', NOW(), NOW()), ('REGM2', @a, 'REGM1', 1, 'REGM2', NOW(), NOW())", "@a", az)
+        ' always lasagne as first course; ravioli only on another weekday's configuration
+        Esegui("INSERT INTO PORTATE_CONFIGURAZIONI (ID, KAZI, MODE, NELGIORNO, IDPORTATA, CODARTICOLO, CREATEDON, LASTMODIFIED) VALUES ('REGM1', @a, 0, 0, 'REGM1', 'REG0000000000001', NOW(), NOW()), ('REGM2', @a, 1, @g, 'REGM2', 'REG0000000000002', NOW(), NOW())",
+               "@a", az, "@g", (CInt(Now.DayOfWeek) + 1) Mod 7)
+        _VG_MENU_CodiceArticolo = "REG0000000000003"
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                _guida("X010_RicercaGeneralizzata") =
+                    Sub(r)
+                        Dim filtro = Campo(Of TextBox)(r, "_txtRicerca")
+                        filtro.Text = "GIORNO REG"
+                        Application.DoEvents()
+                        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(filtro, {New KeyEventArgs(Keys.Enter)})
+                    End Sub
+                Clic(principale, "_pbp_X09")
+                Assert.Equal("1LASAGNE 0|1MENU DEL GIORNO REG 12", CStr(Esegui("SELECT GROUP_CONCAT(DESCRIZIONE, ' ', CAST(PREZZOUNITARIO AS DOUBLE) ORDER BY DESCRIZIONE SEPARATOR '|') FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
+                Digita(principale, "TOT")
+            Finally
+                _VG_MENU_CodiceArticolo = ""
+                Chiudi(principale)
+            End Try
+        End Using
+        Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+        Assert.Equal(12D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = (SELECT MAX(CODICE) FROM SCONTRINI)")))
+        Assert.Equal(2L, CLng(Esegui("SELECT COUNT(*) FROM RIGHESCONTRINI WHERE CODSCONTRINO = (SELECT MAX(CODICE) FROM SCONTRINI)")))
+    End Sub
 End Class
