@@ -229,4 +229,56 @@ Public Class RegistratoriTests
         Assert.Equal(12D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = (SELECT MAX(CODICE) FROM SCONTRINI)")))
         Assert.Equal(2L, CLng(Esegui("SELECT COUNT(*) FROM RIGHESCONTRINI WHERE CODSCONTRINO = (SELECT MAX(CODICE) FROM SCONTRINI)")))
     End Sub
+
+    <Fact>
+    Public Sub Ricerca_UscitaNuovaDallaListaEdicola_CardFidelityPerCliente()
+        Prepara()
+        Esegui("DELETE FROM ARTICOLI WHERE CODICE = 'REGE000000000001'")
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA) VALUES ('REGE000000000001', 'CORRIERE', 1)")
+        Esegui("DELETE FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = 'REGINF000001'")
+        Esegui("INSERT INTO ANAARTICOLI_RALRETOR (CODINFORETE, CODARTICOLO) VALUES ('REGINF000001', 'REGE000000000001')")
+        Esegui("DELETE FROM TESTATE WHERE CODICEINFORETE = 'REGINF000001'")
+        Esegui("INSERT INTO TESTATE VALUES ('REGINF000001', 'CORRIERE REG', '')")
+        Esegui("DELETE FROM BARCODESTESTATE WHERE CODINFORETE = 'REGINF000001'")
+        Esegui("INSERT INTO BARCODESTESTATE (BARCODE, BARCODEUSCITA, CODINFORETE, DATAPUBBLICAZIONE, PREZZO) VALUES ('9771234599991', '51214', 'REGINF000001', '20261214', 1.8)")
+        Esegui("DELETE FROM FIDELITY_CLIENTI WHERE CODCLIENTE = 'REGC000000000001'")
+        Esegui("DELETE FROM CLIENTI WHERE CODICE = 'REGC000000000001'")
+        Esegui("DELETE FROM FIDELITY WHERE CODICE = 'REGF000000000001'")
+        Esegui("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES ('REGC000000000001', 'ROSSI REG')")
+        Esegui("INSERT INTO FIDELITY (CODICE, BARCODE) VALUES ('REGF000000000001', '2900000000017')")
+        Esegui("INSERT INTO FIDELITY_CLIENTI (CODCLIENTE, CODFIDELITY) VALUES ('REGC000000000001', 'REGF000000000001')")
+        Dim trovate As String = ""
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                ' a barcode whose issue is not on file: the till's list B011, the issue picked takes the code read
+                _guida("B011_ListaArticoliEdicola") =
+                    Sub(f)
+                        Dim g = Campo(Of DataGrid)(f, "_gridData")
+                        Dim c = g.GetCellBounds(0, 1)
+                        GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, c.X + 2, c.Y + 2, 0)})
+                    End Sub
+                Digita(principale, "977123459999151215")
+                Assert.Equal("REGE000000000001 1.8", CStr(Esegui("SELECT CONCAT(CODARTICOLO, ' ', CAST(PREZZOUNITARIO AS DOUBLE)) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
+                Assert.Equal("51215", CStr(Esegui("SELECT BARCODEUSCITA FROM BARCODESTESTATE WHERE CODINFORETE = 'REGINF000001'")))
+                Assert.StartsWith("Grid data mouse down: confermare?", _messaggi.Single())
+                ' the customer's card by name (long press on T08), handed to the till as read
+                _guida("X010_RicercaGeneralizzata") =
+                    Sub(r)
+                        Dim filtro = Campo(Of TextBox)(r, "_txtRicerca")
+                        filtro.Text = "ROSSI REG"
+                        Application.DoEvents()
+                        Dim g = Campo(Of DataGridView)(r, "_dgvRicerca")
+                        trovate = String.Join(" ", g.Rows.Cast(Of DataGridViewRow)().Select(Function(x) x.Cells(0).Value & " " & x.Cells(1).Value))
+                        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(filtro, {New KeyEventArgs(Keys.Enter)})
+                    End Sub
+                Dim t08 = Campo(Of Control)(principale, "_pbp_T08_Timer")
+                t08.GetType().GetField("_triggerLongClick", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(t08, CByte(2))
+                Clic(principale, "_pbp_T08_Timer")
+                Assert.Equal("ROSSI REG 2900000000017", trovate)
+            Finally
+                Chiudi(principale)
+            End Try
+        End Using
+    End Sub
 End Class
