@@ -8412,3 +8412,28 @@ BEGIN
      ORDER BY a.CODICE = TRIM(p_codarticolo) DESC, b.DATAPUBBLICAZIONE DESC LIMIT 1;
 END
 GO
+-- the immediate invoice (Plancia._Fattura) on the receipt devices, with the bill's totals
+CREATE PROCEDURE SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_FATTURA(IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), IN p_cnr BOOL, IN p_restoTicket DECIMAL(18,9), IN p_restoConto DECIMAL(18,9))
+BEGIN
+    DECLARE v_ultimo BOOL;
+    CALL SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO(p_idConto, p_codOperatore, p_codPostazione, p_cnr, p_restoTicket,
+                                                            p_restoConto, v_ultimo);
+END
+GO
+-- the secondary information printout: the bill's lines on the devices their categories are routed to
+CREATE PROCEDURE SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_STAMPA_INFOSEC(IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), IN p_cnr BOOL, IN p_restoTicket DECIMAL(18,9), IN p_restoConto DECIMAL(18,9))
+BEGIN
+    DECLARE v_totale DECIMAL(19,4);
+    SET v_totale = IFNULL((SELECT SUM(ROUND(QUANTITA * PREZZOUNITARIO, 2) + VARIAZIONE) FROM CONTISCONTRINO
+                            WHERE IDCONTO = p_idConto AND CODPOSTAZIONE = TRIM(p_codPostazione)), 0);
+    SELECT v.PORTA, v.MISURATORE, v.BAUD, v.PARITA, v.DATO, v.STOP, v.FLUSSO, v.PERCORSO, v.RULLO, v.DISPLAYSIZE, v.DISPLAYRIGHE,
+           v.CODARTICOLO, v.DESCRIZIONE, v.QUANTITA, v.PREZZO, v.PRZQTA, v.IVA, v.REPARTO, v.VALORESCOMAG, 0 AS VARIAZIONESUTOT,
+           v_totale AS TOTALESCONTRINO, 0 AS PAGTICKET, 0 AS PAGCREDITO, v_totale AS PAGCONTANTE, 0 AS RESTOTICKET,
+           'False' AS SCONTRINOFINALE
+      FROM VW_CONTISCONTRINO_REGISTRATORI v
+     WHERE v.TIPO = 'INFOSEC' AND v.IDCONTO = p_idConto AND v.CODPOSTAZIONE = TRIM(p_codPostazione)
+     ORDER BY v.PORTA, v.IDRIGA;
+END
+GO
