@@ -281,4 +281,34 @@ Public Class RegistratoriTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ScontrinoParlante_CodiceFiscaleDaT12_RigheDelContoSulloScontrino()
+        Prepara()
+        Dim testo As String
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                Digita(principale, " REG0000000000001")
+                Digita(principale, " REG0000000000002")
+                ' the buyer's tax code typed on the on-screen keyboard V014, then Enter
+                _guida("V014_CommonKeyboard") =
+                    Sub(f)
+                        Dim tipo = f.GetType()
+                        tipo.GetMethod("_keyboard_KeyClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {"RSSMRA80A01H501U"})
+                        tipo.GetMethod("_keyboard_SpecialKeyClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {TastieraAlfanumerica.SPECIAL_KEYS.INVIO})
+                    End Sub
+                Clic(principale, "_pbp_T12")
+                Digita(principale, "TOT")
+                testo = Stampato()
+            Finally
+                Chiudi(principale)
+            End Try
+        End Using
+        Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+        Assert.Equal("RSSMRA80A01H501U", CStr(Esegui("SELECT CODICEFISCALE FROM SCONTRINI WHERE CODICE = (SELECT MAX(CODICE) FROM SCONTRINI)")))
+        Assert.Contains("112;CODICE FISC: RSSMRA80A01H501U", testo)
+        Assert.Matches("112;1 LASAGNE +8[.,]00;", testo)
+        Assert.Matches("112;1 RAVIOLI +7[.,]50;", testo)
+    End Sub
 End Class
