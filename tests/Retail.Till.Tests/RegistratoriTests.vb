@@ -156,7 +156,7 @@ Public Class RegistratoriTests
     End Sub
 
     <Fact>
-    Public Sub Comande_SoloLaQuantitaNonInviata_PoiIlPreconto()
+    Public Sub Comande_SoloLaQuantitaNonInviata_PrecontoEAsporto()
         Prepara()
         Dim p = AppParameters.Postazione
         Esegui("DELETE FROM REGISTRATORI_CATEGORIE WHERE CODPOSTAZIONE = @p", "@p", p)
@@ -173,21 +173,34 @@ Public Class RegistratoriTests
                 Digita(principale, " REG0000000000001")
                 Clic(cassa, "_btnStampaComande_Timer")
                 cassa.InviaStampaProspetto(cassa.idContoAttuale, "")
+                ' a take-away booking due now: its ticket goes at the till's take-away timer, once
+                Esegui("DELETE FROM MAP_ASPORTO WHERE NUMEROCONTO = 7003")
+                Esegui("INSERT INTO MAP_ASPORTO (KCLI, KAZI, NUMEROCONTO, DATAPRENOTAZIONE, NOMEPRENOTAZIONE) VALUES (@c, @a, 7003, NOW(), 'Bianchi')",
+                       "@c", AppParameters.Radice.ToUpper, "@a", AppParameters.Azienda.ToUpper)
+                Esegui("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO) VALUES (7003, @p, 'REG0000000000002', '1RAVIOLI', 3, 7.5)", "@p", p)
+                Dim asporto = Campo(Of Timer)(cassa, "_timerAsporto")
+                For i = 1 To 2
+                    GetType(Timer).GetMethod("OnTick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(asporto, {EventArgs.Empty})
+                Next
                 ticket.AddRange(Directory.GetFiles(_stampante).OrderBy(Function(f) f).Select(Function(f) File.ReadAllText(f)))
             Finally
                 Chiudi(principale)
                 Esegui("DELETE FROM REGISTRATORI_CATEGORIE WHERE CODPOSTAZIONE = @p", "@p", p)
+                Esegui("DELETE FROM MAP_ASPORTO WHERE NUMEROCONTO = 7003")
             End Try
         End Using
         Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
-        ' two kitchen tickets (nothing new on the second press), then the pre-bill
-        Assert.Equal(3, ticket.Count)
+        ' two kitchen tickets (nothing new on the second press), the pre-bill, the take-away ticket
+        Assert.Equal(4, ticket.Count)
         Assert.Matches("112;LASAGNE +X 1[.,]00;", ticket(0))
         Assert.Matches("112;RAVIOLI +X 1[.,]00;", ticket(0))
         Assert.Matches("112;LASAGNE +X 1[.,]00;", ticket(1))
         Assert.DoesNotContain("RAVIOLI", ticket(1))
         Assert.Matches("112;LASAGNE +16[.,]00;", ticket(2))
         Assert.Matches("112;RAVIOLI +7[.,]50;", ticket(2))
+        Assert.Matches("112;RAVIOLI +X 3[.,]00;", ticket(3))
+        Assert.Matches("112;\. *[0-9]+:[0-9]{2} BIANCHI *;", ticket(3))
+        Assert.Matches("112;\. *PREN\. ASPORTO 3 *;", ticket(3))
         Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p AND QUANTITACOMANDA <> QUANTITA", "@p", p)))
     End Sub
 
