@@ -8437,3 +8437,10 @@ BEGIN
      ORDER BY v.PORTA, v.IDRIGA;
 END
 GO
+-- the operator's name for the kitchen ticket an event of another station asks for (A012 events, A111)
+CREATE PROCEDURE SP_DESCRIZIONEOPERATORE_FROM_CODE(IN p_code VARCHAR(16), OUT p_descrizione VARCHAR(100))
+BEGIN
+    SELECT LEFT(IFNULL(NULLIF(DENOMINAZIONE, ''), TRIM(CONCAT(IFNULL(COGNOME, ''), ' ', IFNULL(NOME, '')))), 100) INTO p_descrizione
+      FROM OPERATORI WHERE CODICE = TRIM(p_code);
+END
+GO
