@@ -418,4 +418,30 @@ Public Class AnagraficheDiBaseTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Operator-passage report (A023): the rows an operator rang in the chosen period reach the
+    ''' report with the operator's name; rows of another operator stay out.
+    ''' </summary>
+    <Fact>
+    Public Sub Operatori_ReportPassaggiDelPeriodo()
+        Dim scontrino = Unico("SC"), altro = Unico("SC")
+        Valore("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODOPERATORE, CODPOSTAZIONE, TOTALE) VALUES (@p0, NOW(), 1, 'OPE0000000000001', '001', 3), (@p1, NOW(), 2, 'ALTRO', '001', 5)", scontrino, altro)
+        Valore("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, 'A', @p0, 1, 3, 3), (@p1, 'A', @p1, 1, 5, 5)", scontrino, altro)
+        Dim righe As DataTable = Nothing
+        Using f As New A023_Operatori(Nothing, Nothing, 0, 0)
+            f.Show()
+            CType(Campo(f, "_tabOperatori"), TabControl).SelectedIndex = 1
+            Scrivi(f, "_txtCodOperatore", "OPE0000000000001")
+            Scrivi(f, "_txtBoxOraIn", "0") : Scrivi(f, "_txtBoxMinIn", "0") : Scrivi(f, "_txtBoxOraFi", "23") : Scrivi(f, "_txtBoxMinFi", "59")
+            _suRicerca = Sub(viewer)
+                             righe = CType(Campo(Campo(viewer, "_reportDocument"), "_dati"), DataSet).Tables("RPT_PASSAGGI_OPERATORI")
+                             viewer.Close()
+                         End Sub
+            Clic(f, "_bn_Anteprima")
+        End Using
+        Assert.Empty(_messaggi)
+        Dim nostre = righe.Rows.Cast(Of DataRow)().Where(Function(r) CStr(r("DESCRIZIONE")) = scontrino OrElse CStr(r("DESCRIZIONE")) = altro).ToList()
+        Assert.Equal("AMMINISTRATORE " & scontrino & " 3", String.Join(";", nostre.Select(Function(r) r("OPERATORE").ToString() & " " & r("DESCRIZIONE").ToString() & " " & CDbl(r("TOTRIGA")).ToString())))
+    End Sub
+
 End Class
