@@ -428,17 +428,22 @@ Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODOPERATORE, CODPOSTAZIONE, TOTALE) VALUES (@p0, NOW(), 1, 'OPE0000000000001', '001', 3), (@p1, NOW(), 2, 'ALTRO', '001', 5)", scontrino, altro)
         Valore("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, 'A', @p0, 1, 3, 3), (@p1, 'A', @p1, 1, 5, 5)", scontrino, altro)
         Dim righe As DataTable = Nothing
-        Using f As New A023_Operatori(Nothing, Nothing, 0, 0)
-            f.Show()
-            CType(Campo(f, "_tabOperatori"), TabControl).SelectedIndex = 1
-            Scrivi(f, "_txtCodOperatore", "OPE0000000000001")
-            Scrivi(f, "_txtBoxOraIn", "0") : Scrivi(f, "_txtBoxMinIn", "0") : Scrivi(f, "_txtBoxOraFi", "23") : Scrivi(f, "_txtBoxMinFi", "59")
-            _suRicerca = Sub(viewer)
-                             righe = CType(Campo(Campo(viewer, "_reportDocument"), "_dati"), DataSet).Tables("RPT_PASSAGGI_OPERATORI")
-                             viewer.Close()
-                         End Sub
-            Clic(f, "_bn_Anteprima")
-        End Using
+        ' the receipts are removed at the end: the till's tests read the newest receipt code
+        Try
+            Using f As New A023_Operatori(Nothing, Nothing, 0, 0)
+                f.Show()
+                CType(Campo(f, "_tabOperatori"), TabControl).SelectedIndex = 1
+                Scrivi(f, "_txtCodOperatore", "OPE0000000000001")
+                Scrivi(f, "_txtBoxOraIn", "0") : Scrivi(f, "_txtBoxMinIn", "0") : Scrivi(f, "_txtBoxOraFi", "23") : Scrivi(f, "_txtBoxMinFi", "59")
+                _suRicerca = Sub(viewer)
+                                 righe = CType(Campo(Campo(viewer, "_reportDocument"), "_dati"), DataSet).Tables("RPT_PASSAGGI_OPERATORI")
+                                 viewer.Close()
+                             End Sub
+                Clic(f, "_bn_Anteprima")
+            End Using
+        Finally
+            Valore("DELETE FROM SCONTRINI WHERE CODICE IN (@p0, @p1)", scontrino, altro)
+        End Try
         Assert.Empty(_messaggi)
         Dim nostre = righe.Rows.Cast(Of DataRow)().Where(Function(r) CStr(r("DESCRIZIONE")) = scontrino OrElse CStr(r("DESCRIZIONE")) = altro).ToList()
         Assert.Equal("AMMINISTRATORE " & scontrino & " 3", String.Join(";", nostre.Select(Function(r) r("OPERATORE").ToString() & " " & r("DESCRIZIONE").ToString() & " " & CDbl(r("TOTRIGA")).ToString())))
