@@ -514,7 +514,9 @@ Partial Public Class A012_Scontrino
     Private Sub FirstRowSelected()
         Try
             With _gridDataNEW
-                ' Selects nothing when the grid is empty.
+                ' Selects nothing when the grid is empty. The first row is also made current, as
+                ' Windows does when the bound table is refilled (Mono leaves no current row).
+                If .RowCount > 0 Then .CurrentCell = .Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
                 If .RowCount > 0 Then .Rows(0).Selected = True
             End With
             _bufferSelezioneCambiata = False
