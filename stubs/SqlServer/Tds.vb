@@ -593,8 +593,9 @@ Friend Class TdsWriter
         Dim bits = Decimal.GetBits(d)
         Dim negative = bits(3) < 0
         Dim e = (bits(3) >> 16) And &HFF
-        Dim mag As New BigInteger(CUInt(bits(0)) Or (CULng(CUInt(bits(1))) << 32))
-        mag += New BigInteger(CUInt(bits(2))) << 64
+        ' the three 32-bit words are unsigned (a word with its top bit set is a negative Integer)
+        Dim mag As New BigInteger(CULng(bits(0) And &HFFFFFFFFL) Or (CULng(bits(1) And &HFFFFFFFFL) << 32))
+        mag += New BigInteger(CULng(bits(2) And &HFFFFFFFFL)) << 64
         If scale >= e Then
             mag *= BigInteger.Pow(10, scale - e)
         Else

@@ -17,8 +17,10 @@ Public MustInherit Class Banco
     Protected Principale As A010_Principale
     Protected Cassa As A012_Scontrino
     Protected ReadOnly Stampante As String
-    ''' <summary>Handles a modal window; returns False to leave it open for a later tick.</summary>
-    Protected Dialogo As Func(Of Form, Boolean)
+    ''' <summary>What the operator does in a modal window (Nothing: confirm it with OK); run once,
+    ''' from the window's own message loop.</summary>
+    Protected Dialogo As Func(Of Form, Action)
+    Private ReadOnly _gestite As New HashSet(Of Form)
     Private ReadOnly _timer As New Timer With {.Interval = 50}
 
     Protected Sub New()
@@ -67,9 +69,11 @@ Public MustInherit Class Banco
                 If TypeOf f Is VisoreMessaggi Then
                     Messaggi.Add(Campo(Of Label)(f, "_lblMessaggio").Text)
                     f.DialogResult = DialogResult.OK
-                ElseIf Dialogo Is Nothing OrElse Dialogo(f) Then
+                ElseIf Dialogo IsNot Nothing AndAlso Dialogo(f) IsNot Nothing Then
+                    If _gestite.Add(f) Then f.BeginInvoke(Dialogo(f))
+                Else
                     Messaggi.Add(f.Name)
-                    If f.Visible Then f.DialogResult = DialogResult.OK
+                    f.DialogResult = DialogResult.OK
                 End If
             End If
         Next
