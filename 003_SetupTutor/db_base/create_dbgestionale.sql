@@ -6858,3 +6858,56 @@ BEGIN
     CALL SP_REGISTRATORI_RAPPORTO_CATEGORIE(p_CODOPERATORE, p_CODPOSTAZIONE, 24);
 END
 GO
+-- a variation on the bill's total spread over its lines before the close (ventilation), in
+-- proportion to each line's amount, rounded to p_decimali; the rounding rest goes to the largest
+-- line. VAT-exempt lines take part only with p_modalityEsente.
+CREATE PROCEDURE SP_NEWCHIUSURASCONTRINO_RICALCOLO_VENTILAZIONE(IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), IN p_modalityEsente BOOL, IN p_variazioneTotale DECIMAL(18,9), IN p_decimali TINYINT UNSIGNED)
+BEGIN
+    DECLARE v_base DECIMAL(19,4);
+    DECLARE v_resto DECIMAL(19,4);
+    DECLARE v_dec INT DEFAULT IFNULL(p_decimali, 2);
+    CREATE TEMPORARY TABLE IF NOT EXISTS TMP_VENTILAZIONE (IDRIGA BIGINT PRIMARY KEY, IMPORTO DECIMAL(19,4));
+    DELETE FROM TMP_VENTILAZIONE;
+    INSERT INTO TMP_VENTILAZIONE
+    SELECT c.IDRIGA, ROUND(c.QUANTITA * c.PREZZOUNITARIO, v_dec) + c.VARIAZIONE FROM CONTISCONTRINO c LEFT JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO
+     WHERE c.IDCONTO = p_idConto AND c.CODPOSTAZIONE = TRIM(p_codPostazione) AND (IFNULL(p_modalityEsente, 0) = 1 OR IFNULL(a.ALIQUOTAIVA, 22) <> 0);
+    SET v_base = (SELECT SUM(IMPORTO) FROM TMP_VENTILAZIONE);
+    IF IFNULL(v_base, 0) <> 0 AND IFNULL(p_variazioneTotale, 0) <> 0 THEN
+        UPDATE CONTISCONTRINO c JOIN TMP_VENTILAZIONE t ON t.IDRIGA = c.IDRIGA
+           SET c.VARIAZIONE = c.VARIAZIONE + ROUND(p_variazioneTotale * t.IMPORTO / v_base, v_dec);
+        SET v_resto = p_variazioneTotale - (SELECT SUM(ROUND(p_variazioneTotale * IMPORTO / v_base, v_dec)) FROM TMP_VENTILAZIONE);
+        UPDATE CONTISCONTRINO SET VARIAZIONE = VARIAZIONE + v_resto
+         WHERE IDRIGA = (SELECT IDRIGA FROM TMP_VENTILAZIONE ORDER BY IMPORTO DESC, IDRIGA LIMIT 1);
+    END IF;
+    DROP TEMPORARY TABLE TMP_VENTILAZIONE;
+END
+GO
+CREATE PROCEDURE SP_NEWCHIUSURASCONTRINO_RICALCOLO_VENTILAZIONE_WITH_FIDELITY(IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), IN p_modalityEsente BOOL, IN p_variazioneTotale DECIMAL(18,9), IN p_decimali TINYINT UNSIGNED,
+    IN p_codfidelity VARCHAR(16))
+BEGIN
+    CALL SP_NEWCHIUSURASCONTRINO_RICALCOLO_VENTILAZIONE(p_idConto, p_codOperatore, p_codPostazione, p_modalityEsente,
+                                                        p_variazioneTotale, p_decimali);
+END
+GO
+-- meal vouchers pay the lines that are not VAT-exempt: what of them those lines can't take
+CREATE PROCEDURE SP_NEWCHIUSURASCONTRINO_RICALCOLO_VENTILAZIONE_BUONIPASTO(IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), IN p_totaleBuoni DECIMAL(18,9), OUT p_residuoBuoni DECIMAL(18,9), IN p_decimali TINYINT UNSIGNED)
+BEGIN
+    SET p_residuoBuoni = GREATEST(IFNULL(p_totaleBuoni, 0) - IFNULL((
+        SELECT SUM(ROUND(c.QUANTITA * c.PREZZOUNITARIO, IFNULL(p_decimali, 2)) + c.VARIAZIONE)
+          FROM CONTISCONTRINO c LEFT JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO
+         WHERE c.IDCONTO = p_idConto AND c.CODPOSTAZIONE = TRIM(p_codPostazione) AND IFNULL(a.ALIQUOTAIVA, 22) <> 0), 0), 0);
+END
+GO
+-- a variation on the total of a bill with VAT-exempt lines fits when the other lines can take it
+CREATE PROCEDURE SP_SELECT_IS_SCONTO_OK_SU_TOTALE_PER_ART_ESENTI_BY_IDCONTO(IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16),
+    IN p_codPostazione VARCHAR(10), IN p_totale DECIMAL(18,9), IN p_sconto DECIMAL(18,9), OUT p_isScontoOk BOOL)
+BEGIN
+    SET p_isScontoOk = IFNULL((SELECT SUM(ROUND(c.QUANTITA * c.PREZZOUNITARIO, 2) + c.VARIAZIONE)
+                                 FROM CONTISCONTRINO c LEFT JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO
+                                WHERE c.IDCONTO = p_idConto AND c.CODPOSTAZIONE = TRIM(p_codPostazione)
+                                  AND IFNULL(a.ALIQUOTAIVA, 22) <> 0), 0) + IFNULL(p_sconto, 0) >= 0;
+END
+GO

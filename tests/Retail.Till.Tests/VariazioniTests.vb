@@ -7,6 +7,20 @@ Public Class VariazioniTests
     Inherits Banco
 
     Private _importo As String
+    Private _ambito As String = "_btnFunzione01"
+
+    Public Sub New()
+        Dialogo = Function(f)
+                      If f.GetType().Name <> "TastierinoNumericoNEW" Then Return Nothing
+                      Return Sub()
+                                 For Each c In _importo
+                                     Chiama(Campo(Of Control)(f, "_btn" & c), "OnClick", EventArgs.Empty)
+                                 Next
+                                 Chiama(Campo(Of Control)(f, _ambito), "OnClick", EventArgs.Empty)   ' on the line or the total
+                                 Chiama(Campo(Of Control)(f, "_btnInvio"), "OnClick", EventArgs.Empty)
+                             End Sub
+                  End Function
+    End Sub
 
     ''' <summary>The operator taps a line, then the discount button, and types the amount for that line.</summary>
     Private Sub Sconto(ByVal riga As Integer, ByVal importo As String)
@@ -18,16 +32,6 @@ Public Class VariazioniTests
 
     <Fact>
     Public Sub ScontoSuRiga_ScontoOltreLaRigaRifiutato_ScontrinoConLoSconto()
-        Dialogo = Function(f)
-                      If f.GetType().Name <> "TastierinoNumericoNEW" Then Return Nothing
-                      Return Sub()
-                                 For Each c In _importo
-                                     Chiama(Campo(Of Control)(f, "_btn" & c), "OnClick", EventArgs.Empty)
-                                 Next
-                                 Chiama(Campo(Of Control)(f, "_btnFunzione01"), "OnClick", EventArgs.Empty)   ' on the line
-                                 Chiama(Campo(Of Control)(f, "_btnInvio"), "OnClick", EventArgs.Empty)
-                             End Sub
-                  End Function
         Digita(" TILLT01")
         Digita(" TILLT02")
         Sconto(1, "1")
@@ -37,5 +41,19 @@ Public Class VariazioniTests
         Dim codice = UltimoScontrino()
         Assert.Equal(2.7D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
         Assert.Equal(-1D, CDec(Esegui("SELECT VARIAZIONE FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c AND CODARTICOLO = 'TILLT01'", "@c", codice)))
+    End Sub
+
+    <Fact>
+    Public Sub ScontoSulTotale_VentilatoSulleRigheNonEsenti()
+        Digita(" TILLT01")
+        Digita(" TILLT02")
+        _ambito = "_btnFunzione02"                          ' on the total
+        Sconto(0, "1")
+        Digita("TOT")
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Dim codice = UltimoScontrino()
+        Assert.Equal(2.7D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
+        ' the exempt GIORNALE keeps its price; the discount goes on the ACQUA line
+        Assert.Equal("TILLT01 -1|TILLT02 0", CStr(Esegui("SELECT GROUP_CONCAT(CONCAT(CODARTICOLO, ' ', CAST(VARIAZIONE AS DOUBLE)) ORDER BY CODARTICOLO SEPARATOR '|') FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", codice)))
     End Sub
 End Class
