@@ -37,7 +37,7 @@ Public MustInherit Class Banco
         InizializzaVariabiliGlobali(_VG_mainRoot & "Configs\Impostazioni.xml")
         _VG_UTENTE_permessi = GETEMPTY_tipologiaOperatore()
         If Not ACCESSOUTENTE_LOGIN("ADMIN", "1234") Then Throw New InvalidOperationException("login")
-        Esegui("DELETE FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)
+        Pulisci()
         Esegui("DELETE FROM ARTICOLI WHERE CODICE LIKE 'TILLT%'")
         Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, PREZZOVENDITA, ALIQUOTAIVA) VALUES " &
                "('TILLT01', 'ACQUA', '8001234500001', 2.5, 22), ('TILLT02', 'GIORNALE', '8001234500002', 1.2, 0)")
@@ -59,8 +59,16 @@ Public MustInherit Class Banco
     Public Sub Dispose() Implements IDisposable.Dispose
         _timer.Dispose()
         Principale.Dispose()
+        Pulisci()
         Esegui("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)
         If Directory.Exists(Stampante) Then Directory.Delete(Stampante, True)
+    End Sub
+
+    ''' <summary>No open bill of the station is left to the next test (lines, customer, vouchers).</summary>
+    Private Shared Sub Pulisci()
+        For Each t In {"CONTISCONTRINO", "CONTISCONTRINO_CLIENTI", "CONTISCONTRINO_BUONI"}
+            Esegui("DELETE FROM " & t & " WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)
+        Next
     End Sub
 
     Private Sub Chiudi(ByVal sender As Object, ByVal e As EventArgs)
