@@ -7043,8 +7043,9 @@ BEGIN
 END
 GO
 -- kitchen order tickets: the quantity of each line not sent yet, on the devices its category is
--- routed to (TIPO COMANDE), grouped by the category's ticket group; sent lines are marked after
--- printing (SP_REGISTRATORI_RESET_STAMPA_COMANDE)
+-- routed to (TIPO COMANDE), grouped by the category's ticket group; the bill's lines are then
+-- marked as sent (a line whose change is not to reach the kitchen, INIBISCICOMANDA, is marked
+-- without printing). SP_REGISTRATORI_RESET_STAMPA_COMANDE marks them unsent, for a reprint.
 CREATE PROCEDURE SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_STAMPA_COMANDE(IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16),
     IN p_codPostazione VARCHAR(10), IN p_cnr BOOL, IN p_restoTicket DECIMAL(18,9), IN p_restoConto DECIMAL(18,9))
 BEGIN
@@ -7059,12 +7060,13 @@ BEGIN
      WHERE v.TIPO = 'COMANDE' AND v.IDCONTO = p_idConto AND v.CODPOSTAZIONE = TRIM(p_codPostazione)
        AND c.INIBISCICOMANDA = 0 AND c.QUANTITA > c.QUANTITACOMANDA
      ORDER BY v.PORTA, GRUPPOCOMANDA, v.IDRIGA;
+    UPDATE CONTISCONTRINO SET QUANTITACOMANDA = QUANTITA, INIBISCICOMANDA = 0
+     WHERE IDCONTO = p_idConto AND CODPOSTAZIONE = TRIM(p_codPostazione);
 END
 GO
 CREATE PROCEDURE SP_REGISTRATORI_RESET_STAMPA_COMANDE(IN p_idConto BIGINT, IN p_codPostazione VARCHAR(10))
 BEGIN
-    UPDATE CONTISCONTRINO SET QUANTITACOMANDA = QUANTITA, INIBISCICOMANDA = 0
-     WHERE IDCONTO = p_idConto AND CODPOSTAZIONE = TRIM(p_codPostazione);
+    UPDATE CONTISCONTRINO SET QUANTITACOMANDA = 0 WHERE IDCONTO = p_idConto AND CODPOSTAZIONE = TRIM(p_codPostazione);
 END
 GO
 -- the pre-bill of a table, on the devices routed for PRECONTI, with the bill's total
