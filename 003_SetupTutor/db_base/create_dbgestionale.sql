@@ -7013,7 +7013,8 @@ BEGIN
                               AND (NOW() < IFNULL(INIZIOVALIDITA, NOW()) OR NOW() > IFNULL(FINEVALIDITA, NOW())));
 END
 GO
--- the bill's total with the discount of the card's customer: p_esito 0 done, 1 no such card
+-- the bill's total less the discount of the card's customer (p_scontoMaggiorazione, the amount
+-- taken off): p_esito 0 done, 1 no such card
 CREATE PROCEDURE SP_SELECT_TOTALESCONTATO_BY_FIDELITY_BY_BARCODE(IN p_idConto BIGINT, IN p_codPostazione VARCHAR(10),
     IN p_modalityEsente BOOL, IN p_decimali TINYINT UNSIGNED, IN p_barcode VARCHAR(50), OUT p_esito TINYINT UNSIGNED,
     OUT p_totaleContoScontato DECIMAL(18,9), OUT p_scontoMaggiorazione DECIMAL(18,9))
@@ -7030,8 +7031,8 @@ BEGIN
       FROM CONTISCONTRINO x LEFT JOIN ARTICOLI a ON a.CODICE = x.CODARTICOLO
      WHERE x.IDCONTO = p_idConto AND x.CODPOSTAZIONE = TRIM(p_codPostazione);
     SET p_esito = IF(EXISTS (SELECT 1 FROM FIDELITY WHERE ELIMINATO = 0 AND (BARCODE = TRIM(p_barcode) OR CODICE = TRIM(p_barcode))), 0, 1);
-    SET p_scontoMaggiorazione = -ROUND(v_base * IFNULL(v_sconto, 0) / 100, IFNULL(p_decimali, 2));
-    SET p_totaleContoScontato = v_totale + p_scontoMaggiorazione;
+    SET p_scontoMaggiorazione = ROUND(v_base * IFNULL(v_sconto, 0) / 100, IFNULL(p_decimali, 2));
+    SET p_totaleContoScontato = v_totale - p_scontoMaggiorazione;
 END
 GO
 -- B019: the card's value back to zero, with the movement that records it
