@@ -30,4 +30,14 @@ Public Class RigheTests
         Assert.Equal("TILLT01 3 7.5|TILLT02 1 1.2", CStr(Esegui("SELECT GROUP_CONCAT(CONCAT(CODARTICOLO, ' ', CAST(QUANTITA AS SIGNED), ' ', CAST(IMPORTO AS DOUBLE)) ORDER BY CODARTICOLO SEPARATOR '|') FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", codice)))
         Assert.Contains("ACQUA;2.50;3", Ricevuta())
     End Sub
+
+    <Fact>
+    Public Sub CancellaConto_PressioneLunga_ContoVuoto()
+        Digita(" TILLT01")
+        Digita(" TILLT02")
+        Premi("_pbp_T11_Timer", lungo:=True)               ' a long press deletes the whole bill
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Assert.Equal(0, Righe.Rows.Count)
+        Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", ElriTor.AppParameters.Postazione)))
+    End Sub
 End Class
