@@ -609,11 +609,7 @@ Public Class Values
         ConfezioniGiacenza
         ConfezioniInData
         ContainerDiTrasferimento
-        DDT
         DDTEMESSI
-        DDT_RIEPILOGO_ORDINI_INTERNI_RICEVUTI
-        DdtInterni
-        ElencoDDT
         ElencoGiacenzaConfezione
         ElencoGiacenzaProdotto
         ElencoPreOrdine
@@ -645,11 +641,9 @@ Public Class Values
         MOVIMENTI_DI_CARICO_MANUALI_PREVENTIVO
         MovimentiGiacenze
         MovimentiMagazzinoPulitoXls
-        ORDINE_LOGISTA
         Ordine
         OrdineEsterno
         OrdineInterno
-        OrdineLogistaInterno
         Ordine_Esterno_DA_Saldare
         Ordine_Esterno_In_Compilazione
         Ordine_Esterno_In_Evasione
@@ -682,7 +676,6 @@ Public Class Values
         PreGetOrdiniInterniInRicezione
         PreGetOrdiniInterniInSpedizione
         PreGetStatistica_Movimenti
-        Preddtinterno
         ProntaPerLaVendita
         ProspettoStoricoDocumenti
         ProspettoStoricoDocumenti_Magazzino
@@ -704,8 +697,6 @@ Public Class Values
         SituazioneMagazzino_Seleziona_Modello
         SituazioneMagazzino_Seleziona_Sotto_Categoria
         StampaCodiceFidelity
-        StampaOrdineXLS
-        StampaPerXls
         StatisticaDinamica
         StoricoIngressiUscite
         U88PATENTINO_ORDINIINTERNI
@@ -748,6 +739,17 @@ Public Class Values
         StatisticaFidelityPerTipoCliente = STATISTICA_VENDITE_FIDELITY
         SaldoFideCards = STATISTICA_MOVIMENTI_FIDELITY
         StatisticaFidelityOperatoriFidelity = STATISTICA_MOVIMENTI_FIDELITY
+        ' the internal-order DDT (A111) under the names ReportViewer's load, parameter, procedure, fill and export steps use
+        DDT_RIEPILOGO_ORDINI_INTERNI_RICEVUTI = DOCUMENTODITRASPORTO
+        DdtInterni = DOCUMENTODITRASPORTO
+        DDT = DOCUMENTODITRASPORTO
+        Preddtinterno = DOCUMENTODITRASPORTO
+        ElencoDDT = DOCUMENTODITRASPORTO
+        ' the Logista order (A110) under the names of the same steps
+        ORDINE_LOGISTA = ORDINEXLSLOGISTA
+        StampaPerXls = ORDINEXLSLOGISTA
+        StampaOrdineXLS = ORDINEXLSLOGISTA
+        OrdineLogistaInterno = ORDINEXLSLOGISTA
     End Enum
 
     Public Enum TipoAccessorio
