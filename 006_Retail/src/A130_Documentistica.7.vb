@@ -313,16 +313,16 @@ Partial Public Class A130_Documentistica
     End Function
 
     ''' <summary>
-    ''' Returns the text after the last backslash, and only "\" counts as a separator. Example:
-    ''' "D:\pdf\15_x.pdf" gives "15_x.pdf". A string with no backslash comes back whole, and an
-    ''' empty one gives "".
+    ''' Returns the text after the last backslash or the system's own separator (the one
+    ''' Directory.GetFiles joins the folder and the name with). Example: "D:\pdf\15_x.pdf" gives
+    ''' "15_x.pdf". A string with no separator comes back whole, and an empty one gives "".
     ''' </summary>
     Private Function OttieniNomeFile(ByVal percorso As String) As String
         Dim Cont As Integer
         Dim NomeFile As String
         NomeFile = ""
         For Cont = Len(percorso) To 1 Step -1
-            If Mid(percorso, Cont, 1) = "\" Then
+            If Mid(percorso, Cont, 1) = "\" Or Mid(percorso, Cont, 1) = IO.Path.DirectorySeparatorChar Then
                 Exit For
             Else
                 NomeFile = Mid(percorso, Cont, 1) + NomeFile

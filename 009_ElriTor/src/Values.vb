@@ -46,7 +46,6 @@ Public Class Values
         NORMALE
         ORDINI
         PalmareConsole
-        PuntoCassa
         RIS
         RetialWincor
         SCONTRINO
@@ -73,6 +72,8 @@ Public Class Values
         GESTIONALE = Retail
         Videoscript = Retail
         WinRetail = Retail
+        ' the till under its name in Z010, which takes its search procedures under it and its connection and grid under Retail
+        PuntoCassa = Retail
     End Enum
 
     ''' <summary>

@@ -103,4 +103,42 @@ Public Class StampeOrdiniTests
             File.Delete(pdf)
         End Try
     End Sub
+
+    ''' <summary>A130's search of issued documents (Z010 with A134's company and period), the step before its reprint.</summary>
+    <Fact>
+    Public Sub RicercaDocumentiEmessi_ElencaIDdtDellAzienda()
+        Banco.Prepara()
+        Dim n As Integer = CInt(Now.Ticks Mod 100000L) + 5000
+        Banco.Sql("INSERT IGNORE INTO AZIENDE (CODICE, DENOMINAZIONE) VALUES (@p0, 'SEDE')", AppParameters.Azienda)
+        _azienda = CStr(Banco.Tabella("SELECT DENOMINAZIONE FROM AZIENDE WHERE CODICE = @p0", AppParameters.Azienda).Rows(0)(0))
+        For Each d In {New Object() {"RDA" & n, AppParameters.Azienda, n}, New Object() {"RDB" & n, "Z99", n + 1}}
+            Banco.Sql("INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, CODAZIENDA, NUMERO, DATA) VALUES (@p0, 'DDT', @p1, @p2, NOW())", d(0), d(1), d(2))
+        Next
+        Dim trovati As DataTable = Nothing
+        Using f As New A130_Documentistica(Nothing, Nothing, 0, 0, False)
+            f.Show()
+            Banco.Clic(f, "_rbDDT")
+            Banco.Dialoghi.Enqueue(Sub(z) z.BeginInvoke(New Action(Sub()
+                                                                     Banco.Dialoghi.Enqueue(AddressOf ScegliAzienda)
+                                                                     Banco.Clic(z, "_bnQuery")
+                                                                     trovati = CType(Campo(Of DataGrid)(z, "_gridData").DataSource, DataTable)
+                                                                     z.Close()
+                                                                 End Sub)))
+            Banco.Clic(f, "_bnRicerca")
+        End Using
+        Assert.Empty(Banco.Messaggi)
+        Dim righe = trovati.Rows.Cast(Of DataRow)().Where(Function(r) CInt(r("NUMERO")) >= n AndAlso CInt(r("NUMERO")) <= n + 1)
+        Assert.Equal({n & " DDT"}, righe.Select(Function(r) $"{r("NUMERO")} {r("DOCTYPE")}"))
+    End Sub
+
+    Private Shared _azienda As String
+
+    ''' <summary>A134: the user picks the company (the period is today's); A134 opens over Z010.</summary>
+    Private Shared Sub ScegliAzienda(ByVal d As Form)
+        If Not TypeOf d Is A134_DocumentisticaDatiRicerca Then Banco.Dialoghi.Enqueue(AddressOf ScegliAzienda) : Return
+        Dim aziende = Campo(Of ComboBox)(d, "_cmbAzienda")
+        Banco.Esegui(d, "_cmbAzienda_DropDown", aziende, EventArgs.Empty)
+        aziende.SelectedIndex = aziende.Items.IndexOf(_azienda)
+        Banco.Clic(d, "_bnConfirm")
+    End Sub
 End Class
