@@ -28,7 +28,6 @@ Public Class Values
         Centrale
         DOCUMENTALE
         ElectronicJournal
-        GestionePalmare
         HeadQuarter
         INTEPROD
         LibPos
@@ -75,6 +74,7 @@ Public Class Values
         Main = Retail
         PuntoCassa = Retail
         TURISMO = Retail
+        GestionePalmare = Retail
     End Enum
 
     ''' <summary>

@@ -41,6 +41,16 @@ Public Class SpiaggiaPrincipaleTests
                            Testo(Of TextBox)(f, "_txtRagioneSociale", "Bianchi " & _sigla)
                            Banco.Clic(CType(f, Form), "_bnInserisce")
                            messaggi = Banco.Messaggi.ToArray()
+                           ' Verdi found through the general search (Z010) and updated
+                           Sala.Dialogo = Sub(z)
+                                              Testo(Of TextBox)(z, "_txtRadice", "Verdi " & _sigla)
+                                              Banco.Clic(z, "_bnQuery")
+                                              Dim g = Banco.Campo(Of DataGrid)(z, "_gridData"), c = g.GetCellBounds(0, 0)
+                                              Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
+                                          End Sub
+                           Banco.Clic(CType(f, Form), "_bnRicerca")
+                           Testo(Of TextBox)(f, "_txtCellulare2", "444")
+                           Banco.Clic(CType(f, Form), "_bnInserisce")
                            f.Close()
                        End Sub
         Sala.Tessera(_w, "P01")
@@ -48,7 +58,7 @@ Public Class SpiaggiaPrincipaleTests
                            "JOIN IxnedorDb.CLIENTI x ON x.CODICE = c.CODICE WHERE c.DENOMINAZIONE LIKE @p0 ORDER BY 1", "% " & _sigla)
         Assert.Equal({"Rossi " & _sigla, "Verdi " & _sigla}, r.Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
         Assert.All(r.Rows.Cast(Of DataRow), Sub(x)
-                                                 Assert.Equal("Rimini|333|CONV00000000000", x(1) & "|" & x(2) & "|" & x(3))
+                                                 Assert.Equal("Rimini|" & If(CStr(x(0)).StartsWith("Verdi"), "444", "333") & "|CONV00000000000", x(1) & "|" & x(2) & "|" & x(3))
                                                  Assert.Equal(x(0), x(4))
                                              End Sub)
         Assert.Equal({_DG("06050511")}, messaggi)
