@@ -66,6 +66,8 @@ Public Class SpiaggiaPrincipaleTests
 
     ''' <summary>Umbrellas 907 and 908 booked from today by two customers (IxnedorDb, as the map shows them).</summary>
     Private Sub DuePrenotazioni()
+        ' the umbrellas another test of this class booked before
+        Banco.Sql("DELETE o, c FROM IxnedorDb.OMBRELLONI o LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI c ON c.CODOMBRELLONE = o.CODICE WHERE o.NUMERO IN (907, 908)")
         For Each n In {7, 8}
             Dim c = "CL" & _sigla & n
             Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, @p1)", "OMB" & _sigla & n, 900 + n)
@@ -157,7 +159,7 @@ Public Class SpiaggiaPrincipaleTests
         Assert.Empty(Banco.Messaggi)
     End Sub
 
-    <Fact(Skip:="needs Z010's booking look-up procedures (SP_SELECT_FULL_IMPEGNO_FROM_CODICE...), the masterdata branch")>
+    <Fact>
     Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante()
         DuePrenotazioni()
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
