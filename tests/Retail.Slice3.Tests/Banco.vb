@@ -19,6 +19,8 @@ Friend Module Banco
     Friend Sub Prepara()
         Messaggi.Clear()
         Dialoghi.Clear()
+        ' the main window's timer of an earlier test (Sala) would cancel this test's dialogs
+        Sala.Ferma()
         If _timer IsNot Nothing Then _timer.Dispose()
         _timer = New Timer With {.Interval = 50}
         AddHandler _timer.Tick, AddressOf Rispondi
