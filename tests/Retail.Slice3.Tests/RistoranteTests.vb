@@ -121,6 +121,11 @@ Public Class RistoranteTests
                            f.Close()
                        End Sub
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T03"))
+        Dim fine = Now.AddSeconds(20)
+        While Not File.Exists(pdf) AndAlso Now < fine
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
         Try
             Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
             Assert.Contains("Report: Mappa_stampe_prenotazioni", testo)
