@@ -331,6 +331,7 @@ Public Class AnagraficheDiBaseTests
     <InlineData("A040_Fornitori", "FORNITORI", "DENOMINAZIONE", "_txtDenominazione")>
     <InlineData("A044_Vettori", "VETTORI", "DENOMINAZIONE", "_txtDenominazione")>
     <InlineData("A060_Banche", "BANCHE", "DENOMINAZIONE", "_txtDenominazionebanca")>
+    <InlineData("A061_Pagamenti", "TIPOLOGIEPAGAMENTI", "DENOMINAZIONE", "_txtDenominazione")>
     <InlineData("A062_Valute", "DIVISE", "DENOMINAZIONE", "_txtDivisa")>
     <InlineData("A064_Comuni", "COMUNE", "DESCRIZIONE", "_txtDescrizione")>
     <InlineData("A065_Agenzie", "AGENZIEBANCARIE", "DENOMINAZIONE", "_txtDenomAgenzia")>

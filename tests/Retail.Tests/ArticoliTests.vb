@@ -59,4 +59,46 @@ Partial Public Class AnagraficheDiBaseTests
         Assert.Equal(nomi(0) & " 4 " & marca, CStr(Valore("SELECT GROUP_CONCAT(CONCAT(DENOMINAZIONE, ' ', PREZZOVENDITA, ' ', CODMARCA)) FROM ARTICOLI WHERE DENOMINAZIONE IN (@p0, @p1) AND NOT ELIMINATO", nomi(0), nomi(1))))
     End Sub
 
+    ''' <summary>
+    ''' Copy from an article (A030's "copia da"): the article found through the search hands its
+    ''' brand, category, supplier and prices to the article being written.
+    ''' </summary>
+    <Fact>
+    Public Sub Articoli_CopiaDaUnArticoloTrovato()
+        Dim nome = Unico("ART"), marca = Unico("M"), categoria = Unico("C")
+        Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", marca)
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODMARCA, CODCATEGORIA, PREZZOVENDITA) VALUES (@p0, @p0, @p1, @p2, 6)", nome, marca, categoria)
+        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            f.Show()
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+            Clic(f, "_bnCopiaDa")
+            Assert.Empty(_messaggi)
+            Assert.Equal(marca & " " & categoria & " 6", String.Join(" ", {"_txtMarca", "_txtCategoria", "_txtPrezzoVendita"}.Select(Function(c) CType(Campo(f, c), TextBox).Text)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Stock of a saved article (A030's quantity button opens A038 as modificaART): the units in its
+    ''' temporary packs are shown; the stock set is stored with its history row.
+    ''' </summary>
+    <Fact>
+    Public Sub Giacenze_LaGiacenzaDiUnArticoloSalvato()
+        Dim codice = Unico("ART"), id = CInt(DateTime.Now.Ticks Mod 1000000000)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, GIACENZA) VALUES (@p0, @p0, 2)", codice)
+        Valore("INSERT INTO CONFEZIONITEMPORANEE (CODID, CODICE, DENOMINAZIONE, CONFEZIONI, QUANTITA) VALUES (@p0, @p1, @p1, 3, 6)", id, codice)
+        Using anagrafica As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            Using f As New A038_Giacenze(anagrafica, Nothing, 0, 0, codice, True, Values.ModalityGiacenze.modificaART)
+                f.CodeIdConfezioniTemporanee = id
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal(18.0, CDbl(CType(Campo(f, "_txtQtaInConfezioni"), TextBox).Text))
+                Scrivi(f, "_txtQtaSingolo", "5")
+                Clic(f, "_bnImposta")
+            End Using
+        End Using
+        Assert.Equal(1, _messaggi.Count)
+        Assert.Equal("5 5", CStr(Valore("SELECT CONCAT(a.GIACENZA, ' ', s.GIACENZADOPO) FROM ARTICOLI a JOIN REV_GIACENZE_PRODOTTI_STORICO s ON s.CODPRODOTTO = a.CODICE WHERE a.CODICE = @p0", codice)))
+    End Sub
+
 End Class
