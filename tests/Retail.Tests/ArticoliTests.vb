@@ -101,4 +101,38 @@ Partial Public Class AnagraficheDiBaseTests
         Assert.Equal("5 5", CStr(Valore("SELECT CONCAT(a.GIACENZA, ' ', s.GIACENZADOPO) FROM ARTICOLI a JOIN REV_GIACENZE_PRODOTTI_STORICO s ON s.CODPRODOTTO = a.CODICE WHERE a.CODICE = @p0", codice)))
     End Sub
 
+    ''' <summary>
+    ''' Multi-suppliers (B02): for an article found through the search, two suppliers chosen from the
+    ''' list get their codes and prices (a price that is no number is refused with its message); the
+    ''' first supplier's price is changed and the second supplier is removed.
+    ''' </summary>
+    <Fact>
+    Public Sub Multifornitori_InserisciModificaElimina()
+        Dim articolo = "1A" & Unico("ART"), f1 = Unico("F"), f2 = Unico("F"), x1 = Unico("X"), x2 = Unico("X")
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", articolo)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, NOMEBREVE) VALUES (@p0, @p0, @p0), (@p1, @p1, @p1)", f1, f2)
+        Using f As New A031_Multifornitori(Nothing, Nothing, 0, 0)
+            f.Show()
+            ' after each save the form is cleared: the article is searched again and the supplier chosen
+            Dim scegli = Sub(fornitore As String)
+                             _suRicerca = Sub(ricerca) CercaEScegli(ricerca, articolo)
+                             Clic(f, "_bnSelectArticolo")
+                             Dim lista = CType(Campo(f, "_cmbFornitori"), ComboBox)
+                             f.GetType().GetMethod("_cmbFornitori_DropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {lista, EventArgs.Empty})
+                             lista.SelectedItem = fornitore : Application.DoEvents()
+                         End Sub
+            For Each passo In {f1 & " " & x1 & " x", f1 & " " & x1 & " 2", f2 & " " & x2 & " 3", f1 & " " & x1 & " 4"}
+                Dim p = passo.Split(" "c)
+                If CType(Campo(f, "_txtCodArticolo"), TextBox).Text = "" Then scegli(p(0))
+                Scrivi(f, "_txtCodArtFornitore", p(1)) : Scrivi(f, "_txtPrezzo", p(2))
+                Clic(f, "_bnInserisce")
+            Next
+            scegli(f2)
+            Assert.Equal(x2, CType(Campo(f, "_txtCodArtFornitore"), TextBox).Text)
+            Clic(f, "_bnElimina")
+        End Using
+        Assert.Equal({Libreria_Impostazioni._DG("00080511"), Libreria_Impostazioni.CANCEL_CONFIRM_REQUEST}, _messaggi)
+        Assert.Equal(f1 & " " & x1 & " 4", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(CODFORNITORE, ' ', CODARTFORNITORE, ' ', PREZZO)) FROM ARTICOLI_FORNITORI WHERE CODARTICOLO = @p0", articolo)))
+    End Sub
+
 End Class
