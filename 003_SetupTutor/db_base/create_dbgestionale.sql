@@ -3674,14 +3674,18 @@ END
 GO
 -- p_isPresent: another article already has this supplier code from this supplier
 CREATE PROCEDURE SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA(IN p_codProdotto VARCHAR(16), IN p_codartfornitore VARCHAR(50),
-    IN p_codFornitore VARCHAR(16), OUT p_isPresent BOOL)
+    IN p_codFornitore VARCHAR(16), OUT p_isPresent BOOL, IN p_denConfezione VARCHAR(200))
 BEGIN
+    -- p_denConfezione: A027 checks a pack's code, also against the other packs
     SET p_isPresent = TRIM(p_codartfornitore) <> '' AND EXISTS (
         SELECT 1 FROM ARTICOLI WHERE CODARTFORNITORE = TRIM(p_codartfornitore) AND CODFORNITORE = IFNULL(TRIM(p_codFornitore), '')
            AND CODICE <> IFNULL(TRIM(p_codProdotto), '') AND ELIMINATO = 0
         UNION ALL
         SELECT 1 FROM ARTICOLI_FORNITORI WHERE CODARTFORNITORE = TRIM(p_codartfornitore)
-           AND CODFORNITORE = IFNULL(TRIM(p_codFornitore), '') AND CODARTICOLO <> IFNULL(TRIM(p_codProdotto), ''));
+           AND CODFORNITORE = IFNULL(TRIM(p_codFornitore), '') AND CODARTICOLO <> IFNULL(TRIM(p_codProdotto), '')
+        UNION ALL
+        SELECT 1 FROM CONFEZIONI WHERE p_denConfezione IS NOT NULL AND CODARTFORNITORE = TRIM(p_codartfornitore)
+           AND CODICE <> IFNULL(TRIM(p_codProdotto), ''));
 END
 GO
 -- the article or pack a barcode / supplier code belongs to (p_isArticoloSingolo: an article, not a pack)
@@ -9925,9 +9929,10 @@ CREATE PROCEDURE SP_INSERT_CONFEZIONITEMPORANEE(IN p_progid INT, IN p_codId INT,
     IN p_confqta DOUBLE, IN p_valorescmaggacq DOUBLE, IN p_valorescmaggven DOUBLE, IN p_isdefault BOOL, OUT p_pProgId INT)
 BEGIN
     SET p_pProgId = p_progid;
+    -- the first pack of a session (p_codId 0) opens it under its own number, which A027 then hands to A030
     INSERT INTO CONFEZIONITEMPORANEE (CODICE, PROGID, CODID, DENOMINAZIONE, CODARTFORNITORE, SCONTO, MAGGIORAZIONE, ALIQSCONTO, ALIQMAGGIORAZIONE,
         PREZZO, PREZZOVENDITA, QUANTITA, CONFEZIONI, CODICEABARRE, CODFORNITORE, VALORESCMAGG, VALORESCMAGGVEN, ISDEFAULT)
-    VALUES (CAST(p_progid AS CHAR), p_progid, p_codId, TRIM(p_denominazione), IFNULL(TRIM(p_codiceConfFornitore), ''), IFNULL(p_scontoacq, 0), IFNULL(p_maggiorazioneacq, 0),
+    VALUES (CAST(p_progid AS CHAR), p_progid, IF(IFNULL(p_codId, 0) = 0, p_progid, p_codId), TRIM(p_denominazione), IFNULL(TRIM(p_codiceConfFornitore), ''), IFNULL(p_scontoacq, 0), IFNULL(p_maggiorazioneacq, 0),
         IFNULL(p_aliqscontoacq, 0), IFNULL(p_aliqmaggiorazioneacq, 0), IFNULL(p_prezzoacq, 0), IFNULL(p_prezzovendita, 0), IFNULL(p_qta, 1), IFNULL(p_confqta, 0),
         IFNULL(TRIM(p_codebarcode), ''), IFNULL((SELECT MIN(CODICE) FROM FORNITORI WHERE DENOMINAZIONE = TRIM(p_denominazionefornitore)), ''),
         IFNULL(p_valorescmaggacq, 0), IFNULL(p_valorescmaggven, 0), IFNULL(p_isdefault, 0));

@@ -264,11 +264,12 @@ Public Class Values
         Insert
         Update
         ' nomi usati dai chiamanti
-        ADD
         CONFEZIONI_ACQUISTO
-        EDIT
         TEMPORANEA
         effettiva
+        ' A027 names the same two states ADD (a temporary pack) and EDIT (a saved pack)
+        ADD = TEMPORANEA
+        EDIT = effettiva
     End Enum
 
     ''' <summary>
@@ -305,8 +306,9 @@ Public Class Values
         IS_PRESENT_BARCODE_PR
         IS_PRESENT_FORNITORE_PR
         NO_CODE_NO_BARCODE_CODFORNCODSUPPLIER
-        USEBARCODE
-        USEFORNITORE
+        ' A027 asks under these names what its check answers under ByBarCode and ByArticoloFornitore
+        USEBARCODE = ByBarCode
+        USEFORNITORE = ByArticoloFornitore
     End Enum
     ''' <summary>
     ''' Members take 0 to 11 in declaration order, so Gennaio is 0 while Date.Month for January is

@@ -17,9 +17,17 @@ Partial Public Class AnagraficheDiBaseTests
         Application.DoEvents()
     End Sub
 
+    ''' <summary>The fields of a new article, as the user types them (brand, category and supplier as the searches write them).</summary>
+    Private Shared Sub ScriviArticolo(ByVal f As Form, ByVal nome As String, ByVal marca As String, ByVal categoria As String, ByVal fornitore As String)
+                Scrivi(f, "_txtDenominazione", nome) : Scrivi(f, "_txtCodiceABarre", "B" & nome)
+                Scrivi(f, "_txtMarca", marca) : Scrivi(f, "_txtCategoria", categoria) : Scrivi(f, "_txtFornitore", fornitore)
+                Scrivi(f, "_txtPrezzoAcquisto", "1") : Scrivi(f, "_txtPrezzoVendita", "2") : Scrivi(f, "_txtPeso", "0")
+                Scrivi(f, "_cmbUdmAcquisto", "PEZZI") : Scrivi(f, "_cmbUdmVendita", "PEZZI") : Scrivi(f, "_cmbUdmRiordino", "PEZZI")
+    End Sub
+
     Private Shared Sub Permetti()
         Dim permessi = Libreria_Impostazioni._VG_UTENTE_permessi
-        permessi.ARTICOLI_INSERISCI = True : permessi.ARTICOLI_ELIMINA = True
+        permessi.ARTICOLI_INSERISCI = True : permessi.ARTICOLI_ELIMINA = True : permessi.TASTO_CONFEZIONI = True
         Libreria_Impostazioni._VG_UTENTE_permessi = permessi
     End Sub
 
@@ -40,10 +48,7 @@ Partial Public Class AnagraficheDiBaseTests
             Scrivi(f, "_txtDenominazione", nomi(0)) : Clic(f, "_bnInserisci")
             Assert.Equal({Libreria_Impostazioni._DG("00050505")}, _messaggi)
             For Each nome In nomi
-                Scrivi(f, "_txtDenominazione", nome) : Scrivi(f, "_txtCodiceABarre", "B" & nome)
-                Scrivi(f, "_txtMarca", marca) : Scrivi(f, "_txtCategoria", categoria) : Scrivi(f, "_txtFornitore", fornitore)
-                Scrivi(f, "_txtPrezzoAcquisto", "1") : Scrivi(f, "_txtPrezzoVendita", "2") : Scrivi(f, "_txtPeso", "0")
-                Scrivi(f, "_cmbUdmAcquisto", "PEZZI") : Scrivi(f, "_cmbUdmVendita", "PEZZI") : Scrivi(f, "_cmbUdmRiordino", "PEZZI")
+                ScriviArticolo(f, nome, marca, categoria, fornitore)
                 Clic(f, "_bnInserisci")
             Next
             _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nomi(0))
@@ -133,6 +138,36 @@ Partial Public Class AnagraficheDiBaseTests
         End Using
         Assert.Equal({Libreria_Impostazioni._DG("00080511"), Libreria_Impostazioni.CANCEL_CONFIRM_REQUEST}, _messaggi)
         Assert.Equal(f1 & " " & x1 & " 4", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(CODFORNITORE, ' ', CODARTFORNITORE, ' ', PREZZO)) FROM ARTICOLI_FORNITORI WHERE CODARTICOLO = @p0", articolo)))
+    End Sub
+
+    ''' <summary>
+    ''' Packs of a new article (A030's pack button opens A027 for a temporary pack): a pack of 0 units
+    ''' is refused with its message; two packs are added and saved with the article.
+    ''' </summary>
+    <Fact>
+    Public Sub Confezioni_DiUnArticoloNuovo_QuantitaZeroRifiutata()
+        Dim nome = Unico("ART"), marca = Unico("M"), categoria = Unico("C"), fornitore = Unico("F")
+        Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", marca)
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", fornitore)
+        Permetti()
+        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            f.Show()
+            ScriviArticolo(f, nome, marca, categoria, fornitore)
+            For Each pezzi In {"0", "6", "12"}
+                _suRicerca = Sub(confezione)
+                                 Scrivi(confezione, "_txtConfezione", nome) : Scrivi(confezione, "_txtCodConfFornitore", Unico("CF"))
+                                 Scrivi(confezione, "_txtQtaInConfezione", pezzi) : Scrivi(confezione, "_txtGiacenza", "1") : Scrivi(confezione, "_txtCodiceABarre", Unico("B"))
+                                 Scrivi(confezione, "_txtPrezzoAcquisto", "5") : Scrivi(confezione, "_txtPrezzoVendita", "9")
+                                 Clic(confezione, "_bnInserisce")
+                                 If confezione.Visible Then confezione.Close()
+                             End Sub
+                Clic(f, "_bnConfezione")
+            Next
+            Clic(f, "_bnInserisci")
+        End Using
+        Assert.Equal("La quantità in Confezione non può essere 0 !", _messaggi(0))
+        Assert.Equal("CONF. " & nome & " DA 12 12;CONF. " & nome & " DA 6 6", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(c.DENOMINAZIONE, ' ', c.QUANTITA) ORDER BY c.DENOMINAZIONE SEPARATOR ';') FROM CONFEZIONI c JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO WHERE a.DENOMINAZIONE = @p0", nome)))
     End Sub
 
 End Class
