@@ -170,4 +170,35 @@ Partial Public Class AnagraficheDiBaseTests
         Assert.Equal("CONF. " & nome & " DA 12 12;CONF. " & nome & " DA 6 6", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(c.DENOMINAZIONE, ' ', c.QUANTITA) ORDER BY c.DENOMINAZIONE SEPARATOR ';') FROM CONFEZIONI c JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO WHERE a.DENOMINAZIONE = @p0", nome)))
     End Sub
 
+    ''' <summary>
+    ''' Labels (A030's label button opens A035 for the article loaded by its barcode): the article's
+    ''' name and barcode are shown and two labels go to the system printer of the label formats.
+    ''' </summary>
+    <Fact>
+    Public Sub Etichette_DellArticoloAllaStampanteDiSistema()
+        Dim nome = Unico("ART"), barcode = "80" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
+        Dim stampante = IO.Path.Combine(If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool"), "ETICHETTE")
+        IO.Directory.CreateDirectory(stampante)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", nome, barcode)
+        Dim mostrati As String = Nothing
+        Try
+            Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+                f.Show()
+                Scrivi(f, "_txtCodiceABarre", barcode) : Invio(f, "_txtCodiceABarre")
+                _suRicerca = Sub(etichette)
+                                 mostrati = CType(Campo(etichette, "_txtDescrizione"), TextBox).Text & " " & CType(Campo(etichette, "_txtBarcode"), TextBox).Text
+                                 Scrivi(etichette, "_txtNumEtichette", "2")
+                                 Clic(etichette, "_bnStampa")
+                                 etichette.Close()
+                             End Sub
+                Clic(f, "_bnStampaBarcode")
+            End Using
+            Assert.Empty(_messaggi)
+            Assert.Equal(nome & " " & barcode, mostrati)
+            Assert.Single(IO.Directory.GetFiles(stampante, "*.ps"))
+        Finally
+            IO.Directory.Delete(stampante, True)
+        End Try
+    End Sub
+
 End Class
