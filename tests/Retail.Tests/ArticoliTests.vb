@@ -201,4 +201,33 @@ Partial Public Class AnagraficheDiBaseTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Reorder parameters (A036, as the product stock A037 opens it, saved on confirm): "always
+    ''' reorder" with the quantity typed on the keypad is stored for the article. Discard parameters
+    ''' (A029): the stock level and packs typed go back to the article form.
+    ''' </summary>
+    <Fact>
+    Public Sub Parametri_RiordinoSalvatoEScartoConfezioni()
+        Dim codice = Unico("ART")
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", codice)
+        Using f As New A036_ParametriOrdineArticolo(Nothing, Nothing, 0, 0, New Entita_StrutturaRiordinoArticolo(codice, codice), True)
+            f.Show()
+            CType(Campo(f, "_rdbRiordinaSempre"), RadioButton).Checked = True
+            _suRicerca = Sub(tastierino)
+                             Clic(tastierino, "_btn5") : Clic(tastierino, "_btnInvio")
+                         End Sub
+            f.GetType().GetMethod("_lblValoreRiordinaSempre_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, EventArgs.Empty})
+            Clic(f, "_btnConferma")
+        End Using
+        Assert.Equal("2 5", CStr(Valore("SELECT CONCAT(TIPOCALCOLO, ' ', QTAFISSA) FROM PARAMETRI_ORDINE_ARTICOLO WHERE CODARTICOLO = @p0", codice)))
+        Using f As New A029_ScartaConfezioniParametri(Nothing, Nothing, 0, 0, 0, 0)
+            f.Show()
+            CType(Campo(f, "_chkImpDefault"), CheckBox).Checked = False
+            CType(Campo(f, "_nudLivelloGiacenza"), NumericUpDown).Value = 3 : CType(Campo(f, "_nudNumeroConfezioni"), NumericUpDown).Value = 2
+            Clic(f, "_bnConferma")
+            Assert.Equal("3 2", f.LivelloGiacenza & " " & f.nConfDaScartare)
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
 End Class
