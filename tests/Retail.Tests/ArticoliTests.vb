@@ -230,4 +230,30 @@ Partial Public Class AnagraficheDiBaseTests
         Assert.Empty(_messaggi)
     End Sub
 
+    ''' <summary>
+    ''' Supplier codes of an article (A030's button opens A039 with the article's code): both
+    ''' suppliers' codes are listed; the row clicked writes its code, supplier and price into the article.
+    ''' </summary>
+    <Fact>
+    Public Sub ArticoliFornitori_IlCodiceSceltoTornaAllArticolo()
+        Dim codice = Unico("ART"), f1 = Unico("F"), f2 = Unico("F")
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", codice)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", f1, f2)
+        Valore("INSERT INTO ARTICOLI_FORNITORI (CODARTICOLO, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, 'X1', 2), (@p0, @p2, 'X2', 3)", codice, f1, f2)
+        Using anagrafica As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            anagrafica.Show()
+            Using f As New A039_ArticoliRicercaArticoliFornitori(anagrafica, Nothing, 0, 0, codice)
+                f.Show()
+                Application.DoEvents()
+                Dim griglia = CType(Campo(f, "_gridDati"), DataGrid)
+                Assert.Equal(2, CType(griglia.DataSource, DataTable).Rows.Count)
+                Dim cella As Drawing.Rectangle = griglia.GetCellBounds(1, 0)
+                f.GetType().GetMethod("_gridDati_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
+                    New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+            End Using
+            Assert.Equal("X2 " & f2 & " 3", String.Join(" ", {"_txtCodFornitore", "_txtFornitore", "_txtPrezzoAcquisto"}.Select(Function(c) CType(Campo(anagrafica, c), TextBox).Text)))
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
 End Class
