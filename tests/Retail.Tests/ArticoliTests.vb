@@ -85,7 +85,8 @@ Partial Public Class AnagraficheDiBaseTests
 
     ''' <summary>
     ''' Stock of a saved article (A030's quantity button opens A038 as modificaART): the units in its
-    ''' temporary packs are shown; the stock set is stored with its history row.
+    ''' temporary packs are shown and change with the packs set in A028 from the pack's row; the
+    ''' stock set is stored with its history row.
     ''' </summary>
     <Fact>
     Public Sub Giacenze_LaGiacenzaDiUnArticoloSalvato()
@@ -98,11 +99,21 @@ Partial Public Class AnagraficheDiBaseTests
                 f.Show()
                 Application.DoEvents()
                 Assert.Equal(18.0, CDbl(CType(Campo(f, "_txtQtaInConfezioni"), TextBox).Text))
+                ' the pack's row opens A028: 4 packs instead of 3
+                _suRicerca = Sub(quantita)
+                                 Scrivi(quantita, "_txtQtaConfezione", "4") : Clic(quantita, "_bnAggiorna")
+                             End Sub
+                CType(Campo(f, "_tabQuantita"), TabControl).SelectedTab = CType(Campo(f, "_pagConfezioni"), TabPage) : Application.DoEvents()
+                Dim griglia = CType(Campo(f, "_gridConfezioni"), DataGrid), cella As Drawing.Rectangle = griglia.GetCellBounds(0, 1)
+                f.GetType().GetMethod("_gridConfezioni_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
+                    New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+                Assert.Equal(24.0, CDbl(CType(Campo(f, "_txtQtaInConfezioni"), TextBox).Text))
+                CType(Campo(f, "_tabQuantita"), TabControl).SelectedTab = CType(Campo(f, "_pagArtSingolo"), TabPage)
                 Scrivi(f, "_txtQtaSingolo", "5")
                 Clic(f, "_bnImposta")
             End Using
         End Using
-        Assert.Equal(1, _messaggi.Count)
+        Assert.Equal(2, _messaggi.Count)
         Assert.Equal("5 5", CStr(Valore("SELECT CONCAT(a.GIACENZA, ' ', s.GIACENZADOPO) FROM ARTICOLI a JOIN REV_GIACENZE_PRODOTTI_STORICO s ON s.CODPRODOTTO = a.CODICE WHERE a.CODICE = @p0", codice)))
     End Sub
 
