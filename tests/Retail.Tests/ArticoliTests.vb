@@ -247,7 +247,7 @@ Partial Public Class AnagraficheDiBaseTests
     ''' </summary>
     <Fact>
     Public Sub ArticoliFornitori_IlCodiceSceltoTornaAllArticolo()
-        Dim codice = Unico("ART"), f1 = Unico("F"), f2 = Unico("F")
+        Dim codice = Unico("ART"), f1 = Unico("FA"), f2 = Unico("FB")
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", codice)
         Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", f1, f2)
         Valore("INSERT INTO ARTICOLI_FORNITORI (CODARTICOLO, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, 'X1', 2), (@p0, @p2, 'X2', 3)", codice, f1, f2)
