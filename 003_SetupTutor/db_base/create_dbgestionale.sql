@@ -561,7 +561,9 @@ GO
 CREATE PROCEDURE SP_SELECT_ARTICOLI_BYCODE(IN p_code VARCHAR(16))
 BEGIN
     SELECT DENOMINAZIONE, INPROMOZIONE, CODEBARCODE, INCONFEZIONE, DESCRIZIONETUCH, IMAGE, ANNOTAZIONI,
-           CODARTFORNITORE, PREZZOVENDITA, PREZZO, AGIO, MODEVENDITA, MODEACQUISTO, UDMRIORDINO, PESO
+           CODARTFORNITORE, PREZZOVENDITA, PREZZO, AGIO, MODEVENDITA, MODEACQUISTO, UDMRIORDINO, PESO,
+           CODMARCA, CODGRUPPO, CODCATEGORIA, IFNULL(CODFORNITORE, '') AS CODFORNITORE, VENDITALIBERA, ARTICOLOCOMPOSTO,
+           GIACENZAIMPOSTABILECOMPOSTO, IFNULL(DATAULTIMOAGGIORNAMENTO, NOW(3)) AS DATAULTIMOAGGIORNAMENTO, VISUALIZZASUSTATISTICA
     FROM ARTICOLI WHERE CODICE = p_code;
 END
 GO
@@ -3678,14 +3680,18 @@ END
 GO
 -- p_isPresent: another article already has this supplier code from this supplier
 CREATE PROCEDURE SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA(IN p_codProdotto VARCHAR(16), IN p_codartfornitore VARCHAR(50),
-    IN p_codFornitore VARCHAR(16), OUT p_isPresent BOOL)
+    IN p_codFornitore VARCHAR(16), OUT p_isPresent BOOL, IN p_denConfezione VARCHAR(200))
 BEGIN
+    -- p_denConfezione: A027 checks a pack's code, also against the other packs
     SET p_isPresent = TRIM(p_codartfornitore) <> '' AND EXISTS (
         SELECT 1 FROM ARTICOLI WHERE CODARTFORNITORE = TRIM(p_codartfornitore) AND CODFORNITORE = IFNULL(TRIM(p_codFornitore), '')
            AND CODICE <> IFNULL(TRIM(p_codProdotto), '') AND ELIMINATO = 0
         UNION ALL
         SELECT 1 FROM ARTICOLI_FORNITORI WHERE CODARTFORNITORE = TRIM(p_codartfornitore)
-           AND CODFORNITORE = IFNULL(TRIM(p_codFornitore), '') AND CODARTICOLO <> IFNULL(TRIM(p_codProdotto), ''));
+           AND CODFORNITORE = IFNULL(TRIM(p_codFornitore), '') AND CODARTICOLO <> IFNULL(TRIM(p_codProdotto), '')
+        UNION ALL
+        SELECT 1 FROM CONFEZIONI WHERE p_denConfezione IS NOT NULL AND CODARTFORNITORE = TRIM(p_codartfornitore)
+           AND CODICE <> IFNULL(TRIM(p_codProdotto), ''));
 END
 GO
 -- the article or pack a barcode / supplier code belongs to (p_isArticoloSingolo: an article, not a pack)
@@ -3700,6 +3706,10 @@ BEGIN
         SET p_codConfezione = IFNULL((SELECT MIN(CODICE) FROM CONFEZIONI WHERE CODICEABARRE = TRIM(p_codeBarcode)),
                                      (SELECT MIN(CODARTICOLO) FROM BARCODES WHERE BARCODE = TRIM(p_codeBarcode) AND ISCONFEZIONE = 1));
         SET p_codArticolo = (SELECT CODARTICOLO FROM CONFEZIONI WHERE CODICE = p_codConfezione);
+    END IF;
+    -- the general search hands A030 the chosen article's code in the barcode field
+    IF p_codArticolo IS NULL THEN
+        SET p_codArticolo = (SELECT CODICE FROM ARTICOLI WHERE CODICE = TRIM(p_codeBarcode) AND ELIMINATO = 0);
     END IF;
     SET p_isArticoloSingolo = p_codConfezione IS NULL;
 END
@@ -3993,7 +4003,7 @@ BEGIN
                         AND CODICE <> TRIM(p_codarticolo)), 0);
 END
 GO
-CREATE PROCEDURE SP_SELECTQTAINCONF_FROMCODARTICOLO_MODEFORMARTICOLI(IN p_codId INT, OUT p_qta DOUBLE)
+CREATE PROCEDURE SP_SELECTQTAINCONF_FROMCODARTICOLO_MODEFORMARTICOLI(IN p_codId INT, IN p_codarticolo VARCHAR(16), OUT p_qta DOUBLE)
 BEGIN
     SET p_qta = IFNULL((SELECT SUM(CONFEZIONI * QUANTITA) FROM CONFEZIONITEMPORANEE WHERE CODID = p_codId), 0);
 END
@@ -9925,9 +9935,10 @@ CREATE PROCEDURE SP_INSERT_CONFEZIONITEMPORANEE(IN p_progid INT, IN p_codId INT,
     IN p_confqta DOUBLE, IN p_valorescmaggacq DOUBLE, IN p_valorescmaggven DOUBLE, IN p_isdefault BOOL, OUT p_pProgId INT)
 BEGIN
     SET p_pProgId = p_progid;
+    -- the first pack of a session (p_codId 0) opens it under its own number, which A027 then hands to A030
     INSERT INTO CONFEZIONITEMPORANEE (CODICE, PROGID, CODID, DENOMINAZIONE, CODARTFORNITORE, SCONTO, MAGGIORAZIONE, ALIQSCONTO, ALIQMAGGIORAZIONE,
         PREZZO, PREZZOVENDITA, QUANTITA, CONFEZIONI, CODICEABARRE, CODFORNITORE, VALORESCMAGG, VALORESCMAGGVEN, ISDEFAULT)
-    VALUES (CAST(p_progid AS CHAR), p_progid, p_codId, TRIM(p_denominazione), IFNULL(TRIM(p_codiceConfFornitore), ''), IFNULL(p_scontoacq, 0), IFNULL(p_maggiorazioneacq, 0),
+    VALUES (CAST(p_progid AS CHAR), p_progid, IF(IFNULL(p_codId, 0) = 0, p_progid, p_codId), TRIM(p_denominazione), IFNULL(TRIM(p_codiceConfFornitore), ''), IFNULL(p_scontoacq, 0), IFNULL(p_maggiorazioneacq, 0),
         IFNULL(p_aliqscontoacq, 0), IFNULL(p_aliqmaggiorazioneacq, 0), IFNULL(p_prezzoacq, 0), IFNULL(p_prezzovendita, 0), IFNULL(p_qta, 1), IFNULL(p_confqta, 0),
         IFNULL(TRIM(p_codebarcode), ''), IFNULL((SELECT MIN(CODICE) FROM FORNITORI WHERE DENOMINAZIONE = TRIM(p_denominazionefornitore)), ''),
         IFNULL(p_valorescmaggacq, 0), IFNULL(p_valorescmaggven, 0), IFNULL(p_isdefault, 0));

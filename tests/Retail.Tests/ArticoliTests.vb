@@ -1,0 +1,270 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Retail
+Imports Xunit
+
+''' <summary>
+''' The article screens of the panel ARTICOLI (A026-A039), with the set-up, the message catcher and
+''' the search steps of the master-data tests.
+''' </summary>
+Partial Public Class AnagraficheDiBaseTests
+
+    ''' <summary>Presses Enter in a text box, as the scanner or the user does.</summary>
+    Private Shared Sub Invio(ByVal f As Form, ByVal casella As String)
+        f.GetType().GetMethod(casella & "_KeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
+            New Object() {Campo(f, casella), New KeyPressEventArgs(ChrW(13))})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The fields of a new article, as the user types them (brand, category and supplier as the searches write them).</summary>
+    Private Shared Sub ScriviArticolo(ByVal f As Form, ByVal nome As String, ByVal marca As String, ByVal categoria As String, ByVal fornitore As String)
+                Scrivi(f, "_txtDenominazione", nome) : Scrivi(f, "_txtCodiceABarre", "B" & nome)
+                Scrivi(f, "_txtMarca", marca) : Scrivi(f, "_txtCategoria", categoria) : Scrivi(f, "_txtFornitore", fornitore)
+                Scrivi(f, "_txtPrezzoAcquisto", "1") : Scrivi(f, "_txtPrezzoVendita", "2") : Scrivi(f, "_txtPeso", "0")
+                Scrivi(f, "_cmbUdmAcquisto", "PEZZI") : Scrivi(f, "_cmbUdmVendita", "PEZZI") : Scrivi(f, "_cmbUdmRiordino", "PEZZI")
+    End Sub
+
+    Private Shared Sub Permetti()
+        Dim permessi = Libreria_Impostazioni._VG_UTENTE_permessi
+        permessi.ARTICOLI_INSERISCI = True : permessi.ARTICOLI_ELIMINA = True : permessi.TASTO_CONFEZIONI = True
+        Libreria_Impostazioni._VG_UTENTE_permessi = permessi
+    End Sub
+
+    ''' <summary>
+    ''' Articles (B01): an article without a brand is refused with its message; two articles are
+    ''' saved; the first, found through the search by its name and loaded by its barcode, gets a new
+    ''' price; the second, found the same way, is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Articoli_InserisciModificaElimina()
+        Dim marca = Unico("M"), categoria = Unico("C"), fornitore = Unico("F"), nomi = {Unico("ART"), Unico("ART")}
+        Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", marca)
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", fornitore)
+        Permetti()
+        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            f.Show()
+            Scrivi(f, "_txtDenominazione", nomi(0)) : Clic(f, "_bnInserisci")
+            Assert.Equal({Libreria_Impostazioni._DG("00050505")}, _messaggi)
+            For Each nome In nomi
+                ScriviArticolo(f, nome, marca, categoria, fornitore)
+                Clic(f, "_bnInserisci")
+            Next
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nomi(0))
+            Clic(f, "_bnRicerca") : Invio(f, "_txtCodiceABarre")
+            Scrivi(f, "_txtPrezzoVendita", "4") : Clic(f, "_bnInserisci")
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nomi(1))
+            Clic(f, "_bnRicerca") : Invio(f, "_txtCodiceABarre")
+            Clic(f, "_bnElimina")
+        End Using
+        ' the empty brand, then the questions of the change and of the delete, answered yes
+        Assert.Equal(3, _messaggi.Count)
+        Assert.Equal(Libreria_Impostazioni.CANCEL_CONFIRM_REQUEST, _messaggi(2))
+        Assert.Equal(nomi(0) & " 4 " & marca, CStr(Valore("SELECT GROUP_CONCAT(CONCAT(DENOMINAZIONE, ' ', PREZZOVENDITA, ' ', CODMARCA)) FROM ARTICOLI WHERE DENOMINAZIONE IN (@p0, @p1) AND NOT ELIMINATO", nomi(0), nomi(1))))
+    End Sub
+
+    ''' <summary>
+    ''' Copy from an article (A030's "copia da"): the article found through the search hands its
+    ''' brand, category, supplier and prices to the article being written.
+    ''' </summary>
+    <Fact>
+    Public Sub Articoli_CopiaDaUnArticoloTrovato()
+        Dim nome = Unico("ART"), marca = Unico("M"), categoria = Unico("C")
+        Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", marca)
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODMARCA, CODCATEGORIA, PREZZOVENDITA) VALUES (@p0, @p0, @p1, @p2, 6)", nome, marca, categoria)
+        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            f.Show()
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+            Clic(f, "_bnCopiaDa")
+            Assert.Empty(_messaggi)
+            Assert.Equal(marca & " " & categoria & " 6", String.Join(" ", {"_txtMarca", "_txtCategoria", "_txtPrezzoVendita"}.Select(Function(c) CType(Campo(f, c), TextBox).Text)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Stock of a saved article (A030's quantity button opens A038 as modificaART): the units in its
+    ''' temporary packs are shown and change with the packs set in A028 from the pack's row; the
+    ''' stock set is stored with its history row.
+    ''' </summary>
+    <Fact>
+    Public Sub Giacenze_LaGiacenzaDiUnArticoloSalvato()
+        Dim codice = Unico("ART"), id = CInt(DateTime.Now.Ticks Mod 1000000000)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, GIACENZA) VALUES (@p0, @p0, 2)", codice)
+        Valore("INSERT INTO CONFEZIONITEMPORANEE (CODID, CODICE, DENOMINAZIONE, CONFEZIONI, QUANTITA) VALUES (@p0, @p1, @p1, 3, 6)", id, codice)
+        Using anagrafica As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            Using f As New A038_Giacenze(anagrafica, Nothing, 0, 0, codice, True, Values.ModalityGiacenze.modificaART)
+                f.CodeIdConfezioniTemporanee = id
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal(18.0, CDbl(CType(Campo(f, "_txtQtaInConfezioni"), TextBox).Text))
+                ' the pack's row opens A028: 4 packs instead of 3
+                _suRicerca = Sub(quantita)
+                                 Scrivi(quantita, "_txtQtaConfezione", "4") : Clic(quantita, "_bnAggiorna")
+                             End Sub
+                CType(Campo(f, "_tabQuantita"), TabControl).SelectedTab = CType(Campo(f, "_pagConfezioni"), TabPage) : Application.DoEvents()
+                Dim griglia = CType(Campo(f, "_gridConfezioni"), DataGrid), cella As Drawing.Rectangle = griglia.GetCellBounds(0, 1)
+                f.GetType().GetMethod("_gridConfezioni_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
+                    New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+                Assert.Equal(24.0, CDbl(CType(Campo(f, "_txtQtaInConfezioni"), TextBox).Text))
+                CType(Campo(f, "_tabQuantita"), TabControl).SelectedTab = CType(Campo(f, "_pagArtSingolo"), TabPage)
+                Scrivi(f, "_txtQtaSingolo", "5")
+                Clic(f, "_bnImposta")
+            End Using
+        End Using
+        Assert.Equal(2, _messaggi.Count)
+        Assert.Equal("5 5", CStr(Valore("SELECT CONCAT(a.GIACENZA, ' ', s.GIACENZADOPO) FROM ARTICOLI a JOIN REV_GIACENZE_PRODOTTI_STORICO s ON s.CODPRODOTTO = a.CODICE WHERE a.CODICE = @p0", codice)))
+    End Sub
+
+    ''' <summary>
+    ''' Multi-suppliers (B02): for an article found through the search, two suppliers chosen from the
+    ''' list get their codes and prices (a price that is no number is refused with its message); the
+    ''' first supplier's price is changed and the second supplier is removed.
+    ''' </summary>
+    <Fact>
+    Public Sub Multifornitori_InserisciModificaElimina()
+        Dim articolo = "1A" & Unico("ART"), f1 = Unico("F"), f2 = Unico("F"), x1 = Unico("X"), x2 = Unico("X")
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", articolo)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, NOMEBREVE) VALUES (@p0, @p0, @p0), (@p1, @p1, @p1)", f1, f2)
+        Using f As New A031_Multifornitori(Nothing, Nothing, 0, 0)
+            f.Show()
+            ' after each save the form is cleared: the article is searched again and the supplier chosen
+            Dim scegli = Sub(fornitore As String)
+                             _suRicerca = Sub(ricerca) CercaEScegli(ricerca, articolo)
+                             Clic(f, "_bnSelectArticolo")
+                             Dim lista = CType(Campo(f, "_cmbFornitori"), ComboBox)
+                             f.GetType().GetMethod("_cmbFornitori_DropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {lista, EventArgs.Empty})
+                             lista.SelectedItem = fornitore : Application.DoEvents()
+                         End Sub
+            For Each passo In {f1 & " " & x1 & " x", f1 & " " & x1 & " 2", f2 & " " & x2 & " 3", f1 & " " & x1 & " 4"}
+                Dim p = passo.Split(" "c)
+                If CType(Campo(f, "_txtCodArticolo"), TextBox).Text = "" Then scegli(p(0))
+                Scrivi(f, "_txtCodArtFornitore", p(1)) : Scrivi(f, "_txtPrezzo", p(2))
+                Clic(f, "_bnInserisce")
+            Next
+            scegli(f2)
+            Assert.Equal(x2, CType(Campo(f, "_txtCodArtFornitore"), TextBox).Text)
+            Clic(f, "_bnElimina")
+        End Using
+        Assert.Equal({Libreria_Impostazioni._DG("00080511"), Libreria_Impostazioni.CANCEL_CONFIRM_REQUEST}, _messaggi)
+        Assert.Equal(f1 & " " & x1 & " 4", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(CODFORNITORE, ' ', CODARTFORNITORE, ' ', PREZZO)) FROM ARTICOLI_FORNITORI WHERE CODARTICOLO = @p0", articolo)))
+    End Sub
+
+    ''' <summary>
+    ''' Packs of a new article (A030's pack button opens A027 for a temporary pack): a pack of 0 units
+    ''' is refused with its message; two packs are added and saved with the article.
+    ''' </summary>
+    <Fact>
+    Public Sub Confezioni_DiUnArticoloNuovo_QuantitaZeroRifiutata()
+        Dim nome = Unico("ART"), marca = Unico("M"), categoria = Unico("C"), fornitore = Unico("F")
+        Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", marca)
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", fornitore)
+        Permetti()
+        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            f.Show()
+            ScriviArticolo(f, nome, marca, categoria, fornitore)
+            For Each pezzi In {"0", "6", "12"}
+                _suRicerca = Sub(confezione)
+                                 Scrivi(confezione, "_txtConfezione", nome) : Scrivi(confezione, "_txtCodConfFornitore", Unico("CF"))
+                                 Scrivi(confezione, "_txtQtaInConfezione", pezzi) : Scrivi(confezione, "_txtGiacenza", "1") : Scrivi(confezione, "_txtCodiceABarre", Unico("B"))
+                                 Scrivi(confezione, "_txtPrezzoAcquisto", "5") : Scrivi(confezione, "_txtPrezzoVendita", "9")
+                                 Clic(confezione, "_bnInserisce")
+                                 If confezione.Visible Then confezione.Close()
+                             End Sub
+                Clic(f, "_bnConfezione")
+            Next
+            Clic(f, "_bnInserisci")
+        End Using
+        Assert.Equal("La quantità in Confezione non può essere 0 !", _messaggi(0))
+        Assert.Equal("CONF. " & nome & " DA 12 12;CONF. " & nome & " DA 6 6", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(c.DENOMINAZIONE, ' ', c.QUANTITA) ORDER BY c.DENOMINAZIONE SEPARATOR ';') FROM CONFEZIONI c JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO WHERE a.DENOMINAZIONE = @p0", nome)))
+    End Sub
+
+    ''' <summary>
+    ''' Labels (A030's label button opens A035 for the article loaded by its barcode): the article's
+    ''' name and barcode are shown and two labels go to the system printer of the label formats.
+    ''' </summary>
+    <Fact>
+    Public Sub Etichette_DellArticoloAllaStampanteDiSistema()
+        Dim nome = Unico("ART"), barcode = "80" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
+        Dim stampante = IO.Path.Combine(If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool"), "ETICHETTE")
+        IO.Directory.CreateDirectory(stampante)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", nome, barcode)
+        Dim mostrati As String = Nothing
+        Try
+            Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+                f.Show()
+                Scrivi(f, "_txtCodiceABarre", barcode) : Invio(f, "_txtCodiceABarre")
+                _suRicerca = Sub(etichette)
+                                 mostrati = CType(Campo(etichette, "_txtDescrizione"), TextBox).Text & " " & CType(Campo(etichette, "_txtBarcode"), TextBox).Text
+                                 Scrivi(etichette, "_txtNumEtichette", "2")
+                                 Clic(etichette, "_bnStampa")
+                                 etichette.Close()
+                             End Sub
+                Clic(f, "_bnStampaBarcode")
+            End Using
+            Assert.Empty(_messaggi)
+            Assert.Equal(nome & " " & barcode, mostrati)
+            Assert.Single(IO.Directory.GetFiles(stampante, "*.ps"))
+        Finally
+            IO.Directory.Delete(stampante, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reorder parameters (A036, as the product stock A037 opens it, saved on confirm): "always
+    ''' reorder" with the quantity typed on the keypad is stored for the article. Discard parameters
+    ''' (A029): the stock level and packs typed go back to the article form.
+    ''' </summary>
+    <Fact>
+    Public Sub Parametri_RiordinoSalvatoEScartoConfezioni()
+        Dim codice = Unico("ART")
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", codice)
+        Using f As New A036_ParametriOrdineArticolo(Nothing, Nothing, 0, 0, New Entita_StrutturaRiordinoArticolo(codice, codice), True)
+            f.Show()
+            CType(Campo(f, "_rdbRiordinaSempre"), RadioButton).Checked = True
+            _suRicerca = Sub(tastierino)
+                             Clic(tastierino, "_btn5") : Clic(tastierino, "_btnInvio")
+                         End Sub
+            f.GetType().GetMethod("_lblValoreRiordinaSempre_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, EventArgs.Empty})
+            Clic(f, "_btnConferma")
+        End Using
+        Assert.Equal("2 5", CStr(Valore("SELECT CONCAT(TIPOCALCOLO, ' ', QTAFISSA) FROM PARAMETRI_ORDINE_ARTICOLO WHERE CODARTICOLO = @p0", codice)))
+        Using f As New A029_ScartaConfezioniParametri(Nothing, Nothing, 0, 0, 0, 0)
+            f.Show()
+            CType(Campo(f, "_chkImpDefault"), CheckBox).Checked = False
+            CType(Campo(f, "_nudLivelloGiacenza"), NumericUpDown).Value = 3 : CType(Campo(f, "_nudNumeroConfezioni"), NumericUpDown).Value = 2
+            Clic(f, "_bnConferma")
+            Assert.Equal("3 2", f.LivelloGiacenza & " " & f.nConfDaScartare)
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Supplier codes of an article (A030's button opens A039 with the article's code): both
+    ''' suppliers' codes are listed; the row clicked writes its code, supplier and price into the article.
+    ''' </summary>
+    <Fact>
+    Public Sub ArticoliFornitori_IlCodiceSceltoTornaAllArticolo()
+        Dim codice = Unico("ART"), f1 = Unico("FA"), f2 = Unico("FB")
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", codice)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", f1, f2)
+        Valore("INSERT INTO ARTICOLI_FORNITORI (CODARTICOLO, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, 'X1', 2), (@p0, @p2, 'X2', 3)", codice, f1, f2)
+        Using anagrafica As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
+            anagrafica.Show()
+            Using f As New A039_ArticoliRicercaArticoliFornitori(anagrafica, Nothing, 0, 0, codice)
+                f.Show()
+                Application.DoEvents()
+                Dim griglia = CType(Campo(f, "_gridDati"), DataGrid)
+                Assert.Equal(2, CType(griglia.DataSource, DataTable).Rows.Count)
+                Dim cella As Drawing.Rectangle = griglia.GetCellBounds(1, 0)
+                f.GetType().GetMethod("_gridDati_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
+                    New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+            End Using
+            Assert.Equal("X2 " & f2 & " 3", String.Join(" ", {"_txtCodFornitore", "_txtFornitore", "_txtPrezzoAcquisto"}.Select(Function(c) CType(Campo(anagrafica, c), TextBox).Text)))
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+End Class
