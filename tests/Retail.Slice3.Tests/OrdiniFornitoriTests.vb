@@ -36,4 +36,87 @@ Public Class OrdiniFornitoriTests
         Assert.Empty(Banco.Messaggi)
         Assert.Equal(1, righe)
     End Sub
+    ''' <summary>The header of the order cod clicked in the control's header grid (table tabella of its DataSet).</summary>
+    Private Shared Sub ScegliOrdine(ByVal c As Control, ByVal tabella As String, ByVal cod As String)
+        Dim t = Campo(Of DataSet)(c, "_ds").Tables(tabella)
+        Dim riga = t.Rows.IndexOf(t.Select("CODORDINE = '" & cod & "'")(0))
+        Dim g = Campo(Of DataGrid)(c, "_gridIntestazioni")
+        Application.DoEvents()
+        g.CurrentRowIndex = riga
+        Application.DoEvents()
+        For y = 0 To g.Height - 1 Step 2
+            For x = 8 To g.Width - 1 Step 8
+                Dim h = g.HitTest(x, y)
+                If h.Row = riga AndAlso h.Column > 0 Then
+                    Banco.Esegui(c, "_gridIntestazioni_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+                    Return
+                End If
+            Next
+        Next
+        Throw New Exception("row " & riga & " not shown")
+    End Sub
+
+    ''' <summary>
+    ''' A110 as A010 opens it: an order compiled for an external supplier, sent, received with one
+    ''' line short (what arrived goes into stock), settled, and then among the fulfilled.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdineFornitore_CompilatoSpeditoRicevutoSaldato()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim fornitore = "GROSSISTA " & n
+        Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO) VALUES (@p0, @p1, 'grossista@fornitori.local', 0)", "FG" & n, fornitore)
+        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CG" & n, "BANCO " & n)
+        Banco.Sql("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "PG" & n, "RIMESSA " & n)
+        For Each a In {"A", "B"}
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODFORNITORE, CODARTFORNITORE, PREZZO, ALIQUOTAIVA, GIACENZA) VALUES (@p0, @p1, @p2, @p3, 2, 22, 5)",
+                      "G" & a & n, "ORDINATO " & a, "FG" & n, a & "01")
+        Next
+            Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
+                a.Show()
+                Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
+                c.TabControl.SelectedIndex = 0
+                c.Fornitore = fornitore
+                Campo(Of TextBox)(c, "_txtNOrd").Text = "8"
+                Campo(Of ComboBox)(c, "_cmbPagamenti").Text = "RIMESSA " & n
+                Banco.Clic(a, "_bnInserisci")
+                c.TabControl.SelectedIndex = 1
+                Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
+                ordini.SelectedIndex = ordini.Items.Count - 1
+                Dim cod = c.CodiceOrdineCorrente
+                For Each v In {New With {.a = "A", .q = 10}, New With {.a = "B", .q = 4}}
+                    c.Articolo = LIBOrdini.Funzioni.GetArticoloFromCode("G" & v.a & n)
+                    Campo(Of TextBox)(c, "_txtQta").Text = CStr(v.q)
+                    Campo(Of ComboBox)(c, "_cmbClienti").Text = "BANCO " & n
+                    Assert.True(c.Inserisci(), cod & ": " & String.Join("; ", Banco.Messaggi))
+                Next
+                c.TabControl.SelectedIndex = 0
+                ScegliOrdine(c, "ORDINI", cod)
+                Banco.Clic(a, "_bnSpostaOrdine")
+                ' A110 sends with esegui False: the order is moved to the sent ones, no mail leaves.
+                Assert.Equal(1, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
+                ' B arrives short: one piece, the rest to be settled.
+                Banco.Sql("UPDATE VOCIRICEVUTE SET DASALDARE = 1, QUANTITAARRIVATA = 1 WHERE CODVOCE IN (SELECT CODICE FROM VOCIINORDINE WHERE CODARTICOLO = @p0)", "GB" & n)
+                Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
+                Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
+                ScegliOrdine(r, "ORDINI_SPEDITI", cod)
+                Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-" & n
+                Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
+                Banco.Clic(a, "_bnSpostaOrdine")
+                Assert.Equal(2, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
+                Dim g = Banco.Tabella("SELECT CODICE, GIACENZA FROM ARTICOLI WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "GA" & n, "GB" & n)
+                Assert.Equal({15.0, 6.0}, g.Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(1))))
+                Campo(Of RadioButton)(a, "_rbDaSaldare").Checked = True
+                Dim s = Campo(Of LIBOrdini.OrdiniDaSaldare)(a, "_ordiniDaSaldareControl")
+                ScegliOrdine(s, "ORDINI_DA_SALDARE", cod)
+                Campo(Of TextBox)(s, "_txtNumeroDDT").Text = "DDT-S" & n
+                Campo(Of ComboBox)(s, "_cmbDeposito").Text = "1"
+                Banco.Clic(a, "_bnSpostaOrdine")
+                Assert.Equal(3, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
+                Campo(Of RadioButton)(a, "_rbEvasi").Checked = True
+                Dim evasi = Campo(Of DataSet)(Campo(Of LIBOrdini.OrdiniEvasi)(a, "_ordiniEvasiControl"), "_ds").Tables("ORDINI_EVASI")
+                Assert.Single(evasi.Select("CODORDINE = '" & cod & "'"))
+            End Using
+            Assert.Empty(Banco.Messaggi.Where(Function(m) Not m.EndsWith("?")))
+    End Sub
 End Class
