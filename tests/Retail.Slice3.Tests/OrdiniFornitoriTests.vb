@@ -1,3 +1,5 @@
+Imports System.IO
+Imports System.Text
 Imports System.Windows.Forms
 Imports ElriTor
 Imports Xunit
@@ -57,6 +59,40 @@ Public Class OrdiniFornitoriTests
     End Sub
 
     ''' <summary>
+    ''' An order for a new external supplier compiled in A110 (order tab, Inserisci, then two lines of
+    ''' articles GA/GB + n, stock 5, price 2) and its header clicked; returns the order's code.
+    ''' </summary>
+    Private Shared Function Compila(ByVal a As A110_Ordini, ByVal n As Long) As String
+        Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO, INDIRIZZO, CAP, COMUNE, PROVINCIA, PIVA, CFISC) " &
+                  "VALUES (@p0, @p1, 'grossista@fornitori.local', 0, 'Via Roma 1', '00100', 'Roma', 'RM', '01234567890', '01234567890')", "FG" & n, "GROSSISTA " & n)
+        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CG" & n, "BANCO " & n)
+        Banco.Sql("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "PG" & n, "RIMESSA " & n)
+        For Each x In {"A", "B"}
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODFORNITORE, CODARTFORNITORE, PREZZO, PREZZOVENDITA, ALIQUOTAIVA, GIACENZA) VALUES (@p0, @p1, @p2, @p3, 2, 4, 22, 5)",
+                      "G" & x & n, "ORDINATO " & x, "FG" & n, x & "01")
+        Next
+        Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
+        c.TabControl.SelectedIndex = 0
+        c.Fornitore = "GROSSISTA " & n
+        Campo(Of TextBox)(c, "_txtNOrd").Text = "8"
+        Campo(Of ComboBox)(c, "_cmbPagamenti").Text = "RIMESSA " & n
+        Banco.Clic(a, "_bnInserisci")
+        c.TabControl.SelectedIndex = 1
+        Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
+        ordini.SelectedIndex = ordini.Items.Count - 1
+        Dim cod = c.CodiceOrdineCorrente
+        For Each v In {New With {.a = "A", .q = 10}, New With {.a = "B", .q = 4}}
+            c.Articolo = LIBOrdini.Funzioni.GetArticoloFromCode("G" & v.a & n)
+            Campo(Of TextBox)(c, "_txtQta").Text = CStr(v.q)
+            Campo(Of ComboBox)(c, "_cmbClienti").Text = "BANCO " & n
+            Assert.True(c.Inserisci(), cod & ": " & String.Join("; ", Banco.Messaggi))
+        Next
+        c.TabControl.SelectedIndex = 0
+        ScegliOrdine(c, "ORDINI", cod)
+        Return cod
+    End Function
+
+    ''' <summary>
     ''' A110 as A010 opens it: an order compiled for an external supplier, sent, received with one
     ''' line short (what arrived goes into stock), settled, and then among the fulfilled.
     ''' </summary>
@@ -64,59 +100,102 @@ Public Class OrdiniFornitoriTests
     Public Sub OrdineFornitore_CompilatoSpeditoRicevutoSaldato()
         Banco.Prepara()
         Dim n As Long = Now.Ticks Mod 1000000000000L
-        Dim fornitore = "GROSSISTA " & n
-        Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO) VALUES (@p0, @p1, 'grossista@fornitori.local', 0)", "FG" & n, fornitore)
-        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CG" & n, "BANCO " & n)
-        Banco.Sql("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "PG" & n, "RIMESSA " & n)
-        For Each a In {"A", "B"}
-            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODFORNITORE, CODARTFORNITORE, PREZZO, ALIQUOTAIVA, GIACENZA) VALUES (@p0, @p1, @p2, @p3, 2, 22, 5)",
-                      "G" & a & n, "ORDINATO " & a, "FG" & n, a & "01")
-        Next
+        Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
+            a.Show()
+            Dim cod = Compila(a, n)
+            Banco.Clic(a, "_bnSpostaOrdine")
+            ' A110 sends with esegui False: the order is moved to the sent ones, no mail leaves.
+            Assert.Equal(1, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
+            ' B arrives short: one piece, the rest to be settled.
+            Banco.Sql("UPDATE VOCIRICEVUTE SET DASALDARE = 1, QUANTITAARRIVATA = 1 WHERE CODVOCE IN (SELECT CODICE FROM VOCIINORDINE WHERE CODARTICOLO = @p0)", "GB" & n)
+            Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
+            Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
+            ScegliOrdine(r, "ORDINI_SPEDITI", cod)
+            Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-" & n
+            Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
+            Banco.Clic(a, "_bnSpostaOrdine")
+            Assert.Equal(2, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
+            Dim g = Banco.Tabella("SELECT CODICE, GIACENZA FROM ARTICOLI WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "GA" & n, "GB" & n)
+            Assert.Equal({15.0, 6.0}, g.Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(1))))
+            Campo(Of RadioButton)(a, "_rbDaSaldare").Checked = True
+            Dim s = Campo(Of LIBOrdini.OrdiniDaSaldare)(a, "_ordiniDaSaldareControl")
+            ScegliOrdine(s, "ORDINI_DA_SALDARE", cod)
+            Campo(Of TextBox)(s, "_txtNumeroDDT").Text = "DDT-S" & n
+            Campo(Of ComboBox)(s, "_cmbDeposito").Text = "1"
+            Banco.Clic(a, "_bnSpostaOrdine")
+            Assert.Equal(3, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
+            Campo(Of RadioButton)(a, "_rbEvasi").Checked = True
+            Dim evasi = Campo(Of DataSet)(Campo(Of LIBOrdini.OrdiniEvasi)(a, "_ordiniEvasiControl"), "_ds").Tables("ORDINI_EVASI")
+            Assert.Single(evasi.Select("CODORDINE = '" & cod & "'"))
+        End Using
+        Assert.Empty(Banco.Messaggi.Where(Function(m) Not m.EndsWith("?")))
+    End Sub
+
+    ''' <summary>A click on a button inside one of A110's order controls.</summary>
+    Private Shared Sub Premi(ByVal c As Control, ByVal pulsante As String)
+        GetType(Control).GetMethod("InvokeOnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {Campo(Of Control)(c, pulsante), EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' A110 on a compiled order: prices re-read from the articles, the generic document, tobacco report,
+    ''' revenue stamps and U88 printouts to the report stand-in's PDF, the Logista .xls (tobacco module).
+    ''' </summary>
+    <Fact>
+    Public Sub OrdineFornitore_RivalorizzaStampeELogista()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim moduli = GetType(GUARDIAN).GetField("_Moduli", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+        Dim prima = moduli.GetValue(Nothing)
+        Dim excel = Libreria_Impostazioni._VG_esporta_ordine_logista_su_excel
+        Dim pdf = Path.Combine(Path.GetTempPath(), "ordine-" & n & "-")
+        Dim xls As String = ""
+        Dim effettivi = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi")
+        Dim gia = Directory.GetFiles(effettivi, "*", SearchOption.AllDirectories)
+        Try
             Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
                 a.Show()
+                Dim cod = Compila(a, n)
                 Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
-                c.TabControl.SelectedIndex = 0
-                c.Fornitore = fornitore
-                Campo(Of TextBox)(c, "_txtNOrd").Text = "8"
-                Campo(Of ComboBox)(c, "_cmbPagamenti").Text = "RIMESSA " & n
-                Banco.Clic(a, "_bnInserisci")
-                c.TabControl.SelectedIndex = 1
-                Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
-                ordini.SelectedIndex = ordini.Items.Count - 1
-                Dim cod = c.CodiceOrdineCorrente
-                For Each v In {New With {.a = "A", .q = 10}, New With {.a = "B", .q = 4}}
-                    c.Articolo = LIBOrdini.Funzioni.GetArticoloFromCode("G" & v.a & n)
-                    Campo(Of TextBox)(c, "_txtQta").Text = CStr(v.q)
-                    Campo(Of ComboBox)(c, "_cmbClienti").Text = "BANCO " & n
-                    Assert.True(c.Inserisci(), cod & ": " & String.Join("; ", Banco.Messaggi))
+                Banco.Sql("UPDATE ARTICOLI SET PREZZO = 3 WHERE CODICE = @p0", "GA" & n)
+                Banco.Clic(a, "_bnRivalorizzaPrezzi")
+                Dim prezzi = Banco.Tabella("SELECT PREZZO FROM VOCIINORDINE WHERE CODORDINE = @p0 ORDER BY CODARTICOLO", cod).Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(0)))
+                Assert.True(prezzi.SequenceEqual({3.0, 2.0}), String.Join("; ", Banco.Messaggi) & " | " & c.DatiOrdineCompilazione.CodiceOrdine & " | " & String.Join(",", prezzi))
+
+                Premi(c, "_bnStampaReport")
+                Dim generico = Campo(Of ReportViewer)(a, "_frmViewer").GetDiskFileName() & ".pdf"
+                Assert.Contains("DestinatarioR1 = GROSSISTA " & n, Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(generico)))
+                File.Delete(generico)
+                For Each p In {"_bnStampaReportTabacchi", "_bn_valori_bollati", "_bnU88Pat"}
+                    Dim nome = pdf & p & ".pdf"
+                    Banco.Dialoghi.Enqueue(Sub(v)
+                                               CType(v, NuovaReportViewer).EsportazioneReport(nome)
+                                               v.Close()
+                                           End Sub)
+                    Premi(c, p)
+                    Assert.Contains("ORDINATO B", Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(nome)))
                 Next
-                c.TabControl.SelectedIndex = 0
-                ScegliOrdine(c, "ORDINI", cod)
-                Banco.Clic(a, "_bnSpostaOrdine")
-                ' A110 sends with esegui False: the order is moved to the sent ones, no mail leaves.
-                Assert.Equal(1, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
-                ' B arrives short: one piece, the rest to be settled.
-                Banco.Sql("UPDATE VOCIRICEVUTE SET DASALDARE = 1, QUANTITAARRIVATA = 1 WHERE CODVOCE IN (SELECT CODICE FROM VOCIINORDINE WHERE CODARTICOLO = @p0)", "GB" & n)
-                Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
-                Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
-                ScegliOrdine(r, "ORDINI_SPEDITI", cod)
-                Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-" & n
-                Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
-                Banco.Clic(a, "_bnSpostaOrdine")
-                Assert.Equal(2, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
-                Dim g = Banco.Tabella("SELECT CODICE, GIACENZA FROM ARTICOLI WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "GA" & n, "GB" & n)
-                Assert.Equal({15.0, 6.0}, g.Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(1))))
-                Campo(Of RadioButton)(a, "_rbDaSaldare").Checked = True
-                Dim s = Campo(Of LIBOrdini.OrdiniDaSaldare)(a, "_ordiniDaSaldareControl")
-                ScegliOrdine(s, "ORDINI_DA_SALDARE", cod)
-                Campo(Of TextBox)(s, "_txtNumeroDDT").Text = "DDT-S" & n
-                Campo(Of ComboBox)(s, "_cmbDeposito").Text = "1"
-                Banco.Clic(a, "_bnSpostaOrdine")
-                Assert.Equal(3, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
-                Campo(Of RadioButton)(a, "_rbEvasi").Checked = True
-                Dim evasi = Campo(Of DataSet)(Campo(Of LIBOrdini.OrdiniEvasi)(a, "_ordiniEvasiControl"), "_ds").Tables("ORDINI_EVASI")
-                Assert.Single(evasi.Select("CODORDINE = '" & cod & "'"))
+
+                moduli.SetValue(Nothing, CLng(prima) Or 1L)
+                Libreria_Impostazioni._VG_esporta_ordine_logista_su_excel = True
+                Banco.Clic(a, "_bnLogista")
+                xls = AppParameters.PercorsoLogista & Libreria_Impostazioni._VG_file_excel
+                Assert.True(File.Exists(xls), xls & ": " & String.Join("; ", Banco.Messaggi))
+                Dim foglio = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(xls))
+                Assert.Contains("A01", foglio)
+                Assert.Contains("B01", foglio)
             End Using
-            Assert.Empty(Banco.Messaggi.Where(Function(m) Not m.EndsWith("?")))
+        Finally
+            moduli.SetValue(Nothing, prima)
+            Libreria_Impostazioni._VG_esporta_ordine_logista_su_excel = excel
+            For Each f In Directory.GetFiles(Path.GetTempPath(), "ordine-" & n & "-*")
+                File.Delete(f)
+            Next
+            If File.Exists(xls) Then File.Delete(xls)
+            ' the revenue stamps and U88 printouts save their own copy there
+            For Each f In Directory.GetFiles(effettivi, "*", SearchOption.AllDirectories).Except(gia)
+                File.Delete(f)
+            Next
+        End Try
     End Sub
 End Class
