@@ -62,7 +62,7 @@ Public Class OrdiniFornitoriTests
     ''' An order for a new external supplier compiled in A110 (order tab, Inserisci, then two lines of
     ''' articles GA/GB + n, stock 5, price 2) and its header clicked; returns the order's code.
     ''' </summary>
-    Private Shared Function Compila(ByVal a As A110_Ordini, ByVal n As Long) As String
+    Private Shared Function Compila(ByVal a As A110_Ordini, ByVal n As Long, Optional ByVal conRighe As Boolean = True) As String
         Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO, INDIRIZZO, CAP, COMUNE, PROVINCIA, PIVA, CFISC) " &
                   "VALUES (@p0, @p1, 'grossista@fornitori.local', 0, 'Via Roma 1', '00100', 'Roma', 'RM', '01234567890', '01234567890')", "FG" & n, "GROSSISTA " & n)
         Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CG" & n, "BANCO " & n)
@@ -81,7 +81,7 @@ Public Class OrdiniFornitoriTests
         Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
         ordini.SelectedIndex = ordini.Items.Count - 1
         Dim cod = c.CodiceOrdineCorrente
-        For Each v In {New With {.a = "A", .q = 10}, New With {.a = "B", .q = 4}}
+        For Each v In If(conRighe, {New With {.a = "A", .q = 10}, New With {.a = "B", .q = 4}}, {})
             c.Articolo = LIBOrdini.Funzioni.GetArticoloFromCode("G" & v.a & n)
             Campo(Of TextBox)(c, "_txtQta").Text = CStr(v.q)
             Campo(Of ComboBox)(c, "_cmbClienti").Text = "BANCO " & n
@@ -196,6 +196,39 @@ Public Class OrdiniFornitoriTests
             For Each f In Directory.GetFiles(effettivi, "*", SearchOption.AllDirectories).Except(gia)
                 File.Delete(f)
             Next
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A110's automatic internal order (A118, behind the MULTIAZIENDA module): the draft order gets what
+    ''' the chosen customer's received internal orders still await; without the module, only a message.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdineAutomaticoInterni_DalResiduoDelCliente()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim moduli = GetType(GUARDIAN).GetField("_Moduli", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+        Dim prima = CLng(moduli.GetValue(Nothing))
+        Try
+            Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
+                a.Show()
+                Dim cod = Compila(a, n, conRighe:=False)
+                Banco.Sql("INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, CODAZIENDA, DATAORDINE, CODCLIENTE) VALUES (@p0, 'Z18', 1, 5, 'Z18', @p1, @p2)", "R" & n, Now, "CG" & n)
+                Banco.Sql("INSERT INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA, QTAEVASA) VALUES (@p0, @p1, 6, 2), (@p0, @p2, 3, 3)", "R" & n, "GA" & n, "GB" & n)
+                moduli.SetValue(Nothing, prima And Not 64L)
+                Banco.Clic(a, "_bnAddOrdInt")
+                Assert.Equal({Libreria_Impostazioni.FUNZIONALITA_NON_PRESENTE}, Banco.Messaggi)
+                moduli.SetValue(Nothing, prima Or 64L)
+                Banco.Dialoghi.Enqueue(Sub(d)
+                                           Campo(Of ComboBox)(d, "_cmbClienti").Text = "BANCO " & n
+                                           Banco.Clic(d, "_bnEsegui")
+                                       End Sub)
+                Banco.Clic(a, "_bnAddOrdInt")
+                Dim righe = Banco.Tabella("SELECT v.CODARTICOLO, c.QUANTITA FROM VOCIINORDINE v JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE v.CODORDINE = @p0", cod)
+                Assert.Equal({"GA" & n & ":4"}, righe.Rows.Cast(Of DataRow).Select(Function(x) x(0).ToString & ":" & CDbl(x(1))))
+            End Using
+        Finally
+            moduli.SetValue(Nothing, prima)
         End Try
     End Sub
 End Class
