@@ -296,11 +296,10 @@ Partial Public Class InviaOrdine
                                       Libreria_Impostazioni._DG("08020506") & ControlChars.NewLine & ControlChars.NewLine & _
                                       Libreria_Impostazioni._DG("08020507") & ControlChars.NewLine & ControlChars.NewLine & _
                                       Libreria_Impostazioni._DG("08020508") & ControlChars.NewLine & _mailMittente
-            ' Disposing the message at the end of Using also disposes its attachment, which
-            ' releases the order file.
-            Using msg As New MailMessage(_mailMittente, _indirizzoMailSelected, strObject, strBody)
-                Dim tipoFile As ContentType = New ContentType(CONTENT_TYPE_FILE_ORD_IN_INVIAORDINE)
-                Dim attachment As New Attachment(_pathFile, tipoFile)
+            ' The attachment has its own Using, which releases the order file: Mono's MailMessage
+            ' leaves it open on Dispose, and the next order's file of the same name is then locked.
+            Using msg As New MailMessage(_mailMittente, _indirizzoMailSelected, strObject, strBody),
+                  attachment As New Attachment(_pathFile, New ContentType(CONTENT_TYPE_FILE_ORD_IN_INVIAORDINE))
                 msg.Attachments.Add(attachment)
                 Dim smtp As New SmtpClient(serverSmtp.smtp)
                 ' The SMTP login uses the sender account and password read from the configuration,

@@ -231,4 +231,56 @@ Public Class OrdiniFornitoriTests
             moduli.SetValue(Nothing, prima)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A115 (A010 H06): articles read by barcode and given a quantity in A116, for one company and two
+    ''' of its deposits; Registra (A119/A120 progress) makes one order per deposit and mails each.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdiniInterni_PerDepositoDaBarcode()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Banco.Sql("DELETE FROM ORDINIINTERNIBUFFER")
+        Banco.Sql("DELETE FROM DEPOSITIAZIENDE WHERE CODAZIENDA = 'Z16'")
+        Banco.Sql("DELETE FROM AZIENDE WHERE CODICE = 'Z16'")
+        Banco.Sql("INSERT INTO AZIENDE (CODICE, DENOMINAZIONE) VALUES ('Z16', @p0)", "FILIALE " & n)
+        For Each d In {"1", "2"}
+            Banco.Sql("INSERT INTO DEPOSITIAZIENDE (CODAZIENDA, DENOMINAZIONE) VALUES ('Z16', @p0)", "MAG" & d)
+            Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, INTERNO, MAIL) VALUES (@p0, @p1, 1, @p2)", "FD" & d & n, "FILIALE " & n & " MAG" & d, "mag" & d & "@filiale.local")
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, PREZZO) VALUES (@p0, @p1, @p2, 1)", "D" & d & n, "INTERNO " & d, "81" & d & n)
+        Next
+        Dim peer As New SmtpPeer(25)
+        Try
+            Using f As New A115_OrdiniCreazioneInterni(Nothing, Nothing, 0, 0)
+                f.Show()
+                Dim azienda = Campo(Of ComboBox)(f, "_cmbAzienda"), deposito = Campo(Of ComboBox)(f, "_cmbDeposito")
+                Banco.Esegui(f, "_cmbAzienda_DropDown", azienda, EventArgs.Empty)
+                azienda.Text = "FILIALE " & n
+                For Each d In {"1", "2"}
+                    Banco.Esegui(f, "_cmbDeposito_DropDown", deposito, EventArgs.Empty)
+                    deposito.Text = "MAG" & d
+                    Dim quantita = If(d = "1", "3", "5")
+                    Banco.Dialoghi.Enqueue(Sub(q)
+                                               Campo(Of TextBox)(q, "_txtQta").Text = quantita
+                                               Banco.Clic(q, "_bnInserisce")
+                                           End Sub)
+                    Dim barcode = Campo(Of TextBox)(f, "_txtCodiceABarre")
+                    barcode.Text = "81" & d & n
+                    Banco.Esegui(f, "_txtCodiceABarre_KeyPress", barcode, New KeyPressEventArgs(ChrW(13)))
+                Next
+                Banco.Clic(f, "_bnRegistra")
+                Dim inizio = Now
+                While peer.Messaggi.Count < 2 AndAlso (Now - inizio).TotalSeconds < 10
+                    Application.DoEvents()
+                End While
+                Assert.Empty(Banco.Messaggi)
+            End Using
+            Dim righe = Banco.Tabella("SELECT o.DENOMINAZIONEFORNITORE, v.CODARTICOLO, c.QUANTITA FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE " &
+                                      "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE v.CODARTICOLO IN (@p0, @p1) ORDER BY v.CODARTICOLO", "D1" & n, "D2" & n)
+            Assert.Equal({"MAG1 D1" & n & " 3", "MAG2 D2" & n & " 5"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString.Split(" "c).Last & " " & r(1) & " " & CDbl(r(2))))
+            Assert.Equal(2, peer.Messaggi.Count)
+        Finally
+            peer.Ferma()
+        End Try
+    End Sub
 End Class
