@@ -17,6 +17,7 @@ Friend Module Banco
     Private _timer As Timer
 
     Friend Sub Prepara()
+        Sala.Ferma()
         Messaggi.Clear()
         Dialoghi.Clear()
         If _timer IsNot Nothing Then _timer.Dispose()

@@ -163,7 +163,9 @@ Public Class OrdiniFornitoriTests
                 Assert.True(prezzi.SequenceEqual({3.0, 2.0}), String.Join("; ", Banco.Messaggi) & " | " & c.DatiOrdineCompilazione.CodiceOrdine & " | " & String.Join(",", prezzi))
 
                 Premi(c, "_bnStampaReport")
-                Dim generico = Campo(Of ReportViewer)(a, "_frmViewer").GetDiskFileName() & ".pdf"
+                Dim viewer = Campo(Of ReportViewer)(a, "_frmViewer")
+                Dim generico = viewer.GetDiskFileName() & ".pdf"
+                viewer.Close()
                 Assert.Contains("DestinatarioR1 = GROSSISTA " & n, Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(generico)))
                 File.Delete(generico)
                 For Each p In {"_bnStampaReportTabacchi", "_bn_valori_bollati", "_bnU88Pat"}
@@ -173,6 +175,7 @@ Public Class OrdiniFornitoriTests
                                                v.Close()
                                            End Sub)
                     Premi(c, p)
+                    Assert.True(File.Exists(nome), p & ": " & String.Join("; ", Banco.Messaggi))
                     Assert.Contains("ORDINATO B", Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(nome)))
                 Next
 

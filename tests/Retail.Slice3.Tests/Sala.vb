@@ -40,6 +40,12 @@ Friend Module Sala
         Return w
     End Function
 
+    ''' <summary>Stops answering dialogs; Banco.Prepara calls it as the next test begins.</summary>
+    Friend Sub Ferma()
+        If _timer IsNot Nothing Then _timer.Dispose()
+        _timer = Nothing
+    End Sub
+
     Private Sub Rispondi(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse Not f.Modal OrElse TypeOf f Is VisoreMessaggi OrElse _viste.Contains(f) Then Continue For
