@@ -7,37 +7,58 @@ Imports Xunit
 ''' <summary>A110 supplier orders (A010 H02) and the search criteria of A111 (A117).</summary>
 Public Class OrdiniFornitoriTests
 
-    ''' <summary>A111's Ricerca: Z010, whose search asks A117 for company and day.</summary>
-    <Fact>
-    Public Sub RicercaOrdiniRicevuti_PerAziendaEData()
-        Banco.Prepara()
-        Dim n As Long = Now.Ticks Mod 1000000000000L
-        Banco.Sql("DELETE FROM ORDINIRICEVUTI WHERE CODAZIENDA = 'Z17'")
-        Banco.Sql("DELETE FROM AZIENDE WHERE CODICE = 'Z17'")
-        Banco.Sql("INSERT INTO AZIENDE (CODICE, DENOMINAZIONE) VALUES ('Z17', @p0)", "FILIALE " & n)
-        Banco.Sql("INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, CODAZIENDA, DATAORDINE) VALUES (@p0, 'Z17', 1, 41, 'Z17', @p1)", "R" & n, Now)
-        Dim griglia As DataGridView = Nothing
+    ''' <summary>
+    ''' What Z010 finds when apri opens it and its search asks dialog T for the company (and today):
+    ''' the grid's rows after the search. The search is clicked once the answering tick is over, so
+    ''' that the criteria dialog it opens is answered too.
+    ''' </summary>
+    Private Shared Function Cerca(Of T As Form)(ByVal apri As Action, ByVal azienda As String) As Integer
         Dim righe As Integer = -1
         Banco.Dialoghi.Enqueue(Sub(z)
-                                   ' The search is clicked once this tick is over, so that A117's dialog is answered too.
                                    Banco.Dialoghi.Enqueue(Sub(d)
-                                                              Dim a = Application.OpenForms.OfType(Of A117_OrdiniRicevutiDatiRicerca)().Single()
-                                                              Campo(Of ComboBox)(a, "_cmbAzienda").Text = "FILIALE " & n
-                                                              Banco.Clic(a, "_bnConfirm")
+                                                              Dim criteri = Application.OpenForms.OfType(Of T)().Single()
+                                                              Dim aziende = Campo(Of ComboBox)(criteri, "_cmbAzienda")
+                                                              Banco.Esegui(criteri, "_cmbAzienda_DropDown", aziende, EventArgs.Empty)
+                                                              aziende.SelectedIndex = aziende.Items.IndexOf(azienda)
+                                                              Banco.Clic(criteri, "_bnConfirm")
                                                           End Sub)
                                    z.BeginInvoke(Sub()
                                                      Banco.Clic(z, "_bnQuery")
-                                                     righe = CType(Campo(Of Object)(z, "_gridData").DataSource, DataTable).Rows.Count
+                                                     Dim trovati = TryCast(Campo(Of Object)(z, "_gridData").DataSource, DataTable)
+                                                     If trovati IsNot Nothing Then righe = trovati.Rows.Count
                                                      z.Close()
                                                  End Sub)
                                End Sub)
+        apri()
+        Return righe
+    End Function
+
+    ''' <summary>
+    ''' The search criteria of Z010: received orders (A117, from A111's Ricerca), their internal DDTs
+    ''' (A121, from A111's DDT printout) and issued documents (A134, as A130 opens the search).
+    ''' </summary>
+    <Fact>
+    Public Sub RicercaPerAziendaEData_OrdiniRicevutiDdtInterniDocumenti()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Banco.Sql("DELETE FROM ORDINIRICEVUTI WHERE CODAZIENDA = 'Z17'")
+        Banco.Sql("DELETE FROM DOCUMENTI_EMESSI WHERE CODAZIENDA = 'Z17'")
+        Banco.Sql("DELETE FROM AZIENDE WHERE CODICE = 'Z17'")
+        Banco.Sql("INSERT INTO AZIENDE (CODICE, DENOMINAZIONE) VALUES ('Z17', @p0)", "FILIALE " & n)
+        Banco.Sql("INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, CODAZIENDA, DATAORDINE) VALUES (@p0, 'Z17', 1, 41, 'Z17', @p1)", "R" & n, Now)
+        Banco.Sql("INSERT INTO DDT_ORDINI_INTERNI (CODICE, KEYAZ, PROGID, CODORDINE, DATA) VALUES (@p0, 'Z17', 1, @p1, @p2)", "T" & n, "R" & n, Now)
+        Banco.Sql("INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, CODAZIENDA, NUMERO, DATA) VALUES (@p0, 'DDT', 'Z17', 12, @p1)", "E" & n, Now)
         Using f As New A111_OrdiniRicevuti(Nothing, Nothing, 0, 0)
             f.Show()
-            Banco.Clic(f, "_bnRicerca")
+            Assert.Equal(1, Cerca(Of A117_OrdiniRicevutiDatiRicerca)(Sub() Banco.Clic(f, "_bnRicerca"), "FILIALE " & n))
+            Assert.Equal(1, Cerca(Of A121_OrdiniRicevutiDatiRicercaDDT)(Sub() Banco.Clic(f, "_bnStampaDDTs"), "FILIALE " & n))
+            Assert.Equal(1, Cerca(Of A134_DocumentisticaDatiRicerca)(
+                         Sub() Call New Z010_RicercaGeneralizzata(f, Nothing, 0, 0, "DDT_EMESSI", Values.ValueCallerToReturned.ddtemessi, Values.ModalityQuery.Documentistica, "", Values.Applicativo.Retail).ShowDialog(f),
+                         "FILIALE " & n))
         End Using
         Assert.Empty(Banco.Messaggi)
-        Assert.Equal(1, righe)
     End Sub
+
     ''' <summary>The header of the order cod clicked in the control's header grid (table tabella of its DataSet).</summary>
     Private Shared Sub ScegliOrdine(ByVal c As Control, ByVal tabella As String, ByVal cod As String)
         Dim t = Campo(Of DataSet)(c, "_ds").Tables(tabella)
