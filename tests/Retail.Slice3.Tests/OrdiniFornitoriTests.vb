@@ -191,10 +191,11 @@ Public Class OrdiniFornitoriTests
                 File.Delete(generico)
                 For Each p In {"_bnStampaReportTabacchi", "_bn_valori_bollati", "_bnU88Pat"}
                     Dim nome = pdf & p & ".pdf"
-                    Banco.Dialoghi.Enqueue(Sub(v)
-                                               CType(v, NuovaReportViewer).EsportazioneReport(nome)
-                                               v.Close()
-                                           End Sub)
+                    ' exported once the viewer has loaded its report
+                    Banco.Dialoghi.Enqueue(Sub(v) v.BeginInvoke(Sub()
+                                                                    CType(v, NuovaReportViewer).EsportazioneReport(nome)
+                                                                    v.Close()
+                                                                End Sub))
                     Premi(c, p)
                     Assert.True(File.Exists(nome), p & ": " & String.Join("; ", Banco.Messaggi))
                     Assert.Contains("ORDINATO B", Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(nome)))
