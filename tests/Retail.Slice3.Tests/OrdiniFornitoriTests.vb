@@ -173,6 +173,9 @@ Public Class OrdiniFornitoriTests
         Dim xls As String = ""
         Dim effettivi = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi")
         Dim gia = Directory.GetFiles(effettivi, "*", SearchOption.AllDirectories)
+        ' DocumentiTests' timer, once started, closes every report viewer: here the user exports first
+        Dim chiudi = CType(GetType(DocumentiTests).GetField("_chiudiVisori", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), Timer)
+        If chiudi IsNot Nothing Then chiudi.Stop()
         Try
             Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
                 a.Show()
@@ -211,6 +214,7 @@ Public Class OrdiniFornitoriTests
                 Assert.Contains("B01", foglio)
             End Using
         Finally
+            If chiudi IsNot Nothing Then chiudi.Start()
             moduli.SetValue(Nothing, prima)
             Libreria_Impostazioni._VG_esporta_ordine_logista_su_excel = excel
             For Each f In Directory.GetFiles(Path.GetTempPath(), "ordine-" & n & "-*")

@@ -42,7 +42,7 @@ Friend Module Sala
 
     ''' <summary>Stops answering dialogs; Banco.Prepara calls it as the next test begins.</summary>
     Friend Sub Ferma()
-        If _timer IsNot Nothing Then _timer.Dispose()
+        If _timer IsNot Nothing Then _timer.Stop() : _timer.Dispose()
         _timer = Nothing
     End Sub
 
