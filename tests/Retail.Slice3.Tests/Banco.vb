@@ -19,8 +19,10 @@ Friend Module Banco
     Friend Sub Prepara()
         Messaggi.Clear()
         Dialoghi.Clear()
-        ' the main window's timer of an earlier test (Sala) would cancel this test's dialogs
+        ' the main window's timer of an earlier test (Sala) would cancel this test's dialogs, and
+        ' DocumentiTests' would close its report viewers
         Sala.Ferma()
+        DocumentiTests.FermaAnteprime()
         If _timer IsNot Nothing Then _timer.Dispose()
         _timer = New Timer With {.Interval = 50}
         AddHandler _timer.Tick, AddressOf Rispondi

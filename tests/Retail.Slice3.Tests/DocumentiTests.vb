@@ -36,6 +36,11 @@ Public Class DocumentiTests
         _chiudiVisori.Start()
     End Sub
 
+    Friend Shared Sub FermaAnteprime()
+        If _chiudiVisori IsNot Nothing Then _chiudiVisori.Dispose()
+        _chiudiVisori = Nothing
+    End Sub
+
     ''' <summary>A customer and a bill of two lines (22% and 10% VAT) on this workstation.</summary>
     Friend Shared Function ContoConDueRighe(ByRef cliente As String) As Long
         Dim n As Long = Now.Ticks Mod 1000000000L
