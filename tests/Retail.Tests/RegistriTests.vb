@@ -17,9 +17,9 @@ Imports Xunit
 Public Class RegistriTests
     Implements IDisposable
 
-    Private ReadOnly _messaggi As New List(Of String)
+    Friend ReadOnly _messaggi As New List(Of String)
     ''' <summary>What each report shown modally by NuovaReportViewer held, before the timer closed it.</summary>
-    Private ReadOnly _stampe As New List(Of String)
+    Friend ReadOnly _stampe As New List(Of String)
     Private ReadOnly _timer As New Timer With {.Interval = 50}
     Private Shared _pronto As Boolean
 
@@ -61,7 +61,7 @@ Public Class RegistriTests
         _timer.Dispose()
     End Sub
 
-    Private Shared Function Campo(ByVal o As Object, ByVal nome As String) As Object
+    Friend Shared Function Campo(ByVal o As Object, ByVal nome As String) As Object
         Dim t As Type = o.GetType()
         While t IsNot Nothing
             Dim f = t.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
@@ -73,14 +73,14 @@ Public Class RegistriTests
         Throw New MissingFieldException(o.GetType().Name, nome)
     End Function
 
-    Private Shared Sub Scrivi(ByVal f As Form, ByVal ParamArray coppie() As String)
+    Friend Shared Sub Scrivi(ByVal f As Form, ByVal ParamArray coppie() As String)
         For i As Integer = 0 To coppie.Length - 1 Step 2
             CType(Campo(f, coppie(i)), Control).Text = coppie(i + 1)
         Next
     End Sub
 
     ''' <summary>A choice from a drop-down list, opened as the user opens it (it loads its items then).</summary>
-    Private Shared Sub Scegli(ByVal f As Form, ByVal combo As String, ByVal testo As String)
+    Friend Shared Sub Scegli(ByVal f As Form, ByVal combo As String, ByVal testo As String)
         Dim c = CType(Campo(f, combo), ComboBox)
         c.Focus()
         GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
@@ -88,20 +88,20 @@ Public Class RegistriTests
     End Sub
 
     ''' <summary>What the report engine's stand-in exports of the report a viewer holds (its text lines).</summary>
-    Private Shared Function Stampa(ByVal viewer As Form, Optional ByVal documentoNelCampo As String = "_report") As String
+    Friend Shared Function Stampa(ByVal viewer As Form, Optional ByVal documentoNelCampo As String = "_report") As String
         Dim documento = Campo(viewer, documentoNelCampo)
         Return String.Join(vbLf, CType(documento.GetType().GetMethod("RenderLines", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(documento, Nothing), IEnumerable(Of String)))
     End Function
 
     ''' <summary>Text typed into a box, key by key as far as the form listens (KeyUp).</summary>
-    Private Shared Sub Digita(ByVal f As Form, ByVal casella As String, ByVal testo As String)
+    Friend Shared Sub Digita(ByVal f As Form, ByVal casella As String, ByVal testo As String)
         Dim t = CType(Campo(f, casella), TextBox)
         t.Text = testo
         GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(t, {New KeyEventArgs(Keys.A)})
     End Sub
 
     ''' <summary>A click on a button, on the tab page the user brings forward first.</summary>
-    Private Shared Sub Clic(ByVal f As Control, ByVal bottone As String)
+    Friend Shared Sub Clic(ByVal f As Control, ByVal bottone As String)
         Dim b = CType(Campo(f, bottone), Button)
         Dim c As Control = b
         While c IsNot Nothing
@@ -112,7 +112,7 @@ Public Class RegistriTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Function Valore(ByVal sql As String, ParamArray valori() As Object) As Object
+    Friend Shared Function Valore(ByVal sql As String, ParamArray valori() As Object) As Object
         Using cn As New SqlConnection(GestioneDB.getStringConnection())
             cn.Open()
             Using cmd As New SqlCommand(sql, cn)
@@ -128,7 +128,7 @@ Public Class RegistriTests
     ''' The record as the search hands it to a form's property: each field of the structure takes
     ''' the column of the same name ("" where the row has none).
     ''' </summary>
-    Private Shared Function Record(Of T As Structure)(ByVal sql As String, ParamArray valori() As Object) As T
+    Friend Shared Function Record(Of T As Structure)(ByVal sql As String, ParamArray valori() As Object) As T
         ' a ValueType, not an Object: VB copies a boxed structure passed as Object
         Dim r As ValueType = New T()
         Using cn As New SqlConnection(GestioneDB.getStringConnection())
