@@ -10347,3 +10347,25 @@ BEGIN
      ORDER BY v.PORTA, v.IDRIGA;
 END
 GO
+
+-- ==== 006 Retail newsstand and devices (2) ====
+-- A012 on a newsstand article at the till: the bundles of this station that hold it, one row per
+-- article of each bundle (A012 joins the titles of a bundle's rows); A056 offers them when several
+CREATE PROCEDURE SP_SELECT_ANAARTICOLI_BOUNDED_BYCODEARTICOLO(IN p_codarticolo VARCHAR(16), IN p_codpostazione VARCHAR(10))
+BEGIN
+    SELECT b.CODICE AS CODICEBOUNDLE, a.DENOMINAZIONE AS TITOLO, b.PERPETUA,
+           CAST(CONCAT(b.YYFINE, '-', b.MMFINE, '-', b.GGFINE) AS DATE) AS DATAFINE
+      FROM BOUNDED b JOIN ANAARTICOLI_BOUNDED ab ON ab.CODBOUNDED = b.CODICE AND ab.CODPOSTAZIONE = TRIM(p_codpostazione)
+      JOIN ARTICOLI a ON a.CODICE = ab.CODARTICOLO
+     WHERE b.ELIMINATO = 0 AND b.CODICE IN (SELECT CODBOUNDED FROM ANAARTICOLI_BOUNDED
+                                             WHERE CODARTICOLO = TRIM(p_codarticolo) AND CODPOSTAZIONE = TRIM(p_codpostazione))
+     ORDER BY b.CODICE, a.DENOMINAZIONE;
+END
+GO
+-- A012 before selling a bundle: permanent, or its end date not yet past
+CREATE PROCEDURE SP_GET_IF_IS_NOT_EXPIRED(IN p_codBoundle VARCHAR(16), OUT p_isNotExpired BOOL)
+BEGIN
+    SET p_isNotExpired = EXISTS (SELECT 1 FROM BOUNDED WHERE CODICE = TRIM(p_codBoundle) AND ELIMINATO = 0
+        AND (PERPETUA OR CAST(CONCAT(YYFINE, '-', MMFINE, '-', GGFINE) AS DATE) >= CURRENT_DATE()));
+END
+GO

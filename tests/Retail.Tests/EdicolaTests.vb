@@ -18,6 +18,19 @@ Public Class EdicolaTests
         _r.Dispose()
     End Sub
 
+    ''' <summary>Once a modal window of the type shows, the user's steps in it (from its own message loop).</summary>
+    Private Shared Function AllaFinestra(Of T As Form)(ByVal passi As Action(Of T)) As Timer
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   f.BeginInvoke(passi, f)
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
     Private Shared Function Nuovo() As String
         Return Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
     End Function
@@ -49,6 +62,32 @@ Public Class EdicolaTests
         Assert.Empty(_r._messaggi)
         Assert.Equal("EDIZIONE SERA 2", CStr(R.Valore("SELECT CONCAT(t.SOTTOTITOLO, ' ', a.PREZZOVENDITA + 0) FROM TESTATE t, ARTICOLI a WHERE t.CODICEINFORETE = @p0 AND a.CODICE = @p1", n, articolo)))
         Assert.Equal(2D, CDec(R.Valore("SELECT PREZZO FROM BARCODESTESTATE WHERE BARCODE = @p0 AND BARCODEUSCITA = '07'", barcode)))
+    End Sub
+
+    ''' <summary>
+    ''' Bundle validity (E02, Aggiorna on the chosen bundle): Sunday left out and an end date
+    ''' chosen; the bundle is saved from today to that date.
+    ''' </summary>
+    <Fact>
+    Public Sub EdicolaBundle_ValiditaFinoAlGiornoScelto()
+        Dim codice = "BN" & Nuovo(), fine = Date.Today.AddDays(30)
+        R.Valore("INSERT INTO BOUNDED (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", codice)
+        Using f As New A051_EdicolaBundle(Nothing, Nothing, 0, 0), dati = AllaFinestra(Of A055_EdicolaBundleDati)(
+                Sub(d)
+                    For Each etichetta In {"_lblDom", "_lblFinoAl"}
+                        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(R.Campo(d, etichetta), {EventArgs.Empty})
+                    Next
+                    CType(R.Campo(d, "_dtpDataFine"), DateTimePicker).Value = fine
+                    R.Clic(d, "_bnInserisce")
+                End Sub)
+            f.Show()
+            Dim griglia = CType(R.Campo(f, "_gridBoundle"), DataGrid)
+            Dim righe = CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE"))).ToList()
+            griglia.CurrentCell = New DataGridCell(righe.IndexOf(codice), 0)
+            R.Clic(f, "_bnInserisce")
+        End Using
+        Assert.Equal(String.Format("{0:yyyy-M-d} {1:yyyy-M-d} 0 1 0", Date.Today, fine),
+                     CStr(R.Valore("SELECT CONCAT(YYINIZIO, '-', MMINIZIO, '-', GGINIZIO, ' ', YYFINE, '-', MMFINE, '-', GGFINE, ' ', PERPETUA, ' ', SAB, ' ', DOM) FROM BOUNDED WHERE CODICE = @p0", codice)))
     End Sub
 
 End Class
