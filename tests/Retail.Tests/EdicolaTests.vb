@@ -90,4 +90,65 @@ Public Class EdicolaTests
                      CStr(R.Valore("SELECT CONCAT(YYINIZIO, '-', MMINIZIO, '-', GGINIZIO, ' ', YYFINE, '-', MMFINE, '-', GGFINE, ' ', PERPETUA, ' ', SAB, ' ', DOM) FROM BOUNDED WHERE CODICE = @p0", codice)))
     End Sub
 
+    ''' <summary>
+    ''' Kitchen-ticket groups (G01): of two categories routed to a station's order tickets, the
+    ''' first clicked twice in the split list goes to group 2, the second clicked once to group 1.
+    ''' </summary>
+    <Fact>
+    Public Sub Dispositivi_GruppiComande()
+        Dim postazione = "T" & Nuovo()
+        For Each c In {"A", "B"}
+            R.Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", postazione & c)
+            R.Valore("INSERT INTO REGISTRATORI_CATEGORIE (TIPO, CODPOSTAZIONE, NOMEPORTA, CODCATEGORIA) VALUES ('COMANDE', @p0, 'COM1', @p1)", postazione, postazione & c)
+        Next
+        Using f As New A080_DispositiviStampa(Nothing, Nothing, 0, 0, postazione)
+            f.Show()
+            Dim gruppi = CType(R.Campo(f, "_lsvSuddivisioneComande"), ListView)
+            Dim c0 As Control = gruppi
+            While c0 IsNot Nothing
+                If TypeOf c0 Is TabPage Then CType(c0.Parent, TabControl).SelectedTab = CType(c0, TabPage)
+                c0 = c0.Parent
+            End While
+            Application.DoEvents()
+            For Each c In {"A", "A", "B"}
+                gruppi.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = postazione & c).Selected = True
+                Application.DoEvents()
+            Next
+            Assert.True(_r._messaggi.Count = 0, String.Join(" | ", _r._messaggi))
+            Assert.Equal({"2", "1"}, gruppi.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text))
+        End Using
+        Assert.Equal("A2 B1", CStr(R.Valore("SELECT GROUP_CONCAT(CONCAT(RIGHT(CODCATEGORIA, 1), GRUPPOCOMANDE) ORDER BY CODCATEGORIA SEPARATOR ' ') FROM REGISTRATORI_GRUPPICOMANDE WHERE CODPOSTAZIONE = @p0", postazione)))
+        Assert.Empty(_r._messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' The station's settings (G01): the card reader's port chosen, the till display set to show the
+    ''' subtotal rather than the articles, the report header and footer saved in the settings file.
+    ''' </summary>
+    <Fact>
+    Public Sub Dispositivi_LettoreDisplayEProspetto()
+        Dim postazione = "T" & Nuovo()
+        Dim impostazioni = _VG_mainRoot & "Configs\Impostazioni.xml"
+        Dim originale = IO.File.ReadAllBytes(impostazioni.Replace("\", "/"))
+        Try
+            Using f As New A080_DispositiviStampa(Nothing, Nothing, 0, 0, postazione)
+                f.Show()
+                R.Scegli(f, "_cmbPortaPhotoEuro", "COM3")
+                CType(R.Campo(f, "_chkVisualizzaArticoliDisplay"), CheckBox).Checked = True
+                CType(R.Campo(f, "_chkVisualizzaSubtotaleDisplay"), CheckBox).Checked = True
+                R.Scrivi(f, "_txtIntestazioneProspetto", "BAR SPORT" & vbCrLf & "VIA ROMA 1", "_txtCodaProspetto", "A PRESTO")
+                R.Clic(f, "_btnSalvaImpostazioniProspetto")
+                Assert.True(_r._messaggi.Count = 0, String.Join(" | ", _r._messaggi))
+            End Using
+            Assert.Equal("PHOTOEURO3 COM3", CStr(R.Valore("SELECT CONCAT(d.DESCRIZIONE, ' ', p.DENOMINAZIONE) FROM DISPOSITIVI_POSTAZIONE d JOIN PORTECOMUNICAZIONE p ON p.ID = d.PORTA WHERE d.CODPOSTAZIONE = @p0 AND d.IDDISPOSITIVO = 0", AppParameters.Postazione)))
+            Assert.Equal("0 1", CStr(R.Valore("SELECT CONCAT(VISUALIZZA_ARTICOLI_DISPLAY, ' ', VISUALIZZA_SUBTOTALE_DISPLAY) FROM IMPOSTAZIONI_OPERATORE_POSTAZIONE WHERE CODOPERATORE = @p0 AND CODPOSTAZIONE = @p1", _VG_UTENTE_codice, AppParameters.Postazione)))
+            Assert.Equal("BAR SPORT\nVIA ROMA 1 A PRESTO", GestioneXml.GetValoreXML(impostazioni, "//intestazioneProspetto/text()") & " " & GestioneXml.GetValoreXML(impostazioni, "//codaProspetto/text()"))
+            Assert.Empty(_r._messaggi)
+        Finally
+            IO.File.WriteAllBytes(impostazioni.Replace("\", "/"), originale)
+            R.Valore("DELETE FROM DISPOSITIVI_POSTAZIONE WHERE CODPOSTAZIONE = @p0 AND IDDISPOSITIVO = 0", AppParameters.Postazione)
+            R.Valore("DELETE FROM IMPOSTAZIONI_OPERATORE_POSTAZIONE WHERE CODOPERATORE = @p0 AND CODPOSTAZIONE = @p1", _VG_UTENTE_codice, AppParameters.Postazione)
+        End Try
+    End Sub
+
 End Class
