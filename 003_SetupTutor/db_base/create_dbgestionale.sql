@@ -4116,21 +4116,22 @@ BEGIN
      ORDER BY DENOMINAZIONE;
 END
 GO
--- one page (from row p_posizione, p_righeRichieste rows) of the newsstand products matching the filters; p_righe all of them
+-- one page (from row p_posizione, the first row 1 as A052's scroll bar counts, p_righeRichieste rows) of the newsstand products matching the filters (the barcode one on barcode and issue code, as A052
+-- writes the chosen issue back into its search box; A052 asks 0 rows: all of them); p_righe all of them
 CREATE PROCEDURE SP_RALRETOR_SELECT_PRODOTTI_EDICOLA(IN p_filtroBarcode VARCHAR(200), IN p_filtroTitolo VARCHAR(200),
     IN p_filtroSottotitolo VARCHAR(200), IN p_posizione BIGINT, IN p_righeRichieste BIGINT, OUT p_righe BIGINT)
 BEGIN
-    DECLARE v_righe BIGINT DEFAULT IFNULL(p_righeRichieste, 100);
-    DECLARE v_da BIGINT DEFAULT IFNULL(p_posizione, 0);
+    DECLARE v_righe BIGINT DEFAULT IF(IFNULL(p_righeRichieste, 0) > 0, p_righeRichieste, 1000000000);
+    DECLARE v_da BIGINT DEFAULT GREATEST(IFNULL(p_posizione, 1) - 1, 0);
     SELECT COUNT(*) INTO p_righe
       FROM BARCODESTESTATE b JOIN TESTATE t ON t.CODICEINFORETE = b.CODINFORETE
-     WHERE b.BARCODE LIKE CONCAT(IFNULL(p_filtroBarcode, ''), '%') AND t.TITOLO LIKE CONCAT('%', IFNULL(p_filtroTitolo, ''), '%')
+     WHERE CONCAT(b.BARCODE, b.BARCODEUSCITA) LIKE CONCAT(IFNULL(p_filtroBarcode, ''), '%') AND t.TITOLO LIKE CONCAT('%', IFNULL(p_filtroTitolo, ''), '%')
        AND t.SOTTOTITOLO LIKE CONCAT('%', IFNULL(p_filtroSottotitolo, ''), '%');
     SELECT ROW_NUMBER() OVER (ORDER BY t.TITOLO, b.BARCODE, b.BARCODEUSCITA) AS N, b.CODINFORETE, b.BARCODE, b.BARCODEUSCITA,
            t.TITOLO, t.SOTTOTITOLO, IFNULL(r.CODARTICOLO, '') AS CODARTICOLO, b.PREZZO
       FROM BARCODESTESTATE b JOIN TESTATE t ON t.CODICEINFORETE = b.CODINFORETE
       LEFT JOIN ANAARTICOLI_RALRETOR r ON r.CODINFORETE = b.CODINFORETE
-     WHERE b.BARCODE LIKE CONCAT(IFNULL(p_filtroBarcode, ''), '%') AND t.TITOLO LIKE CONCAT('%', IFNULL(p_filtroTitolo, ''), '%')
+     WHERE CONCAT(b.BARCODE, b.BARCODEUSCITA) LIKE CONCAT(IFNULL(p_filtroBarcode, ''), '%') AND t.TITOLO LIKE CONCAT('%', IFNULL(p_filtroTitolo, ''), '%')
        AND t.SOTTOTITOLO LIKE CONCAT('%', IFNULL(p_filtroSottotitolo, ''), '%')
      ORDER BY t.TITOLO, b.BARCODE, b.BARCODEUSCITA
      LIMIT v_righe OFFSET v_da;

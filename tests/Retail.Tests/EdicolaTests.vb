@@ -151,4 +151,50 @@ Public Class EdicolaTests
         End Try
     End Sub
 
+    ''' <summary>A quantity typed on the numeric keypad the next time it opens.</summary>
+    Private Shared Function Tastierino(ByVal cifre As String) As Timer
+        Return AllaFinestra(Of TastierinoNumericoNEW)(Sub(k)
+                                                          For Each c In cifre
+                                                              R.Clic(k, "_btn" & c)
+                                                          Next
+                                                          R.Clic(k, "_btnInvio")
+                                                      End Sub)
+    End Function
+
+    ''' <summary>
+    ''' Distribution to a satellite newsstand (E03): a customer and an issue found by their search
+    ''' boxes, 5 copies delivered with their delivery note; then, on that delivery, 2 copies
+    ''' returned with the return note, the 3 kept counted as sold.
+    ''' </summary>
+    <Fact>
+    Public Sub EdicolaDistribuzione_ConsegnaEResaConLeBolle()
+        Dim n = Nuovo(), barcode = "978" & (Now.Ticks Mod 10000000000L).ToString("0000000000")
+        Dim articolo = Testata(n, barcode, "01")
+        R.Valore("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CE" & n, "SATELLITE " & n)
+        Using f As New A052_EdicolaDistribuzione(Nothing, Nothing, 0, 0)
+            f.Show()
+            R.Scrivi(f, "_txtRicercaCliente", "SATELLITE " & n)
+            CType(R.Campo(f, "_rdbBarcode"), RadioButton).Checked = True
+            R.Scrivi(f, "_txtRicercaProdotto", barcode)
+            Using t = Tastierino("5")
+                R.Clic(f, "_btnAggiungi")
+            End Using
+            R.Clic(f, "_btnInserisciDistribuzione")
+            Assert.Equal("5 0 0", CStr(R.Valore("SELECT CONCAT(QTAEVASA, ' ', QTARESA, ' ', TRANSAZIONECHIUSA) FROM DISTRIBUZIONI_SATELLITI WHERE CODCLIENTE = @p0 AND CODARTICOLO = @p1", "CE" & n, articolo)))
+
+            CType(R.Campo(f, "_lsvDistribuzioniCliente"), ListView).Items(0).Selected = True
+            Application.DoEvents()
+            Dim righe = CType(R.Campo(f, "_lsvDistribuzione"), ListView)
+            righe.Items(0).Selected = True
+            Using t = Tastierino("2")
+                GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(righe, {EventArgs.Empty})
+            End Using
+            R.Clic(f, "_btnEffettuaResa")
+        End Using
+        Assert.Equal("5 2 3 1", CStr(R.Valore("SELECT CONCAT(QTAEVASA, ' ', QTARESA, ' ', QTAVENDUTA, ' ', NUMERORESA) FROM DISTRIBUZIONI_SATELLITI WHERE CODCLIENTE = @p0 AND CODARTICOLO = @p1", "CE" & n, articolo)))
+        Assert.Equal(2, _r._stampe.Count)
+        Assert.All(_r._stampe, Sub(s) Assert.Contains("QUOTIDIANO " & n, s))
+        Assert.Empty(_r._messaggi)
+    End Sub
+
 End Class
