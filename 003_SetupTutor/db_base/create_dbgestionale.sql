@@ -10370,3 +10370,10 @@ BEGIN
         AND (PERPETUA OR CAST(CONCAT(YYFINE, '-', MMFINE, '-', GGFINE) AS DATE) >= CURRENT_DATE()));
 END
 GO
+-- A012 on a new quantity of a till line (A052 sells the copies of a return not given back on
+-- account 1000 through it); p_inibisciComanda keeps the change off the kitchen tickets
+CREATE PROCEDURE SP_UPDATE_QTA_RIGA(IN p_IDRiga BIGINT, IN p_quantita DECIMAL(18,4), IN p_inibisciComanda BOOL)
+BEGIN
+    UPDATE CONTISCONTRINO SET QUANTITA = p_quantita, INIBISCICOMANDA = IFNULL(p_inibisciComanda, 0) WHERE IDRIGA = p_IDRiga;
+END
+GO

@@ -162,39 +162,58 @@ Public Class EdicolaTests
     End Function
 
     ''' <summary>
-    ''' Distribution to a satellite newsstand (E03): a customer and an issue found by their search
-    ''' boxes, 5 copies delivered with their delivery note; then, on that delivery, 2 copies
-    ''' returned with the return note, the 3 kept counted as sold.
+    ''' Distribution to a satellite newsstand (E03, the main window's tile, with the newsstand module
+    ''' on as a key would set it): a customer and an issue found by their search boxes, 5 copies
+    ''' delivered with their delivery note; then, on that delivery, 2 copies returned with the
+    ''' return note and the 3 kept sold on the till (account 1000), a receipt on the station's printer.
     ''' </summary>
     <Fact>
-    Public Sub EdicolaDistribuzione_ConsegnaEResaConLeBolle()
+    Public Sub EdicolaDistribuzione_ConsegnaEResaVendutaInCassa()
         Dim n = Nuovo(), barcode = "978" & (Now.Ticks Mod 10000000000L).ToString("0000000000")
         Dim articolo = Testata(n, barcode, "01")
+        R.Valore("UPDATE ARTICOLI SET PREZZOVENDITA = 1.5 WHERE CODICE = @p0", articolo)
         R.Valore("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CE" & n, "SATELLITE " & n)
-        Using f As New A052_EdicolaDistribuzione(Nothing, Nothing, 0, 0)
-            f.Show()
-            R.Scrivi(f, "_txtRicercaCliente", "SATELLITE " & n)
-            CType(R.Campo(f, "_rdbBarcode"), RadioButton).Checked = True
-            R.Scrivi(f, "_txtRicercaProdotto", barcode)
-            Using t = Tastierino("5")
-                R.Clic(f, "_btnAggiungi")
-            End Using
-            R.Clic(f, "_btnInserisciDistribuzione")
-            Assert.Equal("5 0 0", CStr(R.Valore("SELECT CONCAT(QTAEVASA, ' ', QTARESA, ' ', TRANSAZIONECHIUSA) FROM DISTRIBUZIONI_SATELLITI WHERE CODCLIENTE = @p0 AND CODARTICOLO = @p1", "CE" & n, articolo)))
+        Dim stampante = IO.Path.Combine(IO.Path.GetTempPath(), "edicola-" & n) & "/"
+        IO.Directory.CreateDirectory(stampante)
+        R.Valore("INSERT INTO REGISTRATORI_POSTAZIONE (CODPOSTAZIONE, NOMEPORTA, DESCRIZIONE, FLUSSO, PERCORSO, REGDEFAULT) VALUES (@p0, 'COM1', 'OLIVETTI PRT 100F', 'HARDWARE', @p1, 1)",
+                 AppParameters.Postazione, stampante)
+        Dim moduli = GetType(GUARDIAN).GetField("_Moduli", BindingFlags.Static Or BindingFlags.NonPublic)
+        moduli.SetValue(Nothing, 4L)
+        Try
+            Using w As New A010_Principale()
+                w.Show()
+                Application.DoEvents()
+                w.OPEN_EdicolaDistribuzione()
+                Dim f = CType(R.Campo(w, "_formEdicolaDistribuzione"), A052_EdicolaDistribuzione)
+                R.Scrivi(f, "_txtRicercaCliente", "SATELLITE " & n)
+                CType(R.Campo(f, "_rdbBarcode"), RadioButton).Checked = True
+                R.Scrivi(f, "_txtRicercaProdotto", barcode)
+                Using t = Tastierino("5")
+                    R.Clic(f, "_btnAggiungi")
+                End Using
+                R.Clic(f, "_btnInserisciDistribuzione")
+                Assert.Equal("5 0 0", CStr(R.Valore("SELECT CONCAT(QTAEVASA, ' ', QTARESA, ' ', TRANSAZIONECHIUSA) FROM DISTRIBUZIONI_SATELLITI WHERE CODCLIENTE = @p0 AND CODARTICOLO = @p1", "CE" & n, articolo)))
 
-            CType(R.Campo(f, "_lsvDistribuzioniCliente"), ListView).Items(0).Selected = True
-            Application.DoEvents()
-            Dim righe = CType(R.Campo(f, "_lsvDistribuzione"), ListView)
-            righe.Items(0).Selected = True
-            Using t = Tastierino("2")
-                GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(righe, {EventArgs.Empty})
+                CType(R.Campo(f, "_lsvDistribuzioniCliente"), ListView).Items(0).Selected = True
+                Application.DoEvents()
+                Dim righe = CType(R.Campo(f, "_lsvDistribuzione"), ListView)
+                righe.Items(0).Selected = True
+                Using t = Tastierino("2")
+                    GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(righe, {EventArgs.Empty})
+                End Using
+                R.Clic(f, "_btnEffettuaResa")
             End Using
-            R.Clic(f, "_btnEffettuaResa")
-        End Using
+        Finally
+            moduli.SetValue(Nothing, 0L)
+            R.Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0 AND PERCORSO = @p1", AppParameters.Postazione, stampante)
+        End Try
+        Assert.Equal({"Inserisci evasione: confermare?"}, _r._messaggi)
         Assert.Equal("5 2 3 1", CStr(R.Valore("SELECT CONCAT(QTAEVASA, ' ', QTARESA, ' ', QTAVENDUTA, ' ', NUMERORESA) FROM DISTRIBUZIONI_SATELLITI WHERE CODCLIENTE = @p0 AND CODARTICOLO = @p1", "CE" & n, articolo)))
         Assert.Equal(2, _r._stampe.Count)
         Assert.All(_r._stampe, Sub(s) Assert.Contains("QUOTIDIANO " & n, s))
-        Assert.Empty(_r._messaggi)
+        Assert.Equal(3D, CDec(R.Valore("SELECT SUM(QUANTITA) FROM RIGHESCONTRINI WHERE CODARTICOLO = @p0", articolo)))
+        Assert.Single(IO.Directory.GetFiles(stampante, "Scontrino_*.txt"))
+        IO.Directory.Delete(stampante, True)
     End Sub
 
 End Class
