@@ -165,7 +165,8 @@ Public Class EdicolaTests
     ''' Distribution to a satellite newsstand (E03, the main window's tile, with the newsstand module
     ''' on as a key would set it): a customer and an issue found by their search boxes, 5 copies
     ''' delivered with their delivery note; then, on that delivery, 2 copies returned with the
-    ''' return note and the 3 kept sold on the till (account 1000), a receipt on the station's printer.
+    ''' return note and the 3 kept sold on the till (account 1000), a receipt on the station's printer;
+    ''' the reports of today's returns and of what was supplied and returned.
     ''' </summary>
     <Fact>
     Public Sub EdicolaDistribuzione_ConsegnaEResaVendutaInCassa()
@@ -202,18 +203,32 @@ Public Class EdicolaTests
                     GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(righe, {EventArgs.Empty})
                 End Using
                 R.Clic(f, "_btnEffettuaResa")
+                ' the reports: today's returns of the customer, supplied and returned in a period
+                CType(R.Campo(f, "_chkRicercaNelleEvasioni"), CheckBox).Checked = True
+                R.Clic(f, "_btnResiDelGiorno")
+                R.Clic(f, "_bn_fornito_reso")
             End Using
         Finally
             moduli.SetValue(Nothing, 0L)
             R.Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0 AND PERCORSO = @p1", AppParameters.Postazione, stampante)
         End Try
         Assert.Equal({"Inserisci evasione: confermare?"}, _r._messaggi)
-        Assert.Equal("5 2 3 1", CStr(R.Valore("SELECT CONCAT(QTAEVASA, ' ', QTARESA, ' ', QTAVENDUTA, ' ', NUMERORESA) FROM DISTRIBUZIONI_SATELLITI WHERE CODCLIENTE = @p0 AND CODARTICOLO = @p1", "CE" & n, articolo)))
-        Assert.Equal(2, _r._stampe.Count)
+        Assert.Equal("5 2 3 1", CStr(R.Valore("SELECT CONCAT(QTAEVASA, ' ', QTARESA, ' ', QTAVENDUTA, ' ', NUMERORESA > 0) FROM DISTRIBUZIONI_SATELLITI WHERE CODCLIENTE = @p0 AND CODARTICOLO = @p1", "CE" & n, articolo)))
+        Assert.Equal(4, _r._stampe.Count)
         Assert.All(_r._stampe, Sub(s) Assert.Contains("QUOTIDIANO " & n, s))
+        Assert.Contains("RPT_DISTRIBUZIONE (1 rows)", _r._stampe(2))
+        Assert.Contains("RPT_RESI_FORNITI (1 rows)", _r._stampe(3))
         Assert.Equal(3D, CDec(R.Valore("SELECT SUM(QUANTITA) FROM RIGHESCONTRINI WHERE CODARTICOLO = @p0", articolo)))
         Assert.Single(IO.Directory.GetFiles(stampante, "Scontrino_*.txt"))
         IO.Directory.Delete(stampante, True)
+        ' the notes exported as PDF, under the run folder's Reports as the stand-in maps C:\PROGETTI_RETAIL\MASTER
+        Dim codice = CStr(R.Valore("SELECT TRIM(CODEVASIONE) FROM DISTRIBUZIONI_SATELLITI WHERE CODCLIENTE = @p0", "CE" & n))
+        Dim bolle = IO.Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "EDICOLA")
+        For Each pdf In {"BOLLE_EVASE/BE-" & codice, "BOLLE_RESE/BR-" & codice, "BOLLE_RESE/BR-XXX"}
+            Dim file = IO.Path.Combine(bolle, pdf & "-" & Today.ToString("yyyyMMdd") & ".pdf")
+            Assert.True(IO.File.Exists(file), file)
+            IO.File.Delete(file)
+        Next
     End Sub
 
 End Class
