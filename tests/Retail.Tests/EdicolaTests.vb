@@ -231,4 +231,41 @@ Public Class EdicolaTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Bundle choice on the till (A056, as A012 opens it when a touch key's article is in more than
+    ''' one bundle of the station): the second bundle chosen, its articles go on the till's account.
+    ''' </summary>
+    <Fact>
+    Public Sub EdicolaBundle_SceltaTraDueInCassa()
+        Dim n = Nuovo()
+        For Each a In {"X", "Y", "Z"}
+            R.Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA) VALUES (@p0, @p0, 1)", "AB" & n & a)
+        Next
+        For Each b In {"A:XY", "B:XZ"}
+            R.Valore("INSERT INTO BOUNDED (CODICE, DENOMINAZIONE, PERPETUA) VALUES (@p0, @p0, 1)", "BN" & n & b(0))
+            For Each a In b.Substring(2)
+                R.Valore("INSERT INTO ANAARTICOLI_BOUNDED (CODBOUNDED, CODARTICOLO, CODPOSTAZIONE) VALUES (@p0, @p1, @p2)", "BN" & n & b(0), "AB" & n & a, AppParameters.Postazione)
+            Next
+        Next
+        R.Valore("DELETE FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p0", AppParameters.Postazione)
+        Dim scelta = AllaFinestra(Of A056_EdicolaBundleSelezione)(
+            Sub(d)
+                Dim griglia = CType(R.Campo(d, "_gridData"), DataGrid)
+                Dim cella = griglia.GetCellBounds(1, 0)
+                GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(griglia, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
+            End Sub)
+        Try
+            Using w As New A010_Principale()
+                w.Show()
+                Application.DoEvents()
+                CType(R.Campo(w, "A012_Scontrino1"), A012_Scontrino).RICEZIONE_TOUCH_PULSANTE_CLICK("AB" & n & "X")
+            End Using
+            Assert.Empty(_r._messaggi)
+            Assert.Equal("ABX ABZ", CStr(R.Valore("SELECT GROUP_CONCAT(CONCAT(LEFT(CODARTICOLO, 2), RIGHT(CODARTICOLO, 1)) ORDER BY CODARTICOLO SEPARATOR ' ') FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p0", AppParameters.Postazione)))
+        Finally
+            scelta.Dispose()
+            R.Valore("DELETE FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p0", AppParameters.Postazione)
+        End Try
+    End Sub
+
 End Class
