@@ -6,17 +6,31 @@ Imports Xunit
 Imports R = Retail.Tests.RegistriTests
 
 ''' <summary>
-''' Newsstand screens (panel EDICOLA) and the rest of the devices per workstation (G01), set up and
-''' answered as in RegistriTests, whose helpers these use.
+''' Newsstand screens (panel EDICOLA), opened by the main window's tiles (or the till) with the
+''' newsstand module on, and the rest of the devices per workstation (G01), opened as RegistriTests
+''' opens it; set up and answered as in RegistriTests, whose helpers these use.
 ''' </summary>
 Public Class EdicolaTests
     Implements IDisposable
 
     Private ReadOnly _r As New RegistriTests()
+    Private ReadOnly _moduli As FieldInfo = GetType(GUARDIAN).GetField("_Moduli", BindingFlags.Static Or BindingFlags.NonPublic)
+    Private _principale As A010_Principale
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        If _principale IsNot Nothing Then _principale.Dispose()
+        _moduli.SetValue(Nothing, 0L)
         _r.Dispose()
     End Sub
+
+    ''' <summary>The main window, with the newsstand module (bit 4) on as a key would set it.</summary>
+    Private Function Principale() As A010_Principale
+        _moduli.SetValue(Nothing, 4L)
+        _principale = New A010_Principale()
+        _principale.Show()
+        Application.DoEvents()
+        Return _principale
+    End Function
 
     ''' <summary>Once a modal window of the type shows, the user's steps in it (from its own message loop).</summary>
     Private Shared Function AllaFinestra(Of T As Form)(ByVal passi As Action(Of T)) As Timer
@@ -50,15 +64,15 @@ Public Class EdicolaTests
     Public Sub AnagraficaEdicola_UscitaLettaEAggiornata()
         Dim n = Nuovo(), barcode = "977" & (Now.Ticks Mod 10000000000L).ToString("0000000000")
         Dim articolo = Testata(n, barcode, "07")
-        Using f As New A050_AnagraficaEdicola(Nothing, Nothing, 0, 0)
-            f.Show()
-            Dim casella = CType(R.Campo(f, "_txtCodiceABarre"), TextBox)
-            casella.Text = barcode & "07"
-            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(casella, {New KeyPressEventArgs(ChrW(Keys.Enter))})
-            Assert.Equal("QUOTIDIANO " & n, CType(R.Campo(f, "_txtDenominazione"), TextBox).Text)
-            R.Scrivi(f, "_txtSottotitolo", "EDIZIONE SERA", "_txtPrezzoVendita", "2")
-            R.Clic(f, "_bnInserisci")
-        End Using
+        Dim w = Principale()
+        w.OPEN_AnagraficaEdicola()
+        Dim f = CType(R.Campo(w, "_formAnagraficaEdicola"), A050_AnagraficaEdicola)
+        Dim casella = CType(R.Campo(f, "_txtCodiceABarre"), TextBox)
+        casella.Text = barcode & "07"
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(casella, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+        Assert.Equal("QUOTIDIANO " & n, CType(R.Campo(f, "_txtDenominazione"), TextBox).Text)
+        R.Scrivi(f, "_txtSottotitolo", "EDIZIONE SERA", "_txtPrezzoVendita", "2")
+        R.Clic(f, "_bnInserisci")
         Assert.Empty(_r._messaggi)
         Assert.Equal("EDIZIONE SERA 2", CStr(R.Valore("SELECT CONCAT(t.SOTTOTITOLO, ' ', a.PREZZOVENDITA + 0) FROM TESTATE t, ARTICOLI a WHERE t.CODICEINFORETE = @p0 AND a.CODICE = @p1", n, articolo)))
         Assert.Equal(2D, CDec(R.Valore("SELECT PREZZO FROM BARCODESTESTATE WHERE BARCODE = @p0 AND BARCODEUSCITA = '07'", barcode)))
@@ -72,7 +86,10 @@ Public Class EdicolaTests
     Public Sub EdicolaBundle_ValiditaFinoAlGiornoScelto()
         Dim codice = "BN" & Nuovo(), fine = Date.Today.AddDays(30)
         R.Valore("INSERT INTO BOUNDED (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", codice)
-        Using f As New A051_EdicolaBundle(Nothing, Nothing, 0, 0), dati = AllaFinestra(Of A055_EdicolaBundleDati)(
+        Dim w = Principale()
+        w.OPEN_EdicolaBundle()
+        Dim f = CType(R.Campo(w, "_formEdicolaBundle"), A051_EdicolaBundle)
+        Using dati = AllaFinestra(Of A055_EdicolaBundleDati)(
                 Sub(d)
                     For Each etichetta In {"_lblDom", "_lblFinoAl"}
                         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(R.Campo(d, etichetta), {EventArgs.Empty})
@@ -80,7 +97,6 @@ Public Class EdicolaTests
                     CType(R.Campo(d, "_dtpDataFine"), DateTimePicker).Value = fine
                     R.Clic(d, "_bnInserisce")
                 End Sub)
-            f.Show()
             Dim griglia = CType(R.Campo(f, "_gridBoundle"), DataGrid)
             Dim righe = CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE"))).ToList()
             griglia.CurrentCell = New DataGridCell(righe.IndexOf(codice), 0)
@@ -178,12 +194,8 @@ Public Class EdicolaTests
         IO.Directory.CreateDirectory(stampante)
         R.Valore("INSERT INTO REGISTRATORI_POSTAZIONE (CODPOSTAZIONE, NOMEPORTA, DESCRIZIONE, FLUSSO, PERCORSO, REGDEFAULT) VALUES (@p0, 'COM1', 'OLIVETTI PRT 100F', 'HARDWARE', @p1, 1)",
                  AppParameters.Postazione, stampante)
-        Dim moduli = GetType(GUARDIAN).GetField("_Moduli", BindingFlags.Static Or BindingFlags.NonPublic)
-        moduli.SetValue(Nothing, 4L)
         Try
-            Using w As New A010_Principale()
-                w.Show()
-                Application.DoEvents()
+            Using w = Principale()
                 w.OPEN_EdicolaDistribuzione()
                 Dim f = CType(R.Campo(w, "_formEdicolaDistribuzione"), A052_EdicolaDistribuzione)
                 R.Scrivi(f, "_txtRicercaCliente", "SATELLITE " & n)
@@ -209,7 +221,6 @@ Public Class EdicolaTests
                 R.Clic(f, "_bn_fornito_reso")
             End Using
         Finally
-            moduli.SetValue(Nothing, 0L)
             R.Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0 AND PERCORSO = @p1", AppParameters.Postazione, stampante)
         End Try
         Assert.Equal({"Inserisci evasione: confermare?"}, _r._messaggi)
@@ -255,9 +266,7 @@ Public Class EdicolaTests
                 GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(griglia, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
             End Sub)
         Try
-            Using w As New A010_Principale()
-                w.Show()
-                Application.DoEvents()
+            Using w = Principale()
                 CType(R.Campo(w, "A012_Scontrino1"), A012_Scontrino).RICEZIONE_TOUCH_PULSANTE_CLICK("AB" & n & "X")
             End Using
             Assert.Empty(_r._messaggi)
