@@ -4132,21 +4132,22 @@ BEGIN
      ORDER BY DENOMINAZIONE;
 END
 GO
--- one page (from row p_posizione, p_righeRichieste rows) of the newsstand products matching the filters; p_righe all of them
+-- one page (from row p_posizione, the first row 1 as A052's scroll bar counts, p_righeRichieste rows) of the newsstand products matching the filters (the barcode one on barcode and issue code, as A052
+-- writes the chosen issue back into its search box; A052 asks 0 rows: all of them); p_righe all of them
 CREATE PROCEDURE SP_RALRETOR_SELECT_PRODOTTI_EDICOLA(IN p_filtroBarcode VARCHAR(200), IN p_filtroTitolo VARCHAR(200),
     IN p_filtroSottotitolo VARCHAR(200), IN p_posizione BIGINT, IN p_righeRichieste BIGINT, OUT p_righe BIGINT)
 BEGIN
-    DECLARE v_righe BIGINT DEFAULT IFNULL(p_righeRichieste, 100);
-    DECLARE v_da BIGINT DEFAULT IFNULL(p_posizione, 0);
+    DECLARE v_righe BIGINT DEFAULT IF(IFNULL(p_righeRichieste, 0) > 0, p_righeRichieste, 1000000000);
+    DECLARE v_da BIGINT DEFAULT GREATEST(IFNULL(p_posizione, 1) - 1, 0);
     SELECT COUNT(*) INTO p_righe
       FROM BARCODESTESTATE b JOIN TESTATE t ON t.CODICEINFORETE = b.CODINFORETE
-     WHERE b.BARCODE LIKE CONCAT(IFNULL(p_filtroBarcode, ''), '%') AND t.TITOLO LIKE CONCAT('%', IFNULL(p_filtroTitolo, ''), '%')
+     WHERE CONCAT(b.BARCODE, b.BARCODEUSCITA) LIKE CONCAT(IFNULL(p_filtroBarcode, ''), '%') AND t.TITOLO LIKE CONCAT('%', IFNULL(p_filtroTitolo, ''), '%')
        AND t.SOTTOTITOLO LIKE CONCAT('%', IFNULL(p_filtroSottotitolo, ''), '%');
     SELECT ROW_NUMBER() OVER (ORDER BY t.TITOLO, b.BARCODE, b.BARCODEUSCITA) AS N, b.CODINFORETE, b.BARCODE, b.BARCODEUSCITA,
            t.TITOLO, t.SOTTOTITOLO, IFNULL(r.CODARTICOLO, '') AS CODARTICOLO, b.PREZZO
       FROM BARCODESTESTATE b JOIN TESTATE t ON t.CODICEINFORETE = b.CODINFORETE
       LEFT JOIN ANAARTICOLI_RALRETOR r ON r.CODINFORETE = b.CODINFORETE
-     WHERE b.BARCODE LIKE CONCAT(IFNULL(p_filtroBarcode, ''), '%') AND t.TITOLO LIKE CONCAT('%', IFNULL(p_filtroTitolo, ''), '%')
+     WHERE CONCAT(b.BARCODE, b.BARCODEUSCITA) LIKE CONCAT(IFNULL(p_filtroBarcode, ''), '%') AND t.TITOLO LIKE CONCAT('%', IFNULL(p_filtroTitolo, ''), '%')
        AND t.SOTTOTITOLO LIKE CONCAT('%', IFNULL(p_filtroSottotitolo, ''), '%')
      ORDER BY t.TITOLO, b.BARCODE, b.BARCODEUSCITA
      LIMIT v_righe OFFSET v_da;
@@ -9404,7 +9405,7 @@ BEGIN
     SELECT CODICE, DENOMINAZIONE FROM CONVENZIONI WHERE PREDEFINITA = 0 AND DENOMINAZIONE LIKE CONCAT(IFNULL(p_prefx, ''), '%') ORDER BY DENOMINAZIONE;
 END
 GO
-CREATE PROCEDURE SP_SELECT_ARTICOLI_EDICOLA_BYCODE(IN p_code VARCHAR(12))
+CREATE PROCEDURE SP_SELECT_ARTICOLI_EDICOLA_BYCODE(IN p_code VARCHAR(16))
 BEGIN
     SELECT t.CODICEINFORETE, t.CODICEINFORETE AS CODICETESTATA, IFNULL(r.CODARTICOLO, '') AS CODICEARTICOLO, t.TITOLO, t.SOTTOTITOLO,
            IFNULL(b.BARCODE, '') AS BARCODE, IFNULL(b.BARCODEUSCITA, '') AS BARCODEUSCITA, IFNULL(STR_TO_DATE(b.DATAPUBBLICAZIONE, '%Y%m%d'), CURDATE()) AS DATAPUBBLICAZIONE,
@@ -9413,7 +9414,7 @@ BEGIN
            IFNULL(a.ANNOTAZIONI, '') AS ANNOTAZIONI, '' AS UBICAZIONE
       FROM TESTATE t LEFT JOIN BARCODESTESTATE b ON b.CODINFORETE = t.CODICEINFORETE
       LEFT JOIN ANAARTICOLI_RALRETOR r ON r.CODINFORETE = t.CODICEINFORETE LEFT JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO
-     WHERE t.CODICEINFORETE = TRIM(p_code) LIMIT 1;
+     WHERE t.CODICEINFORETE = TRIM(p_code) OR r.CODARTICOLO = TRIM(p_code) ORDER BY b.DATAPUBBLICAZIONE DESC LIMIT 1;
 END
 GO
 -- Z010's lookups by code: one value through @value, or the record's row
@@ -10781,5 +10782,27 @@ CREATE PROCEDURE SP_MAP_TOUCH_P_GET_TAVOLO_BY_CONTO(IN p_KCLI VARCHAR(3), IN p_K
 BEGIN
     SET p_NUMEROTAVOLO = IFNULL((SELECT NUMEROTAVOLO FROM MAP_TOUCH_PULSANTI WHERE KCLI = RTRIM(p_KCLI) AND KAZI = RTRIM(p_KAZI)
                                  AND NUMEROCONTO = p_NUMEROCONTO AND p_NUMEROCONTO <> 0 ORDER BY NUMEROTAVOLO LIMIT 1), '');
+END
+GO
+
+-- ==== 006 Retail newsstand and devices (2) ====
+-- A012 on a newsstand article at the till: the bundles of this station that hold it, one row per
+-- article of each bundle (A012 joins the titles of a bundle's rows); A056 offers them when several
+CREATE PROCEDURE SP_SELECT_ANAARTICOLI_BOUNDED_BYCODEARTICOLO(IN p_codarticolo VARCHAR(16), IN p_codpostazione VARCHAR(10))
+BEGIN
+    SELECT b.CODICE AS CODICEBOUNDLE, a.DENOMINAZIONE AS TITOLO, b.PERPETUA,
+           CAST(CONCAT(b.YYFINE, '-', b.MMFINE, '-', b.GGFINE) AS DATE) AS DATAFINE
+      FROM BOUNDED b JOIN ANAARTICOLI_BOUNDED ab ON ab.CODBOUNDED = b.CODICE AND ab.CODPOSTAZIONE = TRIM(p_codpostazione)
+      JOIN ARTICOLI a ON a.CODICE = ab.CODARTICOLO
+     WHERE b.ELIMINATO = 0 AND b.CODICE IN (SELECT CODBOUNDED FROM ANAARTICOLI_BOUNDED
+                                             WHERE CODARTICOLO = TRIM(p_codarticolo) AND CODPOSTAZIONE = TRIM(p_codpostazione))
+     ORDER BY b.CODICE, a.DENOMINAZIONE;
+END
+GO
+-- A012 before selling a bundle: permanent, or its end date not yet past
+CREATE PROCEDURE SP_GET_IF_IS_NOT_EXPIRED(IN p_codBoundle VARCHAR(16), OUT p_isNotExpired BOOL)
+BEGIN
+    SET p_isNotExpired = EXISTS (SELECT 1 FROM BOUNDED WHERE CODICE = TRIM(p_codBoundle) AND ELIMINATO = 0
+        AND (PERPETUA OR CAST(CONCAT(YYFINE, '-', MMFINE, '-', GGFINE) AS DATE) >= CURRENT_DATE()));
 END
 GO
