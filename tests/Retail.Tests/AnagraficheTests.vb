@@ -19,7 +19,8 @@ Public Class AnagraficheTests
     Private ReadOnly _timer As Timer
     Private Shared _pronto As Boolean
 
-    Public Sub New()
+    ''' <summary>Main's steps with the run folder 006_Retail/src/bin/Debug, once a run (the registry tests share it).</summary>
+    Friend Shared Sub PreparaAmbiente()
         If Not _pronto Then
             Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(AnagraficheTests).Assembly.Location))
             While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
@@ -34,6 +35,10 @@ Public Class AnagraficheTests
             Libreria_Impostazioni._VG_UTENTE_codice = "OPE0000000000001"
             _pronto = True
         End If
+    End Sub
+
+    Public Sub New()
+        PreparaAmbiente()
         _timer = New Timer With {.Interval = 50}
         AddHandler _timer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()

@@ -21,23 +21,9 @@ Public Class RegistriTests
     ''' <summary>What each report shown modally by NuovaReportViewer held, before the timer closed it.</summary>
     Friend ReadOnly _stampe As New List(Of String)
     Private ReadOnly _timer As New Timer With {.Interval = 50}
-    Private Shared _pronto As Boolean
 
     Public Sub New()
-        If Not _pronto Then
-            Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(RegistriTests).Assembly.Location))
-            While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
-                dir = dir.Parent
-            End While
-            Dim run As String = Path.Combine(dir.FullName, "006_Retail", "src", "bin", "Debug")
-            Environment.CurrentDirectory = run
-            AppParameters.Initialize()
-            Libreria_Impostazioni._VG_startupPath = run & "\"
-            Libreria_Impostazioni._VG_mainRoot = Path.Combine(dir.FullName, "006_Retail", "src") & "\"
-            Libreria_Impostazioni.InizializzaVariabiliGlobali(Libreria_Impostazioni._VG_mainRoot & "Configs\Impostazioni.xml")
-            Libreria_Impostazioni._VG_UTENTE_codice = "OPE0000000000001"
-            _pronto = True
-        End If
+        AnagraficheTests.PreparaAmbiente()
         AddHandler _timer.Tick, Sub()
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                         If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
