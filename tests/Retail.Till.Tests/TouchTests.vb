@@ -328,7 +328,7 @@ Public Class TouchTests
                 Clic(principale, "_pbp_X09")
                 Assert.Equal(menu, Campo(Of String)(principale, "_IDMenuFromRicerca"))
                 ' the menu found by B026's own search is printed on the station's printer, then its price changed
-                Dim spool = Environment.GetEnvironmentVariable("WINSTUB_SPOOL")
+                Dim spool = If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool")
                 Dim stampante = Directory.CreateDirectory(Path.Combine(spool, "Test-" & Guid.NewGuid().ToString("N").Substring(0, 8)))
                 Dim prima = Directory.GetFiles(spool, "*.ps", SearchOption.AllDirectories).Length
                 _guida("B026_MenuAnagrafica") =
