@@ -1379,7 +1379,7 @@ BEGIN
 END
 GO
 -- Every map cell with its code, its state on @data (0 booked, 1 occupied, 2 leaving, -10 free as the console has it)
--- and 1 when a booking other than @codiceimpegno holds it within @datainizio..@datafine.
+-- and 1 when a booking other than @codiceimpegno holds it within @datainizio..@datafine (-10 when free).
 CREATE PROCEDURE SP_SELECT_OGGETTI_MAPPA(IN p_data DATETIME(3), IN p_datainizio DATETIME(3), IN p_datafine DATETIME(3), IN p_codiceimpegno VARCHAR(16))
 BEGIN
     SELECT m.COLONNA AS X, m.RIGA AS Y, m.CODICEOGGETTO AS CODICE,
@@ -1388,7 +1388,7 @@ BEGIN
                      AND DATE(p_data) >= DATE(v.DATAINIZIO) AND DATE(p_data) < DATE(v.DATAFINE) LIMIT 1), -10) AS STATOINDATA,
            IF(EXISTS (SELECT 1 FROM V_IMPEGNI_OGGETTI v WHERE v.CODICENUMERICO = m.CODICEOGGETTO
                         AND v.CODIMPEGNO <> IFNULL(p_codiceimpegno, '')
-                        AND DATE(v.DATAINIZIO) <= DATE(p_datafine) AND DATE(v.DATAFINE) > DATE(p_datainizio)), 1, 0) AS STATOINPERIODO
+                        AND DATE(v.DATAINIZIO) <= DATE(p_datafine) AND DATE(v.DATAFINE) > DATE(p_datainizio)), 1, -10) AS STATOINPERIODO
     FROM MAPPE m ORDER BY m.RIGA, m.COLONNA;
 END
 GO

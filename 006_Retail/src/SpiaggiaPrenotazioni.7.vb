@@ -34,6 +34,8 @@ Partial Public Class SpiaggiaPrenotazioni
         _calInizioPeriodo.SelectionStart = _structIMPEGNO.InizioPrenotazione
         _calFinePeriodo.SelectionStart = _structIMPEGNO.InizioPrenotazione
         _txtPerGiorni.Text = "1"
+        ' the accessory strip: every accessory, none booked yet
+        CaricaDinamicamenteMatricePrenotazioniAccessori()
     End Sub
 
     Public WriteOnly Property PrenotazioneSpiaggia() As ElriTor.CostantiSpiaggia.Prenotazione_Spiaggia

@@ -159,6 +159,52 @@ Public Class SpiaggiaPrincipaleTests
         Assert.Empty(Banco.Messaggi)
     End Sub
 
+    ''' <summary>The customer of a new booking, as the user types it on the booking form.</summary>
+    Private Sub Cliente(ByVal f As Form, ByVal nome As String)
+        Testo(Of TextBox)(f, "_txtNome", "Anna")
+        Testo(Of TextBox)(f, "_txtCognome", nome)
+        Testo(Of TextBox)(f, "_txtRagioneSociale", nome & " " & _sigla)
+        Testo(Of ComboBox)(f, "_cmbComune", "Riccione")
+        Testo(Of ComboBox)(f, "_cmbConvenzione", "NESSUNA")
+    End Sub
+
+    ''' <summary>Accessories LETTINO and SDRAIO (the booking form's strip, in name order).</summary>
+    Private Sub DueAccessori()
+        Banco.Sql("DELETE FROM IxnedorDb.ACCESSORI")
+        For Each a In {"LETTINO", "SDRAIO"}
+            Banco.Sql("INSERT INTO IxnedorDb.ACCESSORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "ACC" & _sigla & a(0), a)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub P04_AccessoriEOmbrelloneDalModuloDellaPrenotazione()
+        DueAccessori()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE o, c FROM IxnedorDb.OMBRELLONI o LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI c ON c.CODOMBRELLONE = o.CODICE WHERE o.NUMERO = 951")
+        Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, 951)", "OMB" & _sigla)
+        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (2, 1, 1951)")
+        Sala.Dialogo = Sub(f)
+                           Cliente(f, "Accessori")
+                           ' two days (keypad), the free umbrella on the form's map, two loungers and a deckchair from the strip
+                           Banco.Clic(CType(f, Form), "_bn2") : Banco.Clic(CType(f, Form), "_bnOk")
+                           Dim m = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(f, "_ctrlMappa")
+                           Banco.Esegui(m, "LabelClick", Banco.Campo(Of Label(,))(m, "_matriceLabels")(1, 0), EventArgs.Empty)
+                           For Each a In {"_acc00", "_acc00", "_acc01"}
+                               Dim acc = Banco.Campo(Of Control)(f, a)
+                               Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_picAcc"))
+                           Next
+                           Banco.Clic(CType(f, Form), "_bnInserisce")
+                       End Sub
+        Sala.Tessera(_w, "P04")
+        Dim r = Sala.Righe("SELECT a.DENOMINAZIONE, ac.QUANTITA, DATE(ac.DATAINIZIO) = CURDATE(), x.RAGSOC, o.NUMERO, DATEDIFF(i.DATAFINE, i.DATAINIZIO) FROM IxnedorDb.ACCESSORI_CLIENTI ac " &
+                           "JOIN IxnedorDb.ACCESSORI a ON a.CODICE = ac.CODACCESSORIO JOIN IxnedorDb.IMPEGNI i ON i.CODICE = ac.CODIMPEGNO " &
+                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = i.CODCLIENTE JOIN IxnedorDb.OMBRELLONI_CLIENTI u ON u.CODIMPEGNO = i.CODICE " &
+                           "JOIN IxnedorDb.OMBRELLONI o ON o.CODICE = u.CODOMBRELLONE WHERE a.CODICE LIKE @p0 ORDER BY 1", "ACC" & _sigla & "%")
+        Assert.Equal({"LETTINO 2 1 Accessori " & _sigla & " 951 2", "SDRAIO 1 1 Accessori " & _sigla & " 951 2"},
+                     r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
     <Fact>
     Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante()
         DuePrenotazioni()
