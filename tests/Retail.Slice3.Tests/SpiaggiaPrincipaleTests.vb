@@ -206,6 +206,53 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
+    Public Sub P04_PrenotazioneRiapertaDallaMappaEModificata()
+        DueAccessori()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE o, c FROM IxnedorDb.OMBRELLONI o LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI c ON c.CODOMBRELLONE = o.CODICE WHERE o.NUMERO IN (961, 962)")
+        For Each n In {1, 2}
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, @p1)", "OMB" & _sigla & n, 960 + n)
+            Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (@p0, 1, @p1)", n, 1960 + n)
+        Next
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+        Dim ombrellone961 = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(0, 0)
+        ' umbrella 961 and a lounger booked for the day from the map (select, then book)
+        Sala.Dialogo = Sub(f)
+                           Cliente(f, "Modifica")
+                           Dim acc = Banco.Campo(Of Control)(f, "_acc00")
+                           Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_picAcc"))
+                           Banco.Clic(CType(f, Form), "_bnInserisce")
+                       End Sub
+        For i = 1 To 2
+            Banco.Esegui(mappa, "LabelClick", ombrellone961, EventArgs.Empty)
+            Application.DoEvents()
+        Next
+        ' the booked umbrella opens its booking: it moves to 962, gains another lounger and lasts four days
+        Dim caricato As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           caricato = Banco.Campo(Of TextBox)(f, "_txtRagioneSociale").Text
+                           Dim m = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(f, "_ctrlMappa")
+                           For Each x In {0, 1}
+                               Banco.Esegui(m, "LabelClick", Banco.Campo(Of Label(,))(m, "_matriceLabels")(x, 0), EventArgs.Empty)
+                           Next
+                           Dim acc = Banco.Campo(Of Control)(f, "_acc00")
+                           Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_picAcc"))
+                           For Each b In {"_bnC", "_bn4", "_bnOk", "_bnInserisce"}
+                               Banco.Clic(CType(f, Form), b)
+                           Next
+                       End Sub
+        Banco.Esegui(mappa, "LabelClick", ombrellone961, EventArgs.Empty)
+        Application.DoEvents()
+        Assert.Equal("Modifica " & _sigla, caricato)
+        Dim r = Sala.Righe("SELECT o.NUMERO, DATEDIFF(i.DATAFINE, i.DATAINIZIO), (SELECT GROUP_CONCAT(CONCAT(a.DENOMINAZIONE, ' ', ac.QUANTITA)) FROM IxnedorDb.ACCESSORI_CLIENTI ac " &
+                           "JOIN IxnedorDb.ACCESSORI a ON a.CODICE = ac.CODACCESSORIO WHERE ac.CODIMPEGNO = i.CODICE) FROM IxnedorDb.IMPEGNI i JOIN IxnedorDb.CLIENTI x ON x.CODICE = i.CODCLIENTE " &
+                           "LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI u ON u.CODIMPEGNO = i.CODICE LEFT JOIN IxnedorDb.OMBRELLONI o ON o.CODICE = u.CODOMBRELLONE WHERE x.RAGSOC = @p0", "Modifica " & _sigla)
+        Assert.Equal({"962 4 LETTINO 2"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
     Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante()
         DuePrenotazioni()
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
