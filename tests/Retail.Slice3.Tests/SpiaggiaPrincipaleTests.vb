@@ -253,6 +253,46 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
+    Public Sub Console_PrenotaDalPulsanteESpostaDalPlanning()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE o, c FROM IxnedorDb.OMBRELLONI o LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI c ON c.CODOMBRELLONE = o.CODICE WHERE o.NUMERO IN (971, 972)")
+        For Each n In {1, 2}
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, @p1)", "OMB" & _sigla & n, 970 + n)
+            Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (@p0, 1, @p1)", n, 1970 + n)
+        Next
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+        Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
+        ' umbrella 971 chosen on the map, booked for three days with the console's Prenotazioni
+        Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(0, 0), EventArgs.Empty)
+        Sala.Dialogo = Sub(f)
+                           Cliente(f, "Planning")
+                           For Each b In {"_bnC", "_bn3", "_bnOk", "_bnInserisce"}
+                               Banco.Clic(CType(f, Form), b)
+                           Next
+                       End Sub
+        Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnPrenotazioni"))
+        ' 972, then 971 on the map: the console shows 971's planning, whose day after tomorrow opens
+        ' the booking, which moves to 972
+        For Each x In {1, 0}
+            Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(x, 0), EventArgs.Empty)
+        Next
+        Sala.Dialogo = Sub(f)
+                           Dim m = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(f, "_ctrlMappa")
+                           For Each x In {0, 1}
+                               Banco.Esegui(m, "LabelClick", Banco.Campo(Of Label(,))(m, "_matriceLabels")(x, 0), EventArgs.Empty)
+                           Next
+                           Banco.Clic(CType(f, Form), "_bnInserisce")
+                       End Sub
+        Dim giorno = Today.AddDays(2), planning = Banco.Campo(Of ConsoleIxnedor.Planning)(console, "_planning")
+        Sala.Clic(planning, Banco.Campo(Of Control)(planning, "_pcbM" & If(giorno.Month = Today.Month, "01", "02") & "G" & giorno.Day.ToString("00")))
+        Dim r = Sala.Righe("SELECT o.NUMERO, DATEDIFF(i.DATAFINE, i.DATAINIZIO) FROM IxnedorDb.IMPEGNI i JOIN IxnedorDb.CLIENTI x ON x.CODICE = i.CODCLIENTE " &
+                           "JOIN IxnedorDb.OMBRELLONI_CLIENTI u ON u.CODIMPEGNO = i.CODICE JOIN IxnedorDb.OMBRELLONI o ON o.CODICE = u.CODOMBRELLONE WHERE x.RAGSOC = @p0", "Planning " & _sigla)
+        Assert.Equal({"972 3"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Empty(Banco.Messaggi.Concat(Sala.Finestre))
+    End Sub
+
+    <Fact>
     Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante()
         DuePrenotazioni()
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
