@@ -82,6 +82,42 @@ Public Class RistoranteTests
         Assert.Equal({"5001 COMM005001 True"}, Sala.Righe("SELECT * FROM PRECONTIEMESSI_CONTI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
     End Sub
 
+    ''' <summary>The table occupied with its covers (Occupa, keypad): the map hands its bill to the till and closes.</summary>
+    Private Sub Occupa(ByVal t As String, ByVal coperti As Integer)
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        Tavolo(t)
+        Sala.Dialogo = Sub(k)
+                           Banco.Clic(k, "_btn" & coperti)
+                           Banco.Clic(k, "_btnInvio")
+                       End Sub
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S04"))
+    End Sub
+
+    <Fact>
+    Public Sub A180_SpostaEUnisceITavoliOccupati()
+        Occupa("T1", 3)
+        Occupa("T2", 2)
+        Banco.Sql("DELETE FROM CONTISCONTRINO WHERE CODARTICOLO IN ('ART5001', 'ART5002')")
+        For Each c In {5001, 5002}
+            Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODARTICOLO) VALUES (@p0, 'COMM00', @p1)", c, "ART" & c)
+        Next
+        ' T1 moves to the free T3 (Sposta: source, then destination), then T3 joins T2 (Unisci, both tables, Unisci)
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        For Each t In {"T1", "T3"}
+            Tavolo(t, If(t = "T1", 2, 0))
+            Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S05"))
+        Next
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T06"))
+        For Each t In {"T3", "T2"}
+            Tavolo(t, 2)
+        Next
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T06"))
+        Assert.Equal({"T2 5 2"}, Sala.Righe("SELECT NUMEROTAVOLO, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Equal({"ART5001 5002", "ART5002 5002"}, Sala.Righe("SELECT CODARTICOLO, IDCONTO FROM CONTISCONTRINO WHERE CODARTICOLO IN ('ART5001', 'ART5002') ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Equal({"T3 5002 T2"}, Sala.Righe("SELECT NUMEROTAVOLO_SORG, NUMEROCONTO_DEST, NUMEROTAVOLO_DEST FROM MAP_TAVOLI_UNITI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Equal({"Selezionare il tavolo di destinazione", "Spostare il tavolo T1 al tavolo T3?", "Selezionare i tavoli da accorpare"}, Banco.Messaggi)
+    End Sub
+
     <Fact>
     Public Sub A183_PrenotazioniDeiTavoliEStampa()
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
