@@ -47,11 +47,10 @@ Public Class RistoranteTests
     Private Sub Tavolo(ByVal nome As String, Optional ByVal stato As Integer = -1)
         Dim touch = Banco.Campo(Of MapTouch)(Mappa, "_CTRLTouch")
         Dim c As MapTouch.MapComponent = Nothing
-        Dim fine = Now.AddSeconds(5)
-        Do
-            Application.DoEvents()
-            c = touch.Controls.OfType(Of MapTouch.MapComponent)().FirstOrDefault(Function(x) x.LABEL2 = nome)
-        Loop While stato >= 0 AndAlso (c Is Nothing OrElse c.STATO_TAVOLO <> stato) AndAlso Now < fine
+        Sala.Attendi(Function()
+                         c = touch.Controls.OfType(Of MapTouch.MapComponent)().FirstOrDefault(Function(x) x.LABEL2 = nome)
+                         Return c IsNot Nothing AndAlso (stato < 0 OrElse c.STATO_TAVOLO = stato)
+                     End Function)
         Assert.True(c IsNot Nothing, "no table " & nome & ": " & String.Join(" | ", Banco.Messaggi))
         Sala.Clic(touch, c)
     End Sub
@@ -124,6 +123,8 @@ Public Class RistoranteTests
         For Each t In {"T1", "T2"}
             Tavolo(t)
             Sala.Dialogo = Sub(f)
+                               ' the list's refresh timer is not under test
+                               Banco.Campo(Of Timer)(f, "_timerAggiorna").Stop()
                                ' name and party as the keyboard and keypad give them
                                Banco.Campo(Of Label)(f, "_lblNomePrenotazione").Text = "Sig. " & t
                                Banco.Campo(Of Label)(f, "_lblPersone").Text = "4"
@@ -146,30 +147,25 @@ Public Class RistoranteTests
 
         ' the bookings printout of the whole day (no filter), through the report stand-in
         Dim pdf As String = Path.Combine(Path.GetTempPath(), "a183-" & Now.Ticks & ".pdf")
+        Dim testo As String = Nothing
         Sala.Dialogo = Sub(f)
+                           Banco.Campo(Of Timer)(f, "_timerAggiorna").Stop()
                            Banco.Campo(Of RadioButton)(f, "_rb_prenotazioni").Checked = True
                            Banco.Campo(Of RadioButton)(f, "_rdbNessunFiltro").Checked = True
+                           ' the viewer exports the report and it is read back once written
                            Sala.Dialogo = Sub(v)
                                               CType(v, NuovaReportViewer).EsportazioneReport(pdf)
                                               v.Close()
+                                              If File.Exists(pdf) Then testo = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf)) : File.Delete(pdf)
                                           End Sub
                            Banco.Clic(f, "_bn_Anteprima")
                            f.Close()
                        End Sub
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T03"))
-        Dim fine = Now.AddSeconds(20)
-        While Not File.Exists(pdf) AndAlso Now < fine
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Try
-            Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
-            Assert.Contains("Report: Mappa_stampe_prenotazioni", testo)
-            Assert.Contains("Sig. T1 | T1 | 5 |", testo)
-            Assert.Contains("Sig. T2 | T3 | 4 |", testo)
-        Finally
-            File.Delete(pdf)
-        End Try
+        Sala.Attendi(Function() testo IsNot Nothing)
+        Assert.Contains("Report: Mappa_stampe_prenotazioni", testo)
+        Assert.Contains("Sig. T1 | T1 | 5 |", testo)
+        Assert.Contains("Sig. T2 | T3 | 4 |", testo)
     End Sub
 
     <Fact>

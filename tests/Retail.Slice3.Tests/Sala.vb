@@ -67,6 +67,15 @@ Friend Module Sala
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Waits, answering the window's events, until the condition holds or 30 seconds pass.</summary>
+    Friend Sub Attendi(ByVal condizione As Func(Of Boolean))
+        Dim fine = Now.AddSeconds(30)
+        While Not condizione() AndAlso Now < fine
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
     ''' <summary>The beach section (button X02), then its tile with this code (P01...P11).</summary>
     Friend Sub Tessera(ByVal w As A010_Principale, ByVal codice As String)
         If w._statoPannelloDinamico <> A010_Principale.StatiPanDin.SPIAGGIA Then Clic(w, Banco.Campo(Of Control)(w, "_pbp_X02"))

@@ -86,26 +86,29 @@ Public Class SpiaggiaPrincipaleTests
         Next
         Dim stampe As New Dictionary(Of String, String)
         Sala.Dialogo = Sub(f)
+                           ' the wait picture's timer is not under test
+                           Banco.Campo(Of Timer)(f, "_tmrThread").Stop()
                            For Each bottone In {"_btnVendite", "_btnVenditeDettagliate", "_btnSituazioneMappa", "_btnCalendarioPrenotazioni"}
                                Dim pdf As String = Path.Combine(Path.GetTempPath(), "p050-" & _sigla & bottone & ".pdf")
                                ' the period starts cleared to today (Cancella), then the report's tab
                                Banco.Clic(f, "_btnCancella")
                                Banco.Clic(f, bottone)
+                               ' the report's thread exports it and reads it back, once written
+                               Dim testo As String = Nothing
                                Sala.Dialogo = Sub(v)
                                                   CType(v, NuovaReportViewer).EsportazioneReport(pdf)
                                                   v.Close()
+                                                  If File.Exists(pdf) Then testo = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf)) : File.Delete(pdf)
                                               End Sub
                                Banco.Clic(f, "_btnEsegui")
-                               Dim fine = Now.AddSeconds(20)
-                               While Not File.Exists(pdf) AndAlso Now < fine
-                                   Application.DoEvents()
-                                   Threading.Thread.Sleep(20)
-                               End While
-                               Threading.Thread.Sleep(100)
-                               If File.Exists(pdf) Then stampe(bottone) = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf)) : File.Delete(pdf)
+                               Sala.Attendi(Function() testo IsNot Nothing)
+                               If testo IsNot Nothing Then stampe(bottone) = testo
                            Next
                            f.Close()
                        End Sub
+        ' the console's refresh of the occupied objects is not under test
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor").ImpostaTimerAggiornamentoOccupati = False
         Sala.Tessera(_w, "P03")
         Assert.Equal(4, stampe.Count)
         Assert.Contains("Report: VenditeSpiaggia_NEW", stampe("_btnVendite"))
