@@ -130,6 +130,8 @@ Public Class SpiaggiaPrincipaleTests
     Public Sub P04_PrenotazioniDaOmbrelloneECabinaDellaMappa()
         ' umbrella 941 and cabin 942 on the map, free
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE FROM IxnedorDb.OMBRELLONI WHERE NUMERO = 941")
+        Banco.Sql("DELETE FROM IxnedorDb.CABINE WHERE NUMERO = 942")
         Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, 941)", "OMB" & _sigla)
         Banco.Sql("INSERT INTO IxnedorDb.CABINE (CODICE, NUMERO) VALUES (@p0, 942)", "CAB" & _sigla)
         Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (5, 3, 1941), (6, 3, 2942)")
@@ -218,6 +220,8 @@ Public Class SpiaggiaPrincipaleTests
             Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (@p0, 1, @p1)", n, 1960 + n)
         Next
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        ' the console's timer would mark today's booking occupied, which the map then leaves closed
+        Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor").ImpostaTimerAggiornamentoOccupati = False
         Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
         Dim ombrellone961 = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(0, 0)
         ' umbrella 961 and a lounger booked for the day from the map (select, then book)
