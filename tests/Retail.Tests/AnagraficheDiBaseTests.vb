@@ -1,4 +1,4 @@
-Imports System.Data.SqlClient
+﻿Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
@@ -322,13 +322,16 @@ Public Class AnagraficheDiBaseTests
     <InlineData("A064_Comuni", "COMUNE", "DESCRIZIONE", "_txtDescrizione")>
     <InlineData("A065_Agenzie", "AGENZIEBANCARIE", "DENOMINAZIONE", "_txtDenomAgenzia")>
     <InlineData("A050_AnagraficaEdicola", "TESTATE", "TITOLO", "_txtDenominazione", "CODICEINFORETE")>
-    Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String, Optional ByVal chiave As String = "CODICE")
+    <InlineData("A063_Turni", "TURNI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("A043_EmittentiBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("A132_FatturazioneBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione", "CODICE", "_bnRicEmettitore")>
+    Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String, Optional ByVal chiave As String = "CODICE", Optional ByVal bottone As String = "_bnRicerca")
         Dim nome = Unico("Z")
         Valore("INSERT INTO " & tabella & " (" & chiave & ", " & colonna & ") VALUES (@p0, @p1)", nome.Substring(2), nome)
         _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
         Using f = CType(Activator.CreateInstance(GetType(A034_Marche).Assembly.GetType("Retail." & schermata), New Object() {Nothing, Nothing, 0D, 0D}), Form)
             f.Show()
-            Clic(f, "_bnRicerca")
+            Clic(f, bottone)
             Assert.Empty(_messaggi)
             Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text.Trim())
         End Using

@@ -1,4 +1,4 @@
-Imports System.Reflection
+﻿Imports System.Reflection
 Imports System.Windows.Forms
 Imports ElriTor
 Imports Retail
@@ -28,6 +28,7 @@ Partial Public Class AnagraficheDiBaseTests
     Private Shared Sub Permetti()
         Dim permessi = Libreria_Impostazioni._VG_UTENTE_permessi
         permessi.ARTICOLI_INSERISCI = True : permessi.ARTICOLI_ELIMINA = True : permessi.TASTO_CONFEZIONI = True
+        permessi.TASTO_ARTICOLI = True : permessi.TASTO_MARCHE = True : permessi.TASTO_SITUAZIONEARTICOLI = True
         Libreria_Impostazioni._VG_UTENTE_permessi = permessi
     End Sub
 
@@ -265,6 +266,131 @@ Partial Public Class AnagraficheDiBaseTests
             Assert.Equal("X2 " & f2 & " 3", String.Join(" ", {"_txtCodFornitore", "_txtFornitore", "_txtPrezzoAcquisto"}.Select(Function(c) CType(Campo(anagrafica, c), TextBox).Text)))
         End Using
         Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>After the seconds given, the modal windows still open are closed: a step that fails in a dialog ends the test instead of hanging it.</summary>
+    Private Shared Function Scadenza(ByVal secondi As Integer) As Timer
+        Dim timer As New Timer With {.Interval = secondi * 1000}
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                       f.Close()
+                                   Next
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    ''' <summary>A left click in the middle of a grid's cell, through the form's own handler.</summary>
+    Private Shared Sub ClicCella(ByVal f As Form, ByVal griglia As String, ByVal riga As Integer, ByVal colonna As Integer)
+        Dim g = CType(Campo(f, griglia), DataGrid), cella As Drawing.Rectangle = g.GetCellBounds(riga, colonna)
+        f.GetType().GetMethod(griglia & "_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
+            New Object() {g, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Supplier codes of a pack (A026, from the pack A027 that the article screen of the main
+    ''' window opens from its pack list): the pack's own supplier and the one of its multi-supplier
+    ''' codes are listed; the row clicked writes its code, supplier and price into the pack.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfezioniFornitori_IlCodiceSceltoTornaAllaConfezione()
+        Dim articolo = "1A" & Unico("A"), confezione = Unico("CF"), f1 = Unico("FA"), f2 = Unico("FB"), barcode = "81" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", articolo, barcode)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, NOMEBREVE) VALUES (@p0, @p0, @p0), (@p1, @p1, @p1)", f1, f2)
+        Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, CONFEZIONI, QUANTITA, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, @p0, 1, 6, @p2, 'X1', 2)", confezione, articolo, f1)
+        Valore("INSERT INTO ARTICOLI_FORNITORI (CODARTICOLO, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, 'X2', 3)", confezione, f2)
+        Permetti()
+        Dim righe = 0, scelto As String = Nothing
+        Using scade = Scadenza(60), w As New A010_Principale()
+            w.Show()
+            w.OPEN_ArticoliAnagrafica()
+            Dim f = CType(Campo(w, "_formArticoliAnagrafica"), Form)
+            Scrivi(f, "_txtCodiceABarre", barcode) : Invio(f, "_txtCodiceABarre")
+            Using fornitori = EdicolaTests.AllaFinestra(Of A026_ConfezioniRicercaConfezioniFornitori)(
+                    Sub(r)
+                        righe = CType(CType(Campo(r, "_gridDati"), DataGrid).DataSource, DataTable).Rows.Count
+                        ClicCella(r, "_gridDati", 1, 0)
+                        r.Close()
+                    End Sub)
+                _suRicerca = Sub(pack)
+                                 Clic(pack, "_bnArtFornitore")
+                                 scelto = String.Join(" ", {"_txtCodConfFornitore", "_txtFornitore", "_txtPrezzoAcquisto"}.Select(Function(c) CType(Campo(pack, c), TextBox).Text))
+                                 pack.Close()
+                             End Sub
+                CType(Campo(f, "_lstConfezione"), ListBox).SelectedIndex = 0
+                f.GetType().GetMethod("_lstConfezione_DoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+            End Using
+        End Using
+        Assert.Equal(2, righe)
+        Assert.Equal("X2 " & f2 & " 3", scelto)
+    End Sub
+
+    ''' <summary>
+    ''' Brands (A034, the main window's tile): with no brand loaded the delete is refused with its
+    ''' message; of two brands loaded through the search, the one an article still has is kept with
+    ''' its message, the other is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub Marche_EliminaLaMarcaTrovata()
+        Dim libera = Unico("MARCA"), usata = Unico("MARCA")
+        Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", libera, usata)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODMARCA) VALUES (@p0, @p0, @p1)", Unico("A"), usata)
+        Permetti()
+        Using w As New A010_Principale()
+            w.Show()
+            w.OPEN_Marche()
+            Dim f = CType(Campo(w, "_formMarche"), Form)
+            Clic(f, "_bnElimina")
+            For Each marca In {usata, libera}
+                _suRicerca = Sub(ricerca) CercaEScegli(ricerca, marca)
+                Clic(f, "_bnRicerca") : Clic(f, "_bnElimina")
+            Next
+            Assert.Equal("", CType(Campo(f, "_txtDenominazione"), TextBox).Text)
+        End Using
+        Assert.Equal({Libreria_Impostazioni._DG("00420501") & vbCrLf & Libreria_Impostazioni._DG("00420502"), Libreria_Impostazioni._DG("00420519")}, _messaggi)
+        Assert.Equal("0 1", CStr(Valore("SELECT CONCAT(SUM(CODICE = @p0 AND ELIMINATO), ' ', SUM(CODICE = @p1 AND ELIMINATO)) FROM MARCHE", usata, libera)))
+    End Sub
+
+    ''' <summary>
+    ''' Stock of a product (A037, from the row of the stock status A020 that the main window opens):
+    ''' the stock typed on the keypad and confirmed is stored with its history row and shown back
+    ''' in the status row.
+    ''' </summary>
+    <Fact>
+    Public Sub GiacenzeProdotto_DallaSituazioneArticoli()
+        Dim categoria = Unico("CAT"), articolo = "1A" & Unico("A")
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, GIACENZA) VALUES (@p0, @p0, @p1, 5)", articolo, categoria)
+        Dim mostrato As String = Nothing, riga As String = Nothing
+        Permetti()
+        Using scade = Scadenza(60),
+              tastierino = EdicolaTests.AllaFinestra(Of TastierinoNumericoNEW)(Sub(t)
+                                                                                  Clic(t, "_btn8") : Clic(t, "_btnInvio")
+                                                                              End Sub),
+              giacenze = EdicolaTests.AllaFinestra(Of A037_GiacenzeProdotto)(
+                  Sub(g)
+                      g.GetType().GetMethod("_lblGiacenzaProdotto_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {Nothing, EventArgs.Empty})
+                      mostrato = CType(Campo(g, "_lblGiacenzaProdotto"), Label).Text
+                      Clic(g, "_bnConferma")
+                  End Sub),
+              situazione = EdicolaTests.AllaFinestra(Of A020_SituazioneArticoli)(
+                  Sub(f)
+                      f.GetType().GetMethod("_cmbCategorie_DropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+                      Scrivi(f, "_cmbCategorie", categoria)
+                      f.GetType().GetMethod("_cmbCategorie_TextChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+                      ClicCella(f, "_gridSituazioneArticoli", 0, 0)
+                      Dim r = CType(CType(Campo(f, "_gridSituazioneArticoli"), DataGrid).DataSource, DataTable).Rows(0)
+                      riga = CStr(r("CODARTICOLO")) & " " & CStr(r("QUANTITATOTALESINGOLO"))
+                      f.Close()
+                  End Sub),
+              w As New A010_Principale()
+            w.Show()
+            w.OPEN_SituazioneArticoli()
+        End Using
+        Assert.Equal({Libreria_Impostazioni.MESSAGE_UPDATE_SUCCESSFULL_SITARTSINGOLOFORM}, _messaggi)
+        Assert.Equal(8.0, CDbl(mostrato))
+        Assert.Equal(articolo & " 8", riga)
+        Assert.Equal("8 8", CStr(Valore("SELECT CONCAT(a.GIACENZA, ' ', s.GIACENZADOPO) FROM ARTICOLI a JOIN REV_GIACENZE_PRODOTTI_STORICO s ON s.CODPRODOTTO = a.CODICE WHERE a.CODICE = @p0", articolo)))
     End Sub
 
 End Class

@@ -33,7 +33,7 @@ Public Class EdicolaTests
     End Function
 
     ''' <summary>Once a modal window of the type shows, the user's steps in it (from its own message loop).</summary>
-    Private Shared Function AllaFinestra(Of T As Form)(ByVal passi As Action(Of T)) As Timer
+    Friend Shared Function AllaFinestra(Of T As Form)(ByVal passi As Action(Of T)) As Timer
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
