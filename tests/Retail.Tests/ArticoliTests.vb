@@ -295,7 +295,7 @@ Partial Public Class AnagraficheDiBaseTests
     <Fact>
     Public Sub ConfezioniFornitori_IlCodiceSceltoTornaAllaConfezione()
         Dim articolo = "1A" & Unico("A"), confezione = Unico("CF"), f1 = Unico("FA"), f2 = Unico("FB"), barcode = "81" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
-        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", articolo, barcode)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, INCONFEZIONE) VALUES (@p0, @p0, @p1, 1)", articolo, barcode)
         Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, NOMEBREVE) VALUES (@p0, @p0, @p0), (@p1, @p1, @p1)", f1, f2)
         Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, CONFEZIONI, QUANTITA, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, @p0, 1, 6, @p2, 'X1', 2)", confezione, articolo, f1)
         Valore("INSERT INTO ARTICOLI_FORNITORI (CODARTICOLO, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, 'X2', 3)", confezione, f2)
@@ -323,6 +323,7 @@ Partial Public Class AnagraficheDiBaseTests
         End Using
         Assert.Equal(2, righe)
         Assert.Equal("X2 " & f2 & " 3", scelto)
+        Assert.Empty(_messaggi)
     End Sub
 
     ''' <summary>
