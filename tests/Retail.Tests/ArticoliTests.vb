@@ -282,7 +282,10 @@ Partial Public Class AnagraficheDiBaseTests
 
     ''' <summary>A left click in the middle of a grid's cell, through the form's own handler.</summary>
     Private Shared Sub ClicCella(ByVal f As Form, ByVal griglia As String, ByVal riga As Integer, ByVal colonna As Integer)
-        Dim g = CType(Campo(f, griglia), DataGrid), cella As Drawing.Rectangle = g.GetCellBounds(riga, colonna)
+        Dim g = CType(Campo(f, griglia), DataGrid)
+        ' Mono's DataGrid keeps the rows it laid out when the table it shows is refilled (Windows follows the table)
+        GetType(DataGrid).GetMethod("RecreateDataGridRows", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {True})
+        Dim cella As Drawing.Rectangle = g.GetCellBounds(riga, colonna)
         f.GetType().GetMethod(griglia & "_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
             New Object() {g, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
     End Sub
