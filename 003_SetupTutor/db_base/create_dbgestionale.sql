@@ -2803,7 +2803,9 @@ BEGIN
     DELETE FROM FIDELITY_CLIENTI WHERE CODFIDELITY = TRIM(p_code);
 END
 GO
--- a movement of p_variazione on a card's current value: type 5 unloads it, the others (2 load) add it.
+-- a movement of p_variazione on a card's current value: type 5 unloads it, type 3 (a sale at the till)
+-- unloads a card of value (IDTIPOLOGIA 1, 6) and adds to the others, the others (2 load) add it; an amount
+-- in euro on a card in points (IDUNITA 2) counts PUNTI for every EURO.
 -- p_esito: 0 done, 2 no such card, 5 card out of its validity, 10 an unload beyond the value and the credit limit
 CREATE PROCEDURE SP_INSERT_MOVIMENTI_FIDELITY(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_code VARCHAR(16),
     IN p_variazione DOUBLE, IN p_variazioneInEuro BOOL, IN p_tipoOperazione TINYINT UNSIGNED, IN p_codScontrino VARCHAR(16),
@@ -2815,11 +2817,17 @@ BEGIN
     DECLARE v_periodica BOOL;
     DECLARE v_inizio DATETIME;
     DECLARE v_fine DATETIME;
-    DECLARE v_delta DOUBLE DEFAULT IF(p_tipoOperazione = 5, -ABS(p_variazione), p_variazione);
+    DECLARE v_tipo INT;
+    DECLARE v_unita INT;
+    DECLARE v_euro DOUBLE;
+    DECLARE v_punti DOUBLE;
+    DECLARE v_delta DOUBLE;
     SET p_scattiBonus = 0;
-    SELECT VALORECORRENTE, FIDOMASSIMO, VALIDITAPERIODICA, INIZIOVALIDITA, FINEVALIDITA
-      INTO v_valore, v_fido, v_periodica, v_inizio, v_fine
+    SELECT VALORECORRENTE, FIDOMASSIMO, VALIDITAPERIODICA, INIZIOVALIDITA, FINEVALIDITA, IDTIPOLOGIA, IDUNITA, EURO, PUNTI
+      INTO v_valore, v_fido, v_periodica, v_inizio, v_fine, v_tipo, v_unita, v_euro, v_punti
       FROM FIDELITY WHERE CODICE = TRIM(p_code) AND ELIMINATO = 0;
+    SET v_delta = IF(p_variazioneInEuro = 1 AND v_unita = 2 AND v_euro <> 0, p_variazione * v_punti / v_euro, p_variazione);
+    SET v_delta = IF(p_tipoOperazione = 5 OR (p_tipoOperazione = 3 AND v_tipo IN (1, 6)), -ABS(v_delta), v_delta);
     IF v_valore IS NULL THEN
         SET p_esito = 2;
     ELSEIF v_periodica AND (NOW() < v_inizio OR NOW() > v_fine) THEN
@@ -6617,13 +6625,16 @@ SELECT t.TIPO, c.IDCONTO, c.CODPOSTAZIONE, c.IDRIGA, r.PORTA, r.MISURATORE, r.BA
         AND NOT EXISTS (SELECT 1 FROM REGISTRATORI_CATEGORIE g WHERE g.TIPO = t.TIPO AND g.CODPOSTAZIONE = c.CODPOSTAZIONE
                            AND g.CODCATEGORIA = IFNULL(a.CODCATEGORIA, '')))
 GO
--- the receipt rows of a bill for Plancia._Scontrino, with the bill's totals on every row
+-- the receipt rows of a bill for Plancia._Scontrino, with the bill's totals on every row; the bill
+-- charged to a fidelity card (its receipt, just written, tagged /1) is not paid in cash but on credit
 CREATE PROCEDURE SP_REGISTRATORI_SELECT_CONTISCONTRINO_FOR_SCONTRINO(IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16),
     IN p_codPostazione VARCHAR(10), IN p_cnr BOOL, IN p_restoTicket DECIMAL(18,9), IN p_restoConto DECIMAL(18,9),
     OUT p_ultimoScontrinoSet BOOL)
 BEGIN
     DECLARE v_totale DECIMAL(19,4);
     DECLARE v_buoni DECIMAL(19,4);
+    DECLARE v_cnr BOOL DEFAULT IFNULL(p_cnr, 0) = 1 OR IFNULL((SELECT DESCRIZIONE LIKE '%/1%' FROM SCONTRINI
+        WHERE IDCONTO = p_idConto AND CODPOSTAZIONE = TRIM(p_codPostazione) ORDER BY DATA DESC, CODICE DESC LIMIT 1), 0);
     SET v_totale = IFNULL((SELECT SUM(ROUND(QUANTITA * PREZZOUNITARIO, 2) + VARIAZIONE) FROM CONTISCONTRINO
                             WHERE IDCONTO = p_idConto AND CODPOSTAZIONE = TRIM(p_codPostazione)), 0);
     SET v_buoni = IFNULL((SELECT SUM(TAGLIO * QTA) FROM CONTISCONTRINO_BUONI
@@ -6632,8 +6643,8 @@ BEGIN
     SELECT v.PORTA, v.MISURATORE, v.BAUD, v.PARITA, v.DATO, v.STOP, v.FLUSSO, v.PERCORSO, v.RULLO, v.DISPLAYSIZE, v.DISPLAYRIGHE,
            v.CODARTICOLO, v.DESCRIZIONE, v.QUANTITA, v.PREZZO, v.PRZQTA, v.IVA, v.REPARTO, v.VALORESCOMAG, 0 AS VARIAZIONESUTOT,
            v_totale AS TOTALESCONTRINO,
-           IF(p_cnr = 1, 0, GREATEST(v_totale - v_buoni, 0) + IFNULL(p_restoConto, 0)) AS PAGCONTANTE,
-           IF(p_cnr = 1, v_totale, 0) AS PAGCREDITO, v_buoni AS PAGTICKET, IFNULL(p_restoTicket, 0) AS RESTOTICKET,
+           IF(v_cnr, 0, GREATEST(v_totale - v_buoni, 0) + IFNULL(p_restoConto, 0)) AS PAGCONTANTE,
+           IF(v_cnr, v_totale, 0) AS PAGCREDITO, v_buoni AS PAGTICKET, IFNULL(p_restoTicket, 0) AS RESTOTICKET,
            'True' AS SCONTRINOFINALE, 'False' AS NONFISCALE
       FROM VW_CONTISCONTRINO_REGISTRATORI v
      WHERE v.TIPO = 'REGISTRATORI' AND v.IDCONTO = p_idConto AND v.CODPOSTAZIONE = TRIM(p_codPostazione)

@@ -604,7 +604,7 @@ Partial Public Class A012_Scontrino
             Pars(5) = GetPar_OUT("@esito", 0, SqlDbType.TinyInt, 0)
             Pars(6) = GetParDecimal_OUT("@totaleContoScontato", 0, 18, 9, 0)
             Pars(7) = GetParDecimal_OUT("@scontoMaggiorazione", 0, 18, 9, 0)
-            If EseguiSPInTransazione(myCN2, Nothing, "SP_SELECT_TOTALESCONTATO_BY_FIDELITY_BY_BARCODE", Pars, 0) = True Then
+            If EseguiSPInTransazione(myCN2, Nothing, "SP_SELECT_TOTALESCONTATO_BY_FIDELITY_BY_BARCODE", Pars, 0) = 0 Then
                 ' An esito of 0 means success, 1 a barcode that is not unique, and 2 a total that
                 ' would go negative. The caller aborts on any nonzero value.
                 err = CType(Pars(5).Value, Short)

@@ -1,0 +1,53 @@
+Imports System.Windows.Forms
+Imports ElriTor
+Imports Xunit
+
+''' <summary>A fidelity card read on the till (its 9-character code, as the scanner sends it): B019
+''' shows it, the bill is charged to it and closed.</summary>
+Public Class FidelityTests
+    Inherits Banco
+
+    Public Sub New()
+        Esegui("DELETE FROM FIDELITY WHERE CODICE LIKE 'PAYT%'")
+        Esegui("DELETE FROM FIDELITY_CLIENTI WHERE CODFIDELITY LIKE 'PAYT%'")
+        Esegui("DELETE FROM MOVIMENTI_FIDELITY WHERE CODFIDELITY LIKE 'PAYT%'")
+        Esegui("DELETE FROM CLIENTI WHERE CODICE = 'TILLFID'")
+        Esegui("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, SCONTO) VALUES ('TILLFID', 'BIANCHI FIDELITY', 10)")
+        ' a card of value (type 1, euro) holding 50.00, and one whose validity ended yesterday
+        Esegui("INSERT INTO FIDELITY (CODICE, BARCODE, IDTIPOLOGIA, IDUNITA, VALORECORRENTE, STAMPATAGLIANDO, VALIDITAPERIODICA, INIZIOVALIDITA, FINEVALIDITA) VALUES " &
+               "('PAYT00001', 'PAYT00001', 1, 1, 50, 1, 0, NULL, NULL), ('PAYT00002', 'PAYT00002', 1, 1, 50, 0, 1, NOW() - INTERVAL 30 DAY, NOW() - INTERVAL 1 DAY)")
+        Esegui("INSERT INTO FIDELITY_CLIENTI (CODCLIENTE, CODFIDELITY) VALUES ('TILLFID', 'PAYT00001'), ('TILLFID', 'PAYT00002')")
+        Dialogo = Function(f)
+                      If Not TypeOf f Is B019_Fidelity Then Return Nothing
+                      Return Sub() Chiama(Campo(Of Control)(f, "_bnAddebitaScontrino"), "OnClick", EventArgs.Empty)
+                  End Function
+    End Sub
+
+    <Fact>
+    Public Sub CartaLettaInCassa_ContoAddebitato_MovimentoScontoERicevuta()
+        Digita(" TILLT01")
+        Digita(" TILLT01")                                  ' 5.00 of water, 10% off for the card's customer
+        Digita("PAYT00001")
+        Tocca("_btnChiudiConto")
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Dim codice = UltimoScontrino()
+        Assert.Equal("1UTAUA0112 4.5", CStr(Esegui("SELECT CONCAT(CODPAGAMENTO, ' ', CAST(TOTALE AS DOUBLE)) FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
+        Assert.Equal("-4.5 45.5", CStr(Esegui("SELECT CONCAT(VARIAZIONE, ' ', VALOREDOPO) FROM MOVIMENTI_FIDELITY WHERE CODFIDELITY = 'PAYT00001' AND CODSCONTRINO = @c", "@c", codice)))
+        Assert.Equal(45.5D, CDec(Esegui("SELECT VALORECORRENTE FROM FIDELITY WHERE CODICE = 'PAYT00001'")))
+        ' the receipt, then the card's coupon (STAMPATAGLIANDO)
+        Dim testo = String.Join("|", IO.Directory.GetFiles(Stampante, "Scontrino_*.txt").OrderBy(Function(f) f.Length).ThenBy(Function(f) f).Select(AddressOf IO.File.ReadAllText))
+        Assert.Contains("ACQUA;2.50;2", testo)
+        Assert.Contains("1030;5;1;", testo)                           ' charged to the card, not paid in cash
+        Assert.DoesNotContain("1030;1;1;", testo)
+        Assert.Contains("SALDO 45.50 EURO", testo)
+    End Sub
+
+    <Fact>
+    Public Sub CartaScaduta_AvvisoAllaChiusura()
+        Digita(" TILLT01")
+        Digita("PAYT00002")
+        Tocca("_btnChiudiConto")
+        Assert.Contains(_DG("09050560") & vbCrLf & _DG("09050561"), Messaggi)
+        Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM MOVIMENTI_FIDELITY WHERE CODFIDELITY = 'PAYT00002'")))
+    End Sub
+End Class
