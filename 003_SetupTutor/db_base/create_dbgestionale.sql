@@ -10585,13 +10585,14 @@ BEGIN
     VALUES (TRIM(IFNULL(p_keyaz, '')), TRIM(p_codscontrino), TRIM(p_codemittente), IFNULL(p_qta, 0), IFNULL(p_taglio, 0));
 END
 GO
--- does the bill hold VAT-exempt lines (p_fEsenti), and meal vouchers already (p_fOpen)
+-- does the bill hold VAT-exempt lines (p_fEsenti), and is it open, with lines to pay (p_fOpen): B017
+-- opens on an open bill without exempt lines
 CREATE PROCEDURE SP_CHECK_FOR_ARTICOLI_ESENTI_ON_BUONIPASTO_OPEN(IN p_idconto BIGINT, IN p_codOperatore VARCHAR(16),
     IN p_codPostazione VARCHAR(10), OUT p_fEsenti BOOL, OUT p_fOpen BOOL)
 BEGIN
     SET p_fEsenti = EXISTS (SELECT 1 FROM CONTISCONTRINO c JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO
                              WHERE c.IDCONTO = p_idconto AND c.CODPOSTAZIONE = TRIM(p_codPostazione) AND a.ALIQUOTAIVA = 0);
-    SET p_fOpen = EXISTS (SELECT 1 FROM CONTISCONTRINO_BUONI WHERE IDCONTO = p_idconto AND CODPOSTAZIONE = TRIM(p_codPostazione));
+    SET p_fOpen = EXISTS (SELECT 1 FROM CONTISCONTRINO WHERE IDCONTO = p_idconto AND CODPOSTAZIONE = TRIM(p_codPostazione));
 END
 GO
 -- the lines of an article on a bill: the last one and their total quantity (covers of a table)
