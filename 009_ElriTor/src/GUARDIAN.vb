@@ -33,7 +33,7 @@ Public Module GUARDIAN
         [LITE] = 7
         [Light] = LITE
         [MULTI_TENANT] = 8
-        [RIVENDITORI] = 9
+        [RIVENDITORI] = Not_For_Resale
         [GUARDIAN_V2] = 10
         [Ok] = 11
         [DMS] = 12
