@@ -153,7 +153,8 @@ Friend Module Banco
         Campo(Of ComboBox)(c, "_cmbPagamenti").Text = "Rimessa diretta"
         If Not c.Inserisci() Then Throw New Exception("header not inserted: " & String.Join("; ", Messaggi))
         c.TabControl.SelectedIndex = 1
-        Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato").SelectedIndex = 0
+        Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
+        ordini.SelectedIndex = ordini.Items.Count - 1
         For Each r In righe
             c.Articolo = Funzioni.GetArticoloFromCode(CStr(r(0)))
             Campo(Of TextBox)(c, "_txtQta").Text = CStr(r(1))

@@ -42,27 +42,39 @@ Public Class GuastiTests
         End Using
     End Sub
 
-    ''' <summary>A customer line clicked in the article list (tab 2), its quantity changed, Modifica.</summary>
+    ''' <summary>
+    ''' A customer line clicked in the article list (tab 2), its quantity changed, Modifica. The
+    ''' last-items grid also holds another order's lines, so a list index is not its row there.
+    ''' </summary>
     <Fact>
     Public Sub ModificaDallaListaArticoli_AggiornaLaRigaCliccata()
         Banco.Anagrafiche()
         Dim c As New OrdiniCompilazione
         _host.Add(Banco.Ospita(c))
-        Dim cod = Banco.CompilaOrdine(c, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"}, {"1A0000000000001", 5, "Bar"})
+        Dim cod = Banco.CompilaOrdine(c, {"1A0000000000002", 3, "Negozio"}, {"1A0000000000001", 2, "Bar"})
+        Banco.Sql("UPDATE ORDINI SET NUMEROORDINE = 6 WHERE CODICE = @p0", cod)
+        c = New OrdiniCompilazione
+        _host.Add(Banco.Ospita(c))
+        Dim altro = Banco.CompilaOrdine(c, {"1A0000000000002", 4, "Bar"})
+        ' A110 opened again: the order, then the other one picked, whose lines top the last-items grid.
+        c = New OrdiniCompilazione
+        _host.Add(Banco.Ospita(c))
+        c.InizializzaVariabiliMembro()
+        c.CallPopolaGridIntestazioneOrdini()
+        c.TabControl.SelectedIndex = 1
+        Banco.Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato").SelectedIndex = 0
+        Banco.Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato").SelectedIndex = 1
         c.TabControl.SelectedIndex = 2
-        Dim cmb = Banco.Campo(Of ComboBox)(c, "_cmbListaOrdineSelezionato")
-        cmb.SelectedIndex = cmb.Items.Count - 1
-        Dim lista = Banco.Campo(Of DataSet)(c, "_ds").Tables("LISTA_ARTICOLI")
+        Banco.Campo(Of ComboBox)(c, "_cmbListaOrdineSelezionato").SelectedIndex = 0
         Dim visibili = CType(Banco.Campo(Of DataGrid)(c, "_gridLista").DataSource, DataTable)
         Clicca(c, visibili.Rows.IndexOf(visibili.Select("DENOMINAZIONEARTICOLO_OR_CLIENTE = 'Pane'")(0)), 0)
         visibili = CType(Banco.Campo(Of DataGrid)(c, "_gridLista").DataSource, DataTable)
-        Dim bar = visibili.Rows.IndexOf(visibili.Select("DENOMINAZIONEARTICOLO_OR_CLIENTE = 'Bar'")(0))
-        Clicca(c, bar, 1)
+        Clicca(c, visibili.Rows.IndexOf(visibili.Select("DENOMINAZIONEARTICOLO_OR_CLIENTE = 'Negozio'")(0)), 1)
         Assert.Equal(1, c.TabControl.SelectedIndex)
         Banco.Campo(Of TextBox)(c, "_txtQta").Text = "6"
         c.Modifica()
-        Dim q = Banco.Sql("SELECT v.CODARTICOLO, SUM(c.QUANTITA) FROM VOCIINORDINE_CLIENTI c JOIN VOCIINORDINE v ON v.CODICE = c.CODVOCE WHERE v.CODORDINE = @p0 GROUP BY v.CODARTICOLO ORDER BY v.CODARTICOLO", cod)
-        Assert.Equal({15.0, 6.0}, q.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(1))))
+        Dim q = Banco.Sql("SELECT v.CODORDINE, v.CODARTICOLO, SUM(c.QUANTITA) FROM VOCIINORDINE_CLIENTI c JOIN VOCIINORDINE v ON v.CODICE = c.CODVOCE GROUP BY v.CODORDINE, v.CODARTICOLO ORDER BY v.CODORDINE, v.CODARTICOLO")
+        Assert.Equal({cod & "|2", cod & "|6", altro & "|4"}, q.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & "|" & CDbl(r(2))))
     End Sub
 
     Private Shared Sub Clicca(ByVal c As OrdiniCompilazione, ByVal riga As Integer, ByVal colonna As Integer)
