@@ -104,7 +104,7 @@ Partial Public Class ReportViewer
                 DropTablesBuffer(_bufferTableNames, errCode)
 
                 '-----------------------------------------------------------------------------------------------------------
-            Case ElriTor.Values.Report.Ordine
+            Case ElriTor.Values.Report.DOCUMENTOGENERICO
 
 
                 '--------------------------------------------------------------------------------------------------------------

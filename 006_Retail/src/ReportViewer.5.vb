@@ -51,7 +51,7 @@ Partial Public Class ReportViewer
                     Adapter_giacenze.Connection = cn
                     Adapter_giacenze.Fill(Me._dsMivoDor.SP_READ_GIACENZE, _filtra_giacenze)
 #End Region
-                Case Values.Report.ElencoPreOrdine
+                Case Values.Report.DOCUMENTOGENERICO
                     Dim AdapterPreordine As New MIVODORDataSetTableAdapters.SP_READ_ORDINETableAdapter
                     AdapterPreordine.Connection = cn
                     AdapterPreordine.Fill(Me._dsMivoDor.SP_READ_ORDINE)

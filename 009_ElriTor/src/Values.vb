@@ -352,15 +352,15 @@ Public Class Values
         Ricezione
         Evasi
         DaSaldare
-        ' nomi usati dai chiamanti
-        ORDINE
-        ORDINE_DA_SALDARE
-        ORDINE_EVASO
-        ORDINE_IN_CARICO
+        ' nomi usati dai chiamanti: the order controls set one name, ReportViewer reads another
         NONE
-        Normale
-        Ordine_di_Acquisto
-        SaldoFornitore
+        ORDINE = Compilazione
+        ORDINE_DA_SALDARE = DaSaldare
+        ORDINE_EVASO = Evasi
+        ORDINE_IN_CARICO = Ricezione
+        Normale = Compilazione
+        Ordine_di_Acquisto = Evasi
+        SaldoFornitore = DaSaldare
     End Enum
 
     ''' <summary>

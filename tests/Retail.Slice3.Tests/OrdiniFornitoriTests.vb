@@ -187,7 +187,10 @@ Public Class OrdiniFornitoriTests
                 Dim viewer = Campo(Of ReportViewer)(a, "_frmViewer")
                 Dim generico = viewer.GetDiskFileName() & ".pdf"
                 viewer.Close()
-                Assert.Contains("DestinatarioR1 = GROSSISTA " & n, Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(generico)))
+                Dim documento = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(generico))
+                Assert.Contains("DestinatarioR1 = GROSSISTA " & n, documento)
+                Assert.Contains("SP_READ_ORDINE \(2 rows\)", documento)
+                Assert.Contains("B01 | ORDINATO B | 4 | PZ | 2 | 8", documento)
                 File.Delete(generico)
                 For Each p In {"_bnStampaReportTabacchi", "_bn_valori_bollati", "_bnU88Pat"}
                     Dim nome = pdf & p & ".pdf"
