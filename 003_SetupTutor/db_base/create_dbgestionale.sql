@@ -1140,12 +1140,20 @@ BEGIN
     DELETE FROM VOCIRICEVUTE WHERE CODICE = p_codeVoceDaSaldare;
 END
 GO
--- Settling closes the order: the lines still due are no longer awaited.
+-- Settling closes the order: what was still due on the lines to settle arrives, goes into stock
+-- as at receiving, and the lines are no longer awaited.
 CREATE PROCEDURE SP_EVADI_ORDINE(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_codiceOrdine VARCHAR(16), IN p_numeroOrdine INT,
     IN p_denominazioneFornitore VARCHAR(100), IN p_numeroDDT VARCHAR(50), IN p_dataDDT DATETIME(3), IN p_deposito VARCHAR(200),
     IN p_dataRicezione DATETIME(3), OUT p_code VARCHAR(16), IN p_codiceOperatore VARCHAR(16))
 BEGIN
-    UPDATE VOCIRICEVUTE r JOIN VOCIINORDINE v ON v.CODICE = r.CODVOCE SET r.DASALDARE = 0, r.QTADASALDARE = 0
+    UPDATE ARTICOLI a JOIN (SELECT v.CODARTICOLO, SUM(r.QTADASALDARE) AS Q FROM VOCIRICEVUTE r JOIN VOCIINORDINE v ON v.CODICE = r.CODVOCE
+                            WHERE v.CODORDINE = p_codiceOrdine AND r.DASALDARE = 1 GROUP BY v.CODARTICOLO) t
+        ON t.CODARTICOLO = a.CODICE SET a.GIACENZA = a.GIACENZA + t.Q;
+    UPDATE CONFEZIONI f JOIN (SELECT v.CODARTICOLO, SUM(r.QTADASALDARE) AS Q FROM VOCIRICEVUTE r JOIN VOCIINORDINE v ON v.CODICE = r.CODVOCE
+                              WHERE v.CODORDINE = p_codiceOrdine AND r.DASALDARE = 1 GROUP BY v.CODARTICOLO) t
+        ON t.CODARTICOLO = f.CODICE SET f.CONFEZIONI = f.CONFEZIONI + t.Q;
+    UPDATE VOCIRICEVUTE r JOIN VOCIINORDINE v ON v.CODICE = r.CODVOCE
+        SET r.QUANTITAARRIVATA = r.QUANTITAARRIVATA + IF(r.DASALDARE = 1, r.QTADASALDARE, 0), r.DASALDARE = 0, r.QTADASALDARE = 0
     WHERE v.CODORDINE = p_codiceOrdine;
     UPDATE ORDINI SET STATO = 3, NUMERODDT = IFNULL(p_numeroDDT, NUMERODDT), DATADDT = IFNULL(p_dataDDT, DATADDT),
         DEPOSITO = IFNULL(p_deposito, DEPOSITO), DATAULTIMARICEZIONE = IFNULL(p_dataRicezione, NOW()), CODOPERATORE = p_codiceOperatore

@@ -115,7 +115,7 @@ Public Class OrdiniFornitoriTests
 
     ''' <summary>
     ''' A110 as A010 opens it: an order compiled for an external supplier, sent, received with one
-    ''' line short (what arrived goes into stock), settled, and then among the fulfilled.
+    ''' line short (what arrived goes into stock), settled (the rest goes into stock), and then among the fulfilled.
     ''' </summary>
     <Fact>
     Public Sub OrdineFornitore_CompilatoSpeditoRicevutoSaldato()
@@ -145,6 +145,9 @@ Public Class OrdiniFornitoriTests
             Campo(Of ComboBox)(s, "_cmbDeposito").Text = "1"
             Banco.Clic(a, "_bnSpostaOrdine")
             Assert.Equal(3, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
+            ' settled: the three B still due go into stock
+            g = Banco.Tabella("SELECT CODICE, GIACENZA FROM ARTICOLI WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "GA" & n, "GB" & n)
+            Assert.Equal({15.0, 9.0}, g.Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(1))))
             Campo(Of RadioButton)(a, "_rbEvasi").Checked = True
             Dim evasi = Campo(Of DataSet)(Campo(Of LIBOrdini.OrdiniEvasi)(a, "_ordiniEvasiControl"), "_ds").Tables("ORDINI_EVASI")
             Assert.Single(evasi.Select("CODORDINE = '" & cod & "'"))
