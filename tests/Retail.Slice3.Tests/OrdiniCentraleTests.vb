@@ -4,7 +4,8 @@ Imports Xunit
 
 ''' <summary>
 ''' A187 (A010 H04 in multi-company mode): an order received from the central company listed,
-''' an article scanned into it and its fulfilled quantity typed; an unknown barcode is refused.
+''' an article scanned into it and its fulfilled quantity typed (an unknown barcode is refused), then
+''' its DDT issued: the receipt behind it, stock down.
 ''' </summary>
 Public Class OrdiniCentraleTests
 
@@ -36,8 +37,20 @@ Public Class OrdiniCentraleTests
             Banco.Esegui(f, "EditingControl_KeyUP", griglia.EditingControl, New KeyEventArgs(Keys.D2))
             griglia.EndEdit()
             Assert.Equal({"Prodotto NON presente nell'anagrafica!"}, Banco.Messaggi)
+            ' the DDT of what was fulfilled: previewed, confirmed, its receipt registered
+            Dim pdf As String = Nothing
+            Banco.Dialoghi.Enqueue(Sub(v)
+                                       pdf = CType(v, ReportViewer).GetDiskFileName() & ".pdf"
+                                       v.Close()
+                                   End Sub)
+            Banco.Clic(f, "_bn_stampa_Evasi")
+            IO.File.Delete(pdf)
+            Assert.Equal("Vuoi Inserire il DDT visualizzato? ", Banco.Messaggi.Last())
         End Using
+        Dim ddt = Banco.Tabella("SELECT d.TIPO, s.TOTALE FROM SCONTRINI s JOIN DOCUMENTI_EMESSI d ON d.CODICE = s.CODDOCUMENTO WHERE s.CODCLIENTE = @p0", "CC" & n)
+        Assert.Equal({"DDT 4"}, ddt.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & CDbl(r(1))))
+        Assert.Equal(8.0, CDbl(Banco.Tabella("SELECT GIACENZA FROM ARTICOLI WHERE CODICE = @p0", "1CB" & n).Rows(0)(0)))
         Dim righe = Banco.Tabella("SELECT CODARTICOLO, QTA, QTAEVASA, QTAULTEVASIONE FROM DETTAGLIO_ORDINIRICEVUTI WHERE CODORDINE = @p0 ORDER BY CODARTICOLO", "R" & n)
-        Assert.Equal({"4/0/0", "0/2/2"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(1) & "/" & r(2) & "/" & r(3)))
+        Assert.Equal({"4/0/0", "0/2/0"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(1) & "/" & r(2) & "/" & r(3)))
     End Sub
 End Class
