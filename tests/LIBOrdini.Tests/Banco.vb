@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
@@ -197,6 +197,10 @@ Friend Module Banco
                                     If riga Is Nothing OrElse riga = "." Then Exit Do
                                     posta.AppendLine(riga)
                                 Loop
+                                ' recorded before the answer, so the sender's return finds it
+                                SyncLock Ricevuti
+                                    Ricevuti.Add(posta.ToString())
+                                End SyncLock
                                 w.WriteLine("250 accepted")
                             ElseIf cmd = "QUIT" Then
                                 w.WriteLine("221 bye")
@@ -205,9 +209,6 @@ Friend Module Banco
                                 w.WriteLine("250 ok")
                             End If
                         Loop
-                        SyncLock Ricevuti
-                            Ricevuti.Add(posta.ToString())
-                        End SyncLock
                     End Using
                 End While
             Catch ex As Exception

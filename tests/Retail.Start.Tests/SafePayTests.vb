@@ -134,7 +134,7 @@ Public Class SafePayTests
         End Try
         Assert.Equal("50:2,200:4;2000:1", Stato("cassa"))
         Assert.Equal("", Stato("inserito"))
-        Dim codice = CStr(Esegui("SELECT MAX(CODICE) FROM SCONTRINI"))
+        Dim codice = CStr(Esegui("SELECT CODICE FROM SCONTRINI ORDER BY DATA DESC, CODICE DESC LIMIT 1"))
         Assert.Equal("7.00 0CASSA012", CStr(Esegui("SELECT CONCAT(CAST(TOTALE AS DECIMAL(9,2)), ' ', CODPAGAMENTO) FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
     End Sub
 

@@ -140,7 +140,7 @@ Public MustInherit Class Banco
 
     ''' <summary>The receipt last closed: its code, total and the printer's journal.</summary>
     Protected Function UltimoScontrino() As String
-        Return CStr(Esegui("SELECT MAX(CODICE) FROM SCONTRINI"))
+        Return CStr(Esegui("SELECT CODICE FROM SCONTRINI ORDER BY DATA DESC, CODICE DESC LIMIT 1"))
     End Function
 
     Protected Function Ricevuta() As String

@@ -92,7 +92,7 @@ Public Class CassaTests
         End Using
 
         Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
-        Dim codice = CStr(Esegui("SELECT MAX(CODICE) FROM SCONTRINI"))
+        Dim codice = CStr(Esegui("SELECT CODICE FROM SCONTRINI ORDER BY DATA DESC, CODICE DESC LIMIT 1"))
         Assert.Equal(prima + 1, CLng(Esegui("SELECT COUNT(*) FROM SCONTRINI")))
         Assert.Equal(5D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
         Assert.Equal("0CONTANTI", CStr(Esegui("SELECT CODPAGAMENTO FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))

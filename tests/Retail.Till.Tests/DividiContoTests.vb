@@ -34,7 +34,7 @@ Public Class DividiContoTests
                 Assert.Equal("5000 1RAVIOLI", CStr(Esegui("SELECT GROUP_CONCAT(CONCAT(IDCONTO, ' ', DESCRIZIONE)) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p AND IDCONTO = 5000", "@p", p)))
                 Assert.Equal(1, Campo(Of DataTable)(cassa, "_tbScontrino").Rows.Count)
                 Digita(principale, "TOT")
-                Assert.Equal(7.5D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = (SELECT MAX(CODICE) FROM SCONTRINI)")))
+                Assert.Equal(7.5D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = (SELECT CODICE FROM SCONTRINI ORDER BY DATA DESC, CODICE DESC LIMIT 1)")))
                 ' the last row of the bill: the bill is empty, the split rows come back, split mode ends
                 ClicRiga(split)
                 Assert.False(split.Visible)

@@ -239,8 +239,8 @@ Public Class RegistratoriTests
             End Try
         End Using
         Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
-        Assert.Equal(12D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = (SELECT MAX(CODICE) FROM SCONTRINI)")))
-        Assert.Equal(2L, CLng(Esegui("SELECT COUNT(*) FROM RIGHESCONTRINI WHERE CODSCONTRINO = (SELECT MAX(CODICE) FROM SCONTRINI)")))
+        Assert.Equal(12D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = (SELECT CODICE FROM SCONTRINI ORDER BY DATA DESC, CODICE DESC LIMIT 1)")))
+        Assert.Equal(2L, CLng(Esegui("SELECT COUNT(*) FROM RIGHESCONTRINI WHERE CODSCONTRINO = (SELECT CODICE FROM SCONTRINI ORDER BY DATA DESC, CODICE DESC LIMIT 1)")))
     End Sub
 
     <Fact>
@@ -319,7 +319,7 @@ Public Class RegistratoriTests
             End Try
         End Using
         Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
-        Assert.Equal("RSSMRA80A01H501U", CStr(Esegui("SELECT CODICEFISCALE FROM SCONTRINI WHERE CODICE = (SELECT MAX(CODICE) FROM SCONTRINI)")))
+        Assert.Equal("RSSMRA80A01H501U", CStr(Esegui("SELECT CODICEFISCALE FROM SCONTRINI WHERE CODICE = (SELECT CODICE FROM SCONTRINI ORDER BY DATA DESC, CODICE DESC LIMIT 1)")))
         Assert.Contains("112;CODICE FISC: RSSMRA80A01H501U", testo)
         Assert.Matches("112;1 LASAGNE +8[.,]00;", testo)
         Assert.Matches("112;1 RAVIOLI +7[.,]50;", testo)
