@@ -7952,7 +7952,7 @@ BEGIN
 END
 GO
 -- ---- Z010 + A134: the issued documents of a type, company and period, to reprint one from its
--- PDF (A130 in search mode) ----
+-- PDF (A130 in search mode); A134's "Tutte" (all companies) sends an empty company ----
 CREATE PROCEDURE DOC_EMESSI_BY_AZIENDA_DATE(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
     IN p_dataFineRicerca DATETIME(3))
 BEGIN
@@ -7960,7 +7960,7 @@ BEGIN
            IFNULL((SELECT c.DENOMINAZIONE FROM SCONTRINI s JOIN CLIENTI c ON c.CODICE = s.CODCLIENTE WHERE s.CODDOCUMENTO = d.CODICE LIMIT 1),
                   IFNULL((SELECT c.DENOMINAZIONE FROM CLIENTI c WHERE c.CODICE = d.CODCLIENTE), '')) AS CLIENTE
       FROM DOCUMENTI_EMESSI d
-     WHERE d.TIPO = p_tipo AND d.ELIMINATO = 0 AND d.CODAZIENDA = TRIM(p_codazienda)
+     WHERE d.TIPO = p_tipo AND d.ELIMINATO = 0 AND (TRIM(IFNULL(p_codazienda, '')) = '' OR d.CODAZIENDA = TRIM(p_codazienda))
        AND DATE(d.DATA) BETWEEN DATE(p_dataInizioRicerca) AND DATE(p_dataFineRicerca)
      ORDER BY d.DATA DESC, d.NUMERO DESC;
 END

@@ -296,7 +296,7 @@ Partial Public Class A130_Documentistica
                     ' Both sides are trimmed and then compared exactly and case-sensitively, so
                     ' "15_x.PDF" does not match "15_x.pdf".
                     If curFileInDirectory.ToString.Trim.Equals(fileToFind.Trim) Then
-                        Diagnostics.Process.Start(FileCollection(i).ToString())
+                        GestioneFiles.ApriConProgrammaAssociato(FileCollection(i).ToString())
                         result = True
                     End If
                 Next

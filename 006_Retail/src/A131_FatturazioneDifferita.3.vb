@@ -422,7 +422,7 @@ Partial Public Class A131_FatturazioneDifferita
                         ' matching file is opened.
                         If NomeFileOttenuto.ToString.Trim.Equals(NomeFileDaCercare.Trim()) Then
                             'apre il file con il programma associato alla sua estensione
-                            Diagnostics.Process.Start(arrayNomiFile(i).ToString)
+                            GestioneFiles.ApriConProgrammaAssociato(arrayNomiFile(i).ToString)
                             trovato = True
                         End If
                         i = i + 1

@@ -153,4 +153,20 @@ Public Module GestioneFiles
 
     End Function
 
+    ''' <summary>
+    ''' Opens a file with the program associated with its type, as Process.Start does through the
+    ''' Windows shell. Under Mono on Linux the desktop's opener xdg-open is started with it (Mono
+    ''' 6.8's shell execute no longer hands a document to xdg-open: mono/mono#17204), the path's
+    ''' Windows separators turned into the system's.
+    ''' </summary>
+    Public Sub ApriConProgrammaAssociato(ByVal percorso As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Dim psi As New System.Diagnostics.ProcessStartInfo("xdg-open", """" & percorso.Replace("\"c, System.IO.Path.DirectorySeparatorChar) & """")
+            psi.UseShellExecute = False
+            System.Diagnostics.Process.Start(psi)
+        Else
+            System.Diagnostics.Process.Start(percorso)
+        End If
+    End Sub
+
 End Module

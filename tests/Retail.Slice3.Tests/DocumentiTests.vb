@@ -198,4 +198,59 @@ Public Class DocumentiTests
             Next
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Reprint (A130 in search mode): Z010 lists the DDTs of every company (A134's "Tutte") and the
+    ''' one clicked is opened from its stored PDF with the program associated with it (the
+    ''' desktop's opener, stubs/desktop, which records the file).
+    ''' </summary>
+    <Fact>
+    Public Sub Ristampa_TutteLeAziende_ApreIlPdfDelDdtScelto()
+        Banco.Prepara()
+        Dim n As Integer = CInt(Now.Ticks Mod 100000L) + 300000
+        For Each d In {New Object() {"RTA" & n, AppParameters.Azienda, n}, New Object() {"RTB" & n, "Z98", n + 1}}
+            Banco.Sql("INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, CODAZIENDA, NUMERO, DATA) VALUES (@p0, 'DDT', @p1, @p2, NOW())", d(0), d(1), d(2))
+        Next
+        Dim pdf As String = Path.GetFullPath(Path.Combine("..", "..", "Reports", "Effettivi", "DDT_EMESSI", (n + 1) & "_" & Today.ToString("ddMMyyyy") & ".pdf"))
+        File.WriteAllText(pdf, "%PDF-1.4")
+        Dim aperti As String = Path.GetTempFileName()
+        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", aperti)
+        Dim trovati As DataTable = Nothing
+        Try
+            Using f As New A130_Documentistica(Nothing, Nothing, 0, 0, False)
+                f.Show()
+                Banco.Clic(f, "_rbDDT")
+                Banco.Dialoghi.Enqueue(Sub(z) z.BeginInvoke(New Action(Sub()
+                                                                         Try
+                                                                             Banco.Dialoghi.Enqueue(AddressOf TutteLeAziende)
+                                                                             Banco.Clic(z, "_bnQuery")
+                                                                             Dim g = Campo(Of DataGrid)(z, "_gridData")
+                                                                             trovati = CType(g.DataSource, DataTable)
+                                                                             Dim r = g.GetCellBounds(trovati.Rows.IndexOf(trovati.Select("NUMERO = " & (n + 1))(0)), 0)
+                                                                             Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + r.Height \ 2, 0))
+                                                                         Finally
+                                                                             z.Close()
+                                                                         End Try
+                                                                     End Sub)))
+                Banco.Clic(f, "_bnRicerca")
+            End Using
+            Assert.Equal({n, n + 1}, trovati.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("NUMERO"))).Where(Function(x) x >= n AndAlso x <= n + 1).OrderBy(Function(x) x))
+            Dim inizio As Date = Now
+            While New FileInfo(aperti).Length = 0 AndAlso Now < inizio.AddSeconds(20)
+                Threading.Thread.Sleep(100)
+            End While
+            Assert.Equal({pdf}, File.ReadAllLines(aperti).Select(Function(l) Path.GetFullPath(l)))
+            Assert.Empty(Banco.Messaggi)
+        Finally
+            File.Delete(pdf)
+            File.Delete(aperti)
+        End Try
+    End Sub
+
+    ''' <summary>A134 over Z010: the user ticks "Tutte" (all companies) and confirms.</summary>
+    Private Shared Sub TutteLeAziende(ByVal d As Form)
+        If Not TypeOf d Is A134_DocumentisticaDatiRicerca Then Banco.Dialoghi.Enqueue(AddressOf TutteLeAziende) : Return
+        Banco.Clic(d, "_chkTutteAziende")
+        Banco.Clic(d, "_bnConfirm")
+    End Sub
 End Class
