@@ -446,10 +446,11 @@ Partial Public Class A131_FatturazioneDifferita
     Private Function OttieniNomeFile(ByVal percorso As String) As String
         Dim i As Integer = Len(percorso)
         Dim nome As String = ""
-        ' The scan goes backwards up to the last backslash. For example, X:\DDT\1_03012010.pdf
-        ' gives 1_03012010.pdf. A path with no backslash comes back whole, and an empty path gives
-        ' "".
-        While (i > 0 And Not (Mid(percorso, i, 1) = "\"))
+        ' The scan goes backwards up to the last backslash or the system's own separator (the one
+        ' Directory.GetFiles joins the folder and the name with). For example,
+        ' X:\DDT\1_03012010.pdf gives 1_03012010.pdf. A path with no separator comes back whole,
+        ' and an empty path gives "".
+        While (i > 0 And Not (Mid(percorso, i, 1) = "\" Or Mid(percorso, i, 1) = IO.Path.DirectorySeparatorChar))
             nome = Mid(percorso, i, 1) & nome
             i = i - 1
         End While

@@ -213,8 +213,7 @@ Public Class DocumentiTests
         Next
         Dim pdf As String = Path.GetFullPath(Path.Combine("..", "..", "Reports", "Effettivi", "DDT_EMESSI", (n + 1) & "_" & Today.ToString("ddMMyyyy") & ".pdf"))
         File.WriteAllText(pdf, "%PDF-1.4")
-        Dim aperti As String = Path.GetTempFileName()
-        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", aperti)
+        Dim aperti As String = RegistroAperture()
         Dim trovati As DataTable = Nothing
         Try
             Using f As New A130_Documentistica(Nothing, Nothing, 0, 0, False)
@@ -235,17 +234,29 @@ Public Class DocumentiTests
                 Banco.Clic(f, "_bnRicerca")
             End Using
             Assert.Equal({n, n + 1}, trovati.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("NUMERO"))).Where(Function(x) x >= n AndAlso x <= n + 1).OrderBy(Function(x) x))
-            Dim inizio As Date = Now
-            While New FileInfo(aperti).Length = 0 AndAlso Now < inizio.AddSeconds(20)
-                Threading.Thread.Sleep(100)
-            End While
-            Assert.Equal({pdf}, File.ReadAllLines(aperti).Select(Function(l) Path.GetFullPath(l)))
+            Assert.Equal({pdf}, FileAperti(aperti))
             Assert.Empty(Banco.Messaggi)
         Finally
             File.Delete(pdf)
             File.Delete(aperti)
         End Try
     End Sub
+
+    ''' <summary>A new record of the files the desktop's opener (stubs/desktop) is asked to open.</summary>
+    Friend Shared Function RegistroAperture() As String
+        Dim registro As String = Path.GetTempFileName()
+        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", registro)
+        Return registro
+    End Function
+
+    ''' <summary>The full paths the opener recorded, once it has recorded one (it runs apart).</summary>
+    Friend Shared Function FileAperti(ByVal registro As String) As String()
+        Dim inizio As Date = Now
+        While New FileInfo(registro).Length = 0 AndAlso Now < inizio.AddSeconds(20)
+            Threading.Thread.Sleep(100)
+        End While
+        Return File.ReadAllLines(registro).Select(Function(l) Path.GetFullPath(l)).ToArray()
+    End Function
 
     ''' <summary>A134 over Z010: the user ticks "Tutte" (all companies) and confirms.</summary>
     Private Shared Sub TutteLeAziende(ByVal d As Form)

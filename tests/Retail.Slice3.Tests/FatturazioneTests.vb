@@ -38,7 +38,21 @@ Public Class FatturazioneTests
         Dim cliente As String = ClienteConDueDdt(ddt)
         Using f As A131_FatturazioneDifferita = Differita(cliente)
             Banco.Clic(f, "_bnQuery")
-            Assert.Equal(2, CType(Campo(Of DataGrid)(f, "_gridDdt").DataSource, DataTable).Rows.Count)
+            Dim righe = CType(Campo(Of DataGrid)(f, "_gridDdt").DataSource, DataTable)
+            Assert.Equal(2, righe.Rows.Count)
+            ' a DDT clicked in the list is opened from its stored PDF
+            Dim ddtPdf As String = Path.GetFullPath(Path.Combine("..", "..", "Reports", "Effettivi", "DDT_EMESSI", "901_" & Today.ToString("ddMMyyyy") & ".pdf"))
+            File.WriteAllText(ddtPdf, "%PDF-1.4")
+            Dim aperti As String = DocumentiTests.RegistroAperture()
+            Try
+                Dim g = Campo(Of DataGrid)(f, "_gridDdt")
+                Dim r = g.GetCellBounds(righe.Rows.IndexOf(righe.Select("NUMERO = 901")(0)), 0)
+                Banco.Esegui(f, "_gridDdt_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + r.Height \ 2, 0))
+                Assert.Equal({ddtPdf}, DocumentiTests.FileAperti(aperti))
+            Finally
+                File.Delete(ddtPdf)
+                File.Delete(aperti)
+            End Try
             Campo(Of RadioButton)(f, "_rbSemplificata").Checked = True
             Banco.Clic(f, "_bnRegistra")
         End Using
