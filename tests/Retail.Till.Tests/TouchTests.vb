@@ -357,6 +357,55 @@ Public Class TouchTests
     End Sub
 
     <Fact>
+    Public Sub Menu_ConfigurazionePortate_ArticoliSceltiNellaRicercaGrafica()
+        Prepara()
+        Dim p = AppParameters.Postazione
+        Dim az = AppParameters.Azienda.ToUpper
+        Esegui("DELETE FROM PORTATE_CONFIGURAZIONI")
+        Esegui("DELETE FROM PORTATE")
+        Articolo("TCH0000000000009", "LASAGNE TCH", 8D)
+        Articolo("TCH0000000000010", "RAVIOLI TCH", 7D)
+        Esegui("INSERT INTO PORTATE (ID, KAZI, DENOMINAZIONE, ORDINE, CREATEDON, LASTMODIFIED) VALUES ('TCHP1', @a, 'PRIMI TCH', 1, NOW(), NOW()), ('TCHP2', @a, 'SECONDI TCH', 2, NOW(), NOW())", "@a", az)
+        ' the first course is named as a touch group of the station: X011 shows that group's buttons
+        Esegui("DELETE FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p", "@p", p)
+        Esegui("DELETE FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p", "@p", p)
+        Esegui("INSERT INTO TOUCH_GRUPPI VALUES (@k, @a, @p, 4, 'PRIMI TCH', 0)", "@k", AppParameters.Radice.ToUpper, "@a", az, "@p", p)
+        Esegui("INSERT INTO TOUCH_PULSANTI (KCLI, KAZI, CODPOSTAZIONE, NUMGRUPPO, X, Y, CODICE, TESTO) VALUES (@k, @a, @p, 4, 1, 1, 'TCH0000000000009', 'LASAGNE')", "@k", AppParameters.Radice.ToUpper, "@a", az, "@p", p)
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Dim impostazioni = File.ReadAllBytes(_VG_fileConfigurazione)
+            Dim elenco As String = ""
+            Try
+                _guida("B026_MenuAnagrafica") =
+                    Sub(f)
+                        Clic(f, "_btnConfigurazionePortate")
+                        Campo(Of RadioButton)(f, "_rdbStatico").Checked = True
+                        Dim portate = Campo(Of ListBox)(f, "_lsbPortate2")
+                        ' the course's touch group: its article found and confirmed; picked twice, it stays once
+                        _guida("X011_RicercaGeneralizzataGrafica") = Sub(r) Cerca(r, "LASAGNE")
+                        For i = 1 To 2
+                            portate.SelectedIndex = 0
+                            Clic(f, "_btnAggiungiArticolo")
+                        Next
+                        ' a course with no touch group: every article, one found by its name and confirmed with Enter
+                        _guida("X011_RicercaGeneralizzataGrafica") = Sub(r) Cerca(r, "RAVIOLI TCH")
+                        portate.SelectedIndex = 1
+                        Clic(f, "_btnAggiungiArticolo")
+                        elenco = String.Join(",", Campo(Of ListBox)(f, "_lsbArticoli").Items.Cast(Of String)())
+                        Clic(f, "_btnChiudi")
+                    End Sub
+                ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
+                Assert.Equal("RAVIOLI TCH", elenco)
+                Assert.Equal("TCHP1 TCH0000000000009|TCHP2 TCH0000000000010", CStr(Esegui("SELECT GROUP_CONCAT(IDPORTATA, ' ', CODARTICOLO ORDER BY IDPORTATA SEPARATOR '|') FROM PORTATE_CONFIGURAZIONI WHERE MODE = 0 AND ELIMINATO = 0")))
+                Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+            Finally
+                principale.Dispose()
+                File.WriteAllBytes(_VG_fileConfigurazione, impostazioni)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Varianti_PiuUnaVarianteEUnaNuova_RigaDelloScontrinoConDescrizioneEPrezzo()
         Prepara()
         Dim p = AppParameters.Postazione
