@@ -397,8 +397,20 @@ Public Class TouchTests
                 ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
                 Assert.Equal("RAVIOLI TCH", elenco)
                 Assert.Equal("TCHP1 TCH0000000000009|TCHP2 TCH0000000000010", CStr(Esegui("SELECT GROUP_CONCAT(IDPORTATA, ' ', CODARTICOLO ORDER BY IDPORTATA SEPARATOR '|') FROM PORTATE_CONFIGURAZIONI WHERE MODE = 0 AND ELIMINATO = 0")))
+                ' a fixed menu of the two courses, chosen by X11's search: the configured articles on the bill at their price
+                Esegui("DELETE FROM MENU_COMPONENTI WHERE IDMENU = 'TCHM1'")
+                Esegui("DELETE FROM MENU WHERE ID = 'TCHM1'")
+                Esegui("INSERT INTO MENU (ID, KAZI, DENOMINAZIONE, PREZZOVENDITA, FROMDATE, TODATE, CREATEDON, LASTMODIFIED) VALUES ('TCHM1', @a, 'MENU FISSO TCH', 15, NOW(), NOW(), NOW(), NOW())", "@a", az)
+                Esegui("INSERT INTO MENU_COMPONENTI (ID, KAZI, IDMENU, QTA, IDPORTATA, CREATEDON, LASTMODIFIED) VALUES ('TCHM1', @a, 'TCHM1', 1, 'TCHP1', NOW(), NOW()), ('TCHM2', @a, 'TCHM1', 2, 'TCHP2', NOW(), NOW())", "@a", az)
+                _VG_MENU_CodiceArticolo = "TCH0000000000009"
+                _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "FISSO TCH")
+                Dim x11 = Campo(Of Control)(principale, "_pbp_X11")
+                GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(x11, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                Clic(x11)
+                Assert.Equal("1LASAGNE TCH 1 8|2RAVIOLI TCH 2 7", CStr(Esegui("SELECT GROUP_CONCAT(DESCRIZIONE, ' ', CAST(QUANTITA AS SIGNED), ' ', CAST(PREZZOUNITARIO AS DOUBLE) ORDER BY DESCRIZIONE SEPARATOR '|') FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", p)))
                 Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
             Finally
+                _VG_MENU_CodiceArticolo = ""
                 principale.Dispose()
                 File.WriteAllBytes(_VG_fileConfigurazione, impostazioni)
             End Try
