@@ -173,6 +173,9 @@ Public Class TouchTests
                                                         End Sub
                 Clic(pannello.Controls(0))
                 Assert.Equal("CAPPUCCIO", CStr(Esegui("SELECT TESTO FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p AND NUMGRUPPO = 3 AND X = 2 AND Y = 1", "@p", p)))
+                _guida("A015_Touch_GestionePulsante") = Sub(f) Clic(f, "_bnElimina")
+                Clic(pannello.Controls(0))
+                Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p", "@p", p)))
                 _guida("A014_Touch_GestioneGruppo") = Sub(f)
                                                           Campo(Of TextBox)(f, "_txtDescrizione").Text = "CAFFETTERIA"
                                                           Clic(f, "_bnInserisce")
@@ -182,7 +185,7 @@ Public Class TouchTests
                 _guida("A014_Touch_GestioneGruppo") = Sub(f) Clic(f, "_bnElimina")
                 ClicLungo(Campo(Of Control)(touch, "_GRUPPO03"))
                 Assert.Equal(0L, CLng(Esegui("SELECT (SELECT COUNT(*) FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p) + (SELECT COUNT(*) FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p)", "@p", p)))
-                Assert.Equal(3, _messaggi.Count)
+                Assert.Equal(4, _messaggi.Count)
             Finally
                 principale.Dispose()
             End Try
@@ -440,6 +443,9 @@ Public Class TouchTests
                         Dim griglia = Campo(Of DataGridView)(f, "_dgvVarianti")
                         Dim n = griglia.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Column5").Value).Trim = "VARTCH0000000001").Index
                         f.GetType().GetMethod("_dgvVarianti_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {griglia, New DataGridViewCellEventArgs(1, n)})
+                        ' DECAFFEINATO with "-" (column 0): its negative price change
+                        n = griglia.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Column5").Value).Trim = "VARTCH0000000002").Index
+                        f.GetType().GetMethod("_dgvVarianti_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {griglia, New DataGridViewCellEventArgs(0, n)})
                         Campo(Of TextBox)(f, "_txtInsertOnFly").Text = "TIEPIDO"
                         Tasto(Campo(Of TextBox)(f, "_txtInsertOnFly"), Keys.Return)
                         Clic(f, "_bnAnnulla")
@@ -449,7 +455,7 @@ Public Class TouchTests
                 End Using
                 Dim nuova = CStr(Esegui("SELECT v.CODVARIANTE FROM VARIANTI v JOIN VARIANTI_ARTICOLI va ON va.CODVARIANTE = v.CODVARIANTE WHERE v.DENOMINAZIONE = 'TIEPIDO' AND va.CODARTICOLO = 'TCH0000000000005'"))
                 Dim riga = CStr(Esegui("SELECT CONCAT(DESCRIZIONE, '|', CAST(PREZZOUNITARIO AS DOUBLE)) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", p))
-                Assert.Equal("CAFFE§VARTCH0000000001+100050§" & nuova.PadRight(16) & "+100000|1.5", riga)
+                Assert.Equal("CAFFE§VARTCH0000000001+100050§VARTCH0000000002-100010§" & nuova.PadRight(16) & "+100000|1.4", riga)
                 Assert.Empty(_messaggi)
             Finally
                 principale.Dispose()
