@@ -301,6 +301,7 @@ Public Class TouchTests
             Dim principale = Avvia(timer)
             ' B026 writes its configuration mode into the settings file: the shipped one is put back
             Dim impostazioni = File.ReadAllBytes(_VG_fileConfigurazione)
+            Dim giu As String = "", anteprima As String = ""
             Try
                 _guida("B026_MenuAnagrafica") =
                     Sub(f)
@@ -313,6 +314,10 @@ Public Class TouchTests
                         Next
                         Campo(Of ListBox)(f, "_lsbPortate").SelectedIndex = 1
                         Clic(f, "_btnUP")
+                        ' down and up again, the order read between
+                        Clic(f, "_btnDOWN")
+                        giu = CStr(Esegui("SELECT GROUP_CONCAT(DENOMINAZIONE ORDER BY ORDINE SEPARATOR ' ') FROM PORTATE"))
+                        Clic(f, "_btnUP")
                         ' a menu of 12 euro with one course picked in the search
                         _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRIMI")
                         Clic(f, "_btnAggiungiPortataMenu")
@@ -323,6 +328,7 @@ Public Class TouchTests
                     End Sub
                 ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
                 Assert.Equal({"Inserire una DENOMINAZIONE valida per il fornitore"}, _messaggi)
+                Assert.Equal("PRIMI PIATTI ANTIPASTI", giu)
                 Assert.Equal("ANTIPASTI 1 PRIMI PIATTI 2", CStr(Esegui("SELECT GROUP_CONCAT(DENOMINAZIONE, ' ', ORDINE ORDER BY ORDINE SEPARATOR ' ') FROM PORTATE")))
                 Dim menu = CStr(Esegui("SELECT ID FROM MENU WHERE DENOMINAZIONE = 'MENU PRANZO' AND PREZZOVENDITA = 12"))
                 Assert.Equal("PRIMI PIATTI 1", CStr(Esegui("SELECT CONCAT(p.DENOMINAZIONE, ' ', c.QTA) FROM MENU_COMPONENTI c JOIN PORTATE p ON p.ID = c.IDPORTATA WHERE c.IDMENU = @m", "@m", menu)))
@@ -338,7 +344,7 @@ Public Class TouchTests
                     Sub(f)
                         _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRANZO")
                         Clic(f, "_btnRicercaMenu")
-                        Assert.Equal("MENU PRANZO", Campo(Of TextBox)(f, "_txtMenu").Text)
+                        anteprima = Campo(Of TextBox)(f, "_txtMenu").Text & "|" & Campo(Of RichTextBox)(f, "_rtbAnteprima").Text.Replace(vbLf, " ").Trim
                         ' the print dialog (Mono's DialogForm), confirmed
                         _guida("DialogForm") = Sub(d) CType(d.AcceptButton, Button).PerformClick()
                         Clic(f, "_btnMenuStampa")
@@ -347,6 +353,7 @@ Public Class TouchTests
                         Clic(f, "_btnChiudi")
                     End Sub
                 ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
+                Assert.Equal("MENU PRANZO|MENU PRANZO PRIMI PIATTI", anteprima)
                 Dim dopo = Directory.GetFiles(spool, "*.ps", SearchOption.AllDirectories).Length
                 stampante.Delete(True)
                 Assert.Equal(prima + 1, dopo)
