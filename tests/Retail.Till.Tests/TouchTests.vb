@@ -173,6 +173,9 @@ Public Class TouchTests
                                                         End Sub
                 Clic(pannello.Controls(0))
                 Assert.Equal("CAPPUCCIO", CStr(Esegui("SELECT TESTO FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p AND NUMGRUPPO = 3 AND X = 2 AND Y = 1", "@p", p)))
+                _guida("A015_Touch_GestionePulsante") = Sub(f) Clic(f, "_bnElimina")
+                Clic(pannello.Controls(0))
+                Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p", "@p", p)))
                 _guida("A014_Touch_GestioneGruppo") = Sub(f)
                                                           Campo(Of TextBox)(f, "_txtDescrizione").Text = "CAFFETTERIA"
                                                           Clic(f, "_bnInserisce")
@@ -182,7 +185,7 @@ Public Class TouchTests
                 _guida("A014_Touch_GestioneGruppo") = Sub(f) Clic(f, "_bnElimina")
                 ClicLungo(Campo(Of Control)(touch, "_GRUPPO03"))
                 Assert.Equal(0L, CLng(Esegui("SELECT (SELECT COUNT(*) FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p) + (SELECT COUNT(*) FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p)", "@p", p)))
-                Assert.Equal(3, _messaggi.Count)
+                Assert.Equal(4, _messaggi.Count)
             Finally
                 principale.Dispose()
             End Try
@@ -298,6 +301,7 @@ Public Class TouchTests
             Dim principale = Avvia(timer)
             ' B026 writes its configuration mode into the settings file: the shipped one is put back
             Dim impostazioni = File.ReadAllBytes(_VG_fileConfigurazione)
+            Dim giu As String = "", anteprima As String = ""
             Try
                 _guida("B026_MenuAnagrafica") =
                     Sub(f)
@@ -310,6 +314,10 @@ Public Class TouchTests
                         Next
                         Campo(Of ListBox)(f, "_lsbPortate").SelectedIndex = 1
                         Clic(f, "_btnUP")
+                        ' down and up again, the order read between
+                        Clic(f, "_btnDOWN")
+                        giu = CStr(Esegui("SELECT GROUP_CONCAT(DENOMINAZIONE ORDER BY ORDINE SEPARATOR ' ') FROM PORTATE"))
+                        Clic(f, "_btnUP")
                         ' a menu of 12 euro with one course picked in the search
                         _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRIMI")
                         Clic(f, "_btnAggiungiPortataMenu")
@@ -320,6 +328,7 @@ Public Class TouchTests
                     End Sub
                 ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
                 Assert.Equal({"Inserire una DENOMINAZIONE valida per il fornitore"}, _messaggi)
+                Assert.Equal("PRIMI PIATTI ANTIPASTI", giu)
                 Assert.Equal("ANTIPASTI 1 PRIMI PIATTI 2", CStr(Esegui("SELECT GROUP_CONCAT(DENOMINAZIONE, ' ', ORDINE ORDER BY ORDINE SEPARATOR ' ') FROM PORTATE")))
                 Dim menu = CStr(Esegui("SELECT ID FROM MENU WHERE DENOMINAZIONE = 'MENU PRANZO' AND PREZZOVENDITA = 12"))
                 Assert.Equal("PRIMI PIATTI 1", CStr(Esegui("SELECT CONCAT(p.DENOMINAZIONE, ' ', c.QTA) FROM MENU_COMPONENTI c JOIN PORTATE p ON p.ID = c.IDPORTATA WHERE c.IDMENU = @m", "@m", menu)))
@@ -335,7 +344,7 @@ Public Class TouchTests
                     Sub(f)
                         _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRANZO")
                         Clic(f, "_btnRicercaMenu")
-                        Assert.Equal("MENU PRANZO", Campo(Of TextBox)(f, "_txtMenu").Text)
+                        anteprima = Campo(Of TextBox)(f, "_txtMenu").Text & "|" & Campo(Of RichTextBox)(f, "_rtbAnteprima").Text.Replace(vbLf, " ").Trim
                         ' the print dialog (Mono's DialogForm), confirmed
                         _guida("DialogForm") = Sub(d) CType(d.AcceptButton, Button).PerformClick()
                         Clic(f, "_btnMenuStampa")
@@ -344,12 +353,74 @@ Public Class TouchTests
                         Clic(f, "_btnChiudi")
                     End Sub
                 ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
+                Assert.Equal("MENU PRANZO|MENU PRANZO PRIMI PIATTI", anteprima)
                 Dim dopo = Directory.GetFiles(spool, "*.ps", SearchOption.AllDirectories).Length
                 stampante.Delete(True)
                 Assert.Equal(prima + 1, dopo)
                 Assert.Equal("15 1", CStr(Esegui("SELECT CONCAT(CAST(m.PREZZOVENDITA AS SIGNED), ' ', COUNT(c.ID)) FROM MENU m JOIN MENU_COMPONENTI c ON c.IDMENU = m.ID AND c.ELIMINATO = 0 WHERE m.ID = @m GROUP BY m.ID", "@m", menu)))
                 Assert.True(1 = _messaggi.Count, String.Join(" | ", _messaggi))
             Finally
+                principale.Dispose()
+                File.WriteAllBytes(_VG_fileConfigurazione, impostazioni)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Menu_ConfigurazionePortate_ArticoliSceltiNellaRicercaGrafica()
+        Prepara()
+        Dim p = AppParameters.Postazione
+        Dim az = AppParameters.Azienda.ToUpper
+        Esegui("DELETE FROM PORTATE_CONFIGURAZIONI")
+        Esegui("DELETE FROM PORTATE")
+        Articolo("TCH0000000000009", "LASAGNE TCH", 8D)
+        Articolo("TCH0000000000010", "RAVIOLI TCH", 7D)
+        Esegui("INSERT INTO PORTATE (ID, KAZI, DENOMINAZIONE, ORDINE, CREATEDON, LASTMODIFIED) VALUES ('TCHP1', @a, 'PRIMI TCH', 1, NOW(), NOW()), ('TCHP2', @a, 'SECONDI TCH', 2, NOW(), NOW())", "@a", az)
+        ' the first course is named as a touch group of the station: X011 shows that group's buttons
+        Esegui("DELETE FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p", "@p", p)
+        Esegui("DELETE FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p", "@p", p)
+        Esegui("INSERT INTO TOUCH_GRUPPI VALUES (@k, @a, @p, 4, 'PRIMI TCH', 0)", "@k", AppParameters.Radice.ToUpper, "@a", az, "@p", p)
+        Esegui("INSERT INTO TOUCH_PULSANTI (KCLI, KAZI, CODPOSTAZIONE, NUMGRUPPO, X, Y, CODICE, TESTO) VALUES (@k, @a, @p, 4, 1, 1, 'TCH0000000000009', 'LASAGNE')", "@k", AppParameters.Radice.ToUpper, "@a", az, "@p", p)
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Dim impostazioni = File.ReadAllBytes(_VG_fileConfigurazione)
+            Dim elenco As String = ""
+            Try
+                _guida("B026_MenuAnagrafica") =
+                    Sub(f)
+                        Clic(f, "_btnConfigurazionePortate")
+                        Campo(Of RadioButton)(f, "_rdbStatico").Checked = True
+                        Dim portate = Campo(Of ListBox)(f, "_lsbPortate2")
+                        ' the course's touch group: its article found and confirmed; picked twice, it stays once
+                        _guida("X011_RicercaGeneralizzataGrafica") = Sub(r) Cerca(r, "LASAGNE")
+                        For i = 1 To 2
+                            portate.SelectedIndex = 0
+                            Clic(f, "_btnAggiungiArticolo")
+                        Next
+                        ' a course with no touch group: every article, one found by its name and confirmed with Enter
+                        _guida("X011_RicercaGeneralizzataGrafica") = Sub(r) Cerca(r, "RAVIOLI TCH")
+                        portate.SelectedIndex = 1
+                        Clic(f, "_btnAggiungiArticolo")
+                        elenco = String.Join(",", Campo(Of ListBox)(f, "_lsbArticoli").Items.Cast(Of String)())
+                        Clic(f, "_btnChiudi")
+                    End Sub
+                ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
+                Assert.Equal("RAVIOLI TCH", elenco)
+                Assert.Equal("TCHP1 TCH0000000000009|TCHP2 TCH0000000000010", CStr(Esegui("SELECT GROUP_CONCAT(IDPORTATA, ' ', CODARTICOLO ORDER BY IDPORTATA SEPARATOR '|') FROM PORTATE_CONFIGURAZIONI WHERE MODE = 0 AND ELIMINATO = 0")))
+                ' a fixed menu of the two courses, chosen by X11's search: the configured articles on the bill at their price
+                Esegui("DELETE FROM MENU_COMPONENTI WHERE IDMENU = 'TCHM1'")
+                Esegui("DELETE FROM MENU WHERE ID = 'TCHM1'")
+                Esegui("INSERT INTO MENU (ID, KAZI, DENOMINAZIONE, PREZZOVENDITA, FROMDATE, TODATE, CREATEDON, LASTMODIFIED) VALUES ('TCHM1', @a, 'MENU FISSO TCH', 15, NOW(), NOW(), NOW(), NOW())", "@a", az)
+                Esegui("INSERT INTO MENU_COMPONENTI (ID, KAZI, IDMENU, QTA, IDPORTATA, CREATEDON, LASTMODIFIED) VALUES ('TCHM1', @a, 'TCHM1', 1, 'TCHP1', NOW(), NOW()), ('TCHM2', @a, 'TCHM1', 2, 'TCHP2', NOW(), NOW())", "@a", az)
+                _VG_MENU_CodiceArticolo = "TCH0000000000009"
+                _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "FISSO TCH")
+                Dim x11 = Campo(Of Control)(principale, "_pbp_X11")
+                GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(x11, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                Clic(x11)
+                Assert.Equal("1LASAGNE TCH 1 8|2RAVIOLI TCH 2 7", CStr(Esegui("SELECT GROUP_CONCAT(DESCRIZIONE, ' ', CAST(QUANTITA AS SIGNED), ' ', CAST(PREZZOUNITARIO AS DOUBLE) ORDER BY DESCRIZIONE SEPARATOR '|') FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", p)))
+                Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+            Finally
+                _VG_MENU_CodiceArticolo = ""
                 principale.Dispose()
                 File.WriteAllBytes(_VG_fileConfigurazione, impostazioni)
             End Try
@@ -379,6 +450,9 @@ Public Class TouchTests
                         Dim griglia = Campo(Of DataGridView)(f, "_dgvVarianti")
                         Dim n = griglia.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Column5").Value).Trim = "VARTCH0000000001").Index
                         f.GetType().GetMethod("_dgvVarianti_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {griglia, New DataGridViewCellEventArgs(1, n)})
+                        ' DECAFFEINATO with "-" (column 0): its negative price change
+                        n = griglia.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Column5").Value).Trim = "VARTCH0000000002").Index
+                        f.GetType().GetMethod("_dgvVarianti_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {griglia, New DataGridViewCellEventArgs(0, n)})
                         Campo(Of TextBox)(f, "_txtInsertOnFly").Text = "TIEPIDO"
                         Tasto(Campo(Of TextBox)(f, "_txtInsertOnFly"), Keys.Return)
                         Clic(f, "_bnAnnulla")
@@ -388,7 +462,7 @@ Public Class TouchTests
                 End Using
                 Dim nuova = CStr(Esegui("SELECT v.CODVARIANTE FROM VARIANTI v JOIN VARIANTI_ARTICOLI va ON va.CODVARIANTE = v.CODVARIANTE WHERE v.DENOMINAZIONE = 'TIEPIDO' AND va.CODARTICOLO = 'TCH0000000000005'"))
                 Dim riga = CStr(Esegui("SELECT CONCAT(DESCRIZIONE, '|', CAST(PREZZOUNITARIO AS DOUBLE)) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", p))
-                Assert.Equal("CAFFE§VARTCH0000000001+100050§" & nuova.PadRight(16) & "+100000|1.5", riga)
+                Assert.Equal("CAFFE§VARTCH0000000001+100050§VARTCH0000000002-100010§" & nuova.PadRight(16) & "+100000|1.4", riga)
                 Assert.Empty(_messaggi)
             Finally
                 principale.Dispose()
