@@ -103,26 +103,46 @@ Public Class DocumentiTests
             Assert.Equal(CLng(numero) + 1, CLng(Campo(Of TextBox)(g, "_txtNumeroDoc").Text))
         End Using
     End Sub
-    ''' <summary>Invoice and fiscal receipt of the same kind of bill: each its own numbering, rows and folder.</summary>
+    ''' <summary>
+    ''' Each other document of the same kind of bill (invoice, immediate and A4; fiscal receipt,
+    ''' plain and A4; with the tobacco module, U88 licence form and value cards): its numbering,
+    ''' template, folder and rows.
+    ''' </summary>
     <Fact>
-    Public Sub FatturaERicevuta_RegistranoEStampanoIlConto()
+    Public Sub AltriDocumenti_RegistranoEStampanoIlConto()
         Banco.Prepara()
         ChiudiAnteprime()
-        For Each doc In {New String() {"_rbFattura", "FATTURA", "FATTURE_EMESSE", "SP_GET_FATTURA_EMESSA"}, New String() {"_rbRicevuta", "RICEVUTA", "RICEVUTE_FISCALI", "SP_GET_RICEVUTA_FISCALE"}}
-            Dim cliente As String = Nothing
-            Dim conto As Long = ContoConDueRighe(cliente)
-            Dim f As A130_Documentistica = Documentistica(cliente, conto)
-            Banco.Clic(f, doc(0))
-            Dim numero As String = Campo(Of TextBox)(f, "_txtNumeroDoc").Text
-            Banco.Clic(f, "_bnRegistra")
-            Assert.True(f.IsMakeDocument, doc(1) & ": " & String.Join(" | ", Banco.Messaggi))
-            Assert.Equal(doc(1), CStr(Valore("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0 AND NUMERO = @p1", f.CodDocumento, CInt(numero))))
-            Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", doc(2), numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")
-            Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
-            File.Delete(pdf)
-            Assert.Contains(doc(3) & " \(2 rows\)", testo)
-            Assert.Contains("Caffe in grani | 2 | PZ | 5.5 | 0 | 11 | 22", testo)
-        Next
+        Dim riga As String = "Caffe in grani | 2 | PZ | 5.5 | 0 | 11 | 22"
+        Dim moduli = GetType(GUARDIAN).GetField("_Moduli", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+        Dim prima = CLng(moduli.GetValue(Nothing))
+        moduli.SetValue(Nothing, prima Or 1L)
+        Try
+            For Each doc In {New String() {"_rbFattura", "FATTURA", "FATTURE_EMESSE", "Report: FATTURE_EMESSE)", "SP_GET_FATTURA_EMESSA \(2 rows\)", riga},
+                             New String() {"_rbFattImmediata", "FATTURA", "FATTURE_EMESSE", "TipoDocumento = FATTURA IMMEDIATA", "SP_GET_FATTURA_EMESSA \(2 rows\)", riga},
+                             New String() {"_rbFattA42", "FATTURA", "FATTURE_EMESSE", "Report: FATTURE_EMESSE_A4_doppie", "TotaleDocumento = 14.60", riga},
+                             New String() {"_rbRicevuta", "RICEVUTA", "RICEVUTE_FISCALI", "Report: RICEVUTE_FISCALI)", "SP_GET_RICEVUTA_FISCALE \(2 rows\)", riga},
+                             New String() {"_rbRica42", "RICEVUTA", "RICEVUTE_FISCALI", "Report: RICEVUTE_FISCALI_A4_doppie", "SP_GET_RICEVUTA_FISCALE \(2 rows\)", riga},
+                             New String() {"_rbPatentino", "U88", "U88_PATENTINO", "totaleImportoLordo = 14.60", "SP_GET_U88_PATENTINO \(1 rows\)", "Caffe in grani | 0 | 11 | Brioche | 0 | 3.6"},
+                             New String() {"_rbCarteValori", "CARTEVALORI", "CARTE_VALORI_EMESSE", "acquirente = Bar Centrale", "SP_GET_CARTA_VALORI_EMESSA \(2 rows\)", "3 | Brioche | 1.2 | 3.6"}}
+                Dim cliente As String = Nothing
+                Dim conto As Long = ContoConDueRighe(cliente)
+                Dim f As A130_Documentistica = Documentistica(cliente, conto)
+                Assert.True(Campo(Of RadioButton)(f, doc(0)).Enabled, doc(0))
+                Banco.Clic(f, doc(0))
+                Dim numero As String = Campo(Of TextBox)(f, "_txtNumeroDoc").Text
+                Banco.Clic(f, "_bnRegistra")
+                Assert.True(f.IsMakeDocument, doc(0) & ": " & String.Join(" | ", Banco.Messaggi))
+                Assert.Equal(doc(1), CStr(Valore("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0 AND NUMERO = @p1", f.CodDocumento, CInt(numero))))
+                Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", doc(2), numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")
+                Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+                File.Delete(pdf)
+                For Each atteso In doc.Skip(3)
+                    Assert.Contains(atteso, testo)
+                Next
+            Next
+        Finally
+            moduli.SetValue(Nothing, prima)
+        End Try
     End Sub
 
     <Fact>
