@@ -70,6 +70,26 @@ Public Class FatturazioneTests
         Assert.Contains("| 24.40 | 22", testo)
     End Sub
 
+    ''' <summary>The detailed deferred invoice prints one line per DDT line, with its DDT named.</summary>
+    <Fact>
+    Public Sub FatturaDifferitaDettagliata_UnaRigaPerOgniDdt()
+        Banco.Prepara()
+        DocumentiTests.ChiudiAnteprime()
+        Dim ddt() As String = Nothing
+        Using f As A131_FatturazioneDifferita = Differita(ClienteConDueDdt(ddt))
+            Campo(Of RadioButton)(f, "_rbDettagliata").Checked = True
+            Banco.Clic(f, "_bnQuery")
+            Banco.Clic(f, "_bnRegistra")
+        End Using
+        Dim numero As Integer = CInt(DocumentiTests.Valore("SELECT D.NUMERO FROM DOCUMENTI_EMESSI D JOIN DOCUMENTI_EMESSI B ON B.CODFATTURA = D.CODICE WHERE B.CODICE = @p0", ddt(1)))
+        Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "FATTURE_DIFFERITE_DETTAGLIATE", numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")
+        Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+        File.Delete(pdf)
+        Assert.Contains("RPT_FATTURADETTAGLIATA \(2 rows\)", testo)
+        Assert.Contains("| Acqua minerale | 10.0000 | PZ | 1.22 | 0.00 | 12.20 | 22 | DDT n. 901 del " & Today.ToString("dd/MM/yyyy"), testo)
+        Assert.Contains("TotaleDocumento = 24.40", testo)
+    End Sub
+
     <Fact>
     Public Sub FatturaDifferitaSenzaCliente_NonRegistraNiente()
         Banco.Prepara()
@@ -152,27 +172,31 @@ Public Class FatturazioneTests
         File.Delete(pdf)
     End Sub
 
-    ''' <summary>A customer's partial sales certificates of the period become one issued certificate (detailed print).</summary>
+    ''' <summary>A customer's partial sales certificates of the period become one issued certificate (detailed and simplified print).</summary>
     <Fact>
     Public Sub AttestatoDiVendita_RaccoglieGliAttestatiParziali()
         Banco.Prepara()
         DocumentiTests.ChiudiAnteprime()
-        Dim parziali() As String = Nothing
-        Dim cliente As String = ClienteConDueDdt(parziali, "ATTESTATO")
-        Using f As A131_FatturazioneDifferita = Differita(cliente)
-            Campo(Of RadioButton)(f, "_rbAttestati").Checked = True
-            Banco.Clic(f, "_bnQuery")
-            Assert.Equal(2, CType(Campo(Of DataGrid)(f, "_gridDdt").DataSource, DataTable).Rows.Count)
-            Banco.Clic(f, "_bnRegistra")
-        End Using
-        Dim emesso As String = CStr(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", parziali(1)))
-        Assert.Equal("ATTESTATO_EMESSO", CStr(DocumentiTests.Valore("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", emesso)))
-        Dim numero As Integer = CInt(DocumentiTests.Valore("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", emesso))
-        Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "ATTESTATI_VENDITA_DETTAGLIATI", numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")
-        Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
-        File.Delete(pdf)
-        Assert.Contains("SP_READ_ATTESTATO_VENDITA_DETTAGLIATO \(2 rows\)", testo)
-        Assert.Contains("SP_READ_ATTESTATO_VENDITA_GENERALE \(2 rows\)", testo)
+        For Each stampa In {New String() {"_rbDettagliata", "ATTESTATI_VENDITA_DETTAGLIATI", "SP_READ_ATTESTATO_VENDITA_DETTAGLIATO \(2 rows\)", "SP_READ_ATTESTATO_VENDITA_GENERALE \(2 rows\)"},
+                            New String() {"_rbSemplificata", "ATTESTATI_VENDITA_SEMPLIFICATI", "SP_READ_ATTESTATO_VENDITA_SEMPLIFICATO \(1 rows\)", "Acqua minerale | PZ | 1.22 | 20 | 24.4"}}
+            Dim parziali() As String = Nothing
+            Dim cliente As String = ClienteConDueDdt(parziali, "ATTESTATO")
+            Using f As A131_FatturazioneDifferita = Differita(cliente)
+                Campo(Of RadioButton)(f, "_rbAttestati").Checked = True
+                Campo(Of RadioButton)(f, stampa(0)).Checked = True
+                Banco.Clic(f, "_bnQuery")
+                Assert.Equal(2, CType(Campo(Of DataGrid)(f, "_gridDdt").DataSource, DataTable).Rows.Count)
+                Banco.Clic(f, "_bnRegistra")
+            End Using
+            Dim emesso As String = CStr(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", parziali(1)))
+            Assert.Equal("ATTESTATO_EMESSO", CStr(DocumentiTests.Valore("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", emesso)))
+            Dim numero As Integer = CInt(DocumentiTests.Valore("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", emesso))
+            Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", stampa(1), numero & "_" & Today.ToString("ddMMyyyy") & ".pdf")
+            Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+            File.Delete(pdf)
+            Assert.Contains(stampa(2), testo)
+            Assert.Contains(stampa(3), testo)
+        Next
     End Sub
 
     ''' <summary>A local SMTP peer (port 25) that keeps each session it receives.</summary>
