@@ -7888,7 +7888,7 @@ GO
 CREATE PROCEDURE DOC_REPORT_VENDITE(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3), IN p_enddate DATETIME(3), IN p_codProdotto VARCHAR(16),
     IN p_codPostazione VARCHAR(10), IN p_codOperatore VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16),
     IN p_codCliente VARCHAR(16), IN p_codFornitore VARCHAR(16), IN p_codTurno VARCHAR(16), IN p_codScontrino VARCHAR(16),
-    IN p_codListino VARCHAR(2), IN p_codMarca VARCHAR(16))
+    IN p_codListino VARCHAR(2), IN p_codMarca VARCHAR(16), IN p_codSettore VARCHAR(16))
 BEGIN
     DROP TABLE IF EXISTS REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE;
     CREATE TABLE REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE AS
@@ -7907,7 +7907,8 @@ BEGIN
        AND (TRIM(IFNULL(p_codTurno, '')) = '' OR s.CODTURNO = TRIM(p_codTurno))
        AND (TRIM(IFNULL(p_codScontrino, '')) = '' OR s.CODICE = TRIM(p_codScontrino))
        AND (TRIM(IFNULL(p_codListino, '')) IN ('', 'AL') OR r.CODLISTINO = TRIM(p_codListino))
-       AND (TRIM(IFNULL(p_codMarca, '')) = '' OR a.CODMARCA = TRIM(p_codMarca));
+       AND (TRIM(IFNULL(p_codMarca, '')) = '' OR a.CODMARCA = TRIM(p_codMarca))
+       AND (TRIM(IFNULL(p_codSettore, '')) = '' OR a.CODGRUPPO IN (SELECT CODICE FROM GRUPPI WHERE CODSETTORE = TRIM(p_codSettore)));
 END
 GO
 CREATE PROCEDURE SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3), IN p_enddate DATETIME(3),
@@ -7917,7 +7918,7 @@ CREATE PROCEDURE SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE(IN p_codazie
     IN p_codListino VARCHAR(2), IN p_codMarca VARCHAR(16))
 BEGIN
     CALL DOC_REPORT_VENDITE(p_codazienda, p_initdate, p_enddate, p_codProdotto, p_codPostazione, p_codOperatore, p_codGruppo, p_codCategoria,
-        p_codCliente, p_codFornitore, p_codTurno, p_codScontrino, p_codListino, p_codMarca);
+        p_codCliente, p_codFornitore, p_codTurno, p_codScontrino, p_codListino, p_codMarca, p_codSettore);
 END
 GO
 CREATE PROCEDURE SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE_ALL_LISTINI(IN p_codazienda VARCHAR(100), IN p_initdate DATETIME(3),
@@ -7927,7 +7928,7 @@ CREATE PROCEDURE SP_REPORT_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE_ALL_LISTINI(
     IN p_codListino VARCHAR(2), IN p_codMarca VARCHAR(16))
 BEGIN
     CALL DOC_REPORT_VENDITE(p_codazienda, p_initdate, p_enddate, p_codProdotto, p_codPostazione, p_codOperatore, p_codGruppo, p_codCategoria,
-        p_codCliente, p_codFornitore, p_codTurno, p_codScontrino, 'AL', p_codMarca);
+        p_codCliente, p_codFornitore, p_codTurno, p_codScontrino, 'AL', p_codMarca, p_codSettore);
 END
 GO
 -- each article sold (@suddividi_vendite: each article at each unit price apart)
@@ -7954,6 +7955,7 @@ BEGIN
        AND (TRIM(IFNULL(p_codGruppo, '')) = '' OR a.CODGRUPPO = TRIM(p_codGruppo))
        AND (TRIM(IFNULL(p_codCategoria, '')) = '' OR a.CODCATEGORIA = TRIM(p_codCategoria))
        AND (TRIM(IFNULL(p_codFornitore, '')) = '' OR a.CODFORNITORE = TRIM(p_codFornitore))
+       AND (TRIM(IFNULL(p_codSettore, '')) = '' OR a.CODGRUPPO IN (SELECT CODICE FROM GRUPPI WHERE CODSETTORE = TRIM(p_codSettore)))
        AND (IFNULL(p_modalita, 0) <> 1 OR EXISTS (SELECT 1 FROM SCONTRINI s JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE
                                                   WHERE r.CODARTICOLO = a.CODICE AND s.DATA BETWEEN p_initdate AND p_enddate));
 END

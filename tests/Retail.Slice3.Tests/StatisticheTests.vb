@@ -35,6 +35,48 @@ Public Class StatisticheTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The sector filter, picked through the search A091's button opens: the sales and the stock
+    ''' list only the articles whose group belongs to that sector.
+    ''' </summary>
+    <Fact>
+    Public Sub FiltroSettore_SoloGliArticoliDelSettore()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000L
+        For Each s In {"A", "B"}
+            Banco.Sql("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "SS" & s & n, "Settore " & s & n)
+            Banco.Sql("INSERT INTO GRUPPI (CODICE, DENOMINAZIONE, CODSETTORE) VALUES (@p0, 'Cartoleria', @p1)", "GS" & s & n, "SS" & s & n)
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ALIQUOTAIVA, GIACENZA, CODGRUPPO) VALUES (@p0, 'Quaderno', 22, 4, @p1)", "AS" & s & n, "GS" & s & n)
+            Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO) VALUES (@p0, NOW(), 0)", "0SS" & s & n)
+            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, @p1, 'Quaderno', 1, 2, 2)", "0SS" & s & n, "AS" & s & n)
+        Next
+        Using f As New A091_StampeStatistiche(Nothing, Nothing, 0, 0)
+            f.Show()
+            Banco.Dialoghi.Enqueue(Sub(z) z.BeginInvoke(New Action(Sub()
+                                                                     Try
+                                                                         Banco.Clic(z, "_bnQuery")
+                                                                         Dim g = Campo(Of DataGrid)(z, "_gridData")
+                                                                         Dim t = CType(g.DataSource, DataTable)
+                                                                         Dim r = g.GetCellBounds(t.Rows.IndexOf(t.Select("CODICE = 'SSA" & n & "'")(0)), 0)
+                                                                         Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + r.Height \ 2, 0))
+                                                                     Finally
+                                                                         If z.Visible Then z.Close()
+                                                                     End Try
+                                                                 End Sub)))
+            Banco.Clic(f, "_bnSettore")
+            Assert.Equal("Settore A" & n, Campo(Of TextBox)(f, "_txtSettore").Text)
+            For Each rb In {"_rbVendite", "_rbGiacenze"}
+                Campo(Of RadioButton)(f, rb).Checked = True
+                Banco.Clic(f, "_bnEsegui")
+                Using v As ReportViewer = Campo(Of ReportViewer)(f, "frmViewer")
+                    Dim ds = Campo(Of MIVODORDataSet)(v, "_dsMivoDor")
+                    Dim righe = If(rb = "_rbVendite", CType(ds.SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE, DataTable), ds.SP_READ_GIACENZE)
+                    Assert.Equal({"ASA" & n}, righe.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE PRODOTTO"))))
+                End Using
+            Next
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PeriodoRovesciato_NonApreLaStampa()
         Banco.Prepara()
