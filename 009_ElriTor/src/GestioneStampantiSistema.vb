@@ -63,8 +63,10 @@ Public Class SostitutoHandlerXml
                 'Cerco il nodo e imposto il valore
                 Dim nodo As XmlNode
                 ' If the path matches no node, the result is Nothing and the next line raises an
-                ' exception before anything is saved.
+                ' exception before anything is saved. An empty element has no text node: its text
+                ' is then set on the element itself.
                 nodo = _xmlDoc.SelectSingleNode(queryXPath)
+                If nodo Is Nothing AndAlso queryXPath.EndsWith("/text()") Then nodo = _xmlDoc.SelectSingleNode(queryXPath.Substring(0, queryXPath.Length - 7))
                 nodo.InnerText = nuovoValore
             End If
             ' The whole document is written back to the file on every call, so each change is

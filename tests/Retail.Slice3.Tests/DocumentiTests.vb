@@ -159,7 +159,7 @@ Public Class DocumentiTests
         End Using
     End Sub
 
-    ''' <summary>A140's confirm: the company name is saved in the settings file, an issued invoice is cancelled and its DDT can be invoiced again.</summary>
+    ''' <summary>A140's confirm: company, U88, Logista, Poste data and the default document are saved in the settings file, an issued invoice is cancelled and its DDT can be invoiced again.</summary>
     <Fact>
     Public Sub ConfermaImpostazioni_SalvaLAziendaEAnnullaLaFattura()
         Banco.Prepara()
@@ -175,10 +175,19 @@ Public Class DocumentiTests
                 Campo(Of ComboBox)(f, "_cmb_tipoDoc").Text = "FATTURA"
                 Campo(Of TextBox)(f, "_txt_numero_doc").Text = CStr(numero)
                 Campo(Of TextBox)(f, "_txt_rag_soc").Text = "Negozio " & n
+                Campo(Of TextBox)(f, "_txt_riv").Text = "R" & n
+                Campo(Of TextBox)(f, "_txt_nome_file_xls").Text = "logista" & n
+                Campo(Of TextBox)(f, "_txt_vbfax").Text = "06" & n
+                Dim documenti = Campo(Of ComboBox)(f, "_cmb_documento")
+                GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(documenti, {EventArgs.Empty})
+                documenti.SelectedIndex = documenti.Items.Count - 1
                 Banco.Clic(f, "_bnAggiorna")
             End Using
-            ' the company name saved where the settings are read from
-            Assert.Equal("Negozio " & n, GestioneXml.GetValoreXML("..\..\Configs\Impostazioni.xml", "//cliente/text()"))
+            ' the company, U88, Logista and Poste data and the default document saved where the settings are read from
+            For Each v In {New String() {"//cliente/text()", "Negozio " & n}, New String() {"//u88/export/@numriv", "R" & n}, New String() {"//logista/export/@nomefile", "logista" & n},
+                           New String() {"//fax/text()", "06" & n}, New String() {"//documentoDefault/text()", CStr(Valore("SELECT CODICE FROM DOCUMENTI ORDER BY CODICE DESC LIMIT 1"))}}
+                Assert.Equal(v(1), GestioneXml.GetValoreXML("..\..\Configs\Impostazioni.xml", v(0)))
+            Next
         Finally
             File.WriteAllBytes(config, salvata)
         End Try
