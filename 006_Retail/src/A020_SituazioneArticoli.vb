@@ -796,6 +796,8 @@ Public Class A020_SituazioneArticoli
             ' existing table has its rows cleared above before every reload.
             Me._da.Fill(Me._ds, NOMETABELLASITUAZIONEARTICOLI)
 
+            ' Unbound first, so that Mono's DataGrid lays out the rows of the refilled table anew (bound to the same table it keeps the old row count)
+            Me._gridSituazioneArticoli.DataSource = Nothing
             Me._gridSituazioneArticoli.DataSource = Me._ds.Tables(NOMETABELLASITUAZIONEARTICOLI)
 
         Catch err As Exception
@@ -1674,9 +1676,10 @@ Public Class A020_SituazioneArticoli
     End Sub
     ''' <summary>
     ''' Every change of the category text reloads the full grid, including a change back to the
-    ''' blank entry.
+    ''' blank entry. The pick is heard too: Mono raises no TextChanged when an item of a drop-down
+    ''' list is picked (Windows raises both, and the grid is then loaded twice with the same text).
     ''' </summary>
-    Private Sub _cmbCategorie_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cmbCategorie.TextChanged
+    Private Sub _cmbCategorie_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _cmbCategorie.TextChanged, _cmbCategorie.SelectedIndexChanged
         LoadSituazioneArticoli()
     End Sub
 

@@ -248,11 +248,7 @@ Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, GIACENZA) VALUES (@p0, @p0, 5)", altro)
         Using f As New A020_SituazioneArticoli(Nothing, Nothing, 0, 0)
             f.Show()
-            ' the list is filled when it drops down, then the category is picked
-            f.GetType().GetMethod("_cmbCategorie_DropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
-            Scrivi(f, "_cmbCategorie", categoria)
-            ' Mono raises TextChanged of a drop-down list before its Text follows the pick; Windows after
-            f.GetType().GetMethod("_cmbCategorie_TextChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+            RegistriTests.Scegli(f, "_cmbCategorie", categoria)
             Dim righe = CType(CType(Campo(f, "_gridSituazioneArticoli"), DataGrid).DataSource, DataTable).Rows
             Assert.Equal(1, righe.Count)
             Assert.Equal(articolo & " 5", CStr(righe(0)("CODARTICOLO")) & " " & CStr(righe(0)("QUANTITATOTALESINGOLO")))

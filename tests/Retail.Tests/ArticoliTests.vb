@@ -283,8 +283,6 @@ Partial Public Class AnagraficheDiBaseTests
     ''' <summary>A left click in the middle of a grid's cell, through the form's own handler.</summary>
     Private Shared Sub ClicCella(ByVal f As Form, ByVal griglia As String, ByVal riga As Integer, ByVal colonna As Integer)
         Dim g = CType(Campo(f, griglia), DataGrid)
-        ' Mono's DataGrid keeps the rows it laid out when the table it shows is refilled (Windows follows the table)
-        GetType(DataGrid).GetMethod("RecreateDataGridRows", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {True})
         Dim cella As Drawing.Rectangle = g.GetCellBounds(riga, colonna)
         f.GetType().GetMethod(griglia & "_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
             New Object() {g, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
@@ -379,11 +377,10 @@ Partial Public Class AnagraficheDiBaseTests
                   End Sub),
               situazione = EdicolaTests.AllaFinestra(Of A020_SituazioneArticoli)(
                   Sub(f)
-                      f.GetType().GetMethod("_cmbCategorie_DropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
-                      Scrivi(f, "_cmbCategorie", categoria)
-                      f.GetType().GetMethod("_cmbCategorie_TextChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
-                      ClicCella(f, "_gridSituazioneArticoli", 0, 0)
-                      Dim r = CType(CType(Campo(f, "_gridSituazioneArticoli"), DataGrid).DataSource, DataTable).Rows(0)
+                      RegistriTests.Scegli(f, "_cmbCategorie", categoria)
+                      Dim g = CType(Campo(f, "_gridSituazioneArticoli"), DataGrid), cella = g.GetCellBounds(0, 0)
+                      GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
+                      Dim r = CType(g.DataSource, DataTable).Rows(0)
                       riga = CStr(r("CODARTICOLO")) & " " & CStr(r("QUANTITATOTALESINGOLO"))
                       f.Close()
                   End Sub),
