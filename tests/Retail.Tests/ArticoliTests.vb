@@ -394,4 +394,43 @@ Partial Public Class AnagraficheDiBaseTests
         Assert.Equal("8 8", CStr(Valore("SELECT CONCAT(a.GIACENZA, ' ', s.GIACENZADOPO) FROM ARTICOLI a JOIN REV_GIACENZE_PRODOTTI_STORICO s ON s.CODPRODOTTO = a.CODICE WHERE a.CODICE = @p0", articolo)))
     End Sub
 
+    ''' <summary>
+    ''' Stock status (A020, main window): an article is found by its barcode (Enter), by its name and
+    ''' by its supplier code (a prefix typed, then the suggestion clicked); each opens its stock A037.
+    ''' </summary>
+    <Fact>
+    Public Sub SituazioneArticoli_RicercaPerBarcodeNomeECodiceFornitore()
+        Dim articolo = "1A" & Unico("A"), fornitore = Unico("F"), barcode = "82" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", fornitore)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, CODFORNITORE, CODARTFORNITORE) VALUES (@p0, @p0, @p1, @p2, @p0)", articolo, barcode, fornitore)
+        Permetti()
+        Dim aperti As New List(Of String), attese As New List(Of Timer)
+        Dim giacenze = Sub() attese.Add(EdicolaTests.AllaFinestra(Of A037_GiacenzeProdotto)(Sub(g)
+                                                                                               aperti.Add(g.CodiceProdotto.Trim())
+                                                                                               g.Close()
+                                                                                           End Sub))
+        Using scade = Scadenza(60),
+              situazione = EdicolaTests.AllaFinestra(Of A020_SituazioneArticoli)(
+                  Sub(f)
+                      giacenze()
+                      Scrivi(f, "_txtCodiceABarre", barcode)
+                      GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Campo(f, "_txtCodiceABarre"), {New KeyEventArgs(Keys.Enter)})
+                      For Each c In {"DenominazioneArticolo", "CodArtFornitore"}
+                          giacenze()
+                          RegistriTests.Digita(f, "_txt" & c, articolo.Substring(0, 6))
+                          Dim lista = CType(Campo(f, "_lst" & c), ListBox)
+                          lista.SelectedIndex = lista.Items.IndexOf(articolo)
+                          GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lista, {EventArgs.Empty})
+                      Next
+                      f.Close()
+                  End Sub),
+              w As New A010_Principale()
+            w.Show()
+            w.OPEN_SituazioneArticoli()
+        End Using
+        attese.ForEach(Sub(t) t.Dispose())
+        Assert.Equal({articolo, articolo, articolo}, aperti)
+        Assert.Empty(_messaggi)
+    End Sub
+
 End Class
