@@ -177,7 +177,7 @@ Public Class SpiaggiaPrincipaleTests
     Private Sub DueAccessori()
         Banco.Sql("DELETE FROM IxnedorDb.ACCESSORI")
         For Each a In {"LETTINO", "SDRAIO"}
-            Banco.Sql("INSERT INTO IxnedorDb.ACCESSORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "ACC" & _sigla & a(0), a)
+            Banco.Sql("INSERT INTO IxnedorDb.ACCESSORI (CODICE, DENOMINAZIONE, QUANTITA) VALUES (@p0, @p1, 5)", "ACC" & _sigla & a(0), a)
         Next
     End Sub
 
@@ -257,6 +257,47 @@ Public Class SpiaggiaPrincipaleTests
                            "LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI u ON u.CODIMPEGNO = i.CODICE LEFT JOIN IxnedorDb.OMBRELLONI o ON o.CODICE = u.CODOMBRELLONE WHERE x.RAGSOC = @p0", "Modifica " & _sigla)
         Assert.Equal({"962 4 LETTINO 2"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
         Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P04_AccessorioAMezzoreRiapertoESalvatoTieneLaQuantita()
+        DueAccessori()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE o, c FROM IxnedorDb.OMBRELLONI o LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI c ON c.CODOMBRELLONE = o.CODICE WHERE o.NUMERO = 981")
+        Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, 981)", "OMB" & _sigla)
+        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (1, 1, 1981)")
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
+        console.ImpostaTimerAggiornamentoOccupati = False
+        Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+        Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(0, 0), EventArgs.Empty)
+        ' umbrella 981 with two loungers from 9:00 to 10:30 on the 27th and the 28th (the accessory's planning)
+        Sala.Dialogo = Sub(f)
+                           Cliente(f, "Mezzore")
+                           Dim acc = Banco.Campo(Of Control)(f, "_acc00")
+                           Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_picAcc"))
+                           Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_picAcc"))
+                           Sala.Dialogo = Sub(p)
+                                              Dim giorni = Banco.Campo(Of Control)(p, "_mplanning"), ore = Banco.Campo(Of Control)(p, "_plnMezzore")
+                                              For Each g In {"_pb27", "_pb28"}
+                                                  Sala.Clic(giorni, Banco.Campo(Of Control)(giorni, g))
+                                                  Sala.Clic(ore, Banco.Campo(Of Control)(ore, "_lbl0930"))
+                                                  Sala.Clic(ore, Banco.Campo(Of Control)(ore, "_lbl1030"))
+                                                  Banco.Clic(p, "_bnInserisci")
+                                              Next
+                                              Banco.Clic(p, "_bnChiudi")
+                                          End Sub
+                           Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_bnData"))
+                           Banco.Clic(CType(f, Form), "_bnInserisce")
+                       End Sub
+        Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnPrenotazioni"))
+        ' the booking reopened from the console and saved unchanged
+        Sala.Dialogo = Sub(f) Banco.Clic(CType(f, Form), "_bnInserisce")
+        Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnPrenotazioni"))
+        Dim r = Sala.Righe("SELECT ac.QUANTITA, DAY(ac.DATAINIZIO), TIME(ac.DATAINIZIO), TIME(ac.DATAFINE) FROM IxnedorDb.ACCESSORI_CLIENTI ac " &
+                           "JOIN IxnedorDb.IMPEGNI i ON i.CODICE = ac.CODIMPEGNO JOIN IxnedorDb.CLIENTI x ON x.CODICE = i.CODCLIENTE WHERE x.RAGSOC = @p0 ORDER BY 2", "Mezzore " & _sigla)
+        Assert.Equal({"2 27 09:00:00 10:30:00", "2 28 09:00:00 10:30:00"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Empty(Banco.Messaggi.Concat(Sala.Finestre))
     End Sub
 
     <Fact>
