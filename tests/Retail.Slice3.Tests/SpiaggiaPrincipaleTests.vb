@@ -127,18 +127,20 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
-    Public Sub P04_PrenotazioniDaOmbrelloneECabinaDellaMappa()
-        ' umbrella 941 and cabin 942 on the map, free
+    Public Sub P04_PrenotazioniDaOmbrelloneCabinaESitoDellaMappa()
+        ' umbrella 941, cabin 942 and site 943 on the map, free
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
         Banco.Sql("DELETE FROM IxnedorDb.OMBRELLONI WHERE NUMERO = 941")
         Banco.Sql("DELETE FROM IxnedorDb.CABINE WHERE NUMERO = 942")
+        Banco.Sql("DELETE FROM IxnedorDb.SITI WHERE NUMERO = 943")
         Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, 941)", "OMB" & _sigla)
         Banco.Sql("INSERT INTO IxnedorDb.CABINE (CODICE, NUMERO) VALUES (@p0, 942)", "CAB" & _sigla)
-        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (5, 3, 1941), (6, 3, 2942)")
+        Banco.Sql("INSERT INTO IxnedorDb.SITI (CODICE, NUMERO) VALUES (@p0, 943)", "SIT" & _sigla)
+        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (5, 3, 1941), (6, 3, 2942), (7, 3, 3943)")
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
         Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
         Dim celle = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")
-        For Each n In {41, 42}
+        For Each n In {41, 42, 43}
             Sala.Dialogo = Sub(f)
                                Testo(Of TextBox)(f, "_txtNome", "Anna")
                                Testo(Of TextBox)(f, "_txtCognome", "Spiaggia" & n)
@@ -156,9 +158,9 @@ Public Class SpiaggiaPrincipaleTests
             Next
         Next
         Dim r = Sala.Righe("SELECT o.CODICENUMERICO, x.RAGSOC, c.COMUNE, DATEDIFF(o.DATAFINE, o.DATAINIZIO), o.DATAINIZIO FROM IxnedorDb.V_IMPEGNI_OGGETTI o " &
-                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = o.CODCLIENTE JOIN CLIENTI c ON c.CODICE = o.CODCLIENTE WHERE o.CODOGGETTO IN (@p0, @p1) ORDER BY 1",
-                           "OMB" & _sigla, "CAB" & _sigla)
-        Assert.Equal({"1941 Spiaggia41 " & _sigla & " Riccione 1", "2942 Spiaggia42 " & _sigla & " Riccione 3"},
+                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = o.CODCLIENTE JOIN CLIENTI c ON c.CODICE = o.CODCLIENTE WHERE o.CODOGGETTO IN (@p0, @p1, @p2) ORDER BY 1",
+                           "OMB" & _sigla, "CAB" & _sigla, "SIT" & _sigla)
+        Assert.Equal({"1941 Spiaggia41 " & _sigla & " Riccione 1", "2942 Spiaggia42 " & _sigla & " Riccione 3", "3943 Spiaggia43 " & _sigla & " Riccione 1"},
                      r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2) & " " & x(3)))
         Assert.All(r.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(Today, CDate(x(4)).Date))
         Assert.Empty(Banco.Messaggi)
