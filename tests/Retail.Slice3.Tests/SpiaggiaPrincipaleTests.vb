@@ -343,8 +343,14 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
-    Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante()
+    Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante_IngressiVenduti()
         DuePrenotazioni()
+        ' 908's customer is on the beach (occupied), so the console closes its bill at once
+        Banco.Sql("UPDATE IxnedorDb.IMPEGNI SET STATO = 1 WHERE CODICE = @p0", "IMP" & _sigla & "8")
+        ' entrance 6, lounger 5 (the establishment's ticket prices)
+        Banco.Sql("DELETE FROM IxnedorDb.INTESTAZIONE_SPIAGGIA")
+        Banco.Sql("INSERT INTO IxnedorDb.INTESTAZIONE_SPIAGGIA (NOMEBAGNO, PREZZONORMALE, PREZZOLETTINONORMALE) VALUES ('BAGNO', 6, 5)")
+        Banco.Sql("DELETE FROM IxnedorDb.INGRESSI")
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
         Banco.Sql("DELETE FROM LISTINI_SPIAGGIA")
         Banco.Sql("DELETE FROM STAGIONI")
@@ -364,13 +370,19 @@ Public Class SpiaggiaPrincipaleTests
             Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
             For Each n In {7, 8}
                 ' the umbrella chosen on the map shows on the console, whose Chiudi conto opens the bill
+                ' (907); the quick close closes it without the window (908)
                 Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(n - 1, 1), EventArgs.Empty)
                 Sala.Dialogo = Sub(f) Banco.Clic(f, "_bnChiudiConto")
-                Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnChiudiConto"))
+                Sala.Clic(console, Banco.Campo(Of Control)(console, If(n = 7, "_bnChiudiConto", "_bnChiudiVeloce")))
             Next
+            ' two entrances and a lounger sold from the console: the ticket, printed
+            For Each b In {"_bnIngressi", "_bnIngressi", "_bnLettinoInt", "_bnChiudiVeloce"}
+                Sala.Clic(console, Banco.Campo(Of Control)(console, b))
+            Next
+            Assert.Equal({"17"}, Sala.Righe("SELECT IMPORTO FROM IxnedorDb.INGRESSI").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
             Dim r = Sala.Righe("SELECT IMPEGNO, IMPORTO FROM MOVIMENTI_SPIAGGIA WHERE IMPEGNO LIKE @p0 ORDER BY 1", "IMP" & _sigla & "%")
             Assert.Equal({"IMP" & _sigla & "7 30", "IMP" & _sigla & "8 30"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1)))
-            Assert.Equal(2, Directory.GetFiles(spool, "*.ps").Length)
+            Assert.Equal(3, Directory.GetFiles(spool, "*.ps").Length)
             Assert.Empty(Banco.Messaggi)
         Finally
             Libreria_Impostazioni._VG_IXNEDOR_Printer = ""
