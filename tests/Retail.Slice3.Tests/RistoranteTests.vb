@@ -76,7 +76,7 @@ Public Class RistoranteTests
         ' T1's bill holds an order line: its pre-bill is asked from the map (Preconto)
         Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODARTICOLO) VALUES (5001, 'COMM005001', 'ART1')")
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
-        Tavolo("T1", 2)
+        Tavolo("T1", 3)
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T04"))
         Assert.Equal({"5001 COMM005001 True"}, Sala.Righe("SELECT * FROM PRECONTIEMESSI_CONTI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
     End Sub
@@ -93,28 +93,35 @@ Public Class RistoranteTests
     End Sub
 
     <Fact>
-    Public Sub A180_SpostaEUnisceITavoliOccupati()
+    Public Sub A180_SpostaUnisceELiberaITavoliOccupati()
         Occupa("T1", 3)
         Occupa("T2", 2)
         Banco.Sql("DELETE FROM CONTISCONTRINO WHERE CODARTICOLO IN ('ART5001', 'ART5002')")
         For Each c In {5001, 5002}
-            Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODARTICOLO) VALUES (@p0, 'COMM00', @p1)", c, "ART" & c)
+            Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODARTICOLO) VALUES (@p0, @p1, @p2)", c, AppParameters.Postazione, "ART" & c)
         Next
         ' T1 moves to the free T3 (Sposta: source, then destination), then T3 joins T2 (Unisci, both tables, Unisci)
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
         For Each t In {"T1", "T3"}
-            Tavolo(t, If(t = "T1", 2, 0))
+            Tavolo(t, If(t = "T1", 3, 0))
             Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S05"))
         Next
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T06"))
         For Each t In {"T3", "T2"}
-            Tavolo(t, 2)
+            Tavolo(t, 3)
         Next
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T06"))
         Assert.Equal({"T2 5 2"}, Sala.Righe("SELECT NUMEROTAVOLO, POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
         Assert.Equal({"ART5001 5002", "ART5002 5002"}, Sala.Righe("SELECT CODARTICOLO, IDCONTO FROM CONTISCONTRINO WHERE CODARTICOLO IN ('ART5001', 'ART5002') ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
         Assert.Equal({"T3 5002 T2"}, Sala.Righe("SELECT NUMEROTAVOLO_SORG, NUMEROCONTO_DEST, NUMEROTAVOLO_DEST FROM MAP_TAVOLI_UNITI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
-        Assert.Equal({"Selezionare il tavolo di destinazione", "Spostare il tavolo T1 al tavolo T3?", "Selezionare i tavoli da accorpare"}, Banco.Messaggi)
+        ' Libera: the free T1 is refused; the joined T2 is freed, its bill emptied and the join ended
+        For Each t In {"T1", "T2"}
+            Tavolo(t, If(t = "T1", 0, 3))
+            Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T07"))
+        Next
+        Assert.Equal({"T2 3"}, Sala.Righe("SELECT NUMEROTAVOLO, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Equal(0, Sala.Righe("SELECT 1 FROM CONTISCONTRINO WHERE IDCONTO = 5002 UNION ALL SELECT 1 FROM MAP_TAVOLI_UNITI").Rows.Count)
+        Assert.Equal({"Selezionare il tavolo di destinazione", "Spostare il tavolo T1 al tavolo T3?", "Selezionare i tavoli da accorpare", "Tavolo libero", "Liberare il tavolo?"}, Banco.Messaggi)
     End Sub
 
     <Fact>
