@@ -127,18 +127,20 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
-    Public Sub P04_PrenotazioniDaOmbrelloneECabinaDellaMappa()
-        ' umbrella 941 and cabin 942 on the map, free
+    Public Sub P04_PrenotazioniDaOmbrelloneCabinaESitoDellaMappa()
+        ' umbrella 941, cabin 942 and site 943 on the map, free
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
         Banco.Sql("DELETE FROM IxnedorDb.OMBRELLONI WHERE NUMERO = 941")
         Banco.Sql("DELETE FROM IxnedorDb.CABINE WHERE NUMERO = 942")
+        Banco.Sql("DELETE FROM IxnedorDb.SITI WHERE NUMERO = 943")
         Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, 941)", "OMB" & _sigla)
         Banco.Sql("INSERT INTO IxnedorDb.CABINE (CODICE, NUMERO) VALUES (@p0, 942)", "CAB" & _sigla)
-        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (5, 3, 1941), (6, 3, 2942)")
+        Banco.Sql("INSERT INTO IxnedorDb.SITI (CODICE, NUMERO) VALUES (@p0, 943)", "SIT" & _sigla)
+        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (5, 3, 1941), (6, 3, 2942), (7, 3, 3943)")
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
         Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
         Dim celle = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")
-        For Each n In {41, 42}
+        For Each n In {41, 42, 43}
             Sala.Dialogo = Sub(f)
                                Testo(Of TextBox)(f, "_txtNome", "Anna")
                                Testo(Of TextBox)(f, "_txtCognome", "Spiaggia" & n)
@@ -156,9 +158,9 @@ Public Class SpiaggiaPrincipaleTests
             Next
         Next
         Dim r = Sala.Righe("SELECT o.CODICENUMERICO, x.RAGSOC, c.COMUNE, DATEDIFF(o.DATAFINE, o.DATAINIZIO), o.DATAINIZIO FROM IxnedorDb.V_IMPEGNI_OGGETTI o " &
-                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = o.CODCLIENTE JOIN CLIENTI c ON c.CODICE = o.CODCLIENTE WHERE o.CODOGGETTO IN (@p0, @p1) ORDER BY 1",
-                           "OMB" & _sigla, "CAB" & _sigla)
-        Assert.Equal({"1941 Spiaggia41 " & _sigla & " Riccione 1", "2942 Spiaggia42 " & _sigla & " Riccione 3"},
+                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = o.CODCLIENTE JOIN CLIENTI c ON c.CODICE = o.CODCLIENTE WHERE o.CODOGGETTO IN (@p0, @p1, @p2) ORDER BY 1",
+                           "OMB" & _sigla, "CAB" & _sigla, "SIT" & _sigla)
+        Assert.Equal({"1941 Spiaggia41 " & _sigla & " Riccione 1", "2942 Spiaggia42 " & _sigla & " Riccione 3", "3943 Spiaggia43 " & _sigla & " Riccione 1"},
                      r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1) & " " & x(2) & " " & x(3)))
         Assert.All(r.Rows.Cast(Of DataRow), Sub(x) Assert.Equal(Today, CDate(x(4)).Date))
         Assert.Empty(Banco.Messaggi)
@@ -177,7 +179,7 @@ Public Class SpiaggiaPrincipaleTests
     Private Sub DueAccessori()
         Banco.Sql("DELETE FROM IxnedorDb.ACCESSORI")
         For Each a In {"LETTINO", "SDRAIO"}
-            Banco.Sql("INSERT INTO IxnedorDb.ACCESSORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "ACC" & _sigla & a(0), a)
+            Banco.Sql("INSERT INTO IxnedorDb.ACCESSORI (CODICE, DENOMINAZIONE, QUANTITA) VALUES (@p0, @p1, 5)", "ACC" & _sigla & a(0), a)
         Next
     End Sub
 
@@ -260,6 +262,47 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
+    Public Sub P04_AccessorioAMezzoreRiapertoESalvatoTieneLaQuantita()
+        DueAccessori()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE o, c FROM IxnedorDb.OMBRELLONI o LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI c ON c.CODOMBRELLONE = o.CODICE WHERE o.NUMERO = 981")
+        Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, 981)", "OMB" & _sigla)
+        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (1, 1, 1981)")
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
+        console.ImpostaTimerAggiornamentoOccupati = False
+        Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+        Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(0, 0), EventArgs.Empty)
+        ' umbrella 981 with two loungers from 9:00 to 10:30 on the 27th and the 28th (the accessory's planning)
+        Sala.Dialogo = Sub(f)
+                           Cliente(f, "Mezzore")
+                           Dim acc = Banco.Campo(Of Control)(f, "_acc00")
+                           Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_picAcc"))
+                           Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_picAcc"))
+                           Sala.Dialogo = Sub(p)
+                                              Dim giorni = Banco.Campo(Of Control)(p, "_mplanning"), ore = Banco.Campo(Of Control)(p, "_plnMezzore")
+                                              For Each g In {"_pb27", "_pb28"}
+                                                  Sala.Clic(giorni, Banco.Campo(Of Control)(giorni, g))
+                                                  Sala.Clic(ore, Banco.Campo(Of Control)(ore, "_lbl0930"))
+                                                  Sala.Clic(ore, Banco.Campo(Of Control)(ore, "_lbl1030"))
+                                                  Banco.Clic(p, "_bnInserisci")
+                                              Next
+                                              Banco.Clic(p, "_bnChiudi")
+                                          End Sub
+                           Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_bnData"))
+                           Banco.Clic(CType(f, Form), "_bnInserisce")
+                       End Sub
+        Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnPrenotazioni"))
+        ' the booking reopened from the console and saved unchanged
+        Sala.Dialogo = Sub(f) Banco.Clic(CType(f, Form), "_bnInserisce")
+        Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnPrenotazioni"))
+        Dim r = Sala.Righe("SELECT ac.QUANTITA, DAY(ac.DATAINIZIO), TIME(ac.DATAINIZIO), TIME(ac.DATAFINE) FROM IxnedorDb.ACCESSORI_CLIENTI ac " &
+                           "JOIN IxnedorDb.IMPEGNI i ON i.CODICE = ac.CODIMPEGNO JOIN IxnedorDb.CLIENTI x ON x.CODICE = i.CODCLIENTE WHERE x.RAGSOC = @p0 ORDER BY 2", "Mezzore " & _sigla)
+        Assert.Equal({"2 27 09:00:00 10:30:00", "2 28 09:00:00 10:30:00"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Empty(Banco.Messaggi.Concat(Sala.Finestre))
+    End Sub
+
+    <Fact>
     Public Sub Console_PrenotaDalPulsanteESpostaDalPlanning()
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
         Banco.Sql("DELETE o, c FROM IxnedorDb.OMBRELLONI o LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI c ON c.CODOMBRELLONE = o.CODICE WHERE o.NUMERO IN (971, 972)")
@@ -300,8 +343,14 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
-    Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante()
+    Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante_IngressiVenduti()
         DuePrenotazioni()
+        ' 908's customer is on the beach (occupied), so the console closes its bill at once
+        Banco.Sql("UPDATE IxnedorDb.IMPEGNI SET STATO = 1 WHERE CODICE = @p0", "IMP" & _sigla & "8")
+        ' entrance 6, lounger 5 (the establishment's ticket prices)
+        Banco.Sql("DELETE FROM IxnedorDb.INTESTAZIONE_SPIAGGIA")
+        Banco.Sql("INSERT INTO IxnedorDb.INTESTAZIONE_SPIAGGIA (NOMEBAGNO, PREZZONORMALE, PREZZOLETTINONORMALE) VALUES ('BAGNO', 6, 5)")
+        Banco.Sql("DELETE FROM IxnedorDb.INGRESSI")
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
         Banco.Sql("DELETE FROM LISTINI_SPIAGGIA")
         Banco.Sql("DELETE FROM STAGIONI")
@@ -321,13 +370,19 @@ Public Class SpiaggiaPrincipaleTests
             Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
             For Each n In {7, 8}
                 ' the umbrella chosen on the map shows on the console, whose Chiudi conto opens the bill
+                ' (907); the quick close closes it without the window (908)
                 Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(n - 1, 1), EventArgs.Empty)
                 Sala.Dialogo = Sub(f) Banco.Clic(f, "_bnChiudiConto")
-                Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnChiudiConto"))
+                Sala.Clic(console, Banco.Campo(Of Control)(console, If(n = 7, "_bnChiudiConto", "_bnChiudiVeloce")))
             Next
+            ' two entrances and a lounger sold from the console: the ticket, printed
+            For Each b In {"_bnIngressi", "_bnIngressi", "_bnLettinoInt", "_bnChiudiVeloce"}
+                Sala.Clic(console, Banco.Campo(Of Control)(console, b))
+            Next
+            Assert.Equal({"17"}, Sala.Righe("SELECT IMPORTO FROM IxnedorDb.INGRESSI").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
             Dim r = Sala.Righe("SELECT IMPEGNO, IMPORTO FROM MOVIMENTI_SPIAGGIA WHERE IMPEGNO LIKE @p0 ORDER BY 1", "IMP" & _sigla & "%")
             Assert.Equal({"IMP" & _sigla & "7 30", "IMP" & _sigla & "8 30"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1)))
-            Assert.Equal(2, Directory.GetFiles(spool, "*.ps").Length)
+            Assert.Equal(3, Directory.GetFiles(spool, "*.ps").Length)
             Assert.Empty(Banco.Messaggi)
         Finally
             Libreria_Impostazioni._VG_IXNEDOR_Printer = ""
