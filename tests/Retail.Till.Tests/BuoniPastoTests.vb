@@ -54,4 +54,69 @@ Public Class BuoniPastoTests
         Assert.Contains("1030;6;1;BUONO PASTO;3.00", Ricevuta())
         Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO_BUONI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
     End Sub
+
+    ''' <summary>A new issuer from B017: its name on the keyboard (V014), then B018 with town, payment,
+    ''' bank and agency picked through the search (Z010), its first denomination on the keypad; the
+    ''' issuer is stored with them.</summary>
+    <Fact>
+    Public Sub NuovoEmittente_DaB018_ConComunePagamentoBancaAgenzia()
+        For Each comando In {"DELETE FROM EMITTENTI_TAGLIBUONIPASTO WHERE CODEMITTENTE IN (SELECT CODICE FROM EMITTENTIBUONIPASTO WHERE DENOMINAZIONE = 'EMITTENTE TILL')",
+                             "DELETE FROM EMITTENTIBUONIPASTO WHERE DENOMINAZIONE = 'EMITTENTE TILL'", "DELETE FROM BANCHE WHERE CODICE = 'TILLBAN'",
+                             "DELETE FROM AGENZIEBANCARIE WHERE CODICE = 'TILLAGE'", "DELETE FROM BANCHE_AGENZIE WHERE CODBANCA = 'TILLBAN'",
+                             "DELETE FROM COMUNE WHERE CODICE = 'TLL01'", "INSERT INTO BANCHE (CODICE, DENOMINAZIONE) VALUES ('TILLBAN', 'BANCA TILL')",
+                             "INSERT INTO AGENZIEBANCARIE (CODICE, DENOMINAZIONE) VALUES ('TILLAGE', 'AGENZIA TILL')",
+                             "INSERT INTO BANCHE_AGENZIE (CODBANCA, CODAGENZIA) VALUES ('TILLBAN', 'TILLAGE')",
+                             "INSERT INTO COMUNE (CODICE, DESCRIZIONE) VALUES ('TLL01', 'BORGO TILL')"}
+            Esegui(comando)
+        Next
+        Dim scegli = Sub(ricerca As Form, codice As String)
+                         Chiama(Campo(Of Control)(ricerca, "_bnQuery"), "OnClick", EventArgs.Empty)
+                         Dim griglia = Campo(Of DataGrid)(ricerca, "_gridData")
+                         Dim t = CType(griglia.DataSource, DataTable)
+                         Tap(griglia, Centro(griglia.GetCellBounds(t.Rows.IndexOf(t.Select("CODICE = '" & codice & "'")(0)), 0)))
+                     End Sub
+        Dialogo = Function(f)
+                      If TypeOf f Is B017_SelezioneBuoniPasto Then
+                          Return Sub()
+                                     Chiama(Campo(Of Control)(f, "_bnNuovoEmittente"), "OnClick", EventArgs.Empty)
+                                     Chiama(Campo(Of Control)(f, "_bnAnnulla"), "OnClick", EventArgs.Empty)
+                                 End Sub
+                      End If
+                      If TypeOf f Is V014_CommonKeyboard Then
+                          Return Sub()
+                                     Chiama(f, "_keyboard_KeyClick", "EMITTENTE TILL")
+                                     Chiama(f, "_keyboard_SpecialKeyClick", TastieraAlfanumerica.SPECIAL_KEYS.INVIO)
+                                 End Sub
+                      End If
+                      If f.GetType().Name = "TastierinoNumericoNEW" Then
+                          Return Sub()
+                                     Chiama(Campo(Of Control)(f, "_btn8"), "OnClick", EventArgs.Empty)
+                                     Chiama(Campo(Of Control)(f, "_btnInvio"), "OnClick", EventArgs.Empty)
+                                 End Sub
+                      End If
+                      If TypeOf f Is Z010_RicercaGeneralizzata Then Return Sub() scegli(f, If(f.Owner.Controls.Find("_txtBanca", True)(0).Text = "", "TILLBAN", "TILLAGE"))
+                      If Not TypeOf f Is B018_SelezioneBuoniPastoEmittenti Then Return Nothing
+                      Return Sub()
+                                 For Each nome In {"_cmbComune", "_cmbPagamenti"}
+                                     Dim c = Campo(Of ComboBox)(f, nome)
+                                     Chiama(c, "OnDropDown", EventArgs.Empty)
+                                     c.SelectedItem = c.Items.Cast(Of Object)().First(Function(x) {"BORGO TILL", "CONTANTI"}.Contains(x.ToString()))
+                                 Next
+                                 Chiama(Campo(Of Control)(f, "_bnBanca"), "OnClick", EventArgs.Empty)
+                                 Chiama(Campo(Of Control)(f, "_bnAgenzia"), "OnClick", EventArgs.Empty)
+                                 Chiama(Campo(Of Control)(f, "_bnInserisce"), "OnClick", EventArgs.Empty)
+                             End Sub
+                  End Function
+        Dim prima = Moduli.GetValue(Nothing)
+        Moduli.SetValue(Nothing, 2L)                        ' BAR
+        Try
+            Digita(" TILLT01")
+            Tocca("_btnPULS_BuoniPasto")
+        Finally
+            Moduli.SetValue(Nothing, prima)
+        End Try
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Assert.Equal("BORGO TILL 0CONTANTI TILLAGE", CStr(Esegui("SELECT CONCAT(COMUNE, ' ', CODPAGAMENTO, ' ', CODAGENZIA) FROM EMITTENTIBUONIPASTO WHERE DENOMINAZIONE = 'EMITTENTE TILL'")))
+        Assert.Equal(8D, CDec(Esegui("SELECT t.TAGLIO FROM EMITTENTI_TAGLIBUONIPASTO t JOIN EMITTENTIBUONIPASTO e ON e.CODICE = t.CODEMITTENTE WHERE e.DENOMINAZIONE = 'EMITTENTE TILL'")))
+    End Sub
 End Class
