@@ -10723,6 +10723,23 @@ BEGIN
 END
 GO
 
+-- the receipt of a bill closed while the station works on the secondary store (A012 with the
+-- secondary store attached): recorded as the plain receipt is, marked SECONDARIA (no fiscal document)
+ALTER TABLE SCONTRINI ADD COLUMN SECONDARIA BOOL NOT NULL DEFAULT 0;
+GO
+CREATE PROCEDURE SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO_SECONDARIA(IN p_nuovoCodiceScontrino VARCHAR(16), IN p_key VARCHAR(3),
+    IN p_keyaz VARCHAR(3), IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16), IN p_codPostazione VARCHAR(10),
+    IN p_codTurno VARCHAR(16), IN p_codDocumento VARCHAR(16), IN p_codPagamento VARCHAR(16), IN p_partitaIva VARCHAR(11),
+    IN p_codiceFiscale VARCHAR(16), IN p_codCliente VARCHAR(16), IN p_isReso BOOL, IN p_decimali TINYINT UNSIGNED,
+    IN p_tavoliPermanenti BOOL)
+BEGIN
+    CALL SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO(p_nuovoCodiceScontrino, p_key, p_keyaz, p_idConto, p_codOperatore, p_codPostazione,
+         '', p_codTurno, p_codDocumento, p_codPagamento, p_partitaIva, p_codiceFiscale, p_codCliente, p_isReso, p_decimali,
+         p_tavoliPermanenti);
+    UPDATE SCONTRINI SET SECONDARIA = 1 WHERE CODICE = TRIM(p_nuovoCodiceScontrino);
+END
+GO
+
 -- ==== 006 Retail documents: U88, Logista, internal DDT ====
 -- ReportViewer's order printouts. Each pre-get fills its buffer, the read procedure (no parameters,
 -- as its table adapter calls it) prints it. U88 data-fax (A110): the order's tobacco by supplier
