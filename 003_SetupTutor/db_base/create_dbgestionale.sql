@@ -10740,6 +10740,20 @@ BEGIN
 END
 GO
 
+-- B019's clear-card printout from the till: the card's purchases (report body) and its header row
+CREATE PROCEDURE SP_STAT_VENDITE_WITH_FIDELITY_FROM_SCONTRINO(IN p_initdate DATETIME(3), IN p_enddate DATETIME(3),
+    IN p_codFidelity VARCHAR(50), IN p_idImpronta INT)
+BEGIN
+    CALL SP_STAT_VENDITE_WITH_FIDELITY(p_initdate, p_enddate, p_codFidelity, p_idImpronta);
+END
+GO
+CREATE PROCEDURE SP_STAT_FIDELITY_BY_CLIENTE_WITH_DATE_FROM_SCONTRINO(IN p_initdate DATETIME(3), IN p_enddate DATETIME(3),
+    IN p_codCliente VARCHAR(16), IN p_codFidelity VARCHAR(50))
+BEGIN
+    CALL DOC_STAT_CARTE(p_initdate, p_enddate, p_codCliente, p_codFidelity);
+END
+GO
+
 -- ==== 006 Retail documents: U88, Logista, internal DDT ====
 -- ReportViewer's order printouts. Each pre-get fills its buffer, the read procedure (no parameters,
 -- as its table adapter calls it) prints it. U88 data-fax (A110): the order's tobacco by supplier

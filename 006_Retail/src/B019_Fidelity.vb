@@ -875,6 +875,7 @@ Public Class B019_Fidelity
                 Throw ex
             Finally
                 ElriTor.GestioneDB.DestroyConnection(conn)
+                If attachDone Then ElriTor.GestioneDBSecondario.setAttachDetach(ElriTor.AppParameters.Postazione)
             End Try
             Return errEX
         Else

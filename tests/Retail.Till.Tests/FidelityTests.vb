@@ -50,4 +50,34 @@ Public Class FidelityTests
         Assert.Contains(_DG("09050560") & vbCrLf & _DG("09050561"), Messaggi)
         Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM MOVIMENTI_FIDELITY WHERE CODFIDELITY = 'PAYT00002'")))
     End Sub
+    ''' <summary>The card read again on an empty bill and cleared from B019: its statistics are printed
+    ''' first (the purchases made with it, its total), then its value goes to zero; the secondary store
+    ''' it works on is let go again.</summary>
+    <Fact>
+    Public Sub CartaAzzerata_DopoLaStampaDelleStatistiche()
+        Dim azzera = False
+        Dim stampa As Object = Nothing
+        Dialogo = Function(f)
+                      If TypeOf f Is B019_Fidelity Then Return Sub() Chiama(Campo(Of Control)(f, If(azzera, "_bn_clear_Card", "_bnAddebitaScontrino")), "OnClick", EventArgs.Empty)
+                      If TypeOf f Is NuovaReportViewer Then
+                          Return Sub()
+                                     stampa = Campo(Of Object)(f, "_reportDocument")
+                                     f.DialogResult = DialogResult.Cancel
+                                 End Sub
+                      End If
+                      If f.GetType().Name = "MessageBoxForm" Then Return Sub() f.DialogResult = DialogResult.Yes   ' printed correctly
+                      Return Nothing
+                  End Function
+        Digita(" TILLT01")
+        Digita("PAYT00001")
+        Tocca("_btnChiudiConto")
+        azzera = True
+        Digita("PAYT00001")
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Dim righe = Campo(Of DataSet)(stampa, "_dati").Tables("RPT_CLEAR_FIDELITY")
+        Assert.Equal("TILLT01 1 2.25", String.Join("|", righe.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("CODICE PRODOTTO")) & " " & CDbl(r("QTAVENDUTA")) & " " & CDec(r("PREZZO QUANTITA")))))
+        Assert.Equal(2.25D, CDec(Campo(Of List(Of KeyValuePair(Of String, Object)))(stampa, "_parametri").First(Function(p) p.Key = "TOTALEACQUISTI").Value))
+        Assert.Equal("0 -47.75", CStr(Esegui("SELECT CONCAT(CAST(f.VALORECORRENTE AS DOUBLE), ' ', CAST(m.VARIAZIONE AS DOUBLE)) FROM FIDELITY f JOIN MOVIMENTI_FIDELITY m ON m.CODFIDELITY = f.CODICE WHERE f.CODICE = 'PAYT00001' ORDER BY m.ID DESC LIMIT 1")))
+        Assert.False(GestioneDBSecondario.getAttachState(AppParameters.Postazione))   ' the till is back on the main store
+    End Sub
 End Class
