@@ -10754,6 +10754,12 @@ BEGIN
 END
 GO
 
+-- an article sold by weight (MODEVENDITA KG) rung on a bill has its quantity asked at the close: the
+-- line's QUANTITAFISSA is what A012 reads as RICHIEDIQUANTITA (SP_LEGGI_CONTO column 14)
+CREATE TRIGGER TR_CONTISCONTRINO_PESO_IMPOSTO BEFORE INSERT ON CONTISCONTRINO FOR EACH ROW
+    SET NEW.QUANTITAFISSA = EXISTS (SELECT 1 FROM ARTICOLI WHERE CODICE = NEW.CODARTICOLO AND MODEVENDITA = 'KG');
+GO
+
 -- ==== 006 Retail documents: U88, Logista, internal DDT ====
 -- ReportViewer's order printouts. Each pre-get fills its buffer, the read procedure (no parameters,
 -- as its table adapter calls it) prints it. U88 data-fax (A110): the order's tobacco by supplier

@@ -40,4 +40,23 @@ Public Class RigheTests
         Assert.Equal(0, Righe.Rows.Count)
         Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", ElriTor.AppParameters.Postazione)))
     End Sub
+    ''' <summary>An article sold by weight: at the close the till asks its quantity on the keypad.</summary>
+    <Fact>
+    Public Sub ArticoloAPeso_QuantitaChiestaAllaChiusura()
+        Esegui("DELETE FROM ARTICOLI WHERE CODICE = 'TILLKG'")
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA, MODEVENDITA) VALUES ('TILLKG', 'PROSCIUTTO', 20, 'KG')")
+        Dialogo = Function(f)
+                      If f.GetType().Name <> "TastierinoNumericoNEW" Then Return Nothing
+                      Return Sub()
+                                 For Each b In {"_btn3", "_btnInvio"}
+                                     Chiama(Campo(Of Control)(f, b), "OnClick", EventArgs.Empty)
+                                 Next
+                             End Sub
+                  End Function
+        Digita(" TILLT01")
+        Digita(" TILLKG")
+        Digita("TOT")
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Assert.Equal("TILLKG 3 60|TILLT01 1 2.5", CStr(Esegui("SELECT GROUP_CONCAT(CONCAT(CODARTICOLO, ' ', CAST(QUANTITA AS DOUBLE), ' ', CAST(IMPORTO AS DOUBLE)) ORDER BY CODARTICOLO SEPARATOR '|') FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", UltimoScontrino())))
+    End Sub
 End Class
