@@ -6447,11 +6447,29 @@ BEGIN
     SET p_quantitaArticolo = IFNULL(p_quantitaArticolo, 1);
 END
 GO
--- packs are not opened at the till (p_scartoAvvenuto 0)
+-- the article rung (code, or barcode with p_modality 1): when its stock, less what the open bills
+-- hold and the piece being rung, falls below LIVELLOGIACENZA, NCONFDASCARTARE of its packs (the
+-- smallest that has some) are opened into single pieces (p_scartoAvvenuto 1)
 CREATE PROCEDURE SP_SCARTA_CONFEZIONI_BY_CODARTICOLO(IN p_code VARCHAR(20), IN p_keyAz VARCHAR(16), IN p_codPostazione VARCHAR(10),
     IN p_codiceOperatore VARCHAR(16), IN p_modality BOOL, OUT p_scartoAvvenuto BOOL)
 BEGIN
+    DECLARE v_art VARCHAR(16);
+    DECLARE v_conf VARCHAR(16);
+    DECLARE v_pezzi DOUBLE;
+    DECLARE v_aperte DOUBLE;
     SET p_scartoAvvenuto = 0;
+    SELECT CODICE INTO v_art FROM ARTICOLI WHERE ELIMINATO = 0 AND IF(p_modality, CODEBARCODE = TRIM(p_code)
+           OR CODICE IN (SELECT CODARTICOLO FROM BARCODES WHERE BARCODE = TRIM(p_code)), CODICE = TRIM(p_code)) LIMIT 1;
+    SELECT c.CODICE, c.QUANTITA, LEAST(c.CONFEZIONI, a.NCONFDASCARTARE) INTO v_conf, v_pezzi, v_aperte
+      FROM ARTICOLI a JOIN CONFEZIONI c ON c.CODARTICOLO = a.CODICE AND c.CONFEZIONI > 0 AND c.QUANTITA > 0
+     WHERE a.CODICE = v_art AND a.NCONFDASCARTARE > 0 AND a.GIACENZA - 1 - IFNULL((SELECT SUM(QUANTITA) FROM CONTISCONTRINO
+           WHERE CODARTICOLO = v_art), 0) < a.LIVELLOGIACENZA
+     ORDER BY c.QUANTITA LIMIT 1;
+    IF v_conf IS NOT NULL THEN
+        UPDATE CONFEZIONI SET CONFEZIONI = CONFEZIONI - v_aperte WHERE CODICE = v_conf;
+        UPDATE ARTICOLI SET GIACENZA = GIACENZA + v_aperte * v_pezzi WHERE CODICE = v_art;
+        SET p_scartoAvvenuto = 1;
+    END IF;
 END
 GO
 CREATE PROCEDURE SP_GET_ARTICOLO_FOR_SCONTRINO(IN p_codarticolo VARCHAR(16), IN p_codlistino VARCHAR(16))
@@ -10458,6 +10476,13 @@ CREATE PROCEDURE SP_CONTISCONTRINO_CAMBIA_OPERATORE(IN p_idconto BIGINT, IN p_co
 BEGIN
     UPDATE CONTISCONTRINO SET CODOPERATORE = TRIM(p_codOperatoreNEW)
      WHERE IDCONTO = p_idconto AND CODPOSTAZIONE = TRIM(p_codPostazione);
+END
+GO
+-- after packs were opened at the till, the bill's lines show their articles' new stock
+CREATE PROCEDURE SP_AGGIORNA_GIACENZE_CONTISCONTRINO(IN p_idconto BIGINT, IN p_codOperatore VARCHAR(16), IN p_codPostazione VARCHAR(10))
+BEGIN
+    UPDATE CONTISCONTRINO c JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO SET c.GIACENZA = CAST(a.GIACENZA AS CHAR)
+     WHERE c.IDCONTO = p_idconto AND c.CODPOSTAZIONE = TRIM(p_codPostazione);
 END
 GO
 -- B016 shows each payment type's button with its image

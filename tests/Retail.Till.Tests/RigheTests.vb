@@ -59,4 +59,46 @@ Public Class RigheTests
         Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
         Assert.Equal("TILLKG 3 60|TILLT01 1 2.5", CStr(Esegui("SELECT GROUP_CONCAT(CONCAT(CODARTICOLO, ' ', CAST(QUANTITA AS DOUBLE), ' ', CAST(IMPORTO AS DOUBLE)) ORDER BY CODARTICOLO SEPARATOR '|') FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", UltimoScontrino())))
     End Sub
+    ''' <summary>An article whose stock, less what the bill holds, falls below its level opens a pack
+    ''' when rung again: the bill's line shows the new stock, the close sells from it.</summary>
+    <Fact>
+    Public Sub ScartaConfezione_GiacenzaDelContoAggiornata()
+        Esegui("DELETE FROM CONFEZIONI WHERE CODICE = 'TILLC03'")
+        Esegui("DELETE FROM ARTICOLI WHERE CODICE = 'TILLT03'")
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA, GIACENZA, LIVELLOGIACENZA, NCONFDASCARTARE) VALUES ('TILLT03', 'BIRRA', 1, 1, 0, 1)")
+        Esegui("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, QUANTITA, CONFEZIONI) VALUES ('TILLC03', 'TILLT03', 'BIRRA X6', 6, 2)")
+        Digita(" TILLT03")
+        Assert.Equal("1", CStr(Esegui("SELECT GROUP_CONCAT(GIACENZA) FROM CONTISCONTRINO WHERE CODARTICOLO = 'TILLT03'")))
+        Digita(" TILLT03")                                  ' 1 in stock, 1 on the bill: a pack of 6 is opened
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Assert.Equal("7", CStr(Esegui("SELECT GROUP_CONCAT(DISTINCT GIACENZA) FROM CONTISCONTRINO WHERE CODARTICOLO = 'TILLT03'")))
+        Digita("TOT")
+        Assert.Equal("5 1", CStr(Esegui("SELECT CONCAT(CAST(a.GIACENZA AS CHAR), ' ', CAST(c.CONFEZIONI AS CHAR)) FROM ARTICOLI a JOIN CONFEZIONI c ON c.CODARTICOLO = a.CODICE WHERE a.CODICE = 'TILLT03'")))
+    End Sub
+
+    ''' <summary>TOT and an operator's badge: the bill passes to that operator and is closed in his name;
+    ''' the station's operator is logged in again.</summary>
+    <Fact>
+    Public Sub TotConBadge_ContoChiusoDaAltroOperatore()
+        Esegui("DELETE FROM OPERATORI WHERE CODICE = 'OPETILL2'")
+        Esegui("INSERT INTO OPERATORI (CODICE, DENOMINAZIONE, BARCODE, CODTIPOLOGIAOPERATORE, CODAZIENDA, UTENTE, PASSWORD) VALUES ('OPETILL2', 'CAMERIERE', '2000000000002', 'TOP0000000000001', '001', 'TILLCAMERIERE', '5678')")
+        Dim operatore = ElriTor.Libreria_Impostazioni._VG_UTENTE_codice
+        Digita(" TILLT01")
+        Digita("TOT2000000000002")
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Assert.Equal("OPETILL2", CStr(Esegui("SELECT CODOPERATORE FROM SCONTRINI WHERE CODICE = @c", "@c", UltimoScontrino())))
+        Assert.Equal(operatore, ElriTor.Libreria_Impostazioni._VG_UTENTE_codice)
+    End Sub
+
+    ''' <summary>List 3 chosen on the till: the line takes the article's price in that list.</summary>
+    <Fact>
+    Public Sub Listino3_PrezzoDelListino()
+        Esegui("DELETE FROM LISTINI_PREZZI WHERE CODARTICOLO = 'TILLT01'")
+        Esegui("INSERT INTO LISTINI_PREZZI (CODLISTINO, CODARTICOLO, PREZZO) VALUES ('L3', 'TILLT01', 3.1)")
+        Tocca("_rdbListino03")
+        Digita(" TILLT01")
+        Digita("TOT")
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Assert.Equal("TILLT01 3.1", CStr(Esegui("SELECT CONCAT(CODARTICOLO, ' ', CAST(IMPORTO AS DOUBLE)) FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", UltimoScontrino())))
+    End Sub
 End Class
