@@ -7549,9 +7549,18 @@ BEGIN
      ORDER BY c.IDRIGA;
 END
 GO
+-- A187 passes no bill (0) and the received order's code as operator: the lines it ships on this DDT
 CREATE PROCEDURE SP_GET_DDT_EMESSI(IN p_contoAttivo BIGINT, IN p_codiceOperatore VARCHAR(16), IN p_codicePostazione VARCHAR(10))
 BEGIN
-    CALL DOC_RIGHE_CONTO(p_contoAttivo, p_codicePostazione);
+    IF p_contoAttivo = 0 AND EXISTS (SELECT 1 FROM ORDINIRICEVUTI WHERE CODICE = TRIM(p_codiceOperatore)) THEN
+        SELECT d.CODARTICOLO, a.DENOMINAZIONE AS DESCRIZIONE, d.QTAULTEVASIONE AS QUANTITA, IFNULL(a.MODEVENDITA, 'PZ') AS UNITA,
+               a.PREZZOVENDITA AS PREZZO, 0 AS VARIAZIONE, ROUND(d.QTAULTEVASIONE * a.PREZZOVENDITA, 2) AS RIGO, IFNULL(a.ALIQUOTAIVA, 22) AS PIVA
+          FROM DETTAGLIO_ORDINIRICEVUTI d JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO
+         WHERE d.CODORDINE = TRIM(p_codiceOperatore) AND d.AGGIORNATA = 1 AND d.QTAULTEVASIONE > 0
+         ORDER BY d.ID;
+    ELSE
+        CALL DOC_RIGHE_CONTO(p_contoAttivo, p_codicePostazione);
+    END IF;
 END
 GO
 CREATE PROCEDURE SP_GET_FATTURA_EMESSA(IN p_contoAttivo BIGINT, IN p_codiceOperatore VARCHAR(16), IN p_codicePostazione VARCHAR(10))

@@ -353,7 +353,7 @@ Public Class Values
         Evasi
         DaSaldare
         ' nomi usati dai chiamanti: the order controls set one name, ReportViewer reads another
-        NONE
+        NONE = Ricezione
         ORDINE = Compilazione
         ORDINE_DA_SALDARE = DaSaldare
         ORDINE_EVASO = Evasi

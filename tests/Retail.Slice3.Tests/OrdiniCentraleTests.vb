@@ -5,7 +5,7 @@ Imports Xunit
 ''' <summary>
 ''' A187 (A010 H04 in multi-company mode): an order received from the central company listed,
 ''' an article scanned into it and its fulfilled quantity typed (an unknown barcode is refused), then
-''' its DDT issued: the receipt behind it, stock down.
+''' its DDT issued: the printed rows, the receipt behind it, stock down.
 ''' </summary>
 Public Class OrdiniCentraleTests
 
@@ -44,7 +44,11 @@ Public Class OrdiniCentraleTests
                                        v.Close()
                                    End Sub)
             Banco.Clic(f, "_bn_stampa_Evasi")
+            Dim stampato As String = Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(pdf))
             IO.File.Delete(pdf)
+            ' its rows are the order's lines shipped now, not a till bill's
+            Assert.Contains("SP_GET_DDT_EMESSI \(1 rows\)", stampato)
+            Assert.Contains("1CB" & n & " | SPEDITO B | 2 | PZ | 2 | 0 | 4 |", stampato)
             Assert.Equal("Vuoi Inserire il DDT visualizzato? ", Banco.Messaggi.Last())
         End Using
         Dim ddt = Banco.Tabella("SELECT d.TIPO, s.TOTALE FROM SCONTRINI s JOIN DOCUMENTI_EMESSI d ON d.CODICE = s.CODDOCUMENTO WHERE s.CODCLIENTE = @p0", "CC" & n)

@@ -114,7 +114,7 @@ Public Class OrdiniFornitoriTests
     End Function
 
     ''' <summary>
-    ''' A110 as A010 opens it: an order compiled for an external supplier, sent, received with one
+    ''' A110 as A010 opens it: an order compiled for an external supplier, sent, printed and received with one
     ''' line short (what arrived goes into stock), settled (the rest goes into stock), and then among the fulfilled.
     ''' </summary>
     <Fact>
@@ -132,6 +132,13 @@ Public Class OrdiniFornitoriTests
             Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
             Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
             ScegliOrdine(r, "ORDINI_SPEDITI", cod)
+            ' the order being received prints its rows
+            Premi(r, "_bnStampaReport")
+            Dim viewer = Campo(Of ReportViewer)(a, "_frmViewer")
+            Dim pdf = viewer.GetDiskFileName() & ".pdf"
+            viewer.Close()
+            Assert.Contains("SP_READ_ORDINE \(2 rows\)", Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf)))
+            File.Delete(pdf)
             Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-" & n
             Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
             Banco.Clic(a, "_bnSpostaOrdine")
