@@ -64,7 +64,7 @@ Public Class OrdiniAutomaticiTests
     End Sub
 End Class
 
-''' <summary>A122 EasyControl, as A110 opens it for the sent order selected in OrdiniRicezione.</summary>
+''' <summary>A122 EasyControl, as A110 opens it for the sent order selected in OrdiniRicezione, and its report.</summary>
 Public Class ControlloSemplificatoTests
 
     <Fact>
@@ -93,6 +93,17 @@ Public Class ControlloSemplificatoTests
             griglia.EditingControl.Text = "2"
             griglia.EndEdit()
             Assert.Equal({"PRODOTTO NON PRESENTE NELL'ANAGRAFICA"}, Banco.Messaggi)
+            ' its report lists the articles whose arrived quantity differs from the requested
+            Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "easycontrol-" & n & ".pdf")
+            Banco.Dialoghi.Enqueue(Sub(v) v.BeginInvoke(Sub()
+                                                            CType(v, NuovaReportViewer).EsportazioneReport(pdf)
+                                                            v.Close()
+                                                        End Sub))
+            Banco.Clic(f, "_bn_stampa")
+            Dim stampato = Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(pdf))
+            IO.File.Delete(pdf)
+            Assert.Contains("RPT_STAMPA_MODIFICHE_ORDINI_EASYCONTROL \(2 rows\)", stampato)
+            Assert.Contains("| CONTROLLATO B | 4 | 2 |", stampato)
             Campo(Of Button)(f, "_bn_esci").PerformClick()
         End Using
         Dim r = Banco.Tabella("SELECT CODICE, QUANTITAARRIVATA, MODIFICATAEASYCONTROL FROM VOCIRICEVUTE WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "RA" & n, "RB" & n)
