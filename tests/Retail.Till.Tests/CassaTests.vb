@@ -63,7 +63,7 @@ Public Class CassaTests
         Esegui("DELETE FROM ARTICOLI WHERE CODICE = @c", "@c", "TILL000000000001")
         Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, PREZZOVENDITA) VALUES (@c, @d, @b, 2.5)",
                "@c", "TILL000000000001", "@d", "ACQUA NATURALE", "@b", "8001234567890")
-        Esegui("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @c", "@c", "0CONTANTI")
+        Esegui("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE <= @c", "@c", "0CONTANTI")
         Esegui("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@c, @d)", "@c", "0CONTANTI", "@d", "CONTANTI")
         Dim prima = CLng(Esegui("SELECT COUNT(*) FROM SCONTRINI"))
         ' the station's fiscal printer, as A080 stores it: one that takes its receipts in a folder
