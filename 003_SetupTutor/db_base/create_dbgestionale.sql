@@ -6119,8 +6119,9 @@ BEGIN
     WHERE a.ELIMINATO = 0 ORDER BY ba.CODBANCA, a.DENOMINAZIONE;
 END
 GO
--- Articles (and packs) matching the codes given; an empty code matches all. Sector, department
--- and VAT-rate codes have no column on the article here, so they do not narrow the list.
+-- Articles (and packs) matching the codes given; an empty code matches all. The sector is reached
+-- through the article's group (GRUPPI.CODSETTORE); department and VAT-rate codes have no column
+-- on the article here, so they do not narrow the list.
 CREATE PROCEDURE SP_REPORT_ANAGRAFICA_ARTICOLI(IN p_codSettore VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16),
     IN p_codProdotto VARCHAR(16), IN p_codFornitore VARCHAR(16), IN p_codReparto VARCHAR(16), IN p_codAliquotaIva VARCHAR(16), IN p_codMarca VARCHAR(16))
 BEGIN
@@ -6135,6 +6136,7 @@ BEGIN
       AND (RTRIM(IFNULL(p_codProdotto, '')) = '' OR a.CODICE = RTRIM(p_codProdotto))
       AND (RTRIM(IFNULL(p_codFornitore, '')) = '' OR a.CODFORNITORE = RTRIM(p_codFornitore))
       AND (RTRIM(IFNULL(p_codMarca, '')) = '' OR a.CODMARCA = RTRIM(p_codMarca))
+      AND (RTRIM(IFNULL(p_codSettore, '')) = '' OR g.CODSETTORE = RTRIM(p_codSettore))
     ORDER BY a.DENOMINAZIONE;
 END
 GO
@@ -6151,6 +6153,7 @@ BEGIN
       AND (RTRIM(IFNULL(p_codProdotto, '')) = '' OR f.CODARTICOLO = RTRIM(p_codProdotto))
       AND (RTRIM(IFNULL(p_codFornitore, '')) = '' OR f.CODFORNITORE = RTRIM(p_codFornitore))
       AND (RTRIM(IFNULL(p_codMarca, '')) = '' OR a.CODMARCA = RTRIM(p_codMarca))
+      AND (RTRIM(IFNULL(p_codSettore, '')) = '' OR g.CODSETTORE = RTRIM(p_codSettore))
     ORDER BY f.DENOMINAZIONE;
 END
 GO

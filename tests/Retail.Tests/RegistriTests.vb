@@ -548,6 +548,53 @@ Public Class RegistriTests
     End Sub
 
     ''' <summary>
+    ''' Registry printouts (I01): the sector picked through the search (Z010) narrows the articles and
+    ''' the packs printouts to the articles of that sector's groups; another sector's article is left out.
+    ''' </summary>
+    <Fact>
+    Public Sub StampeAnagrafiche_ArticoliEConfezioniDelSettoreScelto()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        For Each x In {"A", "B"}
+            Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", "S" & x & n)
+            Valore("INSERT INTO GRUPPI (CODICE, DENOMINAZIONE, CODSETTORE) VALUES (@p0, @p0, @p1)", "G" & x & n, "S" & x & n)
+            Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODGRUPPO) VALUES (@p0, @p0, @p1)", "A" & x & n, "G" & x & n)
+            Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE) VALUES (@p0, @p1, @p0)", "C" & x & n, "A" & x & n)
+        Next
+        ' the search, once open: the sector's name typed and searched, its row clicked
+        Dim scegli As EventHandler = Nothing
+        scegli = Sub()
+                     Dim ricerca = Application.OpenForms.OfType(Of Z010_RicercaGeneralizzata)().FirstOrDefault(Function(z) z.Visible)
+                     If ricerca Is Nothing Then Return
+                     RemoveHandler _timer.Tick, scegli
+                     ricerca.BeginInvoke(New MethodInvoker(
+                         Sub()
+                             Scrivi(ricerca, "_txtRadice", "SA" & n)
+                             Clic(ricerca, "_bnQuery")
+                             Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)
+                             Dim cella = griglia.GetCellBounds(0, 0)
+                             ricerca.GetType().GetMethod("_gridData_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ricerca,
+                                 {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
+                         End Sub))
+                 End Sub
+        AddHandler _timer.Tick, scegli
+        Using f As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
+            f.Show()
+            Clic(f, "_bnSettore")
+            Assert.Equal("SA" & n, CType(Campo(f, "_txtSettore"), TextBox).Text)
+            For Each voce In {"_rbArticoli=A", "_rbConfezioni=C"}
+                CType(Campo(f, voce.Split("="c)(0)), RadioButton).Checked = True
+                Clic(f, "_bnEsegui")
+                Using viewer = CType(Campo(f, "frmViewer"), Form)
+                    Dim righe = Stampa(viewer)
+                    Assert.Contains(voce.Split("="c)(1) & "A" & n, righe)
+                    Assert.DoesNotContain(voce.Split("="c)(1) & "B" & n, righe)
+                End Using
+            Next
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
     ''' Tobacco updates (G06): a file loaded by the tobacco updater is chosen, its two records set to be
     ''' done again and applied (the known article takes the new price, the unknown one is marked not
     ''' present), then printed to the report engine.
