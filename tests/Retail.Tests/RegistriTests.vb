@@ -736,8 +736,9 @@ Public Class RegistriTests
             Scegli(f, "_cmbStampantiDiSistema", "Registri-" & n)
             Clic(f, "_bnStampaCronologia")
         End Using
-        Assert.Single(Directory.GetFiles(stampante, "*.ps"))
-        Directory.Delete(stampante, True)
+        ' the job goes, the printer stays: Mono keeps the printers it has listed, and a later print to a
+        ' removed one (the first in name order is the default) fails in another test
+        File.Delete(Assert.Single(Directory.GetFiles(stampante, "*.ps")))
         Assert.Empty(_messaggi)
     End Sub
 
