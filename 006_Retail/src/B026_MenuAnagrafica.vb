@@ -586,6 +586,10 @@ Public Class B026_MenuAnagrafica
                     Exit Sub
                 End If
             End If
+            ' Disposed once ShowDialog has returned: Mono's modal loop waits forever for a window disposed
+            ' inside it (as a tapped tile's hidden window would be from its close handler).
+            _frmRicercaGrafica.Dispose()
+            _frmRicercaGrafica = Nothing
             If _CODARTICOLOfromRicerca.Trim = "" Then Exit Sub
 
             ' An article already configured for this course, mode, weekday and date is not
@@ -1123,15 +1127,6 @@ Public Class B026_MenuAnagrafica
 
     Friend WithEvents _frmRicercaGrafica As X011_RicercaGeneralizzataGrafica
     Private _ricercaGraficaMODE As Integer = 0
-    Private Sub _frmRicercaGrafica_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles _frmRicercaGrafica.FormClosed
-        Try
-            _frmRicercaGrafica.Dispose()
-            _frmRicercaGrafica = Nothing
-        Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
-        End Try
-    End Sub
-
     Private Sub _frmRicercaGrafica_valoreConfermato(ByVal valore As System.Data.DataRow) Handles _frmRicercaGrafica.valoreConfermato
         Try
             Select Case _ricercaGraficaMODE

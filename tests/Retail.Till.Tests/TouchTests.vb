@@ -391,8 +391,8 @@ Public Class TouchTests
                         Clic(f, "_btnConfigurazionePortate")
                         Campo(Of RadioButton)(f, "_rdbStatico").Checked = True
                         Dim portate = Campo(Of ListBox)(f, "_lsbPortate2")
-                        ' the course's touch group: its article found and confirmed; picked twice, it stays once
-                        _guida("X011_RicercaGeneralizzataGrafica") = Sub(r) Cerca(r, "LASAGNE")
+                        ' the course's touch group: its article's tile tapped; picked twice, it stays once
+                        _guida("X011_RicercaGeneralizzataGrafica") = Sub(r) Clic(CType(Campo(Of Array)(r, "_MatPic").GetValue(0), Control))
                         For i = 1 To 2
                             portate.SelectedIndex = 0
                             Clic(f, "_btnAggiungiArticolo")
