@@ -17,6 +17,7 @@ Imports Xunit
 Public Class TouchTests
     Private ReadOnly _messaggi As New List(Of String)
     Private ReadOnly _guida As New Dictionary(Of String, Action(Of Form))
+    Private ReadOnly _guidate As New List(Of Form)
 
     Private Sub Rispondi(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -26,11 +27,32 @@ Public Class TouchTests
                 f.DialogResult = DialogResult.OK
             ElseIf _guida.ContainsKey(f.GetType().Name) Then
                 f.Tag = "guidato"
+                _guidate.Insert(0, f)
                 f.BeginInvoke(_guida(f.GetType().Name), f)
             Else
                 _messaggi.Add(f.GetType().Name)
                 f.DialogResult = DialogResult.Cancel
             End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A step that hangs ends the test before the licence timer ends the whole run: the guidance stops,
+    ''' the guided dialogs still open are closed, and the modal loop of one disposed while it ran
+    ''' (Mono's loop then waits for its window forever) is given a hidden window, which ends it.
+    ''' </summary>
+    Private Sub Scaduto(ByVal sender As Object, ByVal e As EventArgs)
+        ' from now on every second, with the dialogs that open cancelled
+        If _guida.Count > 0 Then _messaggi.Add("tempo scaduto")
+        _guida.Clear()
+        CType(sender, Timer).Interval = 1000
+        For Each f In _guidate
+            If Not f.IsDisposed Then f.Close() : Continue For
+            Dim contesto = CType(GetType(Form).GetField("context", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), ApplicationContext)
+            If contesto Is Nothing OrElse contesto.MainForm IsNot f Then Continue For
+            Dim nascosta As New Form
+            nascosta.Handle.ToInt64()
+            contesto.MainForm = nascosta
         Next
     End Sub
 
@@ -381,7 +403,10 @@ Public Class TouchTests
         Esegui("DELETE FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p", "@p", p)
         Esegui("INSERT INTO TOUCH_GRUPPI VALUES (@k, @a, @p, 4, 'PRIMI TCH', 0)", "@k", AppParameters.Radice.ToUpper, "@a", az, "@p", p)
         Esegui("INSERT INTO TOUCH_PULSANTI (KCLI, KAZI, CODPOSTAZIONE, NUMGRUPPO, X, Y, CODICE, TESTO) VALUES (@k, @a, @p, 4, 1, 1, 'TCH0000000000009', 'LASAGNE')", "@k", AppParameters.Radice.ToUpper, "@a", az, "@p", p)
-        Using timer As New Timer With {.Interval = 50}
+        Using timer As New Timer With {.Interval = 50}, scade As New Timer With {.Interval = 30000}
+            ' a dialog that hangs ends its message loops before the licence timer ends the whole run
+            AddHandler scade.Tick, AddressOf Scaduto
+            scade.Start()
             Dim principale = Avvia(timer)
             Dim impostazioni = File.ReadAllBytes(_VG_fileConfigurazione)
             Dim elenco As String = ""
