@@ -299,7 +299,8 @@ Partial Public Class A131_FatturazioneDifferita
         Return _totimpventi.ToString
     End Function
 
-    Private Function GetNettoMerce(ByRef errCode As Short) As String
+    ' A number, not a text: its callers pass it to Format, which gives back the style itself for a text.
+    Private Function GetNettoMerce(ByRef errCode As Short) As Decimal
         Dim _ivaventi As Decimal = 0.0
         Try
             ' The variation is added, not subtracted, so a discount lowers the net only when
@@ -309,7 +310,7 @@ Partial Public Class A131_FatturazioneDifferita
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
             errCode = -1
         End Try
-        Return _ivaventi.ToString
+        Return _ivaventi
     End Function
 
     Private Sub StampaReportAttestatoVenditaDettagliato()

@@ -88,6 +88,7 @@ Public Class FatturazioneTests
         Assert.Contains("RPT_FATTURADETTAGLIATA \(2 rows\)", testo)
         Assert.Contains("| Acqua minerale | 10.0000 | PZ | 1.22 | 0.00 | 12.20 | 22 | DDT n. 901 del " & Today.ToString("dd/MM/yyyy"), testo)
         Assert.Contains("TotaleDocumento = 24.40", testo)
+        Assert.Contains("TotaleNettoMerce = 24.40", testo)
     End Sub
 
     <Fact>
