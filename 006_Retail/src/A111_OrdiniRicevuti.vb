@@ -320,6 +320,8 @@ Public Class A111_OrdiniRicevuti
                     GetOrdineAndFillGrid()
                 End If
 
+                ' Unbound first, so that Mono's DataGrid lays out the rows of the refilled table anew (bound to the same table it keeps the old row count)
+                _gridData.DataSource = Nothing
                 _gridData.DataSource = _ds.Tables("ordinericevuto")
 
                 _codArticolo = ""

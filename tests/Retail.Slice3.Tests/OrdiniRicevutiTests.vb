@@ -5,7 +5,8 @@ Imports Xunit
 
 ''' <summary>
 ''' A111: an internal order received as a fixed-width file (A010 H04 opens the form), registered for a
-''' customer (A112), fulfilled at once and its DDT issued.
+''' customer (A112), fulfilled at once and its DDT issued; a line of an order the search loads, clicked
+''' and fulfilled in part (A113).
 ''' </summary>
 Public Class OrdiniRicevutiTests
 
@@ -67,6 +68,41 @@ Public Class OrdiniRicevutiTests
         End Using
         Assert.False(IO.File.Exists(file))
         Assert.True(IO.File.Exists(Cartella & "BACKUPS ORDINI INTERNI RICEVUTI\" & n & ".ord"))
+    End Sub
+
+    <Fact>
+    Public Sub RigaCliccata_EvasaInParte()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 100000000000L
+        Anagrafiche(n)
+        Banco.Sql("INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, DATAORDINE, CODAZIENDA, CODCLIENTE) VALUES (@p0, '001', 0, 43, @p1, 'Z11', @p2)", "R" & n, Now, "CI" & n)
+        For Each a In {"A", "B"}
+            Banco.Sql("INSERT INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA) VALUES (@p0, @p1, 5)", "R" & n, "1A" & a & n)
+        Next
+        Using f As New A111_OrdiniRicevuti(Nothing, Nothing, 0, 0), scade As New Timer With {.Interval = 30000}
+            ' a dialog left open fails the test instead of holding the run
+            AddHandler scade.Tick, Sub()
+                                       scade.Stop()
+                                       Banco.Messaggi.Add("tempo scaduto")
+                                       For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                           d.Close()
+                                       Next
+                                   End Sub
+            scade.Start()
+            f.Show()
+            ' as the search (Z010) hands the order picked back
+            f.Ordine = "R" & n
+            Banco.Dialoghi.Enqueue(Sub(d)
+                                       Campo(Of TextBox)(d, "_txtInEvasione").Text = "2"
+                                       Campo(Of Button)(d, "_bnOk").PerformClick()
+                                   End Sub)
+            Dim g = Campo(Of DataGrid)(f, "_gridData"), cella = g.GetCellBounds(1, 0)
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
+            Assert.Empty(Banco.Messaggi)
+            Assert.Equal("2/18", g(1, 8).ToString & "/" & g(1, 9).ToString)
+        End Using
+        Dim righe = Banco.Tabella("SELECT d.QTAEVASA, a.GIACENZA FROM DETTAGLIO_ORDINIRICEVUTI d JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO WHERE d.CODORDINE = @p0 ORDER BY d.CODARTICOLO", "R" & n)
+        Assert.Equal({"0/20", "2/18"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "/" & r(1)))
     End Sub
 
     <Fact>
