@@ -343,6 +343,40 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
+    Public Sub Console_DataDalSelettoreEOggiMostraChiEsce()
+        ' on the beach: 991 leaves today (its last day), 992 stays three days more
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE o, c FROM IxnedorDb.OMBRELLONI o LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI c ON c.CODOMBRELLONE = o.CODICE WHERE o.NUMERO IN (991, 992)")
+        For Each n In {1, 2}
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, @p1)", "OMB" & _sigla & n, 990 + n)
+            Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (@p0, 1, @p1)", n, 1990 + n)
+            Banco.Sql("INSERT INTO IxnedorDb.IMPEGNI (CODICE, CODCLIENTE, DATAINIZIO, DATAFINE, STATO) VALUES (@p0, 'X', @p1, @p2, 1)",
+                      "IMP" & _sigla & n, Today.AddDays(-2), Today.AddDays(If(n = 1, 1, 4)))
+            Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI_CLIENTI (CODIMPEGNO, CODOMBRELLONE) VALUES (@p0, @p1)", "IMP" & _sigla & n, "OMB" & _sigla & n)
+        Next
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
+        console.ImpostaTimerAggiornamentoOccupati = False
+        Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+        Dim celle = Banco.Campo(Of Label(,))(mappa, "_matriceLabels")
+        Dim immagini = Function() String.Join(" ", {0, 1}.Select(Function(x) If(celle(x, 0).Image Is Banco.Campo(Of Drawing.Image)(mappa, "_immagineOmbrelloneOccupato"), "occupato",
+                                                                         If(celle(x, 0).Image Is Banco.Campo(Of Drawing.Image)(mappa, "_immagineOmbrelloneSelezionato"), "esce", "libero"))))
+        ' the date label opens the picker: two days on, confirmed
+        Sala.Dialogo = Sub(f)
+                           Banco.Clic(f, "_btnSuccessivo") : Banco.Clic(f, "_btnSuccessivo")
+                           Banco.Clic(f, "_bnConferma")
+                       End Sub
+        Sala.Clic(console, Banco.Campo(Of Control)(console, "_lblData"))
+        Assert.Equal(Today.AddDays(2), console.DataVisualizzata.Date)
+        Assert.Equal("libero occupato", immagini())
+        ' Oggi: back to today, who leaves today marked
+        Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnOggi"))
+        Assert.Equal(Today, console.DataVisualizzata.Date)
+        Assert.Equal("esce occupato", immagini())
+        Assert.Empty(Banco.Messaggi.Concat(Sala.Finestre))
+    End Sub
+
+    <Fact>
     Public Sub ChiudiConto_DallaConsoleMovimentoEScontrinoSullaStampante_IngressiVenduti()
         DuePrenotazioni()
         ' 908's customer is on the beach (occupied), so the console closes its bill at once
