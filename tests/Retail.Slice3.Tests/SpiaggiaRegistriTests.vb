@@ -137,4 +137,38 @@ Public Class SpiaggiaRegistriTests
         Assert.Equal(2, Sala.Righe("SELECT 1 FROM STAGIONI WHERE DENOMINAZIONE LIKE @p0", "% " & _sigla).Rows.Count)
         Assert.Empty(Banco.Messaggi)
     End Sub
+    <Fact>
+    Public Sub P07_PrezziDiSitoAccessorioIngressoELettino()
+        Dim stagione As String = "PREZZI " & _sigla
+        Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) VALUES (@p0, @p1, @p2, @p3)", "P" & _sigla, stagione, Today, Today.AddDays(30))
+        Banco.Sql("INSERT INTO IxnedorDb.ACCESSORI (CODICE, DENOMINAZIONE, QUANTITA) VALUES (@p0, @p1, 5)", "A" & _sigla, "PEDALO " & _sigla)
+        Dim apri = Sub(c As ComboBox, voce As String)
+                       GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+                       c.SelectedIndex = c.Items.IndexOf(voce)
+                   End Sub
+        Dim letti As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           Dim schede = Banco.Campo(Of TabControl)(f, "_tbcOggetti")
+                           ' sector 3 of the sites, the accessory, entrance and sunbed (full and reduced)
+                           For Each t In {"SIT", "ACC", "ING", "LET"}
+                               schede.SelectedIndex = Array.IndexOf({"", "", "SIT", "ACC", "ING", "LET"}, t)
+                               apri(Banco.Campo(Of ComboBox)(f, "_cmbStagione" & t), stagione)
+                               Select Case t
+                                   Case "SIT" : Banco.Campo(Of RadioButton)(f, "_rdbSettore3SIT").Checked = True : Compila(f, "_bnInserisce", "_txtPrezzoSIT=20")
+                                   Case "ACC" : apri(Banco.Campo(Of ComboBox)(f, "_cmbAccessorioACC"), "PEDALO " & _sigla) : Compila(f, "_bnInserisce", "_txtPrezzoACC=4")
+                                   Case Else : Compila(f, "_bnInserisce", "_txtPrezzoIntero" & t & "=" & If(t = "ING", 6, 5), "_txtPrezzoRidotto" & t & "=" & If(t = "ING", 4, 3))
+                               End Select
+                           Next
+                           ' the season chosen again reads the stored prices back
+                           Dim c = Banco.Campo(Of ComboBox)(f, "_cmbStagioneING")
+                           c.SelectedIndex = 0 : c.SelectedIndex = c.Items.IndexOf(stagione)
+                           letti = String.Join(" ", {"_txtPrezzoSIT", "_txtPrezzoACC", "_txtPrezzoInteroING", "_txtPrezzoRidottoING", "_txtPrezzoInteroLET", "_txtPrezzoRidottoLET"}.Select(Function(n) Banco.Campo(Of TextBox)(f, n).Text))
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P07")
+        Assert.Equal({"ACCESSORIO A" & _sigla & " 4 0", "INGRESSO  6 4", "LETTINO  5 3", "SITO 3 20 0"},
+                     Elenco(Sala.Righe("SELECT TIPO, RIFERIMENTO, PREZZO, PREZZORIDOTTO FROM LISTINI_SPIAGGIA WHERE CODICESTAGIONE = @p0 ORDER BY 1", "P" & _sigla)))
+        Assert.Equal("20 4 6 4 5 3", letti)
+        Assert.Empty(Banco.Messaggi)
+    End Sub
 End Class
