@@ -545,6 +545,10 @@ Partial Public Class Z010_RicercaGeneralizzata
                     Case "COMUNI"
                         Return "SP_SELECT_COMUNI"
 
+                        ' the beach's registers (SpiaggiaOggetti, SpiaggiaAccessori, SpiaggiaStagioni) hand in Retail
+                    Case "ACCESSORI", "STAGIONI", "OMBRELLONI", "CABINE", "SITI"
+                        Return "SP_SELECT_" & _nomeTabella
+
                 End Select
 
             Case ElriTor.Values.Applicativo.BagnoOmbrelli

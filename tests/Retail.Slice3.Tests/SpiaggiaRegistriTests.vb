@@ -48,6 +48,31 @@ Public Class SpiaggiaRegistriTests
     End Sub
 
     <Fact>
+    Public Sub P09_Siti_InseritiERinumeratiDallaRicerca()
+        Dim numero As Integer = 500 + CInt(_sigla) Mod 400
+        Sala.Dialogo = Sub(f)
+                           Banco.Campo(Of TabControl)(f, "_tabOggetti").SelectedIndex = 2
+                           For Each n In {1, 2}
+                               Compila(f, "_bnInserisce", "_txtDescrizioneSit=SIT" & n & " " & _sigla, "_txtNumeroSit=" & (numero + n))
+                           Next
+                           ' the second found through the search and renumbered
+                           Sala.Dialogo = Sub(z)
+                                              Banco.Campo(Of TextBox)(z, "_txtRadice").Text = (numero + 2) & " SIT2 " & _sigla
+                                              Banco.Clic(z, "_bnQuery")
+                                              Dim g = Banco.Campo(Of DataGrid)(z, "_gridData"), c = g.GetCellBounds(0, 0)
+                                              Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
+                                          End Sub
+                           Banco.Clic(f, "_bnRicerca")
+                           Compila(f, "_bnInserisce", "_txtNumeroSit=" & (numero + 3))
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P09")
+        Assert.Equal({"SIT1 " & _sigla & " " & (numero + 1), "SIT2 " & _sigla & " " & (numero + 3)},
+                     Elenco(Sala.Righe("SELECT DESCRIZIONE, NUMERO FROM IxnedorDb.SITI WHERE DESCRIZIONE LIKE @p0 ORDER BY 1", "SIT_ " & _sigla)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
     Public Sub P10_Accessori()
         Sala.Dialogo = Sub(f)
                            Compila(f, "_bnInserisce", "_txtDescrizione=Lettino " & _sigla, "_txtCodice=L" & _sigla)
