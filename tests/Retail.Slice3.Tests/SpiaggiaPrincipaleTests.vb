@@ -423,4 +423,40 @@ Public Class SpiaggiaPrincipaleTests
             Directory.Delete(spool, True)
         End Try
     End Sub
+    <Fact>
+    Public Sub ChiudiConto_AccontoEScontoSulSaldo()
+        DuePrenotazioni()
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE FROM LISTINI_SPIAGGIA")
+        Banco.Sql("DELETE FROM STAGIONI")
+        Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) VALUES ('ST" & _sigla & "', 'ESTATE', @p0, @p1)", Today.AddDays(-10), Today.AddDays(30))
+        Banco.Sql("INSERT INTO LISTINI_SPIAGGIA (TIPO, CODICESTAGIONE, RIFERIMENTO, PREZZO) VALUES ('OMBRELLONE', 'ST" & _sigla & "', '1', 10)")
+        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (7, 2, 1907)")
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+        Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
+        console.ImpostaTimerAggiornamentoOccupati = False
+        Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(6, 1), EventArgs.Empty)
+        ' 907's bill of 30: a deposit of 10 (notes window), a discount of 5 (keypad), then closed
+        Dim saldo As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           Sala.Dialogo = Sub(d)
+                                              Banco.Clic(d, "_btnADD_10E")
+                                              d.Close()
+                                          End Sub
+                           Banco.Clic(f, "_bnAcconto")
+                           Sala.Dialogo = Sub(k)
+                                              Banco.Clic(k, "_btn5")
+                                              Banco.Clic(k, "_btnInvio")
+                                          End Sub
+                           Banco.Clic(f, "_bnSconto")
+                           saldo = Banco.Campo(Of TextBox)(f, "_txtAcconto").Text & " " & Banco.Campo(Of TextBox)(f, "_txtSaldo").Text
+                           Banco.Clic(f, "_bnChiudiConto")
+                       End Sub
+        Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnChiudiConto"))
+        Assert.Equal("10 15", saldo)
+        Dim r = Sala.Righe("SELECT m.IMPORTO, m.SCO_MAG, i.ACCONTO FROM MOVIMENTI_SPIAGGIA m JOIN IxnedorDb.IMPEGNI i ON i.CODICE = m.IMPEGNO WHERE m.IMPEGNO = @p0", "IMP" & _sigla & "7")
+        Assert.Equal({"30 -5 10"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
 End Class
