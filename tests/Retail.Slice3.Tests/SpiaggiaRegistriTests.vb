@@ -48,6 +48,31 @@ Public Class SpiaggiaRegistriTests
     End Sub
 
     <Fact>
+    Public Sub P09_Siti_InseritiERinumeratiDallaRicerca()
+        Dim numero As Integer = 500 + CInt(_sigla) Mod 400
+        Sala.Dialogo = Sub(f)
+                           Banco.Campo(Of TabControl)(f, "_tabOggetti").SelectedIndex = 2
+                           For Each n In {1, 2}
+                               Compila(f, "_bnInserisce", "_txtDescrizioneSit=SIT" & n & " " & _sigla, "_txtNumeroSit=" & (numero + n))
+                           Next
+                           ' the second found through the search and renumbered
+                           Sala.Dialogo = Sub(z)
+                                              Banco.Campo(Of TextBox)(z, "_txtRadice").Text = (numero + 2) & " SIT2 " & _sigla
+                                              Banco.Clic(z, "_bnQuery")
+                                              Dim g = Banco.Campo(Of DataGrid)(z, "_gridData"), c = g.GetCellBounds(0, 0)
+                                              Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
+                                          End Sub
+                           Banco.Clic(f, "_bnRicerca")
+                           Compila(f, "_bnInserisce", "_txtNumeroSit=" & (numero + 3))
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P09")
+        Assert.Equal({"SIT1 " & _sigla & " " & (numero + 1), "SIT2 " & _sigla & " " & (numero + 3)},
+                     Elenco(Sala.Righe("SELECT DESCRIZIONE, NUMERO FROM IxnedorDb.SITI WHERE DESCRIZIONE LIKE @p0 ORDER BY 1", "SIT_ " & _sigla)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
     Public Sub P10_Accessori()
         Sala.Dialogo = Sub(f)
                            Compila(f, "_bnInserisce", "_txtDescrizione=Lettino " & _sigla, "_txtCodice=L" & _sigla)
@@ -135,6 +160,40 @@ Public Class SpiaggiaRegistriTests
         Assert.Equal({"CABINA 8", "OMBRELLONE 12"},
                      Elenco(Sala.Righe("SELECT l.TIPO, l.PREZZO FROM LISTINI_SPIAGGIA l JOIN STAGIONI s ON s.CODICE = l.CODICESTAGIONE WHERE s.DENOMINAZIONE = @p0 ORDER BY 1", stagione)))
         Assert.Equal(2, Sala.Righe("SELECT 1 FROM STAGIONI WHERE DENOMINAZIONE LIKE @p0", "% " & _sigla).Rows.Count)
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+    <Fact>
+    Public Sub P07_PrezziDiSitoAccessorioIngressoELettino()
+        Dim stagione As String = "PREZZI " & _sigla
+        Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) VALUES (@p0, @p1, @p2, @p3)", "P" & _sigla, stagione, Today, Today.AddDays(30))
+        Banco.Sql("INSERT INTO IxnedorDb.ACCESSORI (CODICE, DENOMINAZIONE, QUANTITA) VALUES (@p0, @p1, 5)", "A" & _sigla, "PEDALO " & _sigla)
+        Dim apri = Sub(c As ComboBox, voce As String)
+                       GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+                       c.SelectedIndex = c.Items.IndexOf(voce)
+                   End Sub
+        Dim letti As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           Dim schede = Banco.Campo(Of TabControl)(f, "_tbcOggetti")
+                           ' sector 3 of the sites, the accessory, entrance and sunbed (full and reduced)
+                           For Each t In {"SIT", "ACC", "ING", "LET"}
+                               schede.SelectedIndex = Array.IndexOf({"", "", "SIT", "ACC", "ING", "LET"}, t)
+                               apri(Banco.Campo(Of ComboBox)(f, "_cmbStagione" & t), stagione)
+                               Select Case t
+                                   Case "SIT" : Banco.Campo(Of RadioButton)(f, "_rdbSettore3SIT").Checked = True : Compila(f, "_bnInserisce", "_txtPrezzoSIT=20")
+                                   Case "ACC" : apri(Banco.Campo(Of ComboBox)(f, "_cmbAccessorioACC"), "PEDALO " & _sigla) : Compila(f, "_bnInserisce", "_txtPrezzoACC=4")
+                                   Case Else : Compila(f, "_bnInserisce", "_txtPrezzoIntero" & t & "=" & If(t = "ING", 6, 5), "_txtPrezzoRidotto" & t & "=" & If(t = "ING", 4, 3))
+                               End Select
+                           Next
+                           ' the season chosen again reads the stored prices back
+                           Dim c = Banco.Campo(Of ComboBox)(f, "_cmbStagioneING")
+                           c.SelectedIndex = 0 : c.SelectedIndex = c.Items.IndexOf(stagione)
+                           letti = String.Join(" ", {"_txtPrezzoSIT", "_txtPrezzoACC", "_txtPrezzoInteroING", "_txtPrezzoRidottoING", "_txtPrezzoInteroLET", "_txtPrezzoRidottoLET"}.Select(Function(n) Banco.Campo(Of TextBox)(f, n).Text))
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P07")
+        Assert.Equal({"ACCESSORIO A" & _sigla & " 4 0", "INGRESSO  6 4", "LETTINO  5 3", "SITO 3 20 0"},
+                     Elenco(Sala.Righe("SELECT TIPO, RIFERIMENTO, PREZZO, PREZZORIDOTTO FROM LISTINI_SPIAGGIA WHERE CODICESTAGIONE = @p0 ORDER BY 1", "P" & _sigla)))
+        Assert.Equal("20 4 6 4 5 3", letti)
         Assert.Empty(Banco.Messaggi)
     End Sub
 End Class
