@@ -939,6 +939,9 @@ Public Class B026_MenuAnagrafica
                 _ricercaMODE = 2
                 _frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 1, 1, Nothing)
                 _frmRicerca.ShowDialog(Me)
+                ' Disposed once ShowDialog has returned, as the article search below (a clicked row hides it first).
+                _frmRicerca.Dispose()
+                _frmRicerca = Nothing
             Else
                 Exit Sub
             End If
@@ -1077,22 +1080,11 @@ Public Class B026_MenuAnagrafica
                 _ricercaMODE = 1
                 _frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 2, 1, Nothing)
                 _frmRicerca.ShowDialog(Me)
+                _frmRicerca.Dispose()
+                _frmRicerca = Nothing
             Else
                 _frmRicerca.Close()
             End If
-        Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
-        End Try
-    End Sub
-
-    ''' <summary>
-    ''' Disposing and clearing the reference is what lets the IsNothing checks open a new search
-    ''' later.
-    ''' </summary>
-    Private Sub _frmRicerca_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles _frmRicerca.FormClosed
-        Try
-            _frmRicerca.Dispose()
-            _frmRicerca = Nothing
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try

@@ -313,13 +313,24 @@ Public Class TouchTests
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Campo(Of TextBox)(ricerca, "_txtRicerca"), {New KeyEventArgs(Keys.Enter)})
     End Sub
 
+    ''' <summary>X010's row of that name clicked with the mouse (the click confirms at once).</summary>
+    Private Shared Sub ClicRiga(ByVal ricerca As Form, ByVal nome As String)
+        Dim griglia = Campo(Of DataGridView)(ricerca, "_dgvRicerca")
+        Dim riga = griglia.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).FormattedValue) = nome).Index
+        Dim cella = griglia.GetCellDisplayRectangle(0, riga, False)
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(griglia, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 5, cella.Y + 5, 0)})
+        Clic(griglia)
+    End Sub
+
     <Fact>
     Public Sub Menu_PortateOrdinateEMenuComposto_LaRicercaRestituisceIlMenu()
         Prepara()
         For Each t In {"MENU_COMPONENTI", "MENU", "PORTATE"}
             Esegui("DELETE FROM " & t)
         Next
-        Using timer As New Timer With {.Interval = 50}
+        Using timer As New Timer With {.Interval = 50}, scade As New Timer With {.Interval = 30000}
+            AddHandler scade.Tick, AddressOf Scaduto
+            scade.Start()
             Dim principale = Avvia(timer)
             ' B026 writes its configuration mode into the settings file: the shipped one is put back
             Dim impostazioni = File.ReadAllBytes(_VG_fileConfigurazione)
@@ -340,8 +351,8 @@ Public Class TouchTests
                         Clic(f, "_btnDOWN")
                         giu = CStr(Esegui("SELECT GROUP_CONCAT(DENOMINAZIONE ORDER BY ORDINE SEPARATOR ' ') FROM PORTATE"))
                         Clic(f, "_btnUP")
-                        ' a menu of 12 euro with one course picked in the search
-                        _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRIMI")
+                        ' a menu of 12 euro with one course whose row is clicked in the search
+                        _guida("X010_RicercaGeneralizzata") = Sub(r) ClicRiga(r, "PRIMI PIATTI")
                         Clic(f, "_btnAggiungiPortataMenu")
                         Campo(Of TextBox)(f, "_txtMenu").Text = "MENU PRANZO"
                         Campo(Of Label)(f, "_lblPrezzo").Text = "12"
