@@ -424,6 +424,10 @@ Public Class TouchTests
             Try
                 _guida("B026_MenuAnagrafica") =
                     Sub(f)
+                        ' the second course renamed
+                        Campo(Of ListBox)(f, "_lsbPortate").SelectedIndex = 1
+                        Campo(Of TextBox)(f, "_txtDenominazione").Text = "SECONDI PIATTI TCH"
+                        Clic(f, "_btnInserisciPortata")
                         Clic(f, "_btnConfigurazionePortate")
                         Campo(Of RadioButton)(f, "_rdbStatico").Checked = True
                         Dim portate = Campo(Of ListBox)(f, "_lsbPortate2")
@@ -433,16 +437,22 @@ Public Class TouchTests
                             portate.SelectedIndex = 0
                             Clic(f, "_btnAggiungiArticolo")
                         Next
-                        ' a course with no touch group: every article, one found by its name and confirmed with Enter
-                        _guida("X011_RicercaGeneralizzataGrafica") = Sub(r) Cerca(r, "RAVIOLI TCH")
+                        ' a course with no touch group: every article, each found by its name and confirmed with Enter; the first removed
                         portate.SelectedIndex = 1
-                        Clic(f, "_btnAggiungiArticolo")
+                        For Each nome In {"LASAGNE TCH", "RAVIOLI TCH"}
+                            _guida("X011_RicercaGeneralizzataGrafica") = Sub(r) Cerca(r, nome)
+                            Clic(f, "_btnAggiungiArticolo")
+                        Next
+                        Dim articoli = Campo(Of ListBox)(f, "_lsbArticoli")
+                        articoli.SelectedIndex = articoli.Items.IndexOf("LASAGNE TCH")
+                        Clic(f, "_btnEliminaArticolo")
                         elenco = String.Join(",", Campo(Of ListBox)(f, "_lsbArticoli").Items.Cast(Of String)())
                         Clic(f, "_btnChiudi")
                     End Sub
                 ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
                 Assert.Equal("RAVIOLI TCH", elenco)
-                Assert.Equal("TCHP1 TCH0000000000009|TCHP2 TCH0000000000010", CStr(Esegui("SELECT GROUP_CONCAT(IDPORTATA, ' ', CODARTICOLO ORDER BY IDPORTATA SEPARATOR '|') FROM PORTATE_CONFIGURAZIONI WHERE MODE = 0 AND ELIMINATO = 0")))
+                Assert.Equal("SECONDI PIATTI TCH", CStr(Esegui("SELECT DENOMINAZIONE FROM PORTATE WHERE ID = 'TCHP2'")))
+                Assert.Equal("TCHP1 TCH0000000000009 0|TCHP2 TCH0000000000009 1|TCHP2 TCH0000000000010 0", CStr(Esegui("SELECT GROUP_CONCAT(IDPORTATA, ' ', CODARTICOLO, ' ', ELIMINATO ORDER BY IDPORTATA, CODARTICOLO SEPARATOR '|') FROM PORTATE_CONFIGURAZIONI WHERE MODE = 0")))
                 ' a fixed menu of the two courses, chosen by X11's search: the configured articles on the bill at their price
                 Esegui("DELETE FROM MENU_COMPONENTI WHERE IDMENU = 'TCHM1'")
                 Esegui("DELETE FROM MENU WHERE ID = 'TCHM1'")
