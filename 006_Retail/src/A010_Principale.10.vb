@@ -363,6 +363,9 @@ Partial Public Class A010_Principale
                     Me._ricercaMODE = 1
                     Me._frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 150, 1, Nothing)
                     Me._frmRicerca.ShowDialog(Me)
+                    ' Disposed once ShowDialog has returned, here and in the menu searches (a clicked row hides it first).
+                    Me._frmRicerca.Dispose()
+                    Me._frmRicerca = Nothing
                 Else
                     Me._frmRicerca.Close()
                 End If
@@ -656,6 +659,8 @@ Partial Public Class A010_Principale
                     Me._ricercaMODE = 0
                     Me._frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, 0, 0, 2, 1, Nothing)
                     Me._frmRicerca.ShowDialog(Me)
+                    Me._frmRicerca.Dispose()
+                    Me._frmRicerca = Nothing
                 Else
                     Me._frmRicerca.Close()
                 End If

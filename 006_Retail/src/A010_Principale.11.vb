@@ -34,6 +34,8 @@ Partial Public Class A010_Principale
                     _ricercaMODE = TipoRicerca.Generalizzata
                     _frmRicerca = New X010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, 2, 1, Nothing)
                     _frmRicerca.ShowDialog(Me)
+                    _frmRicerca.Dispose()
+                    _frmRicerca = Nothing
                 Else
                     _frmRicerca.Close()
                 End If

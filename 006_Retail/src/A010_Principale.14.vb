@@ -206,19 +206,6 @@ Partial Public Class A010_Principale
 
 #Region "FINESTRA DI RICERCA"
 
-    Private Sub _frmRicerca_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles _frmRicerca.FormClosed
-        Try
-
-            ' The reference is cleared so the next search creates a new form.
-            Me._frmRicerca.Dispose()
-            Me._frmRicerca = Nothing
-
-        Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
-        End Try
-
-    End Sub
-
     Private Sub _frmRicerca_valoreConfermato(ByVal valore As DataRow) Handles _frmRicerca.valoreConfermato
 
         Try

@@ -220,17 +220,27 @@ Public Class RegistratoriTests
         Esegui("INSERT INTO PORTATE_CONFIGURAZIONI (ID, KAZI, MODE, NELGIORNO, IDPORTATA, CODARTICOLO, CREATEDON, LASTMODIFIED) VALUES ('REGM1', @a, 0, 0, 'REGM1', 'REG0000000000001', NOW(), NOW()), ('REGM2', @a, 1, @g, 'REGM2', 'REG0000000000002', NOW(), NOW())",
                "@a", az, "@g", (CInt(Now.DayOfWeek) + 1) Mod 7)
         _VG_MENU_CodiceArticolo = "REG0000000000003"
-        Using timer As New Timer With {.Interval = 50}
+        Dim ricerca As Form = Nothing
+        Using timer As New Timer With {.Interval = 50}, scade As New Timer With {.Interval = 30000}
+            ' a search that hangs is let go after 30 seconds, and the test fails
+            AddHandler scade.Tick,
+                Sub()
+                    _messaggi.Add("tempo scaduto")
+                    TouchTests.Libera(ricerca)
+                End Sub
+            scade.Start()
             Dim principale = Avvia(timer)
             Try
+                ' the menu's row clicked (X010 hides itself before it hands the row on)
                 _guida("X010_RicercaGeneralizzata") =
                     Sub(r)
-                        Dim filtro = Campo(Of TextBox)(r, "_txtRicerca")
-                        filtro.Text = "GIORNO REG"
+                        ricerca = r
+                        Campo(Of TextBox)(r, "_txtRicerca").Text = "GIORNO REG"
                         Application.DoEvents()
-                        GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(filtro, {New KeyEventArgs(Keys.Enter)})
+                        TouchTests.ClicRiga(r, "MENU DEL GIORNO REG")
                     End Sub
                 Clic(principale, "_pbp_X09")
+                scade.Stop()
                 Assert.Equal("1LASAGNE 0|1MENU DEL GIORNO REG 12", CStr(Esegui("SELECT GROUP_CONCAT(DESCRIZIONE, ' ', CAST(PREZZOUNITARIO AS DOUBLE) ORDER BY DESCRIZIONE SEPARATOR '|') FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
                 Digita(principale, "TOT")
             Finally

@@ -46,14 +46,16 @@ Public Class TouchTests
         If _guida.Count > 0 Then _messaggi.Add("tempo scaduto")
         _guida.Clear()
         CType(sender, Timer).Interval = 1000
-        For Each f In _guidate
-            If Not f.IsDisposed Then f.Close() : Continue For
-            Dim contesto = CType(GetType(Form).GetField("context", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), ApplicationContext)
-            If contesto Is Nothing OrElse contesto.MainForm IsNot f Then Continue For
-            Dim nascosta As New Form
-            nascosta.Handle.ToInt64()
-            contesto.MainForm = nascosta
-        Next
+        _guidate.ForEach(AddressOf Libera)
+    End Sub
+
+    Friend Shared Sub Libera(ByVal f As Form)
+        If Not f.IsDisposed Then f.Close() : Return
+        Dim contesto = CType(GetType(Form).GetField("context", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), ApplicationContext)
+        If contesto Is Nothing OrElse contesto.MainForm IsNot f Then Return
+        Dim nascosta As New Form
+        nascosta.Handle.ToInt64()
+        contesto.MainForm = nascosta
     End Sub
 
     Friend Shared Function Campo(Of T)(ByVal o As Object, ByVal nome As String) As T
@@ -314,7 +316,7 @@ Public Class TouchTests
     End Sub
 
     ''' <summary>X010's row of that name clicked with the mouse (the click confirms at once).</summary>
-    Private Shared Sub ClicRiga(ByVal ricerca As Form, ByVal nome As String)
+    Friend Shared Sub ClicRiga(ByVal ricerca As Form, ByVal nome As String)
         Dim griglia = Campo(Of DataGridView)(ricerca, "_dgvRicerca")
         Dim riga = griglia.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).FormattedValue) = nome).Index
         Dim cella = griglia.GetCellDisplayRectangle(0, riga, False)
