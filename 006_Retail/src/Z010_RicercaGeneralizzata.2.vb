@@ -551,7 +551,8 @@ Partial Public Class Z010_RicercaGeneralizzata
 
                 End Select
 
-            Case ElriTor.Values.Applicativo.BagnoOmbrelli
+                ' the bookings' (SpiaggiaPrenotazioni) and agreements' (SpiaggiaConvenzioni) searches hand in CRMRetail and Movimenti
+            Case ElriTor.Values.Applicativo.BagnoOmbrelli, ElriTor.Values.Applicativo.CRMRetail, ElriTor.Values.Applicativo.Movimenti
 
                 Select Case _nomeTabella
 

@@ -182,7 +182,8 @@ Partial Public Class Z010_RicercaGeneralizzata
                     ' is not assigned yet. An Applicativo other than Retail or Spiaggia gets no
                     ' table style at all.
                     Call FormattaGriglia(nomeTabella)
-                Case Applicativo.Spiaggia
+                    ' the beach's bookings and agreements searches (SpiaggiaPrenotazioni, SpiaggiaConvenzioni)
+                Case Applicativo.Spiaggia, Applicativo.CRMRetail, Applicativo.Movimenti
                     Call FormattaGrigliaSpiaggia(nomeTabella)
             End Select
             'richiamante
@@ -435,7 +436,7 @@ Partial Public Class Z010_RicercaGeneralizzata
                 ' string is left as it was.
                 If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
                 _conn.ConnectionString = getStringConnection(Applicativo.Retail)
-            Case Applicativo.Spiaggia
+            Case Applicativo.Spiaggia, Applicativo.CRMRetail, Applicativo.Movimenti
                 If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
                 _conn.ConnectionString = getStringConnection(Applicativo.Spiaggia)
         End Select

@@ -213,6 +213,42 @@ Public Class SpiaggiaPrincipaleTests
     End Sub
 
     <Fact>
+    Public Sub P04_PrenotazioneTrovataDallaRicercaEProlungata()
+        DueAccessori()
+        ' two bookings of a lounger (the customer is joined to a booking with its objects)
+        For Each nome In {"Primo", "Secondo"}
+            Sala.Dialogo = Sub(f)
+                               Cliente(f, nome)
+                               Dim acc = Banco.Campo(Of Control)(f, "_acc00")
+                               Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_picAcc"))
+                               Banco.Clic(CType(f, Form), "_bnInserisce")
+                           End Sub
+            Sala.Tessera(_w, "P04")
+        Next
+        ' the second found through the general search (Z010) and extended to three days
+        Dim caricato As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           Sala.Dialogo = Sub(z)
+                                              Testo(Of TextBox)(z, "_txtRadice", "Secondo " & _sigla)
+                                              Banco.Clic(z, "_bnQuery")
+                                              Dim g = Banco.Campo(Of DataGrid)(z, "_gridData"), c = g.GetCellBounds(0, 0)
+                                              Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
+                                          End Sub
+                           Banco.Clic(CType(f, Form), "_bnRicerca")
+                           caricato = Banco.Campo(Of TextBox)(f, "_txtRagioneSociale").Text
+                           For Each b In {"_bnC", "_bn3", "_bnOk", "_bnInserisce"}
+                               Banco.Clic(CType(f, Form), b)
+                           Next
+                       End Sub
+        Sala.Tessera(_w, "P04")
+        Assert.Equal("Secondo " & _sigla, caricato)
+        Dim r = Sala.Righe("SELECT x.RAGSOC, DATEDIFF(i.DATAFINE, i.DATAINIZIO) FROM IxnedorDb.IMPEGNI i JOIN IxnedorDb.CLIENTI x ON x.CODICE = i.CODCLIENTE " &
+                           "WHERE x.RAGSOC LIKE @p0 ORDER BY 1", "% " & _sigla)
+        Assert.Equal({"Primo " & _sigla & " 1", "Secondo " & _sigla & " 3"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
     Public Sub P04_PrenotazioneRiapertaDallaMappaEModificata()
         DueAccessori()
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")

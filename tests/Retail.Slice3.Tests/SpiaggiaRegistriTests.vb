@@ -86,16 +86,27 @@ Public Class SpiaggiaRegistriTests
     End Sub
 
     <Fact>
-    Public Sub P11_Convenzioni()
+    Public Sub P11_Convenzioni_LaSecondaTrovataDallaRicercaEModificata()
+        Dim trovata As String = Nothing
         Sala.Dialogo = Sub(f)
                            For Each c In {"HOTEL", "CRAL"}
                                Compila(f, "_bnInserisce", "_txtDescrizione=" & c & " " & _sigla, "_txtSconto=5", "_txtAliqSconto=10",
                                        "_txtMaggiorazione=0", "_txtAliqMaggiorazione=0", "_txtAllInclusive=0")
                            Next
+                           Sala.Dialogo = Sub(z)
+                                              Banco.Campo(Of TextBox)(z, "_txtRadice").Text = "HOTEL " & _sigla
+                                              Banco.Clic(z, "_bnQuery")
+                                              Dim g = Banco.Campo(Of DataGrid)(z, "_gridData"), c = g.GetCellBounds(0, 0)
+                                              Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
+                                          End Sub
+                           Banco.Clic(f, "_bnRicerca")
+                           trovata = Banco.Campo(Of TextBox)(f, "_txtDescrizione").Text & " " & Banco.Campo(Of TextBox)(f, "_txtSconto").Text
+                           Compila(f, "_bnInserisce", "_txtSconto=7")
                            f.Close()
                        End Sub
         Sala.Tessera(_w, "P11")
-        Assert.Equal({"CRAL " & _sigla & " 5 10", "HOTEL " & _sigla & " 5 10"},
+        Assert.Equal("HOTEL " & _sigla & " 5", trovata)
+        Assert.Equal({"CRAL " & _sigla & " 5 10", "HOTEL " & _sigla & " 7 10"},
                      Elenco(Sala.Righe("SELECT DENOMINAZIONE, SCONTO, ALIQUOTASCONTO FROM CONVENZIONI WHERE DENOMINAZIONE LIKE @p0 ORDER BY 1", "% " & _sigla)))
         Assert.Empty(Banco.Messaggi)
     End Sub
