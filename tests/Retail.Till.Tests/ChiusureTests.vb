@@ -22,4 +22,47 @@ Public Class ChiusureTests
         Assert.Equal("1029;1", Ricevuta().Trim())                  ' the drawer opened, nothing sold on the fiscal printer
         Assert.False(GestioneDBSecondario.getAttachState(AppParameters.Postazione))
     End Sub
+
+    ''' <summary>A customer's bill closed as an invoice (A130) with receipts on the TM86 printer: the till
+    ''' prints it under the uncollected takings' number and their counter advances.</summary>
+    <Fact>
+    Public Sub FatturaTM86_CorrispettiviNonRiscossi_ContatoreAvanzaEStampa()
+        Esegui("DELETE FROM CLIENTI WHERE CODICE = 'TILLCNR'")
+        Esegui("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, VIA) VALUES ('TILLCNR', 'VERDI CNR', 'Via Roma 1')")
+        Dim contatore = CInt(If(Esegui("SELECT PROGID FROM CONTATORI_DOCUMENTI WHERE TIPO = 'CNR'"), 0))
+        Dialogo = Function(f)
+                      If TypeOf f Is B015_SelezioneCliente Then
+                          Return Sub()
+                                     Campo(Of TextBox)(f, "_txtRicercaCliente").Text = "VERDI CNR"
+                                     f.GetType().GetField("_rigaCliccata", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(f, 0)
+                                     Chiama(f, "ClickSuGriglia", False)
+                                 End Sub
+                      ElseIf TypeOf f Is A130_Documentistica Then
+                          Return Sub()
+                                     Chiama(Campo(Of Control)(f, "_rbFattura"), "OnClick", EventArgs.Empty)
+                                     Chiama(Campo(Of Control)(f, "_bnRegistra"), "OnClick", EventArgs.Empty)
+                                 End Sub
+                      End If
+                      Return Nothing
+                  End Function
+        Libreria_Impostazioni._VG_RICEVUTA_SU_TM86FII_Attiva = True
+        Try
+            Digita(" TILLT01")
+            Digita(" TILLT02")
+            Premi("_pbp_T08_Timer")
+            Tocca("_btnChiudiConto")
+        Finally
+            Libreria_Impostazioni._VG_RICEVUTA_SU_TM86FII_Attiva = False
+        End Try
+        Assert.Equal({"ReportViewer"}, Messaggi.ToArray())             ' the invoice's preview (A130)
+        Assert.Equal(contatore + 1, CInt(Esegui("SELECT PROGID FROM CONTATORI_DOCUMENTI WHERE TIPO = 'CNR'")))
+        Dim codice = UltimoScontrino()
+        Assert.Equal("3.7", CStr(Esegui("SELECT CAST(TOTALE AS DOUBLE) FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
+        Dim fattura = CStr(Esegui("SELECT CODDOCUMENTO FROM SCONTRINI WHERE CODICE = @c", "@c", codice))
+        Assert.Equal("FATTURA", CStr(Esegui("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @c", "@c", fattura)))
+        IO.File.Delete(IO.Path.Combine("..", "..", "Reports", "Effettivi", "FATTURE_EMESSE", CStr(Esegui("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @c", "@c", fattura)) & "_" & Today.ToString("ddMMyyyy") & ".pdf"))
+        Dim stampa = Ricevuta()                                          ' the invoice's rows on the station's fiscal printer
+        Assert.Contains("ACQUA;2.50;1.0000", stampa)
+        Assert.Contains("GIORNALE;1.20;1.0000", stampa)
+    End Sub
 End Class
