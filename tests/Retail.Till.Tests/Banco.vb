@@ -87,7 +87,7 @@ Public MustInherit Class Banco
         Next
     End Sub
 
-    Protected Shared Function Campo(Of T)(ByVal o As Object, ByVal nome As String) As T
+    Friend Shared Function Campo(Of T)(ByVal o As Object, ByVal nome As String) As T
         Dim ty As Type = o.GetType()
         While ty IsNot Nothing
             Dim fi = ty.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)

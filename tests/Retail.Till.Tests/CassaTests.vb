@@ -25,15 +25,7 @@ Public Class CassaTests
     End Sub
 
     Private Shared Function Campo(Of T)(ByVal o As Object, ByVal nome As String) As T
-        Dim ty As Type = o.GetType()
-        While ty IsNot Nothing
-            Dim fi = ty.GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
-            If fi IsNot Nothing Then Return CType(fi.GetValue(o), T)
-            Dim pi = ty.GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase)
-            If pi IsNot Nothing Then Return CType(pi.GetValue(o), T)
-            ty = ty.BaseType
-        End While
-        Throw New MissingFieldException(o.GetType().Name, nome)
+        Return Banco.Campo(Of T)(o, nome)
     End Function
 
     ''' <summary>Text typed into the till's code box and Enter, as the scanner sends it.</summary>

@@ -34,7 +34,7 @@ Public MustInherit Class Sportello
     End Sub
 
     Protected Shared Function Campo(Of T)(ByVal o As Object, ByVal nome As String) As T
-        Return TouchTests.Campo(Of T)(o, nome)
+        Return Banco.Campo(Of T)(o, nome)
     End Function
 
     Protected Shared Sub Clic(ByVal o As Object, ByVal nome As String)
