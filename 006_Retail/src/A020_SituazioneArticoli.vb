@@ -789,6 +789,9 @@ Public Class A020_SituazioneArticoli
             If Not Me._ds.Tables.Contains(NOMETABELLASITUAZIONEARTICOLI) Then
 
                 Me._ds.Tables.Add(New DataTable(NOMETABELLASITUAZIONEARTICOLI))
+                ' The grid is read-only, so it never offers a new row; saying so keeps Mono's DataGrid
+                ' from opening an editor on row 0 of an empty table when it gets focus as the form is shown.
+                Me._ds.Tables(NOMETABELLASITUAZIONEARTICOLI).DefaultView.AllowNew = False
 
             End If
 

@@ -441,6 +441,7 @@ Public Class AnagraficheDiBaseTests
     ''' open the screen without a message; it is closed again (a modal one from its own loop).
     ''' </summary>
     <Theory>
+    <InlineData("_pbp_X01 _pbp_S01", GetType(A020_SituazioneArticoli))>
     <InlineData("_pbp_X01 _pbp_S04", GetType(A021_SettoriGruppiCategorie))>
     <InlineData("_pbp_X01 _pbp_S05", GetType(A022_Listini))>
     <InlineData("_pbp_X01 _pbp_S06", GetType(A023_Operatori))>
