@@ -72,15 +72,7 @@ Public Class AnagraficheDiBaseTests
     End Sub
 
     Private Shared Function Valore(ByVal sql As String, ParamArray valori() As Object) As Object
-        Using cn As New SqlConnection(GestioneDB.getStringConnection())
-            cn.Open()
-            Using cmd As New SqlCommand(sql, cn)
-                For i As Integer = 0 To valori.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, valori(i))
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
+        Return RegistriTests.Valore(sql, valori)
     End Function
 
     Private Shared Function Unico(ByVal prefisso As String) As String
