@@ -463,37 +463,7 @@ Public Class AnagraficheDiBaseTests
     <InlineData("_pbp_X03 _pbp_S06", GetType(A085_AggiornamentoTabacchi))>
     <InlineData("_pbp_X05 _pbp_S01", GetType(A090_StampeAnagrafiche))>
     Public Sub Piastrella_ApreLaSchermata(ByVal piastrelle As String, ByVal schermata As Type)
-        Dim moduli = GetType(GUARDIAN).GetField("_Moduli", BindingFlags.Static Or BindingFlags.NonPublic)
-        Dim permessi = Libreria_Impostazioni._VG_UTENTE_permessi
-        Dim aperta As Form = Nothing
-        Assert.True(Libreria_Impostazioni.ACCESSOUTENTE_LOGIN("ADMIN", "1234"))
-        moduli.SetValue(Nothing, 6L)
-        Try
-            Using scade = Scadenza(60), chiudi As New Timer With {.Interval = 50}, w As New A010_Principale()
-                AddHandler chiudi.Tick, Sub()
-                                            Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso schermata.IsInstanceOfType(x))
-                                            If f Is Nothing OrElse aperta IsNot Nothing Then Return
-                                            aperta = f
-                                            f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
-                                        End Sub
-                w.Show()
-                chiudi.Start()
-                For Each p In piastrelle.Split(" "c)
-                    Dim piastrella = CType(Campo(w, p), Control)
-                    Assert.True(piastrella.Visible AndAlso piastrella.Enabled, p)
-                    GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(piastrella, {EventArgs.Empty})
-                    Application.DoEvents()
-                Next
-                Dim fine = DateTime.Now.AddSeconds(20)
-                While (aperta Is Nothing OrElse aperta.Visible) AndAlso DateTime.Now < fine
-                    Application.DoEvents() : Threading.Thread.Sleep(20)
-                End While
-            End Using
-        Finally
-            moduli.SetValue(Nothing, 0L)
-            Libreria_Impostazioni._VG_UTENTE_permessi = permessi
-        End Try
-        Assert.NotNull(aperta)
+        RegistriTests.DallaPiastrella(piastrelle, schermata, Sub(f) Assert.True(f.Visible))
         Assert.Empty(_messaggi)
     End Sub
 

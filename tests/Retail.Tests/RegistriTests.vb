@@ -98,6 +98,59 @@ Public Class RegistriTests
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' The screen as the user opens it: logged in (SP_LOGIN_UTENTE) with the bar and newsstand
+    ''' modules on, the main window's tiles clicked in turn (the menu, the panel, the screen's tile).
+    ''' The steps run on the screen from the message loop (its own one when it is modal); then it is
+    ''' closed. What the steps throw is thrown again here.
+    ''' </summary>
+    Friend Shared Sub DallaPiastrella(Of T As Form)(ByVal piastrelle As String, ByVal passi As Action(Of T))
+        DallaPiastrella(piastrelle, GetType(T), Sub(f) passi(CType(f, T)))
+    End Sub
+
+    Friend Shared Sub DallaPiastrella(ByVal piastrelle As String, ByVal schermata As Type, ByVal passi As Action(Of Form))
+        Dim moduli = GetType(GUARDIAN).GetField("_Moduli", BindingFlags.Static Or BindingFlags.NonPublic)
+        Dim permessi = Libreria_Impostazioni._VG_UTENTE_permessi
+        Dim aperta As Form = Nothing, fatto As Boolean = False, errore As Exception = Nothing
+        Assert.True(Libreria_Impostazioni.ACCESSOUTENTE_LOGIN("ADMIN", "1234"))
+        moduli.SetValue(Nothing, 6L)
+        Try
+            Using cerca As New Timer With {.Interval = 50}, w As New A010_Principale()
+                AddHandler cerca.Tick, Sub()
+                                           If aperta IsNot Nothing Then Return
+                                           aperta = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso schermata.IsInstanceOfType(x))
+                                           If aperta Is Nothing Then Return
+                                           aperta.BeginInvoke(New MethodInvoker(Sub()
+                                                                                   Try
+                                                                                       passi(aperta)
+                                                                                   Catch ex As Exception
+                                                                                       errore = ex
+                                                                                   End Try
+                                                                                   fatto = True
+                                                                                   aperta.Close()
+                                                                               End Sub))
+                                       End Sub
+                w.Show()
+                cerca.Start()
+                For Each p In piastrelle.Split(" "c)
+                    Dim piastrella = CType(Campo(w, p), Control)
+                    Assert.True(piastrella.Visible AndAlso piastrella.Enabled, p)
+                    GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(piastrella, {EventArgs.Empty})
+                    Application.DoEvents()
+                Next
+                Dim fine = DateTime.Now.AddSeconds(90)
+                While Not (fatto AndAlso Not aperta.Visible) AndAlso DateTime.Now < fine
+                    Application.DoEvents() : Threading.Thread.Sleep(20)
+                End While
+            End Using
+        Finally
+            moduli.SetValue(Nothing, 0L)
+            Libreria_Impostazioni._VG_UTENTE_permessi = permessi
+        End Try
+        If errore IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(errore).Throw()
+        Assert.True(fatto, schermata.Name & " did not open from " & piastrelle)
+    End Sub
+
     Friend Shared Function Valore(ByVal sql As String, ParamArray valori() As Object) As Object
         Using cn As New SqlConnection(GestioneDB.getStringConnection())
             cn.Open()
@@ -159,8 +212,7 @@ Public Class RegistriTests
     <Fact>
     Public Sub Vettori_InserisceModificaElimina()
         Dim a = Unico("VETTORE"), b = Unico("VETTORE")
-        Using f As New A044_Vettori(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A044_Vettori)("_pbp_X01 _pbp_S03 _pbp_S04", Sub(f)
             Scrivi(f, "_txtDenominazione", a, "_txtTariffaVettore", "2") : Clic(f, "_bnInserisce")
             Scrivi(f, "_txtDenominazione", b) : Clic(f, "_bnInserisce")
             Dim c = Codici("VETTORI", a, b)
@@ -176,7 +228,7 @@ Public Class RegistriTests
             Scrivi(f, "_txtDenominazione", d, "_txtTariffaVettore", "X") : Clic(f, "_bnInserisce")
             Assert.Equal({_DG("00720509")}, _messaggi)
             Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM VETTORI WHERE DENOMINAZIONE = @p0", d)))
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>Shifts (D04): two shifts added, the first changed, the second deleted.</summary>
