@@ -367,7 +367,11 @@ Public Class B013_ImpostazioneResto
 
 
             ' report finale sull'operazione eseguita
-            If resultCode.Value = 1 And My.Computer.Ports.SerialPortNames.Contains("COM" + par_porta.Value.ToString) Then
+            ' Mono lists ports as /dev/tty* paths, while the port opened below is "COMn" (under Mono
+            ' the file of that name in the working folder), so there that file counts as present.
+            Dim nomePorta As String = "COM" + par_porta.Value.ToString
+            If resultCode.Value = 1 And (My.Computer.Ports.SerialPortNames.Contains(nomePorta) OrElse
+                                         (Type.GetType("Mono.Runtime") IsNot Nothing AndAlso IO.File.Exists(nomePorta))) Then
 
                 With Me.PhEdat
                     .descrizione = par_descrizione.Value
@@ -533,6 +537,12 @@ Public Class B013_ImpostazioneResto
     ''' </summary>
     Private Sub TimerGetTotale_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerGetTotale.Tick
         Try
+            ' Mono's SerialPort raises no DataReceived, so under Mono the lines waiting are read here.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                While SerialPort.IsOpen AndAlso SerialPort.BytesToRead > 0
+                    Me.DataReceived(SerialPort, Nothing)
+                End While
+            End If
             'operazione da eseguire con la saldatura della stringa scambio e la sua interpretazione 
             Select Case Me.stringaScambio
                 Case "5", "10", "20", "50", "100", "200", "500"

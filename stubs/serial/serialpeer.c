@@ -8,6 +8,9 @@
  *                                          answered with the card held (8-character code, value
  *                                          in cents) or, with card "-", with "card removed"; a
  *                                          load/debit frame changes the value and is confirmed
+ *   serialpeer photoeuro3 <link> <note>... the PhotoEuro3 banknote reader: each SIGUSR1 is the next
+ *                                          note of the list put into the reader, which sends its
+ *                                          value as a line ("20\n"); it sends nothing else
  * It runs until killed (the link is removed on SIGTERM/SIGINT).
  * Built by stubs/native/devices.targets (gcc) as stubs/serial/bin/serialpeer.
  */
@@ -22,6 +25,13 @@
 #include <termios.h>
 
 static const char *link_path;
+static volatile sig_atomic_t notes_in;
+
+static void note(int sig)
+{
+    (void)sig;
+    notes_in++;
+}
 
 static void stop(int sig)
 {
@@ -53,7 +63,7 @@ static void frame(int fd, const char *body)
 
 int main(int argc, char **argv)
 {
-    int master, slave, gq8;
+    int master, slave, gq8, photo, next_note = 3;
     char logname[1024], card[16] = "-";
     long cents = 0;
     unsigned char buf[256], line[256];
@@ -61,11 +71,12 @@ int main(int argc, char **argv)
     FILE *log;
     struct termios t;
 
-    if (argc < 3 || (strcmp(argv[1], "echo") && strcmp(argv[1], "gq8"))) {
-        fprintf(stderr, "usage: serialpeer echo|gq8 <link> [card cents]\n");
+    if (argc < 3 || (strcmp(argv[1], "echo") && strcmp(argv[1], "gq8") && strcmp(argv[1], "photoeuro3"))) {
+        fprintf(stderr, "usage: serialpeer echo|gq8|photoeuro3 <link> [card cents | note...]\n");
         return 2;
     }
     gq8 = strcmp(argv[1], "gq8") == 0;
+    photo = strcmp(argv[1], "photoeuro3") == 0;
     link_path = argv[2];
     if (gq8 && argc >= 5) {
         snprintf(card, sizeof card, "%.8s", argv[3]);
@@ -89,14 +100,29 @@ int main(int argc, char **argv)
     }
     signal(SIGTERM, stop);
     signal(SIGINT, stop);
+    if (photo) {
+        /* the wait for data is polled, so a note is sent within 20 ms */
+        struct sigaction sa;
+        fcntl(master, F_SETFL, fcntl(master, F_GETFL) | O_NONBLOCK);
+        memset(&sa, 0, sizeof sa);
+        sa.sa_handler = note;
+        sigaction(SIGUSR1, &sa, NULL);
+    }
     snprintf(logname, sizeof logname, "%s.log", link_path);
     log = fopen(logname, "ab");
     setvbuf(stdout, NULL, _IONBF, 0);
     printf("ready %s\n", ptsname(master));
 
     for (;;) {
-        ssize_t n = read(master, buf, sizeof buf);
-        ssize_t i;
+        ssize_t n, i;
+        while (photo && notes_in > 0 && next_note < argc) {
+            char value[32];
+            int len_v = snprintf(value, sizeof value, "%s\n", argv[next_note++]);
+            notes_in--;
+            if (write(master, value, (size_t)len_v) < 0)
+                perror("write");
+        }
+        n = read(master, buf, sizeof buf);
         if (n <= 0) {
             usleep(20000);
             continue;
@@ -105,6 +131,8 @@ int main(int argc, char **argv)
             fwrite(buf, 1, (size_t)n, log);
             fflush(log);
         }
+        if (photo)
+            continue;
         if (!gq8) {
             if (write(master, buf, (size_t)n) < 0)
                 perror("write");

@@ -50,4 +50,45 @@ Public Class TurnoRestoTests
         Assert.Equal(5D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", UltimoScontrino())))
         Assert.Contains("1030;1;1;;12.00", Ricevuta())
     End Sub
+
+    ''' <summary>The station's PhotoEuro3 note reader on COM1 (a serial peer, as A080 stores it): a
+    ''' 20.00 note put into it during B013 is the cash given; B013 writes the station's total back.</summary>
+    <Fact>
+    Public Sub Resto_BancanotaDalPhotoEuro3_TotaleDellaPostazioneRiscritto()
+        Esegui("DELETE FROM DISPOSITIVI_POSTAZIONE WHERE CODPOSTAZIONE = @p AND IDDISPOSITIVO = 0", "@p", AppParameters.Postazione)
+        Esegui("INSERT INTO DISPOSITIVI_POSTAZIONE (CODPOSTAZIONE, IDDISPOSITIVO, DESCRIZIONE, BAUD, PARITA, DATO, STOP, PORTA, LASTTOTAL) " &
+               "SELECT @p, 0, 'PHOTOEURO3', 38400, '0', 8, 1, ID, 370 FROM PORTECOMUNICAZIONE WHERE DENOMINAZIONE = 'COM1'", "@p", AppParameters.Postazione)
+        Dim psi As New ProcessStartInfo(IO.Path.GetFullPath("../../../../stubs/serial/bin/serialpeer"), "photoeuro3 " & IO.Path.GetFullPath("COM1") & " 20")
+        psi.UseShellExecute = False
+        psi.RedirectStandardOutput = True
+        Dim lettore = Process.Start(psi)
+        Try
+            Assert.StartsWith("ready", lettore.StandardOutput.ReadLine())
+            Dialogo = Function(f)
+                          If Not TypeOf f Is B013_ImpostazioneResto Then Return Nothing
+                          Return Sub()
+                                     Process.Start("kill", "-USR1 " & lettore.Id).WaitForExit()   ' the note goes in
+                                     Dim limite = Now.AddSeconds(15)
+                                     While CType(f, B013_ImpostazioneResto).Contante = "" AndAlso Now < limite
+                                         Application.DoEvents()
+                                         Threading.Thread.Sleep(20)
+                                     End While
+                                     f.Close()
+                                 End Sub
+                      End Function
+            Digita(" TILLT01")
+            Premi("_pbp_T13")
+            Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+            Assert.Equal("17.50", Campo(Of TextBox)(Cassa, "_txtRestoConto").Text)
+            Tocca("_btnChiudiConto")
+            Assert.Contains("1030;1;1;;20.00", Ricevuta())
+            Assert.Equal(370, CInt(Esegui("SELECT LASTTOTAL FROM DISPOSITIVI_POSTAZIONE WHERE CODPOSTAZIONE = @p AND IDDISPOSITIVO = 0", "@p", AppParameters.Postazione)))
+        Finally
+            lettore.Kill()
+            lettore.WaitForExit()
+            IO.File.Delete("COM1")
+            IO.File.Delete("COM1.log")
+            Esegui("DELETE FROM DISPOSITIVI_POSTAZIONE WHERE CODPOSTAZIONE = @p AND IDDISPOSITIVO = 0", "@p", AppParameters.Postazione)
+        End Try
+    End Sub
 End Class
