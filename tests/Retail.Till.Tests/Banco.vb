@@ -148,6 +148,11 @@ Public MustInherit Class Banco
         Return If(f.Length = 0, "", File.ReadAllText(f.Last()))
     End Function
 
+    ''' <summary>Every job of the station's printer in this test, in order (receipt, then slips).</summary>
+    Protected Function Stampe() As String
+        Return String.Join("|", Directory.GetFiles(Stampante, "Scontrino_*.txt").OrderBy(Function(f) f.Length).ThenBy(Function(f) f).Select(AddressOf File.ReadAllText))
+    End Function
+
     Protected Shared Function Esegui(ByVal sql As String, ByVal ParamArray valori() As Object) As Object
         Using cn As New SqlConnection(GestioneDB.getStringConnection(Values.Applicativo.Retail)), cmd As New SqlCommand(sql, cn)
             For i = 0 To valori.Length - 1 Step 2

@@ -19,12 +19,12 @@ Public Class BuoniPastoTests
         Return New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
     End Function
 
-    <Fact>
-    Public Sub Taglio_AggiuntoDaB017_ScontrinoConBuonoPasto()
+    ''' <summary>The issuer TILLEMI with one denomination; B017 (Dialogo) picks it and its denomination.</summary>
+    Private Sub Emittente(ByVal taglio As Decimal)
         Esegui("DELETE FROM EMITTENTIBUONIPASTO WHERE CODICE = 'TILLEMI'")
         Esegui("DELETE FROM EMITTENTI_TAGLIBUONIPASTO WHERE CODEMITTENTE = 'TILLEMI'")
         Esegui("INSERT INTO EMITTENTIBUONIPASTO (CODICE, DENOMINAZIONE) VALUES ('TILLEMI', 'AAA TICKET TILL')")
-        Esegui("INSERT INTO EMITTENTI_TAGLIBUONIPASTO (CODEMITTENTE, TAGLIO) VALUES ('TILLEMI', 3)")
+        Esegui("INSERT INTO EMITTENTI_TAGLIBUONIPASTO (CODEMITTENTE, TAGLIO) VALUES ('TILLEMI', @t)", "@t", taglio)
         Dialogo = Function(f)
                       If Not TypeOf f Is B017_SelezioneBuoniPasto Then Return Nothing
                       Return Sub()
@@ -36,23 +36,59 @@ Public Class BuoniPastoTests
                                  Chiama(Campo(Of Control)(f, "_bnConferma"), "OnClick", EventArgs.Empty)
                              End Sub
                   End Function
+    End Sub
+
+    ''' <summary>The operator's steps with the bar module on, as a key sets it.</summary>
+    Private Shared Sub AlBar(ByVal passi As Action)
         Dim prima = Moduli.GetValue(Nothing)
-        Moduli.SetValue(Nothing, 2L)                        ' BAR
+        Moduli.SetValue(Nothing, 2L)
         Try
-            Digita(" TILLT01")
-            Digita(" TILLT01")
-            Tocca("_btnPULS_BuoniPasto")
-            Assert.Equal(2D, CDec(Campo(Of TextBox)(Cassa, "_txtTotale").Text))
-            Tocca("_btnChiudiConto")
+            passi()
         Finally
             Moduli.SetValue(Nothing, prima)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub Taglio_AggiuntoDaB017_ScontrinoConBuonoPasto()
+        Emittente(3)
+        AlBar(Sub()
+                  Digita(" TILLT01")
+                  Digita(" TILLT01")
+                  Tocca("_btnPULS_BuoniPasto")
+                  Assert.Equal(2D, CDec(Campo(Of TextBox)(Cassa, "_txtTotale").Text))
+                  Tocca("_btnChiudiConto")
+              End Sub)
         Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
         Dim codice = UltimoScontrino()
         Assert.Equal("TILLEMI 1 3", CStr(Esegui("SELECT CONCAT(CODEMITTENTE, ' ', QTA, ' ', TAGLIO) FROM SCONTRINI_BUONIPASTO WHERE CODSCONTRINO = @c", "@c", codice)))
         Assert.Equal(5D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
         Assert.Contains("1030;6;1;BUONO PASTO;3.00", Ricevuta())
         Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO_BUONI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
+    End Sub
+
+    ''' <summary>Ventilation at close with meal vouchers: a 10.00 voucher on lines at 22% and 10% worth
+    ''' 7.50 (confirmed, as it is more than is left to pay) pays them with their amounts unchanged; the
+    ''' exempt newspaper is refused on that bill; what the voucher leaves (2.50) is printed on its
+    ''' own slip after the receipt, and no cash is taken.</summary>
+    <Fact>
+    Public Sub TaglioOltreIlConto_RigheIntatteEResiduoStampato()
+        Emittente(10)
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, PREZZOVENDITA, ALIQUOTAIVA) VALUES ('TILLT03', 'PANINO', '8001234500003', 5, 10)")
+        AlBar(Sub()
+                  Digita(" TILLT01")
+                  Digita(" TILLT03")
+                  Tocca("_btnPULS_BuoniPasto")
+                  Digita(" TILLT02")
+                  Tocca("_btnChiudiConto")
+              End Sub)
+        Assert.Equal({_DG("00140510"), ERRORONINSERTARTICOLOWITHBUONIPASTOSCONTRINOCONTROL}, Messaggi.ToArray())
+        Dim codice = UltimoScontrino()
+        Assert.Equal("7.5 TILLT01 0|TILLT03 0", CStr(Esegui("SELECT CONCAT(CAST(s.TOTALE AS DOUBLE), ' ', GROUP_CONCAT(CONCAT(r.CODARTICOLO, ' ', CAST(r.VARIAZIONE AS DOUBLE)) ORDER BY r.CODARTICOLO SEPARATOR '|')) FROM SCONTRINI s JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE WHERE s.CODICE = @c GROUP BY s.TOTALE", "@c", codice)))
+        Dim testo = Stampe()
+        Assert.Contains("1030;6;1;BUONO PASTO;10.00", testo)
+        Assert.DoesNotContain("1030;1;1;", testo)
+        Assert.Matches("(?s)Residuo buono pasto.*2\.50 EURO", testo)
     End Sub
 
     ''' <summary>A new issuer from B017: its name on the keyboard (V014), then B018 with town, payment,
@@ -107,14 +143,10 @@ Public Class BuoniPastoTests
                                  Chiama(Campo(Of Control)(f, "_bnInserisce"), "OnClick", EventArgs.Empty)
                              End Sub
                   End Function
-        Dim prima = Moduli.GetValue(Nothing)
-        Moduli.SetValue(Nothing, 2L)                        ' BAR
-        Try
-            Digita(" TILLT01")
-            Tocca("_btnPULS_BuoniPasto")
-        Finally
-            Moduli.SetValue(Nothing, prima)
-        End Try
+        AlBar(Sub()
+                  Digita(" TILLT01")
+                  Tocca("_btnPULS_BuoniPasto")
+              End Sub)
         Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
         Assert.Equal("BORGO TILL 0CONTANTI TILLAGE", CStr(Esegui("SELECT CONCAT(COMUNE, ' ', CODPAGAMENTO, ' ', CODAGENZIA) FROM EMITTENTIBUONIPASTO WHERE DENOMINAZIONE = 'EMITTENTE TILL'")))
         Assert.Equal(8D, CDec(Esegui("SELECT t.TAGLIO FROM EMITTENTI_TAGLIBUONIPASTO t JOIN EMITTENTIBUONIPASTO e ON e.CODICE = t.CODEMITTENTE WHERE e.DENOMINAZIONE = 'EMITTENTE TILL'")))

@@ -35,7 +35,7 @@ Public Class FidelityTests
         Assert.Equal("-4.5 45.5", CStr(Esegui("SELECT CONCAT(VARIAZIONE, ' ', VALOREDOPO) FROM MOVIMENTI_FIDELITY WHERE CODFIDELITY = 'PAYT00001' AND CODSCONTRINO = @c", "@c", codice)))
         Assert.Equal(45.5D, CDec(Esegui("SELECT VALORECORRENTE FROM FIDELITY WHERE CODICE = 'PAYT00001'")))
         ' the receipt, then the card's coupon (STAMPATAGLIANDO)
-        Dim testo = String.Join("|", IO.Directory.GetFiles(Stampante, "Scontrino_*.txt").OrderBy(Function(f) f.Length).ThenBy(Function(f) f).Select(AddressOf IO.File.ReadAllText))
+        Dim testo = Stampe()
         Assert.Contains("ACQUA;2.50;2", testo)
         Assert.Contains("1030;5;1;", testo)                           ' charged to the card, not paid in cash
         Assert.DoesNotContain("1030;1;1;", testo)
@@ -79,5 +79,23 @@ Public Class FidelityTests
         Assert.Equal(2.25D, CDec(Campo(Of List(Of KeyValuePair(Of String, Object)))(stampa, "_parametri").First(Function(p) p.Key = "TOTALEACQUISTI").Value))
         Assert.Equal("0 -47.75", CStr(Esegui("SELECT CONCAT(CAST(f.VALORECORRENTE AS DOUBLE), ' ', CAST(m.VARIAZIONE AS DOUBLE)) FROM FIDELITY f JOIN MOVIMENTI_FIDELITY m ON m.CODFIDELITY = f.CODICE WHERE f.CODICE = 'PAYT00001' ORDER BY m.ID DESC LIMIT 1")))
         Assert.False(GestioneDBSecondario.getAttachState(AppParameters.Postazione))   ' the till is back on the main store
+    End Sub
+
+    ''' <summary>Ventilation at close with the card: the customer's 10% off the lines that are not
+    ''' VAT-exempt is spread over them by their amounts (22% and 10%); the exempt newspaper keeps its
+    ''' price, in the receipt's rows and on the printed receipt.</summary>
+    <Fact>
+    Public Sub CartaLettaInCassa_ScontoVentilatoSulleAliquote()
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, PREZZOVENDITA, ALIQUOTAIVA) VALUES ('TILLT03', 'PANINO', '8001234500003', 5, 10)")
+        Digita(" TILLT01")
+        Digita(" TILLT03")
+        Digita(" TILLT02")
+        Digita("PAYT00001")
+        Tocca("_btnChiudiConto")
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Dim codice = UltimoScontrino()
+        Assert.Equal(7.95D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
+        Assert.Equal("TILLT01 -0.25|TILLT02 0|TILLT03 -0.5", CStr(Esegui("SELECT GROUP_CONCAT(CONCAT(CODARTICOLO, ' ', CAST(VARIAZIONE AS DOUBLE)) ORDER BY CODARTICOLO SEPARATOR '|') FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", codice)))
+        Assert.Matches("ACQUA;2\.50;1[.0]*\r?\n1025;2;1;;0\.25\r?\n1021;1;1;1;;;PANINO;5\.00;1[.0]*\r?\n1025;2;1;;0\.50\r?\n1021;1;1;1;;;GIORNALE;1\.20;1[.0]*\r?\n1030;", Stampe())
     End Sub
 End Class
