@@ -93,8 +93,7 @@ Public Class AnagraficheTests
     <Fact>
     Public Sub Marche_NuovaMarcaConCodiceProprio_EModificaSenzaDoppioni()
         Dim prima As String = Unico("MARCA"), seconda As String = Unico("MARCA")
-        Using f As New A034_Marche(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A034_Marche)("_pbp_X01 _pbp_S02 _pbp_S05", Sub(f)
             Scrivi(f, "_txtDenominazione", prima) : Clic(f, "_bnInserisce")
             Scrivi(f, "_txtDenominazione", seconda) : Clic(f, "_bnInserisce")
             Dim c1 = CStr(Valore("SELECT CODICE FROM MARCHE WHERE DENOMINAZIONE = @p0", prima))
@@ -107,7 +106,7 @@ Public Class AnagraficheTests
             Scrivi(f, "_txtDenominazione", rinominata) : Clic(f, "_bnInserisce")
             Assert.Equal(rinominata, CStr(Valore("SELECT DENOMINAZIONE FROM MARCHE WHERE CODICE = @p0", c1)))
             Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM MARCHE WHERE DENOMINAZIONE = @p0", prima)))
-        End Using
+        End Sub)
         Assert.Empty(_messaggi)
     End Sub
 
@@ -121,11 +120,7 @@ Public Class AnagraficheTests
         Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", marca)
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", fornitore)
-        Dim permessi = Libreria_Impostazioni._VG_UTENTE_permessi
-        permessi.ARTICOLI_INSERISCI = True
-        Libreria_Impostazioni._VG_UTENTE_permessi = permessi
-        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
             For Each nome In {"PRIMO", "SECONDO"}
                 Scrivi(f, "_txtDenominazione", nome & " " & barcode)
                 Scrivi(f, "_txtCodiceABarre", barcode)
@@ -134,10 +129,11 @@ Public Class AnagraficheTests
                 Scrivi(f, "_cmbUdmAcquisto", "PEZZI") : Scrivi(f, "_cmbUdmVendita", "PEZZI") : Scrivi(f, "_cmbUdmRiordino", "PEZZI")
                 Clic(f, "_bnInserisci")
             Next
-        End Using
+            ' (closing the screen then asks, as the refused article is still in it)
+            Assert.Single(_messaggi)
+        End Sub)
         Assert.Equal("PRIMO " & barcode, CStr(Valore("SELECT DENOMINAZIONE FROM ARTICOLI WHERE CODEBARCODE = @p0", barcode)))
         Assert.Equal(1, CInt(Valore("SELECT COUNT(*) FROM ARTICOLI WHERE CODEBARCODE = @p0", barcode)))
-        Assert.Single(_messaggi)
     End Sub
 
     ''' <summary>
@@ -146,17 +142,15 @@ Public Class AnagraficheTests
     ''' </summary>
     <Fact>
     Public Sub Giacenze_LaQuantitaDiUnArticoloNuovoTornaAllAnagrafica()
-        Using anagrafica As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
-            Using f As New A038_Giacenze(anagrafica, Nothing, 0, 0, "", False, Values.ModalityGiacenze.inserisciART)
-                f.QuantitaArticolo = 0
-                f.Show()
-                Application.DoEvents()
-                Scrivi(f, "_txtQtaSingolo", "7")
-                Clic(f, "_bnImposta")
-                Assert.True(f.IsDisposed, "the stock window did not close")
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(anagrafica)
+            Using giacenze = EdicolaTests.AllaFinestra(Of A038_Giacenze)(Sub(f)
+                                                                            Scrivi(f, "_txtQtaSingolo", "7")
+                                                                            Clic(f, "_bnImposta")
+                                                                        End Sub)
+                Clic(anagrafica, "_bnQta")
             End Using
             Assert.Equal(7.0, CDbl(Campo(anagrafica, "_qtaArtSingolo")))
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -166,8 +160,7 @@ Public Class AnagraficheTests
     <Fact>
     Public Sub Valute_LaValutaCaricataSiAggiorna()
         Dim nome = Unico("VALUTA")
-        Using f As New A062_Valute(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A062_Valute)("_pbp_X01 _pbp_S10 _pbp_S03", Sub(f)
             Scrivi(f, "_txtDivisa", nome) : Scrivi(f, "_txtCambio", "2") : Scrivi(f, "_txtDivDiRiferimento", "EURO")
             Clic(f, "_bnInserisce")
             Dim codice = CStr(Valore("SELECT CODICE FROM DIVISE WHERE DENOMINAZIONE = @p0", nome))
@@ -177,38 +170,7 @@ Public Class AnagraficheTests
             Assert.Equal(3.0, CDbl(Valore("SELECT CAMBIO FROM DIVISE WHERE CODICE = @p0", codice)))
             Assert.Equal(1, CInt(Valore("SELECT COUNT(*) FROM DIVISE WHERE DENOMINAZIONE = @p0", nome)))
             Assert.Equal("", CType(Campo(f, "_txtDivisa"), TextBox).Text)
-        End Using
-        Assert.Empty(_messaggi)
-    End Sub
-
-    ''' <summary>
-    ''' Bundle validity (A051's edit opens A055 with the bundle's code): the stored weekdays and
-    ''' end mode are loaded, so saving without changes keeps them.
-    ''' </summary>
-    <Fact>
-    Public Sub Bundle_LaValiditaCaricataSiRisalvaUguale()
-        Dim codice = Guid.NewGuid().ToString("N").Substring(0, 16).ToUpper()
-        ' a permanent bundle, as A055 saves one: it starts and ends today
-        Valore("INSERT INTO BOUNDED (CODICE, DENOMINAZIONE, LUN, SAB, PERPETUA, GGINIZIO, MMINIZIO, YYINIZIO, GGFINE, MMFINE, YYFINE) " &
-               "VALUES (@p0, @p0, 0, 0, 1, @p1, @p2, @p3, @p1, @p2, @p3)", codice, Date.Today.Day, Date.Today.Month, Date.Today.Year)
-        Dim f As New A055_EdicolaBundleDati(Nothing, Nothing, 0, 0, codice)
-        f.Show()
-        Clic(f, "_bnInserisce")
-        Assert.True(f.IsDisposed, "the bundle window did not close")
-        Assert.Equal("0 1 0 1", CStr(Valore("SELECT CONCAT(LUN, ' ', MAR, ' ', SAB, ' ', PERPETUA) FROM BOUNDED WHERE CODICE = @p0", codice)))
-        Assert.Empty(_messaggi)
-    End Sub
-
-    ''' <summary>
-    ''' Newsstand distribution (E03) opens with no delivery selected, so building its radio buttons
-    ''' reads no delivery row and shows no error.
-    ''' </summary>
-    <Fact>
-    Public Sub Distribuzione_SiApreSenzaConsegnaSelezionata()
-        Using f As New A052_EdicolaDistribuzione(Nothing, Nothing, 0, 0)
-            f.Show()
-            Application.DoEvents()
-        End Using
+        End Sub)
         Assert.Empty(_messaggi)
     End Sub
 

@@ -64,46 +64,45 @@ Public Class EdicolaTests
     Public Sub AnagraficaEdicola_UscitaLettaEAggiornata()
         Dim n = Nuovo(), barcode = "977" & (Now.Ticks Mod 10000000000L).ToString("0000000000")
         Dim articolo = Testata(n, barcode, "07")
-        Dim w = Principale()
-        w.OPEN_AnagraficaEdicola()
-        Dim f = CType(R.Campo(w, "_formAnagraficaEdicola"), A050_AnagraficaEdicola)
-        Dim casella = CType(R.Campo(f, "_txtCodiceABarre"), TextBox)
-        casella.Text = barcode & "07"
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(casella, {New KeyPressEventArgs(ChrW(Keys.Enter))})
-        Assert.Equal("QUOTIDIANO " & n, CType(R.Campo(f, "_txtDenominazione"), TextBox).Text)
-        R.Scrivi(f, "_txtSottotitolo", "EDIZIONE SERA", "_txtPrezzoVendita", "2")
-        R.Clic(f, "_bnInserisci")
+        R.DallaPiastrella(Of A050_AnagraficaEdicola)("_pbp_X01 _pbp_S07 _pbp_S01", Sub(f)
+            Dim casella = CType(R.Campo(f, "_txtCodiceABarre"), TextBox)
+            casella.Text = barcode & "07"
+            GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(casella, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+            Assert.Equal("QUOTIDIANO " & n, CType(R.Campo(f, "_txtDenominazione"), TextBox).Text)
+            R.Scrivi(f, "_txtSottotitolo", "EDIZIONE SERA", "_txtPrezzoVendita", "2")
+            R.Clic(f, "_bnInserisci")
+        End Sub)
         Assert.Empty(_r._messaggi)
         Assert.Equal("EDIZIONE SERA 2", CStr(R.Valore("SELECT CONCAT(t.SOTTOTITOLO, ' ', a.PREZZOVENDITA + 0) FROM TESTATE t, ARTICOLI a WHERE t.CODICEINFORETE = @p0 AND a.CODICE = @p1", n, articolo)))
         Assert.Equal(2D, CDec(R.Valore("SELECT PREZZO FROM BARCODESTESTATE WHERE BARCODE = @p0 AND BARCODEUSCITA = '07'", barcode)))
     End Sub
 
     ''' <summary>
-    ''' Bundle validity (E02, Aggiorna on the chosen bundle): Sunday left out and an end date
-    ''' chosen; the bundle is saved from today to that date.
+    ''' Bundle validity (E02, Aggiorna on the chosen bundle opens A055): the stored weekdays are
+    ''' loaded (Monday stays off), Sunday left out and an end date chosen; the bundle is saved from
+    ''' today to that date.
     ''' </summary>
     <Fact>
     Public Sub EdicolaBundle_ValiditaFinoAlGiornoScelto()
         Dim codice = "BN" & Nuovo(), fine = Date.Today.AddDays(30)
-        R.Valore("INSERT INTO BOUNDED (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", codice)
-        Dim w = Principale()
-        w.OPEN_EdicolaBundle()
-        Dim f = CType(R.Campo(w, "_formEdicolaBundle"), A051_EdicolaBundle)
-        Using dati = AllaFinestra(Of A055_EdicolaBundleDati)(
-                Sub(d)
-                    For Each etichetta In {"_lblDom", "_lblFinoAl"}
-                        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(R.Campo(d, etichetta), {EventArgs.Empty})
-                    Next
-                    CType(R.Campo(d, "_dtpDataFine"), DateTimePicker).Value = fine
-                    R.Clic(d, "_bnInserisce")
-                End Sub)
-            Dim griglia = CType(R.Campo(f, "_gridBoundle"), DataGrid)
-            Dim righe = CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE"))).ToList()
-            griglia.CurrentCell = New DataGridCell(righe.IndexOf(codice), 0)
-            R.Clic(f, "_bnInserisce")
-        End Using
-        Assert.Equal(String.Format("{0:yyyy-M-d} {1:yyyy-M-d} 0 1 0", Date.Today, fine),
-                     CStr(R.Valore("SELECT CONCAT(YYINIZIO, '-', MMINIZIO, '-', GGINIZIO, ' ', YYFINE, '-', MMFINE, '-', GGFINE, ' ', PERPETUA, ' ', SAB, ' ', DOM) FROM BOUNDED WHERE CODICE = @p0", codice)))
+        R.Valore("INSERT INTO BOUNDED (CODICE, DENOMINAZIONE, LUN) VALUES (@p0, @p0, 0)", codice)
+        R.DallaPiastrella(Of A051_EdicolaBundle)("_pbp_X01 _pbp_S07 _pbp_S02", Sub(f)
+            Using dati = AllaFinestra(Of A055_EdicolaBundleDati)(
+                    Sub(d)
+                        For Each etichetta In {"_lblDom", "_lblFinoAl"}
+                            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(R.Campo(d, etichetta), {EventArgs.Empty})
+                        Next
+                        CType(R.Campo(d, "_dtpDataFine"), DateTimePicker).Value = fine
+                        R.Clic(d, "_bnInserisce")
+                    End Sub)
+                Dim griglia = CType(R.Campo(f, "_gridBoundle"), DataGrid)
+                Dim righe = CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE"))).ToList()
+                griglia.CurrentCell = New DataGridCell(righe.IndexOf(codice), 0)
+                R.Clic(f, "_bnInserisce")
+            End Using
+        End Sub)
+        Assert.Equal(String.Format("{0:yyyy-M-d} {1:yyyy-M-d} 0 0 1 0", Date.Today, fine),
+                     CStr(R.Valore("SELECT CONCAT(YYINIZIO, '-', MMINIZIO, '-', GGINIZIO, ' ', YYFINE, '-', MMFINE, '-', GGFINE, ' ', PERPETUA, ' ', LUN, ' ', SAB, ' ', DOM) FROM BOUNDED WHERE CODICE = @p0", codice)))
     End Sub
 
     ''' <summary>
@@ -112,29 +111,33 @@ Public Class EdicolaTests
     ''' </summary>
     <Fact>
     Public Sub Dispositivi_GruppiComande()
-        Dim postazione = "T" & Nuovo()
+        Dim postazione = AppParameters.Postazione, n = "T" & Nuovo()
         For Each c In {"A", "B"}
-            R.Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", postazione & c)
-            R.Valore("INSERT INTO REGISTRATORI_CATEGORIE (TIPO, CODPOSTAZIONE, NOMEPORTA, CODCATEGORIA) VALUES ('COMANDE', @p0, 'COM1', @p1)", postazione, postazione & c)
+            R.Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", n & c)
+            R.Valore("INSERT INTO REGISTRATORI_CATEGORIE (TIPO, CODPOSTAZIONE, NOMEPORTA, CODCATEGORIA) VALUES ('COMANDE', @p0, 'COM1', @p1)", postazione, n & c)
         Next
-        Using f As New A080_DispositiviStampa(Nothing, Nothing, 0, 0, postazione)
-            f.Show()
-            Dim gruppi = CType(R.Campo(f, "_lsvSuddivisioneComande"), ListView)
-            Dim c0 As Control = gruppi
-            While c0 IsNot Nothing
-                If TypeOf c0 Is TabPage Then CType(c0.Parent, TabControl).SelectedTab = CType(c0, TabPage)
-                c0 = c0.Parent
-            End While
-            Application.DoEvents()
-            For Each c In {"A", "A", "B"}
-                gruppi.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = postazione & c).Selected = True
+        Try
+            R.DallaPiastrella(Of A080_DispositiviStampa)("_pbp_X03 _pbp_S01", Sub(f)
+                Dim gruppi = CType(R.Campo(f, "_lsvSuddivisioneComande"), ListView)
+                Dim c0 As Control = gruppi
+                While c0 IsNot Nothing
+                    If TypeOf c0 Is TabPage Then CType(c0.Parent, TabControl).SelectedTab = CType(c0, TabPage)
+                    c0 = c0.Parent
+                End While
                 Application.DoEvents()
-            Next
-            Assert.True(_r._messaggi.Count = 0, String.Join(" | ", _r._messaggi))
-            Assert.Equal({"2", "1"}, gruppi.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text))
-        End Using
-        Assert.Equal("A2 B1", CStr(R.Valore("SELECT GROUP_CONCAT(CONCAT(RIGHT(CODCATEGORIA, 1), GRUPPOCOMANDE) ORDER BY CODCATEGORIA SEPARATOR ' ') FROM REGISTRATORI_GRUPPICOMANDE WHERE CODPOSTAZIONE = @p0", postazione)))
-        Assert.Empty(_r._messaggi)
+                For Each c In {"A", "A", "B"}
+                    gruppi.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = n & c).Selected = True
+                    Application.DoEvents()
+                Next
+                Assert.True(_r._messaggi.Count = 0, String.Join(" | ", _r._messaggi))
+                Assert.Equal({"2", "1"}, gruppi.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text))
+            End Sub)
+            Assert.Equal("A2 B1", CStr(R.Valore("SELECT GROUP_CONCAT(CONCAT(RIGHT(CODCATEGORIA, 1), GRUPPOCOMANDE) ORDER BY CODCATEGORIA SEPARATOR ' ') FROM REGISTRATORI_GRUPPICOMANDE WHERE CODPOSTAZIONE = @p0 AND CODCATEGORIA LIKE CONCAT(@p1, '%')", postazione, n)))
+            Assert.Empty(_r._messaggi)
+        Finally
+            R.Valore("DELETE FROM REGISTRATORI_CATEGORIE WHERE CODPOSTAZIONE = @p0 AND CODCATEGORIA LIKE CONCAT(@p1, '%')", postazione, n)
+            R.Valore("DELETE FROM REGISTRATORI_GRUPPICOMANDE WHERE CODPOSTAZIONE = @p0 AND CODCATEGORIA LIKE CONCAT(@p1, '%')", postazione, n)
+        End Try
     End Sub
 
     ''' <summary>
@@ -143,19 +146,17 @@ Public Class EdicolaTests
     ''' </summary>
     <Fact>
     Public Sub Dispositivi_LettoreDisplayEProspetto()
-        Dim postazione = "T" & Nuovo()
         Dim impostazioni = _VG_mainRoot & "Configs\Impostazioni.xml"
         Dim originale = IO.File.ReadAllBytes(impostazioni.Replace("\", "/"))
         Try
-            Using f As New A080_DispositiviStampa(Nothing, Nothing, 0, 0, postazione)
-                f.Show()
+            R.DallaPiastrella(Of A080_DispositiviStampa)("_pbp_X03 _pbp_S01", Sub(f)
                 R.Scegli(f, "_cmbPortaPhotoEuro", "COM3")
                 CType(R.Campo(f, "_chkVisualizzaArticoliDisplay"), CheckBox).Checked = True
                 CType(R.Campo(f, "_chkVisualizzaSubtotaleDisplay"), CheckBox).Checked = True
                 R.Scrivi(f, "_txtIntestazioneProspetto", "BAR SPORT" & vbCrLf & "VIA ROMA 1", "_txtCodaProspetto", "A PRESTO")
                 R.Clic(f, "_btnSalvaImpostazioniProspetto")
                 Assert.True(_r._messaggi.Count = 0, String.Join(" | ", _r._messaggi))
-            End Using
+            End Sub)
             Assert.Equal("PHOTOEURO3 COM3", CStr(R.Valore("SELECT CONCAT(d.DESCRIZIONE, ' ', p.DENOMINAZIONE) FROM DISPOSITIVI_POSTAZIONE d JOIN PORTECOMUNICAZIONE p ON p.ID = d.PORTA WHERE d.CODPOSTAZIONE = @p0 AND d.IDDISPOSITIVO = 0", AppParameters.Postazione)))
             Assert.Equal("0 1", CStr(R.Valore("SELECT CONCAT(VISUALIZZA_ARTICOLI_DISPLAY, ' ', VISUALIZZA_SUBTOTALE_DISPLAY) FROM IMPOSTAZIONI_OPERATORE_POSTAZIONE WHERE CODOPERATORE = @p0 AND CODPOSTAZIONE = @p1", _VG_UTENTE_codice, AppParameters.Postazione)))
             Assert.Equal("BAR SPORT\nVIA ROMA 1 A PRESTO", GestioneXml.GetValoreXML(impostazioni, "//intestazioneProspetto/text()") & " " & GestioneXml.GetValoreXML(impostazioni, "//codaProspetto/text()"))
@@ -195,9 +196,7 @@ Public Class EdicolaTests
         R.Valore("INSERT INTO REGISTRATORI_POSTAZIONE (CODPOSTAZIONE, NOMEPORTA, DESCRIZIONE, FLUSSO, PERCORSO, REGDEFAULT) VALUES (@p0, 'COM1', 'OLIVETTI PRT 100F', 'HARDWARE', @p1, 1)",
                  AppParameters.Postazione, stampante)
         Try
-            Using w = Principale()
-                w.OPEN_EdicolaDistribuzione()
-                Dim f = CType(R.Campo(w, "_formEdicolaDistribuzione"), A052_EdicolaDistribuzione)
+            R.DallaPiastrella(Of A052_EdicolaDistribuzione)("_pbp_X01 _pbp_S07 _pbp_S03", Sub(f)
                 R.Scrivi(f, "_txtRicercaCliente", "SATELLITE " & n)
                 CType(R.Campo(f, "_rdbBarcode"), RadioButton).Checked = True
                 R.Scrivi(f, "_txtRicercaProdotto", barcode)
@@ -219,7 +218,7 @@ Public Class EdicolaTests
                 CType(R.Campo(f, "_chkRicercaNelleEvasioni"), CheckBox).Checked = True
                 R.Clic(f, "_btnResiDelGiorno")
                 R.Clic(f, "_bn_fornito_reso")
-            End Using
+            End Sub)
         Finally
             R.Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0 AND PERCORSO = @p1", AppParameters.Postazione, stampante)
         End Try

@@ -235,8 +235,7 @@ Public Class RegistriTests
     <Fact>
     Public Sub Turni_InserisceModificaElimina()
         Dim a = Unico("TURNO"), b = Unico("TURNO")
-        Using f As New A063_Turni(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A063_Turni)("_pbp_X01 _pbp_S10 _pbp_S04", Sub(f)
             Scrivi(f, "_txtDenominazione", a, "_txtorainizio", "08:00", "_txtorafine", "14:00") : Clic(f, "_bnInserisce")
             Scrivi(f, "_txtDenominazione", b, "_txtorainizio", "14:00", "_txtorafine", "20:00") : Clic(f, "_bnInserisce")
             Dim c = Codici("TURNI", a, b)
@@ -246,7 +245,7 @@ Public Class RegistriTests
             Clic(f, "_bnElimina")
             Assert.Equal("08:00 13:00 0", CStr(Valore("SELECT CONCAT(ORAINIZIO, ' ', ORAFINE, ' ', ELIMINATO) FROM TURNI WHERE CODICE = @p0", c(0))))
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM TURNI WHERE CODICE = @p0", c(1))))
-        End Using
+        End Sub)
         Assert.Empty(_messaggi)
     End Sub
 
@@ -254,8 +253,7 @@ Public Class RegistriTests
     <Fact>
     Public Sub Pagamenti_InserisceModificaElimina()
         Dim a = Unico("PAGAMENTO"), b = Unico("PAGAMENTO"), a2 = Unico("PAGAMENTO")
-        Using f As New A061_Pagamenti(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A061_Pagamenti)("_pbp_X01 _pbp_S10 _pbp_S02", Sub(f)
             Scrivi(f, "_txtDenominazione", a) : Clic(f, "_bnInserisce")
             Scrivi(f, "_txtDenominazione", b) : Clic(f, "_bnInserisce")
             Dim c = Codici("TIPOLOGIEPAGAMENTI", a, b)
@@ -265,7 +263,7 @@ Public Class RegistriTests
             Clic(f, "_bnElimina")
             Assert.Equal(a2, CStr(Valore("SELECT DENOMINAZIONE FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", c(0))))
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", c(1))))
-        End Using
+        End Sub)
         Assert.Empty(_messaggi)
     End Sub
 
@@ -277,8 +275,7 @@ Public Class RegistriTests
     Public Sub Comuni_InserisceModificaElimina_CodiceDoppioRifiutato()
         Dim n = CStr(Now.Ticks Mod 1000).PadLeft(3, "0"c)
         Dim a = Unico("COMUNE"), b = Unico("COMUNE")
-        Using f As New A064_Comuni(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A064_Comuni)("_pbp_X01 _pbp_S10 _pbp_S05", Sub(f)
             Scrivi(f, "_txtCodice", "A" & n, "_txtDescrizione", a, "_txtCAP", "00100", "_txtProvincia", "RM", "_txtPrefisso", "06") : Clic(f, "_bnInserisce")
             Scrivi(f, "_txtCodice", "B" & n, "_txtDescrizione", b, "_txtCAP", "20100", "_txtProvincia", "MI", "_txtPrefisso", "02") : Clic(f, "_bnInserisce")
             f.Comune = Record(Of Values.Comune)("SELECT CODICE, DESCRIZIONE, CAP, PROV AS PROVINCIA, PREF AS PREFISSO FROM COMUNE WHERE CODICE = @p0", "A" & n)
@@ -291,36 +288,41 @@ Public Class RegistriTests
 
             Scrivi(f, "_txtCodice", "A" & n, "_txtDescrizione", Unico("COMUNE"), "_txtCAP", "1", "_txtProvincia", "X", "_txtPrefisso", "1") : Clic(f, "_bnInserisce")
             Assert.Equal({_DG("00160510")}, _messaggi)
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
-    ''' Bank agencies (Z010 "Aggiungi" on AGENZIE) and banks (D01): two agencies added, one changed,
-    ''' one deleted; a bank added with the remaining agency linked, changed, and a second bank deleted.
+    ''' Banks (D01) and their agencies (A065, opened from the agency search's "add" as the bank screen
+    ''' opens it): two agencies added, one changed, one deleted; a bank added with the remaining agency
+    ''' linked, changed, and a second bank deleted.
     ''' </summary>
     <Fact>
     Public Sub BancheEAgenzie_InserisceModificaElimina()
-        Dim ag1 = Unico("AGENZIA"), ag2 = Unico("AGENZIA")
-        Dim ca As String()
-        Using f As New A065_Agenzie(Nothing, Nothing, 0, 0)
-            f.Show()
-            Scrivi(f, "_txtDenomAgenzia", ag1, "_txtCabAgenzia", "03200", "_txtCittaAgenzia", "ROMA") : Clic(f, "_bnInserisce")
-            Scrivi(f, "_txtDenomAgenzia", ag2, "_txtCabAgenzia", "03201") : Clic(f, "_bnInserisce")
-            ca = Codici("AGENZIEBANCARIE", ag1, ag2)
-            f.Agenzia = Record(Of Values.Agenzia)("SELECT * FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(0))
-            Scrivi(f, "_txtViaAgenzia", "VIA PO 2") : Clic(f, "_bnInserisce")
-            f.Agenzia = Record(Of Values.Agenzia)("SELECT * FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(1))
-            Clic(f, "_bnElimina")
-        End Using
-        Assert.Equal("VIA PO 2 ROMA 0", CStr(Valore("SELECT CONCAT(VIA, ' ', CITTA, ' ', ELIMINATO) FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(0))))
-        Assert.True(CBool(Valore("SELECT ELIMINATO FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(1))))
-
-        Dim b1 = Unico("BANCA"), b2 = Unico("BANCA")
+        Dim ag1 = Unico("AGENZIA"), ag2 = Unico("AGENZIA"), b1 = Unico("BANCA"), b2 = Unico("BANCA")
         Dim comune = Appoggi().comune
-        Using f As New A060_Banche(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A060_Banche)("_pbp_X01 _pbp_S10 _pbp_S01", Sub(f)
+            Dim ca As String() = Nothing
+            Using agenzie = EdicolaTests.AllaFinestra(Of A065_Agenzie)(Sub(g)
+                              Scrivi(g, "_txtDenomAgenzia", ag1, "_txtCabAgenzia", "03200", "_txtCittaAgenzia", "ROMA") : Clic(g, "_bnInserisce")
+                              Scrivi(g, "_txtDenomAgenzia", ag2, "_txtCabAgenzia", "03201") : Clic(g, "_bnInserisce")
+                              ca = Codici("AGENZIEBANCARIE", ag1, ag2)
+                              g.Agenzia = Record(Of Values.Agenzia)("SELECT * FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(0))
+                              Scrivi(g, "_txtViaAgenzia", "VIA PO 2") : Clic(g, "_bnInserisce")
+                              g.Agenzia = Record(Of Values.Agenzia)("SELECT * FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(1))
+                              Clic(g, "_bnElimina")
+                              g.Close()
+                          End Sub),
+                  ricerca = EdicolaTests.AllaFinestra(Of Z010_RicercaGeneralizzata)(Sub(z)
+                              Clic(z, "_btnAggiungi")
+                              z.Close()
+                          End Sub)
+                CType(Campo(f, "_chkAgenzia"), CheckBox).Checked = True
+                Clic(f, "_bnAgenzia")
+            End Using
+            Assert.Equal("VIA PO 2 ROMA 0", CStr(Valore("SELECT CONCAT(VIA, ' ', CITTA, ' ', ELIMINATO) FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(0))))
+            Assert.True(CBool(Valore("SELECT ELIMINATO FROM AGENZIEBANCARIE WHERE CODICE = @p0", ca(1))))
+
             Scrivi(f, "_txtDenominazionebanca", b1, "_txtAbi", "01005", "_cmbComune", comune)
-            CType(Campo(f, "_chkAgenzia"), CheckBox).Checked = True
             f.Agenzia = New Values.Agenziaexist With {.codice = ca(0), .denominazione = ag1}
             Clic(f, "_bnInserisce")
             Scrivi(f, "_txtDenominazionebanca", b2, "_txtAbi", "03069", "_cmbComune", comune) : Clic(f, "_bnInserisce")
@@ -334,7 +336,7 @@ Public Class RegistriTests
             Assert.Equal("01030 1 0", CStr(Valore("SELECT CONCAT(ABI, ' ', WITHAGENZIA, ' ', ELIMINATO) FROM BANCHE WHERE CODICE = @p0", cb(0))))
             Assert.Equal(1, CInt(Valore("SELECT COUNT(*) FROM BANCHE_AGENZIE WHERE CODBANCA = @p0", cb(0))))
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM BANCHE WHERE CODICE = @p0", cb(1))))
-        End Using
+        End Sub)
         Assert.Empty(_messaggi)
     End Sub
 
@@ -365,8 +367,7 @@ Public Class RegistriTests
         Dim sql = "SELECT f.CODICE, f.DENOMINAZIONE, f.VIA, f.COMUNE, f.PIVA, f.CFISC AS CODICEFISCALE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, " &
                   "@p1 AS BANCA, g.DENOMINAZIONE AS AGENZIA FROM FORNITORI f JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = f.CODPAGAMENTO " &
                   "JOIN AGENZIEBANCARIE g ON g.CODICE = f.CODAGENZIA WHERE f.CODICE = @p0"
-        Using f As New A040_Fornitori(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A040_Fornitori)("_pbp_X01 _pbp_S03 _pbp_S01", Sub(f)
             For Each nome In {a, b}
                 f.Banca = ap.banca : f.Agenzia = ap.agenzia
                 Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", ap.comune, "_txtIva", "01234567890",
@@ -392,7 +393,7 @@ Public Class RegistriTests
             Clic(f, "_bnInserisce")
             Assert.Equal({_DG("00320506")}, _messaggi)
             Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM FORNITORI WHERE DENOMINAZIONE = @p0", d)))
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -402,8 +403,7 @@ Public Class RegistriTests
     <Fact>
     Public Sub TipologieClienti_AlberoInserisceRinominaElimina()
         Dim radice = Unico("TIPO").Replace(" ", "")
-        Using f As New A042_TipologieClienti(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A042_TipologieClienti)("_pbp_X01 _pbp_S03 _pbp_S03", Sub(f)
             Dim albero = CType(Campo(f, "_tvcTC"), TreeView)
             Dim nodo As Func(Of String, TreeNode) =
                 Function(percorso) Enumerable.Range(0, 1).SelectMany(Function(x) albero.Nodes.Find(CStr(Valore("SELECT CODICE FROM TIPOLOGIECLIENTI WHERE DENOMINAZIONE = @p0", percorso)), True)).Single()
@@ -422,7 +422,7 @@ Public Class RegistriTests
             albero.SelectedNode = nodo(radice)
             Scrivi(f, "_txtNomeNodo", "TRE") : Clic(f, "_bnInserisce")
             Assert.Equal({_DG("00660503")}, _messaggi)
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -436,8 +436,7 @@ Public Class RegistriTests
         Dim sql = "SELECT e.CODICE, e.DENOMINAZIONE, e.VIA, e.COMUNE AS NOMECOMUNE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, @p1 AS BANCA, " &
                   "g.DENOMINAZIONE AS AGENZIA, '0' AS SCONTO, '0' AS MAGGIORAZIONE, '0' AS ALIQSCONTO, '0' AS ALIQMAGGIORAZIONE " &
                   "FROM EMITTENTIBUONIPASTO e JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = e.CODPAGAMENTO JOIN AGENZIEBANCARIE g ON g.CODICE = e.CODAGENZIA WHERE e.CODICE = @p0"
-        Using f As New A043_EmittentiBuoniPasto(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A043_EmittentiBuoniPasto)("_pbp_X01 _pbp_S03 _pbp_S05", Sub(f)
             For Each nome In {a, b}
                 f.Banca = ap.banca : f.Agenzia = ap.agenzia
                 Scrivi(f, "_txtDenominazione", nome, "_cmbComune", ap.comune)
@@ -460,7 +459,7 @@ Public Class RegistriTests
             Assert.Equal("VIA PO 3", CStr(Valore("SELECT VIA FROM EMITTENTIBUONIPASTO WHERE CODICE = @p0", c(0))))
             Assert.Equal("7", tagli())
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM EMITTENTIBUONIPASTO WHERE CODICE = @p0", c(1))))
-        End Using
+        End Sub)
         Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
     End Sub
 
@@ -476,8 +475,7 @@ Public Class RegistriTests
         Valore("INSERT INTO TIPOLOGIECLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", tipo.Substring(12), tipo)
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", categoria.Substring(10), categoria)
         For Each nome In {a, b}
-            Using f As New A041_Clienti(Nothing, Nothing, 0, 0)
-                f.Show()
+            DallaPiastrella(Of A041_Clienti)("_pbp_X01 _pbp_S03 _pbp_S02", Sub(f)
                 f.Banca = ap.banca : f.Agenzia = ap.agenzia
                 Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", ap.comune, "_txtIva", "01234567890")
                 Scegli(f, "_cmbPagamenti", ap.pagamento) : Scegli(f, "_cmbTipologiaCliente", tipo)
@@ -487,7 +485,7 @@ Public Class RegistriTests
                 End If
                 Clic(f, "_bnInserisce")
                 Assert.True(f.IsDisposed, String.Join(" | ", _messaggi))
-            End Using
+            End Sub)
         Next
         Dim c = Codici("CLIENTI", a, b)
         Dim card = CStr(Valore("SELECT CODFIDELITY FROM FIDELITY_CLIENTI WHERE CODCLIENTE = @p0", c(0)))
@@ -495,8 +493,7 @@ Public Class RegistriTests
         Dim sql = "SELECT x.CODICE, x.DENOMINAZIONE, x.VIA, x.PIVA, x.CODFISC, x.COMUNE AS NOMECOMUNE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, @p1 AS BANCA, " &
                   "g.DENOMINAZIONE AS AGENZIA, @p2 AS TIPOLOGIACLIENTE, x.INRIORDINO AS INORDINE, x.NONINAUTOMATICO, '0' AS SCONTO, '0' AS MAGGIORAZIONE, '0' AS ALIQSCONTO, '0' AS ALIQMAGGIORAZIONE " &
                   "FROM CLIENTI x JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = x.CODPAGAMENTO JOIN AGENZIEBANCARIE g ON g.CODICE = x.CODAGENZIA WHERE x.CODICE = @p0"
-        Using f As New A041_Clienti(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A041_Clienti)("_pbp_X01 _pbp_S03 _pbp_S02", Sub(f)
             f.Cliente = Record(Of Values.Cliente)(sql, c(0), ap.banca.denominazione, tipo)
             Dim carte = CType(Campo(f, "_lstFidelity"), ListView)
             Assert.True(1 = carte.Items.Count, String.Join(" | ", _messaggi))
@@ -506,7 +503,7 @@ Public Class RegistriTests
             Scrivi(f, "_txtVia", "VIA PO 7") : Clic(f, "_bnInserisce")
             f.Cliente = Record(Of Values.Cliente)(sql, c(1), ap.banca.denominazione, tipo)
             Clic(f, "_bnElimina")
-        End Using
+        End Sub)
         Assert.Equal("VIA PO 7 0", CStr(Valore("SELECT CONCAT(VIA, ' ', ELIMINATO) FROM CLIENTI WHERE CODICE = @p0", c(0))))
         Assert.Equal(10.0, CDbl(Valore("SELECT VALORECORRENTE FROM FIDELITY WHERE CODICE = @p0", card)))
         Assert.Equal(categoria, CStr(Valore("SELECT c.DENOMINAZIONE FROM CATEGORIE_ESCLUSE_FIDELITY e JOIN CATEGORIE c ON c.CODICE = e.CODCATEGORIA WHERE e.CODCLIENTE = @p0", c(0))))
@@ -522,8 +519,7 @@ Public Class RegistriTests
     Public Sub Varianti_InserisceModificaAssociaElimina()
         Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "AV" & n, "ARTICOLO " & n)
-        Using f As New A045_AnagraficheVarianti(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A045_AnagraficheVarianti)("_pbp_X01 _pbp_S09", Sub(f)
             For Each v In {"PIU " & n, "SENZA " & n}
                 Scrivi(f, "_txtdenominazioneVariante", v, "_txtPrezzoPositivo", "1", "_txtPrezzoNegativo", "0") : Clic(f, "_bnInserisce")
             Next
@@ -539,7 +535,7 @@ Public Class RegistriTests
             Digita(f, "_txtdenominazioneVariante", "SENZA " & n)
             varianti.SelectedIndex = 0
             Clic(f, "_bnElimina")
-        End Using
+        End Sub)
         Assert.Equal("2 0 0", CStr(Valore("SELECT CONCAT(PREZZOPOSITIVO, ' ', PREZZONEGATIVO, ' ', ELIMINATO) FROM VARIANTI WHERE DENOMINAZIONE = @p0", "PIU " & n)))
         Assert.Equal("PIU " & n, CStr(Valore("SELECT v.DENOMINAZIONE FROM VARIANTI_ARTICOLI va JOIN VARIANTI v ON v.CODVARIANTE = va.CODVARIANTE WHERE va.CODARTICOLO = @p0", "AV" & n)))
         Assert.True(CBool(Valore("SELECT ELIMINATO FROM VARIANTI WHERE DENOMINAZIONE = @p0", "SENZA " & n)))
@@ -558,8 +554,7 @@ Public Class RegistriTests
             Valore("INSERT INTO FIDELITY (CODICE, BARCODE, IDTIPOLOGIA) VALUES (@p0, @p0, 2)", "F" & x & n)
             Valore("INSERT INTO FIDELITY_CLIENTI (CODCLIENTE, CODFIDELITY) VALUES (@p0, @p1)", "C" & x & n, "F" & x & n)
         Next
-        Using f As New A084_StampaCards(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A084_StampaCards)("_pbp_X03 _pbp_S05", Sub(f)
             f.Cliente = New Values.Cliente With {.codice = "CA" & n, .denominazione = "CARD " & n & " A"}
             Clic(f, "_bnEsegui")
             Assert.Equal({_DG("00620504")}, _messaggi)
@@ -572,7 +567,7 @@ Public Class RegistriTests
                 Assert.Equal(2, righe.Count(Function(r) r = "FA" & n & " | MARIO A | ROSSI"))
                 Assert.Equal(2, righe.Count(Function(r) r = "FB" & n & " | MARIO B | ROSSI"))
             End Using
-        End Using
+        End Sub)
         Assert.Single(_messaggi)
     End Sub
 
@@ -586,16 +581,15 @@ Public Class RegistriTests
         Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "S" & n, "SETTORE " & n)
         Valore("INSERT INTO TESTATE (CODICEINFORETE, TITOLO, SOTTOTITOLO) VALUES (@p0, @p1, 'SETTIMANALE')", n, "TITOLO " & n)
         Valore("INSERT INTO BARCODESTESTATE (BARCODE, BARCODEUSCITA, CODINFORETE, PREZZO, DATAPUBBLICAZIONE) VALUES ('977123456789', @p1, @p0, 2.5, '20261215')", n, n.Substring(0, 5))
-        For Each voce In {"_rbSettori=S" & n & " | SETTORE " & n, "_rbAnaEdicola=" & n & " | TITOLO " & n & " | SETTIMANALE | 977123456789 | " & n.Substring(0, 5) & " | " & 2.5D.ToString("0.0000") & " | 20261215"}
-            Using f As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
-                f.Show()
+        DallaPiastrella(Of A090_StampeAnagrafiche)("_pbp_X05 _pbp_S01", Sub(f)
+            For Each voce In {"_rbSettori=S" & n & " | SETTORE " & n, "_rbAnaEdicola=" & n & " | TITOLO " & n & " | SETTIMANALE | 977123456789 | " & n.Substring(0, 5) & " | " & 2.5D.ToString("0.0000") & " | 20261215"}
                 CType(Campo(f, voce.Split("="c)(0)), RadioButton).Checked = True
                 Clic(f, "_bnEsegui")
                 Using viewer = CType(Campo(f, "frmViewer"), Form)
                     Assert.Contains(voce.Split("="c)(1), Stampa(viewer).Split(CChar(vbLf)))
                 End Using
-            End Using
-        Next
+            Next
+        End Sub)
         Assert.Empty(_messaggi)
     End Sub
 
@@ -629,8 +623,7 @@ Public Class RegistriTests
                          End Sub))
                  End Sub
         AddHandler _timer.Tick, scegli
-        Using f As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A090_StampeAnagrafiche)("_pbp_X05 _pbp_S01", Sub(f)
             Clic(f, "_bnSettore")
             Assert.Equal("SA" & n, CType(Campo(f, "_txtSettore"), TextBox).Text)
             For Each voce In {"_rbArticoli=A", "_rbConfezioni=C"}
@@ -642,8 +635,9 @@ Public Class RegistriTests
                     Assert.DoesNotContain(voce.Split("="c)(1) & "B" & n, righe)
                 End Using
             Next
-        End Using
-        Assert.Empty(_messaggi)
+            ' (closing the screen then asks, as the filter is still filled in)
+            Assert.Empty(_messaggi)
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -659,8 +653,7 @@ Public Class RegistriTests
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODARTFORNITORE, PREZZOVENDITA) VALUES (@p0, @p0, @p1, 5)", "AT" & n, "T" & n)
         Valore("INSERT INTO TBAGGTAB_RECORD_AGGIORNAMENTI (DATA, CODARTFORNITORE, PREZZO, STATO) VALUES (@p0, @p1, 5.5, 10), (@p0, @p2, 3, 4)", data, "T" & n, "X" & n)
         Dim stati = Function() CStr(Valore("SELECT GROUP_CONCAT(STATO ORDER BY ID) FROM TBAGGTAB_RECORD_AGGIORNAMENTI WHERE DATA = @p0", data))
-        Using f As New A085_AggiornamentoTabacchi(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A085_AggiornamentoTabacchi)("_pbp_X03 _pbp_S06", Sub(f)
             CType(Campo(f, "_lsvAggiornamenti"), ListView).Items.Cast(Of ListViewItem)().Single(Function(i) i.SubItems(1).Text = "TAB" & n).Selected = True
             Assert.Equal(2, CType(Campo(f, "_lsvRecordAggiornamenti"), ListView).Items.Count)
             Clic(f, "_btnImpostaTuttiDaEseguire")
@@ -669,44 +662,49 @@ Public Class RegistriTests
             Assert.Equal("10,4", stati())
             Assert.Equal(5.5, CDbl(Valore("SELECT PREZZOVENDITA FROM ARTICOLI WHERE CODICE = @p0", "AT" & n)))
             Clic(f, "_bn_stampa_aggiornamento")
-        End Using
+        End Sub)
         Assert.Equal({_DG("00030512")}, _messaggi)
         Assert.Contains("RPT_AGG_TABACCHI (2 rows)", Assert.Single(_stampe))
         Assert.Contains("T" & n & " | ", _stampe(0))
     End Sub
 
     ''' <summary>
-    ''' Devices of a workstation (G01): with no model the device is refused with its message; a fiscal
+    ''' Devices of the workstation (G01): with no model the device is refused with its message; a fiscal
     ''' printer and a display added on two free ports, the printer changed to a 56 mm roll, the display
     ''' deleted, the categories routed to the printer.
     ''' </summary>
     <Fact>
     Public Sub Dispositivi_InserisceModificaElimina_ModelloObbligatorio()
-        Dim postazione = "T" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
-        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", postazione)
-        Using f As New A080_DispositiviStampa(Nothing, Nothing, 0, 0, postazione)
-            f.Show()
-            Clic(f, "_bnInserisce")
-            Assert.Equal({_DG("00500505")}, _messaggi)
-            For Each dispositivo In {"EPSON FPMATE=COM1", "DISPLAY RCH POS=COM2"}
-                Scegli(f, "_cmbTipoMisuratore", dispositivo.Split("="c)(0)) : Scegli(f, "_CmbPorta", dispositivo.Split("="c)(1))
-                Scrivi(f, "_txtDisplaySize", "20", "_txtDisplayRighe", "2")
+        Dim postazione = AppParameters.Postazione
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", "T" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper())
+        Try
+            DallaPiastrella(Of A080_DispositiviStampa)("_pbp_X03 _pbp_S01", Sub(f)
                 Clic(f, "_bnInserisce")
-            Next
-            Dim elenco = CType(Campo(f, "_lsvRegCassa"), ListView)
-            elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM1").Selected = True
-            CType(Campo(f, "_rdbMin80mm"), RadioButton).Checked = True
-            Clic(f, "_bnInserisce")
-            elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM2").Selected = True
-            Clic(f, "_bnElimina")
-            ' every category not yet routed goes to the printer's receipts
-            elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM1").Selected = True
-            Clic(f, "_btnAggiungiATutteCategorieLibere")
-        End Using
-        Assert.Equal(CInt(Valore("SELECT COUNT(*) FROM CATEGORIE WHERE ELIMINATO = 0")),
-                     CInt(Valore("SELECT COUNT(*) FROM REGISTRATORI_CATEGORIE WHERE TIPO = 'REGISTRATORI' AND CODPOSTAZIONE = @p0 AND NOMEPORTA = 'COM1'", postazione)))
-        Assert.Equal("COM1 EPSON FPMATE 56 1", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(NOMEPORTA, ' ', DESCRIZIONE, ' ', RULLO, ' ', REGDEFAULT)) FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)))
-        Assert.Single(_messaggi)
+                Assert.Equal({_DG("00500505")}, _messaggi)
+                For Each dispositivo In {"EPSON FPMATE=COM1", "DISPLAY RCH POS=COM2"}
+                    Scegli(f, "_cmbTipoMisuratore", dispositivo.Split("="c)(0)) : Scegli(f, "_CmbPorta", dispositivo.Split("="c)(1))
+                    Scrivi(f, "_txtDisplaySize", "20", "_txtDisplayRighe", "2")
+                    Clic(f, "_bnInserisce")
+                Next
+                Dim elenco = CType(Campo(f, "_lsvRegCassa"), ListView)
+                elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM1").Selected = True
+                CType(Campo(f, "_rdbMin80mm"), RadioButton).Checked = True
+                Clic(f, "_bnInserisce")
+                elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM2").Selected = True
+                Clic(f, "_bnElimina")
+                ' every category not yet routed goes to the printer's receipts
+                elenco.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "COM1").Selected = True
+                Clic(f, "_btnAggiungiATutteCategorieLibere")
+            End Sub)
+            Assert.Equal(CInt(Valore("SELECT COUNT(*) FROM CATEGORIE WHERE ELIMINATO = 0")),
+                         CInt(Valore("SELECT COUNT(*) FROM REGISTRATORI_CATEGORIE WHERE TIPO = 'REGISTRATORI' AND CODPOSTAZIONE = @p0 AND NOMEPORTA = 'COM1'", postazione)))
+            Assert.Equal("COM1 EPSON FPMATE 56 1", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(NOMEPORTA, ' ', DESCRIZIONE, ' ', RULLO, ' ', REGDEFAULT)) FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)))
+            Assert.Single(_messaggi)
+        Finally
+            ' the station's devices go: the till's tests print on the station's own devices
+            Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)
+            Valore("DELETE FROM REGISTRATORI_CATEGORIE WHERE CODPOSTAZIONE = @p0", postazione)
+        End Try
     End Sub
 
     ''' <summary>
@@ -722,15 +720,14 @@ Public Class RegistriTests
             Valore("INSERT INTO BARCODESTESTATE (BARCODE, BARCODEUSCITA, CODINFORETE, PERIODICITA, FORNITO, PREZZO, DATAULTIMOAGGIORNAMENTO) " &
                    "VALUES ('977000000001', @p1, @p0, 'Q', '5', 1.5, @p2)", n, uscita & n.Substring(0, 2), giorno)
         Next
-        Using f As New A053_EdicolaImportazioniRalretor(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A053_EdicolaImportazioniRalretor)("_pbp_X01 _pbp_S07 _pbp_S04", Sub(f)
             CType(Campo(f, "_dtp_data_import"), DateTimePicker).Value = giorno
             CType(Campo(f, "_chk_quotidiani"), CheckBox).Checked = True
             CType(Campo(f, "_chk_illustrati"), CheckBox).Checked = False
             Clic(f, "_bn_esegui")
             Assert.Equal("2 10", CType(Campo(f, "_txt_ntestate"), TextBox).Text & " " & CType(Campo(f, "_txt_ncopie"), TextBox).Text)
             Clic(f, "_bnAnteprima")
-        End Using
+        End Sub)
         Assert.Contains("RPT_LISTARALRETOR (2 rows)", Assert.Single(_stampe))
         Assert.Contains("QUOTIDIANO " & n, _stampe(0))
         Assert.Empty(_messaggi)
@@ -739,13 +736,12 @@ Public Class RegistriTests
     ''' <summary>Newsstand article edit (E01): a scanned code of a length no issue has is refused with its message.</summary>
     <Fact>
     Public Sub AnagraficaEdicola_BarcodeDiLunghezzaNonStandardRifiutato()
-        Using f As New A050_AnagraficaEdicola(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A050_AnagraficaEdicola)("_pbp_X01 _pbp_S07 _pbp_S01", Sub(f)
             Dim casella = CType(Campo(f, "_txtCodiceABarre"), TextBox)
             casella.Text = "9771234567890123"
             GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(casella, {New KeyPressEventArgs(ChrW(Keys.Enter))})
             Assert.Equal("", casella.Text)
-        End Using
+        End Sub)
         Assert.Equal({"barcode di lunghezza non Standard"}, _messaggi)
     End Sub
 
@@ -756,15 +752,14 @@ Public Class RegistriTests
         For Each x In {"A", "B"}
             Valore("INSERT INTO BOUNDED (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", "BN" & n & x)
         Next
-        Using f As New A051_EdicolaBundle(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A051_EdicolaBundle)("_pbp_X01 _pbp_S07 _pbp_S02", Sub(f)
             Dim griglia = CType(Campo(f, "_gridBoundle"), DataGrid)
             Dim righe = CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE"))).ToList()
             Assert.Contains("BN" & n & "A", righe)
             griglia.CurrentCell = New DataGridCell(righe.IndexOf("BN" & n & "B"), 0)
             Clic(f, "_bnElimina")
             Assert.DoesNotContain("BN" & n & "B", CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("CODICE"))))
-        End Using
+        End Sub)
         Assert.Equal("0 1", CStr(Valore("SELECT GROUP_CONCAT(ELIMINATO ORDER BY CODICE SEPARATOR ' ') FROM BOUNDED WHERE CODICE LIKE CONCAT('BN', @p0, '%')", n)))
         Assert.Empty(_messaggi)
     End Sub
@@ -780,14 +775,13 @@ Public Class RegistriTests
         Directory.CreateDirectory(stampante)
         Valore("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CT" & n, "CLIENTE " & n)
         Valore("INSERT INTO TRATTAMENTI_CRONOLOGIA (CODCLIENTE, TRATTAMENTO, OPERATORE, NOTE, DATATRATTAMENTO) VALUES (@p0, 'PIEGA', 'ANNA', 'CAPELLI LUNGHI', NOW())", "CT" & n)
-        Using f As New A041_Clienti(Nothing, Nothing, 0, 0)
-            f.Show()
+        DallaPiastrella(Of A041_Clienti)("_pbp_X01 _pbp_S03 _pbp_S02", Sub(f)
             f.Cliente = Record(Of Values.Cliente)("SELECT CODICE, DENOMINAZIONE, '0' AS INORDINE, '0' AS NONINAUTOMATICO FROM CLIENTI WHERE CODICE = @p0", "CT" & n)
             Dim storia = CType(Campo(f, "_lswCronologiaTrattamenti"), ListView)
             Assert.Equal("PIEGA ANNA CAPELLI LUNGHI", String.Join(" ", storia.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(3).Select(Function(x) x.Text)))
             Scegli(f, "_cmbStampantiDiSistema", "Registri-" & n)
             Clic(f, "_bnStampaCronologia")
-        End Using
+        End Sub)
         ' the job goes, the printer stays: Mono keeps the printers it has listed, and a later print to a
         ' removed one (the first in name order is the default) fails in another test
         File.Delete(Assert.Single(Directory.GetFiles(stampante, "*.ps")))
