@@ -466,7 +466,7 @@ Public Class RegistriTests
     ''' <summary>
     ''' Customers (C02) with their fidelity cards: a customer saved with a new card (its barcode
     ''' offered by the form) and a second without; the first, loaded again, gets an excluded category,
-    ''' a load of 10 on its card (keypad) and a new street; the second is deleted.
+    ''' its card printed, a load of 10 on its card (keypad) and a new street; the second is deleted.
     ''' </summary>
     <Fact>
     Public Sub Clienti_ConFidelityCategorieEscluseEMovimenti()
@@ -497,6 +497,12 @@ Public Class RegistriTests
             f.Cliente = Record(Of Values.Cliente)(sql, c(0), ap.banca.denominazione, tipo)
             Dim carte = CType(Campo(f, "_lstFidelity"), ListView)
             Assert.True(1 = carte.Items.Count, String.Join(" | ", _messaggi))
+            ' the customer's card printed: the report's row holds its barcode
+            Dim prima = Application.OpenForms.OfType(Of ReportViewer)().ToList()
+            Clic(f, "_bnStampaFidelity")
+            Using viewer = Application.OpenForms.OfType(Of ReportViewer)().Except(prima).Single()
+                Assert.Contains(CStr(Valore("SELECT BARCODE FROM FIDELITY WHERE CODICE = @p0", card)) & " | ", Stampa(viewer))
+            End Using
             carte.Items(0).Selected = True
             Scrivi(f, "_txtRicaricaFidelity", "10") : Clic(CType(Campo(f, "_ctrlTastierinoFidelity"), Control), "_bnInvio")
             Scegli(f, "_cmb_categorie", categoria)
