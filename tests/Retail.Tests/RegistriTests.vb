@@ -578,6 +578,40 @@ Public Class RegistriTests
     End Sub
 
     ''' <summary>
+    ''' Fingerprint map (G04), its reports: the print chosen in the list, the sales made with its
+    ''' card and the card's movements go to the report engine; another card's sale stays out.
+    ''' </summary>
+    <Fact>
+    Public Sub Impronte_VenditeEMovimentiDellaCarta()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper(), id = CInt(Now.Ticks Mod 100000) + 900000
+        Valore("INSERT INTO FIDELITY (CODICE, BARCODE, IMPRONTABIOMETRICA) VALUES (@p0, @p1, @p2), (@p3, @p4, '')", "FI" & n, "PAY" & n, CStr(id), "FX" & n, "PAYX" & n)
+        Valore("INSERT INTO IMPRONTEBIOMETRICHE (CODICE, DENOMINAZIONE, IDIMPRONTA, FIDELITY) VALUES (@p0, @p0, @p1, @p2)", "IM" & n, id, "PAY" & n)
+        For Each x In {"I", "X"}
+            Valore("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODOPERATORE, CODPOSTAZIONE, TOTALE) VALUES (@p0, NOW(), 1, 'OPE0000000000001', '001', 4)", "S" & x & n)
+            Valore("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, 'A', @p0, 2, 2, 4)", "S" & x & n)
+            Valore("INSERT INTO MOVIMENTI_FIDELITY (CODFIDELITY, DATAMOVIMENTO, VARIAZIONE, CODSCONTRINO, VALOREDOPO) VALUES (@p0, NOW(), -4, @p1, 6)", "F" & x & n, "S" & x & n)
+        Next
+        Try
+            DallaPiastrella(Of A083_ImpronteBiometriche)("_pbp_X03 _pbp_S04", Sub(f)
+                CType(Campo(f, "_lstImpronte"), ListView).Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "IM" & n).Selected = True
+                For Each voce In {"_bnVenditeCF=SI" & n, "_bnMovimentiCF=SCARICO | 10 | -4"}
+                    Dim prima = Application.OpenForms.OfType(Of ReportViewer)().ToList()
+                    Clic(f, voce.Split("="c)(0))
+                    Using viewer = Application.OpenForms.OfType(Of ReportViewer)().Except(prima).Single()
+                        Dim righe = Stampa(viewer)
+                        Assert.Contains(voce.Split("="c)(1), righe)
+                        Assert.DoesNotContain("X" & n, righe)
+                    End Using
+                Next
+                Assert.Empty(_messaggi)
+            End Sub)
+        Finally
+            ' the till's tests read the newest receipt code
+            Valore("DELETE FROM SCONTRINI WHERE CODICE IN (@p0, @p1)", "SI" & n, "SX" & n)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Registry printouts (I01): the sectors and the newsstand articles, each to the report engine with
     ''' its rows read from the database.
     ''' </summary>
