@@ -519,12 +519,15 @@ Public Class RegistriTests
 
     ''' <summary>
     ''' Variants (A09): two variants added, the first found again by its name and its prices changed,
-    ''' then given to an article found by its name; the second deleted after the confirmation.
+    ''' then given to an article found by its name and copied from it (A046, its copy button) to the
+    ''' articles of a category; the second deleted after the confirmation.
     ''' </summary>
     <Fact>
     Public Sub Varianti_InserisceModificaAssociaElimina()
         Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "AV" & n, "ARTICOLO " & n)
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CV" & n, "CATEGORIA " & n)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA) VALUES (@p0, @p0, @p1)", "AW" & n, "CV" & n)
         DallaPiastrella(Of A045_AnagraficheVarianti)("_pbp_X01 _pbp_S09", Sub(f)
             For Each v In {"PIU " & n, "SENZA " & n}
                 Scrivi(f, "_txtdenominazioneVariante", v, "_txtPrezzoPositivo", "1", "_txtPrezzoNegativo", "0") : Clic(f, "_bnInserisce")
@@ -538,12 +541,23 @@ Public Class RegistriTests
             Digita(f, "_txtDenominazioneArticolo", "ARTICOLO " & n)
             CType(Campo(f, "_lsbArticoli"), ListBox).SelectedIndex = 0
             Clic(f, "_bnAssocia")
+            Using copia = EdicolaTests.AllaFinestra(Of A046_CopiaVarianti)(Sub(g)
+                              Scegli(g, "_cmb_categorie", "CATEGORIA " & n)
+                              Clic(g, "_bnAssocia")
+                              g.Close()
+                          End Sub)
+                Digita(f, "_txtDenominazioneArticolo", "ARTICOLO " & n)
+                CType(Campo(f, "_lsbArticoli"), ListBox).SelectedIndex = 0
+                Clic(f, "_bn_copia")
+            End Using
             Digita(f, "_txtdenominazioneVariante", "SENZA " & n)
             varianti.SelectedIndex = 0
             Clic(f, "_bnElimina")
         End Sub)
         Assert.Equal("2 0 0", CStr(Valore("SELECT CONCAT(PREZZOPOSITIVO, ' ', PREZZONEGATIVO, ' ', ELIMINATO) FROM VARIANTI WHERE DENOMINAZIONE = @p0", "PIU " & n)))
-        Assert.Equal("PIU " & n, CStr(Valore("SELECT v.DENOMINAZIONE FROM VARIANTI_ARTICOLI va JOIN VARIANTI v ON v.CODVARIANTE = va.CODVARIANTE WHERE va.CODARTICOLO = @p0", "AV" & n)))
+        For Each articolo In {"AV", "AW"}
+            Assert.Equal("PIU " & n, CStr(Valore("SELECT v.DENOMINAZIONE FROM VARIANTI_ARTICOLI va JOIN VARIANTI v ON v.CODVARIANTE = va.CODVARIANTE WHERE va.CODARTICOLO = @p0", articolo & n)))
+        Next
         Assert.True(CBool(Valore("SELECT ELIMINATO FROM VARIANTI WHERE DENOMINAZIONE = @p0", "SENZA " & n)))
         Assert.Single(_messaggi)
     End Sub
