@@ -454,6 +454,8 @@ Partial Public Class A030_ArticoliAnagrafica
             Try
                 If Not IsNothing(value.Codice) AndAlso Not value.Codice.Equals(_codArticolo) Then
                     Me._bnCopiaDa.Enabled = False
+                    ' the supplier codes (A039) list the loaded article's codes
+                    Me._bnArtFornitore.Enabled = True
 
                     'deleteConfezioniTemporanee 
                     Dim temp1 As Int16 = 0

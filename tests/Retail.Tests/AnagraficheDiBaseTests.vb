@@ -24,16 +24,26 @@ Public Class AnagraficheDiBaseTests
         AnagraficheTests.PreparaAmbiente()
         AddHandler _timer.Tick,
             Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
-                        _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
-                        f.DialogResult = DialogResult.OK
-                    ElseIf f.Visible AndAlso f.Modal AndAlso _suRicerca IsNot Nothing Then
-                        Dim azione = _suRicerca, ricerca = f
-                        _suRicerca = Nothing
-                        f.BeginInvoke(New MethodInvoker(Sub() azione(ricerca)))
-                    End If
+                Dim modali = Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                For Each f In modali.OfType(Of VisoreMessaggi)()
+                    _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
+                    f.DialogResult = DialogResult.OK
                 Next
+                ' the steps go to the newest dialog (a dialog may open another one)
+                Dim ricerca = modali.LastOrDefault()
+                If _suRicerca IsNot Nothing AndAlso ricerca IsNot Nothing AndAlso TypeOf ricerca IsNot VisoreMessaggi Then
+                    Dim azione = _suRicerca
+                    _suRicerca = Nothing
+                    ricerca.BeginInvoke(New MethodInvoker(Sub()
+                                                              Try
+                                                                  azione(ricerca)
+                                                              Catch ex As Exception
+                                                                  ' a step that fails ends in the messages, and its dialog is closed
+                                                                  _messaggi.Add(ex.ToString())
+                                                                  ricerca.Close()
+                                                              End Try
+                                                          End Sub))
+                End If
             End Sub
         _timer.Start()
     End Sub
@@ -108,13 +118,12 @@ Public Class AnagraficheDiBaseTests
         Dim nome = Unico("Z"), cod = Unico("C")
         Valore("INSERT INTO " & tabella & " (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", cod, nome)
         _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
-        Using stampe As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
-            stampe.Show()
+        RegistriTests.DallaPiastrella(Of A090_StampeAnagrafiche)("_pbp_X05 _pbp_S01", Sub(stampe)
             Clic(stampe, bottone)
-            Assert.Empty(_messaggi)
             Assert.Equal(cod, CStr(Campo(stampe, codice)))
             Assert.Equal(nome, CType(Campo(stampe, testo), TextBox).Text)
-        End Using
+            Assert.Empty(_messaggi)
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -128,8 +137,7 @@ Public Class AnagraficheDiBaseTests
         Dim settore = Unico("S"), gruppo = Unico("G"), prima = Unico("CAT"), seconda = Unico("CAT")
         Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", settore)
         Valore("INSERT INTO GRUPPI (CODICE, DENOMINAZIONE, CODSETTORE) VALUES (@p0, @p0, @p1)", gruppo, settore)
-        Using f As New A021_SettoriGruppiCategorie(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A021_SettoriGruppiCategorie)("_pbp_X01 _pbp_S04", Sub(f)
             Scegli(f, "_lstSettori", settore)
             Scegli(f, "_lstGruppi", gruppo)
             For Each nome In {prima, seconda, prima}
@@ -154,7 +162,7 @@ Public Class AnagraficheDiBaseTests
             Scegli(f, "_lstCategorie", prima & "X") : Clic(f, "_btnEliminaCategoria")
             Assert.Equal("1 0", CStr(Valore("SELECT CONCAT(SUM(CODICE = @p0 AND ELIMINATO), ' ', SUM(CODICE = @p1 AND ELIMINATO)) FROM CATEGORIE", c1, c2)))
             Assert.Equal(1, CType(Campo(f, "_lstCategorie"), ListBox).Items.Count)
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -165,8 +173,7 @@ Public Class AnagraficheDiBaseTests
     <Fact>
     Public Sub TipologieOperatori_InserisciModificaElimina()
         Dim prima = Unico("TIPO"), seconda = Unico("TIPO")
-        Using f As New A024_TipologieOperatori(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A024_TipologieOperatori)("_pbp_X01 _pbp_S08", Sub(f)
             Dim permessi = CType(Campo(f, "_ChkLstPermessiAbilitati"), CheckedListBox)
             For Each nome In {prima, seconda}
                 Scrivi(f, "_txtDenominazione", nome)
@@ -189,7 +196,7 @@ Public Class AnagraficheDiBaseTests
             Clic(f, "_bnRicerca")
             Clic(f, "_bnElimina")
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM TIPOLOGIEOPERATORI WHERE CODICE = @p0", codice)))
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -202,8 +209,7 @@ Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, PREZZOVENDITA) VALUES (@p0, @p0, @p1, 20)", articolo, categoria)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA) VALUES (@p0, @p0, 20)", altro)
-        Using f As New A022_Listini(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A022_Listini)("_pbp_X01 _pbp_S05", Sub(f)
             CType(Campo(f, "_rdbListino3"), RadioButton).Checked = True
             Scrivi(f, "_txtDenominazioneListino", "LISTINO ESTATE")
             Clic(f, "_btnAggiornaDenominazione")
@@ -224,7 +230,7 @@ Public Class AnagraficheDiBaseTests
 
             CType(Campo(f, "_rdbListino1"), RadioButton).Checked = True
             Clic(f, "_btnCorrente")
-        End Using
+        End Sub)
         Assert.Empty(_messaggi)
     End Sub
 
@@ -238,14 +244,13 @@ Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, GIACENZA) VALUES (@p0, @p0, @p1, 5)", articolo, categoria)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, GIACENZA) VALUES (@p0, @p0, 5)", altro)
-        Using f As New A020_SituazioneArticoli(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A020_SituazioneArticoli)("_pbp_X01 _pbp_S01", Sub(f)
             RegistriTests.Scegli(f, "_cmbCategorie", categoria)
             Dim righe = CType(CType(Campo(f, "_gridSituazioneArticoli"), DataGrid).DataSource, DataTable).Rows
             Assert.Equal(1, righe.Count)
             Assert.Equal(articolo & " 5", CStr(righe(0)("CODARTICOLO")) & " " & CStr(righe(0)("QUANTITATOTALESINGOLO")))
             Clic(f, "_bnAzzeraGiacenza")
-        End Using
+        End Sub)
         Assert.Equal("0 5 1", CStr(Valore("SELECT CONCAT(SUM(IF(CODICE = @p0, GIACENZA, 0)), ' ', SUM(IF(CODICE = @p1, GIACENZA, 0)), ' ', " &
                                            "(SELECT COUNT(*) FROM REV_GIACENZE_PRODOTTI_STORICO WHERE CODPRODOTTO = @p0 AND RETTIFICA)) FROM ARTICOLI", articolo, altro)))
         Assert.Single(_messaggi)
@@ -261,8 +266,7 @@ Public Class AnagraficheDiBaseTests
         Dim utente = Unico("U"), categoria = Unico("CAT"), comune = Unico("COM")
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO COMUNE (CODICE, DESCRIZIONE) VALUES (@p0, @p1)", comune.Substring(0, 5), comune)
-        Using f As New A023_Operatori(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A023_Operatori)("_pbp_X01 _pbp_S06", Sub(f)
             For Each u In {utente, utente & "B"}
                 Scrivi(f, "_txtDenominazione", "OPERATORE " & u) : Scrivi(f, "_txtUtente", u)
                 Scrivi(f, "_txtPwd", "1234") : Scrivi(f, "_txtConfermaPwd", If(u = utente, "1234", "9999")) : Scrivi(f, "_txt10E", "3")
@@ -292,7 +296,7 @@ Public Class AnagraficheDiBaseTests
             Clic(f, "_bnRicerca")
             Clic(f, "_bnElimina")
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM OPERATORI WHERE CODICE = @p0", codice)))
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -301,28 +305,37 @@ Public Class AnagraficheDiBaseTests
     ''' own list procedure and lookup by code.
     ''' </summary>
     <Theory>
-    <InlineData("A034_Marche", "MARCHE", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A040_Fornitori", "FORNITORI", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A044_Vettori", "VETTORI", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A060_Banche", "BANCHE", "DENOMINAZIONE", "_txtDenominazionebanca")>
-    <InlineData("A061_Pagamenti", "TIPOLOGIEPAGAMENTI", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A062_Valute", "DIVISE", "DENOMINAZIONE", "_txtDivisa")>
-    <InlineData("A064_Comuni", "COMUNE", "DESCRIZIONE", "_txtDescrizione")>
-    <InlineData("A065_Agenzie", "AGENZIEBANCARIE", "DENOMINAZIONE", "_txtDenomAgenzia")>
-    <InlineData("A050_AnagraficaEdicola", "TESTATE", "TITOLO", "_txtDenominazione", "CODICEINFORETE")>
-    <InlineData("A063_Turni", "TURNI", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A043_EmittentiBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A132_FatturazioneBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione", "CODICE", "_bnRicEmettitore")>
-    Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String, Optional ByVal chiave As String = "CODICE", Optional ByVal bottone As String = "_bnRicerca")
+    <InlineData("_pbp_X01 _pbp_S02 _pbp_S05", "A034_Marche", "MARCHE", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S01", "A040_Fornitori", "FORNITORI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S04", "A044_Vettori", "VETTORI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S01", "A060_Banche", "BANCHE", "DENOMINAZIONE", "_txtDenominazionebanca")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S02", "A061_Pagamenti", "TIPOLOGIEPAGAMENTI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S03", "A062_Valute", "DIVISE", "DENOMINAZIONE", "_txtDivisa")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S05", "A064_Comuni", "COMUNE", "DESCRIZIONE", "_txtDescrizione")>
+    <InlineData("", "A065_Agenzie", "AGENZIEBANCARIE", "DENOMINAZIONE", "_txtDenomAgenzia")>
+    <InlineData("_pbp_X01 _pbp_S07 _pbp_S01", "A050_AnagraficaEdicola", "TESTATE", "TITOLO", "_txtDenominazione", "CODICEINFORETE")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S04", "A063_Turni", "TURNI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S05", "A043_EmittentiBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X04 _pbp_S05", "A132_FatturazioneBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione", "CODICE", "_bnRicEmettitore")>
+    Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal piastrelle As String, ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String, Optional ByVal chiave As String = "CODICE", Optional ByVal bottone As String = "_bnRicerca")
         Dim nome = Unico("Z")
         Valore("INSERT INTO " & tabella & " (" & chiave & ", " & colonna & ") VALUES (@p0, @p1)", nome.Substring(2), nome)
         _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
-        Using f = CType(Activator.CreateInstance(GetType(A034_Marche).Assembly.GetType("Retail." & schermata), New Object() {Nothing, Nothing, 0D, 0D}), Form)
-            f.Show()
-            Clic(f, bottone)
-            Assert.Empty(_messaggi)
-            Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text.Trim())
-        End Using
+        Dim tipo = GetType(A034_Marche).Assembly.GetType("Retail." & schermata)
+        Dim passi = Sub(f As Form)
+                        Clic(f, bottone)
+                        Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text.Trim())
+                        Assert.Empty(_messaggi)
+                    End Sub
+        If piastrelle = "" Then
+            ' agencies have no tile: the program opens them from the search of a bank's agencies
+            Using f = CType(Activator.CreateInstance(tipo, New Object() {Nothing, Nothing, 0D, 0D}), Form)
+                f.Show()
+                passi(f)
+            End Using
+        Else
+            RegistriTests.DallaPiastrella(piastrelle, tipo, passi)
+        End If
     End Sub
 
     ''' <summary>
@@ -336,12 +349,11 @@ Public Class AnagraficheDiBaseTests
         Dim nome = Unico("Z")
         Valore("INSERT INTO " & tabella & " (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", nome.Substring(2), nome)
         _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
-        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
             Clic(f, bottone)
-            Assert.Empty(_messaggi)
             Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text)
-        End Using
+            Assert.Empty(_messaggi)
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -353,8 +365,7 @@ Public Class AnagraficheDiBaseTests
     Public Sub Barcodes_InserisciEliminaPerConfezione()
         Dim confezione = Unico("CONF"), b1 = "21" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c), b2 = b1 & "9"
         Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, CODARTFORNITORE) VALUES (@p0, @p0, @p0, @p0)", confezione)
-        Using f As New A033_GestioneBarcodes(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A033_GestioneBarcodes)("_pbp_X01 _pbp_S02 _pbp_S04", Sub(f)
             CType(Campo(f, "_rbConfezioni"), RadioButton).Checked = True
             For Each b In {b1, b2, b1}
                 _suRicerca = Sub(ricerca) CercaEScegli(ricerca, confezione)
@@ -368,7 +379,7 @@ Public Class AnagraficheDiBaseTests
             Clic(f, "_bnRicercaBarcode")
             Clic(f, "_bnElimina")
             Assert.Equal(b1, CStr(Valore("SELECT GROUP_CONCAT(BARCODE) FROM BARCODES WHERE CODARTICOLO = @p0", confezione)))
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -380,8 +391,7 @@ Public Class AnagraficheDiBaseTests
         Dim padre = Unico("PADRE"), figlio1 = Unico("FIGLIO"), figlio2 = Unico("FIGLIO")
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ARTICOLOCOMPOSTO) VALUES (@p0, @p0, 1)", padre)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", figlio1, figlio2)
-        Using f As New A032_ArticoliComposti(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A032_ArticoliComposti)("_pbp_X01 _pbp_S02 _pbp_S03", Sub(f)
             _suRicerca = Sub(ricerca) CercaEScegli(ricerca, padre)
             Clic(f, "_bnRicerca")
             For Each figlio In {figlio1, figlio2, figlio1}
@@ -393,7 +403,7 @@ Public Class AnagraficheDiBaseTests
             Assert.Equal("2 4", CStr(Valore("SELECT CONCAT(COUNT(*), ' ', SUM(QUANTITAINUDMA)) FROM ARTICOLI_COMPOSTI WHERE CODARTICOLOCOMPOSTO = @p0", padre)))
             ' (Mono's DataGrid.UnSelect also reports an empty child grid's row 0; only the refusal is checked)
             Assert.Contains(Libreria_Impostazioni._DG("00070514"), _messaggi)
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -408,8 +418,7 @@ Public Class AnagraficheDiBaseTests
         Dim righe As DataTable = Nothing
         ' the receipts are removed at the end: the till's tests read the newest receipt code
         Try
-            Using f As New A023_Operatori(Nothing, Nothing, 0, 0)
-                f.Show()
+            RegistriTests.DallaPiastrella(Of A023_Operatori)("_pbp_X01 _pbp_S06", Sub(f)
                 CType(Campo(f, "_tabOperatori"), TabControl).SelectedIndex = 1
                 Scrivi(f, "_txtCodOperatore", "OPE0000000000001")
                 Scrivi(f, "_txtBoxOraIn", "0") : Scrivi(f, "_txtBoxMinIn", "0") : Scrivi(f, "_txtBoxOraFi", "23") : Scrivi(f, "_txtBoxMinFi", "59")
@@ -418,7 +427,7 @@ Public Class AnagraficheDiBaseTests
                                  viewer.Close()
                              End Sub
                 Clic(f, "_bn_Anteprima")
-            End Using
+            End Sub)
         Finally
             Valore("DELETE FROM SCONTRINI WHERE CODICE IN (@p0, @p1)", scontrino, altro)
         End Try

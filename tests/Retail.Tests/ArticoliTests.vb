@@ -25,17 +25,11 @@ Partial Public Class AnagraficheDiBaseTests
                 Scrivi(f, "_cmbUdmAcquisto", "PEZZI") : Scrivi(f, "_cmbUdmVendita", "PEZZI") : Scrivi(f, "_cmbUdmRiordino", "PEZZI")
     End Sub
 
-    Private Shared Sub Permetti()
-        Dim permessi = Libreria_Impostazioni._VG_UTENTE_permessi
-        permessi.ARTICOLI_INSERISCI = True : permessi.ARTICOLI_ELIMINA = True : permessi.TASTO_CONFEZIONI = True
-        permessi.TASTO_ARTICOLI = True : permessi.TASTO_MARCHE = True : permessi.TASTO_SITUAZIONEARTICOLI = True
-        Libreria_Impostazioni._VG_UTENTE_permessi = permessi
-    End Sub
-
     ''' <summary>
     ''' Articles (B01): an article without a brand is refused with its message; two articles are
-    ''' saved; the first, found through the search by its name and loaded by its barcode, gets a new
-    ''' price; the second, found the same way, is deleted.
+    ''' saved; the first, found through the search by its name and loaded by its barcode, gets its
+    ''' discard parameters (A029) and a new price; the second, found the same way, gets its stock
+    ''' (A038, stored with its history row) and is deleted.
     ''' </summary>
     <Fact>
     Public Sub Articoli_InserisciModificaElimina()
@@ -43,9 +37,7 @@ Partial Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", marca)
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", fornitore)
-        Permetti()
-        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
             Scrivi(f, "_txtDenominazione", nomi(0)) : Clic(f, "_bnInserisci")
             Assert.Equal({Libreria_Impostazioni._DG("00050505")}, _messaggi)
             For Each nome In nomi
@@ -54,15 +46,26 @@ Partial Public Class AnagraficheDiBaseTests
             Next
             _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nomi(0))
             Clic(f, "_bnRicerca") : Invio(f, "_txtCodiceABarre")
+            _suRicerca = Sub(scarto)
+                             CType(Campo(scarto, "_chkImpDefault"), CheckBox).Checked = False
+                             CType(Campo(scarto, "_nudLivelloGiacenza"), NumericUpDown).Value = 3 : CType(Campo(scarto, "_nudNumeroConfezioni"), NumericUpDown).Value = 2
+                             Clic(scarto, "_bnConferma")
+                         End Sub
+            Clic(f, "_bnScartaConfezioni")
             Scrivi(f, "_txtPrezzoVendita", "4") : Clic(f, "_bnInserisci")
             _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nomi(1))
             Clic(f, "_bnRicerca") : Invio(f, "_txtCodiceABarre")
+            _suRicerca = Sub(giacenze)
+                             Scrivi(giacenze, "_txtQtaSingolo", "5") : Clic(giacenze, "_bnImposta")
+                         End Sub
+            Clic(f, "_bnQta")
             Clic(f, "_bnElimina")
-        End Using
-        ' the empty brand, then the questions of the change and of the delete, answered yes
-        Assert.Equal(3, _messaggi.Count)
-        Assert.Equal(Libreria_Impostazioni.CANCEL_CONFIRM_REQUEST, _messaggi(2))
-        Assert.Equal(nomi(0) & " 4 " & marca, CStr(Valore("SELECT GROUP_CONCAT(CONCAT(DENOMINAZIONE, ' ', PREZZOVENDITA, ' ', CODMARCA)) FROM ARTICOLI WHERE DENOMINAZIONE IN (@p0, @p1) AND NOT ELIMINATO", nomi(0), nomi(1))))
+        End Sub)
+        ' the empty brand, then the questions of the change, of the stock and of the delete, answered yes
+        Assert.Equal(4, _messaggi.Count)
+        Assert.Equal(Libreria_Impostazioni.CANCEL_CONFIRM_REQUEST, _messaggi(3))
+        Assert.Equal(nomi(0) & " 4 " & marca & " 3 2", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(DENOMINAZIONE, ' ', PREZZOVENDITA, ' ', CODMARCA, ' ', LIVELLOGIACENZA, ' ', NCONFDASCARTARE)) FROM ARTICOLI WHERE DENOMINAZIONE IN (@p0, @p1) AND NOT ELIMINATO", nomi(0), nomi(1))))
+        Assert.Equal("5 5", CStr(Valore("SELECT CONCAT(a.GIACENZA, ' ', s.GIACENZADOPO) FROM ARTICOLI a JOIN REV_GIACENZE_PRODOTTI_STORICO s ON s.CODPRODOTTO = a.CODICE WHERE a.DENOMINAZIONE = @p0", nomi(1))))
     End Sub
 
     ''' <summary>
@@ -75,47 +78,12 @@ Partial Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", marca)
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODMARCA, CODCATEGORIA, PREZZOVENDITA) VALUES (@p0, @p0, @p1, @p2, 6)", nome, marca, categoria)
-        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
             _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
             Clic(f, "_bnCopiaDa")
-            Assert.Empty(_messaggi)
             Assert.Equal(marca & " " & categoria & " 6", String.Join(" ", {"_txtMarca", "_txtCategoria", "_txtPrezzoVendita"}.Select(Function(c) CType(Campo(f, c), TextBox).Text)))
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Stock of a saved article (A030's quantity button opens A038 as modificaART): the units in its
-    ''' temporary packs are shown and change with the packs set in A028 from the pack's row; the
-    ''' stock set is stored with its history row.
-    ''' </summary>
-    <Fact>
-    Public Sub Giacenze_LaGiacenzaDiUnArticoloSalvato()
-        Dim codice = Unico("ART"), id = CInt(DateTime.Now.Ticks Mod 1000000000)
-        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, GIACENZA) VALUES (@p0, @p0, 2)", codice)
-        Valore("INSERT INTO CONFEZIONITEMPORANEE (CODID, CODICE, DENOMINAZIONE, CONFEZIONI, QUANTITA) VALUES (@p0, @p1, @p1, 3, 6)", id, codice)
-        Using anagrafica As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
-            Using f As New A038_Giacenze(anagrafica, Nothing, 0, 0, codice, True, Values.ModalityGiacenze.modificaART)
-                f.CodeIdConfezioniTemporanee = id
-                f.Show()
-                Application.DoEvents()
-                Assert.Equal(18.0, CDbl(CType(Campo(f, "_txtQtaInConfezioni"), TextBox).Text))
-                ' the pack's row opens A028: 4 packs instead of 3
-                _suRicerca = Sub(quantita)
-                                 Scrivi(quantita, "_txtQtaConfezione", "4") : Clic(quantita, "_bnAggiorna")
-                             End Sub
-                CType(Campo(f, "_tabQuantita"), TabControl).SelectedTab = CType(Campo(f, "_pagConfezioni"), TabPage) : Application.DoEvents()
-                Dim griglia = CType(Campo(f, "_gridConfezioni"), DataGrid), cella As Drawing.Rectangle = griglia.GetCellBounds(0, 1)
-                f.GetType().GetMethod("_gridConfezioni_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
-                    New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
-                Assert.Equal(24.0, CDbl(CType(Campo(f, "_txtQtaInConfezioni"), TextBox).Text))
-                CType(Campo(f, "_tabQuantita"), TabControl).SelectedTab = CType(Campo(f, "_pagArtSingolo"), TabPage)
-                Scrivi(f, "_txtQtaSingolo", "5")
-                Clic(f, "_bnImposta")
-            End Using
-        End Using
-        Assert.Equal(2, _messaggi.Count)
-        Assert.Equal("5 5", CStr(Valore("SELECT CONCAT(a.GIACENZA, ' ', s.GIACENZADOPO) FROM ARTICOLI a JOIN REV_GIACENZE_PRODOTTI_STORICO s ON s.CODPRODOTTO = a.CODICE WHERE a.CODICE = @p0", codice)))
+            Assert.Empty(_messaggi)
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -128,8 +96,7 @@ Partial Public Class AnagraficheDiBaseTests
         Dim articolo = "1A" & Unico("ART"), f1 = Unico("F"), f2 = Unico("F"), x1 = Unico("X"), x2 = Unico("X")
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", articolo)
         Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, NOMEBREVE) VALUES (@p0, @p0, @p0), (@p1, @p1, @p1)", f1, f2)
-        Using f As New A031_Multifornitori(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A031_Multifornitori)("_pbp_X01 _pbp_S02 _pbp_S02", Sub(f)
             ' after each save the form is cleared: the article is searched again and the supplier chosen
             Dim scegli = Sub(fornitore As String)
                              _suRicerca = Sub(ricerca) CercaEScegli(ricerca, articolo)
@@ -147,7 +114,7 @@ Partial Public Class AnagraficheDiBaseTests
             scegli(f2)
             Assert.Equal(x2, CType(Campo(f, "_txtCodArtFornitore"), TextBox).Text)
             Clic(f, "_bnElimina")
-        End Using
+        End Sub)
         Assert.Equal({Libreria_Impostazioni._DG("00080511"), Libreria_Impostazioni.CANCEL_CONFIRM_REQUEST}, _messaggi)
         Assert.Equal(f1 & " " & x1 & " 4", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(CODFORNITORE, ' ', CODARTFORNITORE, ' ', PREZZO)) FROM ARTICOLI_FORNITORI WHERE CODARTICOLO = @p0", articolo)))
     End Sub
@@ -162,9 +129,7 @@ Partial Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", marca)
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", fornitore)
-        Permetti()
-        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
             ScriviArticolo(f, nome, marca, categoria, fornitore)
             For Each pezzi In {"0", "6", "12"}
                 _suRicerca = Sub(confezione)
@@ -177,7 +142,7 @@ Partial Public Class AnagraficheDiBaseTests
                 Clic(f, "_bnConfezione")
             Next
             Clic(f, "_bnInserisci")
-        End Using
+        End Sub)
         Assert.Equal("La quantità in Confezione non può essere 0 !", _messaggi(0))
         Assert.Equal("CONF. " & nome & " DA 12 12;CONF. " & nome & " DA 6 6", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(c.DENOMINAZIONE, ' ', c.QUANTITA) ORDER BY c.DENOMINAZIONE SEPARATOR ';') FROM CONFEZIONI c JOIN ARTICOLI a ON a.CODICE = c.CODARTICOLO WHERE a.DENOMINAZIONE = @p0", nome)))
     End Sub
@@ -194,8 +159,7 @@ Partial Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", nome, barcode)
         Dim mostrati As String = Nothing
         Try
-            Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
-                f.Show()
+            RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
                 Scrivi(f, "_txtCodiceABarre", barcode) : Invio(f, "_txtCodiceABarre")
                 _suRicerca = Sub(etichette)
                                  mostrati = CType(Campo(etichette, "_txtDescrizione"), TextBox).Text & " " & CType(Campo(etichette, "_txtBarcode"), TextBox).Text
@@ -204,8 +168,8 @@ Partial Public Class AnagraficheDiBaseTests
                                  etichette.Close()
                              End Sub
                 Clic(f, "_bnStampaBarcode")
-            End Using
-            Assert.Empty(_messaggi)
+                Assert.Empty(_messaggi)
+            End Sub)
             Assert.Equal(nome & " " & barcode, mostrati)
             Assert.Single(IO.Directory.GetFiles(stampante, "*.ps"))
         Finally
@@ -214,58 +178,29 @@ Partial Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
-    ''' Reorder parameters (A036, as the product stock A037 opens it, saved on confirm): "always
-    ''' reorder" with the quantity typed on the keypad is stored for the article. Discard parameters
-    ''' (A029): the stock level and packs typed go back to the article form.
-    ''' </summary>
-    <Fact>
-    Public Sub Parametri_RiordinoSalvatoEScartoConfezioni()
-        Dim codice = Unico("ART")
-        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", codice)
-        Using f As New A036_ParametriOrdineArticolo(Nothing, Nothing, 0, 0, New Entita_StrutturaRiordinoArticolo(codice, codice), True)
-            f.Show()
-            CType(Campo(f, "_rdbRiordinaSempre"), RadioButton).Checked = True
-            _suRicerca = Sub(tastierino)
-                             Clic(tastierino, "_btn5") : Clic(tastierino, "_btnInvio")
-                         End Sub
-            f.GetType().GetMethod("_lblValoreRiordinaSempre_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, EventArgs.Empty})
-            Clic(f, "_btnConferma")
-        End Using
-        Assert.Equal("2 5", CStr(Valore("SELECT CONCAT(TIPOCALCOLO, ' ', QTAFISSA) FROM PARAMETRI_ORDINE_ARTICOLO WHERE CODARTICOLO = @p0", codice)))
-        Using f As New A029_ScartaConfezioniParametri(Nothing, Nothing, 0, 0, 0, 0)
-            f.Show()
-            CType(Campo(f, "_chkImpDefault"), CheckBox).Checked = False
-            CType(Campo(f, "_nudLivelloGiacenza"), NumericUpDown).Value = 3 : CType(Campo(f, "_nudNumeroConfezioni"), NumericUpDown).Value = 2
-            Clic(f, "_bnConferma")
-            Assert.Equal("3 2", f.LivelloGiacenza & " " & f.nConfDaScartare)
-        End Using
-        Assert.Empty(_messaggi)
-    End Sub
-
-    ''' <summary>
-    ''' Supplier codes of an article (A030's button opens A039 with the article's code): both
-    ''' suppliers' codes are listed; the row clicked writes its code, supplier and price into the article.
+    ''' Supplier codes of an article (A030's button opens A039 for the article loaded by its
+    ''' barcode): both suppliers' codes are listed; the row clicked writes its code, supplier and
+    ''' price into the article.
     ''' </summary>
     <Fact>
     Public Sub ArticoliFornitori_IlCodiceSceltoTornaAllArticolo()
-        Dim codice = Unico("ART"), f1 = Unico("FA"), f2 = Unico("FB")
-        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", codice)
+        Dim codice = Unico("ART"), f1 = Unico("FA"), f2 = Unico("FB"), barcode = "83" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", codice, barcode)
         Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", f1, f2)
         Valore("INSERT INTO ARTICOLI_FORNITORI (CODARTICOLO, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, 'X1', 2), (@p0, @p2, 'X2', 3)", codice, f1, f2)
-        Using anagrafica As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
-            anagrafica.Show()
-            Using f As New A039_ArticoliRicercaArticoliFornitori(anagrafica, Nothing, 0, 0, codice)
-                f.Show()
-                Application.DoEvents()
-                Dim griglia = CType(Campo(f, "_gridDati"), DataGrid)
-                Assert.Equal(2, CType(griglia.DataSource, DataTable).Rows.Count)
-                Dim cella As Drawing.Rectangle = griglia.GetCellBounds(1, 0)
-                f.GetType().GetMethod("_gridDati_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
-                    New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
-            End Using
-            Assert.Equal("X2 " & f2 & " 3", String.Join(" ", {"_txtCodFornitore", "_txtFornitore", "_txtPrezzoAcquisto"}.Select(Function(c) CType(Campo(anagrafica, c), TextBox).Text)))
-        End Using
-        Assert.Empty(_messaggi)
+        Dim righe = 0
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
+            Scrivi(f, "_txtCodiceABarre", barcode) : Invio(f, "_txtCodiceABarre")
+            _suRicerca = Sub(fornitori)
+                             righe = CType(CType(Campo(fornitori, "_gridDati"), DataGrid).DataSource, DataTable).Rows.Count
+                             ClicCella(fornitori, "_gridDati", 1, 0)
+                             If fornitori.Visible Then fornitori.Close()
+                         End Sub
+            Clic(f, "_bnArtFornitore")
+            Assert.Equal("X2 " & f2 & " 3", String.Join(" ", {"_txtCodFornitore", "_txtFornitore", "_txtPrezzoAcquisto"}.Select(Function(c) CType(Campo(f, c), TextBox).Text)))
+            Assert.Empty(_messaggi)
+        End Sub)
+        Assert.Equal(2, righe)
     End Sub
 
     ''' <summary>After the seconds given, the modal windows still open are closed: a step that fails in a dialog ends the test instead of hanging it.</summary>
@@ -289,9 +224,10 @@ Partial Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
-    ''' Supplier codes of a pack (A026, from the pack A027 that the article screen of the main
-    ''' window opens from its pack list): the pack's own supplier and the one of its multi-supplier
-    ''' codes are listed; the row clicked writes its code, supplier and price into the pack.
+    ''' Supplier codes of a pack (A026, from the pack A027 that the article screen opens from its
+    ''' pack list): the pack's own supplier and the one of its multi-supplier codes are listed; the
+    ''' row clicked writes its code, supplier and price into the pack. The article's stock (A038)
+    ''' lists the pack, whose row opens A028: the number of packs set is stored.
     ''' </summary>
     <Fact>
     Public Sub ConfezioniFornitori_IlCodiceSceltoTornaAllaConfezione()
@@ -300,12 +236,8 @@ Partial Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, NOMEBREVE) VALUES (@p0, @p0, @p0), (@p1, @p1, @p1)", f1, f2)
         Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, CONFEZIONI, QUANTITA, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, @p0, 1, 6, @p2, 'X1', 2)", confezione, articolo, f1)
         Valore("INSERT INTO ARTICOLI_FORNITORI (CODARTICOLO, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, 'X2', 3)", confezione, f2)
-        Permetti()
         Dim righe = 0, scelto As String = Nothing
-        Using scade = Scadenza(60), w As New A010_Principale()
-            w.Show()
-            w.OPEN_ArticoliAnagrafica()
-            Dim f = CType(Campo(w, "_formArticoliAnagrafica"), Form)
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
             Scrivi(f, "_txtCodiceABarre", barcode) : Invio(f, "_txtCodiceABarre")
             Using fornitori = EdicolaTests.AllaFinestra(Of A026_ConfezioniRicercaConfezioniFornitori)(
                     Sub(r)
@@ -321,112 +253,124 @@ Partial Public Class AnagraficheDiBaseTests
                 CType(Campo(f, "_lstConfezione"), ListBox).SelectedIndex = 0
                 f.GetType().GetMethod("_lstConfezione_DoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
             End Using
-        End Using
+            _suRicerca = Sub(giacenze)
+                             _suRicerca = Sub(quantita)
+                                              Scrivi(quantita, "_txtQtaConfezione", "4") : Clic(quantita, "_bnAggiorna")
+                                          End Sub
+                             CType(Campo(giacenze, "_tabQuantita"), TabControl).SelectedTab = CType(Campo(giacenze, "_pagConfezioni"), TabPage) : Application.DoEvents()
+                             ClicCella(giacenze, "_gridConfezioni", 0, 1)
+                             giacenze.Close()
+                         End Sub
+            Clic(f, "_bnQta")
+        End Sub)
         Assert.Equal(2, righe)
         Assert.Equal("X2 " & f2 & " 3", scelto)
-        Assert.Empty(_messaggi)
+        Assert.Equal(4, CInt(Valore("SELECT CONFEZIONI FROM CONFEZIONI WHERE CODICE = @p0", confezione)))
+        ' the question of the new quantity, then the one of closing the article still loaded
+        Assert.Equal({Libreria_Impostazioni.MSGQUERYONALTERQUANTITA, Libreria_Impostazioni.WARNINGCANCELOPERATIONONCLOSING}, _messaggi)
     End Sub
 
     ''' <summary>
-    ''' Brands (A034, the main window's tile): with no brand loaded the delete is refused with its
-    ''' message; of two brands loaded through the search, the one an article still has is kept with
-    ''' its message, the other is deleted.
+    ''' Brands (A034): two brands are added and one, loaded through the search, is renamed; with no
+    ''' brand loaded the delete is refused with its message; of two brands loaded through the
+    ''' search, the one an article still has is kept with its message, the other is deleted.
     ''' </summary>
     <Fact>
-    Public Sub Marche_EliminaLaMarcaTrovata()
+    Public Sub Marche_InserisciModificaElimina()
         Dim libera = Unico("MARCA"), usata = Unico("MARCA")
-        Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", libera, usata)
-        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODMARCA) VALUES (@p0, @p0, @p1)", Unico("A"), usata)
-        Permetti()
-        Using w As New A010_Principale()
-            w.Show()
-            w.OPEN_Marche()
-            Dim f = CType(Campo(w, "_formMarche"), Form)
+        RegistriTests.DallaPiastrella(Of A034_Marche)("_pbp_X01 _pbp_S02 _pbp_S05", Sub(f)
+            For Each marca In {libera, usata & "X"}
+                Scrivi(f, "_txtDenominazione", marca) : Clic(f, "_bnInserisce")
+            Next
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, usata & "X")
+            Clic(f, "_bnRicerca")
+            Scrivi(f, "_txtDenominazione", usata) : Clic(f, "_bnInserisce")
+            Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODMARCA) VALUES (@p0, @p0, (SELECT CODICE FROM MARCHE WHERE DENOMINAZIONE = @p1))", Unico("A"), usata)
             Clic(f, "_bnElimina")
             For Each marca In {usata, libera}
                 _suRicerca = Sub(ricerca) CercaEScegli(ricerca, marca)
                 Clic(f, "_bnRicerca") : Clic(f, "_bnElimina")
             Next
             Assert.Equal("", CType(Campo(f, "_txtDenominazione"), TextBox).Text)
-        End Using
+        End Sub)
         Assert.Equal({Libreria_Impostazioni._DG("00420501") & vbCrLf & Libreria_Impostazioni._DG("00420502"), Libreria_Impostazioni._DG("00420519")}, _messaggi)
-        Assert.Equal("0 1", CStr(Valore("SELECT CONCAT(SUM(CODICE = @p0 AND ELIMINATO), ' ', SUM(CODICE = @p1 AND ELIMINATO)) FROM MARCHE", usata, libera)))
+        Assert.Equal("0 1 2", CStr(Valore("SELECT CONCAT(SUM(DENOMINAZIONE = @p0 AND ELIMINATO), ' ', SUM(DENOMINAZIONE = @p1 AND ELIMINATO), ' ', COUNT(*)) FROM MARCHE WHERE DENOMINAZIONE IN (@p0, @p1, CONCAT(@p0, 'X'))", usata, libera)))
     End Sub
 
     ''' <summary>
-    ''' Stock of a product (A037, from the row of the stock status A020 that the main window opens):
-    ''' the stock typed on the keypad and confirmed is stored with its history row and shown back
-    ''' in the status row.
+    ''' Stock of a product (A037, from the row of the stock status A020): the stock typed on the
+    ''' keypad and confirmed is stored with its history row and shown back in the status row. Its
+    ''' reorder parameters (A036, saved on confirm): "always reorder" with the quantity typed on
+    ''' the keypad is stored for the article.
     ''' </summary>
     <Fact>
     Public Sub GiacenzeProdotto_DallaSituazioneArticoli()
         Dim categoria = Unico("CAT"), articolo = "1A" & Unico("A")
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, GIACENZA) VALUES (@p0, @p0, @p1, 5)", articolo, categoria)
-        Dim mostrato As String = Nothing, riga As String = Nothing
-        Permetti()
+        Dim mostrato As String = Nothing, riga As String = Nothing, attese As New List(Of Timer)
+        Dim tastierino = Sub(tasto As String) attese.Add(EdicolaTests.AllaFinestra(Of TastierinoNumericoNEW)(Sub(t)
+                                                                                                               Clic(t, tasto) : Clic(t, "_btnInvio")
+                                                                                                           End Sub))
         Using scade = Scadenza(60),
-              tastierino = EdicolaTests.AllaFinestra(Of TastierinoNumericoNEW)(Sub(t)
-                                                                                  Clic(t, "_btn8") : Clic(t, "_btnInvio")
-                                                                              End Sub),
+              riordino = EdicolaTests.AllaFinestra(Of A036_ParametriOrdineArticolo)(
+                  Sub(p)
+                      CType(Campo(p, "_rdbRiordinaSempre"), RadioButton).Checked = True
+                      tastierino("_btn5")
+                      p.GetType().GetMethod("_lblValoreRiordinaSempre_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(p, New Object() {Nothing, EventArgs.Empty})
+                      Clic(p, "_btnConferma")
+                  End Sub),
               giacenze = EdicolaTests.AllaFinestra(Of A037_GiacenzeProdotto)(
                   Sub(g)
+                      tastierino("_btn8")
                       g.GetType().GetMethod("_lblGiacenzaProdotto_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {Nothing, EventArgs.Empty})
                       mostrato = CType(Campo(g, "_lblGiacenzaProdotto"), Label).Text
+                      Clic(g, "_btnParametriRiordinoArticolo")
                       Clic(g, "_bnConferma")
-                  End Sub),
-              situazione = EdicolaTests.AllaFinestra(Of A020_SituazioneArticoli)(
-                  Sub(f)
-                      RegistriTests.Scegli(f, "_cmbCategorie", categoria)
-                      Dim g = CType(Campo(f, "_gridSituazioneArticoli"), DataGrid), cella = g.GetCellBounds(0, 0)
-                      GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
-                      Dim r = CType(g.DataSource, DataTable).Rows(0)
-                      riga = CStr(r("CODARTICOLO")) & " " & CStr(r("QUANTITATOTALESINGOLO"))
-                      f.Close()
-                  End Sub),
-              w As New A010_Principale()
-            w.Show()
-            w.OPEN_SituazioneArticoli()
+                  End Sub)
+            RegistriTests.DallaPiastrella(Of A020_SituazioneArticoli)("_pbp_X01 _pbp_S01", Sub(f)
+                RegistriTests.Scegli(f, "_cmbCategorie", categoria)
+                Dim g = CType(Campo(f, "_gridSituazioneArticoli"), DataGrid), cella = g.GetCellBounds(0, 0)
+                GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
+                Dim r = CType(g.DataSource, DataTable).Rows(0)
+                riga = CStr(r("CODARTICOLO")) & " " & CStr(r("QUANTITATOTALESINGOLO"))
+            End Sub)
         End Using
+        attese.ForEach(Sub(t) t.Dispose())
         Assert.Equal({Libreria_Impostazioni.MESSAGE_UPDATE_SUCCESSFULL_SITARTSINGOLOFORM}, _messaggi)
         Assert.Equal(8.0, CDbl(mostrato))
         Assert.Equal(articolo & " 8", riga)
         Assert.Equal("8 8", CStr(Valore("SELECT CONCAT(a.GIACENZA, ' ', s.GIACENZADOPO) FROM ARTICOLI a JOIN REV_GIACENZE_PRODOTTI_STORICO s ON s.CODPRODOTTO = a.CODICE WHERE a.CODICE = @p0", articolo)))
+        Assert.Equal("2 5", CStr(Valore("SELECT CONCAT(TIPOCALCOLO, ' ', QTAFISSA) FROM PARAMETRI_ORDINE_ARTICOLO WHERE CODARTICOLO = @p0", articolo)))
     End Sub
 
     ''' <summary>
-    ''' Stock status (A020, main window): an article is found by its barcode (Enter), by its name and
-    ''' by its supplier code (a prefix typed, then the suggestion clicked); each opens its stock A037.
+    ''' Stock status (A020): an article is found by its barcode (Enter), by its name and by its
+    ''' supplier code (a prefix typed, then the suggestion clicked); each opens its stock A037.
     ''' </summary>
     <Fact>
     Public Sub SituazioneArticoli_RicercaPerBarcodeNomeECodiceFornitore()
         Dim articolo = "1A" & Unico("A"), fornitore = Unico("F"), barcode = "82" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
         Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", fornitore)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, CODFORNITORE, CODARTFORNITORE) VALUES (@p0, @p0, @p1, @p2, @p0)", articolo, barcode, fornitore)
-        Permetti()
         Dim aperti As New List(Of String), attese As New List(Of Timer)
         Dim giacenze = Sub() attese.Add(EdicolaTests.AllaFinestra(Of A037_GiacenzeProdotto)(Sub(g)
                                                                                                aperti.Add(g.CodiceProdotto.Trim())
                                                                                                g.Close()
                                                                                            End Sub))
-        Using scade = Scadenza(60),
-              situazione = EdicolaTests.AllaFinestra(Of A020_SituazioneArticoli)(
-                  Sub(f)
-                      giacenze()
-                      Scrivi(f, "_txtCodiceABarre", barcode)
-                      GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Campo(f, "_txtCodiceABarre"), {New KeyEventArgs(Keys.Enter)})
-                      For Each c In {"DenominazioneArticolo", "CodArtFornitore"}
-                          giacenze()
-                          RegistriTests.Digita(f, "_txt" & c, articolo.Substring(0, 6))
-                          Dim lista = CType(Campo(f, "_lst" & c), ListBox)
-                          lista.SelectedIndex = lista.Items.IndexOf(articolo)
-                          GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lista, {EventArgs.Empty})
-                      Next
-                      f.Close()
-                  End Sub),
-              w As New A010_Principale()
-            w.Show()
-            w.OPEN_SituazioneArticoli()
+        Using scade = Scadenza(60)
+            RegistriTests.DallaPiastrella(Of A020_SituazioneArticoli)("_pbp_X01 _pbp_S01", Sub(f)
+                giacenze()
+                Scrivi(f, "_txtCodiceABarre", barcode)
+                GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Campo(f, "_txtCodiceABarre"), {New KeyEventArgs(Keys.Enter)})
+                For Each c In {"DenominazioneArticolo", "CodArtFornitore"}
+                    giacenze()
+                    RegistriTests.Digita(f, "_txt" & c, articolo.Substring(0, 6))
+                    Dim lista = CType(Campo(f, "_lst" & c), ListBox)
+                    lista.SelectedIndex = lista.Items.IndexOf(articolo)
+                    GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lista, {EventArgs.Empty})
+                Next
+            End Sub)
         End Using
         attese.ForEach(Sub(t) t.Dispose())
         Assert.Equal({articolo, articolo, articolo}, aperti)
