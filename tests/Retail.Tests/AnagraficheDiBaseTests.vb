@@ -127,28 +127,35 @@ Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
-    ''' Categories (A021, tile of sectors/groups/categories): under a sector and group picked from
-    ''' the lists, two categories are added with their VAT rate; a third with a name already used is
-    ''' refused with its message; a category is renamed in place; one that still has articles is
-    ''' not deleted, the other is.
+    ''' Sectors, groups and categories (A021): a sector and two groups under it are added; the
+    ''' group with no categories is deleted, the sector that still has a group is not, with its
+    ''' message. Under the other group two categories are added with their VAT rate; a third with a
+    ''' name already used is refused with its message; a category is renamed in place; one that
+    ''' still has articles is not deleted, the other is.
     ''' </summary>
     <Fact>
     Public Sub Categorie_InserisciModificaEliminaConIControlli()
-        Dim settore = Unico("S"), gruppo = Unico("G"), prima = Unico("CAT"), seconda = Unico("CAT")
-        Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", settore)
-        Valore("INSERT INTO GRUPPI (CODICE, DENOMINAZIONE, CODSETTORE) VALUES (@p0, @p0, @p1)", gruppo, settore)
+        Dim settore = Unico("S"), gruppo = Unico("G"), altro = Unico("G"), prima = Unico("CAT"), seconda = Unico("CAT")
         RegistriTests.DallaPiastrella(Of A021_SettoriGruppiCategorie)("_pbp_X01 _pbp_S04", Sub(f)
+            Scrivi(f, "_txtDenominazioneSettore", settore) : Clic(f, "_btnInserisciSettore")
             Scegli(f, "_lstSettori", settore)
+            For Each nome In {gruppo, altro}
+                Scrivi(f, "_txtDenominazioneGruppo", nome) : Clic(f, "_btnInserisciGruppo")
+            Next
+            Scegli(f, "_lstGruppi", altro) : Clic(f, "_btnEliminaGruppo")
+            Clic(f, "_btnEliminaSettore")
+            Assert.Equal("0 1 0", CStr(Valore("SELECT CONCAT(SUM(DENOMINAZIONE = @p0 AND ELIMINATO), ' ', SUM(DENOMINAZIONE = @p1 AND ELIMINATO), ' ', " &
+                                               "(SELECT ELIMINATO FROM SETTORI WHERE DENOMINAZIONE = @p2)) FROM GRUPPI WHERE CODSETTORE = (SELECT CODICE FROM SETTORI WHERE DENOMINAZIONE = @p2)", gruppo, altro, settore)))
             Scegli(f, "_lstGruppi", gruppo)
             For Each nome In {prima, seconda, prima}
                 Scrivi(f, "_txtDenominazioneCategoria", nome) : Scrivi(f, "_txtAgio", "0") : Scrivi(f, "_txtReparto", "2")
                 CType(Campo(f, "_cmbAliquota"), ComboBox).SelectedIndex = 1
                 Clic(f, "_btnInserisciCategoria")
             Next
-            Assert.Equal({Libreria_Impostazioni._DG("00570535")}, _messaggi)
+            Assert.Equal({"00570528", "00570514", "00570535"}.Select(Function(k) Libreria_Impostazioni._DG(k)), _messaggi)
             Dim c1 = CStr(Valore("SELECT CODICE FROM CATEGORIE WHERE DENOMINAZIONE = @p0", prima))
             Dim c2 = CStr(Valore("SELECT CODICE FROM CATEGORIE WHERE DENOMINAZIONE = @p0", seconda))
-            Assert.Equal("10 2 " & gruppo, CStr(Valore("SELECT CONCAT(a.ALIQUOTA, ' ', c.REPARTOCASSA, ' ', c.CODGRUPPO) FROM CATEGORIE c JOIN ALIQUOTE a ON a.CODICE = c.IDALIQUOTA WHERE c.CODICE = @p0", c1)))
+            Assert.Equal("10 2 " & gruppo, CStr(Valore("SELECT CONCAT(a.ALIQUOTA, ' ', c.REPARTOCASSA, ' ', g.DENOMINAZIONE) FROM CATEGORIE c JOIN ALIQUOTE a ON a.CODICE = c.IDALIQUOTA JOIN GRUPPI g ON g.CODICE = c.CODGRUPPO WHERE c.CODICE = @p0", c1)))
 
             Scegli(f, "_lstCategorie", prima)
             Scrivi(f, "_txtDenominazioneCategoria", prima & "X")
@@ -201,7 +208,8 @@ Public Class AnagraficheDiBaseTests
 
     ''' <summary>
     ''' Price lists (A022): a list is renamed and made the current one; a 10% rise on list 2 for the
-    ''' articles of a category starts from each article's price; the first list is made current again.
+    ''' articles of a category starts from each article's price; an article found through the search
+    ''' gets its own price on list 4, shown with its prices; the first list is made current again.
     ''' </summary>
     <Fact>
     Public Sub Listini_DenominazioneCorrenteEVariazioneSuCategoria()
@@ -227,6 +235,16 @@ Public Class AnagraficheDiBaseTests
             Clic(f, "_btnAggiorna")
             Assert.Equal(22.0, CDbl(Valore("SELECT PREZZO FROM LISTINI_PREZZI WHERE CODLISTINO = 'L2' AND CODARTICOLO = @p0", articolo)))
             Assert.Null(Valore("SELECT PREZZO FROM LISTINI_PREZZI WHERE CODARTICOLO = @p0", altro))
+
+            CType(Campo(f, "_rdbArticolo"), RadioButton).Checked = True
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, altro)
+            Clic(f, "_btnRicercaArticolo")
+            CType(Campo(f, "_rdbListino4"), RadioButton).Checked = True
+            CType(Campo(f, "_rdbImpostaPrezzo"), RadioButton).Checked = True
+            Scrivi(f, "_txtVariazione", "7")
+            Clic(f, "_btnAggiorna")
+            Assert.Equal(7.0, CDbl(Valore("SELECT PREZZO FROM LISTINI_PREZZI WHERE CODARTICOLO = @p0 AND CODLISTINO = 'L4'", altro)))
+            Assert.Equal(7.0, CDbl(CType(Campo(f, "_lblPrezzo4"), Label).Text))
 
             CType(Campo(f, "_rdbListino1"), RadioButton).Checked = True
             Clic(f, "_btnCorrente")
