@@ -402,7 +402,8 @@ Public Class AnagraficheDiBaseTests
 
     ''' <summary>
     ''' Composite articles (B03): a composite article found through the general search gets two
-    ''' child articles, each found by name, with their quantities; the same child twice is refused.
+    ''' child articles, each found by name, with their quantities; the same child twice is refused;
+    ''' a child's row clicked in the grid gets a new quantity, the other is deleted.
     ''' </summary>
     <Fact>
     Public Sub ArticoliComposti_FigliDelPadreTrovato()
@@ -421,6 +422,10 @@ Public Class AnagraficheDiBaseTests
             Assert.Equal("2 4", CStr(Valore("SELECT CONCAT(COUNT(*), ' ', SUM(QUANTITAINUDMA)) FROM ARTICOLI_COMPOSTI WHERE CODARTICOLOCOMPOSTO = @p0", padre)))
             ' (Mono's DataGrid.UnSelect also reports an empty child grid's row 0; only the refusal is checked)
             Assert.Contains(Libreria_Impostazioni._DG("00070514"), _messaggi)
+            Dim riga = Sub(figlio As String) ClicCella(f, "_gridArticoliFigli", CType(CType(Campo(f, "_gridArticoliFigli"), DataGrid).DataSource, DataTable).Rows.Cast(Of DataRow)().ToList().FindIndex(Function(r) CStr(r("CODICE")).Trim() = figlio), 0)
+            riga(figlio1) : Scrivi(f, "_txtQuantitaArticoloFiglio", "3") : Clic(f, "_bnInserisciArticoloFiglio")
+            riga(figlio2) : Clic(f, "_bnEliminaArticoloFiglio")
+            Assert.Equal(figlio1 & " 3", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(CODARTICOLOFIGLIO, ' ', QUANTITAINUDMA)) FROM ARTICOLI_COMPOSTI WHERE CODARTICOLOCOMPOSTO = @p0", padre)))
         End Sub)
     End Sub
 

@@ -179,20 +179,29 @@ Partial Public Class AnagraficheDiBaseTests
 
     ''' <summary>
     ''' Supplier codes of an article (A030's button opens A039 for the article loaded by its
-    ''' barcode): both suppliers' codes are listed; the row clicked writes its code, supplier and
-    ''' price into the article.
+    ''' barcode): both suppliers' codes are listed; a row clicked with the right button opens it in the
+    ''' multi-suppliers A031, where its price is changed; the row clicked writes its code, supplier
+    ''' and price into the article.
     ''' </summary>
     <Fact>
     Public Sub ArticoliFornitori_IlCodiceSceltoTornaAllArticolo()
         Dim codice = Unico("ART"), f1 = Unico("FA"), f2 = Unico("FB"), barcode = "83" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", codice, barcode)
-        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", f1, f2)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, NOMEBREVE) VALUES (@p0, @p0, @p0), (@p1, @p1, @p1)", f1, f2)
         Valore("INSERT INTO ARTICOLI_FORNITORI (CODARTICOLO, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES (@p0, @p1, 'X1', 2), (@p0, @p2, 'X2', 3)", codice, f1, f2)
         Dim righe = 0
         RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
             Scrivi(f, "_txtCodiceABarre", barcode) : Invio(f, "_txtCodiceABarre")
             _suRicerca = Sub(fornitori)
                              righe = CType(CType(Campo(fornitori, "_gridDati"), DataGrid).DataSource, DataTable).Rows.Count
+                             _suRicerca = Sub(multi)
+                                              Dim lista = CType(Campo(multi, "_cmbFornitori"), ComboBox)
+                                              multi.GetType().GetMethod("_cmbFornitori_DropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(multi, {lista, EventArgs.Empty})
+                                              lista.SelectedItem = f1 : Application.DoEvents()
+                                              Scrivi(multi, "_txtPrezzo", "5") : Clic(multi, "_bnInserisce")
+                                              multi.Close()
+                                          End Sub
+                             ClicCella(fornitori, "_gridDati", 0, 0, MouseButtons.Right)
                              ClicCella(fornitori, "_gridDati", 1, 0)
                              If fornitori.Visible Then fornitori.Close()
                          End Sub
@@ -201,6 +210,7 @@ Partial Public Class AnagraficheDiBaseTests
             Assert.Empty(_messaggi)
         End Sub)
         Assert.Equal(2, righe)
+        Assert.Equal("X1 5", CStr(Valore("SELECT CONCAT(CODARTFORNITORE, ' ', PREZZO) FROM ARTICOLI_FORNITORI WHERE CODARTICOLO = @p0 AND CODFORNITORE = @p1", codice, f1)))
     End Sub
 
     ''' <summary>After the seconds given, the modal windows still open are closed: a step that fails in a dialog ends the test instead of hanging it.</summary>
@@ -215,12 +225,12 @@ Partial Public Class AnagraficheDiBaseTests
         Return timer
     End Function
 
-    ''' <summary>A left click in the middle of a grid's cell, through the form's own handler.</summary>
-    Private Shared Sub ClicCella(ByVal f As Form, ByVal griglia As String, ByVal riga As Integer, ByVal colonna As Integer)
+    ''' <summary>A click (left unless told) in the middle of a grid's cell, through the form's own handler.</summary>
+    Private Shared Sub ClicCella(ByVal f As Form, ByVal griglia As String, ByVal riga As Integer, ByVal colonna As Integer, Optional ByVal tasto As MouseButtons = MouseButtons.Left)
         Dim g = CType(Campo(f, griglia), DataGrid)
         Dim cella As Drawing.Rectangle = g.GetCellBounds(riga, colonna)
         f.GetType().GetMethod(griglia & "_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f,
-            New Object() {g, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+            New Object() {g, New MouseEventArgs(tasto, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
     End Sub
 
     ''' <summary>
