@@ -460,40 +460,21 @@ Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
-    ''' Start path of the registry screens: logged in (SP_LOGIN_UTENTE) with the bar and newsstand
-    ''' modules on, the main window's tiles clicked in turn (the menu, the panel, the screen's tile)
-    ''' open the screen without a message; it is closed again (a modal one from its own loop).
+    ''' Start path of the registry screens that no test above opens from its tile: logged in
+    ''' (SP_LOGIN_UTENTE) with the bar and newsstand modules on, the main window's tiles clicked in
+    ''' turn (the menu, the panel, the screen's tile) open the screen without a message; it is
+    ''' closed again (a modal one from its own loop).
     ''' </summary>
     <Theory>
-    <InlineData("_pbp_X01 _pbp_S01", GetType(A020_SituazioneArticoli))>
-    <InlineData("_pbp_X01 _pbp_S04", GetType(A021_SettoriGruppiCategorie))>
-    <InlineData("_pbp_X01 _pbp_S05", GetType(A022_Listini))>
-    <InlineData("_pbp_X01 _pbp_S06", GetType(A023_Operatori))>
-    <InlineData("_pbp_X01 _pbp_S08", GetType(A024_TipologieOperatori))>
     <InlineData("_pbp_X01 _pbp_S09", GetType(A045_AnagraficheVarianti))>
-    <InlineData("_pbp_X01 _pbp_S02 _pbp_S01", GetType(A030_ArticoliAnagrafica))>
-    <InlineData("_pbp_X01 _pbp_S02 _pbp_S02", GetType(A031_Multifornitori))>
-    <InlineData("_pbp_X01 _pbp_S02 _pbp_S03", GetType(A032_ArticoliComposti))>
-    <InlineData("_pbp_X01 _pbp_S02 _pbp_S04", GetType(A033_GestioneBarcodes))>
-    <InlineData("_pbp_X01 _pbp_S02 _pbp_S05", GetType(A034_Marche))>
-    <InlineData("_pbp_X01 _pbp_S03 _pbp_S01", GetType(A040_Fornitori))>
     <InlineData("_pbp_X01 _pbp_S03 _pbp_S02", GetType(A041_Clienti))>
     <InlineData("_pbp_X01 _pbp_S03 _pbp_S03", GetType(A042_TipologieClienti))>
-    <InlineData("_pbp_X01 _pbp_S03 _pbp_S04", GetType(A044_Vettori))>
-    <InlineData("_pbp_X01 _pbp_S03 _pbp_S05", GetType(A043_EmittentiBuoniPasto))>
-    <InlineData("_pbp_X01 _pbp_S07 _pbp_S01", GetType(A050_AnagraficaEdicola))>
     <InlineData("_pbp_X01 _pbp_S07 _pbp_S02", GetType(A051_EdicolaBundle))>
     <InlineData("_pbp_X01 _pbp_S07 _pbp_S03", GetType(A052_EdicolaDistribuzione))>
     <InlineData("_pbp_X01 _pbp_S07 _pbp_S04", GetType(A053_EdicolaImportazioniRalretor))>
-    <InlineData("_pbp_X01 _pbp_S10 _pbp_S01", GetType(A060_Banche))>
-    <InlineData("_pbp_X01 _pbp_S10 _pbp_S02", GetType(A061_Pagamenti))>
-    <InlineData("_pbp_X01 _pbp_S10 _pbp_S03", GetType(A062_Valute))>
-    <InlineData("_pbp_X01 _pbp_S10 _pbp_S04", GetType(A063_Turni))>
-    <InlineData("_pbp_X01 _pbp_S10 _pbp_S05", GetType(A064_Comuni))>
     <InlineData("_pbp_X03 _pbp_S01", GetType(A080_DispositiviStampa))>
     <InlineData("_pbp_X03 _pbp_S05", GetType(A084_StampaCards))>
     <InlineData("_pbp_X03 _pbp_S06", GetType(A085_AggiornamentoTabacchi))>
-    <InlineData("_pbp_X05 _pbp_S01", GetType(A090_StampeAnagrafiche))>
     Public Sub Piastrella_ApreLaSchermata(ByVal piastrelle As String, ByVal schermata As Type)
         RegistriTests.DallaPiastrella(piastrelle, schermata, Sub(f) Assert.True(f.Visible))
         Assert.Empty(_messaggi)
