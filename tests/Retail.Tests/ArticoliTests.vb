@@ -63,7 +63,7 @@ Partial Public Class AnagraficheDiBaseTests
         End Sub)
         ' the empty brand, then the questions of the change, of the stock and of the delete, answered yes
         Assert.Equal(4, _messaggi.Count)
-        Assert.Equal(Libreria_Impostazioni.CANCEL_CONFIRM_REQUEST, _messaggi(3))
+        Assert.Equal({Libreria_Impostazioni.MSGQUERYONALTERQUANTITA, Libreria_Impostazioni.CANCEL_CONFIRM_REQUEST}, _messaggi.Skip(2))
         Assert.Equal(nomi(0) & " 4 " & marca & " 3 2", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(DENOMINAZIONE, ' ', PREZZOVENDITA, ' ', CODMARCA, ' ', LIVELLOGIACENZA, ' ', NCONFDASCARTARE)) FROM ARTICOLI WHERE DENOMINAZIONE IN (@p0, @p1) AND NOT ELIMINATO", nomi(0), nomi(1))))
         Assert.Equal("5 5", CStr(Valore("SELECT CONCAT(a.GIACENZA, ' ', s.GIACENZADOPO) FROM ARTICOLI a JOIN REV_GIACENZE_PRODOTTI_STORICO s ON s.CODPRODOTTO = a.CODICE WHERE a.DENOMINAZIONE = @p0", nomi(1))))
     End Sub
