@@ -24,16 +24,26 @@ Public Class AnagraficheDiBaseTests
         AnagraficheTests.PreparaAmbiente()
         AddHandler _timer.Tick,
             Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If f.Visible AndAlso f.Modal AndAlso TypeOf f Is VisoreMessaggi Then
-                        _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
-                        f.DialogResult = DialogResult.OK
-                    ElseIf f.Visible AndAlso f.Modal AndAlso _suRicerca IsNot Nothing Then
-                        Dim azione = _suRicerca, ricerca = f
-                        _suRicerca = Nothing
-                        f.BeginInvoke(New MethodInvoker(Sub() azione(ricerca)))
-                    End If
+                Dim modali = Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                For Each f In modali.OfType(Of VisoreMessaggi)()
+                    _messaggi.Add(CType(Campo(f, "_lblMessaggio"), Label).Text)
+                    f.DialogResult = DialogResult.OK
                 Next
+                ' the steps go to the newest dialog (a dialog may open another one)
+                Dim ricerca = modali.LastOrDefault()
+                If _suRicerca IsNot Nothing AndAlso ricerca IsNot Nothing AndAlso TypeOf ricerca IsNot VisoreMessaggi Then
+                    Dim azione = _suRicerca
+                    _suRicerca = Nothing
+                    ricerca.BeginInvoke(New MethodInvoker(Sub()
+                                                              Try
+                                                                  azione(ricerca)
+                                                              Catch ex As Exception
+                                                                  ' a step that fails ends in the messages, and its dialog is closed
+                                                                  _messaggi.Add(ex.ToString())
+                                                                  ricerca.Close()
+                                                              End Try
+                                                          End Sub))
+                End If
             End Sub
         _timer.Start()
     End Sub
@@ -108,39 +118,44 @@ Public Class AnagraficheDiBaseTests
         Dim nome = Unico("Z"), cod = Unico("C")
         Valore("INSERT INTO " & tabella & " (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", cod, nome)
         _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
-        Using stampe As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
-            stampe.Show()
+        RegistriTests.DallaPiastrella(Of A090_StampeAnagrafiche)("_pbp_X05 _pbp_S01", Sub(stampe)
             Clic(stampe, bottone)
-            Assert.Empty(_messaggi)
             Assert.Equal(cod, CStr(Campo(stampe, codice)))
             Assert.Equal(nome, CType(Campo(stampe, testo), TextBox).Text)
-        End Using
+            Assert.Empty(_messaggi)
+        End Sub)
     End Sub
 
     ''' <summary>
-    ''' Categories (A021, tile of sectors/groups/categories): under a sector and group picked from
-    ''' the lists, two categories are added with their VAT rate; a third with a name already used is
-    ''' refused with its message; a category is renamed in place; one that still has articles is
-    ''' not deleted, the other is.
+    ''' Sectors, groups and categories (A021): a sector and two groups under it are added; the
+    ''' group with no categories is deleted, the sector that still has a group is not, with its
+    ''' message. Under the other group two categories are added with their VAT rate; a third with a
+    ''' name already used is refused with its message; a category is renamed in place; one that
+    ''' still has articles is not deleted, the other is.
     ''' </summary>
     <Fact>
     Public Sub Categorie_InserisciModificaEliminaConIControlli()
-        Dim settore = Unico("S"), gruppo = Unico("G"), prima = Unico("CAT"), seconda = Unico("CAT")
-        Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", settore)
-        Valore("INSERT INTO GRUPPI (CODICE, DENOMINAZIONE, CODSETTORE) VALUES (@p0, @p0, @p1)", gruppo, settore)
-        Using f As New A021_SettoriGruppiCategorie(Nothing, Nothing, 0, 0)
-            f.Show()
+        Dim settore = Unico("S"), gruppo = Unico("G"), altro = Unico("G"), prima = Unico("CAT"), seconda = Unico("CAT")
+        RegistriTests.DallaPiastrella(Of A021_SettoriGruppiCategorie)("_pbp_X01 _pbp_S04", Sub(f)
+            Scrivi(f, "_txtDenominazioneSettore", settore) : Clic(f, "_btnInserisciSettore")
             Scegli(f, "_lstSettori", settore)
+            For Each nome In {gruppo, altro}
+                Scrivi(f, "_txtDenominazioneGruppo", nome) : Clic(f, "_btnInserisciGruppo")
+            Next
+            Scegli(f, "_lstGruppi", altro) : Clic(f, "_btnEliminaGruppo")
+            Clic(f, "_btnEliminaSettore")
+            Assert.Equal("0 1 0", CStr(Valore("SELECT CONCAT(SUM(DENOMINAZIONE = @p0 AND ELIMINATO), ' ', SUM(DENOMINAZIONE = @p1 AND ELIMINATO), ' ', " &
+                                               "(SELECT ELIMINATO FROM SETTORI WHERE DENOMINAZIONE = @p2)) FROM GRUPPI WHERE CODSETTORE = (SELECT CODICE FROM SETTORI WHERE DENOMINAZIONE = @p2)", gruppo, altro, settore)))
             Scegli(f, "_lstGruppi", gruppo)
             For Each nome In {prima, seconda, prima}
                 Scrivi(f, "_txtDenominazioneCategoria", nome) : Scrivi(f, "_txtAgio", "0") : Scrivi(f, "_txtReparto", "2")
                 CType(Campo(f, "_cmbAliquota"), ComboBox).SelectedIndex = 1
                 Clic(f, "_btnInserisciCategoria")
             Next
-            Assert.Equal({Libreria_Impostazioni._DG("00570535")}, _messaggi)
+            Assert.Equal({"00570528", "00570514", "00570535"}.Select(Function(k) Libreria_Impostazioni._DG(k)), _messaggi)
             Dim c1 = CStr(Valore("SELECT CODICE FROM CATEGORIE WHERE DENOMINAZIONE = @p0", prima))
             Dim c2 = CStr(Valore("SELECT CODICE FROM CATEGORIE WHERE DENOMINAZIONE = @p0", seconda))
-            Assert.Equal("10 2 " & gruppo, CStr(Valore("SELECT CONCAT(a.ALIQUOTA, ' ', c.REPARTOCASSA, ' ', c.CODGRUPPO) FROM CATEGORIE c JOIN ALIQUOTE a ON a.CODICE = c.IDALIQUOTA WHERE c.CODICE = @p0", c1)))
+            Assert.Equal("10 2 " & gruppo, CStr(Valore("SELECT CONCAT(a.ALIQUOTA, ' ', c.REPARTOCASSA, ' ', g.DENOMINAZIONE) FROM CATEGORIE c JOIN ALIQUOTE a ON a.CODICE = c.IDALIQUOTA JOIN GRUPPI g ON g.CODICE = c.CODGRUPPO WHERE c.CODICE = @p0", c1)))
 
             Scegli(f, "_lstCategorie", prima)
             Scrivi(f, "_txtDenominazioneCategoria", prima & "X")
@@ -154,7 +169,7 @@ Public Class AnagraficheDiBaseTests
             Scegli(f, "_lstCategorie", prima & "X") : Clic(f, "_btnEliminaCategoria")
             Assert.Equal("1 0", CStr(Valore("SELECT CONCAT(SUM(CODICE = @p0 AND ELIMINATO), ' ', SUM(CODICE = @p1 AND ELIMINATO)) FROM CATEGORIE", c1, c2)))
             Assert.Equal(1, CType(Campo(f, "_lstCategorie"), ListBox).Items.Count)
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -165,8 +180,7 @@ Public Class AnagraficheDiBaseTests
     <Fact>
     Public Sub TipologieOperatori_InserisciModificaElimina()
         Dim prima = Unico("TIPO"), seconda = Unico("TIPO")
-        Using f As New A024_TipologieOperatori(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A024_TipologieOperatori)("_pbp_X01 _pbp_S08", Sub(f)
             Dim permessi = CType(Campo(f, "_ChkLstPermessiAbilitati"), CheckedListBox)
             For Each nome In {prima, seconda}
                 Scrivi(f, "_txtDenominazione", nome)
@@ -189,12 +203,13 @@ Public Class AnagraficheDiBaseTests
             Clic(f, "_bnRicerca")
             Clic(f, "_bnElimina")
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM TIPOLOGIEOPERATORI WHERE CODICE = @p0", codice)))
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
     ''' Price lists (A022): a list is renamed and made the current one; a 10% rise on list 2 for the
-    ''' articles of a category starts from each article's price; the first list is made current again.
+    ''' articles of a category starts from each article's price; an article found through the search
+    ''' gets its own price on list 4, shown with its prices; the first list is made current again.
     ''' </summary>
     <Fact>
     Public Sub Listini_DenominazioneCorrenteEVariazioneSuCategoria()
@@ -202,8 +217,7 @@ Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, PREZZOVENDITA) VALUES (@p0, @p0, @p1, 20)", articolo, categoria)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA) VALUES (@p0, @p0, 20)", altro)
-        Using f As New A022_Listini(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A022_Listini)("_pbp_X01 _pbp_S05", Sub(f)
             CType(Campo(f, "_rdbListino3"), RadioButton).Checked = True
             Scrivi(f, "_txtDenominazioneListino", "LISTINO ESTATE")
             Clic(f, "_btnAggiornaDenominazione")
@@ -222,9 +236,19 @@ Public Class AnagraficheDiBaseTests
             Assert.Equal(22.0, CDbl(Valore("SELECT PREZZO FROM LISTINI_PREZZI WHERE CODLISTINO = 'L2' AND CODARTICOLO = @p0", articolo)))
             Assert.Null(Valore("SELECT PREZZO FROM LISTINI_PREZZI WHERE CODARTICOLO = @p0", altro))
 
+            CType(Campo(f, "_rdbArticolo"), RadioButton).Checked = True
+            _suRicerca = Sub(ricerca) CercaEScegli(ricerca, altro)
+            Clic(f, "_btnRicercaArticolo")
+            CType(Campo(f, "_rdbListino4"), RadioButton).Checked = True
+            CType(Campo(f, "_rdbImpostaPrezzo"), RadioButton).Checked = True
+            Scrivi(f, "_txtVariazione", "7")
+            Clic(f, "_btnAggiorna")
+            Assert.Equal(7.0, CDbl(Valore("SELECT PREZZO FROM LISTINI_PREZZI WHERE CODARTICOLO = @p0 AND CODLISTINO = 'L4'", altro)))
+            Assert.Equal(7.0, CDbl(CType(Campo(f, "_lblPrezzo4"), Label).Text))
+
             CType(Campo(f, "_rdbListino1"), RadioButton).Checked = True
             Clic(f, "_btnCorrente")
-        End Using
+        End Sub)
         Assert.Empty(_messaggi)
     End Sub
 
@@ -238,14 +262,13 @@ Public Class AnagraficheDiBaseTests
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, GIACENZA) VALUES (@p0, @p0, @p1, 5)", articolo, categoria)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, GIACENZA) VALUES (@p0, @p0, 5)", altro)
-        Using f As New A020_SituazioneArticoli(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A020_SituazioneArticoli)("_pbp_X01 _pbp_S01", Sub(f)
             RegistriTests.Scegli(f, "_cmbCategorie", categoria)
             Dim righe = CType(CType(Campo(f, "_gridSituazioneArticoli"), DataGrid).DataSource, DataTable).Rows
             Assert.Equal(1, righe.Count)
             Assert.Equal(articolo & " 5", CStr(righe(0)("CODARTICOLO")) & " " & CStr(righe(0)("QUANTITATOTALESINGOLO")))
             Clic(f, "_bnAzzeraGiacenza")
-        End Using
+        End Sub)
         Assert.Equal("0 5 1", CStr(Valore("SELECT CONCAT(SUM(IF(CODICE = @p0, GIACENZA, 0)), ' ', SUM(IF(CODICE = @p1, GIACENZA, 0)), ' ', " &
                                            "(SELECT COUNT(*) FROM REV_GIACENZE_PRODOTTI_STORICO WHERE CODPRODOTTO = @p0 AND RETTIFICA)) FROM ARTICOLI", articolo, altro)))
         Assert.Single(_messaggi)
@@ -261,8 +284,7 @@ Public Class AnagraficheDiBaseTests
         Dim utente = Unico("U"), categoria = Unico("CAT"), comune = Unico("COM")
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
         Valore("INSERT INTO COMUNE (CODICE, DESCRIZIONE) VALUES (@p0, @p1)", comune.Substring(0, 5), comune)
-        Using f As New A023_Operatori(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A023_Operatori)("_pbp_X01 _pbp_S06", Sub(f)
             For Each u In {utente, utente & "B"}
                 Scrivi(f, "_txtDenominazione", "OPERATORE " & u) : Scrivi(f, "_txtUtente", u)
                 Scrivi(f, "_txtPwd", "1234") : Scrivi(f, "_txtConfermaPwd", If(u = utente, "1234", "9999")) : Scrivi(f, "_txt10E", "3")
@@ -292,7 +314,7 @@ Public Class AnagraficheDiBaseTests
             Clic(f, "_bnRicerca")
             Clic(f, "_bnElimina")
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM OPERATORI WHERE CODICE = @p0", codice)))
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -301,28 +323,37 @@ Public Class AnagraficheDiBaseTests
     ''' own list procedure and lookup by code.
     ''' </summary>
     <Theory>
-    <InlineData("A034_Marche", "MARCHE", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A040_Fornitori", "FORNITORI", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A044_Vettori", "VETTORI", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A060_Banche", "BANCHE", "DENOMINAZIONE", "_txtDenominazionebanca")>
-    <InlineData("A061_Pagamenti", "TIPOLOGIEPAGAMENTI", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A062_Valute", "DIVISE", "DENOMINAZIONE", "_txtDivisa")>
-    <InlineData("A064_Comuni", "COMUNE", "DESCRIZIONE", "_txtDescrizione")>
-    <InlineData("A065_Agenzie", "AGENZIEBANCARIE", "DENOMINAZIONE", "_txtDenomAgenzia")>
-    <InlineData("A050_AnagraficaEdicola", "TESTATE", "TITOLO", "_txtDenominazione", "CODICEINFORETE")>
-    <InlineData("A063_Turni", "TURNI", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A043_EmittentiBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione")>
-    <InlineData("A132_FatturazioneBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione", "CODICE", "_bnRicEmettitore")>
-    Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String, Optional ByVal chiave As String = "CODICE", Optional ByVal bottone As String = "_bnRicerca")
+    <InlineData("_pbp_X01 _pbp_S02 _pbp_S05", "A034_Marche", "MARCHE", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S01", "A040_Fornitori", "FORNITORI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S04", "A044_Vettori", "VETTORI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S01", "A060_Banche", "BANCHE", "DENOMINAZIONE", "_txtDenominazionebanca")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S02", "A061_Pagamenti", "TIPOLOGIEPAGAMENTI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S03", "A062_Valute", "DIVISE", "DENOMINAZIONE", "_txtDivisa")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S05", "A064_Comuni", "COMUNE", "DESCRIZIONE", "_txtDescrizione")>
+    <InlineData("", "A065_Agenzie", "AGENZIEBANCARIE", "DENOMINAZIONE", "_txtDenomAgenzia")>
+    <InlineData("_pbp_X01 _pbp_S07 _pbp_S01", "A050_AnagraficaEdicola", "TESTATE", "TITOLO", "_txtDenominazione", "CODICEINFORETE")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S04", "A063_Turni", "TURNI", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S05", "A043_EmittentiBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione")>
+    <InlineData("_pbp_X04 _pbp_S05", "A132_FatturazioneBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione", "CODICE", "_bnRicEmettitore")>
+    Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal piastrelle As String, ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String, Optional ByVal chiave As String = "CODICE", Optional ByVal bottone As String = "_bnRicerca")
         Dim nome = Unico("Z")
         Valore("INSERT INTO " & tabella & " (" & chiave & ", " & colonna & ") VALUES (@p0, @p1)", nome.Substring(2), nome)
         _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
-        Using f = CType(Activator.CreateInstance(GetType(A034_Marche).Assembly.GetType("Retail." & schermata), New Object() {Nothing, Nothing, 0D, 0D}), Form)
-            f.Show()
-            Clic(f, bottone)
-            Assert.Empty(_messaggi)
-            Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text.Trim())
-        End Using
+        Dim tipo = GetType(A034_Marche).Assembly.GetType("Retail." & schermata)
+        Dim passi = Sub(f As Form)
+                        Clic(f, bottone)
+                        Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text.Trim())
+                        Assert.Empty(_messaggi)
+                    End Sub
+        If piastrelle = "" Then
+            ' agencies have no tile: the program opens them from the search of a bank's agencies
+            Using f = CType(Activator.CreateInstance(tipo, New Object() {Nothing, Nothing, 0D, 0D}), Form)
+                f.Show()
+                passi(f)
+            End Using
+        Else
+            RegistriTests.DallaPiastrella(piastrelle, tipo, passi)
+        End If
     End Sub
 
     ''' <summary>
@@ -336,12 +367,11 @@ Public Class AnagraficheDiBaseTests
         Dim nome = Unico("Z")
         Valore("INSERT INTO " & tabella & " (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", nome.Substring(2), nome)
         _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
-        Using f As New A030_ArticoliAnagrafica(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
             Clic(f, bottone)
-            Assert.Empty(_messaggi)
             Assert.Equal(nome, CType(Campo(f, testo), TextBox).Text)
-        End Using
+            Assert.Empty(_messaggi)
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -353,8 +383,7 @@ Public Class AnagraficheDiBaseTests
     Public Sub Barcodes_InserisciEliminaPerConfezione()
         Dim confezione = Unico("CONF"), b1 = "21" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c), b2 = b1 & "9"
         Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, CODARTFORNITORE) VALUES (@p0, @p0, @p0, @p0)", confezione)
-        Using f As New A033_GestioneBarcodes(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A033_GestioneBarcodes)("_pbp_X01 _pbp_S02 _pbp_S04", Sub(f)
             CType(Campo(f, "_rbConfezioni"), RadioButton).Checked = True
             For Each b In {b1, b2, b1}
                 _suRicerca = Sub(ricerca) CercaEScegli(ricerca, confezione)
@@ -368,20 +397,20 @@ Public Class AnagraficheDiBaseTests
             Clic(f, "_bnRicercaBarcode")
             Clic(f, "_bnElimina")
             Assert.Equal(b1, CStr(Valore("SELECT GROUP_CONCAT(BARCODE) FROM BARCODES WHERE CODARTICOLO = @p0", confezione)))
-        End Using
+        End Sub)
     End Sub
 
     ''' <summary>
     ''' Composite articles (B03): a composite article found through the general search gets two
-    ''' child articles, each found by name, with their quantities; the same child twice is refused.
+    ''' child articles, each found by name, with their quantities; the same child twice is refused;
+    ''' a child's row clicked in the grid gets a new quantity, the other is deleted.
     ''' </summary>
     <Fact>
     Public Sub ArticoliComposti_FigliDelPadreTrovato()
         Dim padre = Unico("PADRE"), figlio1 = Unico("FIGLIO"), figlio2 = Unico("FIGLIO")
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ARTICOLOCOMPOSTO) VALUES (@p0, @p0, 1)", padre)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0), (@p1, @p1)", figlio1, figlio2)
-        Using f As New A032_ArticoliComposti(Nothing, Nothing, 0, 0)
-            f.Show()
+        RegistriTests.DallaPiastrella(Of A032_ArticoliComposti)("_pbp_X01 _pbp_S02 _pbp_S03", Sub(f)
             _suRicerca = Sub(ricerca) CercaEScegli(ricerca, padre)
             Clic(f, "_bnRicerca")
             For Each figlio In {figlio1, figlio2, figlio1}
@@ -393,7 +422,11 @@ Public Class AnagraficheDiBaseTests
             Assert.Equal("2 4", CStr(Valore("SELECT CONCAT(COUNT(*), ' ', SUM(QUANTITAINUDMA)) FROM ARTICOLI_COMPOSTI WHERE CODARTICOLOCOMPOSTO = @p0", padre)))
             ' (Mono's DataGrid.UnSelect also reports an empty child grid's row 0; only the refusal is checked)
             Assert.Contains(Libreria_Impostazioni._DG("00070514"), _messaggi)
-        End Using
+            Dim riga = Sub(figlio As String) ClicCella(f, "_gridArticoliFigli", CType(CType(Campo(f, "_gridArticoliFigli"), DataGrid).DataSource, DataTable).Rows.Cast(Of DataRow)().ToList().FindIndex(Function(r) CStr(r("CODICE")).Trim() = figlio), 0)
+            riga(figlio1) : Scrivi(f, "_txtQuantitaArticoloFiglio", "3") : Clic(f, "_bnInserisciArticoloFiglio")
+            riga(figlio2) : Clic(f, "_bnEliminaArticoloFiglio")
+            Assert.Equal(figlio1 & " 3", CStr(Valore("SELECT GROUP_CONCAT(CONCAT(CODARTICOLOFIGLIO, ' ', QUANTITAINUDMA)) FROM ARTICOLI_COMPOSTI WHERE CODARTICOLOCOMPOSTO = @p0", padre)))
+        End Sub)
     End Sub
 
     ''' <summary>
@@ -408,8 +441,7 @@ Public Class AnagraficheDiBaseTests
         Dim righe As DataTable = Nothing
         ' the receipts are removed at the end: the till's tests read the newest receipt code
         Try
-            Using f As New A023_Operatori(Nothing, Nothing, 0, 0)
-                f.Show()
+            RegistriTests.DallaPiastrella(Of A023_Operatori)("_pbp_X01 _pbp_S06", Sub(f)
                 CType(Campo(f, "_tabOperatori"), TabControl).SelectedIndex = 1
                 Scrivi(f, "_txtCodOperatore", "OPE0000000000001")
                 Scrivi(f, "_txtBoxOraIn", "0") : Scrivi(f, "_txtBoxMinIn", "0") : Scrivi(f, "_txtBoxOraFi", "23") : Scrivi(f, "_txtBoxMinFi", "59")
@@ -418,7 +450,7 @@ Public Class AnagraficheDiBaseTests
                                  viewer.Close()
                              End Sub
                 Clic(f, "_bn_Anteprima")
-            End Using
+            End Sub)
         Finally
             Valore("DELETE FROM SCONTRINI WHERE CODICE IN (@p0, @p1)", scontrino, altro)
         End Try
@@ -428,40 +460,21 @@ Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
-    ''' Start path of the registry screens: logged in (SP_LOGIN_UTENTE) with the bar and newsstand
-    ''' modules on, the main window's tiles clicked in turn (the menu, the panel, the screen's tile)
-    ''' open the screen without a message; it is closed again (a modal one from its own loop).
+    ''' Start path of the registry screens that no test above opens from its tile: logged in
+    ''' (SP_LOGIN_UTENTE) with the bar and newsstand modules on, the main window's tiles clicked in
+    ''' turn (the menu, the panel, the screen's tile) open the screen without a message; it is
+    ''' closed again (a modal one from its own loop).
     ''' </summary>
     <Theory>
-    <InlineData("_pbp_X01 _pbp_S01", GetType(A020_SituazioneArticoli))>
-    <InlineData("_pbp_X01 _pbp_S04", GetType(A021_SettoriGruppiCategorie))>
-    <InlineData("_pbp_X01 _pbp_S05", GetType(A022_Listini))>
-    <InlineData("_pbp_X01 _pbp_S06", GetType(A023_Operatori))>
-    <InlineData("_pbp_X01 _pbp_S08", GetType(A024_TipologieOperatori))>
     <InlineData("_pbp_X01 _pbp_S09", GetType(A045_AnagraficheVarianti))>
-    <InlineData("_pbp_X01 _pbp_S02 _pbp_S01", GetType(A030_ArticoliAnagrafica))>
-    <InlineData("_pbp_X01 _pbp_S02 _pbp_S02", GetType(A031_Multifornitori))>
-    <InlineData("_pbp_X01 _pbp_S02 _pbp_S03", GetType(A032_ArticoliComposti))>
-    <InlineData("_pbp_X01 _pbp_S02 _pbp_S04", GetType(A033_GestioneBarcodes))>
-    <InlineData("_pbp_X01 _pbp_S02 _pbp_S05", GetType(A034_Marche))>
-    <InlineData("_pbp_X01 _pbp_S03 _pbp_S01", GetType(A040_Fornitori))>
     <InlineData("_pbp_X01 _pbp_S03 _pbp_S02", GetType(A041_Clienti))>
     <InlineData("_pbp_X01 _pbp_S03 _pbp_S03", GetType(A042_TipologieClienti))>
-    <InlineData("_pbp_X01 _pbp_S03 _pbp_S04", GetType(A044_Vettori))>
-    <InlineData("_pbp_X01 _pbp_S03 _pbp_S05", GetType(A043_EmittentiBuoniPasto))>
-    <InlineData("_pbp_X01 _pbp_S07 _pbp_S01", GetType(A050_AnagraficaEdicola))>
     <InlineData("_pbp_X01 _pbp_S07 _pbp_S02", GetType(A051_EdicolaBundle))>
     <InlineData("_pbp_X01 _pbp_S07 _pbp_S03", GetType(A052_EdicolaDistribuzione))>
     <InlineData("_pbp_X01 _pbp_S07 _pbp_S04", GetType(A053_EdicolaImportazioniRalretor))>
-    <InlineData("_pbp_X01 _pbp_S10 _pbp_S01", GetType(A060_Banche))>
-    <InlineData("_pbp_X01 _pbp_S10 _pbp_S02", GetType(A061_Pagamenti))>
-    <InlineData("_pbp_X01 _pbp_S10 _pbp_S03", GetType(A062_Valute))>
-    <InlineData("_pbp_X01 _pbp_S10 _pbp_S04", GetType(A063_Turni))>
-    <InlineData("_pbp_X01 _pbp_S10 _pbp_S05", GetType(A064_Comuni))>
     <InlineData("_pbp_X03 _pbp_S01", GetType(A080_DispositiviStampa))>
     <InlineData("_pbp_X03 _pbp_S05", GetType(A084_StampaCards))>
     <InlineData("_pbp_X03 _pbp_S06", GetType(A085_AggiornamentoTabacchi))>
-    <InlineData("_pbp_X05 _pbp_S01", GetType(A090_StampeAnagrafiche))>
     Public Sub Piastrella_ApreLaSchermata(ByVal piastrelle As String, ByVal schermata As Type)
         RegistriTests.DallaPiastrella(piastrelle, schermata, Sub(f) Assert.True(f.Visible))
         Assert.Empty(_messaggi)
