@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports ElriTor
@@ -7,36 +5,22 @@ Imports Retail
 Imports Xunit
 
 ''' <summary>
-''' Jobs that rest on a value passed under one name and read under the same name further on: the
-''' general search dialog Z010 hands the picked row back to the form that opened it (by the
-''' value/mode pair that form passes), and the print chosen in A090 travels through ReportViewer's
-''' stages. Set up as Main sets up after the licence check (run folder, settings); a timer answers
-''' the message boxes and keeps their texts.
+''' The general search Z010 hands the picked row back to the screen that opened it (by the
+''' value/mode pair that screen passes), and the print chosen in A090 travels through
+''' ReportViewer's stages. Set up as Main sets up after the licence check; a timer answers the
+''' message boxes (keeping their texts) and runs the test's steps in the search when it opens.
 ''' </summary>
 Public Class RicercaGeneralizzataTests
     Implements IDisposable
 
     Private ReadOnly _messaggi As New List(Of String)
     Private ReadOnly _timer As New Timer With {.Interval = 50}
-    Private Shared _pronto As Boolean
 
     ''' <summary>Run each time the timer finds the search dialog open (modal loop).</summary>
     Private _suRicerca As Action(Of Z010_RicercaGeneralizzata)
 
     Public Sub New()
-        If Not _pronto Then
-            Dim dir As New DirectoryInfo(Path.GetDirectoryName(GetType(RicercaGeneralizzataTests).Assembly.Location))
-            While Not Directory.Exists(Path.Combine(dir.FullName, "006_Retail"))
-                dir = dir.Parent
-            End While
-            Dim run As String = Path.Combine(dir.FullName, "006_Retail", "src", "bin", "Debug")
-            Environment.CurrentDirectory = run
-            AppParameters.Initialize()
-            Libreria_Impostazioni._VG_startupPath = run & "\"
-            Libreria_Impostazioni._VG_mainRoot = Path.Combine(dir.FullName, "006_Retail", "src") & "\"
-            Libreria_Impostazioni.InizializzaVariabiliGlobali(Libreria_Impostazioni._VG_mainRoot & "Configs\Impostazioni.xml")
-            _pronto = True
-        End If
+        AnagraficheTests.PreparaAmbiente()
         AddHandler _timer.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -61,40 +45,85 @@ Public Class RicercaGeneralizzataTests
     End Sub
 
     Private Shared Function Campo(ByVal o As Object, ByVal nome As String) As Object
-        ' Controls declared WithEvents are properties; plain variables are fields.
-        Const tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-        Dim p As PropertyInfo = o.GetType().GetProperty(nome, tutti)
-        If p IsNot Nothing Then Return p.GetValue(o, Nothing)
-        Return o.GetType().GetField(nome, tutti).GetValue(o)
+        Return RegistriTests.Campo(o, nome)
     End Function
 
+    ''' <summary>The record of each kind, as its registry keeps it: code @p0, name @p1 (@p2: its bank).</summary>
+    Private Shared ReadOnly Inserimenti As New Dictionary(Of String, String) From {
+        {"ARTICOLI", "INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (CONCAT('1A', @p0), @p1)"},
+        {"CONFEZIONI", "INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, CODARTFORNITORE) VALUES (@p0, @p0, @p1, @p0)"},
+        {"AGENZIEBANCARIE", "INSERT INTO BANCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p2); " &
+                            "INSERT INTO AGENZIEBANCARIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1); " &
+                            "INSERT INTO BANCHE_AGENZIE (CODBANCA, CODAGENZIA) VALUES (@p0, @p0)"},
+        {"CLIENTI", "INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, DATADINASCITA) VALUES (@p0, @p1, '1980-01-01')"}}
+
     ''' <summary>
-    ''' Brand filter of the registry prints (I01): A090's button opens the search on MARCHE; the row
-    ''' clicked there (the list itself comes from the database's query) ends in A090's brand filter.
+    ''' General search (Z010) from each screen's search button, the screen opened from its tile: the
+    ''' name of a new record typed and searched (the kind's list procedure), its row clicked; the
+    ''' record (read again by its code where the screen takes the full record) is shown by the
+    ''' screen. Where the agency search asks for the bank first, the bank's name is in its box.
     ''' </summary>
-    <Fact>
-    Public Sub LaMarcaScelta_TornaAlFiltroDelleStampeAnagrafiche()
-        _suRicerca =
-            Sub(ricerca)
-                Dim griglia As DataGrid = CType(Campo(ricerca, "_gridData"), DataGrid)
-                Dim marche As New DataTable("MARCHE")
-                marche.Columns.Add("CODICE")
-                marche.Columns.Add("DENOMINAZIONE")
-                marche.Rows.Add("M01", "MARCA UNO")
-                griglia.DataSource = marche
-                Dim cella As Drawing.Rectangle = griglia.GetCellBounds(0, 0)
-                ricerca.GetType().GetMethod("_gridData_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ricerca,
-                    New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
-                If ricerca.Visible Then ricerca.Close()
-            End Sub
-        Using stampe As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
-            stampe.Show()
-            CType(Campo(stampe, "_bnMarche"), Button).PerformClick()
-            Assert.Null(_suRicerca)
-            Assert.Empty(_messaggi)
-            Assert.Equal("M01", CStr(Campo(stampe, "_codMarca")))
-            Assert.Equal("MARCA UNO", CType(Campo(stampe, "_txtMarche"), TextBox).Text)
-        End Using
+    <Theory>
+    <InlineData("_pbp_X01 _pbp_S05", "A022_Listini", "ARTICOLI", "_btnRicercaArticolo", "_lblDescrizioneProdotto", "_rdbArticolo")>
+    <InlineData("_pbp_X01 _pbp_S05", "A022_Listini", "CONFEZIONI", "_btnRicercaConfezione", "_lblDescrizioneProdotto", "_rdbConfezione")>
+    <InlineData("_pbp_X01 _pbp_S06", "A023_Operatori", "ARTICOLI", "_bnArticolo", "_txtArticolo")>
+    <InlineData("_pbp_X01 _pbp_S02 _pbp_S01", "A030_ArticoliAnagrafica", "MARCHE", "_bnMarca", "_txtMarca")>
+    <InlineData("_pbp_X01 _pbp_S02 _pbp_S04", "A033_GestioneBarcodes", "ARTICOLI", "_bnRicProdotto", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S01", "A040_Fornitori", "BANCHE", "_bnBanca", "_txtBanca")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S01", "A040_Fornitori", "AGENZIEBANCARIE", "_bnAgenzia", "_txtAgenzia", "_txtBanca")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S02", "A041_Clienti", "CLIENTI", "_bnRicerca", "_txtDenominazione")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S02", "A041_Clienti", "BANCHE", "_bnBanca", "_txtBanca")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S02", "A041_Clienti", "AGENZIEBANCARIE", "_bnAgenzia", "_txtAgenzia", "_txtBanca")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S05", "A043_EmittentiBuoniPasto", "BANCHE", "_bnBanca", "_txtBanca")>
+    <InlineData("_pbp_X01 _pbp_S03 _pbp_S05", "A043_EmittentiBuoniPasto", "AGENZIEBANCARIE", "_bnAgenzia", "_txtAgenzia", "_txtBanca")>
+    <InlineData("_pbp_X01 _pbp_S10 _pbp_S01", "A060_Banche", "AGENZIEBANCARIE", "_bnAgenzia", "_lstListaAgenzia", "_chkAgenzia")>
+    <InlineData("_pbp_X03 _pbp_S05", "A084_StampaCards", "CLIENTI", "_bnRicercaDalCliente", "_txtDalCliente")>
+    <InlineData("_pbp_X05 _pbp_S01", "A090_StampeAnagrafiche", "ARTICOLI", "_bnProdotti", "_txtProdotti")>
+    <InlineData("_pbp_X05 _pbp_S01", "A090_StampeAnagrafiche", "REPARTI", "_bnReparti", "_txtReparti")>
+    <InlineData("_pbp_X05 _pbp_S01", "A090_StampeAnagrafiche", "ALIQUOTE", "_bnAliquoteIva", "_txtAliquoteIva")>
+    <InlineData("_pbp_X05 _pbp_S01", "A090_StampeAnagrafiche", "MARCHE", "_bnMarche", "_txtMarche")>
+    <InlineData("_pbp_X05 _pbp_S02", "A091_StampeStatistiche", "GRUPPI", "_bnGruppo", "_txtGruppo")>
+    <InlineData("_pbp_X05 _pbp_S02", "A091_StampeStatistiche", "CATEGORIE", "_bnCategoria", "_txtCategoria")>
+    <InlineData("_pbp_X05 _pbp_S02", "A091_StampeStatistiche", "ARTICOLI", "_bnProdotto", "_txtProdotto")>
+    <InlineData("_pbp_X05 _pbp_S02", "A091_StampeStatistiche", "FORNITORI", "_bnFornitore", "_txtFornitore")>
+    <InlineData("_pbp_X05 _pbp_S02", "A091_StampeStatistiche", "MARCHE", "_bnMarca", "_txtMarca")>
+    Public Sub Ricerca_IlRecordSceltoTornaAllaSchermata(ByVal piastrelle As String, ByVal schermata As String, ByVal tabella As String,
+                                                        ByVal bottone As String, ByVal mostra As String, Optional ByVal prima As String = "")
+        Dim codice = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper(), nome = "Z" & codice, banca = "BANCA " & codice
+        Dim sql As String = Nothing
+        If Not Inserimenti.TryGetValue(tabella, sql) Then sql = "INSERT INTO " & tabella & " (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)"
+        For Each istruzione In sql.Split(";"c)
+            RegistriTests.Valore(istruzione, codice, nome, banca)
+        Next
+        Dim letto As String = Nothing, messaggi As String() = Nothing
+        RegistriTests.DallaPiastrella(piastrelle, GetType(A034_Marche).Assembly.GetType("Retail." & schermata, True),
+            Sub(f)
+                ' the bank typed before its agencies are searched; the choice that shows the search button
+                If prima = "_txtBanca" Then RegistriTests.Scrivi(f, prima, banca)
+                If prima.StartsWith("_rdb") OrElse prima.StartsWith("_chk") Then CallByName(Campo(f, prima), "Checked", CallType.Let, True)
+                _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+                RegistriTests.Clic(f, bottone)
+                Dim c = CType(Campo(f, mostra), Control)
+                letto = If(TypeOf c Is ListBox, String.Join(";", CType(c, ListBox).Items.Cast(Of Object)()), c.Text.Trim())
+                messaggi = _messaggi.ToArray()
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal(nome, letto)
+    End Sub
+
+    ''' <summary>
+    ''' In the search dialog: types the name, runs the search (the kind's procedure) and clicks the
+    ''' first row found through the grid's own mouse handler, as the user does.
+    ''' </summary>
+    Private Shared Sub CercaEScegli(ByVal ricerca As Z010_RicercaGeneralizzata, ByVal nome As String)
+        RegistriTests.Scrivi(ricerca, "_txtRadice", nome)
+        RegistriTests.Clic(ricerca, "_bnQuery")
+        Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)
+        If TypeOf griglia.DataSource IsNot DataTable OrElse CType(griglia.DataSource, DataTable).Rows.Count = 0 Then ricerca.Close() : Return
+        Dim cella As Drawing.Rectangle = griglia.GetCellBounds(0, 0)
+        ricerca.GetType().GetMethod("_gridData_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ricerca,
+            New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
+        If ricerca.Visible Then ricerca.Close()
     End Sub
 
     ''' <summary>
@@ -105,14 +134,7 @@ Public Class RicercaGeneralizzataTests
     <Fact>
     Public Sub LaStampaSceltaInA090_ArrivaAllEsportazione()
         Dim marca As String = "MARCA " & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
-        Using cn As New SqlConnection(GestioneDB.getStringConnection())
-            cn.Open()
-            Using cmd As New SqlCommand("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", cn)
-                cmd.Parameters.AddWithValue("@p0", marca.Substring(6))
-                cmd.Parameters.AddWithValue("@p1", marca)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        RegistriTests.Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", marca.Substring(6), marca)
         Using stampe As New A090_StampeAnagrafiche(Nothing, Nothing, 0, 0)
             stampe.Show()
             CType(Campo(stampe, "_rbMarche"), RadioButton).Checked = True
