@@ -18,7 +18,6 @@ Public Class Values
         ACCESSO
         All
         Archimede
-        BACKOFFICE
         BagnoOmbrelli
         Basista
         BoTouch
@@ -38,7 +37,6 @@ Public Class Values
         ModuloCassa
         Movimenti
         NORMALE
-        ORDINI
         PalmareConsole
         RIS
         RetialWincor
@@ -75,6 +73,8 @@ Public Class Values
         PuntoCassa = Retail
         TURISMO = Retail
         GestionePalmare = Retail
+        ORDINI = Retail
+        BACKOFFICE = Retail
     End Enum
 
     ''' <summary>

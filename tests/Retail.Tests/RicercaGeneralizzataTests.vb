@@ -82,6 +82,8 @@ Public Class RicercaGeneralizzataTests
     <InlineData("_pbp_X05 _pbp_S01", "A090_StampeAnagrafiche", "REPARTI", "_bnReparti", "_txtReparti")>
     <InlineData("_pbp_X05 _pbp_S01", "A090_StampeAnagrafiche", "ALIQUOTE", "_bnAliquoteIva", "_txtAliquoteIva")>
     <InlineData("_pbp_X05 _pbp_S01", "A090_StampeAnagrafiche", "MARCHE", "_bnMarche", "_txtMarche")>
+    <InlineData("_pbp_X04 _pbp_S02", "A110_Ordini", "FORNITORI", "_bnRicerca", "_ordiniCompilazioneControl._txtDenFornitore")>
+    <InlineData("_pbp_X04 _pbp_S03", "A131_FatturazioneDifferita", "CLIENTI", "_bnRicProdotto", "_txtDenominazione")>
     <InlineData("_pbp_X05 _pbp_S02", "A091_StampeStatistiche", "GRUPPI", "_bnGruppo", "_txtGruppo")>
     <InlineData("_pbp_X05 _pbp_S02", "A091_StampeStatistiche", "CATEGORIE", "_bnCategoria", "_txtCategoria")>
     <InlineData("_pbp_X05 _pbp_S02", "A091_StampeStatistiche", "ARTICOLI", "_bnProdotto", "_txtProdotto")>
@@ -103,8 +105,11 @@ Public Class RicercaGeneralizzataTests
                 If prima.StartsWith("_rdb") OrElse prima.StartsWith("_chk") Then CallByName(Campo(f, prima), "Checked", CallType.Let, True)
                 _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
                 RegistriTests.Clic(f, bottone)
-                Dim c = CType(Campo(f, mostra), Control)
-                letto = If(TypeOf c Is ListBox, String.Join(";", CType(c, ListBox).Items.Cast(Of Object)()), c.Text.Trim())
+                Dim c As Object = f
+                For Each parte In mostra.Split("."c)
+                    c = Campo(c, parte)
+                Next
+                letto = If(TypeOf c Is ListBox, String.Join(";", CType(c, ListBox).Items.Cast(Of Object)()), CType(c, Control).Text.Trim())
                 messaggi = _messaggi.ToArray()
             End Sub)
         Assert.Empty(messaggi)
