@@ -18,6 +18,8 @@ Public Class RicercaGeneralizzataTests
 
     ''' <summary>Run each time the timer finds the search dialog open (modal loop).</summary>
     Private _suRicerca As Action(Of Z010_RicercaGeneralizzata)
+    ''' <summary>Run when another dialog opens over the search (its search criteria).</summary>
+    Private _suCriteri As Action(Of Form)
 
     Public Sub New()
         AnagraficheTests.PreparaAmbiente()
@@ -34,6 +36,10 @@ Public Class RicercaGeneralizzataTests
                         Dim ricerca = CType(f, Z010_RicercaGeneralizzata)
                         _suRicerca = Nothing
                         f.BeginInvoke(New MethodInvoker(Sub() azione(ricerca)))
+                    ElseIf f.Visible AndAlso f.Modal AndAlso TypeOf f IsNot Z010_RicercaGeneralizzata AndAlso _suCriteri IsNot Nothing Then
+                        Dim azione = _suCriteri, criteri = f
+                        _suCriteri = Nothing
+                        f.BeginInvoke(New MethodInvoker(Sub() azione(criteri)))
                     End If
                 Next
             End Sub
@@ -114,6 +120,34 @@ Public Class RicercaGeneralizzataTests
             End Sub)
         Assert.Empty(messaggi)
         Assert.Equal(nome, letto)
+    End Sub
+
+    ''' <summary>
+    ''' Received orders (A111, tile H04): the search asks (A117) for the company, the user picks it;
+    ''' the order of that company's day clicked in the search is loaded by A111.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdineRicevuto_SceltoPerAziendaTornaAgliOrdiniRicevuti()
+        Dim codice = "R" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper(), azienda = "FILIALE " & codice
+        RegistriTests.Valore("DELETE FROM ORDINIRICEVUTI WHERE CODAZIENDA = 'Z31'")
+        RegistriTests.Valore("DELETE FROM AZIENDE WHERE CODICE = 'Z31'")
+        RegistriTests.Valore("INSERT INTO AZIENDE (CODICE, DENOMINAZIONE) VALUES ('Z31', @p0)", azienda)
+        RegistriTests.Valore("INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, CODAZIENDA, DATAORDINE) VALUES (@p0, 'Z31', 1, 7, 'Z31', NOW())", codice)
+        RegistriTests.Valore("INSERT INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA) VALUES (@p0, @p0, 1)", codice)
+        Dim letto As String = Nothing, messaggi As String() = Nothing
+        RegistriTests.DallaPiastrella(Of A111_OrdiniRicevuti)("_pbp_X04 _pbp_S04",
+            Sub(f)
+                _suCriteri = Sub(criteri)
+                                 RegistriTests.Scegli(criteri, "_cmbAzienda", azienda)
+                                 RegistriTests.Clic(criteri, "_bnConfirm")
+                             End Sub
+                _suRicerca = Sub(ricerca) CercaEScegli(ricerca, "")
+                RegistriTests.Clic(f, "_bnRicerca")
+                letto = f.Ordine
+                messaggi = _messaggi.ToArray()
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal(codice, letto)
     End Sub
 
     ''' <summary>
