@@ -123,6 +123,33 @@ Public Class RicercaGeneralizzataTests
     End Sub
 
     ''' <summary>
+    ''' Supplier of a new article's pack (A027, opened over the article screen by its pack button): the
+    ''' supplier found through the search replaces the article's one in the pack.
+    ''' </summary>
+    <Fact>
+    Public Sub FornitoreDellaConfezione_TornaAllaConfezione()
+        Dim nome = "Z" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        RegistriTests.Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", nome.Substring(1), nome)
+        Dim letto As String = Nothing, messaggi As String() = Nothing
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01",
+            Sub(f)
+                RegistriTests.Scrivi(f, "_txtDenominazione", "ART " & nome, "_txtCodiceABarre", "B" & nome, "_txtMarca", "M", "_txtCategoria", "C",
+                                     "_txtFornitore", "F", "_txtPrezzoAcquisto", "1", "_txtPrezzoVendita", "2", "_txtPeso", "0",
+                                     "_cmbUdmAcquisto", "PEZZI", "_cmbUdmVendita", "PEZZI", "_cmbUdmRiordino", "PEZZI")
+                _suCriteri = Sub(confezione)
+                                 _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+                                 RegistriTests.Clic(confezione, "_bnFornitore")
+                                 letto = CType(Campo(confezione, "_txtFornitore"), TextBox).Text
+                                 messaggi = _messaggi.ToArray()
+                                 confezione.Close()
+                             End Sub
+                RegistriTests.Clic(f, "_bnConfezione")
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal(nome, letto)
+    End Sub
+
+    ''' <summary>
     ''' Received orders (A111, tile H04): the search asks (A117) for the company, the user picks it;
     ''' the order of that company's day clicked in the search is loaded by A111.
     ''' </summary>
