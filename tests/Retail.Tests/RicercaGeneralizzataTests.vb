@@ -63,9 +63,12 @@ Public Class RicercaGeneralizzataTests
                             "INSERT INTO BANCHE_AGENZIE (CODBANCA, CODAGENZIA) VALUES (@p0, @p0)"},
         {"CLIENTI", "INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, DATADINASCITA) VALUES (@p0, @p1, '1980-01-01')"}}
 
+    ''' <summary>The VAT rates and till departments the database starts with (their codes are numbers the screens parse).</summary>
+    Private Shared ReadOnly Fissi As New Dictionary(Of String, String) From {{"ALIQUOTE", "22"}, {"REPARTI", "REPARTO 3"}}
+
     ''' <summary>
     ''' General search (Z010) from each screen's search button, the screen opened from its tile: the
-    ''' name of a new record typed and searched (the kind's list procedure), its row clicked; the
+    ''' name of a new record (of a VAT rate or department already there) typed and searched (the kind's list procedure), its row clicked; the
     ''' record (read again by its code where the screen takes the full record) is shown by the
     ''' screen. Where the agency search asks for the bank first, the bank's name is in its box.
     ''' </summary>
@@ -100,9 +103,13 @@ Public Class RicercaGeneralizzataTests
         Dim codice = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper(), nome = "Z" & codice, banca = "BANCA " & codice
         Dim sql As String = Nothing
         If Not Inserimenti.TryGetValue(tabella, sql) Then sql = "INSERT INTO " & tabella & " (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)"
-        For Each istruzione In sql.Split(";"c)
-            RegistriTests.Valore(istruzione, codice, nome, banca)
-        Next
+        If Fissi.ContainsKey(tabella) Then
+            nome = Fissi(tabella)
+        Else
+            For Each istruzione In sql.Split(";"c)
+                RegistriTests.Valore(istruzione, codice, nome, banca)
+            Next
+        End If
         Dim letto As String = Nothing, messaggi As String() = Nothing
         RegistriTests.DallaPiastrella(piastrelle, GetType(A034_Marche).Assembly.GetType("Retail." & schermata, True),
             Sub(f)
