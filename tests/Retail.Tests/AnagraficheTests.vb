@@ -87,30 +87,6 @@ Public Class AnagraficheTests
     End Function
 
     ''' <summary>
-    ''' Brands (B05): every new brand gets its own code, key + company + the next progressive; a
-    ''' brand loaded back into the form (as the search hands it) is changed in place, not added again.
-    ''' </summary>
-    <Fact>
-    Public Sub Marche_NuovaMarcaConCodiceProprio_EModificaSenzaDoppioni()
-        Dim prima As String = Unico("MARCA"), seconda As String = Unico("MARCA")
-        RegistriTests.DallaPiastrella(Of A034_Marche)("_pbp_X01 _pbp_S02 _pbp_S05", Sub(f)
-            Scrivi(f, "_txtDenominazione", prima) : Clic(f, "_bnInserisce")
-            Scrivi(f, "_txtDenominazione", seconda) : Clic(f, "_bnInserisce")
-            Dim c1 = CStr(Valore("SELECT CODICE FROM MARCHE WHERE DENOMINAZIONE = @p0", prima))
-            Dim c2 = CStr(Valore("SELECT CODICE FROM MARCHE WHERE DENOMINAZIONE = @p0", seconda))
-            Assert.StartsWith(AppParameters.Radice.ToUpper() & AppParameters.Azienda.ToUpper(), c1)
-            Assert.NotEqual(c1, c2)
-
-            f.Marca = New Values.Marca With {.Codice = c1, .Denominazione = prima}
-            Dim rinominata As String = Unico("MARCA")
-            Scrivi(f, "_txtDenominazione", rinominata) : Clic(f, "_bnInserisce")
-            Assert.Equal(rinominata, CStr(Valore("SELECT DENOMINAZIONE FROM MARCHE WHERE CODICE = @p0", c1)))
-            Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM MARCHE WHERE DENOMINAZIONE = @p0", prima)))
-        End Sub)
-        Assert.Empty(_messaggi)
-    End Sub
-
-    ''' <summary>
     ''' Articles (B01): a new article is saved with its barcode; a second article with the same
     ''' barcode is refused and not saved.
     ''' </summary>

@@ -281,7 +281,7 @@ Partial Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
-    ''' Brands (A034): two brands are added and one, loaded through the search, is renamed; with no
+    ''' Brands (A034): two brands are added, each with its own code, and one, loaded through the search, is renamed; with no
     ''' brand loaded the delete is refused with its message; of two brands loaded through the
     ''' search, the one an article still has is kept with its message, the other is deleted.
     ''' </summary>
@@ -292,6 +292,8 @@ Partial Public Class AnagraficheDiBaseTests
             For Each marca In {libera, usata & "X"}
                 Scrivi(f, "_txtDenominazione", marca) : Clic(f, "_bnInserisce")
             Next
+            ' each new brand's own code: key + company + the next progressive
+            Assert.StartsWith(AppParameters.Radice.ToUpper() & AppParameters.Azienda.ToUpper(), CStr(Valore("SELECT CODICE FROM MARCHE WHERE DENOMINAZIONE = @p0", libera)))
             _suRicerca = Sub(ricerca) CercaEScegli(ricerca, usata & "X")
             Clic(f, "_bnRicerca")
             Scrivi(f, "_txtDenominazione", usata) : Clic(f, "_bnInserisce")
