@@ -42,13 +42,7 @@ Public Class SpiaggiaPrincipaleTests
                            Banco.Clic(CType(f, Form), "_bnInserisce")
                            messaggi = Banco.Messaggi.ToArray()
                            ' Verdi found through the general search (Z010) and updated
-                           Sala.Dialogo = Sub(z)
-                                              Testo(Of TextBox)(z, "_txtRadice", "Verdi " & _sigla)
-                                              Banco.Clic(z, "_bnQuery")
-                                              Dim g = Banco.Campo(Of DataGrid)(z, "_gridData"), c = g.GetCellBounds(0, 0)
-                                              Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
-                                          End Sub
-                           Banco.Clic(CType(f, Form), "_bnRicerca")
+                           SpiaggiaRegistriTests.Trova(f, "_bnRicerca", "Verdi " & _sigla)
                            Testo(Of TextBox)(f, "_txtCellulare2", "444")
                            Banco.Clic(CType(f, Form), "_bnInserisce")
                            f.Close()
@@ -228,13 +222,7 @@ Public Class SpiaggiaPrincipaleTests
         ' the second found through the general search (Z010) and extended to three days
         Dim caricato As String = Nothing
         Sala.Dialogo = Sub(f)
-                           Sala.Dialogo = Sub(z)
-                                              Testo(Of TextBox)(z, "_txtRadice", "Secondo " & _sigla)
-                                              Banco.Clic(z, "_bnQuery")
-                                              Dim g = Banco.Campo(Of DataGrid)(z, "_gridData"), c = g.GetCellBounds(0, 0)
-                                              Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
-                                          End Sub
-                           Banco.Clic(CType(f, Form), "_bnRicerca")
+                           SpiaggiaRegistriTests.Trova(f, "_bnRicerca", "Secondo " & _sigla)
                            caricato = Banco.Campo(Of TextBox)(f, "_txtRagioneSociale").Text
                            For Each b In {"_bnC", "_bn3", "_bnOk", "_bnInserisce"}
                                Banco.Clic(CType(f, Form), b)
@@ -245,6 +233,29 @@ Public Class SpiaggiaPrincipaleTests
         Dim r = Sala.Righe("SELECT x.RAGSOC, DATEDIFF(i.DATAFINE, i.DATAINIZIO) FROM IxnedorDb.IMPEGNI i JOIN IxnedorDb.CLIENTI x ON x.CODICE = i.CODCLIENTE " &
                            "WHERE x.RAGSOC LIKE @p0 ORDER BY 1", "% " & _sigla)
         Assert.Equal({"Primo " & _sigla & " 1", "Secondo " & _sigla & " 3"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P04_ClienteDellaPrenotazioneSceltoDallaRicerca()
+        DueAccessori()
+        For Each n In {1, 2}
+            Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, NOME, COGNOME, COMUNE, CODCONVENZIONE) VALUES (@p0, @p1, 'Anna', @p2, 'Cattolica', 'CONV00000000000')", "CZ" & _sigla & n, "Ricerca" & n & " " & _sigla, "Ricerca" & n)
+            Banco.Sql("INSERT INTO IxnedorDb.CLIENTI (CODICE, RAGSOC) VALUES (@p0, @p1)", "CZ" & _sigla & n, "Ricerca" & n & " " & _sigla)
+        Next
+        ' the second customer picked through the general search (Z010), then booked with a lounger
+        Dim letto As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           SpiaggiaRegistriTests.Trova(f, "_bnRicercaCliente", "Ricerca2 " & _sigla)
+                           letto = String.Join(" ", {"_txtNome", "_txtCognome", "_txtRagioneSociale", "_cmbComune", "_cmbConvenzione"}.Select(Function(c) Banco.Campo(Of Control)(f, c).Text))
+                           Dim acc = Banco.Campo(Of Control)(f, "_acc00")
+                           Sala.Clic(acc, Banco.Campo(Of Control)(acc, "_picAcc"))
+                           Banco.Clic(CType(f, Form), "_bnInserisce")
+                       End Sub
+        Sala.Tessera(_w, "P04")
+        Assert.Equal("Anna Ricerca2 Ricerca2 " & _sigla & " Cattolica NESSUNA", letto)
+        Assert.Equal({"CZ" & _sigla & "2"}, Sala.Righe("SELECT CODCLIENTE FROM IxnedorDb.IMPEGNI WHERE CODCLIENTE LIKE @p0", "CZ" & _sigla & "_").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
+        Assert.Equal(2, Sala.Righe("SELECT 1 FROM CLIENTI WHERE DENOMINAZIONE LIKE @p0", "Ricerca_ " & _sigla).Rows.Count)
         Assert.Empty(Banco.Messaggi)
     End Sub
 

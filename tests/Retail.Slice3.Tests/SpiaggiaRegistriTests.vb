@@ -28,6 +28,80 @@ Public Class SpiaggiaRegistriTests
         Return t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray()
     End Function
 
+    ''' <summary>The general search (Z010) from the window's search button: the text searched, its first row clicked.</summary>
+    Friend Shared Sub Trova(ByVal f As Form, ByVal bottone As String, ByVal testo As String)
+        Sala.Dialogo = Sub(z)
+                           Banco.Campo(Of TextBox)(z, "_txtRadice").Text = testo
+                           Banco.Clic(z, "_bnQuery")
+                           Dim g = Banco.Campo(Of DataGrid)(z, "_gridData"), c = g.GetCellBounds(0, 0)
+                           Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
+                       End Sub
+        Banco.Clic(f, bottone)
+    End Sub
+
+    <Theory>
+    <InlineData(0, "Omb", "OMBRELLONI")>
+    <InlineData(1, "Cab", "CABINE")>
+    Public Sub P09_OmbrelloneECabinaTrovatiDallaRicercaERinumerati(ByVal scheda As Integer, ByVal t As String, ByVal tabella As String)
+        Banco.Sql("DELETE FROM IxnedorDb." & tabella & " WHERE NUMERO IN (931, 932, 933)")
+        For Each n In {1, 2}
+            Banco.Sql("INSERT INTO IxnedorDb." & tabella & " (CODICE, NUMERO, DESCRIZIONE, NOTE) VALUES (@p0, @p1, @p2, @p3)", t & _sigla & n, 930 + n, t & n & " " & _sigla, "nota" & n)
+        Next
+        Dim letto As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           Banco.Campo(Of TabControl)(f, "_tabOggetti").SelectedIndex = scheda
+                           Trova(f, "_bnRicerca", "932 " & t & "2 " & _sigla)
+                           letto = String.Join(" ", {"_txtDescrizione", "_txtNumero", "_txtNote"}.Select(Function(c) Banco.Campo(Of TextBox)(f, c & t).Text))
+                           Compila(f, "_bnInserisce", "_txtNumero" & t & "=933")
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P09")
+        Assert.Equal(t & "2 " & _sigla & " 932 nota2", letto)
+        Assert.Equal({t & "1 " & _sigla & " 931", t & "2 " & _sigla & " 933"},
+                     Elenco(Sala.Righe("SELECT DESCRIZIONE, NUMERO FROM IxnedorDb." & tabella & " WHERE CODICE LIKE @p0 ORDER BY 1", t & _sigla & "_")))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P10_AccessorioTrovatoDallaRicercaTieneIlSuoCodice()
+        For Each a In {"Lettino", "Sdraio"}
+            Banco.Sql("INSERT INTO IxnedorDb.ACCESSORI (CODICE, DENOMINAZIONE, CODICEACCESSORIO) VALUES (@p0, @p1, @p2)", "ACZ" & _sigla & a(0), a & " " & _sigla, a(0) & _sigla)
+        Next
+        Dim letto As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           Trova(f, "_bnRicerca", "Sdraio " & _sigla)
+                           letto = Banco.Campo(Of TextBox)(f, "_txtDescrizione").Text & " " & Banco.Campo(Of TextBox)(f, "_txtCodice").Text
+                           Compila(f, "_bnInserisce", "_txtDescrizione=Sedia " & _sigla)
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P10")
+        Assert.Equal("Sdraio " & _sigla & " S" & _sigla, letto)
+        Assert.Equal({"Lettino " & _sigla & " L" & _sigla, "Sedia " & _sigla & " S" & _sigla},
+                     Elenco(Sala.Righe("SELECT DENOMINAZIONE, CODICEACCESSORIO FROM IxnedorDb.ACCESSORI WHERE CODICE LIKE @p0 ORDER BY 1", "ACZ" & _sigla & "_")))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub P08_StagioneTrovataDallaRicercaEProlungata()
+        For Each n In {1, 2}
+            Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE, NOTE) VALUES (@p0, @p1, @p2, @p3, '')", "STZ" & _sigla & n, "MARE" & n & " " & _sigla, Today, Today.AddDays(10 * n))
+        Next
+        Dim letto As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           Trova(f, "_bnRicerca", "MARE2 " & _sigla)
+                           Dim fine = Banco.Campo(Of DateTimePicker)(f, "_dtpFine")
+                           letto = Banco.Campo(Of TextBox)(f, "_txtDescrizione").Text & " " & (fine.Value.Date - Banco.Campo(Of DateTimePicker)(f, "_dtpInizio").Value.Date).Days
+                           fine.Value = Today.AddDays(40)
+                           Banco.Clic(f, "_bnInserisce")
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P08")
+        Assert.Equal("MARE2 " & _sigla & " 20", letto)
+        Assert.Equal({"MARE1 " & _sigla & " 10", "MARE2 " & _sigla & " 40"},
+                     Elenco(Sala.Righe("SELECT DENOMINAZIONE, DATEDIFF(DATAFINE, DATAINIZIO) FROM STAGIONI WHERE CODICE LIKE @p0 ORDER BY 1", "STZ" & _sigla & "_")))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
     <Fact>
     Public Sub P09_OmbrelloniECabine_ENumeroNonNumericoRifiutato()
         Dim messaggi As String() = Nothing
@@ -56,13 +130,7 @@ Public Class SpiaggiaRegistriTests
                                Compila(f, "_bnInserisce", "_txtDescrizioneSit=SIT" & n & " " & _sigla, "_txtNumeroSit=" & (numero + n))
                            Next
                            ' the second found through the search and renumbered
-                           Sala.Dialogo = Sub(z)
-                                              Banco.Campo(Of TextBox)(z, "_txtRadice").Text = (numero + 2) & " SIT2 " & _sigla
-                                              Banco.Clic(z, "_bnQuery")
-                                              Dim g = Banco.Campo(Of DataGrid)(z, "_gridData"), c = g.GetCellBounds(0, 0)
-                                              Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
-                                          End Sub
-                           Banco.Clic(f, "_bnRicerca")
+                           Trova(f, "_bnRicerca", (numero + 2) & " SIT2 " & _sigla)
                            Compila(f, "_bnInserisce", "_txtNumeroSit=" & (numero + 3))
                            f.Close()
                        End Sub
@@ -93,13 +161,7 @@ Public Class SpiaggiaRegistriTests
                                Compila(f, "_bnInserisce", "_txtDescrizione=" & c & " " & _sigla, "_txtSconto=5", "_txtAliqSconto=10",
                                        "_txtMaggiorazione=0", "_txtAliqMaggiorazione=0", "_txtAllInclusive=0")
                            Next
-                           Sala.Dialogo = Sub(z)
-                                              Banco.Campo(Of TextBox)(z, "_txtRadice").Text = "HOTEL " & _sigla
-                                              Banco.Clic(z, "_bnQuery")
-                                              Dim g = Banco.Campo(Of DataGrid)(z, "_gridData"), c = g.GetCellBounds(0, 0)
-                                              Banco.Esegui(z, "_gridData_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
-                                          End Sub
-                           Banco.Clic(f, "_bnRicerca")
+                           Trova(f, "_bnRicerca", "HOTEL " & _sigla)
                            trovata = Banco.Campo(Of TextBox)(f, "_txtDescrizione").Text & " " & Banco.Campo(Of TextBox)(f, "_txtSconto").Text
                            Compila(f, "_bnInserisce", "_txtSconto=7")
                            f.Close()
