@@ -93,7 +93,7 @@ Public Class AnagraficheDiBaseTests
     ''' In the search dialog: types the prefix, runs the search (the kind's procedure) and clicks
     ''' the first row found, as the user does.
     ''' </summary>
-    Private Shared Sub CercaEScegli(ByVal ricerca As Form, ByVal prefisso As String)
+    Friend Shared Sub CercaEScegli(ByVal ricerca As Form, ByVal prefisso As String)
         CType(Campo(ricerca, "_txtRadice"), TextBox).Text = prefisso
         CType(Campo(ricerca, "_bnQuery"), Button).PerformClick()
         Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)

@@ -116,7 +116,7 @@ Public Class RicercaGeneralizzataTests
                 ' the bank typed before its agencies are searched; the choice that shows the search button
                 If prima = "_txtBanca" Then RegistriTests.Scrivi(f, prima, banca)
                 If prima.StartsWith("_rdb") OrElse prima.StartsWith("_chk") Then CallByName(Campo(f, prima), "Checked", CallType.Let, True)
-                _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+                _suRicerca = Sub(ricerca) AnagraficheDiBaseTests.CercaEScegli(ricerca, nome)
                 RegistriTests.Clic(f, bottone)
                 Dim c As Object = f
                 For Each parte In mostra.Split("."c)
@@ -144,7 +144,7 @@ Public Class RicercaGeneralizzataTests
                                      "_txtFornitore", "F", "_txtPrezzoAcquisto", "1", "_txtPrezzoVendita", "2", "_txtPeso", "0",
                                      "_cmbUdmAcquisto", "PEZZI", "_cmbUdmVendita", "PEZZI", "_cmbUdmRiordino", "PEZZI")
                 _suCriteri = Sub(confezione)
-                                 _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
+                                 _suRicerca = Sub(ricerca) AnagraficheDiBaseTests.CercaEScegli(ricerca, nome)
                                  RegistriTests.Clic(confezione, "_bnFornitore")
                                  letto = CType(Campo(confezione, "_txtFornitore"), TextBox).Text
                                  messaggi = _messaggi.ToArray()
@@ -175,28 +175,13 @@ Public Class RicercaGeneralizzataTests
                                  RegistriTests.Scegli(criteri, "_cmbAzienda", azienda)
                                  RegistriTests.Clic(criteri, "_bnConfirm")
                              End Sub
-                _suRicerca = Sub(ricerca) CercaEScegli(ricerca, "")
+                _suRicerca = Sub(ricerca) AnagraficheDiBaseTests.CercaEScegli(ricerca, "")
                 RegistriTests.Clic(f, "_bnRicerca")
                 letto = f.Ordine
                 messaggi = _messaggi.ToArray()
             End Sub)
         Assert.Empty(messaggi)
         Assert.Equal(codice, letto)
-    End Sub
-
-    ''' <summary>
-    ''' In the search dialog: types the name, runs the search (the kind's procedure) and clicks the
-    ''' first row found through the grid's own mouse handler, as the user does.
-    ''' </summary>
-    Private Shared Sub CercaEScegli(ByVal ricerca As Z010_RicercaGeneralizzata, ByVal nome As String)
-        RegistriTests.Scrivi(ricerca, "_txtRadice", nome)
-        RegistriTests.Clic(ricerca, "_bnQuery")
-        Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)
-        If TypeOf griglia.DataSource IsNot DataTable OrElse CType(griglia.DataSource, DataTable).Rows.Count = 0 Then ricerca.Close() : Return
-        Dim cella As Drawing.Rectangle = griglia.GetCellBounds(0, 0)
-        ricerca.GetType().GetMethod("_gridData_MouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ricerca,
-            New Object() {griglia, New MouseEventArgs(MouseButtons.Left, 1, cella.X + cella.Width \ 2, cella.Y + cella.Height \ 2, 0)})
-        If ricerca.Visible Then ricerca.Close()
     End Sub
 
     ''' <summary>
