@@ -220,6 +220,15 @@ Public Class RistoranteTests
         Next
         Assert.Equal({"1 SALA", "2 TERRAZZA"}, Sala.Righe("SELECT NUMGRUPPO, DESCRIZIONE FROM MAP_TOUCH_GRUPPI ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1)))
         Assert.Equal({"T10", "T9"}, Sala.Righe("SELECT NUMEROTAVOLO FROM MAP_TOUCH_PULSANTI WHERE NUMGRUPPO = 2 ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
+        ' out of programming, the new T9 is occupied: its own table bill goes to the till
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T07_Check"))
+        Tavolo("T9")
+        Sala.Dialogo = Sub(k)
+                           Banco.Clic(k, "_btn2")
+                           Banco.Clic(k, "_btnInvio")
+                       End Sub
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_S04"))
+        Assert.Equal(5004L, _w.SCONTRINO_GetIdContoAttivo())
         Assert.Empty(Banco.Messaggi)
     End Sub
 End Class
