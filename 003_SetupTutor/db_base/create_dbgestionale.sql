@@ -6533,7 +6533,8 @@ BEGIN
 END
 GO
 -- closes the bill: the receipt, its lines (rounded to p_decimali) and the sales; the bill's lines
--- stay for the devices' printout until the till clears the bill (SP_ERASE_CONTO)
+-- stay for the devices' printout until the till clears the bill (SP_ERASE_CONTO); with permanent
+-- tables off, a table's bill (5001-7000) frees its table and the tables joined to it
 CREATE PROCEDURE SP_NEWCHIUSURASCONTRINO_INSERT_SCONTRINO(IN p_nuovoCodiceScontrino VARCHAR(16), IN p_key VARCHAR(3),
     IN p_keyaz VARCHAR(3), IN p_idConto BIGINT, IN p_codOperatore VARCHAR(16), IN p_codPostazione VARCHAR(10),
     IN p_descrizione VARCHAR(100), IN p_codTurno VARCHAR(16), IN p_codDocumento VARCHAR(16), IN p_codPagamento VARCHAR(16),
@@ -6557,6 +6558,9 @@ BEGIN
       FROM RIGHESCONTRINI r LEFT JOIN ARTICOLI a ON a.CODICE = r.CODARTICOLO WHERE r.CODSCONTRINO = TRIM(p_nuovoCodiceScontrino);
     UPDATE ARTICOLI a JOIN RIGHESCONTRINI r ON r.CODARTICOLO = a.CODICE
        SET a.GIACENZA = a.GIACENZA - r.QUANTITA WHERE r.CODSCONTRINO = TRIM(p_nuovoCodiceScontrino);
+    IF IFNULL(p_tavoliPermanenti, 0) = 0 AND p_idConto BETWEEN 5001 AND 7000 THEN
+        CALL SP_MAP_STATO_TAVOLI_CONCLUDI_PRENOTAZIONE(p_key, p_keyaz, p_idConto);
+    END IF;
 END
 GO
 -- meal vouchers put on an open bill (B017)

@@ -125,6 +125,32 @@ Public Class RistoranteTests
     End Sub
 
     <Fact>
+    Public Sub A180_ContoDelTavoloChiusoInCassa_TavoloEUnioneLiberati()
+        Occupa("T2", 2)
+        Occupa("T1", 3)
+        ' T2 joins T1 (Unisci); T1's bill, with a line, opened from the map (T02) and closed at the till
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T06"))
+        For Each t In {"T2", "T1"}
+            Tavolo(t, 3)
+        Next
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T06"))
+        Assert.Equal({"T2 5001 T1"}, Sala.Righe("SELECT NUMEROTAVOLO_SORG, NUMEROCONTO_DEST, NUMEROTAVOLO_DEST FROM MAP_TAVOLI_UNITI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO) VALUES (5001, @p0, 'ART5001', 'ACQUA', 1, 2)", AppParameters.Postazione)
+        Tavolo("T1", 3)
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T02"))
+        Banco.Sql("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE <= '0CONTANTI'")
+        Banco.Sql("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES ('0CONTANTI', 'CONTANTI')")
+        Dim codice As TextBox = Banco.Campo(Of TextBox)(Banco.Campo(Of Control)(_w, "A012_Scontrino1"), "_txtCodArticolo")
+        codice.Text = "TOT"
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(codice, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+        Application.DoEvents()
+        Assert.Equal({"T1 3"}, Sala.Righe("SELECT NUMEROTAVOLO, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Equal(0, Sala.Righe("SELECT 1 FROM CONTISCONTRINO WHERE IDCONTO = 5001 AND CODPOSTAZIONE = @p0 UNION ALL SELECT 1 FROM MAP_TAVOLI_UNITI", AppParameters.Postazione).Rows.Count)
+        Assert.Equal({"Selezionare i tavoli da accorpare"}, Banco.Messaggi.Concat(Sala.Finestre))
+    End Sub
+
+    <Fact>
     Public Sub A183_PrenotazioniDeiTavoliEStampa()
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
         For Each t In {"T1", "T2"}
