@@ -5940,11 +5940,13 @@ BEGIN
     UPDATE IxnedorDb.IMPEGNI SET ACCONTO = IFNULL(p_acconto, 0) WHERE CODICE = RTRIM(p_codiceimpegno);
 END
 GO
--- the agreement the bill applies (the default one: customers keep none of their own here)
+-- the agreement the bill applies: the customer's own (CLIENTI.CODCONVENZIONE, as the customer and
+-- booking forms store it), the default one where the customer has none
 CREATE PROCEDURE SP_SELECT_FULL_CONVENZIONE_BYCODECLIENTE(IN p_code VARCHAR(16))
 BEGIN
     SELECT DENOMINAZIONE AS DESCRIZIONE, SCONTO, ALIQUOTASCONTO AS ALIQSCONTO, MAGGIORAZIONE, ALIQMAGGIORAZIONE, PACCHETTO
-    FROM CONVENZIONI WHERE PREDEFINITA = 1 LIMIT 1;
+    FROM CONVENZIONI WHERE PREDEFINITA = 1 OR CODICE = (SELECT CODCONVENZIONE FROM CLIENTI WHERE CODICE = RTRIM(p_code))
+    ORDER BY PREDEFINITA LIMIT 1;
 END
 GO
 -- a closed beach bill: IMPORTO paid for booking IMPEGNO, with the discount/surcharge (SCO_MAG),

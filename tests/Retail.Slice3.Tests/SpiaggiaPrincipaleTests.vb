@@ -471,6 +471,46 @@ Public Class SpiaggiaPrincipaleTests
         End Try
     End Sub
     <Fact>
+    Public Sub ChiudiConto_ConvenzioneDelClienteSulSaldo()
+        ' agreement HOTEL: 5 off the beach bill; umbrella 995 on the map, at 10 a day this season
+        Banco.Sql("INSERT INTO CONVENZIONI (CODICE, DENOMINAZIONE, SCONTO) VALUES (@p0, @p1, 5)", "CV" & _sigla, "HOTEL " & _sigla)
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE o, c FROM IxnedorDb.OMBRELLONI o LEFT JOIN IxnedorDb.OMBRELLONI_CLIENTI c ON c.CODOMBRELLONE = o.CODICE WHERE o.NUMERO = 995")
+        Banco.Sql("INSERT INTO IxnedorDb.OMBRELLONI (CODICE, NUMERO) VALUES (@p0, 995)", "OMB" & _sigla)
+        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (1, 1, 1995)")
+        Banco.Sql("DELETE FROM LISTINI_SPIAGGIA")
+        Banco.Sql("DELETE FROM STAGIONI")
+        Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) VALUES ('ST" & _sigla & "', 'ESTATE', @p0, @p1)", Today.AddDays(-10), Today.AddDays(30))
+        Banco.Sql("INSERT INTO LISTINI_SPIAGGIA (TIPO, CODICESTAGIONE, RIFERIMENTO, PREZZO) VALUES ('OMBRELLONE', 'ST" & _sigla & "', '1', 10)")
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+        Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
+        console.ImpostaTimerAggiornamentoOccupati = False
+        ' Rossi, with his agreement, books the umbrella for the day from the map (select, then book)
+        Sala.Dialogo = Sub(f)
+                           Cliente(f, "Rossi")
+                           Testo(Of ComboBox)(f, "_cmbConvenzione", "HOTEL " & _sigla)
+                           Banco.Clic(CType(f, Form), "_bnInserisce")
+                       End Sub
+        For i = 1 To 2
+            Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(0, 0), EventArgs.Empty)
+            Application.DoEvents()
+        Next
+        ' his bill, closed from the console, takes the agreement's discount
+        Dim conto As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           conto = Banco.Campo(Of TextBox)(f, "_txtConvenzione").Text & " " & Banco.Campo(Of TextBox)(f, "_txtSaldo").Text
+                           Banco.Clic(f, "_bnChiudiConto")
+                       End Sub
+        Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnChiudiConto"))
+        Assert.Equal("HOTEL " & _sigla & " -5 5", conto)
+        Dim r = Sala.Righe("SELECT m.IMPORTO, m.CONVENZIONE FROM MOVIMENTI_SPIAGGIA m JOIN IxnedorDb.IMPEGNI i ON i.CODICE = m.IMPEGNO " &
+                           "JOIN IxnedorDb.CLIENTI x ON x.CODICE = i.CODCLIENTE WHERE x.RAGSOC = @p0", "Rossi " & _sigla)
+        Assert.Equal({"5 -5"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Empty(Banco.Messaggi.Concat(Sala.Finestre))
+    End Sub
+
+    <Fact>
     Public Sub ChiudiConto_AccontoEScontoSulSaldo()
         DuePrenotazioni()
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
