@@ -428,9 +428,7 @@ Public Class SpiaggiaPrincipaleTests
         DuePrenotazioni()
         ' 908's customer is on the beach (occupied), so the console closes its bill at once
         Banco.Sql("UPDATE IxnedorDb.IMPEGNI SET STATO = 1 WHERE CODICE = @p0", "IMP" & _sigla & "8")
-        ' entrance 6, lounger 5 (the establishment's ticket prices)
         Banco.Sql("DELETE FROM IxnedorDb.INTESTAZIONE_SPIAGGIA")
-        Banco.Sql("INSERT INTO IxnedorDb.INTESTAZIONE_SPIAGGIA (NOMEBAGNO, PREZZONORMALE, PREZZOLETTINONORMALE) VALUES ('BAGNO', 6, 5)")
         Banco.Sql("DELETE FROM IxnedorDb.INGRESSI")
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
         Banco.Sql("DELETE FROM LISTINI_SPIAGGIA")
@@ -440,6 +438,19 @@ Public Class SpiaggiaPrincipaleTests
         For Each n In {7, 8}
             Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (@p0, 2, @p1)", n, 1900 + n)
         Next
+        ' entrance 6, lounger 5: the season's ticket prices, from the price lists (P07)
+        Sala.Dialogo = Sub(f)
+                           For Each t In {"ING", "LET"}
+                               Banco.Campo(Of TabControl)(f, "_tbcOggetti").SelectedIndex = If(t = "ING", 4, 5)
+                               Dim combo = Banco.Campo(Of ComboBox)(f, "_cmbStagione" & t)
+                               GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(combo, {EventArgs.Empty})
+                               combo.SelectedIndex = combo.Items.IndexOf("ESTATE")
+                               Testo(Of TextBox)(f, "_txtPrezzoIntero" & t, If(t = "ING", "6", "5"))
+                               Banco.Clic(f, "_bnInserisce")
+                           Next
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P07")
         ' the receipt printer: a system printer of the stand-in (a folder of its spool)
         Dim stampante As String = "IXNEDOR" & _sigla
         Dim spool As String = Path.Combine(If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool"), stampante)
