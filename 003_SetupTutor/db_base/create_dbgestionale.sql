@@ -1035,7 +1035,8 @@ CREATE PROCEDURE SP_UPDATE_VOCI_RICEVUTE_ORDINE(IN p_codeVoceRicevuta VARCHAR(16
 BEGIN
     SELECT CODVOCE INTO p_codiceVoce FROM VOCIRICEVUTE WHERE CODICE = p_codeVoceRicevuta;
     SET p_codiceVoceInOrdineRicevuta = p_codeVoceRicevuta;
-    UPDATE VOCIRICEVUTE SET QUANTITA = p_quantita, QUANTITAARRIVATA = p_quantita, DASALDARE = IFNULL(p_daSaldare, 0)
+    -- what arrived; the line keeps what it declares, so a short line settles the rest
+    UPDATE VOCIRICEVUTE SET QUANTITAARRIVATA = p_quantita, DASALDARE = IFNULL(p_daSaldare, 0)
     WHERE CODICE = p_codeVoceRicevuta;
     UPDATE VOCIINORDINE SET PREZZO = IFNULL(p_prezzo, PREZZO) WHERE CODICE = p_codiceVoce;
 END
@@ -1582,7 +1583,7 @@ CREATE PROCEDURE SP_INSERT_ARTICOLI_BY_RALRETOR(
     IN p_venditaLibera BOOL, IN p_livelloGiacenza DOUBLE, IN p_nConfDaScartare DOUBLE, IN p_isralretor BOOL,
     OUT p_code VARCHAR(16))
 BEGIN
-    SET p_code = CONCAT(TRIM(p_key), TRIM(p_keyaz), LPAD(p_progid, 10, '0'));
+    SET p_code = CONCAT('1A', TRIM(p_key), TRIM(p_keyaz), LPAD(p_progid, 8, '0'));
     INSERT INTO ARTICOLI (CODICE, KEYAZ, PROGID, INPROMOZIONE, INCONFEZIONE, UTENTE, CODAZIENDA, DATAULTIMOAGGIORNAMENTO,
            DENOMINAZIONE, DESCRIZIONETUCH, CODMARCA, CODFORNITORE, CODARTFORNITORE, IMAGE, FORMATO, DAZIO, PERMANENZA, PESO,
            ANNOTAZIONI, ELIMINATO, MODEACQUISTO, MODEVENDITA, UDMRIORDINO, CODCATEGORIA, CODGRUPPO, PREZZO,
@@ -1852,7 +1853,7 @@ BEGIN
     DECLARE v_progid INT;
     DECLARE v_codice VARCHAR(16);
     SET v_progid = (SELECT MAX(CONTATORE) + 1 FROM CONTATOREARTICOLI);
-    SET v_codice = CONCAT(TRIM(p_key), TRIM(p_keyaz), LPAD(v_progid, 10, '0'));
+    SET v_codice = CONCAT('1A', TRIM(p_key), TRIM(p_keyaz), LPAD(v_progid, 8, '0'));
     INSERT INTO ARTICOLI (CODICE, KEYAZ, PROGID, DATAULTIMOAGGIORNAMENTO, DENOMINAZIONE, DESCRIZIONETUCH, CODMARCA, CODFORNITORE,
            CODARTFORNITORE, PESO, MODEACQUISTO, MODEVENDITA, UDMRIORDINO, CODCATEGORIA, CODGRUPPO, PREZZO,
            PREZZOVENDITA, CODEBARCODE)
@@ -2235,10 +2236,12 @@ CREATE PROCEDURE SP_INSERT_FORNITORI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3),
     IN p_iban VARCHAR(40), IN p_web VARCHAR(100), IN p_eliminato BOOL, OUT p_code VARCHAR(16))
 BEGIN
     SET p_code = CONCAT(TRIM(p_key), TRIM(p_keyaz), LPAD(p_progid, 10, '0'));
-    INSERT INTO FORNITORI (CODICE, KEYAZ, PROGID, DENOMINAZIONE, COGNOME, NOME, VIA, COMUNE, TELEFONO, CODPAGAMENTO, FAX,
-           NUMEROCELLULARE, MAIL, CFISC, PIVA, NOMEBREVE, CODAGENZIA, CONTOCORRENTE, CIN, BBAN, IBAN, WEB, ELIMINATO)
+    -- the order documents read the address from INDIRIZZO, CAP, COMUNE, PROVINCIA (the town's)
+    INSERT INTO FORNITORI (CODICE, KEYAZ, PROGID, DENOMINAZIONE, COGNOME, NOME, VIA, INDIRIZZO, CAP, PROVINCIA, COMUNE, TELEFONO,
+           CODPAGAMENTO, FAX, NUMEROCELLULARE, MAIL, CFISC, PIVA, NOMEBREVE, CODAGENZIA, CONTOCORRENTE, CIN, BBAN, IBAN, WEB, ELIMINATO)
     VALUES (p_code, TRIM(p_keyaz), p_progid, TRIM(p_denominazione), IFNULL(p_cognome, ''), IFNULL(p_nome, ''), IFNULL(p_via, ''),
-           IFNULL(p_nomecomune, ''), IFNULL(p_telefono, ''),
+           IFNULL(p_via, ''), IFNULL((SELECT MIN(CAP) FROM COMUNE WHERE DESCRIZIONE = p_nomecomune), ''),
+           IFNULL((SELECT MIN(PROV) FROM COMUNE WHERE DESCRIZIONE = p_nomecomune), ''), IFNULL(p_nomecomune, ''), IFNULL(p_telefono, ''),
            (SELECT MIN(CODICE) FROM TIPOLOGIEPAGAMENTI WHERE DENOMINAZIONE = p_tipologiapagamento AND ELIMINATO = 0),
            IFNULL(p_fax, ''), IFNULL(p_numerocellulare, ''), IFNULL(p_mail, ''), IFNULL(p_codfisc, ''), IFNULL(p_piva, ''),
            IFNULL(p_nomebreve, ''), IFNULL(TRIM(p_codagenzia), ''), IFNULL(p_contocorrente, ''), IFNULL(p_cin, ''),
@@ -2252,7 +2255,9 @@ CREATE PROCEDURE SP_UPDATE_FORNITORI(IN p_code VARCHAR(16), IN p_cognome VARCHAR
     IN p_contocorrente VARCHAR(30), IN p_cin VARCHAR(5), IN p_bban VARCHAR(40), IN p_iban VARCHAR(40), IN p_web VARCHAR(100))
 BEGIN
     UPDATE FORNITORI SET DENOMINAZIONE = TRIM(p_denominazione), COGNOME = IFNULL(p_cognome, ''), NOME = IFNULL(p_nome, ''),
-           VIA = IFNULL(p_via, ''), COMUNE = IFNULL(p_nomecomune, ''), TELEFONO = IFNULL(p_telefono, ''),
+           VIA = IFNULL(p_via, ''), COMUNE = IFNULL(p_nomecomune, ''), TELEFONO = IFNULL(p_telefono, ''), INDIRIZZO = IFNULL(p_via, ''),
+           CAP = IFNULL((SELECT MIN(CAP) FROM COMUNE WHERE DESCRIZIONE = p_nomecomune), ''),
+           PROVINCIA = IFNULL((SELECT MIN(PROV) FROM COMUNE WHERE DESCRIZIONE = p_nomecomune), ''),
            CODPAGAMENTO = (SELECT MIN(CODICE) FROM TIPOLOGIEPAGAMENTI WHERE DENOMINAZIONE = p_tipologiapagamento AND ELIMINATO = 0),
            FAX = IFNULL(p_fax, ''), NUMEROCELLULARE = IFNULL(p_numerocellulare, ''), MAIL = IFNULL(p_mail, ''),
            CFISC = IFNULL(p_codfisc, ''), PIVA = IFNULL(p_piva, ''), NOMEBREVE = IFNULL(p_nomebreve, ''),
@@ -3575,6 +3580,8 @@ BEGIN
                                                        WHERE CODARTFORNITORE RLIKE '^BLZ[0-9]+$'), 0) + 1, 10, '0'));
 END
 GO
+-- codes 1A + key + company + progressive: the order screens take a code starting 1A as a single
+-- article and any other (packs: 1O) as a pack (CARATTERE_INIZIALE_CODICE_ARTICOLO_SINGOLO)
 CREATE PROCEDURE SP_INSERT_ARTICOLI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_progid INT, IN p_inpromozione BOOL,
     IN p_inconfezione BOOL, IN p_utente VARCHAR(16), IN p_codazienda VARCHAR(16), IN p_dataultimoaggiornamento DATETIME,
     IN p_denominazione VARCHAR(100), IN p_destouch VARCHAR(100), IN p_codmarca VARCHAR(16), IN p_codfornitore VARCHAR(16),
@@ -3585,7 +3592,7 @@ CREATE PROCEDURE SP_INSERT_ARTICOLI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), 
     IN p_livelloGiacenza DOUBLE, IN p_nConfDaScartare DOUBLE, OUT p_code VARCHAR(16), IN p_articolocomposto BOOL,
     IN p_giacenzaimpostabilecomposto BOOL, IN p_visualizzasustatistica BOOL)
 BEGIN
-    SET p_code = CONCAT(TRIM(p_key), TRIM(p_keyaz), LPAD(p_progid, 10, '0'));
+    SET p_code = CONCAT('1A', TRIM(p_key), TRIM(p_keyaz), LPAD(p_progid, 8, '0'));
     INSERT INTO ARTICOLI (CODICE, KEYAZ, PROGID, INPROMOZIONE, INCONFEZIONE, UTENTE, CODAZIENDA, DATAULTIMOAGGIORNAMENTO,
            DENOMINAZIONE, DESCRIZIONETUCH, CODMARCA, CODFORNITORE, CODARTFORNITORE, IMAGE, FORMATO, DAZIO, PERMANENZA, PESO,
            ANNOTAZIONI, ELIMINATO, MODEACQUISTO, MODEVENDITA, UDMRIORDINO, CODCATEGORIA, CODGRUPPO, PREZZO, PREZZOVENDITA,
@@ -3644,7 +3651,7 @@ BEGIN
     UPDATE ARTICOLI SET DATAULTIMOAGGIORNAMENTO = p_dataoperazione WHERE CODICE = TRIM(p_codarticolo);
 END
 GO
--- p_modeInsert 1: the session's temporary packs become packs of the new article (codes key + keyaz +
+-- p_modeInsert 1: the session's temporary packs become packs of the new article (codes 1O + key + keyaz +
 -- a progressive after the highest one); 0: the session's temporary packs are dropped
 CREATE PROCEDURE SP_LOAD_OR_CLEAR_CONFEZIONITEMPORANEE_BYCODID(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3),
     IN p_codeArticle VARCHAR(16), IN p_qtaArtSingolo DOUBLE, IN p_codeIdTemporaneoSessione INT, IN p_modeInsert BOOL,
@@ -3655,7 +3662,7 @@ BEGIN
         INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, SCONTO, MAGGIORAZIONE, ALIQSCONTO, ALIQMAGGIORAZIONE, PREZZO,
                PREZZOVENDITA, QUANTITA, CODICEABARRE, CONFEZIONI, CODFORNITORE, CODARTFORNITORE, MODEACQUISTO, MODEVENDITA,
                UDMRIORDINO, ALIQUOTAIVA)
-        SELECT CONCAT('C', TRIM(p_keyaz), LPAD(@r2_base + ROW_NUMBER() OVER (ORDER BY t.CODICE), 12, '0')), TRIM(p_codeArticle),
+        SELECT CONCAT('1O', TRIM(p_key), TRIM(p_keyaz), LPAD(@r2_base + ROW_NUMBER() OVER (ORDER BY t.CODICE), 8, '0')), TRIM(p_codeArticle),
                t.DENOMINAZIONE, t.SCONTO, t.MAGGIORAZIONE, t.ALIQSCONTO, t.ALIQMAGGIORAZIONE, t.PREZZO, t.PREZZOVENDITA,
                t.QUANTITA, t.CODICEABARRE, t.CONFEZIONI, a.CODFORNITORE, t.CODARTFORNITORE, 'CF', 'CF', 'CF', a.ALIQUOTAIVA
           FROM CONFEZIONITEMPORANEE t JOIN ARTICOLI a ON a.CODICE = TRIM(p_codeArticle)

@@ -62,8 +62,12 @@ Public Class OrdiniFornitoriTests
     ''' <summary>The header of the order cod clicked in the control's header grid (table tabella of its DataSet).</summary>
     Private Shared Sub ScegliOrdine(ByVal c As Control, ByVal tabella As String, ByVal cod As String)
         Dim t = Campo(Of DataSet)(c, "_ds").Tables(tabella)
-        Dim riga = t.Rows.IndexOf(t.Select("CODORDINE = '" & cod & "'")(0))
-        Dim g = Campo(Of DataGrid)(c, "_gridIntestazioni")
+        Clicca(c, "_gridIntestazioni", "_gridIntestazioni_MouseDown", t.Rows.IndexOf(t.Select("CODORDINE = '" & cod & "'")(0)))
+    End Sub
+
+    ''' <summary>A click (its mouse handler) on row riga of one of the control's grids, off the button column.</summary>
+    Private Shared Sub Clicca(ByVal c As Control, ByVal griglia As String, ByVal gestore As String, ByVal riga As Integer)
+        Dim g = Campo(Of DataGrid)(c, griglia)
         Application.DoEvents()
         g.CurrentRowIndex = riga
         Application.DoEvents()
@@ -71,7 +75,7 @@ Public Class OrdiniFornitoriTests
             For x = 8 To g.Width - 1 Step 8
                 Dim h = g.HitTest(x, y)
                 If h.Row = riga AndAlso h.Column > 0 Then
-                    Banco.Esegui(c, "_gridIntestazioni_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+                    Banco.Esegui(c, gestore, g, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
                     Return
                 End If
             Next
@@ -80,21 +84,25 @@ Public Class OrdiniFornitoriTests
     End Sub
 
     ''' <summary>
-    ''' An order for a new external supplier compiled in A110 (order tab, Inserisci, then two lines of
-    ''' articles GA/GB + n, stock 5, price 2) and its header clicked; returns the order's code.
+    ''' An order for a new external supplier (or the one named) compiled in A110 (order tab, Inserisci,
+    ''' then two lines of articles 1AGA/1AGB + n, stock 5, price 2) and its header clicked; returns the order's code.
     ''' </summary>
-    Private Shared Function Compila(ByVal a As A110_Ordini, ByVal n As Long, Optional ByVal conRighe As Boolean = True) As String
-        Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO, INDIRIZZO, CAP, COMUNE, PROVINCIA, PIVA, CFISC) " &
-                  "VALUES (@p0, @p1, 'grossista@fornitori.local', 0, 'Via Roma 1', '00100', 'Roma', 'RM', '01234567890', '01234567890')", "FG" & n, "GROSSISTA " & n)
+    Private Shared Function Compila(ByVal a As A110_Ordini, ByVal n As Long, Optional ByVal conRighe As Boolean = True,
+                                    Optional ByVal fornitore As String = Nothing) As String
+        If fornitore Is Nothing Then
+            fornitore = "GROSSISTA " & n
+            Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO, INDIRIZZO, CAP, COMUNE, PROVINCIA, PIVA, CFISC) " &
+                      "VALUES (@p0, @p1, 'grossista@fornitori.local', 0, 'Via Roma 1', '00100', 'Roma', 'RM', '01234567890', '01234567890')", "FG" & n, fornitore)
+        End If
         Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CG" & n, "BANCO " & n)
         Banco.Sql("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "PG" & n, "RIMESSA " & n)
         For Each x In {"A", "B"}
-            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODFORNITORE, CODARTFORNITORE, PREZZO, PREZZOVENDITA, ALIQUOTAIVA, GIACENZA) VALUES (@p0, @p1, @p2, @p3, 2, 4, 22, 5)",
-                      "G" & x & n, "ORDINATO " & x, "FG" & n, x & "01")
+            Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODFORNITORE, CODARTFORNITORE, PREZZO, PREZZOVENDITA, ALIQUOTAIVA, GIACENZA) " &
+                      "SELECT @p0, @p1, CODICE, @p3, 2, 4, 22, 5 FROM FORNITORI WHERE DENOMINAZIONE = @p2", "1AG" & x & n, "ORDINATO " & x, fornitore, x & "01")
         Next
         Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
         c.TabControl.SelectedIndex = 0
-        c.Fornitore = "GROSSISTA " & n
+        c.Fornitore = fornitore
         Campo(Of TextBox)(c, "_txtNOrd").Text = "8"
         Campo(Of ComboBox)(c, "_cmbPagamenti").Text = "RIMESSA " & n
         Banco.Clic(a, "_bnInserisci")
@@ -103,7 +111,7 @@ Public Class OrdiniFornitoriTests
         ordini.SelectedIndex = ordini.Items.Count - 1
         Dim cod = c.CodiceOrdineCorrente
         For Each v In If(conRighe, {New With {.a = "A", .q = 10}, New With {.a = "B", .q = 4}}, {})
-            c.Articolo = LIBOrdini.Funzioni.GetArticoloFromCode("G" & v.a & n)
+            c.Articolo = LIBOrdini.Funzioni.GetArticoloFromCode("1AG" & v.a & n)
             Campo(Of TextBox)(c, "_txtQta").Text = CStr(v.q)
             Campo(Of ComboBox)(c, "_cmbClienti").Text = "BANCO " & n
             Assert.True(c.Inserisci(), cod & ": " & String.Join("; ", Banco.Messaggi))
@@ -114,23 +122,32 @@ Public Class OrdiniFornitoriTests
     End Function
 
     ''' <summary>
-    ''' A110 as A010 opens it: an order compiled for an external supplier, sent, printed and received with one
-    ''' line short (what arrived goes into stock), settled (the rest goes into stock), and then among the fulfilled.
+    ''' A110 as A010 opens it (H02): an order compiled for an external supplier, sent, printed and received
+    ''' with one line short (its line clicked, the quantity arrived typed and marked to be settled: what
+    ''' arrived goes into stock), settled (the rest goes into stock), and then among the fulfilled.
     ''' </summary>
     <Fact>
     Public Sub OrdineFornitore_CompilatoSpeditoRicevutoSaldato()
-        Banco.Prepara()
         Dim n As Long = Now.Ticks Mod 1000000000000L
-        Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
-            a.Show()
+        Using w = Sala.Principale()
+            Sala.Ferma()
+            Dim a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
             Dim cod = Compila(a, n)
             Banco.Clic(a, "_bnSpostaOrdine")
             ' A110 sends with esegui False: the order is moved to the sent ones, no mail leaves.
             Assert.Equal(1, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
-            ' B arrives short: one piece, the rest to be settled.
-            Banco.Sql("UPDATE VOCIRICEVUTE SET DASALDARE = 1, QUANTITAARRIVATA = 1 WHERE CODVOCE IN (SELECT CODICE FROM VOCIINORDINE WHERE CODARTICOLO = @p0)", "GB" & n)
             Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
             Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
+            ScegliOrdine(r, "ORDINI_SPEDITI", cod)
+            ' B arrives short: one piece, the rest to be settled.
+            r.TabControl.SelectedIndex = 1
+            Dim righe = CType(Campo(Of DataGrid)(r, "_gridUltimiArticoli").DataSource, DataTable)
+            Clicca(r, "_gridUltimiArticoli", "_gridUltimiArticoli_MouseUp",
+                   righe.Rows.IndexOf(righe.Select("CODICEORDINE = '" & cod & "' AND DENOMINAZIONEARTICOLO_OR_CLIENTE = 'ORDINATO B'")(0)))
+            Campo(Of TextBox)(r, "_txtQta").Text = "1"
+            Campo(Of CheckBox)(r, "_chkDaSaldare").Checked = True
+            Banco.Clic(a, "_bnInserisci")
+            r.TabControl.SelectedIndex = 0
             ScegliOrdine(r, "ORDINI_SPEDITI", cod)
             ' the order being received prints its rows
             Premi(r, "_bnStampaReport")
@@ -143,7 +160,7 @@ Public Class OrdiniFornitoriTests
             Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
             Banco.Clic(a, "_bnSpostaOrdine")
             Assert.Equal(2, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
-            Dim g = Banco.Tabella("SELECT CODICE, GIACENZA FROM ARTICOLI WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "GA" & n, "GB" & n)
+            Dim g = Banco.Tabella("SELECT CODICE, GIACENZA FROM ARTICOLI WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "1AGA" & n, "1AGB" & n)
             Assert.Equal({15.0, 6.0}, g.Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(1))))
             Campo(Of RadioButton)(a, "_rbDaSaldare").Checked = True
             Dim s = Campo(Of LIBOrdini.OrdiniDaSaldare)(a, "_ordiniDaSaldareControl")
@@ -153,11 +170,12 @@ Public Class OrdiniFornitoriTests
             Banco.Clic(a, "_bnSpostaOrdine")
             Assert.Equal(3, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
             ' settled: the three B still due go into stock
-            g = Banco.Tabella("SELECT CODICE, GIACENZA FROM ARTICOLI WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "GA" & n, "GB" & n)
+            g = Banco.Tabella("SELECT CODICE, GIACENZA FROM ARTICOLI WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "1AGA" & n, "1AGB" & n)
             Assert.Equal({15.0, 9.0}, g.Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(1))))
             Campo(Of RadioButton)(a, "_rbEvasi").Checked = True
             Dim evasi = Campo(Of DataSet)(Campo(Of LIBOrdini.OrdiniEvasi)(a, "_ordiniEvasiControl"), "_ds").Tables("ORDINI_EVASI")
             Assert.Single(evasi.Select("CODORDINE = '" & cod & "'"))
+            a.Close()
         End Using
         Assert.Empty(Banco.Messaggi.Where(Function(m) Not m.EndsWith("?")))
     End Sub
@@ -188,7 +206,7 @@ Public Class OrdiniFornitoriTests
                 a.Show()
                 Dim cod = Compila(a, n)
                 Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
-                Banco.Sql("UPDATE ARTICOLI SET PREZZO = 3 WHERE CODICE = @p0", "GA" & n)
+                Banco.Sql("UPDATE ARTICOLI SET PREZZO = 3 WHERE CODICE = @p0", "1AGA" & n)
                 Banco.Clic(a, "_bnRivalorizzaPrezzi")
                 Dim prezzi = Banco.Tabella("SELECT PREZZO FROM VOCIINORDINE WHERE CODORDINE = @p0 ORDER BY CODARTICOLO", cod).Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(0)))
                 Assert.True(prezzi.SequenceEqual({3.0, 2.0}), String.Join("; ", Banco.Messaggi) & " | " & c.DatiOrdineCompilazione.CodiceOrdine & " | " & String.Join(",", prezzi))
@@ -252,7 +270,7 @@ Public Class OrdiniFornitoriTests
                 a.Show()
                 Dim cod = Compila(a, n, conRighe:=False)
                 Banco.Sql("INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, CODAZIENDA, DATAORDINE, CODCLIENTE) VALUES (@p0, 'Z18', 1, 5, 'Z18', @p1, @p2)", "R" & n, Now, "CG" & n)
-                Banco.Sql("INSERT INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA, QTAEVASA) VALUES (@p0, @p1, 6, 2), (@p0, @p2, 3, 3)", "R" & n, "GA" & n, "GB" & n)
+                Banco.Sql("INSERT INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA, QTAEVASA) VALUES (@p0, @p1, 6, 2), (@p0, @p2, 3, 3)", "R" & n, "1AGA" & n, "1AGB" & n)
                 moduli.SetValue(Nothing, prima And Not 64L)
                 Banco.Clic(a, "_bnAddOrdInt")
                 Assert.Equal({Libreria_Impostazioni.FUNZIONALITA_NON_PRESENTE}, Banco.Messaggi)
@@ -263,7 +281,7 @@ Public Class OrdiniFornitoriTests
                                        End Sub)
                 Banco.Clic(a, "_bnAddOrdInt")
                 Dim righe = Banco.Tabella("SELECT v.CODARTICOLO, c.QUANTITA FROM VOCIINORDINE v JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE v.CODORDINE = @p0", cod)
-                Assert.Equal({"GA" & n & ":4"}, righe.Rows.Cast(Of DataRow).Select(Function(x) x(0).ToString & ":" & CDbl(x(1))))
+                Assert.Equal({"1AGA" & n & ":4"}, righe.Rows.Cast(Of DataRow).Select(Function(x) x(0).ToString & ":" & CDbl(x(1))))
             End Using
         Finally
             moduli.SetValue(Nothing, prima)
@@ -320,5 +338,100 @@ Public Class OrdiniFornitoriTests
         Finally
             peer.Ferma()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A supplier saved through A040 (A010 C01): name, street, a town whose postcode and province are
+    ''' known, tax codes, payment, and the bank and agency as their searches hand them back; returns its name.
+    ''' </summary>
+    Private Shared Function FornitoreDaA040(ByVal w As A010_Principale, ByVal n As Long) As String
+        Dim comune = (n Mod 100000).ToString("00000")
+        Banco.Sql("DELETE FROM COMUNE WHERE CODICE = @p0", comune)
+        Banco.Sql("INSERT INTO COMUNE (CODICE, DESCRIZIONE, CAP, PROV) VALUES (@p0, @p1, '06100', 'PG')", comune, "COMUNE " & n)
+        Banco.Sql("INSERT INTO BANCHE (CODICE, DENOMINAZIONE, ABI) VALUES (@p0, @p1, '01005')", "BF" & n, "BANCA " & n)
+        Banco.Sql("INSERT INTO AGENZIEBANCARIE (CODICE, DENOMINAZIONE, CAB) VALUES (@p0, @p1, '03200')", "AF" & n, "AGENZIA " & n)
+        Banco.Sql("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "PF" & n, "BONIFICO " & n)
+        Using f = Sala.Apri(Of A040_Fornitori)(w, "_pbp_X01 _pbp_S03 _pbp_S01")
+            f.Banca = New Values.Banca With {.codice = "BF" & n, .denominazione = "BANCA " & n, .abi = "01005"}
+            f.Agenzia = New Values.Agenzia With {.codice = "AF" & n, .denominazione = "AGENZIA " & n, .cab = "03200", .frazione = ""}
+            Dim campi = {"_txtDenominazione", "FORNITORE " & n, "_txtVia", "VIA PO 1", "_cmbComune", "COMUNE " & n,
+                         "_txtIva", "01234567890", "_txtCodFiscale", "01234567890", "_cmbPagamenti", "BONIFICO " & n}
+            For i = 0 To campi.Length - 1 Step 2
+                Campo(Of Control)(f, campi(i)).Text = campi(i + 1)
+            Next
+            Banco.Clic(f, "_bnInserisce")
+        End Using
+        Return "FORNITORE " & n
+    End Function
+
+    ''' <summary>
+    ''' An article made in A030 (A010 B01) for a supplier made in A040 is ordered in A110 (H02) by its
+    ''' barcode, sent and received: what arrived goes into its stock.
+    ''' </summary>
+    <Fact>
+    Public Sub ArticoloDiA030_OrdinatoERicevutoInGiacenza()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Using w = Sala.Principale()
+            Sala.Ferma()
+            Dim fornitore = FornitoreDaA040(w, n)
+            Banco.Sql("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", "MA" & n)
+            Banco.Sql("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", "CA" & n)
+            Using f = Sala.Apri(Of A030_ArticoliAnagrafica)(w, "_pbp_X01 _pbp_S02 _pbp_S01")
+                Dim campi = {"_txtDenominazione", "ARTICOLO " & n, "_txtCodiceABarre", "83" & n, "_txtMarca", "MA" & n, "_txtCategoria", "CA" & n,
+                             "_txtFornitore", fornitore, "_txtPrezzoAcquisto", "2", "_txtPrezzoVendita", "3", "_txtPeso", "0",
+                             "_cmbUdmAcquisto", "PEZZI", "_cmbUdmVendita", "PEZZI", "_cmbUdmRiordino", "PEZZI"}
+                For i = 0 To campi.Length - 1 Step 2
+                    Campo(Of Control)(f, campi(i)).Text = campi(i + 1)
+                Next
+                Banco.Clic(f, "_bnInserisci")
+            End Using
+            Using a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
+                Dim cod = Compila(a, n, conRighe:=False, fornitore:=fornitore)
+                Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
+                c.TabControl.SelectedIndex = 1
+                Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
+                ordini.SelectedIndex = ordini.Items.Count - 1
+                Dim barcode = Campo(Of TextBox)(c, "_txtBarcodeArticolo")
+                barcode.Text = "83" & n
+                Banco.Esegui(c, "_txtBarcodeArticolo_KeyDown", barcode, New KeyEventArgs(Keys.Enter))
+                Campo(Of TextBox)(c, "_txtQta").Text = "6"
+                Campo(Of ComboBox)(c, "_cmbClienti").Text = "BANCO " & n
+                Banco.Clic(a, "_bnInserisci")
+                c.TabControl.SelectedIndex = 0
+                ScegliOrdine(c, "ORDINI", cod)
+                Banco.Clic(a, "_bnSpostaOrdine")
+                Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
+                Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
+                ScegliOrdine(r, "ORDINI_SPEDITI", cod)
+                Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-" & n
+                Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
+                Banco.Clic(a, "_bnSpostaOrdine")
+            End Using
+        End Using
+        Assert.Empty(Banco.Messaggi.Where(Function(m) Not m.EndsWith("?")))
+        Assert.Equal(6.0, CDbl(Banco.Tabella("SELECT GIACENZA FROM ARTICOLI WHERE DENOMINAZIONE = @p0", "ARTICOLO " & n).Rows(0)(0)))
+    End Sub
+
+    ''' <summary>A110's printout of an order (H02) for a supplier saved by A040: the supplier's address lines.</summary>
+    <Fact>
+    Public Sub FornitoreDiA040_OrdineStampatoConIlSuoIndirizzo()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim documento As String
+        Using w = Sala.Principale()
+            Sala.Ferma()
+            Dim fornitore = FornitoreDaA040(w, n)
+            Using a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
+                Compila(a, n, fornitore:=fornitore)
+                Premi(Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl"), "_bnStampaReport")
+                Dim viewer = Campo(Of ReportViewer)(a, "_frmViewer")
+                Dim pdf = viewer.GetDiskFileName() & ".pdf"
+                viewer.Close()
+                documento = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
+                File.Delete(pdf)
+            End Using
+        End Using
+        Assert.Empty(Banco.Messaggi)
+        Assert.Contains("DestinatarioR2 = VIA PO 1", documento)
+        Assert.Contains("DestinatarioR3 = 06100 COMUNE " & n & " \(PG\)", documento)
     End Sub
 End Class

@@ -76,6 +76,14 @@ Friend Module Sala
         End While
     End Sub
 
+    ''' <summary>The screen T as the main window's buttons open it: the section, then its tile (e.g. _pbp_X04 _pbp_S02).</summary>
+    Friend Function Apri(Of T As Form)(ByVal w As A010_Principale, ByVal piastrelle As String) As T
+        For Each p In piastrelle.Split(" "c)
+            Clic(w, Banco.Campo(Of Control)(w, p))
+        Next
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
     ''' <summary>The beach section (button X02), then its tile with this code (P01...P11).</summary>
     Friend Sub Tessera(ByVal w As A010_Principale, ByVal codice As String)
         If w._statoPannelloDinamico <> A010_Principale.StatiPanDin.SPIAGGIA Then Clic(w, Banco.Campo(Of Control)(w, "_pbp_X02"))

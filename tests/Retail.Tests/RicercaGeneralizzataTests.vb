@@ -130,6 +130,25 @@ Public Class RicercaGeneralizzataTests
     End Sub
 
     ''' <summary>
+    ''' The supplier of a new order picked through the search in A110 (H02), then Inserisci: the caption
+    ''' the search leaves on the button is the insert one, and the order's header is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub FornitoreDellOrdine_DallaRicercaPoiInserisci()
+        Dim nome = "Z" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        RegistriTests.Valore("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", nome)
+        RegistriTests.Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, CODPAGAMENTO) VALUES (@p0, @p1, @p1)", nome.Substring(1), nome)
+        RegistriTests.DallaPiastrella(Of A110_Ordini)("_pbp_X04 _pbp_S02", Sub(f)
+            CType(Campo(Campo(f, "_ordiniCompilazioneControl"), "TabControl"), TabControl).SelectedIndex = 0
+            _suRicerca = Sub(ricerca) AnagraficheDiBaseTests.CercaEScegli(ricerca, nome)
+            RegistriTests.Clic(f, "_bnRicerca")
+            RegistriTests.Clic(f, "_bnInserisci")
+        End Sub)
+        Assert.Empty(_messaggi)
+        Assert.Equal(1, CInt(RegistriTests.Valore("SELECT COUNT(*) FROM ORDINI WHERE DENOMINAZIONEFORNITORE = @p0", nome)))
+    End Sub
+
+    ''' <summary>
     ''' Supplier of a new article's pack (A027, opened over the article screen by its pack button): the
     ''' supplier found through the search replaces the article's one in the pack.
     ''' </summary>
