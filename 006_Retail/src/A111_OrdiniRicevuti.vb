@@ -616,14 +616,14 @@ Public Class A111_OrdiniRicevuti
     End Sub
 
     ''' <summary>
-    ''' Returns the text after the last backslash: "C:\Ordini\x.txt" gives "x.txt". A path with no
-    ''' backslash comes back whole, and an empty one as "". Mid is 1-based, so i runs from Len down
-    ''' to 1.
+    ''' Returns the text after the last backslash or slash: "C:\Ordini\x.txt" and "/Ordini/x.txt"
+    ''' give "x.txt". A path with neither comes back whole, and an empty one as "". Mid is 1-based,
+    ''' so i runs from Len down to 1.
     ''' </summary>
     Private Function ottieniNomeFile(ByVal percorso As String) As String
         Dim i As Integer = Len(percorso)
         Dim ris As String = ""
-        While i > 0 And Not Mid(percorso, i, 1) = "\"
+        While i > 0 And Not Mid(percorso, i, 1) = "\" And Not Mid(percorso, i, 1) = "/"
             ris = Mid(percorso, i, 1) & ris
             i = i - 1
         End While
@@ -907,7 +907,8 @@ Public Class A111_OrdiniRicevuti
             End If
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
-            trans.Rollback()
+            ' A committed transaction has no connection left and is not rolled back.
+            If trans IsNot Nothing AndAlso trans.Connection IsNot Nothing Then trans.Rollback()
         Finally
             CheckConnection(_conn)
         End Try

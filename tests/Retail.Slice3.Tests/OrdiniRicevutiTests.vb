@@ -31,16 +31,17 @@ Public Class OrdiniRicevutiTests
         Return "CLIENTE INTERNO " & n
     End Function
 
+    ''' <summary>A111 from its tile (H04), the file's name as Mono's file dialog gives it (with slashes).</summary>
     <Fact>
     Public Sub FileOrdine_RegistratoEvasoConDDT()
-        Banco.Prepara()
         Dim n As Long = Now.Ticks Mod 100000000000L
-        Dim cliente = Anagrafiche(n)
-        Dim file = Cartella & "ORDINI INTERNI RICEVUTI\" & n & ".ord"
-        IO.File.WriteAllLines(file, {Riga(41, "1AA" & n, 3), Riga(41, "1AB" & n, 5)})
-        Dim report As String = Nothing
-        Using f As New A111_OrdiniRicevuti(Nothing, Nothing, 0, 0)
-            f.Show()
+        Dim file As String, report As String = Nothing
+        Using w = Sala.Principale()
+            Sala.Ferma()
+            file = Path.GetFullPath((Cartella() & "ORDINI INTERNI RICEVUTI\" & n & ".ord").Replace("\"c, "/"c))
+            Dim cliente = Anagrafiche(n)
+            IO.File.WriteAllLines(file, {Riga(41, "1AA" & n, 3), Riga(41, "1AB" & n, 5)})
+            Dim f = Sala.Apri(Of A111_OrdiniRicevuti)(w, "_pbp_X04 _pbp_S04")
             Campo(Of TextBox)(f, "_txtPathFile").Text = file
             Assert.Equal(2, Campo(Of DataGrid)(f, "_gridData").BindingContext(Campo(Of DataGrid)(f, "_gridData").DataSource).Count)
             Banco.Dialoghi.Enqueue(Sub(d)
@@ -65,6 +66,7 @@ Public Class OrdiniRicevutiTests
             Dim righe = Banco.Tabella("SELECT d.CODARTICOLO, d.QTA, d.QTAEVASA, a.GIACENZA FROM DETTAGLIO_ORDINIRICEVUTI d JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO WHERE d.CODORDINE = @p0 ORDER BY 1", codice)
             Assert.Equal({"3/3/17", "5/5/15"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(1) & "/" & r(2) & "/" & r(3)))
             Assert.Equal(2, Banco.Tabella("SELECT e.ID FROM EVASIONI_ORDINIRICEVUTI e JOIN DDT_ORDINI_INTERNI t ON t.CODICE = e.CODDDT WHERE t.CODORDINE = @p0", codice).Rows.Count)
+            f.Close()
         End Using
         Assert.False(IO.File.Exists(file))
         Assert.True(IO.File.Exists(Cartella & "BACKUPS ORDINI INTERNI RICEVUTI\" & n & ".ord"))
