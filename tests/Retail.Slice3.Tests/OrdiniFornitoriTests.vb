@@ -434,4 +434,41 @@ Public Class OrdiniFornitoriTests
         Assert.Contains("DestinatarioR2 = VIA PO 1", documento)
         Assert.Contains("DestinatarioR3 = 06100 COMUNE " & n & " \(PG\)", documento)
     End Sub
+
+    ''' <summary>
+    ''' EasyControl (A122) from A110's receiving tab (H02) on a sent order: B read short (1 of 4), the
+    ''' order received in A110 opened again is to be settled.
+    ''' </summary>
+    <Fact>
+    Public Sub ControlloSemplificato_RigaCortaDaSaldare()
+        Dim n As Long = Now.Ticks Mod 1000000000000L, cod As String
+        Using w = Sala.Principale()
+            Sala.Ferma()
+            Dim a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
+            cod = Compila(a, n)
+            Banco.Clic(a, "_bnSpostaOrdine")
+            Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
+            ScegliOrdine(Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl"), "ORDINI_SPEDITI", cod)
+            Banco.Dialoghi.Enqueue(Sub(f) f.BeginInvoke(Sub()
+                                                            Dim g = Campo(Of DataGridView)(f, "_dgv_lista")
+                                                            g.CurrentCell = g(5, g.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells(0).Value).Trim = "1AGB" & n).Index)
+                                                            g.BeginEdit(True)
+                                                            g.EditingControl.Text = "1"
+                                                            g.EndEdit()
+                                                            Campo(Of Button)(f, "_bn_esci").PerformClick()
+                                                        End Sub))
+            Premi(Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl"), "_bn_controllo_semplificato")
+            ' A110 closes with A122
+            a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
+            Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
+            Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
+            ScegliOrdine(r, "ORDINI_SPEDITI", cod)
+            Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-" & n
+            Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
+            Banco.Clic(a, "_bnSpostaOrdine")
+            a.Close()
+        End Using
+        Assert.Empty(Banco.Messaggi.Where(Function(m) Not m.EndsWith("?")))
+        Assert.Equal(2, CInt(Banco.Tabella("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
+    End Sub
 End Class
