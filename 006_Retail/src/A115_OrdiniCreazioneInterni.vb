@@ -2037,6 +2037,8 @@ Public Class A115_OrdiniCreazioneInterni
                 _frmMyProgressBar.EnabledOnTimeTick = False
                 SendOrdini()
 
+                ' The form vetoes a close while its cancel button is disabled.
+                _frmMyProgressBar.EnabledBnAnnulla = True
                 _frmMyProgressBar.Close()
                 _frmMyProgressBar.Dispose()
             End If

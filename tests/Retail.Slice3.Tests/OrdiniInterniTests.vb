@@ -32,8 +32,9 @@ Public Class OrdiniInterniTests
         Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, INTERNO, MAIL) VALUES (@p0, @p1, 1, 'sede@negozio.local')", "FI" & n, fornitore)
         Dim peer As New SmtpPeer(25)
         Try
-            Using f As New A115_OrdiniCreazioneInterni(Nothing, Nothing, 0, 0)
-                f.Show()
+            Using w = Sala.Principale()
+                Sala.Ferma()
+                Dim f = Sala.Apri(Of A115_OrdiniCreazioneInterni)(w, "_pbp_X04 _pbp_S06")
                 Scegli(f, "_cmbAzienda", "SEDE " & n)
                 Scegli(f, "_cmbDeposito", "MAGAZZINO")
                 Banco.Dialoghi.Enqueue(Sub(d)
@@ -45,6 +46,9 @@ Public Class OrdiniInterniTests
                 Banco.Clic(f, "_bnGenera")
                 Banco.Clic(f, "_bnRegistra")
                 Assert.Empty(Banco.Messaggi)
+                ' the window is usable again
+                Assert.True(f.Enabled AndAlso w.Enabled)
+                f.Close()
             End Using
             Dim righe = Banco.Tabella("SELECT o.STATO, v.CODARTICOLO, c.QUANTITA FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE " &
                                       "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = @p0 AND v.CODARTICOLO IN (@p1, @p2) ORDER BY v.CODARTICOLO",
