@@ -46,9 +46,17 @@ Public Class FatturazioneTests
             Dim aperti As String = DocumentiTests.RegistroAperture()
             Try
                 Dim g = Campo(Of DataGrid)(f, "_gridDdt")
-                Dim r = g.GetCellBounds(righe.Rows.IndexOf(righe.Select("NUMERO = 901")(0)), 0)
+                g.CurrentRowIndex = righe.Rows.IndexOf(righe.Select("NUMERO = 901")(0))
+                Dim r = g.GetCellBounds(g.CurrentRowIndex, 0)
                 Banco.Esegui(f, "_gridDdt_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + r.Height \ 2, 0))
                 Assert.Equal({ddtPdf}, DocumentiTests.FileAperti(aperti))
+                ' the clicked DDT left out of the invoice, and clicked again, taken back (the button's caption says which)
+                Banco.Clic(f, "_bnEscludiDdt")
+                Assert.True(CBool(DocumentiTests.Valore("SELECT ESCLUSO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1))))
+                Banco.Esegui(f, "_gridDdt_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + r.Height \ 2, 0))
+                Assert.Equal("Includi DOC", Campo(Of Button)(f, "_bnEscludiDdt").Text)
+                Banco.Clic(f, "_bnEscludiDdt")
+                Assert.False(CBool(DocumentiTests.Valore("SELECT ESCLUSO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1))))
             Finally
                 File.Delete(ddtPdf)
                 File.Delete(aperti)
@@ -70,13 +78,15 @@ Public Class FatturazioneTests
         Assert.Contains("| 24.40 | 22", testo)
     End Sub
 
-    ''' <summary>The detailed deferred invoice prints one line per DDT line, with its DDT named.</summary>
+    ''' <summary>The detailed deferred invoice (A131 from tile H03) prints one line per DDT line, with its DDT named, under the shop's VAT and tax code labels.</summary>
     <Fact>
     Public Sub FatturaDifferitaDettagliata_UnaRigaPerOgniDdt()
-        Banco.Prepara()
-        DocumentiTests.ChiudiAnteprime()
+        Dim w As A010_Principale = Sala.Principale()
         Dim ddt() As String = Nothing
-        Using f As A131_FatturazioneDifferita = Differita(ClienteConDueDdt(ddt))
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Sala.Tessera(w, "H03")
+        Using f As A131_FatturazioneDifferita = Campo(Of A131_FatturazioneDifferita)(w, "_formFatturaDifferita")
+            f.Cliente = New Values.Cliente With {.codice = cliente, .denominazione = "Albergo Sole"}
             Campo(Of RadioButton)(f, "_rbDettagliata").Checked = True
             Banco.Clic(f, "_bnQuery")
             Banco.Clic(f, "_bnRegistra")
@@ -89,6 +99,8 @@ Public Class FatturazioneTests
         Assert.Contains("| Acqua minerale | 10.0000 | PZ | 1.22 | 0.00 | 12.20 | 22 | DDT n. 901 del " & Today.ToString("dd/MM/yyyy"), testo)
         Assert.Contains("TotaleDocumento = 24.40", testo)
         Assert.Contains("TotaleNettoMerce = 24.40", testo)
+        Assert.Contains("AziendaR4 = P.IVA: 01234567890 C.F.: 01234567890", testo)
+        w.Dispose()
     End Sub
 
     <Fact>

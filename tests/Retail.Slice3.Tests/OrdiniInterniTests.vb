@@ -51,6 +51,9 @@ Public Class OrdiniInterniTests
                                       fornitore, "IA" & n, "IB" & n)
             Assert.Equal({"1 IA" & n & " 2", "1 IB" & n & " 7"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1) & " " & CDbl(r(2))))
             Assert.Contains("sede@negozio.local", peer.Messaggi.Single())
+            ' the mail's subject and letter
+            Assert.Contains("Subject: Ordine n. ", peer.Messaggi.Single())
+            Assert.Contains("Distinti saluti", peer.Messaggi.Single())
         Finally
             peer.Ferma()
         End Try

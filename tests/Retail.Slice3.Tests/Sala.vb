@@ -76,9 +76,10 @@ Friend Module Sala
         End While
     End Sub
 
-    ''' <summary>The beach section (button X02), then its tile with this code (P01...P11).</summary>
+    ''' <summary>The beach section (button X02), or the documents section (X04), then its tile with this code (P01...P11, H01...H08).</summary>
     Friend Sub Tessera(ByVal w As A010_Principale, ByVal codice As String)
-        If w._statoPannelloDinamico <> A010_Principale.StatiPanDin.SPIAGGIA Then Clic(w, Banco.Campo(Of Control)(w, "_pbp_X02"))
+        Dim sezione = If(codice.StartsWith("H"), A010_Principale.StatiPanDin.DOCUMENTI, A010_Principale.StatiPanDin.SPIAGGIA)
+        If w._statoPannelloDinamico <> sezione Then Clic(w, Banco.Campo(Of Control)(w, If(codice.StartsWith("H"), "_pbp_X04", "_pbp_X02")))
         For i = 1 To 14
             Dim t = Banco.Campo(Of PictureBoxPlus)(w, "_pbp_S" & i.ToString("00"))
             If t.CODE = codice AndAlso t.Visible Then

@@ -86,11 +86,11 @@ Public Class StampeOrdiniTests
         Next
         Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "DDT", "DI" & n & "_05032026.pdf")
         Try
-            ' the DDT as A111 prints it (after fulfilling the order, or picked in its DDT search)
-            Using f As New A111_OrdiniRicevuti(Nothing, Nothing, 0, 0)
-                f.Show()
-                Banco.Dialoghi.Enqueue(Sub(d) d.Close())
-                f.visualizzaDDT("DI" & n, "OR" & n, New Date(2026, 3, 5))
+            ' the DDT as A111 (tile H04) prints it (after fulfilling the order, or picked in its DDT search)
+            Using w As A010_Principale = Sala.Principale()
+                Sala.Tessera(w, "H04")
+                Sala.Dialogo = Sub(d) d.Close()
+                Campo(Of A111_OrdiniRicevuti)(w, "_formOrdiniRicevuti").visualizzaDDT("DI" & n, "OR" & n, New Date(2026, 3, 5))
             End Using
             Assert.True(File.Exists(pdf), String.Join(" | ", Banco.Messaggi))
             Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
@@ -98,7 +98,7 @@ Public Class StampeOrdiniTests
             Assert.Contains("DA" & n & " | EVASO A | CF | 5 | 2.5 | 12.5", testo)
             Assert.Contains("DB" & n & " | EVASO B | CF | 1 | 4 | 4", testo)
             Assert.Contains("totLordo = 16.50", testo)
-            Assert.Contains("docTrasportoHeader = ", testo)
+            Assert.Contains("docTrasportoHeader = Rif. ordine n. 52 del 02/03/2026", testo)
         Finally
             File.Delete(pdf)
         End Try

@@ -110,13 +110,17 @@ Public Class RicercaGeneralizzataTests
                 RegistriTests.Valore(istruzione, codice, nome, banca)
             Next
         End If
-        Dim letto As String = Nothing, messaggi As String() = Nothing
+        Dim letto As String = Nothing, messaggi As String() = Nothing, intestazioni As String = Nothing
         RegistriTests.DallaPiastrella(piastrelle, GetType(A034_Marche).Assembly.GetType("Retail." & schermata, True),
             Sub(f)
                 ' the bank typed before its agencies are searched; the choice that shows the search button
                 If prima = "_txtBanca" Then RegistriTests.Scrivi(f, prima, banca)
                 If prima.StartsWith("_rdb") OrElse prima.StartsWith("_chk") Then CallByName(Campo(f, prima), "Checked", CallType.Let, True)
-                _suRicerca = Sub(ricerca) AnagraficheDiBaseTests.CercaEScegli(ricerca, nome)
+                _suRicerca = Sub(ricerca)
+                                 AnagraficheDiBaseTests.CercaEScegli(ricerca, nome)
+                                 ' the list's column headers, as the search shows them
+                                 intestazioni = String.Join("|", CType(Campo(ricerca, "_gridData"), DataGrid).TableStyles(0).GridColumnStyles.Cast(Of DataGridColumnStyle)().Select(Function(s) s.HeaderText))
+                             End Sub
                 RegistriTests.Clic(f, bottone)
                 Dim c As Object = f
                 For Each parte In mostra.Split("."c)
@@ -127,6 +131,8 @@ Public Class RicercaGeneralizzataTests
             End Sub)
         Assert.Empty(messaggi)
         Assert.Equal(nome, letto)
+        Assert.Contains("|Denominazione", intestazioni)
+        Assert.DoesNotContain("Get desc", intestazioni)
     End Sub
 
     ''' <summary>
