@@ -694,7 +694,6 @@ Public Class Values
         ResendeAttestatoVendita
         RigheRientroSpedizione
         STAMPACHIUSURAFONDOCASSA
-        STAMPA_BUONI_PASTO
         STAMPA_FATTURATO
         STAMPA_FATTURATO_DETTAGLIATO
         STORICOCHIUSURE
@@ -737,6 +736,7 @@ Public Class Values
         DUTY_FREE_MOD_U88_DATA_FAX = U88DATAFAX
         Fattura_Buoni_Pasto = BUONIPASTO
         FatturazioneMensileFornitoriBuoniPasto = BUONIPASTO
+        STAMPA_BUONI_PASTO = BUONIPASTO
         Attestati_Vendita_Dettagliati = AttestatoVenditaDettagliato
         Attestati_Vendita_Semplificati = AttestatoVenditaSemplificato
         SaldoFidelity = STATISTICA_VENDITE_FIDELITY
