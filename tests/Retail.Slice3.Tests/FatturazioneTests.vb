@@ -164,7 +164,7 @@ Public Class FatturazioneTests
             Dim clienti = Campo(Of ComboBox)(f, "_cmbDenominazioneCliente")
             Dim scegli = Sub()
                              GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(clienti, {EventArgs.Empty})
-                             clienti.SelectedIndex = clienti.Items.Cast(Of String)().ToList().FindIndex(Function(c) c.StartsWith("Albergo Sole"))
+                             clienti.SelectedIndex = clienti.Items.Cast(Of String)().ToList().FindIndex(Function(c) c.StartsWith("Albergo Sole " & cliente.Substring(3)))
                          End Sub
             scegli()
             Campo(Of TextBox)(f, "_txtDayFatturazione").Text = "15"
@@ -183,6 +183,48 @@ Public Class FatturazioneTests
             Assert.Equal(2L, CLng(DocumentiTests.Valore("SELECT COUNT(*) FROM FATTURAZIONE_AUTOMATICA_STORICO WHERE CODCLIENTE = @p0", cliente)))
         End Using
         File.Delete(pdf)
+    End Sub
+
+    ''' <summary>
+    ''' A customer scheduled in A186 (tile H07) for today's day is invoiced on schedule by the main
+    ''' window's timer, as the shipped settings start it (its two minutes shortened, the daily hour
+    ''' now): invoice, PDF mailed, the day's check written back to the settings.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturazioneAutomatica_ProgrammataInA186_ParteDalTimer()
+        Dim w As A010_Principale = Sala.Principale()
+        Dim ddt() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Dim cartella As String = Path.Combine(Path.GetTempPath(), "fatt-timer-" & cliente) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(cartella)
+        Libreria_Impostazioni._VG_MAIL_MITTENTE_FATTURAZIONE_AUTOMATICA = "negozio@example.test"
+        Libreria_Impostazioni._VG_SMTP_FATTURAZIONE_AUTOMATICA = "127.0.0.1"
+        Libreria_Impostazioni._VG_ORA_FATTURAZIONE_AUTOMATICA = Now.Hour
+        Dim impostazioni = File.ReadAllBytes(Libreria_Impostazioni._VG_fileConfigurazione)
+        Try
+            Using smtp As New PeerSmtp()
+                Sala.Tessera(w, "H07")
+                Dim f = Campo(Of A186_FatturazioneAutomatica)(w, "_formFatturazioneAutomatica")
+                Dim clienti = Campo(Of ComboBox)(f, "_cmbDenominazioneCliente")
+                GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(clienti, {EventArgs.Empty})
+                clienti.SelectedIndex = clienti.Items.Cast(Of String)().ToList().FindIndex(Function(c) c.StartsWith("Albergo Sole " & cliente.Substring(3)))
+                Campo(Of TextBox)(f, "_txtDayFatturazione").Text = Today.Day.ToString()
+                Campo(Of CheckBox)(f, "_chkDayCompreso").Checked = True
+                Campo(Of TextBox)(f, "_txt_PDF").Text = cartella
+                Campo(Of TextBox)(f, "_txt_mail").Text = "albergo@example.test"
+                Banco.Clic(f, "_bn_inserisci")
+                f.Close()
+                Campo(Of Timer)(w, "_timerFatturazione").Interval = 100
+                Sala.Attendi(Function() smtp.Ricevuti.Any(Function(m) m.Contains("RCPT TO:<albergo@example.test>")))
+                Assert.NotEqual("", Convert.ToString(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1))))
+                Assert.Single(Directory.GetFiles(cartella))
+                Assert.Equal(Today.ToString("yyyy-MM-dd"), GestioneXml.GetValoreXML(Libreria_Impostazioni._VG_fileConfigurazione, "//FatturazioneAutomatica/@dataUltimoControllo"))
+            End Using
+        Finally
+            File.WriteAllBytes(Libreria_Impostazioni._VG_fileConfigurazione, impostazioni)
+            w.Dispose()
+            Directory.Delete(cartella, True)
+        End Try
     End Sub
 
     ''' <summary>A customer's partial sales certificates of the period become one issued certificate (detailed and simplified print).</summary>
