@@ -46,9 +46,17 @@ Public Class FatturazioneTests
             Dim aperti As String = DocumentiTests.RegistroAperture()
             Try
                 Dim g = Campo(Of DataGrid)(f, "_gridDdt")
-                Dim r = g.GetCellBounds(righe.Rows.IndexOf(righe.Select("NUMERO = 901")(0)), 0)
+                g.CurrentRowIndex = righe.Rows.IndexOf(righe.Select("NUMERO = 901")(0))
+                Dim r = g.GetCellBounds(g.CurrentRowIndex, 0)
                 Banco.Esegui(f, "_gridDdt_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + r.Height \ 2, 0))
                 Assert.Equal({ddtPdf}, DocumentiTests.FileAperti(aperti))
+                ' the clicked DDT left out of the invoice, and clicked again, taken back (the button's caption says which)
+                Banco.Clic(f, "_bnEscludiDdt")
+                Assert.True(CBool(DocumentiTests.Valore("SELECT ESCLUSO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1))))
+                Banco.Esegui(f, "_gridDdt_MouseDown", g, New MouseEventArgs(MouseButtons.Left, 1, r.X + 2, r.Y + r.Height \ 2, 0))
+                Assert.Equal("Includi DOC", Campo(Of Button)(f, "_bnEscludiDdt").Text)
+                Banco.Clic(f, "_bnEscludiDdt")
+                Assert.False(CBool(DocumentiTests.Valore("SELECT ESCLUSO FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1))))
             Finally
                 File.Delete(ddtPdf)
                 File.Delete(aperti)
@@ -70,13 +78,15 @@ Public Class FatturazioneTests
         Assert.Contains("| 24.40 | 22", testo)
     End Sub
 
-    ''' <summary>The detailed deferred invoice prints one line per DDT line, with its DDT named.</summary>
+    ''' <summary>The detailed deferred invoice (A131 from tile H03) prints one line per DDT line, with its DDT named, under the shop's VAT and tax code labels.</summary>
     <Fact>
     Public Sub FatturaDifferitaDettagliata_UnaRigaPerOgniDdt()
-        Banco.Prepara()
-        DocumentiTests.ChiudiAnteprime()
+        Dim w As A010_Principale = Sala.Principale()
         Dim ddt() As String = Nothing
-        Using f As A131_FatturazioneDifferita = Differita(ClienteConDueDdt(ddt))
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Sala.Tessera(w, "H03")
+        Using f As A131_FatturazioneDifferita = Campo(Of A131_FatturazioneDifferita)(w, "_formFatturaDifferita")
+            f.Cliente = New Values.Cliente With {.codice = cliente, .denominazione = "Albergo Sole"}
             Campo(Of RadioButton)(f, "_rbDettagliata").Checked = True
             Banco.Clic(f, "_bnQuery")
             Banco.Clic(f, "_bnRegistra")
@@ -89,6 +99,8 @@ Public Class FatturazioneTests
         Assert.Contains("| Acqua minerale | 10.0000 | PZ | 1.22 | 0.00 | 12.20 | 22 | DDT n. 901 del " & Today.ToString("dd/MM/yyyy"), testo)
         Assert.Contains("TotaleDocumento = 24.40", testo)
         Assert.Contains("TotaleNettoMerce = 24.40", testo)
+        Assert.Contains("AziendaR4 = P.IVA: 01234567890 C.F.: 01234567890", testo)
+        w.Dispose()
     End Sub
 
     <Fact>
@@ -152,7 +164,7 @@ Public Class FatturazioneTests
             Dim clienti = Campo(Of ComboBox)(f, "_cmbDenominazioneCliente")
             Dim scegli = Sub()
                              GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(clienti, {EventArgs.Empty})
-                             clienti.SelectedIndex = clienti.Items.Cast(Of String)().ToList().FindIndex(Function(c) c.StartsWith("Albergo Sole"))
+                             clienti.SelectedIndex = clienti.Items.Cast(Of String)().ToList().FindIndex(Function(c) c.StartsWith("Albergo Sole " & cliente.Substring(3)))
                          End Sub
             scegli()
             Campo(Of TextBox)(f, "_txtDayFatturazione").Text = "15"
@@ -171,6 +183,48 @@ Public Class FatturazioneTests
             Assert.Equal(2L, CLng(DocumentiTests.Valore("SELECT COUNT(*) FROM FATTURAZIONE_AUTOMATICA_STORICO WHERE CODCLIENTE = @p0", cliente)))
         End Using
         File.Delete(pdf)
+    End Sub
+
+    ''' <summary>
+    ''' A customer scheduled in A186 (tile H07) for today's day is invoiced on schedule by the main
+    ''' window's timer, as the shipped settings start it (its two minutes shortened, the daily hour
+    ''' now): invoice, PDF mailed, the day's check written back to the settings.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturazioneAutomatica_ProgrammataInA186_ParteDalTimer()
+        Dim w As A010_Principale = Sala.Principale()
+        Dim ddt() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Dim cartella As String = Path.Combine(Path.GetTempPath(), "fatt-timer-" & cliente) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(cartella)
+        Libreria_Impostazioni._VG_MAIL_MITTENTE_FATTURAZIONE_AUTOMATICA = "negozio@example.test"
+        Libreria_Impostazioni._VG_SMTP_FATTURAZIONE_AUTOMATICA = "127.0.0.1"
+        Libreria_Impostazioni._VG_ORA_FATTURAZIONE_AUTOMATICA = Now.Hour
+        Dim impostazioni = File.ReadAllBytes(Libreria_Impostazioni._VG_fileConfigurazione)
+        Try
+            Using smtp As New PeerSmtp()
+                Sala.Tessera(w, "H07")
+                Dim f = Campo(Of A186_FatturazioneAutomatica)(w, "_formFatturazioneAutomatica")
+                Dim clienti = Campo(Of ComboBox)(f, "_cmbDenominazioneCliente")
+                GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(clienti, {EventArgs.Empty})
+                clienti.SelectedIndex = clienti.Items.Cast(Of String)().ToList().FindIndex(Function(c) c.StartsWith("Albergo Sole " & cliente.Substring(3)))
+                Campo(Of TextBox)(f, "_txtDayFatturazione").Text = Today.Day.ToString()
+                Campo(Of CheckBox)(f, "_chkDayCompreso").Checked = True
+                Campo(Of TextBox)(f, "_txt_PDF").Text = cartella
+                Campo(Of TextBox)(f, "_txt_mail").Text = "albergo@example.test"
+                Banco.Clic(f, "_bn_inserisci")
+                f.Close()
+                Campo(Of Timer)(w, "_timerFatturazione").Interval = 100
+                Sala.Attendi(Function() smtp.Ricevuti.Any(Function(m) m.Contains("RCPT TO:<albergo@example.test>")))
+                Assert.NotEqual("", Convert.ToString(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1))))
+                Assert.Single(Directory.GetFiles(cartella))
+                Assert.Equal(Today.ToString("yyyy-MM-dd"), GestioneXml.GetValoreXML(Libreria_Impostazioni._VG_fileConfigurazione, "//FatturazioneAutomatica/@dataUltimoControllo"))
+            End Using
+        Finally
+            File.WriteAllBytes(Libreria_Impostazioni._VG_fileConfigurazione, impostazioni)
+            w.Dispose()
+            Directory.Delete(cartella, True)
+        End Try
     End Sub
 
     ''' <summary>A customer's partial sales certificates of the period become one issued certificate (detailed and simplified print).</summary>
