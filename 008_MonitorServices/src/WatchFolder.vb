@@ -78,6 +78,10 @@ Partial Public Class WatchFolder
     Private _sqlConnection As SqlConnection
     Private _sqlTransaction As SqlTransaction
 
+    ' Catalogo.DAT, Update.DAT and Vendite.DAT are in the Windows code page (1252), Encoding.Default
+    ' on Windows; under Mono Encoding.Default follows the locale (UTF-8 with a byte-order mark, or ASCII).
+    Private Shared ReadOnly _codifica As System.Text.Encoding = If(Type.GetType("Mono.Runtime") IsNot Nothing, System.Text.Encoding.GetEncoding(1252), System.Text.Encoding.Default)
+
 #End Region
 
 #Region "Method"
@@ -308,9 +312,9 @@ Partial Public Class WatchFolder
             ' controllo se la cartella da monitorare è esistente
             ' avvio il ristoro di monitoring.
             If File.Exists(pathFile) Then
-                ' Encoding.Default is the system ANSI code page. On a single-byte code page the
-                ' columns counted in characters match the byte positions in the file.
-                Me._catalog = New StreamReader(pathFile, System.Text.Encoding.Default)
+                ' On the single-byte code page the columns counted in characters match the byte
+                ' positions in the file.
+                Me._catalog = New StreamReader(pathFile, _codifica)
 
                 ' Leggo dal file un riga.
                 If Me._catalog IsNot Nothing Then
@@ -560,7 +564,7 @@ Partial Public Class WatchFolder
             ' controllo se la cartella da monitorare è esistente
             ' avvio il ristoro di monitoring.
             If File.Exists(pathFile) Then
-                Me._catalog = New StreamReader(pathFile, System.Text.Encoding.Default)
+                Me._catalog = New StreamReader(pathFile, _codifica)
 
                 ' Leggo dal file un riga.
                 If Me._catalog IsNot Nothing Then
@@ -826,7 +830,7 @@ Partial Public Class WatchFolder
             If File.Exists(pathFile) Then
                 ' The file is opened in append mode and only when it already exists, so earlier
                 ' lines are kept and a missing file is never created.
-                fStream = New StreamWriter(pathFile, True, System.Text.Encoding.Default)
+                fStream = New StreamWriter(pathFile, True, _codifica)
                 If fStream IsNot Nothing Then
 
                     OpenConnection()
