@@ -38,6 +38,8 @@ namespace ralreTorService.Tests
             }
         }
 
+        // The partner's files are in the Windows code page (1252). The service runs under a UTF-8
+        // locale, where Mono's Encoding.Default is UTF-8 with a byte-order mark.
         [Fact]
         public void StartsUnderMonoServiceAndItsWatchFolderImports()
         {
@@ -50,50 +52,8 @@ namespace ralreTorService.Tests
             string riga = codice.PadRight(12) + ("8" + codice).PadRight(13) + "00001" + "RIVISTA DEL SERVIZIO".PadRight(20) +
                           "".PadRight(20) + "N.1".PadRight(8) + "20261215" + "SET" + "04" + "3".PadLeft(7) + "00" + "".PadRight(13) + "0000004";
             File.WriteAllText(Path.Combine(run, "inforete", "Update.DAT"), riga + "\n");
-
-            var psi = new ProcessStartInfo("mono-service",
-                "--no-daemon -d:" + run + " -l:" + Path.Combine(run, "service.lock") + " -m:ralreTorTest " +
-                Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ralreTorService.exe"))
-            { UseShellExecute = false };
-            psi.EnvironmentVariables["MONO_EVENTLOG_TYPE"] = "local:" + Path.Combine(run, "eventlog");
-            var service = Process.Start(psi);
-            try
-            {
-                // OnStart writes its entry to the event log once mono-service has started the service
-                var limite = DateTime.Now.AddSeconds(30);
-                Func<bool> avviato = () => Directory.Exists(Path.Combine(run, "eventlog")) &&
-                    Directory.GetFiles(Path.Combine(run, "eventlog"), "*.log", SearchOption.AllDirectories)
-                             .Any(f => File.ReadAllText(f).Contains("RALRETOR avviato"));
-                while (!avviato() && DateTime.Now < limite) Thread.Sleep(200);
-                Assert.True(avviato(), "the service did not start");
-
-                // first tick of WatchFolder's 2-minute timer: Update.DAT imported and emptied
-                limite = DateTime.Now.AddSeconds(150);
-                while (new FileInfo(Path.Combine(run, "inforete", "Update.DAT")).Length > 0 && DateTime.Now < limite) Thread.Sleep(1000);
-                Assert.Equal(0L, new FileInfo(Path.Combine(run, "inforete", "Update.DAT")).Length);
-                Assert.NotNull(Valore("SELECT CODARTICOLO FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = @p0", codice));
-                Assert.False(service.HasExited);
-            }
-            finally
-            {
-                if (!service.HasExited) service.Kill();
-            }
-        }
-
-        // The partner's files are in the Windows code page (1252). The service runs under a UTF-8
-        // locale, where Mono's Encoding.Default is UTF-8 with a byte-order mark.
-        [Fact]
-        public void ExchangeFilesAreInTheWindowsCodePage()
-        {
-            string run = Path.Combine(Path.GetTempPath(), "ralretor-" + Guid.NewGuid().ToString("N"));
-            Directory.CreateDirectory(Path.Combine(run, "inforete"));
-            foreach (var f in new[] { "RalreTor.xml", "WatchFile.xml" }) File.Copy(Path.Combine(Src(), f), Path.Combine(run, f));
-            foreach (var f in new[] { "Catalogo.DAT", "Update.DAT", "Vendite.DAT" })
-                symlink("inforete/" + f, Path.Combine(run, "inforete\\\\" + f));
-            string codice = new Random().Next(100000, 999999).ToString() + "888888", venduto = "V" + codice.Substring(1);
-            string riga = codice.PadRight(12) + ("8" + codice).PadRight(13) + "00001" + "CITTÀ E PERCHÉ".PadRight(20) +
-                          "".PadRight(20) + "N.1".PadRight(8) + "20261215" + "SET" + "04" + "3".PadLeft(7) + "00" + "".PadRight(13) + "0000004";
-            File.WriteAllText(Path.Combine(run, "inforete", "Catalogo.DAT"), riga + "\r\n", Encoding.GetEncoding(1252));
+            string accentato = new Random().Next(100000, 999999).ToString() + "888888", venduto = "V" + accentato.Substring(1);
+            File.WriteAllText(Path.Combine(run, "inforete", "Catalogo.DAT"), riga.Replace(codice, accentato).Replace("RIVISTA DEL SERVIZIO", "CITTÀ E PERCHÉ".PadRight(20)) + "\r\n", Encoding.GetEncoding(1252));
             File.WriteAllText(Path.Combine(run, "inforete", "Vendite.DAT"), "");
             // one receipt of a newsstand article, not yet exported
             Valore("INSERT INTO ANAARTICOLI_RALRETOR (CODINFORETE, CODARTICOLO) VALUES (@p0, @p0)", venduto);
@@ -108,16 +68,28 @@ namespace ralreTorService.Tests
             var service = Process.Start(psi);
             try
             {
-                // first tick of WatchFolder's 2-minute timer: Catalogo.DAT imported, the sale appended to Vendite.DAT
+                // OnStart writes its entry to the event log once mono-service has started the service
+                var limite = DateTime.Now.AddSeconds(30);
+                Func<bool> avviato = () => Directory.Exists(Path.Combine(run, "eventlog")) &&
+                    Directory.GetFiles(Path.Combine(run, "eventlog"), "*.log", SearchOption.AllDirectories)
+                             .Any(f => File.ReadAllText(f).Contains("RALRETOR avviato"));
+                while (!avviato() && DateTime.Now < limite) Thread.Sleep(200);
+                Assert.True(avviato(), "the service did not start");
+
+                // first tick of WatchFolder's 2-minute timer: Update.DAT and Catalogo.DAT imported and
+                // emptied, the sale appended to Vendite.DAT
                 string vendite = Path.Combine(run, "inforete", "Vendite.DAT");
-                var limite = DateTime.Now.AddSeconds(180);
-                while (new FileInfo(vendite).Length == 0 && DateTime.Now < limite) Thread.Sleep(1000);
+                limite = DateTime.Now.AddSeconds(150);
+                while ((new FileInfo(Path.Combine(run, "inforete", "Update.DAT")).Length > 0 || new FileInfo(vendite).Length == 0) && DateTime.Now < limite) Thread.Sleep(1000);
                 Thread.Sleep(1000);
+                Assert.Equal(0L, new FileInfo(Path.Combine(run, "inforete", "Update.DAT")).Length);
+                Assert.NotNull(Valore("SELECT CODARTICOLO FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = @p0", codice));
                 byte[] dati = File.ReadAllBytes(vendite);
                 Assert.Matches(@"^\d{12}", Encoding.ASCII.GetString(dati, 0, Math.Min(12, dati.Length)));
                 Assert.Contains(venduto.PadRight(12) + venduto.PadRight(20), Encoding.ASCII.GetString(dati));
                 Assert.Equal("CITTÀ E PERCHÉ", ((string)Valore("SELECT DENOMINAZIONE FROM ARTICOLI WHERE CODICE = " +
-                    "(SELECT CODARTICOLO FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = @p0)", codice)).Trim());
+                    "(SELECT CODARTICOLO FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = @p0)", accentato)).Trim());
+                Assert.False(service.HasExited);
             }
             finally
             {
