@@ -126,9 +126,10 @@ Friend Module Banco
     ''' <summary>Empties the order tables and lays out one supplier with two articles and two customers.</summary>
     Friend Sub Anagrafiche(Optional ByVal interno As Boolean = False, Optional ByVal mail As String = "fornitore@fornitori.local")
         For Each t In {"VOCIRICEVUTE", "VOCIINORDINE_CLIENTI", "VOCIINORDINE", "ORDINI", "CONTATOREORDINI", "CONTATOREVOCIINORDINE",
-                       "ARTICOLI", "CONFEZIONI", "FORNITORI", "TIPOLOGIEPAGAMENTI", "CLIENTI"}
+                       "ARTICOLI", "CONFEZIONI", "FORNITORI", "CLIENTI"}
             Sql("DELETE FROM " & t)
         Next
+        Sql("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @p0", "PAG1")
         Sql("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "PAG1", "Rimessa diretta")
         Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO, CODPAGAMENTO) VALUES (@p0, @p1, @p2, @p3, @p4)",
             "FOR1", "Grossista Uno", mail, interno, "PAG1")

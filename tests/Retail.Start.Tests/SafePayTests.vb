@@ -107,9 +107,7 @@ Public Class SafePayTests
         Esegui("DELETE FROM ARTICOLI WHERE CODICE = @c", "@c", "SAFE00000000001")
         Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, PREZZOVENDITA) VALUES (@c, @d, @b, 3.5)",
                "@c", "SAFE00000000001", "@d", "PANE", "@b", "8009876543210")
-        ' the cash payment the till hands to the recycler (its code ends in A012)
-        Esegui("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @c", "@c", "0CASSA012")
-        Esegui("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@c, @d)", "@c", "0CASSA012", "@d", "CONTANTI SAFEPAY")
+        ' the till's default payment, CONTANTE of the database, is the cash it hands to the recycler (its code ends in A012)
         Dim stampante As String = Path.Combine(_cartella, "stampante") & "/"
         Directory.CreateDirectory(stampante)
         Esegui("INSERT INTO REGISTRATORI_POSTAZIONE (CODPOSTAZIONE, NOMEPORTA, DESCRIZIONE, FLUSSO, PERCORSO, REGDEFAULT) VALUES (@p, 'COM1', 'OLIVETTI PRT 100F', 'HARDWARE', @s, 1)",
@@ -130,7 +128,6 @@ Public Class SafePayTests
             Assert.Equal({"SafePay" & vbCrLf & "Erogati (0): 13.00 EUR"}, Banco.Messaggi)
         Finally
             Esegui("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p AND PERCORSO = @s", "@p", AppParameters.Postazione, "@s", stampante)
-            Esegui("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE = @c", "@c", "0CASSA012")
         End Try
         Assert.Equal("50:2,200:4;2000:1", Stato("cassa"))
         Assert.Equal("", Stato("inserito"))

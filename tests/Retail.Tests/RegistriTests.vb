@@ -299,7 +299,7 @@ Public Class RegistriTests
     <Fact>
     Public Sub BancheEAgenzie_InserisceModificaElimina()
         Dim ag1 = Unico("AGENZIA"), ag2 = Unico("AGENZIA"), b1 = Unico("BANCA"), b2 = Unico("BANCA")
-        Dim comune = Appoggi().comune
+        Dim comune = NuovoComune()
         DallaPiastrella(Of A060_Banche)("_pbp_X01 _pbp_S10 _pbp_S01", Sub(f)
             Dim ca As String() = Nothing
             Using agenzie = EdicolaTests.AllaFinestra(Of A065_Agenzie)(Sub(g)
@@ -341,55 +341,47 @@ Public Class RegistriTests
     End Sub
 
     ''' <summary>
-    ''' A bank with its agency, a payment type and a town, as the searches and combo boxes of the
-    ''' persons' forms offer them (A040, A041, A043 need all four).
+    ''' A town, as the persons' forms offer it (A040, A041, A043 need one; their payment CONTANTE and
+    ''' BANCA GENERICA with its AGENZIA GENERICA are the database's own).
     ''' </summary>
-    Private Shared Function Appoggi() As (banca As Values.Banca, agenzia As Values.Agenzia, pagamento As String, comune As String)
+    Private Shared Function NuovoComune() As String
         Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
-        Valore("INSERT INTO BANCHE (CODICE, DENOMINAZIONE, ABI) VALUES (@p0, @p1, '01005')", "BA" & n, "BANCA " & n)
-        Valore("INSERT INTO AGENZIEBANCARIE (CODICE, DENOMINAZIONE, CAB) VALUES (@p0, @p1, '03200')", "AG" & n, "AGENZIA " & n)
-        Valore("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "TP" & n, "PAGAMENTO " & n)
         Valore("INSERT INTO COMUNE (CODICE, DESCRIZIONE) VALUES (@p0, @p1)", n.Substring(0, 5), "COMUNE " & n)
-        Return (New Values.Banca With {.codice = "BA" & n, .denominazione = "BANCA " & n, .abi = "01005"},
-                New Values.Agenzia With {.codice = "AG" & n, .denominazione = "AGENZIA " & n, .cab = "03200", .frazione = ""},
-                "PAGAMENTO " & n, "COMUNE " & n)
+        Return "COMUNE " & n
     End Function
 
     ''' <summary>
-    ''' Suppliers (C01): two suppliers added with bank, agency, payment and town, the first changed,
+    ''' Suppliers (C01): two suppliers added with a town (payment, bank and agency as the screen
+    ''' starts them, from the database's own records), the first changed,
     ''' the second deleted (after the confirmation); a supplier with no street is refused with its
     ''' message.
     ''' </summary>
     <Fact>
     Public Sub Fornitori_InserisceModificaElimina_CampoObbligatorio()
-        Dim ap = Appoggi()
+        Dim comune = NuovoComune()
         Dim a = Unico("FORNITORE"), b = Unico("FORNITORE")
         Dim sql = "SELECT f.CODICE, f.DENOMINAZIONE, f.VIA, f.COMUNE, f.PIVA, f.CFISC AS CODICEFISCALE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, " &
                   "@p1 AS BANCA, g.DENOMINAZIONE AS AGENZIA FROM FORNITORI f JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = f.CODPAGAMENTO " &
                   "JOIN AGENZIEBANCARIE g ON g.CODICE = f.CODAGENZIA WHERE f.CODICE = @p0"
         DallaPiastrella(Of A040_Fornitori)("_pbp_X01 _pbp_S03 _pbp_S01", Sub(f)
             For Each nome In {a, b}
-                f.Banca = ap.banca : f.Agenzia = ap.agenzia
-                Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", ap.comune, "_txtIva", "01234567890",
+                Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", comune, "_txtIva", "01234567890",
                        "_txtCodFiscale", "01234567890")
-                Scegli(f, "_cmbPagamenti", ap.pagamento)
                 Clic(f, "_bnInserisce")
             Next
             Dim c = Codici("FORNITORI", a, b)
-            f.Fornitore = Record(Of Values.Fornitore)(sql, c(0), ap.banca.denominazione)
+            f.Fornitore = Record(Of Values.Fornitore)(sql, c(0), "BANCA GENERICA")
             Scrivi(f, "_txtVia", "VIA PO 9") : Clic(f, "_bnInserisce")
-            f.Fornitore = Record(Of Values.Fornitore)(sql, c(1), ap.banca.denominazione)
+            f.Fornitore = Record(Of Values.Fornitore)(sql, c(1), "BANCA GENERICA")
             Clic(f, "_bnElimina")
-            Assert.Equal("VIA PO 9 " & ap.comune & " AG" & ap.agenzia.codice.Substring(2) & " 0",
+            Assert.Equal("VIA PO 9 " & comune & " AGE0000000000001 0",
                          CStr(Valore("SELECT CONCAT(VIA, ' ', COMUNE, ' ', CODAGENZIA, ' ', ELIMINATO) FROM FORNITORI WHERE CODICE = @p0", c(0))))
             Assert.True(CBool(Valore("SELECT ELIMINATO FROM FORNITORI WHERE CODICE = @p0", c(1))))
             Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
 
             _messaggi.Clear()
             Dim d = Unico("FORNITORE")
-            f.Banca = ap.banca : f.Agenzia = ap.agenzia
-            Scrivi(f, "_txtDenominazione", d, "_txtVia", "", "_cmbComune", ap.comune, "_txtIva", "1", "_txtCodFiscale", "1")
-            Scegli(f, "_cmbPagamenti", ap.pagamento)
+            Scrivi(f, "_txtDenominazione", d, "_txtVia", "", "_cmbComune", comune, "_txtIva", "1", "_txtCodFiscale", "1")
             Clic(f, "_bnInserisce")
             Assert.Equal({_DG("00320506")}, _messaggi)
             Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM FORNITORI WHERE DENOMINAZIONE = @p0", d)))
@@ -431,16 +423,14 @@ Public Class RegistriTests
     ''' </summary>
     <Fact>
     Public Sub EmittentiBuoniPasto_ConITagli_InserisceModificaElimina()
-        Dim ap = Appoggi()
+        Dim comune = NuovoComune()
         Dim a = Unico("EMITTENTE"), b = Unico("EMITTENTE")
         Dim sql = "SELECT e.CODICE, e.DENOMINAZIONE, e.VIA, e.COMUNE AS NOMECOMUNE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, @p1 AS BANCA, " &
                   "g.DENOMINAZIONE AS AGENZIA, '0' AS SCONTO, '0' AS MAGGIORAZIONE, '0' AS ALIQSCONTO, '0' AS ALIQMAGGIORAZIONE " &
                   "FROM EMITTENTIBUONIPASTO e JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = e.CODPAGAMENTO JOIN AGENZIEBANCARIE g ON g.CODICE = e.CODAGENZIA WHERE e.CODICE = @p0"
         DallaPiastrella(Of A043_EmittentiBuoniPasto)("_pbp_X01 _pbp_S03 _pbp_S05", Sub(f)
             For Each nome In {a, b}
-                f.Banca = ap.banca : f.Agenzia = ap.agenzia
-                Scrivi(f, "_txtDenominazione", nome, "_cmbComune", ap.comune)
-                Scegli(f, "_cmbPagamenti", ap.pagamento)
+                Scrivi(f, "_txtDenominazione", nome, "_cmbComune", comune)
                 If nome = a Then
                     Scrivi(f, "_txtNuovoTaglio", "5") : Clic(f, "_bnAggiungiTaglio")
                     Scrivi(f, "_txtNuovoTaglio", "7") : Clic(f, "_bnAggiungiTaglio")
@@ -450,11 +440,11 @@ Public Class RegistriTests
             Dim c = Codici("EMITTENTIBUONIPASTO", a, b)
             Dim tagli = Function() CStr(Valore("SELECT GROUP_CONCAT(TAGLIO ORDER BY POSIZIONE) FROM EMITTENTI_TAGLIBUONIPASTO WHERE CODEMITTENTE = @p0 AND ELIMINATO = 0", c(0)))
             Assert.Equal("5,7", tagli())
-            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(0), ap.banca.denominazione)
+            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(0), "BANCA GENERICA")
             Assert.Equal(2, CType(Campo(f, "_lstTagli"), ListBox).Items.Count)
             Scrivi(f, "_txtVia", "VIA PO 3", "_txtImportoTaglio", CType(Campo(f, "_lstTagli"), ListBox).Items(0).ToString()) : Clic(f, "_bnRimuoviTaglio")
             Clic(f, "_bnInserisce")
-            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(1), ap.banca.denominazione)
+            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(1), "BANCA GENERICA")
             Clic(f, "_bnElimina")
             Assert.Equal("VIA PO 3", CStr(Valore("SELECT VIA FROM EMITTENTIBUONIPASTO WHERE CODICE = @p0", c(0))))
             Assert.Equal("7", tagli())
@@ -470,15 +460,14 @@ Public Class RegistriTests
     ''' </summary>
     <Fact>
     Public Sub Clienti_ConFidelityCategorieEscluseEMovimenti()
-        Dim ap = Appoggi()
+        Dim comune = NuovoComune()
         Dim tipo = Unico("TIPOCLIENTE"), categoria = Unico("CATEGORIA"), a = Unico("CLIENTE"), b = Unico("CLIENTE")
         Valore("INSERT INTO TIPOLOGIECLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", tipo.Substring(12), tipo)
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", categoria.Substring(10), categoria)
         For Each nome In {a, b}
             DallaPiastrella(Of A041_Clienti)("_pbp_X01 _pbp_S03 _pbp_S02", Sub(f)
-                f.Banca = ap.banca : f.Agenzia = ap.agenzia
-                Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", ap.comune, "_txtIva", "01234567890")
-                Scegli(f, "_cmbPagamenti", ap.pagamento) : Scegli(f, "_cmbTipologiaCliente", tipo)
+                Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", comune, "_txtIva", "01234567890")
+                Scegli(f, "_cmbTipologiaCliente", tipo)
                 If nome = a Then
                     Scegli(f, "_cmbTipologiaFidelity", "PREPAGATO") : Scegli(f, "_cmbUnitaMisuraFidelity", "EURO")
                     Clic(f, "_bnInserisciFidelity")
@@ -494,7 +483,7 @@ Public Class RegistriTests
                   "g.DENOMINAZIONE AS AGENZIA, @p2 AS TIPOLOGIACLIENTE, x.INRIORDINO AS INORDINE, x.NONINAUTOMATICO, '0' AS SCONTO, '0' AS MAGGIORAZIONE, '0' AS ALIQSCONTO, '0' AS ALIQMAGGIORAZIONE " &
                   "FROM CLIENTI x JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = x.CODPAGAMENTO JOIN AGENZIEBANCARIE g ON g.CODICE = x.CODAGENZIA WHERE x.CODICE = @p0"
         DallaPiastrella(Of A041_Clienti)("_pbp_X01 _pbp_S03 _pbp_S02", Sub(f)
-            f.Cliente = Record(Of Values.Cliente)(sql, c(0), ap.banca.denominazione, tipo)
+            f.Cliente = Record(Of Values.Cliente)(sql, c(0), "BANCA GENERICA", tipo)
             Dim carte = CType(Campo(f, "_lstFidelity"), ListView)
             Assert.True(1 = carte.Items.Count, String.Join(" | ", _messaggi))
             ' the customer's card printed: the report's row holds its barcode
@@ -507,7 +496,7 @@ Public Class RegistriTests
             Scrivi(f, "_txtRicaricaFidelity", "10") : Clic(CType(Campo(f, "_ctrlTastierinoFidelity"), Control), "_bnInvio")
             Scegli(f, "_cmb_categorie", categoria)
             Scrivi(f, "_txtVia", "VIA PO 7") : Clic(f, "_bnInserisce")
-            f.Cliente = Record(Of Values.Cliente)(sql, c(1), ap.banca.denominazione, tipo)
+            f.Cliente = Record(Of Values.Cliente)(sql, c(1), "BANCA GENERICA", tipo)
             Clic(f, "_bnElimina")
         End Sub)
         Assert.Equal("VIA PO 7 0", CStr(Valore("SELECT CONCAT(VIA, ' ', ELIMINATO) FROM CLIENTI WHERE CODICE = @p0", c(0))))

@@ -41,8 +41,6 @@ Public MustInherit Class Banco
         Esegui("DELETE FROM ARTICOLI WHERE CODICE LIKE 'TILLT%'")
         Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, PREZZOVENDITA, ALIQUOTAIVA) VALUES " &
                "('TILLT01', 'ACQUA', '8001234500001', 2.5, 22), ('TILLT02', 'GIORNALE', '8001234500002', 1.2, 0)")
-        Esegui("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE <= '0CONTANTI'") ' the till's default payment is the first by code
-        Esegui("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES ('0CONTANTI', 'CONTANTI')")
         Stampante = Path.Combine(Path.GetTempPath(), "banco-" & Guid.NewGuid().ToString("N")) & "/"
         Directory.CreateDirectory(Stampante)
         Esegui("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)

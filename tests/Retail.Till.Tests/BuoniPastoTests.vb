@@ -136,7 +136,7 @@ Public Class BuoniPastoTests
                                  For Each nome In {"_cmbComune", "_cmbPagamenti"}
                                      Dim c = Campo(Of ComboBox)(f, nome)
                                      Chiama(c, "OnDropDown", EventArgs.Empty)
-                                     c.SelectedItem = c.Items.Cast(Of Object)().First(Function(x) {"BORGO TILL", "CONTANTI"}.Contains(x.ToString()))
+                                     c.SelectedItem = c.Items.Cast(Of Object)().First(Function(x) {"BORGO TILL", "CONTANTE"}.Contains(x.ToString()))
                                  Next
                                  Chiama(Campo(Of Control)(f, "_bnBanca"), "OnClick", EventArgs.Empty)
                                  Chiama(Campo(Of Control)(f, "_bnAgenzia"), "OnClick", EventArgs.Empty)
@@ -148,7 +148,7 @@ Public Class BuoniPastoTests
                   Tocca("_btnPULS_BuoniPasto")
               End Sub)
         Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
-        Assert.Equal("BORGO TILL 0CONTANTI TILLAGE", CStr(Esegui("SELECT CONCAT(COMUNE, ' ', CODPAGAMENTO, ' ', CODAGENZIA) FROM EMITTENTIBUONIPASTO WHERE DENOMINAZIONE = 'EMITTENTE TILL'")))
+        Assert.Equal("BORGO TILL 0CASSA012 TILLAGE", CStr(Esegui("SELECT CONCAT(COMUNE, ' ', CODPAGAMENTO, ' ', CODAGENZIA) FROM EMITTENTIBUONIPASTO WHERE DENOMINAZIONE = 'EMITTENTE TILL'")))
         Assert.Equal(8D, CDec(Esegui("SELECT t.TAGLIO FROM EMITTENTI_TAGLIBUONIPASTO t JOIN EMITTENTIBUONIPASTO e ON e.CODICE = t.CODEMITTENTE WHERE e.DENOMINAZIONE = 'EMITTENTE TILL'")))
     End Sub
 End Class

@@ -55,8 +55,6 @@ Public Class CassaTests
         Esegui("DELETE FROM ARTICOLI WHERE CODICE = @c", "@c", "TILL000000000001")
         Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, PREZZOVENDITA) VALUES (@c, @d, @b, 2.5)",
                "@c", "TILL000000000001", "@d", "ACQUA NATURALE", "@b", "8001234567890")
-        Esegui("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE <= @c", "@c", "0CONTANTI")
-        Esegui("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@c, @d)", "@c", "0CONTANTI", "@d", "CONTANTI")
         Dim prima = CLng(Esegui("SELECT COUNT(*) FROM SCONTRINI"))
         ' the station's fiscal printer, as A080 stores it: one that takes its receipts in a folder
         Dim stampante As String = Path.Combine(Path.GetTempPath(), "cassa-" & Guid.NewGuid().ToString("N")) & "/"
@@ -87,7 +85,7 @@ Public Class CassaTests
         Dim codice = CStr(Esegui("SELECT CODICE FROM SCONTRINI ORDER BY DATA DESC, CODICE DESC LIMIT 1"))
         Assert.Equal(prima + 1, CLng(Esegui("SELECT COUNT(*) FROM SCONTRINI")))
         Assert.Equal(5D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
-        Assert.Equal("0CONTANTI", CStr(Esegui("SELECT CODPAGAMENTO FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
+        Assert.Equal("0CASSA012", CStr(Esegui("SELECT CODPAGAMENTO FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
         Assert.Equal("TILL000000000001 2 5", CStr(Esegui("SELECT CONCAT(CODARTICOLO, ' ', CAST(QUANTITA AS SIGNED), ' ', CAST(IMPORTO AS DOUBLE)) FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", codice)))
         Dim ricevute = Directory.GetFiles(stampante, "Scontrino_*.txt")
         Assert.Single(ricevute)
