@@ -24,7 +24,7 @@ Partial Public Class A043_EmittentiBuoniPasto
                 If ctrControl.GetType().ToString.Equals("System.Windows.Forms.TabControl") Then
                     For Each page As Control In ctrControl.Controls
                         If page.GetType().ToString.Equals("System.Windows.Forms.TabPage") Then
-                            For Each box As Control In Me.Controls
+                            For Each box As Control In page.Controls
                                 If box.GetType().ToString.Equals("System.Windows.Forms.GroupBox") Then
                                     For Each textbox As Control In box.Controls
                                         ' Types are compared by exact full name, so controls
