@@ -2660,6 +2660,7 @@ CREATE PROCEDURE SP_INSERT_CLIENTI(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), I
 BEGIN
     SET p_code = CONCAT(TRIM(p_key), TRIM(p_keyaz), LPAD(p_progid, 10, '0'));
     SET p_codice = p_code;
+    SET p_nomecomune = IFNULL((SELECT MIN(CODICE) FROM COMUNE WHERE DESCRIZIONE = TRIM(p_nomecomune)), p_nomecomune);
     SET p_denominazione = IFNULL(p_denominazione, p_ragsoc), p_nomecomune = IFNULL(p_nomecomune, p_desccomune),
         p_numerocellulare = IFNULL(p_numerocellulare, p_cellulare);
     INSERT INTO CLIENTI (CODICE, KEYAZ, PROGID, DENOMINAZIONE, COGNOME, NOME, VIA, COMUNE, TELEFONO, CODPAGAMENTO, FAX,
@@ -2705,7 +2706,7 @@ BEGIN
         UPDATE IxnedorDb.CLIENTI SET RAGSOC = TRIM(p_ragsoc) WHERE CODICE = TRIM(p_code);
     ELSE
     UPDATE CLIENTI SET DENOMINAZIONE = TRIM(p_denominazione), COGNOME = IFNULL(TRIM(p_cognome), ''), NOME = IFNULL(p_nome, ''),
-           VIA = IFNULL(p_via, ''), COMUNE = IFNULL(p_nomecomune, ''), TELEFONO = IFNULL(p_telefono, ''),
+           VIA = IFNULL(p_via, ''), COMUNE = IFNULL((SELECT MIN(CODICE) FROM COMUNE WHERE DESCRIZIONE = TRIM(p_nomecomune)), IFNULL(p_nomecomune, '')), TELEFONO = IFNULL(p_telefono, ''),
            CODPAGAMENTO = IFNULL((SELECT MIN(CODICE) FROM TIPOLOGIEPAGAMENTI WHERE DENOMINAZIONE = p_tipologiapagamento
                                   AND ELIMINATO = 0), ''),
            FAX = IFNULL(p_fax, ''), NUMEROCELLULARE = IFNULL(p_numerocellulare, ''), MAIL = IFNULL(p_mail, ''),
