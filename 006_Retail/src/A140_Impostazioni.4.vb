@@ -121,7 +121,7 @@ Partial Public Class A140_Impostazioni
 
             ' The ID column is hidden but stays in the grid, because the click handler reads each
             ' row's ID from it.
-            _dgv_ordini_fast.Columns("ID").Visible = False
+            _dgv_ordini_fast.Columns("id").Visible = False
 
 
         Catch ex As Exception
