@@ -6127,19 +6127,19 @@ BEGIN
     WHERE a.ELIMINATO = 0 ORDER BY ba.CODBANCA, a.DENOMINAZIONE;
 END
 GO
--- Articles (and packs) matching the codes given; an empty code matches all. The sector is reached
--- through the article's group (GRUPPI.CODSETTORE); department and VAT-rate codes have no column
--- on the article here, so they do not narrow the list.
+-- Articles (and packs) matching the codes given; an empty code matches all. Group and sector are
+-- reached through the article's category (CATEGORIE.CODGRUPPO, GRUPPI.CODSETTORE), as A030 stores
+-- it; department and VAT-rate codes have no column on the article here, so they do not narrow the list.
 CREATE PROCEDURE SP_REPORT_ANAGRAFICA_ARTICOLI(IN p_codSettore VARCHAR(16), IN p_codGruppo VARCHAR(16), IN p_codCategoria VARCHAR(16),
     IN p_codProdotto VARCHAR(16), IN p_codFornitore VARCHAR(16), IN p_codReparto VARCHAR(16), IN p_codAliquotaIva VARCHAR(16), IN p_codMarca VARCHAR(16))
 BEGIN
     SELECT a.CODARTFORNITORE AS CODARTFOR, a.DENOMINAZIONE, IFNULL(m.DENOMINAZIONE, '') AS MARCA, a.MODEACQUISTO AS UDMACQUISTO, a.PESO,
            a.PREZZO AS PRZACQ, a.PREZZOVENDITA AS PRZVEN, a.CODEBARCODE AS BARCODE, CAST(a.ALIQUOTAIVA AS UNSIGNED) AS IVA,
-           IFNULL(c.DENOMINAZIONE, '') AS CATEGORIA, IFNULL(g.DENOMINAZIONE, '') AS GRUPPO, '' AS SETTORE
+           IFNULL(c.DENOMINAZIONE, '') AS CATEGORIA, IFNULL(g.DENOMINAZIONE, '') AS GRUPPO, IFNULL(s.DENOMINAZIONE, '') AS SETTORE
     FROM ARTICOLI a LEFT JOIN MARCHE m ON m.CODICE = a.CODMARCA LEFT JOIN CATEGORIE c ON c.CODICE = a.CODCATEGORIA
-    LEFT JOIN GRUPPI g ON g.CODICE = a.CODGRUPPO
+    LEFT JOIN GRUPPI g ON g.CODICE = c.CODGRUPPO LEFT JOIN SETTORI s ON s.CODICE = g.CODSETTORE
     WHERE a.ELIMINATO = 0
-      AND (RTRIM(IFNULL(p_codGruppo, '')) = '' OR a.CODGRUPPO = RTRIM(p_codGruppo))
+      AND (RTRIM(IFNULL(p_codGruppo, '')) = '' OR c.CODGRUPPO = RTRIM(p_codGruppo))
       AND (RTRIM(IFNULL(p_codCategoria, '')) = '' OR a.CODCATEGORIA = RTRIM(p_codCategoria))
       AND (RTRIM(IFNULL(p_codProdotto, '')) = '' OR a.CODICE = RTRIM(p_codProdotto))
       AND (RTRIM(IFNULL(p_codFornitore, '')) = '' OR a.CODFORNITORE = RTRIM(p_codFornitore))
@@ -6153,10 +6153,11 @@ CREATE PROCEDURE SP_REPORT_ANAGRAFICA_CONFEZIONI(IN p_codSettore VARCHAR(16), IN
 BEGIN
     SELECT f.CODARTFORNITORE AS CODCONFOR, f.DENOMINAZIONE, IFNULL(m.DENOMINAZIONE, '') AS MARCA, f.MODEACQUISTO AS UDMACQUISTO,
            f.PREZZO AS PRZACQ, f.PREZZOVENDITA AS PRZVEN, f.CODICEABARRE AS BARCODE, CAST(f.ALIQUOTAIVA AS UNSIGNED) AS IVA,
-           IFNULL(c.DENOMINAZIONE, '') AS CATEGORIA, IFNULL(g.DENOMINAZIONE, '') AS GRUPPO, '' AS SETTORE
+           IFNULL(c.DENOMINAZIONE, '') AS CATEGORIA, IFNULL(g.DENOMINAZIONE, '') AS GRUPPO, IFNULL(s.DENOMINAZIONE, '') AS SETTORE
     FROM CONFEZIONI f LEFT JOIN ARTICOLI a ON a.CODICE = f.CODARTICOLO
-    LEFT JOIN MARCHE m ON m.CODICE = a.CODMARCA LEFT JOIN CATEGORIE c ON c.CODICE = a.CODCATEGORIA LEFT JOIN GRUPPI g ON g.CODICE = a.CODGRUPPO
-    WHERE (RTRIM(IFNULL(p_codGruppo, '')) = '' OR a.CODGRUPPO = RTRIM(p_codGruppo))
+    LEFT JOIN MARCHE m ON m.CODICE = a.CODMARCA LEFT JOIN CATEGORIE c ON c.CODICE = a.CODCATEGORIA LEFT JOIN GRUPPI g ON g.CODICE = c.CODGRUPPO
+    LEFT JOIN SETTORI s ON s.CODICE = g.CODSETTORE
+    WHERE (RTRIM(IFNULL(p_codGruppo, '')) = '' OR c.CODGRUPPO = RTRIM(p_codGruppo))
       AND (RTRIM(IFNULL(p_codCategoria, '')) = '' OR a.CODCATEGORIA = RTRIM(p_codCategoria))
       AND (RTRIM(IFNULL(p_codProdotto, '')) = '' OR f.CODARTICOLO = RTRIM(p_codProdotto))
       AND (RTRIM(IFNULL(p_codFornitore, '')) = '' OR f.CODFORNITORE = RTRIM(p_codFornitore))

@@ -638,7 +638,8 @@ Public Class RegistriTests
 
     ''' <summary>
     ''' Registry printouts (I01): the sector picked through the search (Z010) narrows the articles and
-    ''' the packs printouts to the articles of that sector's groups; another sector's article is left out.
+    ''' the packs printouts to the articles of that sector's groups, each with its category, group and
+    ''' sector (the article's category as A030 stores it); another sector's article is left out.
     ''' </summary>
     <Fact>
     Public Sub StampeAnagrafiche_ArticoliEConfezioniDelSettoreScelto()
@@ -646,7 +647,8 @@ Public Class RegistriTests
         For Each x In {"A", "B"}
             Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", "S" & x & n)
             Valore("INSERT INTO GRUPPI (CODICE, DENOMINAZIONE, CODSETTORE) VALUES (@p0, @p0, @p1)", "G" & x & n, "S" & x & n)
-            Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODGRUPPO) VALUES (@p0, @p0, @p1)", "A" & x & n, "G" & x & n)
+            Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE, CODGRUPPO) VALUES (@p0, @p0, @p1)", "K" & x & n, "G" & x & n)
+            Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA) VALUES (@p0, @p0, @p1)", "A" & x & n, "K" & x & n)
             Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE) VALUES (@p0, @p1, @p0)", "C" & x & n, "A" & x & n)
         Next
         ' the search, once open: the sector's name typed and searched, its row clicked
@@ -675,6 +677,7 @@ Public Class RegistriTests
                 Using viewer = CType(Campo(f, "frmViewer"), Form)
                     Dim righe = Stampa(viewer)
                     Assert.Contains(voce.Split("="c)(1) & "A" & n, righe)
+                    Assert.Contains("KA" & n & " | GA" & n & " | SA" & n, righe)
                     Assert.DoesNotContain(voce.Split("="c)(1) & "B" & n, righe)
                 End Using
             Next
