@@ -453,6 +453,54 @@ Public Class RegistriTests
         Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
     End Sub
 
+    ''' <summary>Meal-voucher issuers (C05): the screen as it opens (nothing typed) saves no issuer, with the name's message.</summary>
+    <Fact>
+    Public Sub EmittentiBuoniPasto_VuotoRifiutato()
+        Dim prima = CInt(Valore("SELECT COUNT(*) FROM EMITTENTIBUONIPASTO"))
+        DallaPiastrella(Of A043_EmittentiBuoniPasto)("_pbp_X01 _pbp_S03 _pbp_S05", Sub(f) Clic(f, "_bnInserisce"))
+        Assert.Equal({_DG("00250501")}, _messaggi)
+        Assert.Equal(prima, CInt(Valore("SELECT COUNT(*) FROM EMITTENTIBUONIPASTO")))
+    End Sub
+
+    ''' <summary>
+    ''' Customers (C02): a customer made on the screen, its town chosen by name, is found again
+    ''' through the screen's search (Z010) and loaded with its town.
+    ''' </summary>
+    <Fact>
+    Public Sub Clienti_NuovoRitrovatoConLaRicerca()
+        Dim comune = NuovoComune(), nome = Unico("CLIENTE")
+        DallaPiastrella(Of A041_Clienti)("_pbp_X01 _pbp_S03 _pbp_S02", Sub(f)
+            Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", comune, "_txtIva", "01234567890")
+            Clic(f, "_bnInserisce")
+        End Sub)
+        DallaPiastrella(Of A041_Clienti)("_pbp_X01 _pbp_S03 _pbp_S02", Sub(f)
+            Using EdicolaTests.AllaFinestra(Of Z010_RicercaGeneralizzata)(Sub(z) AnagraficheDiBaseTests.CercaEScegli(z, nome))
+                Clic(f, "_bnRicerca")
+            End Using
+            Assert.Equal(nome & " " & comune, CType(Campo(f, "_txtDenominazione"), TextBox).Text & " " & CType(Campo(f, "_cmbComune"), ComboBox).Text)
+        End Sub)
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Settings (G07): every value of the shipped settings file is loaded, with no error, and the
+    ''' save writes them back unchanged (every element and attribute of the file).
+    ''' </summary>
+    <Fact>
+    Public Sub Impostazioni_CaricaESalvaInvariate()
+        Dim config = Path.Combine(Environment.CurrentDirectory, "..", "..", "Configs", "Impostazioni.xml")
+        Dim valori = Function() XDocument.Load(config).Descendants().Select(Function(e) e.Name.LocalName & String.Concat(e.Attributes().Select(Function(a) " " & a.ToString())) &
+                                                                                If(e.HasElements, "", " " & e.Value.Trim())).ToArray()
+        Dim prima = File.ReadAllBytes(config), letti = valori()
+        Try
+            DallaPiastrella(Of A140_Impostazioni)("_pbp_X03 _pbp_S07", Sub(f) Clic(f, "_bnAggiorna"))
+            Assert.Equal({"Per Rendere effettive le Modifiche,  Chiudere e Riaprire il Programma."}, _messaggi)
+            Assert.Equal(letti, valori())
+        Finally
+            File.WriteAllBytes(config, prima)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Customers (C02) with their fidelity cards: a customer saved with a new card (its barcode
     ''' offered by the form) and a second without; the first, loaded again, gets an excluded category,
