@@ -139,8 +139,6 @@ Public Class RistoranteTests
         Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO) VALUES (5001, @p0, 'ART5001', 'ACQUA', 1, 2)", AppParameters.Postazione)
         Tavolo("T1", 3)
         Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T02"))
-        Banco.Sql("DELETE FROM TIPOLOGIEPAGAMENTI WHERE CODICE <= '0CONTANTI'")
-        Banco.Sql("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES ('0CONTANTI', 'CONTANTI')")
         Dim codice As TextBox = Banco.Campo(Of TextBox)(Banco.Campo(Of Control)(_w, "A012_Scontrino1"), "_txtCodArticolo")
         codice.Text = "TOT"
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(codice, {New KeyPressEventArgs(ChrW(Keys.Enter))})
