@@ -73,10 +73,10 @@ Public Class PlanciaTests
             Dim t As DataTable = NuovaTabella()
             Riga(t, "XONXOFF", 41, "3i", "1Panino", 3.5D, totale:=3.5D, contanti:=5D)
             Assert.Equal(0, Plancia._NonFiscale(t, False, 0))
-            Dim inviati As String = DatiRicevuti(41, "CONTANTE                    5.00")
+            Dim inviati As String = DatiRicevuti(41, "CONTANTE                    5,00")
             Assert.StartsWith("Kc", inviati)
             Assert.Contains("Panino", inviati)
-            Assert.Contains("CONTANTE                    5.00", inviati)
+            Assert.Contains("CONTANTE                    5,00", inviati)
         Finally
             Ferma(periferica)
         End Try

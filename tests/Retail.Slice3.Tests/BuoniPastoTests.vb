@@ -39,7 +39,7 @@ Public Class BuoniPastoTests
             End Using
             Banco.Clic(f, "_bnRegistra")
             Dim stampa = Campo(Of MIVODORDataSet)(Campo(Of ReportViewer)(f, "_frmViewer"), "_dsMivoDor").SP_READ_FOR_FATTURAZIONE_BUONIPASTO
-            Assert.Equal({"5.29x3=15.87", "7x2=14"}, stampa.Rows.Cast(Of DataRow)().Select(Function(r) r("TAGLIO").ToString() & "x" & r("QTATAGLIO").ToString() & "=" & r("TOTRIGO").ToString()))
+            Assert.Equal({"5,29x3=15,87", "7x2=14"}, stampa.Rows.Cast(Of DataRow)().Select(Function(r) r("TAGLIO").ToString() & "x" & r("QTATAGLIO").ToString() & "=" & r("TOTRIGO").ToString()))
         End Using
         Dim fattura As String = CStr(DocumentiTests.Valore("SELECT CODICE FROM DOCUMENTI_EMESSI WHERE TIPO = 'FATTURA' AND CODCLIENTE = @p0", emittente))
         Assert.False(String.IsNullOrEmpty(fattura), String.Join(" | ", Banco.Messaggi))

@@ -93,9 +93,9 @@ Public Class DocumentiTests
         Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
         File.Delete(pdf)
         Assert.Contains("SP_GET_DDT_EMESSI \(2 rows\)", testo)
-        Assert.Contains("Brioche | 3 | PZ | 1.2 | 0 | 3.6 | 10", testo)
+        Assert.Contains("Brioche | 3 | PZ | 1,2 | 0 | 3,6 | 10", testo)
         Assert.Contains("DestinatarioR1 = Bar Centrale", testo)
-        Assert.Contains("TotaleImponibile = 12.29", testo)
+        Assert.Contains("TotaleImponibile = 12,29", testo)
 
         ' the next DDT of the same bill takes the next number
         Using g As A130_Documentistica = Documentistica(cliente, conto)
@@ -112,18 +112,18 @@ Public Class DocumentiTests
     Public Sub AltriDocumenti_RegistranoEStampanoIlConto()
         Banco.Prepara()
         ChiudiAnteprime()
-        Dim riga As String = "Caffe in grani | 2 | PZ | 5.5 | 0 | 11 | 22"
+        Dim riga As String = "Caffe in grani | 2 | PZ | 5,5 | 0 | 11 | 22"
         Dim moduli = GetType(GUARDIAN).GetField("_Moduli", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
         Dim prima = CLng(moduli.GetValue(Nothing))
         moduli.SetValue(Nothing, prima Or 1L)
         Try
             For Each doc In {New String() {"_rbFattura", "FATTURA", "FATTURE_EMESSE", "Report: FATTURE_EMESSE)", "SP_GET_FATTURA_EMESSA \(2 rows\)", riga},
                              New String() {"_rbFattImmediata", "FATTURA", "FATTURE_EMESSE", "TipoDocumento = FATTURA IMMEDIATA", "SP_GET_FATTURA_EMESSA \(2 rows\)", riga},
-                             New String() {"_rbFattA42", "FATTURA", "FATTURE_EMESSE", "Report: FATTURE_EMESSE_A4_doppie", "TotaleDocumento = 14.60", riga},
+                             New String() {"_rbFattA42", "FATTURA", "FATTURE_EMESSE", "Report: FATTURE_EMESSE_A4_doppie", "TotaleDocumento = 14,60", riga},
                              New String() {"_rbRicevuta", "RICEVUTA", "RICEVUTE_FISCALI", "Report: RICEVUTE_FISCALI)", "SP_GET_RICEVUTA_FISCALE \(2 rows\)", riga},
                              New String() {"_rbRica42", "RICEVUTA", "RICEVUTE_FISCALI", "Report: RICEVUTE_FISCALI_A4_doppie", "SP_GET_RICEVUTA_FISCALE \(2 rows\)", riga},
-                             New String() {"_rbPatentino", "U88", "U88_PATENTINO", "totaleImportoLordo = 14.60", "SP_GET_U88_PATENTINO \(1 rows\)", "Caffe in grani | 0 | 11 | Brioche | 0 | 3.6"},
-                             New String() {"_rbCarteValori", "CARTEVALORI", "CARTE_VALORI_EMESSE", "acquirente = Bar Centrale", "SP_GET_CARTA_VALORI_EMESSA \(2 rows\)", "3 | Brioche | 1.2 | 3.6"}}
+                             New String() {"_rbPatentino", "U88", "U88_PATENTINO", "totaleImportoLordo = 14,60", "SP_GET_U88_PATENTINO \(1 rows\)", "Caffe in grani | 0 | 11 | Brioche | 0 | 3.6"},
+                             New String() {"_rbCarteValori", "CARTEVALORI", "CARTE_VALORI_EMESSE", "acquirente = Bar Centrale", "SP_GET_CARTA_VALORI_EMESSA \(2 rows\)", "3 | Brioche | 1,2 | 3,6"}}
                 Dim cliente As String = Nothing
                 Dim conto As Long = ContoConDueRighe(cliente)
                 Dim f As A130_Documentistica = Documentistica(cliente, conto)

@@ -87,8 +87,8 @@ Public Class FatturazioneTests
         File.Delete(pdf)
         Assert.Contains("RPT_FATTURADETTAGLIATA \(2 rows\)", testo)
         Assert.Contains("| Acqua minerale | 10.0000 | PZ | 1.22 | 0.00 | 12.20 | 22 | DDT n. 901 del " & Today.ToString("dd/MM/yyyy"), testo)
-        Assert.Contains("TotaleDocumento = 24.40", testo)
-        Assert.Contains("TotaleNettoMerce = 24.40", testo)
+        Assert.Contains("TotaleDocumento = 24,40", testo)
+        Assert.Contains("TotaleNettoMerce = 24,40", testo)
     End Sub
 
     <Fact>
@@ -179,7 +179,7 @@ Public Class FatturazioneTests
         Banco.Prepara()
         DocumentiTests.ChiudiAnteprime()
         For Each stampa In {New String() {"_rbDettagliata", "ATTESTATI_VENDITA_DETTAGLIATI", "SP_READ_ATTESTATO_VENDITA_DETTAGLIATO \(2 rows\)", "SP_READ_ATTESTATO_VENDITA_GENERALE \(2 rows\)"},
-                            New String() {"_rbSemplificata", "ATTESTATI_VENDITA_SEMPLIFICATI", "SP_READ_ATTESTATO_VENDITA_SEMPLIFICATO \(1 rows\)", "Acqua minerale | PZ | 1.22 | 20 | 24.4"}}
+                            New String() {"_rbSemplificata", "ATTESTATI_VENDITA_SEMPLIFICATI", "SP_READ_ATTESTATO_VENDITA_SEMPLIFICATO \(1 rows\)", "Acqua minerale | PZ | 1,22 | 20 | 24,4"}}
             Dim parziali() As String = Nothing
             Dim cliente As String = ClienteConDueDdt(parziali, "ATTESTATO")
             Using f As A131_FatturazioneDifferita = Differita(cliente)

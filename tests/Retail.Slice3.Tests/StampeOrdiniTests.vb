@@ -95,9 +95,9 @@ Public Class StampeOrdiniTests
             Assert.True(File.Exists(pdf), String.Join(" | ", Banco.Messaggi))
             Dim testo As String = Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf))
             Assert.Contains("SP_GET_DDT \(2 rows\)", testo)
-            Assert.Contains("DA" & n & " | EVASO A | CF | 5 | 2.5 | 12.5", testo)
+            Assert.Contains("DA" & n & " | EVASO A | CF | 5 | 2,5 | 12,5", testo)
             Assert.Contains("DB" & n & " | EVASO B | CF | 1 | 4 | 4", testo)
-            Assert.Contains("totLordo = 16.50", testo)
+            Assert.Contains("totLordo = 16,50", testo)
             Assert.Contains("docTrasportoHeader = ", testo)
         Finally
             File.Delete(pdf)

@@ -137,7 +137,7 @@ Public Class StatisticheTests
                 Dim ds = Campo(Of MIVODORDataSet)(v, "_dsMivoDor")
                 If report = 43 Then
                     Assert.Equal(4.4D, CDec(ds.SP_STAT_FIDELITY_BY_CLIENTE_WITH_DATE.Rows(0)("TOTALEACQUISTI")))
-                    Assert.Equal("Gelato 2 4.4", String.Join(" ", ds.SP_STAT_VENDITE_WITH_FIDELITY.Rows.Cast(Of DataRow)().Select(Function(r) $"{r("DESCRIZIONE")} {r("QTAVENDUTA")} {r("PREZZO QUANTITA")}")))
+                    Assert.Equal("Gelato 2 4,4", String.Join(" ", ds.SP_STAT_VENDITE_WITH_FIDELITY.Rows.Cast(Of DataRow)().Select(Function(r) $"{r("DESCRIZIONE")} {r("QTAVENDUTA")} {r("PREZZO QUANTITA")}")))
                 Else
                     Assert.Equal({"RICARICA 0 25", "SCARICO 25 -5"}, ds.SP_STAT_MOVIMENTI_FIDELITY_BY_CLIENTE.Rows.Cast(Of DataRow)().Select(Function(r) $"{r("DESCRIZIONE")} {r("VALOREPRECEDENTE")} {r("VARIAZIONE")}"))
                 End If

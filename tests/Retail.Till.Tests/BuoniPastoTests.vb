@@ -63,7 +63,7 @@ Public Class BuoniPastoTests
         Dim codice = UltimoScontrino()
         Assert.Equal("TILLEMI 1 3", CStr(Esegui("SELECT CONCAT(CODEMITTENTE, ' ', QTA, ' ', TAGLIO) FROM SCONTRINI_BUONIPASTO WHERE CODSCONTRINO = @c", "@c", codice)))
         Assert.Equal(5D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
-        Assert.Contains("1030;6;1;BUONO PASTO;3.00", Ricevuta())
+        Assert.Contains("1030;6;1;BUONO PASTO;3,00", Ricevuta())
         Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO_BUONI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
     End Sub
 
@@ -86,9 +86,9 @@ Public Class BuoniPastoTests
         Dim codice = UltimoScontrino()
         Assert.Equal("7.5 TILLT01 0|TILLT03 0", CStr(Esegui("SELECT CONCAT(CAST(s.TOTALE AS DOUBLE), ' ', GROUP_CONCAT(CONCAT(r.CODARTICOLO, ' ', CAST(r.VARIAZIONE AS DOUBLE)) ORDER BY r.CODARTICOLO SEPARATOR '|')) FROM SCONTRINI s JOIN RIGHESCONTRINI r ON r.CODSCONTRINO = s.CODICE WHERE s.CODICE = @c GROUP BY s.TOTALE", "@c", codice)))
         Dim testo = Stampe()
-        Assert.Contains("1030;6;1;BUONO PASTO;10.00", testo)
+        Assert.Contains("1030;6;1;BUONO PASTO;10,00", testo)
         Assert.DoesNotContain("1030;1;1;", testo)
-        Assert.Matches("(?s)Residuo buono pasto.*2\.50 EURO", testo)
+        Assert.Matches("(?s)Residuo buono pasto.*2,50 EURO", testo)
     End Sub
 
     ''' <summary>A new issuer from B017: its name on the keyboard (V014), then B018 with town, payment,

@@ -91,7 +91,7 @@ Public Class CassaTests
         Assert.Equal("TILL000000000001 2 5", CStr(Esegui("SELECT CONCAT(CODARTICOLO, ' ', CAST(QUANTITA AS SIGNED), ' ', CAST(IMPORTO AS DOUBLE)) FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", codice)))
         Dim ricevute = Directory.GetFiles(stampante, "Scontrino_*.txt")
         Assert.Single(ricevute)
-        Assert.Contains("ACQUA NATURALE;2.50;2", File.ReadAllText(ricevute(0)))
+        Assert.Contains("ACQUA NATURALE;2,50;2", File.ReadAllText(ricevute(0)))
         Directory.Delete(stampante, True)
         Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
     End Sub

@@ -57,12 +57,12 @@ Public Class ChiusureTests
         Assert.Equal({"ReportViewer"}, Messaggi.ToArray())             ' the invoice's preview (A130)
         Assert.Equal(contatore + 1, CInt(Esegui("SELECT PROGID FROM CONTATORI_DOCUMENTI WHERE TIPO = 'CNR'")))
         Dim codice = UltimoScontrino()
-        Assert.Equal("3.7", CStr(Esegui("SELECT CAST(TOTALE AS DOUBLE) FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
+        Assert.Equal("3,7", CStr(Esegui("SELECT CAST(TOTALE AS DOUBLE) FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
         Dim fattura = CStr(Esegui("SELECT CODDOCUMENTO FROM SCONTRINI WHERE CODICE = @c", "@c", codice))
         Assert.Equal("FATTURA", CStr(Esegui("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @c", "@c", fattura)))
         IO.File.Delete(IO.Path.Combine("..", "..", "Reports", "Effettivi", "FATTURE_EMESSE", CStr(Esegui("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @c", "@c", fattura)) & "_" & Today.ToString("ddMMyyyy") & ".pdf"))
         Dim stampa = Ricevuta()                                          ' the invoice's rows on the station's fiscal printer
-        Assert.Contains("ACQUA;2.50;1.0000", stampa)
-        Assert.Contains("GIORNALE;1.20;1.0000", stampa)
+        Assert.Contains("ACQUA;2,50;1,0000", stampa)
+        Assert.Contains("GIORNALE;1,20;1,0000", stampa)
     End Sub
 End Class

@@ -36,7 +36,7 @@ Public Class FidelityTests
         Assert.Equal(45.5D, CDec(Esegui("SELECT VALORECORRENTE FROM FIDELITY WHERE CODICE = 'PAYT00001'")))
         ' the receipt, then the card's coupon (STAMPATAGLIANDO)
         Dim testo = Stampe()
-        Assert.Contains("ACQUA;2.50;2", testo)
+        Assert.Contains("ACQUA;2,50;2", testo)
         Assert.Contains("1030;5;1;", testo)                           ' charged to the card, not paid in cash
         Assert.DoesNotContain("1030;1;1;", testo)
         Assert.Contains("SALDO 45.50 EURO", testo)
@@ -75,7 +75,7 @@ Public Class FidelityTests
         Digita("PAYT00001")
         Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
         Dim righe = Campo(Of DataSet)(stampa, "_dati").Tables("RPT_CLEAR_FIDELITY")
-        Assert.Equal("TILLT01 1 2.25", String.Join("|", righe.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("CODICE PRODOTTO")) & " " & CDbl(r("QTAVENDUTA")) & " " & CDec(r("PREZZO QUANTITA")))))
+        Assert.Equal("TILLT01 1 2,25", String.Join("|", righe.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("CODICE PRODOTTO")) & " " & CDbl(r("QTAVENDUTA")) & " " & CDec(r("PREZZO QUANTITA")))))
         Assert.Equal(2.25D, CDec(Campo(Of List(Of KeyValuePair(Of String, Object)))(stampa, "_parametri").First(Function(p) p.Key = "TOTALEACQUISTI").Value))
         Assert.Equal("0 -47.75", CStr(Esegui("SELECT CONCAT(CAST(f.VALORECORRENTE AS DOUBLE), ' ', CAST(m.VARIAZIONE AS DOUBLE)) FROM FIDELITY f JOIN MOVIMENTI_FIDELITY m ON m.CODFIDELITY = f.CODICE WHERE f.CODICE = 'PAYT00001' ORDER BY m.ID DESC LIMIT 1")))
         Assert.False(GestioneDBSecondario.getAttachState(AppParameters.Postazione))   ' the till is back on the main store
@@ -96,6 +96,6 @@ Public Class FidelityTests
         Dim codice = UltimoScontrino()
         Assert.Equal(7.95D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
         Assert.Equal("TILLT01 -0.25|TILLT02 0|TILLT03 -0.5", CStr(Esegui("SELECT GROUP_CONCAT(CONCAT(CODARTICOLO, ' ', CAST(VARIAZIONE AS DOUBLE)) ORDER BY CODARTICOLO SEPARATOR '|') FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", codice)))
-        Assert.Matches("ACQUA;2\.50;1[.0]*\r?\n1025;2;1;;0\.25\r?\n1021;1;1;1;;;PANINO;5\.00;1[.0]*\r?\n1025;2;1;;0\.50\r?\n1021;1;1;1;;;GIORNALE;1\.20;1[.0]*\r?\n1030;", Stampe())
+        Assert.Matches("ACQUA;2,50;1[,0]*\r?\n1025;2;1;;0,25\r?\n1021;1;1;1;;;PANINO;5,00;1[,0]*\r?\n1025;2;1;;0,50\r?\n1021;1;1;1;;;GIORNALE;1,20;1[,0]*\r?\n1030;", Stampe())
     End Sub
 End Class

@@ -28,7 +28,7 @@ Public Class RigheTests
         Dim codice = UltimoScontrino()
         Assert.Equal(8.7D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
         Assert.Equal("TILLT01 3 7.5|TILLT02 1 1.2", CStr(Esegui("SELECT GROUP_CONCAT(CONCAT(CODARTICOLO, ' ', CAST(QUANTITA AS SIGNED), ' ', CAST(IMPORTO AS DOUBLE)) ORDER BY CODARTICOLO SEPARATOR '|') FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", codice)))
-        Assert.Contains("ACQUA;2.50;3", Ricevuta())
+        Assert.Contains("ACQUA;2,50;3", Ricevuta())
     End Sub
 
     <Fact>

@@ -45,10 +45,39 @@ Public Class TurnoRestoTests
         Digita(" TILLT01")
         Premi("_pbp_T13")
         Assert.Equal({_DG("88880601")}, Messaggi.ToArray())
-        Assert.Equal("7.00", Campo(Of TextBox)(Cassa, "_txtRestoConto").Text)
+        Assert.Equal("7,00", Campo(Of TextBox)(Cassa, "_txtRestoConto").Text)
         Tocca("_btnChiudiConto")
         Assert.Equal(5D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", UltimoScontrino())))
-        Assert.Contains("1030;1;1;;12.00", Ricevuta())
+        Assert.Contains("1030;1;1;;12,00", Ricevuta())
+    End Sub
+
+    ''' <summary>Amounts typed with the keypads' comma, in the Italian culture the till runs in: cash
+    ''' 5,50 given in B013 on a 2.50 bill, then a free-sale price 1,90 (T04) for the next article.</summary>
+    <Fact>
+    Public Sub Virgola_ContanteEPrezzoLiberoPresiComeDigitati()
+        Dialogo = Function(f)
+                      Dim tasti As String() = Nothing, tastiera As Control = f
+                      If TypeOf f Is B013_ImpostazioneResto Then
+                          tastiera = Campo(Of Control)(f, "_pulsantiera")
+                          tasti = {"_bnCinque", "_bnVirgola", "_bnCinque", "_bnInvio"}
+                      ElseIf f.GetType().Name = "TastierinoNumericoNEW" Then
+                          tasti = {"_btn1", "_btnPunto", "_btn9", "_btn0", "_btnInvio"}
+                      End If
+                      If tasti Is Nothing Then Return Nothing
+                      Return Sub()
+                                 For Each t In tasti
+                                     Chiama(Campo(Of Control)(tastiera, t), "OnClick", EventArgs.Empty)
+                                 Next
+                             End Sub
+                  End Function
+        Digita(" TILLT01")
+        Premi("_pbp_T13")
+        Assert.Equal("3,00", Campo(Of TextBox)(Cassa, "_txtRestoConto").Text)
+        Premi("_pbp_T04")
+        Digita(" TILLT01")
+        Tocca("_btnChiudiConto")
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Assert.Equal("1.9|2.5", CStr(Esegui("SELECT GROUP_CONCAT(CAST(IMPORTO AS DOUBLE) ORDER BY IMPORTO SEPARATOR '|') FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", UltimoScontrino())))
     End Sub
 
     ''' <summary>The station's PhotoEuro3 note reader on COM1 (a serial peer, as A080 stores it): a
@@ -79,9 +108,9 @@ Public Class TurnoRestoTests
             Digita(" TILLT01")
             Premi("_pbp_T13")
             Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
-            Assert.Equal("17.50", Campo(Of TextBox)(Cassa, "_txtRestoConto").Text)
+            Assert.Equal("17,50", Campo(Of TextBox)(Cassa, "_txtRestoConto").Text)
             Tocca("_btnChiudiConto")
-            Assert.Contains("1030;1;1;;20.00", Ricevuta())
+            Assert.Contains("1030;1;1;;20,00", Ricevuta())
             Assert.Equal(370, CInt(Esegui("SELECT LASTTOTAL FROM DISPOSITIVI_POSTAZIONE WHERE CODPOSTAZIONE = @p AND IDDISPOSITIVO = 0", "@p", AppParameters.Postazione)))
         Finally
             lettore.Kill()
