@@ -39,14 +39,14 @@ Public Class BuoniPastoTests
             ' the printed invoice: its rows, the issuer's header and the totals
             Dim viewer = Campo(Of ReportViewer)(f, "_frmViewer")
             Dim stampa = Campo(Of MIVODORDataSet)(viewer, "_dsMivoDor").SP_READ_FOR_FATTURAZIONE_BUONIPASTO
-            Assert.Equal({"5.29x3=15.87", "7x2=14"}, stampa.Rows.Cast(Of DataRow)().Select(Function(r) r("TAGLIO").ToString() & "x" & r("QTATAGLIO").ToString() & "=" & r("TOTRIGO").ToString()))
+            Assert.Equal({"5,29x3=15,87", "7x2=14"}, stampa.Rows.Cast(Of DataRow)().Select(Function(r) r("TAGLIO").ToString() & "x" & r("QTATAGLIO").ToString() & "=" & r("TOTRIGO").ToString()))
             Dim testo = String.Join(vbLf, CType(Banco.Esegui(Campo(Of Object)(viewer, "_report"), "RenderLines"), List(Of String)))
             Assert.Contains("DestinatarioR1 = Ticket Sud", testo)
             Assert.Contains("DestinatarioR3 = C.F.: TCKSUD80A01H501X", testo)
             Assert.Contains("DestinatarioR4 = P.IVA: 01234567890", testo)
-            Assert.Contains("Imponibile = 27.15", testo)
-            Assert.Contains("Iva10 = 2.72", testo)
-            Assert.Contains("Totale = 29.87", testo)
+            Assert.Contains("Imponibile = 27,15", testo)
+            Assert.Contains("Iva10 = 2,72", testo)
+            Assert.Contains("Totale = 29,87", testo)
         End Using
         w.Dispose()
         moduli.SetValue(Nothing, prima)
