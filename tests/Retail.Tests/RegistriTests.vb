@@ -842,4 +842,27 @@ Public Class RegistriTests
         Assert.Empty(_messaggi)
     End Sub
 
+    ''' <summary>
+    ''' The till in the main window, logged in: its close-bill button and the keypad's OK lie inside
+    ''' the part of the till the main window shows, as designed (the forms' font "Microsoft Sans Serif"
+    ''' drawn with a metric-compatible font, Resources/fonts.conf; a wider one scales every control
+    ''' past the till's right edge).
+    ''' </summary>
+    <Fact>
+    Public Sub Principale_CassaConChiudiContoEOkDentro()
+        Assert.True(Libreria_Impostazioni.ACCESSOUTENTE_LOGIN("ADMIN", "1234"))
+        Using w As New A010_Principale()
+            w.Show()
+            Application.DoEvents()
+            Dim cassa = CType(Campo(w, "A012_Scontrino1"), Control)
+            Dim vista = Drawing.Rectangle.Intersect(cassa.RectangleToScreen(cassa.ClientRectangle), w.RectangleToScreen(w.ClientRectangle))
+            For Each nome In {"_btnChiudiConto", "_btnPULS_OK"}
+                Dim b = CType(Campo(cassa, nome), Control)
+                Dim r = b.RectangleToScreen(b.ClientRectangle)
+                Assert.True(vista.Contains(r), nome & " " & r.ToString() & " outside " & vista.ToString())
+            Next
+        End Using
+        Assert.Empty(_messaggi)
+    End Sub
+
 End Class
