@@ -440,11 +440,9 @@ Public Class SpiaggiaPrincipaleTests
         For Each n In {7, 8}
             Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (@p0, 2, @p1)", n, 1900 + n)
         Next
-        ' the receipt printer: a system printer of the stand-in (a folder of its spool)
-        Dim stampante As String = "IXNEDOR" & _sigla
-        Dim spool As String = Path.Combine(If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool"), stampante)
-        Directory.CreateDirectory(spool)
-        Libreria_Impostazioni._VG_IXNEDOR_Printer = stampante
+        ' the receipt printer the shipped settings name: a system printer of the stand-in (a folder of its spool)
+        Dim spool As String = Path.Combine(If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool"), Libreria_Impostazioni._VG_IXNEDOR_Printer)
+        Dim prima = Directory.GetFiles(spool, "*.ps")
         Try
             Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
             Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
@@ -463,11 +461,12 @@ Public Class SpiaggiaPrincipaleTests
             Assert.Equal({"17"}, Sala.Righe("SELECT IMPORTO FROM IxnedorDb.INGRESSI").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0))))
             Dim r = Sala.Righe("SELECT IMPEGNO, IMPORTO FROM MOVIMENTI_SPIAGGIA WHERE IMPEGNO LIKE @p0 ORDER BY 1", "IMP" & _sigla & "%")
             Assert.Equal({"IMP" & _sigla & "7 30", "IMP" & _sigla & "8 30"}, r.Rows.Cast(Of DataRow).Select(Function(x) x(0) & " " & x(1)))
-            Assert.Equal(3, Directory.GetFiles(spool, "*.ps").Length)
+            Assert.Equal(3, Directory.GetFiles(spool, "*.ps").Except(prima).Count())
             Assert.Empty(Banco.Messaggi)
         Finally
-            Libreria_Impostazioni._VG_IXNEDOR_Printer = ""
-            Directory.Delete(spool, True)
+            For Each f In Directory.GetFiles(spool, "*.ps").Except(prima)
+                File.Delete(f)
+            Next
         End Try
     End Sub
     <Fact>

@@ -155,7 +155,7 @@ Partial Public Class AnagraficheDiBaseTests
     Public Sub Etichette_DellArticoloAllaStampanteDiSistema()
         Dim nome = Unico("ART"), barcode = "80" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
         Dim stampante = IO.Path.Combine(If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool"), "ETICHETTE")
-        IO.Directory.CreateDirectory(stampante)
+        Dim prima = IO.Directory.GetFiles(stampante, "*.ps")
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", nome, barcode)
         Dim mostrati As String = Nothing
         Try
@@ -171,9 +171,9 @@ Partial Public Class AnagraficheDiBaseTests
                 Assert.Empty(_messaggi)
             End Sub)
             Assert.Equal(nome & " " & barcode, mostrati)
-            Assert.Single(IO.Directory.GetFiles(stampante, "*.ps"))
+            Assert.Single(IO.Directory.GetFiles(stampante, "*.ps").Except(prima))
         Finally
-            IO.Directory.Delete(stampante, True)
+            Array.ForEach(IO.Directory.GetFiles(stampante, "*.ps").Except(prima).ToArray(), AddressOf IO.File.Delete)
         End Try
     End Sub
 

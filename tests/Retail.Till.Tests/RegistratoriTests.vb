@@ -212,14 +212,12 @@ Public Class RegistratoriTests
         Esegui("DELETE FROM MENU_COMPONENTI WHERE ID LIKE 'REGM%'")
         Esegui("DELETE FROM PORTATE WHERE ID LIKE 'REGM%'")
         Esegui("DELETE FROM PORTATE_CONFIGURAZIONI WHERE ID LIKE 'REGM%'")
-        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES ('REG0000000000003', 'MENU')")
         Esegui("INSERT INTO MENU (ID, KAZI, DENOMINAZIONE, PREZZOVENDITA, FROMDATE, TODATE, CREATEDON, LASTMODIFIED) VALUES ('REGM1', @a, 'MENU DEL GIORNO REG', 12, NOW(), NOW(), NOW(), NOW())", "@a", az)
         Esegui("INSERT INTO PORTATE (ID, KAZI, DENOMINAZIONE, ORDINE, CREATEDON, LASTMODIFIED) VALUES ('REGM1', @a, 'PRIMO', 1, NOW(), NOW()), ('REGM2', @a, 'SECONDO', 2, NOW(), NOW())", "@a", az)
         Esegui("INSERT INTO MENU_COMPONENTI (ID, KAZI, IDMENU, QTA, IDPORTATA, CREATEDON, LASTMODIFIED) VALUES ('REGM1', @a, 'REGM1', 1, 'REGM1', NOW(), NOW()), ('REGM2', @a, 'REGM1', 1, 'REGM2', NOW(), NOW())", "@a", az)
         ' always lasagne as first course; ravioli only on another weekday's configuration
         Esegui("INSERT INTO PORTATE_CONFIGURAZIONI (ID, KAZI, MODE, NELGIORNO, IDPORTATA, CODARTICOLO, CREATEDON, LASTMODIFIED) VALUES ('REGM1', @a, 0, 0, 'REGM1', 'REG0000000000001', NOW(), NOW()), ('REGM2', @a, 1, @g, 'REGM2', 'REG0000000000002', NOW(), NOW())",
                "@a", az, "@g", (CInt(Now.DayOfWeek) + 1) Mod 7)
-        _VG_MENU_CodiceArticolo = "REG0000000000003"
         Dim ricerca As Form = Nothing
         Using timer As New Timer With {.Interval = 50}, scade As New Timer With {.Interval = 30000}
             ' a search that hangs is let go after 30 seconds, and the test fails
@@ -244,7 +242,6 @@ Public Class RegistratoriTests
                 Assert.Equal("1LASAGNE 0|1MENU DEL GIORNO REG 12", CStr(Esegui("SELECT GROUP_CONCAT(DESCRIZIONE, ' ', CAST(PREZZOUNITARIO AS DOUBLE) ORDER BY DESCRIZIONE SEPARATOR '|') FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
                 Digita(principale, "TOT")
             Finally
-                _VG_MENU_CodiceArticolo = ""
                 Chiudi(principale)
             End Try
         End Using

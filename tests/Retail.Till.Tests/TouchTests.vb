@@ -319,9 +319,10 @@ Public Class TouchTests
     <Fact>
     Public Sub Menu_PortateOrdinateEMenuComposto_LaRicercaRestituisceIlMenu()
         Prepara()
-        For Each t In {"MENU_COMPONENTI", "MENU", "PORTATE"}
+        For Each t In {"MENU_COMPONENTI", "MENU", "PORTATE", "PORTATE_CONFIGURAZIONI"}
             Esegui("DELETE FROM " & t)
         Next
+        Articolo("TCH0000000000011", "TAGLIATELLE TCH", 9D)
         Using timer As New Timer With {.Interval = 50}, scade As New Timer With {.Interval = 30000}
             AddHandler scade.Tick, AddressOf Scaduto
             scade.Start()
@@ -359,10 +360,13 @@ Public Class TouchTests
                 Assert.Equal("ANTIPASTI 1 PRIMI PIATTI 2", CStr(Esegui("SELECT GROUP_CONCAT(DENOMINAZIONE, ' ', ORDINE ORDER BY ORDINE SEPARATOR ' ') FROM PORTATE")))
                 Dim menu = CStr(Esegui("SELECT ID FROM MENU WHERE DENOMINAZIONE = 'MENU PRANZO' AND PREZZOVENDITA = 12"))
                 Assert.Equal("PRIMI PIATTI 1", CStr(Esegui("SELECT CONCAT(p.DENOMINAZIONE, ' ', c.QTA) FROM MENU_COMPONENTI c JOIN PORTATE p ON p.ID = c.IDPORTATA WHERE c.IDMENU = @m", "@m", menu)))
-                ' the sale panel's menu search (X09) hands the chosen menu to the till
+                ' the sale panel's menu search (X09) hands the chosen menu to the till: the menu's line at its
+                ' price (the shipped menu article) and its course's article of every day
+                Esegui("INSERT INTO PORTATE_CONFIGURAZIONI (ID, KAZI, MODE, NELGIORNO, IDPORTATA, CODARTICOLO, CREATEDON, LASTMODIFIED) SELECT 'TCHC1', @a, 0, 0, ID, 'TCH0000000000011', NOW(), NOW() FROM PORTATE WHERE DENOMINAZIONE = 'PRIMI PIATTI'", "@a", AppParameters.Azienda.ToUpper)
                 _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "PRANZO")
                 Clic(principale, "_pbp_X09")
                 Assert.Equal(menu, Campo(Of String)(principale, "_IDMenuFromRicerca"))
+                Assert.Equal("1MENU PRANZO 12|2TAGLIATELLE TCH 0", CStr(Esegui("SELECT GROUP_CONCAT(DESCRIZIONE, ' ', CAST(PREZZOUNITARIO AS DOUBLE) ORDER BY DESCRIZIONE SEPARATOR '|') FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
                 ' the menu found by B026's own search is printed on the station's printer, then its price changed
                 Dim spool = If(Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), "/tmp/winspool")
                 Dim stampante = Directory.CreateDirectory(Path.Combine(spool, "Test-" & Guid.NewGuid().ToString("N").Substring(0, 8)))
@@ -380,7 +384,7 @@ Public Class TouchTests
                         Clic(f, "_btnChiudi")
                     End Sub
                 ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
-                Assert.Equal("MENU PRANZO|MENU PRANZO PRIMI PIATTI", anteprima)
+                Assert.Equal("MENU PRANZO|MENU PRANZO PRIMI PIATTI TAGLIATELLE TCH", anteprima)
                 Dim dopo = Directory.GetFiles(spool, "*.ps", SearchOption.AllDirectories).Length
                 stampante.Delete(True)
                 Assert.Equal(prima + 1, dopo)
@@ -452,7 +456,6 @@ Public Class TouchTests
                 Esegui("DELETE FROM MENU WHERE ID = 'TCHM1'")
                 Esegui("INSERT INTO MENU (ID, KAZI, DENOMINAZIONE, PREZZOVENDITA, FROMDATE, TODATE, CREATEDON, LASTMODIFIED) VALUES ('TCHM1', @a, 'MENU FISSO TCH', 15, NOW(), NOW(), NOW(), NOW())", "@a", az)
                 Esegui("INSERT INTO MENU_COMPONENTI (ID, KAZI, IDMENU, QTA, IDPORTATA, CREATEDON, LASTMODIFIED) VALUES ('TCHM1', @a, 'TCHM1', 1, 'TCHP1', NOW(), NOW()), ('TCHM2', @a, 'TCHM1', 2, 'TCHP2', NOW(), NOW())", "@a", az)
-                _VG_MENU_CodiceArticolo = "TCH0000000000009"
                 _guida("X010_RicercaGeneralizzata") = Sub(r) Cerca(r, "FISSO TCH")
                 Dim x11 = Campo(Of Control)(principale, "_pbp_X11")
                 GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(x11, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
@@ -460,7 +463,6 @@ Public Class TouchTests
                 Assert.Equal("1LASAGNE TCH 1 8|2RAVIOLI TCH 2 7", CStr(Esegui("SELECT GROUP_CONCAT(DESCRIZIONE, ' ', CAST(QUANTITA AS SIGNED), ' ', CAST(PREZZOUNITARIO AS DOUBLE) ORDER BY DESCRIZIONE SEPARATOR '|') FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", p)))
                 Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
             Finally
-                _VG_MENU_CodiceArticolo = ""
                 principale.Dispose()
                 File.WriteAllBytes(_VG_fileConfigurazione, impostazioni)
             End Try
