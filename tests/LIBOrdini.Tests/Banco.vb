@@ -126,9 +126,11 @@ Friend Module Banco
     ''' <summary>Empties the order tables and lays out one supplier with two articles and two customers.</summary>
     Friend Sub Anagrafiche(Optional ByVal interno As Boolean = False, Optional ByVal mail As String = "fornitore@fornitori.local")
         For Each t In {"VOCIRICEVUTE", "VOCIINORDINE_CLIENTI", "VOCIINORDINE", "ORDINI", "CONTATOREORDINI", "CONTATOREVOCIINORDINE",
-                       "ARTICOLI", "CONFEZIONI", "FORNITORI", "TIPOLOGIEPAGAMENTI", "CLIENTI"}
+                       "CONFEZIONI", "FORNITORI", "TIPOLOGIEPAGAMENTI", "CLIENTI"}
             Sql("DELETE FROM " & t)
         Next
+        ' the articles, but the menu article the database script ships (Impostazioni.xml MENU_CodiceArticolo)
+        Sql("DELETE FROM ARTICOLI WHERE CODICE <> 'MENU000000000001'")
         Sql("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "PAG1", "Rimessa diretta")
         Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO, CODPAGAMENTO) VALUES (@p0, @p1, @p2, @p3, @p4)",
             "FOR1", "Grossista Uno", mail, interno, "PAG1")
