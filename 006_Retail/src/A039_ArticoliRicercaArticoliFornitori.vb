@@ -420,6 +420,9 @@ Public Class A039_ArticoliRicercaArticoliFornitori
 
       _ds.Tables.Clear()
       _ds.Tables.Add(New DataTable("ARTICOLIFORNITORI"))
+      ' The grid is read-only, so it never offers a new row; saying so keeps Mono's DataGrid
+      ' from opening an editor on row 0 of an empty table when it gets focus as the form is shown.
+      _ds.Tables("ARTICOLIFORNITORI").DefaultView.AllowNew = False
 
       '********************************
       ' Gestione connessione DB

@@ -213,6 +213,29 @@ Partial Public Class AnagraficheDiBaseTests
         Assert.Equal("X1 5", CStr(Valore("SELECT CONCAT(CODARTFORNITORE, ' ', PREZZO) FROM ARTICOLI_FORNITORI WHERE CODARTICOLO = @p0 AND CODFORNITORE = @p1", codice, f1)))
     End Sub
 
+    ''' <summary>
+    ''' Supplier codes of an article that has none (A039 from A030's button): the screen opens with its
+    ''' empty grid and no message, and a click of the mouse on the grid does nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub ArticoliFornitori_SenzaCodiciSiApreVuota()
+        Dim codice = Unico("ART"), barcode = "84" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", codice, barcode)
+        Dim righe = -1
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
+            Scrivi(f, "_txtCodiceABarre", barcode) : Invio(f, "_txtCodiceABarre")
+            _suRicerca = Sub(fornitori)
+                             Dim griglia = CType(Campo(fornitori, "_gridDati"), DataGrid)
+                             RegistriTests.ClicDelMouse(griglia, griglia.Width \ 2, griglia.Height \ 2)
+                             righe = CType(griglia.DataSource, DataTable).Rows.Count
+                             fornitori.Close()
+                         End Sub
+            Clic(f, "_bnArtFornitore")
+            Assert.Empty(_messaggi)
+        End Sub)
+        Assert.Equal(0, righe)
+    End Sub
+
     ''' <summary>After the seconds given, the modal windows still open are closed: a step that fails in a dialog ends the test instead of hanging it.</summary>
     Private Shared Function Scadenza(ByVal secondi As Integer) As Timer
         Dim timer As New Timer With {.Interval = secondi * 1000}

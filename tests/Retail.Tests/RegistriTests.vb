@@ -65,6 +65,14 @@ Public Class RegistriTests
         Next
     End Sub
 
+    ''' <summary>A left click of the mouse at a point of a control: button down and up through the control's own message handling, as Mono hands them on.</summary>
+    Friend Shared Sub ClicDelMouse(ByVal c As Control, ByVal x As Integer, ByVal y As Integer)
+        Dim finestra = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+        finestra.Invoke(c, {Message.Create(c.Handle, &H201, New IntPtr(1), New IntPtr((y << 16) Or x))})
+        finestra.Invoke(c, {Message.Create(c.Handle, &H202, IntPtr.Zero, New IntPtr((y << 16) Or x))})
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>A choice from a drop-down list, opened as the user opens it (it loads its items then).</summary>
     Friend Shared Sub Scegli(ByVal f As Form, ByVal combo As String, ByVal testo As String)
         Dim c = CType(Campo(f, combo), ComboBox)
