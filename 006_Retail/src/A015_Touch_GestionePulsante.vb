@@ -875,7 +875,9 @@ Public Class A015_Touch_GestionePulsante
             ' The grid stays visible only while the search box or the grid has focus. When focus
             ' leaves both, the search text is cleared. That fires _txtRicerca_TextChanged, which
             ' binds the grid again with an empty filter.
-            If _txtRicerca.Focused = True Or _dgvRicerca.Focused = True Then
+            ' Mono raises the search box's LostFocus before the clicked grid counts as focused; the grid
+            ' is already the form's active control then.
+            If _txtRicerca.Focused = True Or _dgvRicerca.Focused = True Or (Type.GetType("Mono.Runtime") IsNot Nothing AndAlso ActiveControl Is _dgvRicerca) Then
                 _dgvRicerca.Visible = True
             Else
                 _dgvRicerca.Visible = False
