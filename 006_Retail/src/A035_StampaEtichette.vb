@@ -154,8 +154,10 @@ Public Class A035_StampaEtichette
             _printerName = GestioneXml.GetValoreXML(fullPathXML, "/impostazioni/nomeStampanteDefault")
             If Not verificaPresenzaStampante() Then
                 VisualizzazioneMessaggi.MSG_INFO("Stampante " & _printerName & " non trovata, controllare file XML", True)
-                ' Close does not leave the constructor; the lines below still run.
-                Me.Close()
+                ' Close does not leave the constructor; the lines below still run. Under Mono a form closed
+                ' before its handle exists is disposed and the caller's ShowDialog then waits forever: it
+                ' closes once shown instead.
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler Me.Shown, Sub() Close() Else Me.Close()
             Else
                 ' set stampante di default
                 _documentoDaStampare.DefaultPageSettings.PrinterSettings.PrinterName = _printerName

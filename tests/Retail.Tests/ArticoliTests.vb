@@ -178,6 +178,31 @@ Partial Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
+    ''' Labels without their printer (A030's label button, the spool holding no printer): A035 says the
+    ''' printer is missing and the article screen goes on.
+    ''' </summary>
+    <Fact>
+    Public Sub Etichette_SenzaStampanteLoDiceEProsegue()
+        Dim nome = Unico("ART"), barcode = "85" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
+        Dim spool = Environment.GetEnvironmentVariable("WINSTUB_SPOOL"), vuoto = IO.Path.Combine(IO.Path.GetTempPath(), Unico("spool"))
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", nome, barcode)
+        IO.Directory.CreateDirectory(vuoto)
+        Environment.SetEnvironmentVariable("WINSTUB_SPOOL", vuoto)
+        Try
+            Using scade = Scadenza(20)
+                RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
+                    Scrivi(f, "_txtCodiceABarre", barcode) : Invio(f, "_txtCodiceABarre")
+                    Clic(f, "_bnStampaBarcode")
+                    Assert.Equal({"Stampante ETICHETTE non trovata, controllare file XML"}, _messaggi)
+                End Sub)
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("WINSTUB_SPOOL", spool)
+            IO.Directory.Delete(vuoto)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Supplier codes of an article (A030's button opens A039 for the article loaded by its
     ''' barcode): both suppliers' codes are listed; a row clicked with the right button opens it in the
     ''' multi-suppliers A031, where its price is changed; the row clicked writes its code, supplier
