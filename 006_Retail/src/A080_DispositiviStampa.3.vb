@@ -16,8 +16,9 @@ Partial Public Class A080_DispositiviStampa
     Private Sub _cmbTipoMisuratore_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _cmbTipoMisuratore.SelectedIndexChanged
         ' Runs only when the user changes the model. Setting the text from code, as the list
         ' selection does, leaves the stored serial settings of a saved device untouched instead of
-        ' replacing them with the model defaults.
-        If _cmbTipoMisuratore.Focused Then
+        ' replacing them with the model defaults. Mono may not report the combo focused when the pick
+        ' comes from its drop-down list, which is still dropped down when it raises the change.
+        If _cmbTipoMisuratore.Focused Or (Type.GetType("Mono.Runtime") IsNot Nothing AndAlso _cmbTipoMisuratore.DroppedDown) Then
             Dim objcmd As SqlCommand
             Dim objConn As New SqlClient.SqlConnection
             objcmd = Nothing

@@ -770,6 +770,29 @@ Public Class RegistriTests
     End Sub
 
     ''' <summary>
+    ''' Devices of the workstation (G01): the model picked with the mouse in its drop-down list (the list
+    ''' opened, the model's row clicked, the pick raised by Mono's list while the combo is not focused)
+    ''' brings its line defaults, so the device is saved with them.
+    ''' </summary>
+    <Fact>
+    Public Sub Dispositivi_ModelloSceltoColMouse()
+        Dim postazione = AppParameters.Postazione
+        Try
+            DallaPiastrella(Of A080_DispositiviStampa)("_pbp_X03 _pbp_S01", Sub(f)
+                Dim modello = CType(Campo(f, "_cmbTipoMisuratore"), ComboBox)
+                modello.DroppedDown = True
+                ClicDelMouse(CType(Campo(modello, "listbox_ctrl"), Control), 5, modello.ItemHeight * modello.Items.IndexOf("CUSTOM KUBE F") + 2)
+                Scegli(f, "_CmbPorta", "COM1")
+                Clic(f, "_bnInserisce")
+                Assert.Empty(_messaggi)
+            End Sub)
+            Assert.Equal("CUSTOM KUBE F 9600 N 8 1", CStr(Valore("SELECT CONCAT(DESCRIZIONE, ' ', BAUD, ' ', PARITA, ' ', DATO, ' ', STOP) FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0 AND NOMEPORTA = 'COM1'", postazione)))
+        Finally
+            Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Newsstand imported list (E04): the dailies imported on a day, with their totals, and the
     ''' preview of that list in the report engine.
     ''' </summary>
