@@ -65,6 +65,14 @@ Public Class RegistriTests
         Next
     End Sub
 
+    ''' <summary>A left click of the mouse at a point of a control: button down and up through the control's own message handling, as Mono hands them on.</summary>
+    Friend Shared Sub ClicDelMouse(ByVal c As Control, ByVal x As Integer, ByVal y As Integer)
+        Dim finestra = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+        finestra.Invoke(c, {Message.Create(c.Handle, &H201, New IntPtr(1), New IntPtr((y << 16) Or x))})
+        finestra.Invoke(c, {Message.Create(c.Handle, &H202, IntPtr.Zero, New IntPtr((y << 16) Or x))})
+        Application.DoEvents()
+    End Sub
+
     ''' <summary>A choice from a drop-down list, opened as the user opens it (it loads its items then).</summary>
     Friend Shared Sub Scegli(ByVal f As Form, ByVal combo As String, ByVal testo As String)
         Dim c = CType(Campo(f, combo), ComboBox)
@@ -798,6 +806,29 @@ Public Class RegistriTests
             ' the station's devices go: the till's tests print on the station's own devices
             Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)
             Valore("DELETE FROM REGISTRATORI_CATEGORIE WHERE CODPOSTAZIONE = @p0", postazione)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Devices of the workstation (G01): the model picked with the mouse in its drop-down list (the list
+    ''' opened, the model's row clicked, the pick raised by Mono's list while the combo is not focused)
+    ''' brings its line defaults, so the device is saved with them.
+    ''' </summary>
+    <Fact>
+    Public Sub Dispositivi_ModelloSceltoColMouse()
+        Dim postazione = AppParameters.Postazione
+        Try
+            DallaPiastrella(Of A080_DispositiviStampa)("_pbp_X03 _pbp_S01", Sub(f)
+                Dim modello = CType(Campo(f, "_cmbTipoMisuratore"), ComboBox)
+                modello.DroppedDown = True
+                ClicDelMouse(CType(Campo(modello, "listbox_ctrl"), Control), 5, modello.ItemHeight * modello.Items.IndexOf("CUSTOM KUBE F") + 2)
+                Scegli(f, "_CmbPorta", "COM1")
+                Clic(f, "_bnInserisce")
+                Assert.Empty(_messaggi)
+            End Sub)
+            Assert.Equal("CUSTOM KUBE F 9600 N 8 1", CStr(Valore("SELECT CONCAT(DESCRIZIONE, ' ', BAUD, ' ', PARITA, ' ', DATO, ' ', STOP) FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0 AND NOMEPORTA = 'COM1'", postazione)))
+        Finally
+            Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)
         End Try
     End Sub
 
