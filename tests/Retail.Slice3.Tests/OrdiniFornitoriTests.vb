@@ -59,6 +59,16 @@ Public Class OrdiniFornitoriTests
         Assert.Empty(Banco.Messaggi)
     End Sub
 
+    ''' <summary>The sent order received whole in A110's receiving tab: its DDT, deposit 1, then Sposta.</summary>
+    Private Shared Sub Ricevi(ByVal a As A110_Ordini, ByVal cod As String, ByVal n As Long)
+        Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
+        Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
+        ScegliOrdine(r, "ORDINI_SPEDITI", cod)
+        Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-" & n
+        Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
+        Banco.Clic(a, "_bnSpostaOrdine")
+    End Sub
+
     ''' <summary>The header of the order cod clicked in the control's header grid (table tabella of its DataSet).</summary>
     Private Shared Sub ScegliOrdine(ByVal c As Control, ByVal tabella As String, ByVal cod As String)
         Dim t = Campo(Of DataSet)(c, "_ds").Tables(tabella)
@@ -400,12 +410,7 @@ Public Class OrdiniFornitoriTests
                 c.TabControl.SelectedIndex = 0
                 ScegliOrdine(c, "ORDINI", cod)
                 Banco.Clic(a, "_bnSpostaOrdine")
-                Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
-                Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
-                ScegliOrdine(r, "ORDINI_SPEDITI", cod)
-                Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-" & n
-                Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
-                Banco.Clic(a, "_bnSpostaOrdine")
+                Ricevi(a, cod, n)
             End Using
         End Using
         Assert.Empty(Banco.Messaggi.Where(Function(m) Not m.EndsWith("?")))
@@ -460,12 +465,7 @@ Public Class OrdiniFornitoriTests
             Premi(Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl"), "_bn_controllo_semplificato")
             ' A110 closes with A122
             a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
-            Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
-            Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
-            ScegliOrdine(r, "ORDINI_SPEDITI", cod)
-            Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-" & n
-            Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
-            Banco.Clic(a, "_bnSpostaOrdine")
+            Ricevi(a, cod, n)
             a.Close()
         End Using
         Assert.Empty(Banco.Messaggi.Where(Function(m) Not m.EndsWith("?")))
