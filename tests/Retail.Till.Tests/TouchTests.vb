@@ -151,16 +151,22 @@ Public Class TouchTests
                 Clic(touch, "_GRUPPO01")
                 Assert.Equal({"La descrizione del gruppo deve essere valorizzata"}, _messaggi)
                 Assert.Equal("BAR", CStr(Esegui("SELECT DESCRIZIONE FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p AND NUMGRUPPO = 1", "@p", p)))
-                ' a button at cell 2,1: A015's product picker finds the cappuccino
+                ' a button at cell 2,1: A015's product picker finds the cappuccino, clicked with the mouse in the
+                ' filtered list (button down and up through the grid, the focus leaving the search box as Mono moves it)
                 Dim pannello = Campo(Of PanelTouch)(touch, "_CTRLTouch")
                 pannello.GetType().GetField("_PANEL_CASELLAX", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(pannello, 2)
                 pannello.GetType().GetField("_PANEL_CASELLAY", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(pannello, 1)
                 _guida("A015_Touch_GestionePulsante") = Sub(f)
-                                                            Campo(Of TextBox)(f, "_txtRicerca").Text = "CAPPU"
-                                                            Dim g = Campo(Of DataGridView)(f, "_dgvRicerca")
-                                                            g.CurrentCell = g.Rows(0).Cells(0)
-                                                            g.Rows(0).Selected = True
-                                                            Clic(g)
+                                                            Dim ricerca = Campo(Of TextBox)(f, "_txtRicerca"), g = Campo(Of DataGridView)(f, "_dgvRicerca")
+                                                            ricerca.Focus()
+                                                            ricerca.Text = "CAPPU"
+                                                            Application.DoEvents()
+                                                            Dim cella = g.GetCellDisplayRectangle(1, 0, False)
+                                                            Dim finestra = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                                            For Each m In {&H201, &H202}
+                                                                finestra.Invoke(g, {Message.Create(g.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr(((cella.Y + 5) << 16) Or (cella.X + 5)))})
+                                                            Next
+                                                            Application.DoEvents()
                                                             Clic(f, "_bnInserisce")
                                                         End Sub
                 Clic(pannello)
@@ -294,51 +300,6 @@ Public Class TouchTests
                 Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = 'TCHB'")))
                 Assert.Equal(2L, CLng(Esegui("SELECT COUNT(*) FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = 'TCHA'")))
                 Assert.Equal(3, _messaggi.Count)
-            Finally
-                principale.Dispose()
-            End Try
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' A015's product picker after a typed search: the article clicked with the mouse in the filtered
-    ''' list (button down and up through the grid, the focus leaving the search box as Mono moves it)
-    ''' is the one the button gets.
-    ''' </summary>
-    <Fact>
-    Public Sub Touch_LArticoloCliccatoDopoLaRicercaVaAlPulsante()
-        Prepara()
-        Dim p = AppParameters.Postazione
-        Articolo("TCH0000000000001", "CAFFE ESPRESSO", 1.1D)
-        Articolo("TCH0000000000002", "CAPPUCCINO", 1.5D)
-        Esegui("DELETE FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p", "@p", p)
-        Esegui("DELETE FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = @p", "@p", p)
-        Using timer As New Timer With {.Interval = 50}
-            Dim principale = Avvia(timer)
-            Try
-                Dim touch = Campo(Of A013_Touch)(principale, "A013_Touch1")
-                Clic(principale, "_pbp_T07_Check")
-                _guida("A014_Touch_GestioneGruppo") = Sub(f)
-                                                          Campo(Of TextBox)(f, "_txtDescrizione").Text = "BAR"
-                                                          Clic(f, "_bnInserisce")
-                                                      End Sub
-                Clic(touch, "_GRUPPO01")
-                _guida("A015_Touch_GestionePulsante") = Sub(f)
-                                                            Dim ricerca = Campo(Of TextBox)(f, "_txtRicerca"), g = Campo(Of DataGridView)(f, "_dgvRicerca")
-                                                            ricerca.Focus()
-                                                            ricerca.Text = "CAPPU"
-                                                            Application.DoEvents()
-                                                            Dim cella = g.GetCellDisplayRectangle(1, 0, False)
-                                                            Dim finestra = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                                            For Each m In {&H201, &H202}
-                                                                finestra.Invoke(g, {Message.Create(g.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr(((cella.Y + 5) << 16) Or (cella.X + 5)))})
-                                                            Next
-                                                            Application.DoEvents()
-                                                            Clic(f, "_bnInserisce")
-                                                        End Sub
-                Clic(Campo(Of PanelTouch)(touch, "_CTRLTouch"))
-                Assert.Equal("TCH0000000000002 CAPPUCCINO", CStr(Esegui("SELECT CONCAT(CODICE, ' ', TESTO) FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = @p AND NUMGRUPPO = 1", "@p", p)))
-                Assert.Empty(_messaggi)
             Finally
                 principale.Dispose()
             End Try
