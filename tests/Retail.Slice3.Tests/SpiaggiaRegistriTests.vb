@@ -103,6 +103,17 @@ Public Class SpiaggiaRegistriTests
     End Sub
 
     <Fact>
+    Public Sub P08_PulsantiInBassoInteriNellaFinestra()
+        Dim fuori As String() = Nothing
+        Sala.Dialogo = Sub(f)
+                           fuori = {"_bnRicerca", "_bnInserisce", "_bnElimina", "_bnAnnulla"}.Where(Function(b) Not f.ClientRectangle.Contains(Banco.Campo(Of Control)(f, b).Bounds)).ToArray()
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P08")
+        Assert.Empty(fuori)
+    End Sub
+
+    <Fact>
     Public Sub P09_OmbrelloniECabine_ENumeroNonNumericoRifiutato()
         Dim messaggi As String() = Nothing
         Sala.Dialogo = Sub(f)
