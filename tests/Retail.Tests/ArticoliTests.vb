@@ -329,6 +329,27 @@ Partial Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
+    ''' Stock of an article with saved packs (A030's quantity button opens A038): the pieces in its
+    ''' packs (3 of 6) are shown and added to the single pieces in the total.
+    ''' </summary>
+    <Fact>
+    Public Sub Giacenze_ContaIPezziDelleConfezioniSalvate()
+        Dim articolo = "1A" & Unico("A"), barcode = "82" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE, INCONFEZIONE, GIACENZA) VALUES (@p0, @p0, @p1, 1, 8)", articolo, barcode)
+        Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, QUANTITA, CONFEZIONI) VALUES (@p0, @p2, @p0, 6, 3), (@p1, @p2, @p1, 12, 0)", Unico("CF"), Unico("CF"), articolo)
+        Dim letto As String = Nothing
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
+            Scrivi(f, "_txtCodiceABarre", barcode) : Invio(f, "_txtCodiceABarre")
+            _suRicerca = Sub(giacenze)
+                             letto = String.Join(" ", {"_txtQtaSingolo", "_txtQtaInConfezioni", "_txtQtaTotaleArticoli"}.Select(Function(c) CType(Campo(giacenze, c), TextBox).Text))
+                             giacenze.Close()
+                         End Sub
+            Clic(f, "_bnQta")
+        End Sub)
+        Assert.Equal("8 18 26", letto)
+    End Sub
+
+    ''' <summary>
     ''' Brands (A034): two brands are added, each with its own code, and one, loaded through the search, is renamed; with no
     ''' brand loaded the delete is refused with its message; of two brands loaded through the
     ''' search, the one an article still has is kept with its message, the other is deleted.

@@ -472,20 +472,22 @@ Public Class RegistriTests
 
     ''' <summary>
     ''' Customers (C02): a customer made on the screen, its town chosen by name, is found again
-    ''' through the screen's search (Z010) and loaded with its town.
+    ''' through the screen's search (Z010) and loaded with its town and its bank agency's hamlet.
     ''' </summary>
     <Fact>
     Public Sub Clienti_NuovoRitrovatoConLaRicerca()
-        Dim comune = NuovoComune(), nome = Unico("CLIENTE")
+        Dim comune = NuovoComune(), nome = Unico("CLIENTE"), agenzia = Unico("G")
         DallaPiastrella(Of A041_Clienti)("_pbp_X01 _pbp_S03 _pbp_S02", Sub(f)
             Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", comune, "_txtIva", "01234567890")
             Clic(f, "_bnInserisce")
         End Sub)
+        Valore("INSERT INTO AGENZIEBANCARIE (CODICE, DENOMINAZIONE, FRAZIONE) VALUES (@p0, @p0, 'BORGO')", agenzia)
+        Valore("UPDATE CLIENTI SET CODAGENZIA = @p0 WHERE DENOMINAZIONE = @p1", agenzia, nome)
         DallaPiastrella(Of A041_Clienti)("_pbp_X01 _pbp_S03 _pbp_S02", Sub(f)
             Using EdicolaTests.AllaFinestra(Of Z010_RicercaGeneralizzata)(Sub(z) AnagraficheDiBaseTests.CercaEScegli(z, nome))
                 Clic(f, "_bnRicerca")
             End Using
-            Assert.Equal(nome & " " & comune, CType(Campo(f, "_txtDenominazione"), TextBox).Text & " " & CType(Campo(f, "_cmbComune"), ComboBox).Text)
+            Assert.Equal(nome & " " & comune & " BORGO", String.Join(" ", {"_txtDenominazione", "_cmbComune", "_txtFrazione"}.Select(Function(c) CType(Campo(f, c), Control).Text)))
         End Sub)
         Assert.Empty(_messaggi)
     End Sub
@@ -688,6 +690,51 @@ Public Class RegistriTests
                     Assert.Contains(voce.Split("="c)(1), Stampa(viewer).Split(CChar(vbLf)))
                 End Using
             Next
+        End Sub)
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Registry printouts (I01): a category with its commission, VAT rate and till department, an
+    ''' operator with the address and contacts A023 stores, as the tables hold them.
+    ''' </summary>
+    <Fact>
+    Public Sub StampeAnagrafiche_CategorieEOperatori()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE, IDALIQUOTA, AGIO, REPARTOCASSA) VALUES (@p0, @p1, '1', 1.5, 1)", "K" & n, "CATEGORIA " & n)
+        Valore("INSERT INTO OPERATORI (CODICE, DENOMINAZIONE, COGNOME, NOME, UTENTE, VIA, COMUNE, CODICEFISCALE, PIVA, TELEFONO, FAX, NUMEROCELLULARE, INDIRIZZOMAIL, INDIRIZZOWEB, BARCODE) " &
+               "VALUES (@p0, @p1, 'ROSSI', 'MARIO', @p0, 'VIA PO 3', 'ROMA', 'RSSMRA', '0123', '06111', '06222', '333', 'op@example.test', 'web.test', '200')", "O" & n, "OPERATORE " & n)
+        DallaPiastrella(Of A090_StampeAnagrafiche)("_pbp_X05 _pbp_S01", Sub(f)
+            For Each voce In {"_rbCategorie=K" & n & " | CATEGORIA " & n & " | 1,5 | 22 | 1",
+                              "_rbOperatori=O" & n & " | OPERATORE " & n & " | ROSSI | MARIO | VIA PO 3 | ROMA | RSSMRA | 0123 | 06111 | 06222 | 333 | op@example.test | web.test | 200"}
+                CType(Campo(f, voce.Split("="c)(0)), RadioButton).Checked = True
+                Clic(f, "_bnEsegui")
+                Using viewer = CType(Campo(f, "frmViewer"), Form)
+                    Assert.Contains(voce.Split("="c)(1), Stampa(viewer).Split(CChar(vbLf)))
+                End Using
+            Next
+        End Sub)
+        Assert.Empty(_messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Statistic prints (I02, Giacenze): an article's stock counts the pieces in its packs (8 single,
+    ''' 3 packs of 6: 26 in all); a deleted article is left out.
+    ''' </summary>
+    <Fact>
+    Public Sub StampeStatistiche_GiacenzeConLeConfezioniSenzaGliEliminati()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, GIACENZA) VALUES (@p0, @p1, 8), (@p2, @p2, 5)", "A" & n, "SPAGHETTI " & n, "E" & n)
+        Valore("UPDATE ARTICOLI SET ELIMINATO = 1 WHERE CODICE = @p0", "E" & n)
+        Valore("INSERT INTO CONFEZIONI (CODICE, CODARTICOLO, DENOMINAZIONE, QUANTITA, CONFEZIONI) VALUES (@p0, @p2, @p0, 6, 3), (@p1, @p2, @p1, 12, 0)", "C6" & n, "C12" & n, "A" & n)
+        DallaPiastrella(Of A091_StampeStatistiche)("_pbp_X05 _pbp_S02", Sub(f)
+            CType(Campo(f, "_rbGiacenze"), RadioButton).Checked = True
+            Clic(f, "_bnEsegui")
+            Using viewer = CType(Campo(f, "frmViewer"), Form)
+                Dim righe = Stampa(viewer).Split(CChar(vbLf))
+                Assert.Contains(righe, Function(r) r.StartsWith("A" & n & " | SPAGHETTI " & n & " | 26 | 8 | 18 | "))
+                Assert.DoesNotContain(righe, Function(r) r.StartsWith("E" & n & " | "))
+            End Using
         End Sub)
         Assert.Empty(_messaggi)
     End Sub
