@@ -432,7 +432,7 @@ Partial Public Class WatchFolder
                 End If
 
                 prezzo = Decimal.Parse(Me._line.Substring(91, 7).Trim & CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator & Me._line.Substring(98, 2).Trim)
-                Me.InsertIntoAnaarticoli(sqlCommand, Me._line.Substring(0, 12).Trim, Me._line.Substring(30, 20).Replace("'", "''"), Me._line.Substring(50, 20).Replace("'", "''"), prezzoacquisto, prezzo, Me._line.Substring(113, 7).Trim, errCode)
+                Me.InsertIntoAnaarticoli(sqlCommand, Me._line.Substring(0, 12).Trim, Me._line.Substring(30, 20), Me._line.Substring(50, 20), prezzoacquisto, prezzo, Me._line.Substring(113, 7).Trim, errCode)
 
                 ' si inserisce il record associato al codice articolo relativo alla tabella ANAARTICOLI
 
@@ -645,7 +645,7 @@ Partial Public Class WatchFolder
 
                 prezzo = Decimal.Parse(Me._line.Substring(91, 7).Trim & CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator & Me._line.Substring(98, 2).Trim)
 
-                UpdateTableAnaarticoliByUpdate(sqlCommand, Me._sqlTransaction, Me._line.Substring(0, 12).Trim, Me._line.Substring(30, 20).Replace("'", "''"), Me._line.Substring(50, 20).Replace("'", "''"), oPrezzo, prezzo, Me._line.Substring(113, 7).Trim, errCode)
+                UpdateTableAnaarticoliByUpdate(sqlCommand, Me._sqlTransaction, Me._line.Substring(0, 12).Trim, Me._line.Substring(30, 20), Me._line.Substring(50, 20), oPrezzo, prezzo, Me._line.Substring(113, 7).Trim, errCode)
 
                 sqlCommand.CommandType = CommandType.Text
 
@@ -660,7 +660,7 @@ Partial Public Class WatchFolder
 
                 prezzo = Decimal.Parse(Me._line.Substring(91, 7).Trim & CultureInfo.CurrentCulture.NumberFormat.CurrencyDecimalSeparator & Me._line.Substring(98, 2).Trim)
 
-                Me.InsertIntoAnaarticoli(sqlCommand, Me._line.Substring(0, 12).Trim, Me._line.Substring(30, 20).Replace("'", "''"), Me._line.Substring(50, 20).Replace("'", "''"), oPrezzo, prezzo, Me._line.Substring(113, 7).Trim, errCode)
+                Me.InsertIntoAnaarticoli(sqlCommand, Me._line.Substring(0, 12).Trim, Me._line.Substring(30, 20), Me._line.Substring(50, 20), oPrezzo, prezzo, Me._line.Substring(113, 7).Trim, errCode)
 
                 ' Inserisco nella tabella ARTICOLI_RALRETOR
                 Me.InsertIntoAnaarticoliRalretor(sqlCommand)

@@ -41,7 +41,7 @@ Public Class DocumentiTests
         _chiudiVisori = Nothing
     End Sub
 
-    ''' <summary>A customer and a bill of two lines (22% and 10% VAT) on this workstation.</summary>
+    ''' <summary>A customer and a bill of two lines (22% and 10% VAT) on this workstation, stored as the till stores them (course digit first).</summary>
     Friend Shared Function ContoConDueRighe(ByRef cliente As String) As Long
         Dim n As Long = Now.Ticks Mod 1000000000L
         _conti.Add(n)
@@ -50,7 +50,7 @@ Public Class DocumentiTests
         For Each a In {New Object() {"ADA" & n, "Caffe in grani", 22, 2, 5.5}, New Object() {"ADB" & n, "Brioche", 10, 3, 1.2}}
             Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, ALIQUOTAIVA) VALUES (@p0, @p1, @p2)", a(0), a(1), a(2))
             Banco.Sql("INSERT INTO CONTISCONTRINO (IDCONTO, CODPOSTAZIONE, CODOPERATORE, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO) " &
-                      "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)", n, AppParameters.Postazione, Libreria_Impostazioni._VG_UTENTE_codice, a(0), a(1), a(3), a(4))
+                      "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)", n, AppParameters.Postazione, Libreria_Impostazioni._VG_UTENTE_codice, a(0), "1" & a(1), a(3), a(4))
         Next
         Return n
     End Function

@@ -267,7 +267,7 @@ Public Class OrdiniFornitoriTests
 
     ''' <summary>
     ''' A110's automatic internal order (A118, behind the MULTIAZIENDA module): the draft order gets what
-    ''' the chosen customer's received internal orders still await; without the module, only a message.
+    ''' the customer picked in its list still awaits on its received internal orders; without the module, only a message.
     ''' </summary>
     <Fact>
     Public Sub OrdineAutomaticoInterni_DalResiduoDelCliente()
@@ -286,7 +286,9 @@ Public Class OrdiniFornitoriTests
                 Assert.Equal({Libreria_Impostazioni.FUNZIONALITA_NON_PRESENTE}, Banco.Messaggi)
                 moduli.SetValue(Nothing, prima Or 64L)
                 Banco.Dialoghi.Enqueue(Sub(d)
-                                           Campo(Of ComboBox)(d, "_cmbClienti").Text = "BANCO " & n
+                                           Dim clienti = Campo(Of ComboBox)(d, "_cmbClienti")
+                                           GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(clienti, {EventArgs.Empty})
+                                           clienti.SelectedIndex = clienti.Items.IndexOf("BANCO " & n)
                                            Banco.Clic(d, "_bnEsegui")
                                        End Sub)
                 Banco.Clic(a, "_bnAddOrdInt")

@@ -24,7 +24,7 @@ Public Class ChiusureTests
     End Sub
 
     ''' <summary>A customer's bill closed as an invoice (A130) with receipts on the TM86 printer: the till
-    ''' prints it under the uncollected takings' number and their counter advances.</summary>
+    ''' prints it under the uncollected takings' number and their counter advances; the invoice's rows print the articles' text.</summary>
     <Fact>
     Public Sub FatturaTM86_CorrispettiviNonRiscossi_ContatoreAvanzaEStampa()
         Esegui("DELETE FROM CLIENTI WHERE CODICE = 'TILLCNR'")
@@ -60,7 +60,10 @@ Public Class ChiusureTests
         Assert.Equal("3,7", CStr(Esegui("SELECT CAST(TOTALE AS DOUBLE) FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
         Dim fattura = CStr(Esegui("SELECT CODDOCUMENTO FROM SCONTRINI WHERE CODICE = @c", "@c", codice))
         Assert.Equal("FATTURA", CStr(Esegui("SELECT TIPO FROM DOCUMENTI_EMESSI WHERE CODICE = @c", "@c", fattura)))
-        IO.File.Delete(IO.Path.Combine("..", "..", "Reports", "Effettivi", "FATTURE_EMESSE", CStr(Esegui("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @c", "@c", fattura)) & "_" & Today.ToString("ddMMyyyy") & ".pdf"))
+        Dim pdf = IO.Path.Combine("..", "..", "Reports", "Effettivi", "FATTURE_EMESSE", CStr(Esegui("SELECT NUMERO FROM DOCUMENTI_EMESSI WHERE CODICE = @c", "@c", fattura)) & "_" & Today.ToString("ddMMyyyy") & ".pdf")
+        Dim righe = Text.Encoding.GetEncoding(28591).GetString(IO.File.ReadAllBytes(pdf))
+        IO.File.Delete(pdf)
+        Assert.Contains("TILLT01 | ACQUA | 1 | PZ", righe)                 ' the invoice's rows as the receipt reads the till's lines
         Dim stampa = Ricevuta()                                          ' the invoice's rows on the station's fiscal printer
         Assert.Contains("ACQUA;2,50;1,0000", stampa)
         Assert.Contains("GIORNALE;1,20;1,0000", stampa)

@@ -53,7 +53,7 @@ namespace ralreTorService.Tests
                           "".PadRight(20) + "N.1".PadRight(8) + "20261215" + "SET" + "04" + "3".PadLeft(7) + "00" + "".PadRight(13) + "0000004";
             File.WriteAllText(Path.Combine(run, "inforete", "Update.DAT"), riga + "\n");
             string accentato = new Random().Next(100000, 999999).ToString() + "888888", venduto = "V" + accentato.Substring(1);
-            File.WriteAllText(Path.Combine(run, "inforete", "Catalogo.DAT"), riga.Replace(codice, accentato).Replace("RIVISTA DEL SERVIZIO", "CITTÀ E PERCHÉ".PadRight(20)) + "\r\n", Encoding.GetEncoding(1252));
+            File.WriteAllText(Path.Combine(run, "inforete", "Catalogo.DAT"), riga.Replace(codice, accentato).Replace("RIVISTA DEL SERVIZIO", "L'ÉCO DELLA MODA".PadRight(20)) + "\r\n", Encoding.GetEncoding(1252));
             File.WriteAllText(Path.Combine(run, "inforete", "Vendite.DAT"), "");
             // one receipt of a newsstand article, not yet exported
             Valore("INSERT INTO ANAARTICOLI_RALRETOR (CODINFORETE, CODARTICOLO) VALUES (@p0, @p0)", venduto);
@@ -87,7 +87,7 @@ namespace ralreTorService.Tests
                 byte[] dati = File.ReadAllBytes(vendite);
                 Assert.Matches(@"^\d{12}", Encoding.ASCII.GetString(dati, 0, Math.Min(12, dati.Length)));
                 Assert.Contains(venduto.PadRight(12) + venduto.PadRight(20), Encoding.ASCII.GetString(dati));
-                Assert.Equal("CITTÀ E PERCHÉ", ((string)Valore("SELECT DENOMINAZIONE FROM ARTICOLI WHERE CODICE = " +
+                Assert.Equal("L'ÉCO DELLA MODA", ((string)Valore("SELECT DENOMINAZIONE FROM ARTICOLI WHERE CODICE = " +
                     "(SELECT CODARTICOLO FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = @p0)", accentato)).Trim());
                 Assert.False(service.HasExited);
             }
