@@ -370,7 +370,7 @@ Public Class B013_ImpostazioneResto
             ' Mono lists ports as /dev/tty* paths, while the port opened below is "COMn" (under Mono
             ' the file of that name in the working folder), so there that file counts as present.
             Dim nomePorta As String = "COM" + par_porta.Value.ToString
-            If resultCode.Value = 1 And (My.Computer.Ports.SerialPortNames.Contains(nomePorta) OrElse
+            If resultCode.Value > 0 And (My.Computer.Ports.SerialPortNames.Contains(nomePorta) OrElse
                                          (Type.GetType("Mono.Runtime") IsNot Nothing AndAlso IO.File.Exists(nomePorta))) Then
 
                 With Me.PhEdat

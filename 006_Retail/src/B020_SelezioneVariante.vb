@@ -599,7 +599,7 @@ Public Class B020_SelezioneVariante
             ' "CON", 3 the hidden "POS". Moving columns in the designer changes which click does
             ' what.
             Select Case e.ColumnIndex
-                Case 1 ' SE E' IL COSI' DETTO "POSITIVO" (SIMBOLO +)
+                Case 2 ' SE E' IL COSI' DETTO "POSITIVO" (SIMBOLO +)
                     ' si aggiunge un +
                     ModificaVarianti(strDescrizione, True)
                     ' The preview and the receipt are both refreshed from _descrizioneProdotto, so

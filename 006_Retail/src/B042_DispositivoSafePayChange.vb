@@ -220,7 +220,7 @@ Public Class B042_DispositivoSafePayChange
 
                 'Faccio lo split della stringa e carico le quantità delle 
                 'banconote e monete in base al taglioInC contenuto
-                Dim d As String = Me._VISORE_TOTALE_STRING
+                Dim d As String = Mid(Me._VISORE_TOTALE_STRING, InStr(Me._VISORE_TOTALE_STRING, "]") + 1)
                 ' Both ":" and ";" become "," so a single Split yields a flat list of
                 ' denominations and quantities.
                 d = Replace(d, ":", ",")

@@ -100,6 +100,27 @@ Public Class SafePayTests
         Assert.Equal("200:7", Stato("cassa"))
     End Sub
 
+    ''' <summary>B041's TOTALI: the recycler's count, with its currency in brackets, shown in B042.</summary>
+    <Fact>
+    Public Sub X12_Totali_OgniTaglioDelConteggio()
+        Metti("cassa", "50:4,200:5;500:2")
+        _principale = Banco.Principale()
+        Dim visto As String = ""
+        Banco.Lascia = "B042_DispositivoSafePayChange"
+        Banco.Dialogo = Sub(f)
+                            ' B042 read from its own modal loop, then closed
+                            f.BeginInvoke(Sub()
+                                              Dim g = Application.OpenForms.OfType(Of B042_DispositivoSafePayChange)().Single()
+                                              visto = Banco.Campo(Of Label)(g, "_lbl_50C").Text & " " & Banco.Campo(Of Label)(g, "_lblTotale").Text
+                                              g.Close()
+                                          End Sub)
+                            Banco.Clic(f, "_btn_CCC_GetCashCount")
+                            f.Close()
+                        End Sub
+        Banco.Clic(_principale, "_pbp_X12")
+        Assert.Equal("x4 22,00", visto)
+    End Sub
+
     <Fact>
     Public Sub Cassa_ChiusuraInContanti_IlRiciclatorePrendeIlDepositoEDaIlResto()
         Metti("cassa", "50:4,200:5;500:2")

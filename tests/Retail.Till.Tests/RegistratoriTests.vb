@@ -329,4 +329,48 @@ Public Class RegistratoriTests
         Assert.Matches("112;1 LASAGNE +8[.,]00;", testo)
         Assert.Matches("112;1 RAVIOLI +7[.,]50;", testo)
     End Sub
+
+    ''' <summary>The register set for the non-fiscal copy (SCNOFISC), the copy asked with T14 on a bill
+    ''' with lines: at the close the copy (frame 1320 … 1321) prints, then the receipt.</summary>
+    <Fact>
+    Public Sub CopiaNonFiscale_ChiestaConT14_StampataConLoScontrino()
+        Prepara()
+        Esegui("UPDATE REGISTRATORI_POSTAZIONE SET SCNOFISC = 1 WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)
+        Dim testo As String
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                Digita(principale, " REG0000000000001")
+                Digita(principale, " REG0000000000002")
+                Clic(principale, "_pbp_T14")
+                Digita(principale, "TOT")
+                testo = Stampato()
+            Finally
+                Chiudi(principale)
+            End Try
+        End Using
+        Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+        Assert.Matches("1320\n(.*\n)*112;LASAGNE +8[.,]00;(.*\n)*112;TOTALE EURO +15[.,]50;8;1;1\n(.*\n)*1321\n", testo)
+        Assert.Contains("1021;1;1;1;;;RAVIOLI;7,50;1", testo)
+    End Sub
+
+    ''' <summary>A line goes to the register department of its article's category (A021's REPARTOCASSA).</summary>
+    <Fact>
+    Public Sub Reparto_DellaCategoriaDellArticolo_SulloScontrino()
+        Prepara()
+        Esegui("UPDATE CATEGORIE SET REPARTOCASSA = 2 WHERE CODICE = 'REG0000000000001'")
+        Dim testo As String
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                Digita(principale, " REG0000000000001")
+                Digita(principale, "TOT")
+                testo = Stampato()
+            Finally
+                Chiudi(principale)
+            End Try
+        End Using
+        Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+        Assert.Contains("1021;1;1;2;;;LASAGNE;8,00;1", testo)
+    End Sub
 End Class

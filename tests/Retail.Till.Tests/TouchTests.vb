@@ -497,7 +497,11 @@ Public Class TouchTests
                     Sub(f)
                         Dim griglia = Campo(Of DataGridView)(f, "_dgvVarianti")
                         Dim n = griglia.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Column5").Value).Trim = "VARTCH0000000001").Index
-                        f.GetType().GetMethod("_dgvVarianti_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {griglia, New DataGridViewCellEventArgs(1, n)})
+                        ' CON PANNA with the green "+" of the column CON, a tap with the mouse
+                        Dim piu = griglia.GetCellDisplayRectangle(griglia.Columns("Column2").Index, n, False)
+                        For Each m In {&H201, &H202}
+                            GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(griglia, {Message.Create(griglia.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr(((piu.Y + piu.Height \ 2) << 16) Or (piu.X + piu.Width \ 2)))})
+                        Next
                         ' DECAFFEINATO with "-" (column 0): its negative price change
                         n = griglia.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Column5").Value).Trim = "VARTCH0000000002").Index
                         f.GetType().GetMethod("_dgvVarianti_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {griglia, New DataGridViewCellEventArgs(0, n)})

@@ -80,14 +80,14 @@ Public Class TurnoRestoTests
         Assert.Equal("1.9|2.5", CStr(Esegui("SELECT GROUP_CONCAT(CAST(IMPORTO AS DOUBLE) ORDER BY IMPORTO SEPARATOR '|') FROM RIGHESCONTRINI WHERE CODSCONTRINO = @c", "@c", UltimoScontrino())))
     End Sub
 
-    ''' <summary>The station's PhotoEuro3 note reader on COM1 (a serial peer, as A080 stores it): a
+    ''' <summary>The station's PhotoEuro3 note reader on COM6 (a serial peer, as A080 stores it): a
     ''' 20.00 note put into it during B013 is the cash given; B013 writes the station's total back.</summary>
     <Fact>
     Public Sub Resto_BancanotaDalPhotoEuro3_TotaleDellaPostazioneRiscritto()
         Esegui("DELETE FROM DISPOSITIVI_POSTAZIONE WHERE CODPOSTAZIONE = @p AND IDDISPOSITIVO = 0", "@p", AppParameters.Postazione)
         Esegui("INSERT INTO DISPOSITIVI_POSTAZIONE (CODPOSTAZIONE, IDDISPOSITIVO, DESCRIZIONE, BAUD, PARITA, DATO, STOP, PORTA, LASTTOTAL) " &
-               "SELECT @p, 0, 'PHOTOEURO3', 38400, '0', 8, 1, ID, 370 FROM PORTECOMUNICAZIONE WHERE DENOMINAZIONE = 'COM1'", "@p", AppParameters.Postazione)
-        Dim psi As New ProcessStartInfo(IO.Path.GetFullPath("../../../../stubs/serial/bin/serialpeer"), "photoeuro3 " & IO.Path.GetFullPath("COM1") & " 20")
+               "SELECT @p, 0, 'PHOTOEURO3', 38400, '0', 8, 1, ID, 370 FROM PORTECOMUNICAZIONE WHERE DENOMINAZIONE = 'COM6'", "@p", AppParameters.Postazione)
+        Dim psi As New ProcessStartInfo(IO.Path.GetFullPath("../../../../stubs/serial/bin/serialpeer"), "photoeuro3 " & IO.Path.GetFullPath("COM6") & " 20")
         psi.UseShellExecute = False
         psi.RedirectStandardOutput = True
         Dim lettore = Process.Start(psi)
@@ -115,8 +115,8 @@ Public Class TurnoRestoTests
         Finally
             lettore.Kill()
             lettore.WaitForExit()
-            IO.File.Delete("COM1")
-            IO.File.Delete("COM1.log")
+            IO.File.Delete("COM6")
+            IO.File.Delete("COM6.log")
             Esegui("DELETE FROM DISPOSITIVI_POSTAZIONE WHERE CODPOSTAZIONE = @p AND IDDISPOSITIVO = 0", "@p", AppParameters.Postazione)
         End Try
     End Sub
