@@ -337,7 +337,8 @@ Public Class AnagraficheDiBaseTests
     <InlineData("_pbp_X04 _pbp_S05", "A132_FatturazioneBuoniPasto", "EMITTENTIBUONIPASTO", "DENOMINAZIONE", "_txtDenominazione", "CODICE", "_bnRicEmettitore")>
     Public Sub Ricerca_IlRecordTrovatoTornaAllaSchermata(ByVal piastrelle As String, ByVal schermata As String, ByVal tabella As String, ByVal colonna As String, ByVal testo As String, Optional ByVal chiave As String = "CODICE", Optional ByVal bottone As String = "_bnRicerca")
         Dim nome = Unico("Z")
-        Valore("INSERT INTO " & tabella & " (" & chiave & ", " & colonna & ") VALUES (@p0, @p1)", nome.Substring(2), nome)
+        ' its code (5 characters, as COMUNE takes) sorts after the base data's, which the till takes as default
+        Valore("INSERT INTO " & tabella & " (" & chiave & ", " & colonna & ") VALUES (@p0, @p1)", "Z" & nome.Substring(3), nome)
         _suRicerca = Sub(ricerca) CercaEScegli(ricerca, nome)
         Dim tipo = GetType(A034_Marche).Assembly.GetType("Retail." & schermata)
         Dim passi = Sub(f As Form)
