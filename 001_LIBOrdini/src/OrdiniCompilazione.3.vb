@@ -40,8 +40,10 @@ Partial Public Class OrdiniCompilazione
                 _codArticle = ""
                 _countRigheArticoliEliminati = 0
                 .FormattazioneCampi()
-                ' Starts with no tab selected; Inserisci only acts when tab 0 or 1 is selected.
-                _tabCompilazione.SelectedIndex = -1
+                ' Starts with no tab selected; Inserisci only acts when tab 0 or 1 is selected. Windows'
+                ' tab control then shows and reports its first tab; Mono's keeps -1, so there the
+                ' designer's first tab stays selected.
+                If Type.GetType("Mono.Runtime") Is Nothing Then _tabCompilazione.SelectedIndex = -1
                 _codOrdineForSend = ""
             End With
 

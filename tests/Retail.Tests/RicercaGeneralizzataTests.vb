@@ -136,7 +136,7 @@ Public Class RicercaGeneralizzataTests
     End Sub
 
     ''' <summary>
-    ''' The supplier of a new order picked through the search in A110 (H02), then Inserisci: the caption
+    ''' The supplier of a new order picked through the search in A110 (H02) as it opens, then Inserisci: the caption
     ''' the search leaves on the button is the insert one, and the order's header is saved.
     ''' </summary>
     <Fact>
@@ -145,7 +145,6 @@ Public Class RicercaGeneralizzataTests
         RegistriTests.Valore("INSERT INTO TIPOLOGIEPAGAMENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", nome)
         RegistriTests.Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, CODPAGAMENTO) VALUES (@p0, @p1, @p1)", nome.Substring(1), nome)
         RegistriTests.DallaPiastrella(Of A110_Ordini)("_pbp_X04 _pbp_S02", Sub(f)
-            CType(Campo(Campo(f, "_ordiniCompilazioneControl"), "TabControl"), TabControl).SelectedIndex = 0
             _suRicerca = Sub(ricerca) AnagraficheDiBaseTests.CercaEScegli(ricerca, nome)
             RegistriTests.Clic(f, "_bnRicerca")
             RegistriTests.Clic(f, "_bnInserisci")
