@@ -89,6 +89,9 @@ Public Class A046_CopiaVarianti
 
             Call Me.CaricaImmagini()
             Call Me.CaricaTesti()
+            ' Mono's combo sizes its list from the items it holds before it raises DropDown, which
+            ' fills it: a clicked list opened empty. There it holds the groups from the start.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then PopolaComboBox(_cmb_GruppoTouch, "SP_VARIANTI_SELECT_DENOMINAZIONE_GRUPPO")
 
             If _VG_errMode = 144 Then
             End If

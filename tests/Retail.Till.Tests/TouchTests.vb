@@ -538,10 +538,21 @@ Public Class TouchTests
             Dim copia As New A046_CopiaVarianti(principale, Nothing, 0, 0, "TCH0000000000006")
             Try
                 copia.Show()
+                ' the group list opened with a click of the mouse on the combo's arrow, the group's row clicked in it
+                ' (button down and up through each control's own message handling)
                 Dim gruppi = Campo(Of ComboBox)(copia, "_cmb_GruppoTouch")
-                GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(gruppi, {EventArgs.Empty})
-                gruppi.SelectedIndex = gruppi.Items.IndexOf("INFUSI TCH")
+                Dim finestra = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+                For Each m In {&H201, &H202}
+                    finestra.Invoke(gruppi, {Message.Create(gruppi.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr(((gruppi.Height \ 2) << 16) Or (gruppi.Width - 5)))})
+                Next
                 Application.DoEvents()
+                Dim lista = CType(GetType(ComboBox).GetField("listbox_ctrl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(gruppi), Control)
+                Dim y = gruppi.ItemHeight * gruppi.Items.IndexOf("INFUSI TCH") + 2
+                For Each m In {&H201, &H202}
+                    finestra.Invoke(lista, {Message.Create(lista.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr((y << 16) Or 5))})
+                Next
+                Application.DoEvents()
+                Assert.Equal("INFUSI TCH", gruppi.Text)
                 Assert.Equal(1, Campo(Of DataGridView)(copia, "_dgv_lista").Rows.Count)
                 Clic(copia, "_bnAssocia")
                 Assert.Equal("TCH0000000000006 TCH0000000000007", CStr(Esegui("SELECT GROUP_CONCAT(CODARTICOLO ORDER BY CODARTICOLO SEPARATOR ' ') FROM VARIANTI_ARTICOLI WHERE CODVARIANTE = 'VARTCH0000000003'")))
