@@ -207,6 +207,9 @@ Partial Public Class Z010_RicercaGeneralizzata
             ' The table name must equal the one passed to Fill below, so that Fill loads this
             ' empty table.
             _ds.Tables.Add(New DataTable(_nomeTabella))
+            ' The grid is read-only, so it never offers a new row; saying so keeps Mono's DataGrid
+            ' from opening an editor on row 0 of an empty result when it gets or loses focus.
+            _ds.Tables(_nomeTabella).DefaultView.AllowNew = False
 
             ' _conn must exist before CheckConnection and CreateCommand use it.
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection

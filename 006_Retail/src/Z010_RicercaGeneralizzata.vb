@@ -186,6 +186,9 @@ Partial Public Class Z010_RicercaGeneralizzata
                 Case Applicativo.Spiaggia, Applicativo.CRMRetail, Applicativo.Movimenti
                     Call FormattaGrigliaSpiaggia(nomeTabella)
             End Select
+            ' Mono's DataGrid scrolls to a clicked column when the columns fill its width exactly, as 105 + 380
+            ' do, though it shows no scroll bar to take the scroll (it throws): one pixel less of row header.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _gridData.RowHeaderWidth -= 1
             'richiamante
             _chiamante = chiamante
             'su quale form MDI inserirmi

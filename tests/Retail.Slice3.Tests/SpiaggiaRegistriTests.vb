@@ -81,6 +81,39 @@ Public Class SpiaggiaRegistriTests
         Assert.Empty(Banco.Messaggi)
     End Sub
 
+    ''' <summary>
+    ''' P10's search (Z010) with a double-click of the mouse on the found accessory's name (180 px right of the
+    ''' grid's left edge, 30 px below its top; button down, up, down and up through the grid, one pixel narrower
+    ''' than the test screen's scaling makes it, filled by its columns as at 1024x768): the accessory is loaded,
+    ''' with no exception (the main window would close on it).
+    ''' </summary>
+    <Fact>
+    Public Sub P10_AccessorioSceltoColDoppioClic()
+        Banco.Sql("INSERT INTO IxnedorDb.ACCESSORI (CODICE, DENOMINAZIONE, CODICEACCESSORIO) VALUES (@p0, @p1, @p2)", "ACD" & _sigla, "Ombra " & _sigla, "D" & _sigla)
+        Dim letto As String = Nothing, eccezioni As New List(Of Exception)
+        Sala.Dialogo = Sub(f)
+                           Sala.Dialogo = Sub(z)
+                                              Banco.Campo(Of TextBox)(z, "_txtRadice").Text = "Ombra " & _sigla
+                                              Banco.Clic(z, "_bnQuery")
+                                              Dim g = Banco.Campo(Of DataGrid)(z, "_gridData")
+                                              g.Width -= 1
+                                              Try
+                                                  For Each m In {&H201, &H202, &H203, &H202}
+                                                      Banco.Esegui(g, "WndProc", Message.Create(g.Handle, m, New IntPtr(If(m = &H202, 0, 1)), New IntPtr((30 << 16) Or 180)))
+                                                  Next
+                                              Catch ex As Reflection.TargetInvocationException
+                                                  eccezioni.Add(ex.InnerException)
+                                              End Try
+                                          End Sub
+                           Banco.Clic(f, "_bnRicerca")
+                           letto = Banco.Campo(Of TextBox)(f, "_txtDescrizione").Text
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P10")
+        Assert.Empty(eccezioni)
+        Assert.Equal("Ombra " & _sigla, letto)
+    End Sub
+
     <Fact>
     Public Sub P08_StagioneTrovataDallaRicercaEProlungata()
         For Each n In {1, 2}

@@ -20,6 +20,8 @@ Public Class RicercaGeneralizzataTests
     Private _suRicerca As Action(Of Z010_RicercaGeneralizzata)
     ''' <summary>Run when another dialog opens over the search (its search criteria).</summary>
     Private _suCriteri As Action(Of Form)
+    ''' <summary>What a click of the mouse threw: in the program's message loop it reaches Application.ThreadException, which the main window answers by closing.</summary>
+    Private ReadOnly _eccezioni As New List(Of Exception)
 
     Public Sub New()
         AnagraficheTests.PreparaAmbiente()
@@ -53,6 +55,15 @@ Public Class RicercaGeneralizzataTests
     Private Shared Function Campo(ByVal o As Object, ByVal nome As String) As Object
         Return RegistriTests.Campo(o, nome)
     End Function
+
+    ''' <summary>A click of the mouse on the control (RegistriTests.ClicDelMouse); what it throws is kept.</summary>
+    Private Sub Clic(ByVal c As Control, ByVal x As Integer, ByVal y As Integer)
+        Try
+            RegistriTests.ClicDelMouse(c, x, y)
+        Catch ex As TargetInvocationException
+            _eccezioni.Add(ex.InnerException)
+        End Try
+    End Sub
 
     ''' <summary>The record of each kind, as its registry keeps it: code @p0, name @p1 (@p2: its bank).</summary>
     Private Shared ReadOnly Inserimenti As New Dictionary(Of String, String) From {
@@ -151,6 +162,60 @@ Public Class RicercaGeneralizzataTests
         End Sub)
         Assert.Empty(_messaggi)
         Assert.Equal(1, CInt(RegistriTests.Valore("SELECT COUNT(*) FROM ORDINI WHERE DENOMINAZIONEFORNITORE = @p0", nome)))
+    End Sub
+
+    ''' <summary>
+    ''' Brands (A034): the brand found through the search and clicked with the mouse in its name's column
+    ''' (180 px right of the grid's left edge, 30 px below its top; button down and up through the grid) is
+    ''' loaded, with no exception (the main window would close on it) and no message. The grid is one pixel
+    ''' narrower than the test screen's scaling makes it: its row headers and columns fill it exactly, as on
+    ''' the 1024x768 screen the forms are drawn for.
+    ''' </summary>
+    <Fact>
+    Public Sub Ricerca_RigaCliccataNellaSecondaColonna()
+        Dim codice = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper(), nome = "Z" & codice
+        RegistriTests.Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", codice, nome)
+        Dim letto As String = Nothing, messaggi As String() = Nothing
+        RegistriTests.DallaPiastrella(Of A034_Marche)("_pbp_X01 _pbp_S02 _pbp_S05", Sub(f)
+            _suRicerca = Sub(ricerca)
+                             CType(Campo(ricerca, "_txtRadice"), TextBox).Text = nome
+                             RegistriTests.Clic(ricerca, "_bnQuery")
+                             Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)
+                             griglia.Width -= 1
+                             Clic(griglia, 180, 30)
+                         End Sub
+            RegistriTests.Clic(f, "_bnRicerca")
+            letto = CType(Campo(f, "_txtDenominazione"), TextBox).Text
+            messaggi = _messaggi.ToArray()
+        End Sub)
+        Assert.Empty(_eccezioni)
+        Assert.Equal(nome, letto)
+        Assert.Empty(messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' Brands (A034): a search that finds nothing, then a click of the mouse in its empty grid: no exception
+    ''' (the main window would close on it), the search stays open with its empty list.
+    ''' </summary>
+    <Fact>
+    Public Sub Ricerca_SenzaRisultati_ClicNellaGrigliaVuota()
+        Dim righe = -1
+        RegistriTests.DallaPiastrella(Of A034_Marche)("_pbp_X01 _pbp_S02 _pbp_S05", Sub(f)
+            _suRicerca = Sub(ricerca)
+                             CType(Campo(ricerca, "_txtRadice"), TextBox).Text = "ZZZ" & Guid.NewGuid().ToString("N")
+                             RegistriTests.Clic(ricerca, "_bnQuery")
+                             Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)
+                             Try
+                                 Clic(griglia, 180, 30)
+                                 If ricerca.Visible Then righe = CType(griglia.DataSource, DataTable).Rows.Count
+                             Finally
+                                 ricerca.Close()
+                             End Try
+                         End Sub
+            RegistriTests.Clic(f, "_bnRicerca")
+        End Sub)
+        Assert.Empty(_eccezioni)
+        Assert.Equal(0, righe)
     End Sub
 
     ''' <summary>
