@@ -90,8 +90,8 @@ Public Class A046_CopiaVarianti
             Call Me.CaricaImmagini()
             Call Me.CaricaTesti()
             ' Mono's combo sizes its list from the items it holds before it raises DropDown, which
-            ' fills it: a clicked list opened empty. There it holds the groups from the start.
-            If Type.GetType("Mono.Runtime") IsNot Nothing Then PopolaComboBox(_cmb_GruppoTouch, "SP_VARIANTI_SELECT_DENOMINAZIONE_GRUPPO")
+            ' fills it: a clicked list opened empty. There both lists hold their items from the start.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then PopolaComboBox(_cmb_GruppoTouch, "SP_VARIANTI_SELECT_DENOMINAZIONE_GRUPPO") : PopolaComboBox(_cmb_categorie, "SP_SELECT_DENOMINAZIONE_CATEGORIE")
 
             If _VG_errMode = 144 Then
             End If
