@@ -62,6 +62,42 @@ Public Class OrdiniAutomaticiTests
                                   "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = @p0 AND o.NUMEROORDINE = 5 ORDER BY v.CODARTICOLO", fornitore)
         Assert.Equal({"A" & n & ":3", "B" & n & ":5"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & ":" & CDbl(r(1))))
     End Sub
+
+    ''' <summary>
+    ''' The dictionary holds texts, not placeholders (a value with its own key or "click"), and A114, opened
+    ''' by A110's Genera, shows in its days-sold and spending boxes numbers it reads back as they are.
+    ''' </summary>
+    <Fact>
+    Public Sub Dizionario_TestiEBoxNumericiDiA114()
+        Banco.Prepara()
+        Dim segnaposto = Libreria_Impostazioni._VG_linguaDizionario.Where(
+            Function(d) d.Value.Contains(d.Key) OrElse d.Value.Contains(d.Key.Substring(0, 4) & "." & d.Key.Substring(4)) OrElse
+                        Text.RegularExpressions.Regex.IsMatch(d.Value, "\bclick\b", Text.RegularExpressions.RegexOptions.IgnoreCase))
+        Assert.Empty(segnaposto.Select(Function(d) d.Key & "=" & d.Value))
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim fornitore = Vendite(n)
+        Dim giorni As String = Nothing, fido As String = Nothing, giorniLetti As Integer = -1
+        Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
+            a.Show()
+            Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
+            c.TabControl.SelectedIndex = 0
+            c.Fornitore = fornitore
+            Campo(Of TextBox)(c, "_txtNOrd").Text = "6"
+            Assert.True(c.Inserisci())
+            c.TabControl.SelectedIndex = 1
+            Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
+            ordini.SelectedIndex = ordini.Items.Count - 1
+            Banco.Dialoghi.Enqueue(Sub(d)
+                                       giorni = Campo(Of TextBox)(d, "_txtGiorniVenduto").Text
+                                       fido = Campo(Of TextBox)(d, "_TxtFido").Text
+                                       giorniLetti = Campo(Of Integer)(d, "_giorniPerMediaVenduto")
+                                       Banco.Clic(d, "_bnAnnulla")
+                                   End Sub)
+            Banco.Clic(a, "_bnGenera")
+        End Using
+        Assert.Equal(giorniLetti.ToString(), giorni)
+        Assert.True(IsNumeric(fido) AndAlso CInt(fido).ToString() = fido, fido)
+    End Sub
 End Class
 
 ''' <summary>A122 EasyControl, as A110 opens it for the sent order selected in OrdiniRicezione, and its report.</summary>
