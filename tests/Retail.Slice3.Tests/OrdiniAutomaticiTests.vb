@@ -65,7 +65,7 @@ Public Class OrdiniAutomaticiTests
 
     ''' <summary>
     ''' The dictionary holds texts, not placeholders (a value with its own key or "click"), and A114, opened
-    ''' by A110's Genera, shows in its days-sold and spending boxes numbers it reads back as they are.
+    ''' by A110's Genera, shows in its day-count and spending boxes the numbers it then reads.
     ''' </summary>
     <Fact>
     Public Sub Dizionario_TestiEBoxNumericiDiA114()
@@ -76,7 +76,7 @@ Public Class OrdiniAutomaticiTests
         Assert.Empty(segnaposto.Select(Function(d) d.Key & "=" & d.Value))
         Dim n As Long = Now.Ticks Mod 1000000000000L
         Dim fornitore = Vendite(n)
-        Dim giorni As String = Nothing, fido As String = Nothing, giorniLetti As Integer = -1
+        Dim diverse As New List(Of String), fido As String = Nothing
         Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
             a.Show()
             Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
@@ -88,14 +88,18 @@ Public Class OrdiniAutomaticiTests
             Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
             ordini.SelectedIndex = ordini.Items.Count - 1
             Banco.Dialoghi.Enqueue(Sub(d)
-                                       giorni = Campo(Of TextBox)(d, "_txtGiorniVenduto").Text
+                                       For Each b In {"GiorniVenduto:giorniPerMediaVenduto", "GiorniChiusuraPeriodoConsiderato:giorniChiusuraPeriodoConsiderato",
+                                                      "ChiusuraPrevista:giorniChiusuraPrevista", "GiorniConsegnatoIl:giorniConsegnatoIl", "GiorniCoperturaOrdine:giorniCoperturaOrdine"}
+                                           Dim nomi = b.Split(":"c)
+                                           Dim testo = Campo(Of TextBox)(d, "_txt" & nomi(0)).Text
+                                           If testo <> Campo(Of Integer)(d, "_" & nomi(1)).ToString() Then diverse.Add(nomi(0) & "=" & testo)
+                                       Next
                                        fido = Campo(Of TextBox)(d, "_TxtFido").Text
-                                       giorniLetti = Campo(Of Integer)(d, "_giorniPerMediaVenduto")
                                        Banco.Clic(d, "_bnAnnulla")
                                    End Sub)
             Banco.Clic(a, "_bnGenera")
         End Using
-        Assert.Equal(giorniLetti.ToString(), giorni)
+        Assert.Empty(diverse)
         Assert.True(IsNumeric(fido) AndAlso CInt(fido).ToString() = fido, fido)
     End Sub
 End Class

@@ -279,7 +279,7 @@ Public Class RegistratoriTests
                 Digita(principale, "977123459999151215")
                 Assert.Equal("REGE000000000001 1.8", CStr(Esegui("SELECT CONCAT(CODARTICOLO, ' ', CAST(PREZZOUNITARIO AS DOUBLE)) FROM CONTISCONTRINO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
                 Assert.Equal("51215", CStr(Esegui("SELECT BARCODEUSCITA FROM BARCODESTESTATE WHERE CODINFORETE = 'REGINF000001'")))
-                Assert.StartsWith("Grid data mouse down: confermare?", _messaggi.Single())
+                Assert.StartsWith(_DG("09040510"), _messaggi.Single())
                 ' the customer's card by name (long press on T08), handed to the till as read
                 _guida("X010_RicercaGeneralizzata") =
                     Sub(r)
