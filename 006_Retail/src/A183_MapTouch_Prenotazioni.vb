@@ -330,9 +330,10 @@ Uscita:
             _lblCodiceClienteNoto.Text = ""
             ' Default party of 2.
             _lblPersone.Text = 2
-            DATA_PRENOTAZIONE = Now.Date
-            ' Default time is two hours ahead, on the whole hour: at 19:40 it proposes 21:00.
-            _ora = Now.Hour + 2
+            ' Default time is two hours ahead, on the whole hour: at 19:40 it proposes 21:00, at
+            ' 22:40 it proposes 0:00 of the next day.
+            DATA_PRENOTAZIONE = Now.Date.AddHours(Now.Hour + 2)
+            _ora = DATA_PRENOTAZIONE.Hour
             _minuti = 0
             _lblOrario.Text = _ora.ToString + ":" + Format(_minuti, "00")
         Catch Err As Exception

@@ -237,12 +237,11 @@ Public Class A184_GestioneAsporto
             ' The default slot is now plus 10 minutes. For example, 14:55 gives 65 minutes, which
             ' becomes hour 15 and minute 5, shown as "15:05". The hour is not zero-padded, so 9:05
             ' shows as "9:05".
-            Me.DATA_PRENOTAZIONE = Now.Date
+            Me.DATA_PRENOTAZIONE = Now.AddMinutes(10).Date
             Me._minuti = Now.Minute + 10
             If Me._minuti >= 60 Then
                 Me._ora = Now.Hour + 1
-                ' Hour 23 wraps to 0 while the date stays today. Inserisci compares the composed
-                ' time with Now.
+                ' Hour 23 wraps to 0, of the next day (the date above).
                 If Me._ora = 24 Then Me._ora = 0
                 Me._minuti = Me._minuti Mod 60
             Else

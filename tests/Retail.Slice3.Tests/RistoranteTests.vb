@@ -159,6 +159,11 @@ Public Class RistoranteTests
                                ' name and party as the keyboard and keypad give them
                                Banco.Campo(Of Label)(f, "_lblNomePrenotazione").Text = "Sig. " & t
                                Banco.Campo(Of Label)(f, "_lblPersone").Text = "4"
+                               ' at half past midnight closing the map's day (06:00 to 06:00), as the date and
+                               ' time selectors set it: ahead of the clock and on the map's day at any hour
+                               Dim p = CType(f, A183_MapTouch_Prenotazioni)
+                               p.DATA_PRENOTAZIONE = Mappa.DATA_ATTUALE.AddDays(1)
+                               p.ORE = 0 : p.MINUTI = 30
                                Banco.Clic(f, "_btnInserisciPrenotazione")
                            End Sub
             Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T03"))

@@ -436,7 +436,9 @@ Public Class AnagraficheDiBaseTests
     <Fact>
     Public Sub Operatori_ReportPassaggiDelPeriodo()
         Dim scontrino = Unico("SC"), altro = Unico("SC")
-        Valore("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODOPERATORE, CODPOSTAZIONE, TOTALE) VALUES (@p0, NOW(), 1, 'OPE0000000000001', '001', 3), (@p1, NOW(), 2, 'ALTRO', '001', 5)", scontrino, altro)
+        ' the receipts at noon of the day the period is set to, whatever the hour of the run
+        Dim giorno As Date = Today.AddHours(12)
+        Valore("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODOPERATORE, CODPOSTAZIONE, TOTALE) VALUES (@p0, @p2, 1, 'OPE0000000000001', '001', 3), (@p1, @p2, 2, 'ALTRO', '001', 5)", scontrino, altro, giorno)
         Valore("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, 'A', @p0, 1, 3, 3), (@p1, 'A', @p1, 1, 5, 5)", scontrino, altro)
         Dim righe As DataTable = Nothing
         ' the receipts are removed at the end: the till's tests read the newest receipt code
@@ -444,6 +446,7 @@ Public Class AnagraficheDiBaseTests
             RegistriTests.DallaPiastrella(Of A023_Operatori)("_pbp_X01 _pbp_S06", Sub(f)
                 CType(Campo(f, "_tabOperatori"), TabControl).SelectedIndex = 1
                 Scrivi(f, "_txtCodOperatore", "OPE0000000000001")
+                CType(Campo(f, "_dtpDalladata"), DateTimePicker).Value = giorno : CType(Campo(f, "_dtpAlladata"), DateTimePicker).Value = giorno
                 Scrivi(f, "_txtBoxOraIn", "0") : Scrivi(f, "_txtBoxMinIn", "0") : Scrivi(f, "_txtBoxOraFi", "23") : Scrivi(f, "_txtBoxMinFi", "59")
                 _suRicerca = Sub(viewer)
                                  righe = CType(Campo(Campo(viewer, "_reportDocument"), "_dati"), DataSet).Tables("RPT_PASSAGGI_OPERATORI")
