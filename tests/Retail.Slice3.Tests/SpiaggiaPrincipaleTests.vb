@@ -75,8 +75,9 @@ Public Class SpiaggiaPrincipaleTests
     <Fact>
     Public Sub P03_StampeDellaSpiaggia_DalModelloDellInstallazioneAllEsportazione()
         DuePrenotazioni()
+        ' the sales at noon, inside the day's period (to 23:59) at any hour of the run
         For Each n In {7, 8}
-            Banco.Sql("INSERT INTO MOVIMENTI_SPIAGGIA (CODICE, DATA, IMPORTO, IMPEGNO) VALUES (@p0, @p1, 30, @p2)", "MOV" & _sigla & n, Now, "IMP" & _sigla & n)
+            Banco.Sql("INSERT INTO MOVIMENTI_SPIAGGIA (CODICE, DATA, IMPORTO, IMPEGNO) VALUES (@p0, @p1, 30, @p2)", "MOV" & _sigla & n, Today.AddHours(12), "IMP" & _sigla & n)
         Next
         Dim stampe As New Dictionary(Of String, String)
         Sala.Dialogo = Sub(f)
