@@ -106,6 +106,8 @@ Public Class BuoniPastoTests
             Esegui(comando)
         Next
         Dim scegli = Sub(ricerca As Form, codice As String)
+                         ' the name typed first, as the user does: a long list would leave the row out of sight
+                         Campo(Of TextBox)(ricerca, "_txtRadice").Text = If(codice = "TILLBAN", "BANCA TILL", "AGENZIA TILL")
                          Chiama(Campo(Of Control)(ricerca, "_bnQuery"), "OnClick", EventArgs.Empty)
                          Dim griglia = Campo(Of DataGrid)(ricerca, "_gridData")
                          Dim t = CType(griglia.DataSource, DataTable)
