@@ -673,39 +673,22 @@ Public Class RegistriTests
     End Sub
 
     ''' <summary>
-    ''' Registry printouts (I01): the sectors and the newsstand articles, each to the report engine with
-    ''' its rows read from the database.
+    ''' Registry printouts (I01): the sectors, the newsstand articles, a category with its commission,
+    ''' VAT rate and till department, an operator with the address and contacts A023 stores, each to
+    ''' the report engine with its rows read from the database as the tables hold them.
     ''' </summary>
     <Fact>
-    Public Sub StampeAnagrafiche_SettoriEdEdicola()
+    Public Sub StampeAnagrafiche_SettoriEdicolaCategorieEOperatori()
         Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
         Valore("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "S" & n, "SETTORE " & n)
         Valore("INSERT INTO TESTATE (CODICEINFORETE, TITOLO, SOTTOTITOLO) VALUES (@p0, @p1, 'SETTIMANALE')", n, "TITOLO " & n)
         Valore("INSERT INTO BARCODESTESTATE (BARCODE, BARCODEUSCITA, CODINFORETE, PREZZO, DATAPUBBLICAZIONE) VALUES ('977123456789', @p1, @p0, 2.5, '20261215')", n, n.Substring(0, 5))
-        DallaPiastrella(Of A090_StampeAnagrafiche)("_pbp_X05 _pbp_S01", Sub(f)
-            For Each voce In {"_rbSettori=S" & n & " | SETTORE " & n, "_rbAnaEdicola=" & n & " | TITOLO " & n & " | SETTIMANALE | 977123456789 | " & n.Substring(0, 5) & " | " & 2.5D.ToString("0.0000") & " | 20261215"}
-                CType(Campo(f, voce.Split("="c)(0)), RadioButton).Checked = True
-                Clic(f, "_bnEsegui")
-                Using viewer = CType(Campo(f, "frmViewer"), Form)
-                    Assert.Contains(voce.Split("="c)(1), Stampa(viewer).Split(CChar(vbLf)))
-                End Using
-            Next
-        End Sub)
-        Assert.Empty(_messaggi)
-    End Sub
-
-    ''' <summary>
-    ''' Registry printouts (I01): a category with its commission, VAT rate and till department, an
-    ''' operator with the address and contacts A023 stores, as the tables hold them.
-    ''' </summary>
-    <Fact>
-    Public Sub StampeAnagrafiche_CategorieEOperatori()
-        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
         Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE, IDALIQUOTA, AGIO, REPARTOCASSA) VALUES (@p0, @p1, '1', 1.5, 1)", "K" & n, "CATEGORIA " & n)
         Valore("INSERT INTO OPERATORI (CODICE, DENOMINAZIONE, COGNOME, NOME, UTENTE, VIA, COMUNE, CODICEFISCALE, PIVA, TELEFONO, FAX, NUMEROCELLULARE, INDIRIZZOMAIL, INDIRIZZOWEB, BARCODE) " &
                "VALUES (@p0, @p1, 'ROSSI', 'MARIO', @p0, 'VIA PO 3', 'ROMA', 'RSSMRA', '0123', '06111', '06222', '333', 'op@example.test', 'web.test', '200')", "O" & n, "OPERATORE " & n)
         DallaPiastrella(Of A090_StampeAnagrafiche)("_pbp_X05 _pbp_S01", Sub(f)
-            For Each voce In {"_rbCategorie=K" & n & " | CATEGORIA " & n & " | 1,5 | 22 | 1",
+            For Each voce In {"_rbSettori=S" & n & " | SETTORE " & n, "_rbAnaEdicola=" & n & " | TITOLO " & n & " | SETTIMANALE | 977123456789 | " & n.Substring(0, 5) & " | " & 2.5D.ToString("0.0000") & " | 20261215",
+                              "_rbCategorie=K" & n & " | CATEGORIA " & n & " | 1,5 | 22 | 1",
                               "_rbOperatori=O" & n & " | OPERATORE " & n & " | ROSSI | MARIO | VIA PO 3 | ROMA | RSSMRA | 0123 | 06111 | 06222 | 333 | op@example.test | web.test | 200"}
                 CType(Campo(f, voce.Split("="c)(0)), RadioButton).Checked = True
                 Clic(f, "_bnEsegui")
