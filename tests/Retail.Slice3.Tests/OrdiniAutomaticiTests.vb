@@ -5,6 +5,23 @@ Imports Xunit
 ''' <summary>Orders built from sales (A185 fast orders) and the other order jobs of A110-A187.</summary>
 Public Class OrdiniAutomaticiTests
 
+    ''' <summary>A110 on a new draft order of the supplier (tab Compilazione), then its Genera, which opens A114 (dialogo).</summary>
+    Private Shared Sub Genera(ByVal fornitore As String, ByVal numero As Integer, ByVal dialogo As Action(Of Form))
+        Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
+            a.Show()
+            Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
+            c.TabControl.SelectedIndex = 0
+            c.Fornitore = fornitore
+            Campo(Of TextBox)(c, "_txtNOrd").Text = CStr(numero)
+            Assert.True(c.Inserisci())
+            c.TabControl.SelectedIndex = 1
+            Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
+            ordini.SelectedIndex = ordini.Items.Count - 1
+            Banco.Dialoghi.Enqueue(dialogo)
+            Banco.Clic(a, "_bnGenera")
+        End Using
+    End Sub
+
     ''' <summary>One supplier with two articles, both sold today; returns the supplier's name.</summary>
     Private Shared Function Vendite(ByVal n As Long) As String
         Dim fornitore As String = "FORNITORE VENDITE " & n
@@ -39,25 +56,13 @@ Public Class OrdiniAutomaticiTests
         Banco.Prepara()
         Dim n As Long = Now.Ticks Mod 1000000000000L
         Dim fornitore = Vendite(n)
-        Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
-            a.Show()
-            Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
-            c.TabControl.SelectedIndex = 0
-            c.Fornitore = fornitore
-            Campo(Of TextBox)(c, "_txtNOrd").Text = "5"
-            Assert.True(c.Inserisci())
-            c.TabControl.SelectedIndex = 1
-            Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
-            ordini.SelectedIndex = ordini.Items.Count - 1
-            Banco.Dialoghi.Enqueue(Sub(d)
-                                       Campo(Of DateTimePicker)(d, "_dtpDataInizio").Value = Today
-                                       Campo(Of DateTimePicker)(d, "_dtpDataFine").Value = Today
-                                       Campo(Of RadioButton)(d, "_rdbVenduto").Checked = True
-                                       Banco.Clic(d, "_bnEsegui")
-                                   End Sub)
-            Banco.Clic(a, "_bnGenera")
-            Assert.Empty(Banco.Messaggi)
-        End Using
+        Genera(fornitore, 5, Sub(d)
+                                Campo(Of DateTimePicker)(d, "_dtpDataInizio").Value = Today
+                                Campo(Of DateTimePicker)(d, "_dtpDataFine").Value = Today
+                                Campo(Of RadioButton)(d, "_rdbVenduto").Checked = True
+                                Banco.Clic(d, "_bnEsegui")
+                            End Sub)
+        Assert.Empty(Banco.Messaggi)
         Dim righe = Banco.Tabella("SELECT v.CODARTICOLO, c.QUANTITA FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE " &
                                   "JOIN VOCIINORDINE_CLIENTI c ON c.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = @p0 AND o.NUMEROORDINE = 5 ORDER BY v.CODARTICOLO", fornitore)
         Assert.Equal({"A" & n & ":3", "B" & n & ":5"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & ":" & CDbl(r(1))))
@@ -77,28 +82,16 @@ Public Class OrdiniAutomaticiTests
         Dim n As Long = Now.Ticks Mod 1000000000000L
         Dim fornitore = Vendite(n)
         Dim diverse As New List(Of String), fido As String = Nothing
-        Using a As New A110_Ordini(Nothing, Nothing, 0D, 0D)
-            a.Show()
-            Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
-            c.TabControl.SelectedIndex = 0
-            c.Fornitore = fornitore
-            Campo(Of TextBox)(c, "_txtNOrd").Text = "6"
-            Assert.True(c.Inserisci())
-            c.TabControl.SelectedIndex = 1
-            Dim ordini = Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
-            ordini.SelectedIndex = ordini.Items.Count - 1
-            Banco.Dialoghi.Enqueue(Sub(d)
-                                       For Each b In {"GiorniVenduto:giorniPerMediaVenduto", "GiorniChiusuraPeriodoConsiderato:giorniChiusuraPeriodoConsiderato",
-                                                      "ChiusuraPrevista:giorniChiusuraPrevista", "GiorniConsegnatoIl:giorniConsegnatoIl", "GiorniCoperturaOrdine:giorniCoperturaOrdine"}
-                                           Dim nomi = b.Split(":"c)
-                                           Dim testo = Campo(Of TextBox)(d, "_txt" & nomi(0)).Text
-                                           If testo <> Campo(Of Integer)(d, "_" & nomi(1)).ToString() Then diverse.Add(nomi(0) & "=" & testo)
-                                       Next
-                                       fido = Campo(Of TextBox)(d, "_TxtFido").Text
-                                       Banco.Clic(d, "_bnAnnulla")
-                                   End Sub)
-            Banco.Clic(a, "_bnGenera")
-        End Using
+        Genera(fornitore, 6, Sub(d)
+                                For Each b In {"GiorniVenduto:giorniPerMediaVenduto", "GiorniChiusuraPeriodoConsiderato:giorniChiusuraPeriodoConsiderato",
+                                               "ChiusuraPrevista:giorniChiusuraPrevista", "GiorniConsegnatoIl:giorniConsegnatoIl", "GiorniCoperturaOrdine:giorniCoperturaOrdine"}
+                                    Dim nomi = b.Split(":"c)
+                                    Dim testo = Campo(Of TextBox)(d, "_txt" & nomi(0)).Text
+                                    If testo <> Campo(Of Integer)(d, "_" & nomi(1)).ToString() Then diverse.Add(nomi(0) & "=" & testo)
+                                Next
+                                fido = Campo(Of TextBox)(d, "_TxtFido").Text
+                                Banco.Clic(d, "_bnAnnulla")
+                            End Sub)
         Assert.Empty(diverse)
         Assert.True(IsNumeric(fido) AndAlso CInt(fido).ToString() = fido, fido)
     End Sub
