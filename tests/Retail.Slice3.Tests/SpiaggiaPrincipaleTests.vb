@@ -58,6 +58,21 @@ Public Class SpiaggiaPrincipaleTests
         Assert.Equal({_DG("06050511")}, messaggi)
     End Sub
 
+    ''' <summary>The customer captions of P01 and of the booking form's customer box (P04) are as tall as a line of their font: Mono draws no line that does not fit.</summary>
+    <Fact>
+    Public Sub P01_P04_DidascalieDelClienteAlteUnaRiga()
+        Dim basse As New List(Of String)
+        For Each t In {"P01", "P04"}
+            Sala.Dialogo = Sub(f)
+                               Dim box = If(t = "P01", f, Banco.Campo(Of Control)(f, "_grbCliente"))
+                               basse.AddRange(box.Controls.OfType(Of Label)().Where(Function(l) l.Height < l.Font.Height).Select(Function(l) t & l.Name))
+                               f.Close()
+                           End Sub
+            Sala.Tessera(_w, t)
+        Next
+        Assert.Empty(basse)
+    End Sub
+
     ''' <summary>Umbrellas 907 and 908 booked from today by two customers (IxnedorDb, as the map shows them).</summary>
     Private Sub DuePrenotazioni()
         ' the umbrellas another test of this class booked before
