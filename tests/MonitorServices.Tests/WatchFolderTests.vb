@@ -91,13 +91,13 @@ Public Class WatchFolderTests
     Public Sub TimerImportsCatalogoAndUpdateAndWritesVendite()
         Dim run = Cartella()
         Dim nuovo = Codice(1), aggiornato = Codice(2), conIdTitolo = Codice(3)
-        Dim bc1 = Codice(11) & "1", bc2 = Codice(12) & "2", bc3 = Codice(13) & "3", bcVendita = Codice(14) & "4"
+        Dim bc1 = Codice(11) & "1", bc2 = Codice(12) & "2", bc3 = Codice(13) & "3"
 
-        ' a newsstand article already known, with one sale not yet exported
+        ' a newsstand article already known, with one sale not yet exported (no barcode: the till copies the article's, empty)
         Dim esistente = "T" & Codice(4)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODARTFORNITORE, PREZZO) VALUES (@p0, 'ESISTENTE', @p1, 1.5)", esistente, aggiornato)
         Valore("INSERT INTO ANAARTICOLI_RALRETOR (CODINFORETE, CODARTICOLO) VALUES (@p0, @p1)", aggiornato, esistente)
-        Valore("INSERT INTO VENDITE (DATAVENDITA, CODARTICOLO, BARCODE, QTA, IMPORTO, CODAZIENDA) VALUES (NOW(), @p0, @p1, 2, 7, '001')", esistente, bcVendita)
+        Valore("INSERT INTO VENDITE (DATAVENDITA, CODARTICOLO, BARCODE, QTA, IMPORTO, CODAZIENDA) VALUES (NOW(), @p0, '', 2, 7, '001')", esistente)
 
         Dim inforete = Path.Combine(run, "inforete")
         File.WriteAllLines(Path.Combine(inforete, "Catalogo.DAT"), {Riga(nuovo, bc1, "NUOVA RIVISTA", "3", "50", "10"),
@@ -123,9 +123,9 @@ Public Class WatchFolderTests
         ' both files emptied once imported
         Assert.Equal(0L, New FileInfo(Path.Combine(inforete, "Catalogo.DAT")).Length)
         Assert.Equal(0L, New FileInfo(Path.Combine(inforete, "Update.DAT")).Length)
-        ' Vendite.DAT: the sale exported
+        ' Vendite.DAT: the sale exported with its issue's barcode and issue number (Catalogo.DAT's)
         Dim vendite = File.ReadAllLines(Path.Combine(inforete, "Vendite.DAT"))
-        Assert.Single(vendite.Where(Function(l) l.Contains(bcVendita) AndAlso l.Contains(aggiornato)))
+        Assert.Single(vendite.Where(Function(l) l.Contains(aggiornato.PadRight(12) & (bc2 & "00001").PadRight(20) & "00002")))
     End Sub
 
     <Fact>

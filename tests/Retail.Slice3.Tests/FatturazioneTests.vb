@@ -7,7 +7,7 @@ Imports Xunit
 ''' <summary>Deferred invoicing (A131, as A010 opens it for H03) of a customer's DDTs.</summary>
 Public Class FatturazioneTests
 
-    ''' <summary>A customer and two DDTs of today, each closed by the till on a sale of that customer.</summary>
+    ''' <summary>A customer and two DDTs of today, each closed by the till on a sale of that customer (lines as the till stores them, course digit first).</summary>
     Friend Shared Function ClienteConDueDdt(ByRef ddt() As String, Optional ByVal tipo As String = "DDT") As String
         Dim n As Long = Now.Ticks Mod 1000000000L
         Dim cliente As String = "CLF" & n
@@ -17,8 +17,8 @@ Public Class FatturazioneTests
         ' sale codes below the till's own, which its test finds as MAX(CODICE)
         For i As Integer = 0 To 1
             Banco.Sql("INSERT INTO DOCUMENTI_EMESSI (CODICE, TIPO, CODAZIENDA, NUMERO, DATA) VALUES (@p0, @p3, @p1, @p2, NOW())", ddt(i), AppParameters.Azienda, 900 + i, tipo)
-            Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODDOCUMENTO, CODCLIENTE, TOTALE) VALUES (@p0, NOW(), 0, @p1, @p2, 12.2)", "0S" & ddt(i), ddt(i), cliente)
-            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, @p1, 'Acqua minerale', 10, 1.22, 12.2)", "0S" & ddt(i), "AFA" & n)
+            Banco.Sql("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODDOCUMENTO, CODCLIENTE, TOTALE) VALUES (@p0, NOW(), 1, @p1, @p2, 12.2)", "0S" & ddt(i), ddt(i), cliente)
+            Banco.Sql("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, @p1, '1Acqua minerale', 10, 1.22, 12.2)", "0S" & ddt(i), "AFA" & n)
         Next
         Return cliente
     End Function

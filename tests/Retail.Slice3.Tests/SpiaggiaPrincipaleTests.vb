@@ -527,7 +527,9 @@ Public Class SpiaggiaPrincipaleTests
         Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
         Banco.Sql("DELETE FROM LISTINI_SPIAGGIA")
         Banco.Sql("DELETE FROM STAGIONI")
-        Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) VALUES ('ST" & _sigla & "', 'ESTATE', @p0, @p1)", Today.AddDays(-10), Today.AddDays(30))
+        ' the season starts on the booking's first day, at the time of day SpiaggiaStagioni saves with it
+        Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) SELECT 'ST" & _sigla & "', 'ESTATE', DATE(DATAINIZIO) + INTERVAL 5658 SECOND, " &
+                  "DATAINIZIO + INTERVAL 30 DAY FROM IxnedorDb.IMPEGNI WHERE CODICE = @p0", "IMP" & _sigla & "7")
         Banco.Sql("INSERT INTO LISTINI_SPIAGGIA (TIPO, CODICESTAGIONE, RIFERIMENTO, PREZZO) VALUES ('OMBRELLONE', 'ST" & _sigla & "', '1', 10)")
         Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (7, 2, 1907)")
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
