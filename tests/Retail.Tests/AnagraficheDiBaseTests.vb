@@ -130,8 +130,8 @@ Public Class AnagraficheDiBaseTests
     ''' Sectors, groups and categories (A021): a sector and two groups under it are added; the
     ''' group with no categories is deleted, the sector that still has a group is not, with its
     ''' message. Under the other group two categories are added with their VAT rate; a third with a
-    ''' name already used is refused with its message; a category is renamed in place; one that
-    ''' still has articles is not deleted, the other is.
+    ''' name already used is refused with its message; a category is renamed in place; the other's
+    ''' rate, changed, goes to its article; the one that still has articles is not deleted, the other is.
     ''' </summary>
     <Fact>
     Public Sub Categorie_InserisciModificaEliminaConIControlli()
@@ -162,7 +162,10 @@ Public Class AnagraficheDiBaseTests
             Clic(f, "_btnInserisciCategoria")
             Assert.Equal(prima & "X", CStr(Valore("SELECT DENOMINAZIONE FROM CATEGORIE WHERE CODICE = @p0", c1)))
 
-            Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA) VALUES (@p0, @p0, @p1)", Unico("A"), c2)
+            Dim articolo = Unico("A")
+            Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, ALIQUOTAIVA) VALUES (@p0, @p0, @p1, 10)", articolo, c2)
+            Scegli(f, "_lstCategorie", seconda) : CType(Campo(f, "_cmbAliquota"), ComboBox).SelectedIndex = 0 : Clic(f, "_btnInserisciCategoria")
+            Assert.Equal(22, CInt(Valore("SELECT ALIQUOTAIVA FROM ARTICOLI WHERE CODICE = @p0", articolo)))
             _messaggi.Clear()
             Scegli(f, "_lstCategorie", seconda) : Clic(f, "_btnEliminaCategoria")
             Assert.Equal({Libreria_Impostazioni._DG("00570536")}, _messaggi)

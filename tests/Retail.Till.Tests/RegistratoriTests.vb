@@ -373,4 +373,53 @@ Public Class RegistratoriTests
         Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
         Assert.Contains("1021;1;1;2;;;LASAGNE;8,00;1", testo)
     End Sub
+
+    ''' <summary>Two articles made in A030 (tiles X01 S02 S01), one in a category at 10 % with agio 1,5, one
+    ''' in a category at 22 %: the first, opened again by its barcode, shows its category's agio; on the
+    ''' receipt (the MICRELEC EDIPOS prints each line's VAT rate) each line has its category's rate.</summary>
+    <Fact>
+    Public Sub AliquotaEAgio_DellaCategoria_PerGliArticoliFattiInA030()
+        Prepara()
+        Esegui("UPDATE REGISTRATORI_POSTAZIONE SET DESCRIZIONE = 'MICRELEC EDIPOS' WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)
+        Esegui("UPDATE CATEGORIE SET IDALIQUOTA = '2', AGIO = 1.5 WHERE CODICE = 'REG0000000000001'")
+        Esegui("DELETE FROM CATEGORIE WHERE CODICE = 'REG0000000000002'")
+        Esegui("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE, IDALIQUOTA) VALUES ('REG0000000000002', 'BIBITE REG', '1')")
+        Esegui("DELETE FROM MARCHE WHERE CODICE = 'REG0000000000001'")
+        Esegui("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES ('REG0000000000001', 'MARCA REG')")
+        Esegui("DELETE FROM FORNITORI WHERE CODICE = 'REG0000000000001'")
+        Esegui("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES ('REG0000000000001', 'FORNITORE REG')")
+        Esegui("DELETE FROM ARTICOLI WHERE DENOMINAZIONE IN ('FUSILLI', 'ARANCIATA')")
+        Dim testo As String
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                For Each piastrella In {"_pbp_X01", "_pbp_S02", "_pbp_S01"}
+                    Clic(principale, piastrella)
+                Next
+                Dim a = Application.OpenForms.OfType(Of A030_ArticoliAnagrafica)().Single()
+                For Each articolo In {"FUSILLI|PRIMI PIATTI|8001234504301", "ARANCIATA|BIBITE REG|8001234504302"}
+                    Dim v = articolo.Split("|"c)
+                    For Each voce In {"_txtDenominazione=" & v(0), "_txtCategoria=" & v(1), "_txtCodiceABarre=" & v(2), "_txtMarca=MARCA REG", "_txtFornitore=FORNITORE REG",
+                                       "_txtPrezzoAcquisto=1", "_txtPrezzoVendita=2", "_txtPeso=0", "_cmbUdmAcquisto=PEZZI", "_cmbUdmVendita=PEZZI", "_cmbUdmRiordino=PEZZI"}
+                        Campo(Of Control)(a, voce.Split("="c)(0)).Text = voce.Split("="c)(1)
+                    Next
+                    Clic(a, "_bnInserisci")
+                Next
+                Dim barcode = Campo(Of TextBox)(a, "_txtCodiceABarre")
+                barcode.Text = "8001234504301"
+                GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(barcode, {New KeyPressEventArgs(ChrW(Keys.Enter))})
+                Assert.Equal("FUSILLI 1,5", Campo(Of TextBox)(a, "_txtDenominazione").Text & " " & Campo(Of TextBox)(a, "_txtAgio").Text)
+                a.Close()
+                Digita(principale, "8001234504301")
+                Digita(principale, "8001234504302")
+                Digita(principale, "TOT")
+                testo = Stampato()
+            Finally
+                Chiudi(principale)
+            End Try
+        End Using
+        Assert.Equal({Libreria_Impostazioni.WARNINGCANCELOPERATIONONCLOSING}, _messaggi)
+        Assert.Contains("3/S/FUSILLI//1.000/2.00/1/10/", testo)
+        Assert.Contains("3/S/ARANCIATA//1.000/2.00/1/22/", testo)
+    End Sub
 End Class

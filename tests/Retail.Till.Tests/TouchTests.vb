@@ -523,7 +523,7 @@ Public Class TouchTests
     End Sub
 
     <Fact>
-    Public Sub CopiaVarianti_SulleBevandeDiUnGruppoTouch()
+    Public Sub CopiaVarianti_AllArticoloSegnatoDellaCategoria_EAlleBevandeDiUnGruppoTouch()
         Prepara()
         Articolo("TCH0000000000006", "TE CALDO", 1.2D)
         Articolo("TCH0000000000007", "CAMOMILLA", 1.2D)
@@ -532,6 +532,9 @@ Public Class TouchTests
         Esegui("DELETE FROM VARIANTI WHERE CODVARIANTE = 'VARTCH0000000003'")
         Esegui("INSERT INTO VARIANTI (CODVARIANTE, DENOMINAZIONE) VALUES ('VARTCH0000000003', 'CON LIMONE')")
         Esegui("INSERT INTO VARIANTI_ARTICOLI (CODARTICOLO, CODVARIANTE) VALUES ('TCH0000000000006', 'VARTCH0000000003')")
+        Esegui("DELETE FROM CATEGORIE WHERE CODICE = 'TCHCAT0000000001'")
+        Esegui("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES ('TCHCAT0000000001', 'TISANE TCH')")
+        Esegui("UPDATE ARTICOLI SET CODCATEGORIA = 'TCHCAT0000000001' WHERE CODICE IN ('TCH0000000000007', 'TCH0000000000008')")
         Esegui("DELETE FROM TOUCH_PULSANTI WHERE CODPOSTAZIONE = 'TCHC'")
         Esegui("DELETE FROM TOUCH_GRUPPI WHERE CODPOSTAZIONE = 'TCHC'")
         Esegui("INSERT INTO TOUCH_GRUPPI VALUES ('A', 'B', 'TCHC', 1, 'INFUSI TCH', 0), ('A', 'B', 'TCHC', 2, 'ALTRO TCH', 0)")
@@ -542,6 +545,16 @@ Public Class TouchTests
             Dim copia As New A046_CopiaVarianti(principale, Nothing, 0, 0, "TCH0000000000006")
             Try
                 copia.Show()
+                ' by category: the list opened, the category picked; its articles listed by name, ORZO marked with a click
+                Dim categorie = Campo(Of ComboBox)(copia, "_cmb_categorie")
+                copia.GetType().GetMethod("_cmbCategorie_DropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(copia, {categorie, EventArgs.Empty})
+                categorie.SelectedItem = "TISANE TCH"
+                Dim griglia = Campo(Of DataGridView)(copia, "_dgv_lista")
+                Assert.Equal("CAMOMILLA ORZO", String.Join(" ", griglia.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("NOME").Value))))
+                Dim orzo = griglia.GetCellDisplayRectangle(1, 1, False)
+                GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(griglia, {New MouseEventArgs(MouseButtons.Left, 1, orzo.X + 2, orzo.Y + 2, 0)})
+                Clic(copia, "_bnAssocia")
+                Assert.Equal("TCH0000000000006 TCH0000000000008", CStr(Esegui("SELECT GROUP_CONCAT(CODARTICOLO ORDER BY CODARTICOLO SEPARATOR ' ') FROM VARIANTI_ARTICOLI WHERE CODVARIANTE = 'VARTCH0000000003'")))
                 ' the group list opened with a click of the mouse on the combo's arrow, the group's row clicked in it
                 ' (button down and up through each control's own message handling)
                 Dim gruppi = Campo(Of ComboBox)(copia, "_cmb_GruppoTouch")
@@ -559,7 +572,7 @@ Public Class TouchTests
                 Assert.Equal("INFUSI TCH", gruppi.Text)
                 Assert.Equal(1, Campo(Of DataGridView)(copia, "_dgv_lista").Rows.Count)
                 Clic(copia, "_bnAssocia")
-                Assert.Equal("TCH0000000000006 TCH0000000000007", CStr(Esegui("SELECT GROUP_CONCAT(CODARTICOLO ORDER BY CODARTICOLO SEPARATOR ' ') FROM VARIANTI_ARTICOLI WHERE CODVARIANTE = 'VARTCH0000000003'")))
+                Assert.Equal("TCH0000000000006 TCH0000000000007 TCH0000000000008", CStr(Esegui("SELECT GROUP_CONCAT(CODARTICOLO ORDER BY CODARTICOLO SEPARATOR ' ') FROM VARIANTI_ARTICOLI WHERE CODVARIANTE = 'VARTCH0000000003'")))
                 Assert.Empty(_messaggi)
             Finally
                 copia.Dispose()
