@@ -69,14 +69,16 @@ Public Class OrdiniAutomaticiTests
     End Sub
 
     ''' <summary>
-    ''' The dictionary holds texts, not placeholders (a value with its own key or "click"), and A114, opened
+    ''' The dictionary holds texts, not placeholders (a value with its own key, "click", a form's class name or
+    ''' "Titolo form"), and A114, opened
     ''' by A110's Genera, shows in its day-count and spending boxes the numbers it then reads.
     ''' </summary>
     <Fact>
     Public Sub Dizionario_TestiEBoxNumericiDiA114()
         Banco.Prepara()
+        Dim forme = GetType(A110_Ordini).Assembly.GetTypes().Where(Function(t) GetType(Form).IsAssignableFrom(t)).Select(Function(t) t.Name).Concat({"Titolo form"}).ToList()
         Dim segnaposto = Libreria_Impostazioni._VG_linguaDizionario.Where(
-            Function(d) d.Value.Contains(d.Key) OrElse d.Value.Contains(d.Key.Substring(0, 4) & "." & d.Key.Substring(4)) OrElse
+            Function(d) d.Value.Contains(d.Key) OrElse d.Value.Contains(d.Key.Substring(0, 4) & "." & d.Key.Substring(4)) OrElse forme.Contains(d.Value) OrElse
                         Text.RegularExpressions.Regex.IsMatch(d.Value, "\bclick\b", Text.RegularExpressions.RegexOptions.IgnoreCase))
         Assert.Empty(segnaposto.Select(Function(d) d.Key & "=" & d.Value))
         Dim n As Long = Now.Ticks Mod 1000000000000L
