@@ -78,6 +78,8 @@ Public Class MetodiGriglie
                 ' Cleared so the next Fill into this shared table does not add to old codes.
                 ds.Tables("TABELLA_TEMPORANEA").Clear()
             End If
+            ' Unbound and bound again, so that Mono's DataGrid lays out the rows of the refilled table anew (bound to the same table it keeps none, and a click on it throws)
+            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso ds.Tables.Contains(tableName) Then grid.DataSource = Nothing : grid.DataSource = ds.Tables(tableName)
 
         Catch Ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(Ex, _VG_errRoot, , , _VG_errMode), True)

@@ -237,6 +237,8 @@ Partial Public Class Z010_RicercaGeneralizzata
             End If
             'inizializza  loader data
             Me._ds = New DataSet
+            ' Until the first search the grid shows an empty result, as a search that finds nothing leaves it (Mono's DataGrid bound to nothing throws when it loses the focus)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _ds.Tables.Add(nomeTabella).DefaultView.AllowNew = False : _gridData.DataSource = _ds.Tables(0)
             ' This must be set before connessioneParametrica, which picks the connection string
             ' from _applicativoChiamante. Set later, it would still hold the default Retail value.
             Me._applicativoChiamante = appChiamante

@@ -190,6 +190,43 @@ Public Class OrdiniFornitoriTests
         Assert.Empty(Banco.Messaggi.Where(Function(m) Not m.EndsWith("?")))
     End Sub
 
+    ''' <summary>
+    ''' A110 (H02): of two orders compiled, the last (the grid's last row, its current one) is sent; then a row left in
+    ''' the order grid clicked with the mouse (button down and up through the grid, which takes the focus) is loaded,
+    ''' with no exception (the main window would close on it).
+    ''' </summary>
+    <Fact>
+    Public Sub OrdineSpedito_RigaRimastaCliccata()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim eccezioni As New List(Of Exception), letto As String = Nothing, atteso As String = Nothing
+        Using w = Sala.Principale()
+            Sala.Ferma()
+            Dim a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
+            Compila(a, n, False)
+            Compila(a, n + 1)
+            Banco.Clic(a, "_bnSpostaOrdine")
+            Dim c = Campo(Of LIBOrdini.OrdiniCompilazione)(a, "_ordiniCompilazioneControl")
+            Dim g = Campo(Of DataGrid)(c, "_gridIntestazioni")
+            ' the first row's place, under the column headers (60 px in: the supplier's column)
+            Dim y = 0
+            While g.HitTest(60, y).Type = DataGrid.HitTestType.ColumnHeader
+                y += 1
+            End While
+            atteso = CStr(CType(g.DataSource, DataTable).Rows(0)("CODORDINE"))
+            Try
+                For Each m In {&H201, &H202}
+                    Banco.Esegui(g, "WndProc", Message.Create(g.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr(((y + 5) << 16) Or 60)))
+                Next
+            Catch ex As Reflection.TargetInvocationException
+                eccezioni.Add(ex.InnerException)
+            End Try
+            letto = c.CodiceOrdineCorrente
+            a.Close()
+        End Using
+        Assert.Empty(eccezioni)
+        Assert.Equal(atteso, letto)
+    End Sub
+
     ''' <summary>A click on a button inside one of A110's order controls.</summary>
     Private Shared Sub Premi(ByVal c As Control, ByVal pulsante As String)
         GetType(Control).GetMethod("InvokeOnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {Campo(Of Control)(c, pulsante), EventArgs.Empty})

@@ -219,6 +219,33 @@ Public Class RicercaGeneralizzataTests
     End Sub
 
     ''' <summary>
+    ''' Meal-voucher invoicing (A132): the issuer's search clicked with the mouse in its empty grid before its
+    ''' first search picks nothing, with no exception and no message; Cerca, clicked with the mouse, then finds
+    ''' the issuer, and its row picked goes back to A132.
+    ''' </summary>
+    <Fact>
+    Public Sub Ricerca_ClicNellaGrigliaPrimaDellaRicerca()
+        Dim nome = "Z" & Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+        RegistriTests.Valore("INSERT INTO EMITTENTIBUONIPASTO (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", nome)
+        Dim letto As String = Nothing, messaggi As String() = Nothing
+        RegistriTests.DallaPiastrella(Of A132_FatturazioneBuoniPasto)("_pbp_X04 _pbp_S05", Sub(f)
+            _suRicerca = Sub(ricerca)
+                             Clic(CType(Campo(ricerca, "_gridData"), DataGrid), 180, 30)
+                             CType(Campo(ricerca, "_txtRadice"), TextBox).Text = nome
+                             Dim cerca = CType(Campo(ricerca, "_bnQuery"), Button)
+                             Clic(cerca, cerca.Width \ 2, cerca.Height \ 2)
+                             AnagraficheDiBaseTests.CercaEScegli(ricerca, nome)
+                         End Sub
+            RegistriTests.Clic(f, "_bnRicEmettitore")
+            letto = CType(Campo(f, "_txtDenominazione"), TextBox).Text.Trim()
+            messaggi = _messaggi.ToArray()
+        End Sub)
+        Assert.Empty(_eccezioni)
+        Assert.Empty(messaggi)
+        Assert.Equal(nome, letto)
+    End Sub
+
+    ''' <summary>
     ''' Supplier of a new article's pack (A027, opened over the article screen by its pack button): the
     ''' supplier found through the search replaces the article's one in the pack.
     ''' </summary>
