@@ -204,6 +204,31 @@ Public Class RistoranteTests
         Assert.Contains("Sig. T2 | T3 | 4 |", testo)
     End Sub
 
+    ''' <summary>The booking's name typed on the on-screen keyboard (V014) from A183: the keyboard's display, a line of its font high (Mono draws no line that does not fit), shows it.</summary>
+    <Fact>
+    Public Sub A183_NomeDallaTastiera_MostratoNelDisplay()
+        Dim display As String = Nothing
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        Tavolo("T1")
+        Sala.Dialogo = Sub(f)
+                           Banco.Campo(Of Timer)(f, "_timerAggiorna").Stop()
+                           Sala.Dialogo = Sub(k)
+                                              ' Lock, then N E R I
+                                              Dim tasti = Banco.Campo(Of Control)(k, "_keyboard")
+                                              For Each t In {"_Key_030", "_Key_050", "_Key_019", "_Key_020", "_Key_024"}
+                                                  Sala.Clic(tasti, Banco.Campo(Of Control)(tasti, t))
+                                              Next
+                                              Dim l = Banco.Campo(Of Label)(k, "_lblDisplay")
+                                              display = l.Text & If(l.ClientSize.Height < l.Font.Height, ": " & l.ClientSize.Height & " px < " & l.Font.Height, "")
+                                              k.Close()
+                                          End Sub
+                           Banco.Clic(f, "_lblNomePrenotazione")
+                           f.Close()
+                       End Sub
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T03"))
+        Assert.Equal("NERI", display)
+    End Sub
+
     <Fact>
     Public Sub A184_PrenotazioniDAsporto()
         Banco.Sql("DELETE FROM MAP_ASPORTO")
