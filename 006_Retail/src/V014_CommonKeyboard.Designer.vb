@@ -33,7 +33,7 @@ Partial Class V014_CommonKeyboard
         Me._lblDisplay.ForeColor = System.Drawing.Color.White
         Me._lblDisplay.Location = New System.Drawing.Point(3, 5)
         Me._lblDisplay.Name = "_lblDisplay"
-        Me._lblDisplay.Size = New System.Drawing.Size(727, 36)
+        Me._lblDisplay.Size = New System.Drawing.Size(727, 34)
         Me._lblDisplay.TabIndex = 1
         Me._lblDisplay.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '

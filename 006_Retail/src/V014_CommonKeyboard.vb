@@ -64,6 +64,7 @@ Public Class V014_CommonKeyboard
         Try
 
             InitializeComponent()
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _lblDisplay.Height = 36
 
             'Passo al Controllo init form TUTTI i parametri relativi al form
 
