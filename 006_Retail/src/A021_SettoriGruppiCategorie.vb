@@ -112,6 +112,9 @@ Public Class A021_SettoriGruppiCategorie
         Try
             'Chiamata richiesta da Progettazione Windows Form.
             InitializeComponent()
+            ' Under Mono the list boxes take the form's white text (the sector list also its dark back
+            ' colour), so the rows not selected vanish; Windows draws them black on white.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _lstSettori.BackColor = SystemColors.Window : _lstSettori.ForeColor = SystemColors.WindowText : _lstGruppi.ForeColor = SystemColors.WindowText : _lstCategorie.ForeColor = SystemColors.WindowText
 
             _chiamante = chiamante
             _contenitoreMDI = contenitoreMDI

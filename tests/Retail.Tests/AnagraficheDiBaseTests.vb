@@ -176,6 +176,37 @@ Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
+    ''' A021's three lists show every row, not only the selected one: with two sectors, two groups
+    ''' and two categories, a row that is not selected shows its text against its background in
+    ''' each list, also in the sector list after the sector move is checked and unchecked.
+    ''' </summary>
+    <Fact>
+    Public Sub Liste_MostranoAncheLeRigheNonSelezionate()
+        Dim settore = Unico("S"), gruppo = Unico("G")
+        RegistriTests.DallaPiastrella(Of A021_SettoriGruppiCategorie)("_pbp_X01 _pbp_S04", Sub(f)
+            For Each nome In {settore, Unico("S")} : Scrivi(f, "_txtDenominazioneSettore", nome) : Clic(f, "_btnInserisciSettore") : Next
+            Scegli(f, "_lstSettori", settore)
+            For Each nome In {gruppo, Unico("G")} : Scrivi(f, "_txtDenominazioneGruppo", nome) : Clic(f, "_btnInserisciGruppo") : Next
+            Scegli(f, "_lstGruppi", gruppo)
+            For Each nome In {Unico("C"), Unico("C")}
+                Scrivi(f, "_txtDenominazioneCategoria", nome) : Scrivi(f, "_txtAgio", "0") : Scrivi(f, "_txtReparto", "2") : Clic(f, "_btnInserisciCategoria")
+            Next
+            Dim cambia = CType(Campo(f, "_chkCambiaSettore"), CheckBox)
+            cambia.Checked = True : cambia.Checked = False
+            For Each nome In {"_lstSettori", "_lstGruppi", "_lstCategorie"}
+                Dim l = CType(Campo(f, nome), ListBox)
+                l.Refresh() : Application.DoEvents()
+                Dim riga = l.RectangleToScreen(l.GetItemRectangle(If(l.SelectedIndex = l.TopIndex, l.TopIndex + 1, l.TopIndex)))
+                Using b As New Drawing.Bitmap(riga.Width, riga.Height), g = Drawing.Graphics.FromImage(b)
+                    g.CopyFromScreen(riga.Location, Drawing.Point.Empty, riga.Size)
+                    Dim luce = Enumerable.Range(0, b.Width * b.Height).Select(Function(i) b.GetPixel(i Mod b.Width, i \ b.Width).GetBrightness()).ToList()
+                    Assert.True(luce.Max() - luce.Min() > 0.3, nome)
+                End Using
+            Next
+        End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Operator types (A024): two types are added with their permissions; one, loaded back through
     ''' the general search, is renamed with one more permission and then deleted; a type with no
     ''' name is refused with its message.
