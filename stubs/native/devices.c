@@ -12,7 +12,8 @@
  *     Deposit reads what was put in, GetDeposit takes it into the stock; Dispense pays an amount
  *     (largest pieces first) or a list of pieces, whole or not at all (CCC_E_NOCHANGE); cash count,
  *     note transfer, cassette state, open cover; session calls before a start give
- *     CCC_E_NOTSTARTED. CCC_Message tells the last result.
+ *     CCC_E_NOTSTARTED. CCC_Message tells the last result once, then
+ *     an empty text until the next result.
  *   - VbCEF*: a CUSTOM printer on a serial port (VbCEFOpen opens $COMPORTS_DIR/COMn, as the
  *     kernel32 calls below do; no such file: no printer on that port) or on the network
  *     (VbCEFOpenEth connects to host:port over TCP); VbCEFWrite sends each command text there,
@@ -210,6 +211,7 @@ int32_t CCC_Message(char *buf)
 {
     if (buf)
         strcpy(buf, ccc_message);
+    ccc_message[0] = '\0';
     return CCC_OK;
 }
 

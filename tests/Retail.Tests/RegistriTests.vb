@@ -396,6 +396,28 @@ Public Class RegistriTests
         End Sub)
     End Sub
 
+    ''' <summary>Suppliers (C01): a 27-character IBAN typed key by key into the box under the label IBAN is saved whole (the supplier reopened shows it).</summary>
+    <Fact>
+    Public Sub Fornitori_IbanDigitatoSottoLEtichettaIban_SalvatoIntero()
+        Dim comune = NuovoComune(), nome = Unico("FORNITORE"), iban = "IT60X0542811101000000123456"
+        DallaPiastrella(Of A040_Fornitori)("_pbp_X01 _pbp_S03 _pbp_S01", Sub(f)
+            Dim sotto As Func(Of TextBox) = Function()
+                                                Dim l = CType(Campo(f, "_gbDatiBanca"), GroupBox).Controls.OfType(Of Label)().Single(Function(x) x.Text = "IBAN")
+                                                Return l.Parent.Controls.OfType(Of TextBox)().Single(Function(t) t.Top > l.Top AndAlso t.Top - l.Top < 25 AndAlso Math.Abs(t.Left - l.Left) < 5)
+                                            End Function
+            Dim casella = sotto()
+            casella.Focus()
+            For Each c In iban
+                GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(casella, {Message.Create(casella.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+            Next
+            Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", comune, "_txtIva", "01234567890", "_txtCodFiscale", "01234567890")
+            Clic(f, "_bnInserisce")
+            Assert.Empty(_messaggi)
+            f.Fornitore = Record(Of Values.Fornitore)("SELECT CODICE, DENOMINAZIONE, BBAN, IBAN FROM FORNITORI WHERE DENOMINAZIONE = @p0", nome)
+            Assert.Equal(iban, sotto().Text)
+        End Sub)
+    End Sub
+
     ''' <summary>
     ''' Customer types (C03): a type and two sub-types added under it in the tree, one sub-type
     ''' renamed, the other deleted; a name already in the tree is refused with its message.
