@@ -419,6 +419,8 @@ Public Class A053_EdicolaImportazioniRalretor
             If Not dsBase.Tables.Contains("Lista") Then dsBase.Tables.Add(New DataTable("Lista"))
             daBase.Fill(dsBase, "Lista")
 
+            ' Mono's grid keeps the columns it generates past FormattaGriglia's Columns.Clear(): there it generates none
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _dgv_lista.AutoGenerateColumns = False
             Me._dgv_lista.DataSource = dsBase.Tables("Lista")
             ' Setting DataSource lets the grid auto-generate a column for each result field.
             ' Rebuilding here clears those and restores the nine defined columns, bound again by

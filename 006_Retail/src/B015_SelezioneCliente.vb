@@ -372,6 +372,8 @@ Public Class B015_SelezioneCliente
             ' Rows are cleared before the fill, so a failed query leaves the grid empty.
             _tbClienti.Rows.Clear()
             _da.Fill(_tbClienti)
+            ' The grid is read-only and offers no new row; unbound and bound again, so that Mono's DataGrid lays out the refilled rows (offered a new row or bound to the same table, a click on it throws)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _tbClienti.DefaultView.AllowNew = False : _gridClienti.DataSource = Nothing : _gridClienti.DataSource = _tbClienti
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode))

@@ -888,6 +888,25 @@ Public Class RegistriTests
         Assert.Empty(_messaggi)
     End Sub
 
+    ''' <summary>Newsstand imported list (E04): the list of a day shows its nine columns once, under their headers, the title under Titolo.</summary>
+    <Fact>
+    Public Sub EdicolaImportazioni_NoveColonneUnaVolta()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper(), giorno = New Date(2001, 1, 1).AddDays(Now.Ticks Mod 7000)
+        Valore("INSERT INTO TESTATE (CODICEINFORETE, TITOLO) VALUES (@p0, @p1)", n, "QUOTIDIANO " & n)
+        Valore("INSERT INTO BARCODESTESTATE (BARCODE, BARCODEUSCITA, CODINFORETE, PERIODICITA, FORNITO, PREZZO, DATAULTIMOAGGIORNAMENTO) VALUES ('977000000001', @p2, @p0, 'Q', '5', 1.5, @p1)", n, giorno, "9" & n.Substring(0, 4))
+        Dim colonne As String() = Nothing, titolo As String = Nothing
+        DallaPiastrella(Of A053_EdicolaImportazioniRalretor)("_pbp_X01 _pbp_S07 _pbp_S04", Sub(f)
+            CType(Campo(f, "_dtp_data_import"), DateTimePicker).Value = giorno
+            Clic(f, "_bn_esegui")
+            Dim g = CType(Campo(f, "_dgv_lista"), DataGridView)
+            Dim viste = g.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
+            colonne = viste.Select(Function(c) c.HeaderText).ToArray()
+            titolo = CStr(g.Rows(0).Cells(viste(2).Index).FormattedValue)
+        End Sub)
+        Assert.Equal(Enumerable.Range(503, 9).Select(Function(k) _DG("00380" & k)).ToArray(), colonne)
+        Assert.Equal("QUOTIDIANO " & n, titolo)
+    End Sub
+
     ''' <summary>Newsstand article edit (E01): a scanned code of a length no issue has is refused with its message.</summary>
     <Fact>
     Public Sub AnagraficaEdicola_BarcodeDiLunghezzaNonStandardRifiutato()

@@ -46,4 +46,37 @@ Public Class SceltaTests
         Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
         Assert.Equal("TILLCLI", CStr(Esegui("SELECT CODCLIENTE FROM CONTISCONTRINO_CLIENTI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
     End Sub
+
+    ''' <summary>B015 (T08): a search that finds nothing, then a click with the mouse in the grid, picks nothing
+    ''' and throws nothing (the main window would ask to close); a new search's row clicked is the bill's customer.</summary>
+    <Fact>
+    Public Sub Cliente_RicercaVuotaCliccata_NuovaRicercaSceglie()
+        Esegui("DELETE FROM CLIENTI WHERE CODICE = 'TILLCLI'")
+        Esegui("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES ('TILLCLI', 'ROSSI TILL')")
+        Dim eccezioni As New List(Of Exception), aperta As Boolean
+        Dialogo = Function(f)
+                      If Not TypeOf f Is B015_SelezioneCliente Then Return Nothing
+                      Return Sub()
+                                 Dim g = Campo(Of DataGrid)(f, "_gridClienti"), t = Campo(Of TextBox)(f, "_txtRicercaCliente")
+                                 For Each testo In {"ZZZ", "ROSSI TILL"}
+                                     t.Text = testo
+                                     aperta = f.Visible                                ' at the second search: open after the first click
+                                     Try
+                                         For Each m In {&H201, &H202}   ' the mouse on the first row's place
+                                             Chiama(g, "WndProc", Message.Create(g.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr((45 << 16) Or 60)))
+                                         Next
+                                     Catch ex As Reflection.TargetInvocationException
+                                         eccezioni.Add(ex.InnerException)
+                                     End Try
+                                 Next
+                                 If f.Visible Then f.Close()
+                             End Sub
+                  End Function
+        Digita(" TILLT01")
+        Premi("_pbp_T08_Timer")
+        Assert.Empty(eccezioni)
+        Assert.True(aperta)                                             ' still open after the empty search's click
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Assert.Equal("TILLCLI", CStr(Esegui("SELECT CODCLIENTE FROM CONTISCONTRINO_CLIENTI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
+    End Sub
 End Class
