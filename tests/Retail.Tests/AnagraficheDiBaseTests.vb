@@ -443,7 +443,7 @@ Public Class AnagraficheDiBaseTests
         ' the receipts at noon of the day the period is set to, whatever the hour of the run
         Dim giorno As Date = Today.AddHours(12)
         Valore("INSERT INTO SCONTRINI (CODICE, DATA, IDCONTO, CODOPERATORE, CODPOSTAZIONE, TOTALE) VALUES (@p0, @p2, 1, 'OPE0000000000001', '001', 3), (@p1, @p2, 2, 'ALTRO', '001', 5)", scontrino, altro, giorno)
-        Valore("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, 'A', @p0, 1, 3, 3), (@p1, 'A', @p1, 1, 5, 5)", scontrino, altro)
+        Valore("INSERT INTO RIGHESCONTRINI (CODSCONTRINO, CODARTICOLO, DESCRIZIONE, QUANTITA, PREZZOUNITARIO, IMPORTO) VALUES (@p0, 'A', CONCAT('1', @p0), 1, 3, 3), (@p1, 'A', CONCAT('1', @p1), 1, 5, 5)", scontrino, altro)
         Dim righe As DataTable = Nothing
         ' the receipts are removed at the end: the till's tests read the newest receipt code
         Try

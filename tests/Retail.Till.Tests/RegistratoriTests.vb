@@ -422,4 +422,66 @@ Public Class RegistratoriTests
         Assert.Contains("3/S/FUSILLI//1.000/2.00/1/10/", testo)
         Assert.Contains("3/S/ARANCIATA//1.000/2.00/1/22/", testo)
     End Sub
+
+    ''' <summary>A line sold at the till reads in A091's sales report (tiles X05 S02, Vendite) with its
+    ''' article's name, without the till's course digit.</summary>
+    <Fact>
+    Public Sub VenditeA091_LaRigaDelBancoColNomeDellArticolo()
+        Prepara()
+        Dim codice = "REGV" & Now.Ticks Mod 1000000000000L
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA) VALUES (@c, 'PANE CASARECCIO', 2.5)", "@c", codice)
+        Assert.Equal("PANE CASARECCIO", CStr(Vendite(codice, Nothing)("DESCRIZIONE")))
+        Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+    End Sub
+
+    ''' <summary>A sale made at 10 % stays netted at 10 % (2,50: 2,27) in A091's sales report after A021
+    ''' (tiles X01 S04) moves its article's category to 4 %.</summary>
+    <Fact>
+    Public Sub VenditeA091_NettoAllAliquotaDellaVendita_DopoIlCambioInA021()
+        Prepara()
+        Dim codice = "REGV" & Now.Ticks Mod 1000000000000L
+        Esegui("DELETE FROM SETTORI WHERE CODICE = 'REG0000000000001'")
+        Esegui("INSERT INTO SETTORI (CODICE, DENOMINAZIONE) VALUES ('REG0000000000001', 'SETTORE REG')")
+        Esegui("DELETE FROM GRUPPI WHERE CODICE = 'REG0000000000001'")
+        Esegui("INSERT INTO GRUPPI (CODICE, DENOMINAZIONE, CODSETTORE) VALUES ('REG0000000000001', 'GRUPPO REG', 'REG0000000000001')")
+        Esegui("UPDATE CATEGORIE SET IDALIQUOTA = '2', CODGRUPPO = 'REG0000000000001' WHERE CODICE = 'REG0000000000001'")
+        Esegui("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, PREZZOVENDITA, CODCATEGORIA, ALIQUOTAIVA) VALUES (@c, 'PANE CASARECCIO', 2.5, 'REG0000000000001', 10)", "@c", codice)
+        Dim riga = Vendite(codice, Sub(principale)
+                                       Clic(principale, "_pbp_X01") : Clic(principale, "_pbp_S04")
+                                       Using f = Application.OpenForms.OfType(Of A021_SettoriGruppiCategorie)().Single()
+                                           For Each voce In {"_lstSettori=SETTORE REG", "_lstGruppi=GRUPPO REG", "_lstCategorie=PRIMI PIATTI"}
+                                               Dim lista = Campo(Of ListBox)(f, voce.Split("="c)(0))
+                                               lista.SelectedIndex = lista.Items.IndexOf(voce.Split("="c)(1))
+                                           Next
+                                           Dim aliquota = Campo(Of ComboBox)(f, "_cmbAliquota")
+                                           aliquota.SelectedIndex = aliquota.Items.IndexOf("4")
+                                           Clic(f, "_btnInserisciCategoria")
+                                       End Using
+                                   End Sub)
+        Assert.Equal(4, CInt(Esegui("SELECT ALIQUOTAIVA FROM ARTICOLI WHERE CODICE = @c", "@c", codice)))
+        Assert.Equal(2.27, CDbl(riga("PREZZO NETTO")), 2)
+        Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+    End Sub
+
+    ''' <summary>One piece of the article sold at the till, the next steps (if any), then A091's sales
+    ''' report as the user opens it (tiles X05 S02, Vendite, Esegui): the article's row.</summary>
+    Private Function Vendite(ByVal codice As String, ByVal poi As Action(Of A010_Principale)) As DataRow
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                Digita(principale, " " & codice)
+                Digita(principale, "TOT")
+                If poi IsNot Nothing Then poi(principale)
+                Clic(principale, "_pbp_X05") : Clic(principale, "_pbp_S02")
+                Dim f = Application.OpenForms.OfType(Of A091_StampeStatistiche)().Single()
+                Campo(Of RadioButton)(f, "_rbVendite").Checked = True
+                Clic(f, "_bnEsegui")
+                Using v = Campo(Of ReportViewer)(f, "frmViewer")
+                    Return Campo(Of MIVODORDataSet)(v, "_dsMivoDor").SP_READ_VENDITA_ARTICOLICONFEZIONI_IN_RANGE_DATE.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("CODICE PRODOTTO")) = codice)
+                End Using
+            Finally
+                Chiudi(principale)
+            End Try
+        End Using
+    End Function
 End Class
