@@ -12,7 +12,7 @@ Public Class StampeOrdiniTests
 
     ''' <summary>A draft order of three tobacco lines (supplier code = AAMS code, weight per piece).</summary>
     Private Shared Function OrdineTabacchi(ByVal n As Long) As String
-        Banco.Sql("INSERT INTO ORDINI (CODICE, KEYAZ, PROGID, NUMEROORDINE, DATACREAZIONE, DENOMINAZIONEFORNITORE, STATO) VALUES (@p0, @p1, 0, 8, NOW(), 'LOGISTA', 0)",
+        Banco.Sql("INSERT INTO ORDINI (CODICE, KEYAZ, PROGID, NUMEROORDINE, DATACREAZIONE, DATARECEPTION, DENOMINAZIONEFORNITORE, STATO) VALUES (@p0, @p1, 0, 8, NOW(), NOW(), 'LOGISTA', 0)",
                   "OT" & n, AppParameters.Azienda)
         For Each r In {New Object() {"A", "2001", 0.02, 10}, New Object() {"B", "2002", 0.025, 20}, New Object() {"C", "2003", 0.5, 3}}
             Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODARTFORNITORE, PESO) VALUES (@p0, @p1, @p2, @p3)", "T" & r(0) & n, "SIGARETTE " & r(0), r(1), r(2))
