@@ -135,6 +135,8 @@ Public Class FatturazioneTests
             Call New A131_FatturazioneDifferita(Nothing).fatturaAutomatica(15, Today.AddDays(-30), Today, cliente, False, "albergo@example.test", cartella)
             Dim fattura As String = CStr(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1)))
             Assert.False(String.IsNullOrEmpty(fattura), String.Join(" | ", Banco.Messaggi))
+            ' a customer with no birth date (as the beach forms make them) is invoiced without an error dialog
+            Assert.Empty(Banco.Messaggi)
             Dim pdf As String = Directory.GetFiles(cartella).Single()
             Assert.Contains("RPT_FATTURASEMPLIFICATA", Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(pdf)))
             Assert.Contains(smtp.Ricevuti, Function(m) m.Contains("RCPT TO:<albergo@example.test>") AndAlso m.Contains(Path.GetFileName(pdf)))
