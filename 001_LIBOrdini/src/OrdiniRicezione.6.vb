@@ -28,7 +28,7 @@ Partial Public Class OrdiniRicezione
         Try
             ' With no selected row (-1) the flag and the combo state stay as they were.
             If Not _rowOrdini = -1 Then
-                Dim codOrdine As String = _ds.Tables("ORDINI").Rows(_rowOrdini).Item("CODORDINE")
+                Dim codOrdine As String = _ds.Tables("ORDINI_SPEDITI").Rows(_rowOrdini).Item("CODORDINE")
                 _isFornitoreInterno = CheckIsFornitoreInternoByCodOrdine(codOrdine, errCode)
                 ' Runs even if the lookup set errCode, so the combo always follows the flag just
                 ' computed.

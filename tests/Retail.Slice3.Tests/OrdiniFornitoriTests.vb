@@ -191,6 +191,28 @@ Public Class OrdiniFornitoriTests
     End Sub
 
     ''' <summary>
+    ''' A110 (H02): an order for an internal supplier, sent, then picked in the receiving tab's insert page:
+    ''' the unit stays locked there as in the order tab.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdineFornitoreInterno_RicezioneConUnitaBloccata()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Using w = Sala.Principale()
+            Sala.Ferma()
+            Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO) VALUES (@p0, @p1, 'filiale@fornitori.local', 1)", "FI" & n, "FILIALE " & n)
+            Using a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
+                Dim cod = Compila(a, n, fornitore:="FILIALE " & n)
+                Banco.Clic(a, "_bnSpostaOrdine")
+                Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
+                Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
+                ScegliOrdine(r, "ORDINI_SPEDITI", cod)
+                r.TabControl.SelectedIndex = 1
+                Assert.False(Campo(Of ComboBox)(r, "_cmbUnita").Enabled)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A110 (H02): of two orders compiled, the last (the grid's last row, its current one) is sent; then a row left in
     ''' the order grid clicked with the mouse (button down and up through the grid, which takes the focus) is loaded,
     ''' with no exception (the main window would close on it).
