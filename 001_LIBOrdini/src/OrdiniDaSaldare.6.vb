@@ -44,7 +44,7 @@ Partial Public Class OrdiniDaSaldare
         Try
             ' With no selected order, both the flag and the unit combo keep their current state.
             If (_rowOrdini <> -1) Then
-                Dim codordine As String = CStr(_ds.Tables("ORDINI").Rows(Me._rowOrdini).Item("CODORDINE"))
+                Dim codordine As String = CStr(_ds.Tables("ORDINI_DA_SALDARE").Rows(Me._rowOrdini).Item("CODORDINE"))
                 _isFornitoreInterno = CheckIsFornitoreInternoByCodOrdine(codordine, errCode)
                 ChangeIsFornitoreInterno(errCode)
             End If

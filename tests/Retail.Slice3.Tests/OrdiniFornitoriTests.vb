@@ -213,6 +213,40 @@ Public Class OrdiniFornitoriTests
     End Sub
 
     ''' <summary>
+    ''' A110 (H02): an internal supplier's order sent and received with B short (to be settled), then picked
+    ''' in the to-be-settled tab's insert page: the unit stays locked there too.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdineFornitoreInterno_DaSaldareConUnitaBloccata()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Using w = Sala.Principale()
+            Sala.Ferma()
+            Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO) VALUES (@p0, @p1, 'filiale@fornitori.local', 1)", "FI" & n, "FILIALE " & n)
+            Using a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
+                Dim cod = Compila(a, n, fornitore:="FILIALE " & n)
+                Banco.Clic(a, "_bnSpostaOrdine")
+                Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
+                Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
+                ScegliOrdine(r, "ORDINI_SPEDITI", cod)
+                r.TabControl.SelectedIndex = 1
+                Dim righe = CType(Campo(Of DataGrid)(r, "_gridUltimiArticoli").DataSource, DataTable)
+                Clicca(r, "_gridUltimiArticoli", "_gridUltimiArticoli_MouseUp",
+                       righe.Rows.IndexOf(righe.Select("CODICEORDINE = '" & cod & "' AND DENOMINAZIONEARTICOLO_OR_CLIENTE = 'ORDINATO B'")(0)))
+                Campo(Of TextBox)(r, "_txtQta").Text = "1"
+                Campo(Of CheckBox)(r, "_chkDaSaldare").Checked = True
+                Banco.Clic(a, "_bnInserisci")
+                r.TabControl.SelectedIndex = 0
+                Ricevi(a, cod, n)
+                Campo(Of RadioButton)(a, "_rbDaSaldare").Checked = True
+                Dim s = Campo(Of LIBOrdini.OrdiniDaSaldare)(a, "_ordiniDaSaldareControl")
+                ScegliOrdine(s, "ORDINI_DA_SALDARE", cod)
+                s.TabControl.SelectedIndex = 1
+                Assert.False(Campo(Of ComboBox)(s, "_cmbUnita").Enabled)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A110 (H02): of two orders compiled, the last (the grid's last row, its current one) is sent; then a row left in
     ''' the order grid clicked with the mouse (button down and up through the grid, which takes the focus) is loaded,
     ''' with no exception (the main window would close on it).
