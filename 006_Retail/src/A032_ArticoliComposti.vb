@@ -357,7 +357,8 @@ Public Class A032_ArticoliComposti
                     WriteTextValue(_txtScartoArticoloFiglio, Value.scartoInUDMA)
                     WriteTextValue(_txtUnitaArticoloFiglio, Value.udmAcquisto)
 
-                    If _gridArticoliFigli.CurrentRowIndex > -1 Then
+                    ' (Mono's DataGrid gives row 0 as current also when the table has no rows)
+                    If _gridArticoliFigli.CurrentRowIndex > -1 AndAlso (Type.GetType("Mono.Runtime") Is Nothing OrElse _articoliFigliTable.Rows.Count > 0) Then
                         _gridArticoliFigli.UnSelect(_gridArticoliFigli.CurrentRowIndex)
                     End If
 
@@ -403,7 +404,8 @@ Public Class A032_ArticoliComposti
                     _txtScartoArticoloFiglio.Text = ""
                     _txtUnitaArticoloFiglio.Text = ""
 
-                    If _gridArticoliFigli.CurrentRowIndex > -1 Then
+                    ' (Mono's DataGrid gives row 0 as current also when the table has no rows)
+                    If _gridArticoliFigli.CurrentRowIndex > -1 AndAlso (Type.GetType("Mono.Runtime") Is Nothing OrElse _articoliFigliTable.Rows.Count > 0) Then
                         _gridArticoliFigli.UnSelect(_gridArticoliFigli.CurrentRowIndex)
                     End If
 
@@ -533,6 +535,8 @@ Public Class A032_ArticoliComposti
         '------------------------------------------------------------------------
         ' Visualizzo i dati nella grid
         '------------------------------------------------------------------------
+        ' Unbound and bound again, so that Mono's DataGrid lays out the rows of the refilled table anew (bound to the same table, refilled from empty, it keeps no row for the first child, and unselecting it throws)
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then _gridArticoliFigli.DataSource = Nothing
         _gridArticoliFigli.DataSource = _articoliFigliTable
 
     End Sub

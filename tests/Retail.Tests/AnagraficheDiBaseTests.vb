@@ -455,8 +455,7 @@ Public Class AnagraficheDiBaseTests
                 Clic(f, "_bnInserisciArticoloFiglio")
             Next
             Assert.Equal("2 4", CStr(Valore("SELECT CONCAT(COUNT(*), ' ', SUM(QUANTITAINUDMA)) FROM ARTICOLI_COMPOSTI WHERE CODARTICOLOCOMPOSTO = @p0", padre)))
-            ' (Mono's DataGrid.UnSelect also reports an empty child grid's row 0; only the refusal is checked)
-            Assert.Contains(Libreria_Impostazioni._DG("00070514"), _messaggi)
+            Assert.Equal({Libreria_Impostazioni._DG("00070514")}, _messaggi)
             Dim riga = Sub(figlio As String) ClicCella(f, "_gridArticoliFigli", CType(CType(Campo(f, "_gridArticoliFigli"), DataGrid).DataSource, DataTable).Rows.Cast(Of DataRow)().ToList().FindIndex(Function(r) CStr(r("CODICE")).Trim() = figlio), 0)
             riga(figlio1) : Scrivi(f, "_txtQuantitaArticoloFiglio", "3") : Clic(f, "_bnInserisciArticoloFiglio")
             riga(figlio2) : Clic(f, "_bnEliminaArticoloFiglio")
