@@ -191,11 +191,12 @@ Public Class OrdiniFornitoriTests
     End Sub
 
     ''' <summary>
-    ''' A110 (H02): an order for an internal supplier, sent, then picked in the receiving tab's insert page:
-    ''' the unit stays locked there as in the order tab.
+    ''' A110 (H02): an internal supplier's order, sent, then picked in the receiving tab's insert page, and
+    ''' received with B short (to be settled), then picked in the to-be-settled tab's insert page: the unit
+    ''' stays locked in both, as in the order tab.
     ''' </summary>
     <Fact>
-    Public Sub OrdineFornitoreInterno_RicezioneConUnitaBloccata()
+    Public Sub OrdineFornitoreInterno_RicezioneEDaSaldareConUnitaBloccata()
         Dim n As Long = Now.Ticks Mod 1000000000000L
         Using w = Sala.Principale()
             Sala.Ferma()
@@ -208,27 +209,6 @@ Public Class OrdiniFornitoriTests
                 ScegliOrdine(r, "ORDINI_SPEDITI", cod)
                 r.TabControl.SelectedIndex = 1
                 Assert.False(Campo(Of ComboBox)(r, "_cmbUnita").Enabled)
-            End Using
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' A110 (H02): an internal supplier's order sent and received with B short (to be settled), then picked
-    ''' in the to-be-settled tab's insert page: the unit stays locked there too.
-    ''' </summary>
-    <Fact>
-    Public Sub OrdineFornitoreInterno_DaSaldareConUnitaBloccata()
-        Dim n As Long = Now.Ticks Mod 1000000000000L
-        Using w = Sala.Principale()
-            Sala.Ferma()
-            Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, MAIL, INTERNO) VALUES (@p0, @p1, 'filiale@fornitori.local', 1)", "FI" & n, "FILIALE " & n)
-            Using a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
-                Dim cod = Compila(a, n, fornitore:="FILIALE " & n)
-                Banco.Clic(a, "_bnSpostaOrdine")
-                Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
-                Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
-                ScegliOrdine(r, "ORDINI_SPEDITI", cod)
-                r.TabControl.SelectedIndex = 1
                 Dim righe = CType(Campo(Of DataGrid)(r, "_gridUltimiArticoli").DataSource, DataTable)
                 Clicca(r, "_gridUltimiArticoli", "_gridUltimiArticoli_MouseUp",
                        righe.Rows.IndexOf(righe.Select("CODICEORDINE = '" & cod & "' AND DENOMINAZIONEARTICOLO_OR_CLIENTE = 'ORDINATO B'")(0)))
