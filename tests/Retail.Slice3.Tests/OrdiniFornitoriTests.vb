@@ -149,14 +149,8 @@ Public Class OrdiniFornitoriTests
             Campo(Of RadioButton)(a, "_rbRicezione").Checked = True
             Dim r = Campo(Of LIBOrdini.OrdiniRicezione)(a, "_ordiniRicezioneControl")
             ScegliOrdine(r, "ORDINI_SPEDITI", cod)
-            ' B arrives short: one piece, the rest to be settled.
             r.TabControl.SelectedIndex = 1
-            Dim righe = CType(Campo(Of DataGrid)(r, "_gridUltimiArticoli").DataSource, DataTable)
-            Clicca(r, "_gridUltimiArticoli", "_gridUltimiArticoli_MouseUp",
-                   righe.Rows.IndexOf(righe.Select("CODICEORDINE = '" & cod & "' AND DENOMINAZIONEARTICOLO_OR_CLIENTE = 'ORDINATO B'")(0)))
-            Campo(Of TextBox)(r, "_txtQta").Text = "1"
-            Campo(Of CheckBox)(r, "_chkDaSaldare").Checked = True
-            Banco.Clic(a, "_bnInserisci")
+            BCorto(a, r, cod)
             r.TabControl.SelectedIndex = 0
             ScegliOrdine(r, "ORDINI_SPEDITI", cod)
             ' the order being received prints its rows
@@ -209,12 +203,7 @@ Public Class OrdiniFornitoriTests
                 ScegliOrdine(r, "ORDINI_SPEDITI", cod)
                 r.TabControl.SelectedIndex = 1
                 Assert.False(Campo(Of ComboBox)(r, "_cmbUnita").Enabled)
-                Dim righe = CType(Campo(Of DataGrid)(r, "_gridUltimiArticoli").DataSource, DataTable)
-                Clicca(r, "_gridUltimiArticoli", "_gridUltimiArticoli_MouseUp",
-                       righe.Rows.IndexOf(righe.Select("CODICEORDINE = '" & cod & "' AND DENOMINAZIONEARTICOLO_OR_CLIENTE = 'ORDINATO B'")(0)))
-                Campo(Of TextBox)(r, "_txtQta").Text = "1"
-                Campo(Of CheckBox)(r, "_chkDaSaldare").Checked = True
-                Banco.Clic(a, "_bnInserisci")
+                BCorto(a, r, cod)
                 r.TabControl.SelectedIndex = 0
                 Ricevi(a, cod, n)
                 Campo(Of RadioButton)(a, "_rbDaSaldare").Checked = True
@@ -261,6 +250,16 @@ Public Class OrdiniFornitoriTests
         End Using
         Assert.Empty(eccezioni)
         Assert.Equal(atteso, letto)
+    End Sub
+
+    ''' <summary>On the receiving tab's insert page: B arrives short, one piece, the rest to be settled.</summary>
+    Private Shared Sub BCorto(ByVal a As A110_Ordini, ByVal r As LIBOrdini.OrdiniRicezione, ByVal cod As String)
+        Dim righe = CType(Campo(Of DataGrid)(r, "_gridUltimiArticoli").DataSource, DataTable)
+        Clicca(r, "_gridUltimiArticoli", "_gridUltimiArticoli_MouseUp",
+               righe.Rows.IndexOf(righe.Select("CODICEORDINE = '" & cod & "' AND DENOMINAZIONEARTICOLO_OR_CLIENTE = 'ORDINATO B'")(0)))
+        Campo(Of TextBox)(r, "_txtQta").Text = "1"
+        Campo(Of CheckBox)(r, "_chkDaSaldare").Checked = True
+        Banco.Clic(a, "_bnInserisci")
     End Sub
 
     ''' <summary>A click on a button inside one of A110's order controls.</summary>
