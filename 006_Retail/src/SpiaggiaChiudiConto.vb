@@ -395,6 +395,8 @@ Public Class SpiaggiaChiudiConto
 
             ' Chiamata richiesta da Progettazione Windows Form.
             InitializeComponent()
+            ' The bar grid is never filled: it shows an empty table with no new row (Mono's DataGrid bound to nothing throws when it loses the focus)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _gridRiepilogoBar.DataSource = New DataView(New DataTable) With {.AllowNew = False}
             Init(errCode)
             Select Case errCode
                 Case NESSUN_ERRORE
