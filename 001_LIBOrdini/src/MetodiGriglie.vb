@@ -78,8 +78,8 @@ Public Class MetodiGriglie
                 ' Cleared so the next Fill into this shared table does not add to old codes.
                 ds.Tables("TABELLA_TEMPORANEA").Clear()
             End If
-            ' Unbound and bound again, so that Mono's DataGrid lays out the rows of the refilled table anew (bound to the same table it keeps none, and a click on it throws)
-            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso ds.Tables.Contains(tableName) Then grid.DataSource = Nothing : grid.DataSource = ds.Tables(tableName)
+            ' Unbound and bound again, so that Mono's DataGrid lays out the rows of the refilled table anew (bound to the same table it keeps none, and a click on it throws); its view offers no new row, so that emptied it throws neither
+            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso ds.Tables.Contains(tableName) Then ds.Tables(tableName).DefaultView.AllowNew = False : grid.DataSource = Nothing : grid.DataSource = ds.Tables(tableName)
 
         Catch Ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(Ex, _VG_errRoot, , , _VG_errMode), True)
@@ -799,6 +799,8 @@ Public Class MetodiGriglie
             ' that time. The copy below writes only the columns every state has.
             If Not ds.Tables.Contains(FINALGRIGLIAULTIMIARTICOLI) Then
                 MakeGridLastArticleTable(FINALGRIGLIAULTIMIARTICOLI, tableNameOrdini, ds)
+                ' Under Mono the grid's table offers no new row: emptied, Mono's DataGrid throws when it is clicked or left
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then ds.Tables(FINALGRIGLIAULTIMIARTICOLI).DefaultView.AllowNew = False
                 flagAlreadyExists = False
             Else
                 flagAlreadyExists = True
@@ -877,6 +879,8 @@ Public Class MetodiGriglie
 
             If Not ds.Tables.Contains(FINALGRIGLIALISTAARTICOLI) Then
                 MakeGridListArticlesTable(FINALGRIGLIALISTAARTICOLI, ds)
+                ' Under Mono the grid's table offers no new row: emptied, Mono's DataGrid throws when it is clicked or left
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then ds.Tables(FINALGRIGLIALISTAARTICOLI).DefaultView.AllowNew = False
                 flagAlreadyExists = False
 
             Else
@@ -1116,6 +1120,18 @@ Public Class MetodiGriglie
 #Region "Format Function"
 
     ''' <summary>
+    ''' Under Mono, a grid still bound to nothing is bound to an empty table named as its style, whose view
+    ''' offers no new row: Mono's DataGrid bound to nothing, or to an empty table that offers one, throws
+    ''' when it is clicked or left. On Windows the grid stays unbound until its first fill.
+    ''' </summary>
+    Public Shared Sub BindEmptyOnMono(ByVal grid As DataGrid)
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse grid.DataSource IsNot Nothing Then Exit Sub
+        Dim empty As New DataTable(grid.TableStyles(0).MappingName)
+        empty.DefaultView.AllowNew = False
+        grid.DataSource = empty
+    End Sub
+
+    ''' <summary>
     ''' Styles the order header grid for one state. The style only applies while the grid is bound
     ''' to a table named tableName.
     ''' </summary>
@@ -1286,6 +1302,7 @@ Public Class MetodiGriglie
             End If
 
             grid.TableStyles.Add(tablestyle)
+            BindEmptyOnMono(grid)
             ' Tells the caller the style is in place.
             TablesAlreadyAdded = True
 
@@ -1438,6 +1455,7 @@ Public Class MetodiGriglie
             End If
 
             grid.TableStyles.Add(tablestyle)
+            BindEmptyOnMono(grid)
 
             ' When the call comes from an automatic order, TablesAlreadyAdded is left for the
             ' caller to set.
@@ -1618,6 +1636,7 @@ Public Class MetodiGriglie
             End If
 
             grid.TableStyles.Add(tablestyle)
+            BindEmptyOnMono(grid)
 
             TablesAlreadyAdded = True
 
@@ -2143,8 +2162,8 @@ Public Class MetodiGriglie
             End If
             movingRowNumberGrid = HTI.Row
 
-            ' Only a grid bound straight to a DataTable is handled. A grid with no DataSource
-            ' throws here, and the error is reported.
+            ' Only a grid bound straight to a DataTable is handled. A grid with no DataSource (on
+            ' Windows, before its first fill) throws here, and the error is reported.
             If grid.DataSource.GetType().ToString() = "System.Data.DataTable" Then
                 tabel = grid.DataSource
                 totalRows = tabel.Rows.Count

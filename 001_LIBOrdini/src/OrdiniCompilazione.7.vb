@@ -290,6 +290,8 @@ Partial Public Class OrdiniCompilazione
             dr("DENOMINAZIONEFORNITORE") = denominazioneFornitore
             dr("PREZZO") = prezzo
             _ds.Tables(NOMETABELLAFORNITOREALTERNATIVO).Rows.Add(dr)
+            ' Under Mono the view offers no new row, and the grid is unbound first so that it lays out the refilled table anew (bound to the same table it keeps none, and a click on it throws)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _ds.Tables(NOMETABELLAFORNITOREALTERNATIVO).DefaultView.AllowNew = False : _gridFornitoreAlternativo.DataSource = Nothing
             _gridFornitoreAlternativo.DataSource = _ds.Tables(NOMETABELLAFORNITOREALTERNATIVO)
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode)
@@ -338,6 +340,7 @@ Partial Public Class OrdiniCompilazione
                 If .TableStyles.Count > 0 Then .TableStyles.RemoveAt(0)
                 .TableStyles.Add(ts)
             End With
+            MetodiGriglie.BindEmptyOnMono(_gridFornitoreAlternativo)
             _tablesAlreadyAddedGridFornitoriAlternativi = True
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode))

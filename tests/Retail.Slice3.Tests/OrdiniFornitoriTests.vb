@@ -252,6 +252,50 @@ Public Class OrdiniFornitoriTests
         Assert.Equal(atteso, letto)
     End Sub
 
+    ''' <summary>
+    ''' A110 (H02) for a company whose one order, compiled (two articles, one alternative supplier shown) and sent, leaves
+    ''' the order tab empty: on each of its four tabs, before an order is picked, each page's grid clicked with the mouse,
+    ''' then a text box of the page: no exception (the main window would ask to close), no error message.
+    ''' </summary>
+    <Fact>
+    Public Sub GriglieVuote_CliccateELasciate()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Dim eccezioni As New List(Of String), azienda = AppParameters._radiceAzienda
+        Using w = Sala.Principale()
+            Sala.Ferma()
+            AppParameters._radiceAzienda = "Y54"
+            Try
+                Using a = Sala.Apri(Of A110_Ordini)(w, "_pbp_X04 _pbp_S02")
+                    Compila(a, n)
+                    Banco.Clic(a, "_bnSpostaOrdine")
+                    For Each t In {"Compilazione", "Ricezione", "Evasi", "DaSaldare"}
+                        Campo(Of RadioButton)(a, "_rb" & t).Checked = True
+                        Dim schede = Campo(Of TabControl)(Campo(Of Control)(a, "_ordini" & t & "Control"), "TabControl")
+                        For Each p As TabPage In schede.TabPages
+                            schede.SelectedTab = p
+                            Application.DoEvents()
+                            For Each g In Tutti(p).OfType(Of DataGrid)().Where(Function(x) x.Visible)
+                                For Each c As Control In {g, Tutti(p).OfType(Of TextBox)().First(Function(x) x.Visible AndAlso x.Enabled)}
+                                    Try
+                                        For Each m In {&H201, &H202}
+                                            Banco.Esegui(c, "WndProc", Message.Create(c.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr((Math.Min(45, c.Height \ 2) << 16) Or Math.Min(60, c.Width \ 2))))
+                                        Next
+                                    Catch ex As Reflection.TargetInvocationException
+                                        eccezioni.Add(t & " " & g.Name & ": " & ex.InnerException.Message)
+                                    End Try
+                                Next
+                            Next
+                        Next
+                    Next
+                End Using
+            Finally
+                AppParameters._radiceAzienda = azienda
+            End Try
+        End Using
+        Assert.Empty(eccezioni)
+        Assert.Empty(Banco.Messaggi.Where(Function(m) Not m.EndsWith("?")))
+    End Sub
+
     ''' <summary>On the receiving tab's insert page: B arrives short, one piece, the rest to be settled.</summary>
     Private Shared Sub BCorto(ByVal a As A110_Ordini, ByVal r As LIBOrdini.OrdiniRicezione, ByVal cod As String)
         Dim righe = CType(Campo(Of DataGrid)(r, "_gridUltimiArticoli").DataSource, DataTable)
