@@ -639,6 +639,8 @@ Partial Public Class A012_Scontrino
             Me._da = New SqlClient.SqlDataAdapter(comm)
 
             Me._da.Fill(Me._tbArticoli)
+            ' Unbound and bound again, so that Mono's DataGrid lays out the refilled rows (bound to the same table, a click on it throws)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _gridArticoli.DataSource = Nothing : _gridArticoli.DataSource = _tbArticoli
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)

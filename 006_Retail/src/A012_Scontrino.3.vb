@@ -149,6 +149,8 @@ Partial Public Class A012_Scontrino
             '' CREO LA TABELLA PER VISUALIZZARE E RICERCARE GLI ARTICOLI
             _tbArticoli = New DataTable("ARTICOLI")
             FormatArticoliTable(_tbArticoli)
+            ' The grid is read-only: its table offers no new row (Mono's DataGrid, clicked while the search finds nothing, throws)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _tbArticoli.DefaultView.AllowNew = False
             ' Binding works because the table is named ARTICOLI, matching the style set up in
             ' FormattaGriglia_Articoli.
             _gridArticoli.DataSource = _tbArticoli

@@ -240,6 +240,8 @@ Public Class A016_EdicolaBoundleTouch
             ' applies to it.
             da.Fill(ds, NOMETABELLABOUNDED)
 
+            ' The grid is read-only: its table offers no new row (Mono's DataGrid, with an empty bundle, throws when it takes or leaves the focus)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then ds.Tables(NOMETABELLABOUNDED).DefaultView.AllowNew = False
             _mainGrid.DataSource = (ds.Tables(NOMETABELLABOUNDED))
 
         Catch exc As Exception

@@ -90,6 +90,8 @@ Public Class B012_SelezioneTurno
             _denominazioneTurno = ""
             ' The DataSet must exist before FillGrid, because Fill adds the TURNI table to it.
             _ds = New DataSet
+            ' The grid is bound from the start to its table, which offers no new row (the grid is read-only; Mono's DataGrid, with no shift, throws when it takes or leaves the focus)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _ds.Tables.Add("TURNI").DefaultView.AllowNew = False
             FillGrid()
             _gridTurni.DataSource = _ds.Tables("TURNI")
             '

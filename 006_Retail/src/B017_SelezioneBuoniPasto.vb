@@ -316,6 +316,8 @@ Public Class B017_SelezioneBuoniPasto
             End If
             _da.Fill(_ds, "EMITTENTIBUONIPASTO")
 
+            ' The grid is read-only: its table offers no new row (Mono's DataGrid, with no issuer, throws when it takes or leaves the focus)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _ds.Tables("EMITTENTIBUONIPASTO").DefaultView.AllowNew = False
             ' rendo visibile la lista emittenti
             _gridEmittenti.DataSource = _ds.Tables("EMITTENTIBUONIPASTO")
             ' _gridEmittenti and _gridTagli share the same location and size, so exactly one of

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports ElriTor
 Imports Xunit
 
-''' <summary>The customer (B015) and the payment (B016) picked from the main window for the bill (a
+''' <summary>The customer (B015), the payment (B016) and an article of the till's search picked for the bill (a
 ''' customer's bill closes through the documents dialog A130, not covered here).</summary>
 Public Class SceltaTests
     Inherits Banco
@@ -78,5 +78,24 @@ Public Class SceltaTests
         Assert.True(aperta)                                             ' still open after the empty search's click
         Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
         Assert.Equal("TILLCLI", CStr(Esegui("SELECT CODCLIENTE FROM CONTISCONTRINO_CLIENTI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
+    End Sub
+
+    ''' <summary>The till's article search (a text that begins with a space) that finds nothing: a click with the mouse
+    ''' in its empty grid, then in the code box, throws nothing (the main window would ask to close); a new search's row
+    ''' clicked is the bill's line.</summary>
+    <Fact>
+    Public Sub Articolo_RicercaVuotaCliccata_NuovaRicercaSceglie()
+        Dim t = Campo(Of TextBox)(Cassa, "_txtCodArticolo"), g = Campo(Of DataGrid)(Cassa, "_gridArticoli")
+        For Each testo In {" zz", " GIORNALE"}
+            t.Text = testo
+            Chiama(t, "OnKeyUp", New KeyEventArgs(Keys.Space))
+            For Each c As Control In {g, t}                                 ' the first row's place, then the code box
+                For Each m In {&H201, &H202}
+                    Chiama(c, "WndProc", Message.Create(c.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr(If(c Is g, (35 << 16) Or 60, (5 << 16) Or 5))))
+                Next
+            Next
+        Next
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Assert.Equal("TILLT02", CStr(Righe.Rows.Cast(Of DataRow)().Single()("CODARTICOLO")).Trim())
     End Sub
 End Class
