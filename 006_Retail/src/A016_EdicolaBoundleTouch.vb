@@ -416,6 +416,8 @@ Public Class A016_EdicolaBoundleTouch
                 Dim Codice As String = dt.Rows(Righe)("CODICE").ToString
 
                 DeleteArticoliBounded(Codice, errCode)
+                ' Mono's DataGrid handles the tap after this event, on the rows just refilled: it opens for editing the cell now under the finger, whose edit box would take the next tap; bound again once the tap is handled, the grid closes it
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then BeginInvoke(New MethodInvoker(Sub() _mainGrid.DataSource = _mainGrid.DataSource))
 
                 If errCode <> 0 Then
                     VisualizzazioneMessaggi.MSG_ERR(Libreria_Impostazioni.ERROR_GENERAL, True)

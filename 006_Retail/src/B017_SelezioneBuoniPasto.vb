@@ -324,6 +324,8 @@ Public Class B017_SelezioneBuoniPasto
             ' them is made visible at a time.
             _gridEmittenti.Visible = True
             _gridTagli.Visible = False
+            ' Mono's DataGrid opens the tapped issuer's cell for editing after the tap that hid the grid (the pick) and, the grid hidden, cannot close that edit box: shown again, it would cover the cell and take the next tap
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _gridEmittenti.Controls.OfType(Of DataGridTextBox)().ToList().ForEach(Sub(c) c.Hide())
 
         Catch ex As Exception
             TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", _VG_errMode)

@@ -15,11 +15,24 @@ Public Class BuoniPastoTests
         Chiama(c, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
     End Sub
 
+    ''' <summary>A tap as the window system hands it on: mouse down and up through WndProc to the shown control under the finger.</summary>
+    Private Shared Sub Tocco(ByVal c As Control, ByVal p As Point)
+        Dim schermo = c.PointToScreen(p), sotto As Control = c.FindForm()
+        While sotto.GetChildAtPoint(sotto.PointToClient(schermo), GetChildAtPointSkip.Invisible) IsNot Nothing
+            sotto = sotto.GetChildAtPoint(sotto.PointToClient(schermo), GetChildAtPointSkip.Invisible)
+        End While
+        p = sotto.PointToClient(schermo)
+        For Each m In {&H201, &H202}
+            Chiama(sotto, "WndProc", Message.Create(sotto.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr((p.Y << 16) Or p.X)))
+        Next
+    End Sub
+
     Private Shared Function Centro(ByVal r As Rectangle) As Point
         Return New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
     End Function
 
-    ''' <summary>The issuer TILLEMI with one denomination; B017 (Dialogo) picks it and its denomination.</summary>
+    ''' <summary>The issuer TILLEMI with one denomination; B017 (Dialogo) picks it, shows the list again, picks it
+    ''' again and then its denomination.</summary>
     Private Sub Emittente(ByVal taglio As Decimal)
         Esegui("DELETE FROM EMITTENTIBUONIPASTO WHERE CODICE = 'TILLEMI'")
         Esegui("DELETE FROM EMITTENTI_TAGLIBUONIPASTO WHERE CODEMITTENTE = 'TILLEMI'")
@@ -30,9 +43,12 @@ Public Class BuoniPastoTests
                       Return Sub()
                                  Dim emittenti = Campo(Of DataGrid)(f, "_gridEmittenti")
                                  Dim riga = CType(emittenti.DataSource, DataTable).Rows.IndexOf(CType(emittenti.DataSource, DataTable).Select("CODICE = 'TILLEMI'")(0))
-                                 Tap(emittenti, Centro(emittenti.GetCellBounds(riga, 0)))
+                                 ' tapped, the list shown again (Lista) and tapped again in the same place
+                                 Tocco(emittenti, Centro(emittenti.GetCellBounds(riga, 1)))
+                                 Chiama(Campo(Of Control)(f, "_bnListaEmittenti"), "OnClick", EventArgs.Empty)
+                                 Tocco(emittenti, Centro(emittenti.GetCellBounds(riga, 1)))
                                  Dim tagli = Campo(Of DataGridView)(f, "_gridTagli")
-                                 Tap(tagli, Centro(tagli.GetCellDisplayRectangle(0, 0, False)))
+                                 Tocco(tagli, Centro(tagli.GetCellDisplayRectangle(0, 0, False)))
                                  Chiama(Campo(Of Control)(f, "_bnConferma"), "OnClick", EventArgs.Empty)
                              End Sub
                   End Function

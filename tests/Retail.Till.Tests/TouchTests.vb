@@ -609,12 +609,18 @@ Public Class TouchTests
                 Dim codice = bundle.CodiceBoundle
                 Assert.Equal(1L, CLng(Esegui("SELECT COUNT(*) FROM BOUNDED WHERE CODICE = @c AND ELIMINATO = 0", "@c", codice)))
                 Assert.Equal("TCHE000000000001 TCHE000000000002", CStr(Esegui("SELECT GROUP_CONCAT(CODARTICOLO ORDER BY CODARTICOLO SEPARATOR ' ') FROM ANAARTICOLI_BOUNDED WHERE CODBOUNDED = @c", "@c", codice)))
-                ' a tap on a row takes it out
+                ' a tap on a row takes it out, a tap on the row come in its place takes that out too (the mouse through the
+                ' window under the finger: the grid, or what covers it)
                 Dim griglia = Campo(Of DataGrid)(bundle, "_mainGrid")
-                Dim cella = griglia.GetCellBounds(0, 1)
-                GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(griglia, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
-                Assert.Equal(1L, CLng(Esegui("SELECT COUNT(*) FROM ANAARTICOLI_BOUNDED WHERE CODBOUNDED = @c", "@c", codice)))
-                Assert.Equal(1, CType(griglia.DataSource, DataTable).Rows.Count)
+                Dim cella = griglia.GetCellBounds(0, 1).Location + New Drawing.Size(5, 5)
+                For Each resta In {1L, 0L}
+                    Dim sotto = If(griglia.GetChildAtPoint(cella, GetChildAtPointSkip.Invisible), griglia), p = sotto.PointToClient(griglia.PointToScreen(cella))
+                    For Each m In {&H201, &H202}
+                        GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sotto, {Message.Create(sotto.Handle, m, New IntPtr(If(m = &H201, 1, 0)), New IntPtr((p.Y << 16) Or p.X))})
+                    Next
+                    Application.DoEvents()
+                    Assert.Equal(resta, CLng(Esegui("SELECT COUNT(*) FROM ANAARTICOLI_BOUNDED WHERE CODBOUNDED = @c", "@c", codice)))
+                Next
                 ' B011 as the till opens it for a barcode with its issue code: the issue picked takes the code read
                 _guida("B011_ListaArticoliEdicola") =
                     Sub(f)
