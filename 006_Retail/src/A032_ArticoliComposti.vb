@@ -82,6 +82,8 @@ Public Class A032_ArticoliComposti
             _articoliFigliTable = New DataTable("ARTICOLIFIGLI")
 
             FormatArticoliFigliTable()
+            ' Until a parent is picked the grid shows its empty table, which offers no new row (Mono's DataGrid, unbound or offering a new row in an empty table, throws when it gets or loses the focus)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _articoliFigliTable.DefaultView.AllowNew = False : _gridArticoliFigli.DataSource = _articoliFigliTable
 
         Catch ex As Exception
 

@@ -1124,6 +1124,8 @@ Public Class A115_OrdiniCreazioneInterni
             ' avoid duplicates after each reload.
             If Me._ds.Tables.Contains("ORDINIINTERNIBUFFER") Then Me._ds.Tables.Remove("ORDINIINTERNIBUFFER")
             Me._da.Fill(Me._ds, "ORDINIINTERNIBUFFER")
+            ' The grid is read-only: its table offers no new row (offered one while empty, Mono's DataGrid throws when it gets or loses the focus)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then Me._ds.Tables("ORDINIINTERNIBUFFER").DefaultView.AllowNew = False
 
             'associo al datagrid il datatable
             Me._gridArticoli.DataSource = Me._ds.Tables("ORDINIINTERNIBUFFER")

@@ -45,6 +45,8 @@ Partial Public Class A131_FatturazioneDifferita
 			InitializeComponent()
 			' Must follow InitializeComponent, which creates _gridDdt.
 			FormattaGriglia()
+			' Under Mono the grid starts bound to an empty list, as _gridDdt_DataSourceChanged keeps it
+			_gridDdt_DataSourceChanged(_gridDdt, EventArgs.Empty)
 
 			_chiamante = chiamante '-- riferimento al chiamante
 			_contenitoreMDI = contenitoreMDI '-- riferimento al form contenitore

@@ -64,6 +64,8 @@ Public Class A132_FatturazioneBuoniPasto
 
             'FORMATTA LA GRIGLIA
             FormattaGriglia()
+            ' Under Mono the grid starts bound to an empty list, as _gridBuoni_DataSourceChanged keeps it
+            _gridBuoni_DataSourceChanged(_gridBuoni, EventArgs.Empty)
 
             'Impostazione MDI parent
             _chiamante = chiamante
@@ -355,6 +357,12 @@ Public Class A132_FatturazioneBuoniPasto
             CheckConnection(_conn)
             Cursor.Current = Cursors.Default
         End Try
+    End Sub
+
+    ' Under Mono the grid is never left unbound (it shows an empty list instead) and its table offers no new row (Mono's DataGrid, unbound or offering a new row in an empty table, throws when it gets or loses the focus)
+    Private Sub _gridBuoni_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _gridBuoni.DataSourceChanged
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso _gridBuoni.DataSource Is Nothing Then _gridBuoni.SetDataBinding(New DataTable, "")
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then CType(_gridBuoni.DataSource, DataTable).DefaultView.AllowNew = False
     End Sub
 
     ''' <summary>

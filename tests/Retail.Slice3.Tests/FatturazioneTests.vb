@@ -111,7 +111,7 @@ Public Class FatturazioneTests
             f.Show()
             Banco.Clic(f, "_bnQuery")
             Banco.Clic(f, "_bnRegistra")
-            Assert.Null(Campo(Of DataGrid)(f, "_gridDdt").DataSource)
+            Assert.Equal(0, CType(Campo(Of DataGrid)(f, "_gridDdt").DataSource, DataTable).Rows.Count)
         End Using
         Assert.Equal(prima, DocumentiTests.Valore("SELECT COUNT(*) FROM DOCUMENTI_EMESSI WHERE TIPO = 'FATTURA'"))
     End Sub
