@@ -312,10 +312,11 @@ Partial Public Class AnagraficheDiBaseTests
                 f.GetType().GetMethod("_lstConfezione_DoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
             End Using
             _suRicerca = Sub(giacenze)
+                             ' the quantity's steps set after the tab's DoEvents, which could hand them to this window
+                             CType(Campo(giacenze, "_tabQuantita"), TabControl).SelectedTab = CType(Campo(giacenze, "_pagConfezioni"), TabPage) : Application.DoEvents()
                              _suRicerca = Sub(quantita)
                                               Scrivi(quantita, "_txtQtaConfezione", "4") : Clic(quantita, "_bnAggiorna")
                                           End Sub
-                             CType(Campo(giacenze, "_tabQuantita"), TabControl).SelectedTab = CType(Campo(giacenze, "_pagConfezioni"), TabPage) : Application.DoEvents()
                              ClicCella(giacenze, "_gridConfezioni", 0, 1)
                              giacenze.Close()
                          End Sub
