@@ -182,6 +182,8 @@ Public Class B017_SelezioneBuoniPasto
             ' gestione delle formattazioni della tabella
             Me._gridEmittenti.TableStyles.Clear()
             Me._gridEmittenti.TableStyles.Add(stileTabellaArticoli)
+            ' Mono's DataGridView draws no text whose line does not fit the row: the denominations' and vouchers' rows as high as their 12-pt columns need (Font.Height + 9, as a default row)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then _gridTagli.RowTemplate.Height = DENOMINAZIONE.DefaultCellStyle.Font.Height + 9 : _gridBuoni.RowTemplate.Height = EMITTENTE.DefaultCellStyle.Font.Height + 9
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", _VG_errMode), True)
