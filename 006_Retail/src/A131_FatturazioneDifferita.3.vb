@@ -360,9 +360,9 @@ Partial Public Class A131_FatturazioneDifferita
         Return ris.ToString
     End Function
 
-    ' Under Mono the grid is never left unbound (it shows an empty list instead) and its table offers no new row (Mono's DataGrid, unbound or offering a new row in an empty table, throws when it gets or loses the focus); bound again once its table offers none, as Mono's DataGrid otherwise leaves its editor on the first cell, which takes the first click
+    ' Under Mono the grid is never left unbound (it shows an empty list instead, named as its style: Mono's DataGrid bound to a table with no style of its name clears the columns of the style in use) and its table offers no new row (Mono's DataGrid, unbound or offering a new row in an empty table, throws when it gets or loses the focus); bound again once its table offers none, as Mono's DataGrid otherwise leaves its editor on the first cell, which takes the first click
     Private Sub _gridDdt_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _gridDdt.DataSourceChanged
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso _gridDdt.DataSource Is Nothing Then _gridDdt.SetDataBinding(New DataTable, "")
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso _gridDdt.DataSource Is Nothing Then _gridDdt.SetDataBinding(New DataTable("DDT_EMESSI"), "")
         If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso CType(_gridDdt.DataSource, DataTable).DefaultView.AllowNew Then CType(_gridDdt.DataSource, DataTable).DefaultView.AllowNew = False : _gridDdt.SetDataBinding(_gridDdt.DataSource, "")
     End Sub
 

@@ -359,9 +359,9 @@ Public Class A132_FatturazioneBuoniPasto
         End Try
     End Sub
 
-    ' Under Mono the grid is never left unbound (it shows an empty list instead) and its table offers no new row (Mono's DataGrid, unbound or offering a new row in an empty table, throws when it gets or loses the focus); bound again once its table offers none, as Mono's DataGrid otherwise leaves its editor on the first cell, which takes the first click
+    ' Under Mono the grid is never left unbound (it shows an empty list instead, named as its style: Mono's DataGrid bound to a table with no style of its name clears the columns of the style in use) and its table offers no new row (Mono's DataGrid, unbound or offering a new row in an empty table, throws when it gets or loses the focus); bound again once its table offers none, as Mono's DataGrid otherwise leaves its editor on the first cell, which takes the first click
     Private Sub _gridBuoni_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _gridBuoni.DataSourceChanged
-        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso _gridBuoni.DataSource Is Nothing Then _gridBuoni.SetDataBinding(New DataTable, "")
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso _gridBuoni.DataSource Is Nothing Then _gridBuoni.SetDataBinding(New DataTable("SCONTRINI_BUONIPASTO"), "")
         If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso CType(_gridBuoni.DataSource, DataTable).DefaultView.AllowNew Then CType(_gridBuoni.DataSource, DataTable).DefaultView.AllowNew = False : _gridBuoni.SetDataBinding(_gridBuoni.DataSource, "")
     End Sub
 

@@ -103,6 +103,31 @@ Public Class FatturazioneTests
         w.Dispose()
     End Sub
 
+    ''' <summary>A131 from tile H03: after Annulla (Sì) the customer's DDTs listed again keep their columns, and a click on a row marks it (Escludi DOC).</summary>
+    <Fact>
+    Public Sub FatturaDifferita_DopoAnnulla_UnClicSulDdtLoSegna()
+        Dim w As A010_Principale = Sala.Principale()
+        Dim ddt() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Sala.Tessera(w, "H03")
+        Using f As A131_FatturazioneDifferita = Campo(Of A131_FatturazioneDifferita)(w, "_formFatturaDifferita")
+            f.Cliente = New Values.Cliente With {.codice = cliente, .denominazione = "Albergo Sole"}
+            Banco.Clic(f, "_bnQuery")
+            ' where the first DDT is drawn in the first list
+            Dim g = Campo(Of DataGrid)(f, "_gridDdt")
+            Dim cella = g.GetCellBounds(0, 0)
+            Banco.Clic(f, "_bnAnnulla")
+            Assert.Equal(0, CType(g.DataSource, DataTable).Rows.Count)
+            f.Cliente = New Values.Cliente With {.codice = cliente, .denominazione = "Albergo Sole"}
+            Banco.Clic(f, "_bnQuery")
+            Assert.Equal(2, CType(g.DataSource, DataTable).Rows.Count)
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g,
+                {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
+            Assert.True(Campo(Of Button)(f, "_bnEscludiDdt").Enabled, String.Join(" | ", Banco.Messaggi))
+        End Using
+        w.Dispose()
+    End Sub
+
     <Fact>
     Public Sub FatturaDifferitaSenzaCliente_NonRegistraNiente()
         Banco.Prepara()
