@@ -235,11 +235,11 @@ Partial Public Class OrdiniCompilazione
     End Property
 
     ''' <summary>
-    ''' Saves the current tab's data in one transaction: tab 0 inserts an order header, tab 1
+    ''' Saves the current tab's data (or tab scheda's) in one transaction: tab 0 inserts an order header, tab 1
     ''' inserts an article line into the selected order. On any other tab nothing is inserted and
     ''' False is returned.
     ''' </summary>
-    Public Function Inserisci() As Boolean
+    Public Function Inserisci(Optional ByVal scheda As Integer = -1) As Boolean
         Dim ret As Boolean = False
         Dim trans As SqlTransaction = Nothing 'definisco la transazione e il comando per l'inserimento su DB
         Dim cmd As SqlCommand = Nothing
@@ -254,7 +254,7 @@ Partial Public Class OrdiniCompilazione
 
             trans = _conn.BeginTransaction(IsolationLevel.ReadUncommitted)
 
-            Select Case _tabCompilazione.SelectedIndex
+            Select Case If(scheda = -1, _tabCompilazione.SelectedIndex, scheda)
                 Case 0
                     '----------------------------------------------------------------------------
                     cmd = _conn.CreateCommand

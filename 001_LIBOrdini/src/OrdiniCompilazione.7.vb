@@ -444,8 +444,23 @@ Partial Public Class OrdiniCompilazione
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Orders the loaded article from the supplier shown in _gridFornitoreAlternativo: a new order to it,
+    ''' written as Inserisci writes a header (tab 0), then the article on it with the unit, quantity and
+    ''' customer typed and that supplier's price, as Inserisci writes a line (tab 1). The values are kept
+    ''' first, since the header's insert empties the fields. The order picked before stays picked in the
+    ''' combo and is shown again, with its own lines and total.
+    ''' </summary>
     Private Sub _bnCreaOrdineAlternativo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnCreaOrdineAlternativo.Click
-
+        Dim fornitore As DataRow = _ds.Tables(NOMETABELLAFORNITOREALTERNATIVO).Rows(0)
+        Dim valori() As String = {fornitore("PREZZO"), _cmbUnita.Text, _txtQta.Text, _cmbClienti.Text}
+        _txtDenFornitore.Text = fornitore("DENOMINAZIONEFORNITORE")
+        If Inserisci(0) Then
+            _rowOrdini = _ds.Tables("ORDINI").Rows.Count - 1
+            _cmbUnita.Text = valori(1) : _txtQta.Text = valori(2) : _txtPrzAcq.Text = valori(0) : _cmbClienti.Text = valori(3)
+            Inserisci(1)
+            _cmbInsertOrdineSelezionato_SelectedIndexChanged(Nothing, Nothing)
+        End If
     End Sub
 
     ''' <summary>

@@ -797,6 +797,7 @@ Partial Class OrdiniCompilazione
         '_bnCreaOrdineAlternativo
         '
         Me._bnCreaOrdineAlternativo.BackColor = System.Drawing.SystemColors.Window
+        Me._bnCreaOrdineAlternativo.ForeColor = System.Drawing.SystemColors.ControlText
         Me._bnCreaOrdineAlternativo.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._bnCreaOrdineAlternativo.Location = New System.Drawing.Point(417, 52)
         Me._bnCreaOrdineAlternativo.Name = "_bnCreaOrdineAlternativo"

@@ -54,6 +54,29 @@ Public Class OrdiniTests
         Assert.Empty(Banco.Messaggi)
     End Sub
 
+    ''' <summary>
+    ''' The water, also sold cheaper by a second supplier, loaded on the insert tab with a quantity: Crea Ordine
+    ''' Alternativo makes that supplier's order with the water at its price; the order picked stays empty.
+    ''' </summary>
+    <Fact>
+    Public Sub CreaOrdineAlternativo_OrdineAlFornitorePiuConveniente()
+        Banco.Anagrafiche()
+        Banco.Sql("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE, CODPAGAMENTO) VALUES ('FOR2', 'Grossista Due', 'PAG1')")
+        Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODFORNITORE, CODARTFORNITORE, PREZZO) VALUES ('1A0000000000003', 'Acqua minerale', 'FOR2', 'AQ02', 1.5)")
+        Dim c = Nuovo(Of OrdiniCompilazione)()
+        Dim cod = Banco.CompilaOrdine(c)
+        c.Articolo = Funzioni.GetArticoloFromCode("1A0000000000001")
+        Banco.Campo(Of TextBox)(c, "_txtQta").Text = "6"
+        Banco.Campo(Of Button)(c, "_bnCreaOrdineAlternativo").PerformClick()
+
+        Dim righe = Banco.Sql("SELECT o.CODICE, v.CODARTICOLO, v.PREZZO, k.QUANTITA FROM ORDINI o JOIN VOCIINORDINE v ON v.CODORDINE = o.CODICE " &
+                              "JOIN VOCIINORDINE_CLIENTI k ON k.CODVOCE = v.CODICE WHERE o.DENOMINAZIONEFORNITORE = 'Grossista Due'")
+        Assert.Equal({"1A0000000000001 1.5 6"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(1).ToString & " " & CDbl(r(2)).ToString(Globalization.CultureInfo.InvariantCulture) & " " & CDbl(r(3))))
+        Assert.Equal(0, Banco.Sql("SELECT CODICE FROM VOCIINORDINE WHERE CODORDINE = @p0", cod).Rows.Count)
+        Assert.Equal({cod, righe.Rows(0)(0).ToString}, Banco.Campo(Of DataSet)(c, "_ds").Tables("ORDINI").Rows.Cast(Of DataRow).Select(Function(r) r("CODORDINE").ToString))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
     <Fact>
     Public Sub SpedisciOrdine_ScriveIlFileOrdEMandaLaMail()
         Banco.Anagrafiche(interno:=True)
