@@ -160,7 +160,11 @@ Partial Public Class A131_FatturazioneDifferita
                     Me._da = New SqlDataAdapter(cmd)
                     Me._ds = New DataSet
                     Me._da.Fill(Me._ds, "ATTESTATIPARZIALI")
+                    ' Mono's DataGrid gives the style in use the columns of a table with no style of its name, as this one: the DDT_EMESSI style is kept out of the grid while this table is bound
+                    Dim stileDdt As DataGridTableStyle = Me._gridDdt.TableStyles("DDT_EMESSI")
+                    If Type.GetType("Mono.Runtime") IsNot Nothing Then Me._gridDdt.TableStyles.Remove(stileDdt)
                     Me._gridDdt.DataSource = Me._ds.Tables("ATTESTATIPARZIALI")
+                    If Type.GetType("Mono.Runtime") IsNot Nothing Then Me._gridDdt.TableStyles.Add(stileDdt)
 
                     'Select riepilogo totali per report
                     trans = _conn.BeginTransaction(IsolationLevel.ReadUncommitted)

@@ -103,7 +103,7 @@ Public Class FatturazioneTests
         w.Dispose()
     End Sub
 
-    ''' <summary>A131 from tile H03: after Annulla (Sì) the customer's DDTs listed again keep their columns, and a click on a row marks it (Escludi DOC).</summary>
+    ''' <summary>A131 from tile H03: after Annulla (Sì) the customer's DDTs listed again keep their columns, and a click on a row marks it (Escludi DOC); after a list of Attestati they keep them too.</summary>
     <Fact>
     Public Sub FatturaDifferita_DopoAnnulla_UnClicSulDdtLoSegna()
         Dim w As A010_Principale = Sala.Principale()
@@ -124,6 +124,12 @@ Public Class FatturazioneTests
             GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g,
                 {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
             Assert.True(Campo(Of Button)(f, "_bnEscludiDdt").Enabled, String.Join(" | ", Banco.Messaggi))
+            ' a list of Attestati di vendita, then the DDTs again: drawn where the first list drew them
+            Banco.Clic(f, "_rbAttestati")
+            Banco.Clic(f, "_bnQuery")
+            Banco.Clic(f, "_rbFatture")
+            Banco.Clic(f, "_bnQuery")
+            Assert.Equal(cella, g.GetCellBounds(0, 0))
         End Using
         w.Dispose()
     End Sub
