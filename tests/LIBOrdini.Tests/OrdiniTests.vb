@@ -124,10 +124,13 @@ Public Class OrdiniTests
         Assert.Equal("nuovo@fornitori.local", Banco.Sql("SELECT MAIL FROM FORNITORI WHERE CODICE = 'FOR1'").Rows(0)(0).ToString())
     End Sub
 
-    ''' <summary>A sent order received in OrdiniRicezione: header clicked, delivery note typed, Ricevi.</summary>
-    Private Function Ricevi(ByVal daSaldare As Boolean) As String
+    ''' <summary>
+    ''' A sent order with these lines received in OrdiniRicezione: header clicked, its lines seen on the list page, its
+    ''' first line clicked on the insert page, the list page seen again, delivery note typed, Ricevi.
+    ''' </summary>
+    Private Function Ricevi(ByVal daSaldare As Boolean, ParamArray righe()() As Object) As String
         Dim c = Nuovo(Of OrdiniCompilazione)()
-        Dim cod = Banco.CompilaOrdine(c, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"})
+        Dim cod = Banco.CompilaOrdine(c, righe)
         Assert.True(c.Spedisci())
         If daSaldare Then Banco.Sql("UPDATE VOCIRICEVUTE SET DASALDARE = 1, QUANTITAARRIVATA = 1 WHERE CODVOCE IN (SELECT CODICE FROM VOCIINORDINE WHERE CODARTICOLO = '1A0000000000002')")
         Dim r = Nuovo(Of OrdiniRicezione)()
@@ -135,6 +138,12 @@ Public Class OrdiniTests
         r.TabControl.SelectedIndex = 0
         r.CallPopolaGridIntestazioneOrdini()
         Banco.CliccaRiga(r, "_gridIntestazioni", "_gridIntestazioni_MouseDown", 0)
+        r.TabControl.SelectedIndex = 2
+        r.TabControl.SelectedIndex = 1
+        Banco.CliccaRiga(r, "_gridUltimiArticoli", "_gridUltimiArticoli_MouseUp", 0)
+        r.TabControl.SelectedIndex = 2
+        Assert.NotEqual(0, Banco.Campo(Of DataGrid)(r, "_gridLista").VisibleRowCount)
+        r.TabControl.SelectedIndex = 0
         Banco.Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-15"
         Banco.Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
         Assert.True(r.Ricevi(), String.Join("; ", Banco.Messaggi))
@@ -144,7 +153,8 @@ Public Class OrdiniTests
     <Fact>
     Public Sub RiceviOrdine_CaricaLaMerceEChiudeLOrdine()
         Banco.Anagrafiche()
-        Dim cod = Ricevi(daSaldare:=False)
+        ' one line, as Crea Ordine Alternativo makes
+        Dim cod = Ricevi(False, {"1A0000000000001", 10, "Negozio"})
         Dim o = Banco.Sql("SELECT STATO, NUMERODDT FROM ORDINI WHERE CODICE = @p0", cod)
         Assert.Equal(3, CInt(o.Rows(0)("STATO")))
         Assert.Equal("DDT-15", o.Rows(0)("NUMERODDT").ToString())
@@ -154,7 +164,7 @@ Public Class OrdiniTests
     <Fact>
     Public Sub SaldaOrdine_EvadeLOrdineDaSaldare()
         Banco.Anagrafiche()
-        Dim cod = Ricevi(daSaldare:=True)
+        Dim cod = Ricevi(True, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"})
         Assert.Equal(2, CInt(Banco.Sql("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
 
         Dim s = Nuovo(Of OrdiniDaSaldare)()
@@ -171,7 +181,7 @@ Public Class OrdiniTests
     <Fact>
     Public Sub OrdiniEvasi_MostraGliArticoliDellOrdine()
         Banco.Anagrafiche()
-        Ricevi(daSaldare:=False)
+        Ricevi(False, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"})
         Dim e = Nuovo(Of OrdiniEvasi)()
         e.InizializzaVariabiliMembro()
         e.TabControl.SelectedIndex = 0
