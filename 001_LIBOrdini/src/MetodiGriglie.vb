@@ -818,7 +818,8 @@ Public Class MetodiGriglie
                 ' matching the table style's MappingName and a grid already bound to it sees the
                 ' new rows.
                 ' Under Mono a grid bound to it is unbound meanwhile: Mono's DataGrid, told of a first row before its layout has any, stops there (that row never shown, its current row no longer set)
-                If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso grid.DataSource Is ds.Tables(FINALGRIGLIAULTIMIARTICOLI) Then grid.DataSource = Nothing
+                Dim sciolta As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing AndAlso grid.DataSource Is ds.Tables(FINALGRIGLIAULTIMIARTICOLI)
+                If sciolta Then grid.DataSource = Nothing
                 ds.Tables(FINALGRIGLIAULTIMIARTICOLI).Clear()
 
 
@@ -846,7 +847,7 @@ Public Class MetodiGriglie
                     If codiceVoceCliente.Equals(dataFiltered(index)("CODICEVOCE_OR_VOCECLIENTE").ToString) Then rowOfGridLastArticles = index
 
                 Next
-                If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso grid.DataSource Is Nothing Then grid.DataSource = ds.Tables(FINALGRIGLIAULTIMIARTICOLI)
+                If sciolta Then grid.DataSource = ds.Tables(FINALGRIGLIAULTIMIARTICOLI)
 
                 ' caso in cui ci siano solo alcune voci 
                 If (rowOfGridLastArticles > -1) Then
@@ -895,7 +896,8 @@ Public Class MetodiGriglie
             ' this.
             Dim dataFiltered() As DataRow = ds.Tables(LISTAARTICOLI).Select("VISIBLE = 'TRUE'")
             ' Under Mono a grid bound to it is unbound meanwhile, as in LoadGridUltimiArticoli
-            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso grid.DataSource Is ds.Tables(FINALGRIGLIALISTAARTICOLI) Then grid.DataSource = Nothing
+            Dim sciolta As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing AndAlso grid.DataSource Is ds.Tables(FINALGRIGLIALISTAARTICOLI)
+            If sciolta Then grid.DataSource = Nothing
             ds.Tables(FINALGRIGLIALISTAARTICOLI).Clear()
 
             For index = 0 To dataFiltered.Length - 1
@@ -919,7 +921,7 @@ Public Class MetodiGriglie
 
                 ds.Tables(FINALGRIGLIALISTAARTICOLI).Rows.Add(newrowLISTAARTICOLI)
             Next
-            If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso grid.DataSource Is Nothing Then grid.DataSource = ds.Tables(FINALGRIGLIALISTAARTICOLI)
+            If sciolta Then grid.DataSource = ds.Tables(FINALGRIGLIALISTAARTICOLI)
 
 
         Catch Ex As Exception
