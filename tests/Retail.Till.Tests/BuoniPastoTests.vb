@@ -32,8 +32,8 @@ Public Class BuoniPastoTests
     End Function
 
     ''' <summary>The issuer TILLEMI with one denomination; B017 (Dialogo) picks it, shows the list again, picks it
-    ''' again and then its denomination.</summary>
-    Private Sub Emittente(ByVal taglio As Decimal)
+    ''' again and then its denomination; then the operator's further steps (poi), if any, and Conferma.</summary>
+    Private Sub Emittente(ByVal taglio As Decimal, Optional ByVal poi As Action(Of Form) = Nothing)
         Esegui("DELETE FROM EMITTENTIBUONIPASTO WHERE CODICE = 'TILLEMI'")
         Esegui("DELETE FROM EMITTENTI_TAGLIBUONIPASTO WHERE CODEMITTENTE = 'TILLEMI'")
         Esegui("INSERT INTO EMITTENTIBUONIPASTO (CODICE, DENOMINAZIONE) VALUES ('TILLEMI', 'AAA TICKET TILL')")
@@ -49,6 +49,7 @@ Public Class BuoniPastoTests
                                  Tocco(emittenti, Centro(emittenti.GetCellBounds(riga, 1)))
                                  Dim tagli = Campo(Of DataGridView)(f, "_gridTagli")
                                  Tocco(tagli, Centro(tagli.GetCellDisplayRectangle(0, 0, False)))
+                                 If poi IsNot Nothing Then poi(f)
                                  Chiama(Campo(Of Control)(f, "_bnConferma"), "OnClick", EventArgs.Empty)
                              End Sub
                   End Function
@@ -81,6 +82,29 @@ Public Class BuoniPastoTests
         Assert.Equal(5D, CDec(Esegui("SELECT TOTALE FROM SCONTRINI WHERE CODICE = @c", "@c", codice)))
         Assert.Contains("1030;6;1;BUONO PASTO;3,00", Ricevuta())
         Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO_BUONI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
+    End Sub
+
+    ''' <summary>Vouchers of 1.00 and 2.00 tapped in; a tap on the 2.00 row of B017's vouchers grid takes that
+    ''' voucher off the bill, with no message: the 1.00 one stays, and the totals go back by 2.00.</summary>
+    <Fact>
+    Public Sub BuonoToccatoInB017_ToltoDalConto()
+        Dim visto = ""
+        Emittente(1, Sub(f)
+                         Dim tagli = Campo(Of DataGridView)(f, "_gridTagli"), buoni = Campo(Of DataGridView)(f, "_gridBuoni")
+                         Tocco(tagli, Centro(tagli.GetCellDisplayRectangle(0, 1, False)))
+                         Tocco(buoni, Centro(buoni.GetCellDisplayRectangle(1, 1, False)))
+                         visto = buoni.Rows.Count & " " & Campo(Of TextBox)(f, "_txtTotaleBuoni").Text
+                     End Sub)
+        Esegui("INSERT INTO EMITTENTI_TAGLIBUONIPASTO (CODEMITTENTE, TAGLIO) VALUES ('TILLEMI', 2)")
+        AlBar(Sub()
+                  Digita(" TILLT01")
+                  Digita(" TILLT01")
+                  Tocca("_btnPULS_BuoniPasto")
+              End Sub)
+        Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
+        Assert.Equal("1 1,00", visto)
+        Assert.Equal(4D, CDec(Campo(Of TextBox)(Cassa, "_txtTotale").Text))
+        Assert.Equal("1", CStr(Esegui("SELECT GROUP_CONCAT(TAGLIO) FROM CONTISCONTRINO_BUONI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
     End Sub
 
     ''' <summary>Ventilation at close with meal vouchers: a 10.00 voucher on lines at 22% and 10% worth
