@@ -452,6 +452,7 @@ Partial Public Class OrdiniCompilazione
     ''' combo and is shown again, with its own lines and total.
     ''' </summary>
     Private Sub _bnCreaOrdineAlternativo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnCreaOrdineAlternativo.Click
+        If Funzioni.CheckIsEmpty(TAB_NAME_COMPILAZIONE, Me.TabControl, Me) OrElse Funzioni.CheckIsNotNumeric(TAB_NAME_COMPILAZIONE, Me.TabControl, Me) Then Return
         Dim fornitore As DataRow = _ds.Tables(NOMETABELLAFORNITOREALTERNATIVO).Rows(0)
         Dim valori() As String = {fornitore("PREZZO"), _cmbUnita.Text, _txtQta.Text, _cmbClienti.Text}
         _txtDenFornitore.Text = fornitore("DENOMINAZIONEFORNITORE")

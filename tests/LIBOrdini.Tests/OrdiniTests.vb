@@ -55,8 +55,9 @@ Public Class OrdiniTests
     End Sub
 
     ''' <summary>
-    ''' The water, also sold cheaper by a second supplier, loaded on the insert tab with a quantity: Crea Ordine
-    ''' Alternativo makes that supplier's order with the water at its price; the order picked stays empty.
+    ''' The water, also sold cheaper by a second supplier, loaded on the insert tab: Crea Ordine Alternativo with
+    ''' the quantity empty asks for it and writes nothing; with a quantity it makes that supplier's order with the
+    ''' water at its price; the order picked stays empty.
     ''' </summary>
     <Fact>
     Public Sub CreaOrdineAlternativo_OrdineAlFornitorePiuConveniente()
@@ -66,6 +67,10 @@ Public Class OrdiniTests
         Dim c = Nuovo(Of OrdiniCompilazione)()
         Dim cod = Banco.CompilaOrdine(c)
         c.Articolo = Funzioni.GetArticoloFromCode("1A0000000000001")
+        Banco.Campo(Of Button)(c, "_bnCreaOrdineAlternativo").PerformClick()
+        Assert.Equal(0, Banco.Sql("SELECT CODICE FROM ORDINI WHERE DENOMINAZIONEFORNITORE = 'Grossista Due'").Rows.Count)
+        Assert.Contains(_DG("08010515"), Banco.Messaggi.Single())
+        Banco.Messaggi.Clear()
         Banco.Campo(Of TextBox)(c, "_txtQta").Text = "6"
         Banco.Campo(Of Button)(c, "_bnCreaOrdineAlternativo").PerformClick()
 
