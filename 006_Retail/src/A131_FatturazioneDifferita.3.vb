@@ -540,6 +540,8 @@ Partial Public Class A131_FatturazioneDifferita
                 Call IncludiDdt(cmd)
                 Me._gridDdt.Item(Me._gridDdt.CurrentRowIndex, 3) = False
             End If
+            ' Mono's DataGridBoolColumn draws the row it last edited (row 0 before any edit) from its edit state, not from the value just set: its cell is edited then left, so the box is drawn from the value
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then Me._gridDdt.CurrentCell = New DataGridCell(Me._gridDdt.CurrentRowIndex, 3) : Me._gridDdt.CurrentCell = New DataGridCell(Me._gridDdt.CurrentRowIndex, 0)
             'CALCOLO I TOTALI
             MakeTotal(result)
             Select Case result

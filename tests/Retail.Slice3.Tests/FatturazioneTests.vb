@@ -103,7 +103,7 @@ Public Class FatturazioneTests
         w.Dispose()
     End Sub
 
-    ''' <summary>A131 from tile H03: after Annulla (Sì) the customer's DDTs listed again keep their columns, and a click on a row marks it (Escludi DOC); after a list of Attestati they keep them too.</summary>
+    ''' <summary>A131 from tile H03: after Annulla (Sì) the customer's DDTs listed again keep their columns, and a click on a row marks it (Escludi DOC), which draws its box ticked; after a list of Attestati they keep them too.</summary>
     <Fact>
     Public Sub FatturaDifferita_DopoAnnulla_UnClicSulDdtLoSegna()
         Dim w As A010_Principale = Sala.Principale()
@@ -124,6 +124,14 @@ Public Class FatturazioneTests
             GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g,
                 {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
             Assert.True(Campo(Of Button)(f, "_bnEscludiDdt").Enabled, String.Join(" | ", Banco.Messaggi))
+            ' Escludi DOC: the DDT's Escluso box drawn ticked (dark check mark inside its cell)
+            Banco.Clic(f, "_bnEscludiDdt")
+            Dim casella = g.GetCellBounds(0, 3)
+            casella.Inflate(-2, -2)
+            Using b As New Drawing.Bitmap(g.Width, g.Height)
+                g.DrawToBitmap(b, New Drawing.Rectangle(Drawing.Point.Empty, g.Size))
+                Assert.Contains(Enumerable.Range(0, casella.Width * casella.Height), Function(i) b.GetPixel(casella.X + i Mod casella.Width, casella.Y + i \ casella.Width).GetBrightness() < 0.3)
+            End Using
             ' a list of Attestati di vendita, then the DDTs again: drawn where the first list drew them
             Banco.Clic(f, "_rbAttestati")
             Banco.Clic(f, "_bnQuery")
