@@ -529,7 +529,7 @@ Public Class B017_SelezioneBuoniPasto
 
                 ' In the denominations table DENOMINAZIONE holds the face value. A non-numeric
                 ' value throws here and reaches the outer catch.
-                Me._taglioSelezionato = Decimal.Parse(_dt.Rows(rowIndex).Item("DENOMINAZIONE").ToString)
+                Me._taglioSelezionato = Decimal.Parse(CType(_gridTagli.Rows(rowIndex).DataBoundItem, DataRowView).Row.Item("DENOMINAZIONE").ToString)
 
                 ' controllo che il bilancio sia OK rispetto all'inserimento proposto
                 If Not (Me.CheckIsOkTaglioSelected()) Then
@@ -678,7 +678,7 @@ Public Class B017_SelezioneBuoniPasto
                 ' CODICE in the vouchers table is the id of the account row. It is hidden in the
                 ' grid, but SP_DELETE_TAGLIO_ON_CONTO needs it. A single mouse-down deletes with
                 ' no confirmation.
-                Me._idContiScontrinoTagli = Integer.Parse(_dt.Rows(rowIndex).Item("CODICE").ToString)
+                Me._idContiScontrinoTagli = Integer.Parse(CType(_gridBuoni.Rows(rowIndex).DataBoundItem, DataRowView).Row.Item("CODICE").ToString)
                 Me.DeleteTaglioOnBuffer(fErrore)
                 Me.FillGridContiScontrinoTagli(fErrore)
             End If

@@ -84,14 +84,22 @@ Public Class BuoniPastoTests
         Assert.Equal(0L, CLng(Esegui("SELECT COUNT(*) FROM CONTISCONTRINO_BUONI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
     End Sub
 
-    ''' <summary>Vouchers of 1.00 and 2.00 tapped in; a tap on the 2.00 row of B017's vouchers grid takes that
-    ''' voucher off the bill, with no message: the 1.00 one stays, and the totals go back by 2.00.</summary>
+    ''' <summary>Vouchers of 1.00 and 2.00 tapped in, the 2.00 denomination from its grid sorted by two taps on its
+    ''' header (2.00 shown first); a tap on the 1.00 row of B017's vouchers grid, sorted the same way, takes that
+    ''' voucher off the bill, with no message: the 2.00 one stays, and the totals go back by 1.00.</summary>
     <Fact>
     Public Sub BuonoToccatoInB017_ToltoDalConto()
         Dim visto = ""
+        Dim ordina = Sub(g As DataGridView, colonna As String)
+                         For i = 1 To 2
+                             Tocco(g, New Point(Centro(g.GetColumnDisplayRectangle(g.Columns(colonna).Index, False)).X, g.ColumnHeadersHeight \ 2))
+                         Next
+                     End Sub
         Emittente(1, Sub(f)
                          Dim tagli = Campo(Of DataGridView)(f, "_gridTagli"), buoni = Campo(Of DataGridView)(f, "_gridBuoni")
-                         Tocco(tagli, Centro(tagli.GetCellDisplayRectangle(0, 1, False)))
+                         ordina(tagli, "DENOMINAZIONE")
+                         Tocco(tagli, Centro(tagli.GetCellDisplayRectangle(0, 0, False)))
+                         ordina(buoni, "TAGLIO")
                          Tocco(buoni, Centro(buoni.GetCellDisplayRectangle(1, 1, False)))
                          visto = buoni.Rows.Count & " " & Campo(Of TextBox)(f, "_txtTotaleBuoni").Text
                      End Sub)
@@ -102,9 +110,9 @@ Public Class BuoniPastoTests
                   Tocca("_btnPULS_BuoniPasto")
               End Sub)
         Assert.True(Messaggi.Count = 0, String.Join(" | ", Messaggi))
-        Assert.Equal("1 1,00", visto)
-        Assert.Equal(4D, CDec(Campo(Of TextBox)(Cassa, "_txtTotale").Text))
-        Assert.Equal("1", CStr(Esegui("SELECT GROUP_CONCAT(TAGLIO) FROM CONTISCONTRINO_BUONI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
+        Assert.Equal("1 2,00", visto)
+        Assert.Equal(3D, CDec(Campo(Of TextBox)(Cassa, "_txtTotale").Text))
+        Assert.Equal("2", CStr(Esegui("SELECT GROUP_CONCAT(TAGLIO) FROM CONTISCONTRINO_BUONI WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)))
     End Sub
 
     ''' <summary>Ventilation at close with meal vouchers: a 10.00 voucher on lines at 22% and 10% worth
