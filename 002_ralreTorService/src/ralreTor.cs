@@ -46,9 +46,11 @@ namespace ralreTorService
 				System.Diagnostics.EventLog.CreateEventSource(source,logType);
 			}
 
-			EventLog logNew = new EventLog();
-			logNew.Source = source;
-			logNew.WriteEntry(Message, type);
+			using (EventLog logNew = new EventLog())
+			{
+				logNew.Source = source;
+				logNew.WriteEntry(Message, type);
+			}
 		}
 
         #endregion
@@ -61,9 +63,9 @@ namespace ralreTorService
 
             // carico dati di configurazione
             _configuration = new System.Xml.XmlDocument();
-            // The relative path resolves against the process working directory, which for a
-            // service is usually the system folder, not the executable's folder.
-            _configuration.Load("RalreTor.xml");
+            // The path is resolved against the executable's folder, since the working directory
+            // of a service is usually the system folder.
+            _configuration.Load(System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "RalreTor.xml"));
 
             // ricavo i parametri per il collegamento al database
             string server = _configuration.SelectNodes("//server/@value")[0].Value;
@@ -83,7 +85,7 @@ namespace ralreTorService
             // Reloads the same file on every start, so edits show in this document, but the
             // watcher keeps the connection values read in the constructor.
             _configuration = new System.Xml.XmlDocument();
-            _configuration.Load("RalreTor.xml");
+            _configuration.Load(System.IO.Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "RalreTor.xml"));
 
 			LogEvent(Constants.SERVIZIOAVVIATO, EventLogEntryType.Information);
 		}
