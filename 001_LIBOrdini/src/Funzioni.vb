@@ -6,9 +6,10 @@ Imports System.Windows.Forms
 ''' Shared helpers for the order screens. Each database method opens its own connection to
 ''' SHARED_RETAIL, runs one stored procedure, and passes the connection to
 ''' OLD_FUNCTION.CheckConnection in Finally. Only the two GetProgId methods work on a connection and
-''' transaction supplied by the caller. Except for MettiVirgola and
+''' transaction supplied by the caller. Except for MettiVirgola, the two GetProgId methods and
 ''' CheckIsFornitoreInternoByCodOrdine, failures are shown through MSG_ERR and replaced by a
-''' fallback result (0, an empty string or a default object) instead of being thrown. Callers
+''' fallback result (0, an empty string or a default object) instead of being thrown. The two
+''' GetProgId methods show the error through MSG_ERR and then throw it to the caller. Callers
 ''' therefore cannot tell a failure from a real zero or an empty answer.
 ''' </summary>
 Public Class Funzioni
@@ -248,6 +249,7 @@ Public Class Funzioni
             End With
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
         ' The progid comes back as the text of the @progid output value; converting it is up to
         ' the caller.
@@ -283,6 +285,7 @@ Public Class Funzioni
             End With
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
         Return p.Value.ToString
     End Function
