@@ -21,6 +21,7 @@ Public Class InserisciIndirizzoMail
     Private _conn As SqlClient.SqlConnection
     Private _da As SqlClient.SqlDataAdapter
     Private _ds As New DataSet
+    Private _tooltip As New ToolTip
 
     Private Sub SetForms(ByVal caller As Form, ByVal fcontainer As Form)
         Try
@@ -124,7 +125,7 @@ Public Class InserisciIndirizzoMail
     End Sub
 
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
-        Dim tooltip As New ToolTip
+        Dim tooltip As ToolTip = _tooltip
 
         ' nome goes into the XPath between single quotes, so it must not contain an apostrophe.
         ' The numbers are parsed with the current culture's decimal separator.
