@@ -21,6 +21,7 @@ Public Class InserisciMail
     Private _conn As SqlConnection
     Private _da As SqlDataAdapter
     Private _ds As DataSet
+    Private _toolTip As New ToolTip
 
     Public Sub New()
         MyBase.New()
@@ -70,7 +71,8 @@ Public Class InserisciMail
     End Sub
 
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
-        Dim toolTip As New ToolTip
+        Dim toolTip As ToolTip = _toolTip
+        Dim vecchiaImmagine As Image
 
         ' A missing or non-numeric x, y, width or height makes Double.Parse throw, which stops
         ' configuring the remaining controls.
@@ -80,10 +82,13 @@ Public Class InserisciMail
             ' Images can only go on a Button, or on a PictureBox named _pcbIconSecurity. On any
             ' other control the cast throws, and RidisegnaForm returns errCode -1.
             If Not nome.Equals("_pcbIconSecurity") Then
+                vecchiaImmagine = DirectCast(controllo, Button).Image
                 DirectCast(controllo, Button).Image = Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
             Else
+                vecchiaImmagine = DirectCast(controllo, PictureBox).Image
                 DirectCast(controllo, PictureBox).Image = Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
             End If
+            If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
         End If
         controllo.Text = _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/text/text()")
         toolTip.SetToolTip(controllo, _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
@@ -126,6 +131,8 @@ Public Class InserisciMail
             If _txtIndirizzoMail.Text.Length > 0 Then
                 _bnAnnulla.Text = _DG("07020503")
                 _bnInserisce.Enabled = True
+            Else
+                _bnInserisce.Enabled = False
             End If
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
