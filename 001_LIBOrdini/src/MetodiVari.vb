@@ -149,6 +149,9 @@ Public Class MetodiVari
             ElriTor.OLD_FUNCTION.AddParameter(cmd, "@code", ParameterDirection.Input, codiceArticolo, SqlDbType.NChar, 16)
             Dim da As New SqlClient.SqlDataAdapter(cmd)
 
+            If ds.Tables.Contains("CLIENTI") Then
+                ds.Tables("CLIENTI").Clear()
+            End If
             da.Fill(ds, "CLIENTI")
             ' The clients combo is loaded only when the article name box has text. When the box is
             ' empty, the combo keeps its items. The "CLIENTI" table also stays in ds until a later
