@@ -357,6 +357,8 @@ Partial Public Class OrdiniCompilazione
                                 trans.Commit()
                             Else
                                 RollBackTransaction(trans)
+                                MSG_ERR(ERRORINSERTONTABLE & " ORDINI", True)
+                                Exit Select
                             End If
 
                         Else
