@@ -424,10 +424,10 @@ Partial Public Class OrdiniCompilazione
 
     Private Sub _txtBarcodeArticolo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _txtBarcodeArticolo.KeyDown
         Try
-            ' The barcode lookup needs an order picked in the insert combo. It still uses
-            ' _rowOrdini, which another tab's combo may have set last.
+            ' The barcode lookup needs an order picked in the insert combo, and takes the
+            ' supplier from that order.
             If e.KeyCode = Keys.Enter And Not (_cmbInsertOrdineSelezionato.SelectedIndex = -1) Then
-                Dim m_CodFornitore As String = _ds.Tables("ORDINI").Rows(_rowOrdini).Item("DENOMINAZIONEFORNITORE").ToString
+                Dim m_CodFornitore As String = _ds.Tables("ORDINI").Rows(_cmbInsertOrdineSelezionato.SelectedIndex).Item("DENOMINAZIONEFORNITORE").ToString
                 ExtractArticoloByBarcode(Me, _txtBarcodeArticolo.Text, m_CodFornitore, _codArticle, TAB_NAME_COMPILAZIONE)
             End If
 
