@@ -274,20 +274,20 @@ Partial Public Class OrdiniCompilazione
                         ' returns none, the supplier fields keep their empty defaults.
                         Do While .Read
 
-                            DatiOrdineCompilazione.DestinatarioR1 = dataReader("DENOMINAZIONE")
-                            DatiOrdineCompilazione.DestinatarioR2 = dataReader("INDIRIZZO")         'campo a carattere libero
+                            DatiOrdineCompilazione.DestinatarioR1 = dataReader("DENOMINAZIONE").ToString
+                            DatiOrdineCompilazione.DestinatarioR2 = dataReader("INDIRIZZO").ToString         'campo a carattere libero
                             ' Gives, for example, CAP "00100", COMUNE "Roma", PROVINCIA "RM"
                             ' -> "00100 Roma (RM)". The shop address line above has no space
                             ' before the parenthesis.
                             DatiOrdineCompilazione.DestinatarioR3 = dataReader("CAP") & " " & dataReader("COMUNE") & " (" & dataReader("PROVINCIA") & ")"
-                            DatiOrdineCompilazione.DestinatarioR4 = dataReader("MAIL")               'campo a carattere libero
-                            DatiOrdineCompilazione.PartitaIva = dataReader("PIVA")
-                            DatiOrdineCompilazione.CodiceFiscale = dataReader("CFISC")
+                            DatiOrdineCompilazione.DestinatarioR4 = dataReader("MAIL").ToString               'campo a carattere libero
+                            DatiOrdineCompilazione.PartitaIva = dataReader("PIVA").ToString
+                            DatiOrdineCompilazione.CodiceFiscale = dataReader("CFISC").ToString
 
-                            DatiOrdineCompilazione.IntestatarioR1 = dataReader("DENOMINAZIONE")
-                            DatiOrdineCompilazione.IntestatarioR2 = dataReader("INDIRIZZO")        'campo a carattere libero
+                            DatiOrdineCompilazione.IntestatarioR1 = dataReader("DENOMINAZIONE").ToString
+                            DatiOrdineCompilazione.IntestatarioR2 = dataReader("INDIRIZZO").ToString        'campo a carattere libero
                             DatiOrdineCompilazione.IntestatarioR3 = dataReader("CAP") & " " & dataReader("COMUNE") & " (" & dataReader("PROVINCIA") & ")"
-                            DatiOrdineCompilazione.IntestatarioR4 = dataReader("MAIL")
+                            DatiOrdineCompilazione.IntestatarioR4 = dataReader("MAIL").ToString
 
                         Loop
 
@@ -393,6 +393,9 @@ Partial Public Class OrdiniCompilazione
             Catch ex As Exception
                 ' On an exception the message is shown, and the object is returned with
                 ' whatever was filled up to that point.
+                If Not IsNothing(_conn) AndAlso _conn.State = ConnectionState.Open Then
+                    CheckConnection(_conn)
+                End If
                 VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode))
             End Try
 
@@ -431,7 +434,7 @@ Partial Public Class OrdiniCompilazione
                     Case Else
                         VisualizzazioneMessaggi.MSG_ERR(message)
                         errCode = 2
-                        Exit Function
+                        Return errCode
                 End Select
 
                 ' The rows come from the table just refilled by RecuperaDatiFileXlsx, so they

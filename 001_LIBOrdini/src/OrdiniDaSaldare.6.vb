@@ -125,19 +125,17 @@ Partial Public Class OrdiniDaSaldare
                             ' last row wins. With no rows the supplier fields keep the empty
                             ' strings set above.
                             While .Read()
-                                ' CStr on a DBNull column throws. The catch then shows the error,
-                                ' and a report filled only up to that point is still returned.
-                                report.DestinatarioR1 = CStr(crs("DENOMINAZIONE"))
-                                report.DestinatarioR2 = CStr(crs("INDIRIZZO"))
+                                report.DestinatarioR1 = crs("DENOMINAZIONE").ToString
+                                report.DestinatarioR2 = crs("INDIRIZZO").ToString
                                 report.DestinatarioR3 = CStr(crs("CAP") & " " & crs("COMUNE") & " (" & crs("PROVINCIA") & ")")
-                                report.DestinatarioR4 = CStr(crs("MAIL"))
-                                report.PartitaIva = CStr(crs("PIVA"))
-                                report.CodiceFiscale = CStr(crs("CFISC"))
+                                report.DestinatarioR4 = crs("MAIL").ToString
+                                report.PartitaIva = crs("PIVA").ToString
+                                report.CodiceFiscale = crs("CFISC").ToString
 
-                                report.IntestatarioR1 = CStr(crs("DENOMINAZIONE"))
-                                report.IntestatarioR2 = CStr(crs("INDIRIZZO"))
+                                report.IntestatarioR1 = crs("DENOMINAZIONE").ToString
+                                report.IntestatarioR2 = crs("INDIRIZZO").ToString
                                 report.IntestatarioR3 = CStr(crs("CAP") & " " & crs("COMUNE") & " (" & crs("PROVINCIA") & ")")
-                                report.IntestatarioR4 = CStr(crs("MAIL"))
+                                report.IntestatarioR4 = crs("MAIL").ToString
                             End While
                             .Close()
                         End With
@@ -216,6 +214,7 @@ Partial Public Class OrdiniDaSaldare
 
 
             Catch ex As Exception
+                If Not IsNothing(_conn) AndAlso _conn.State = ConnectionState.Open Then CheckConnection(_conn)
                 MSG_ERR(TraceErr(ex, _VG_errRoot))
             End Try
             ' The report is returned even after an error, so callers may get partly filled data.

@@ -1002,18 +1002,18 @@ Public Class OrdiniEvasi
                             ' If the procedure returns more than one row, the last row read wins.
                             Do While .Read
 
-                                myReturn.DestinatarioR1 = .Item("DENOMINAZIONE")
-                                myReturn.DestinatarioR2 = .Item("INDIRIZZO")
+                                myReturn.DestinatarioR1 = .Item("DENOMINAZIONE").ToString
+                                myReturn.DestinatarioR2 = .Item("INDIRIZZO").ToString
                                 myReturn.DestinatarioR3 = .Item("CAP") & " " & .Item("COMUNE") & " (" & .Item("PROVINCIA") & ")"
-                                myReturn.DestinatarioR4 = .Item("MAIL")
+                                myReturn.DestinatarioR4 = .Item("MAIL").ToString
 
-                                myReturn.PartitaIva = .Item("PIVA")
-                                myReturn.CodiceFiscale = .Item("CFISC")
+                                myReturn.PartitaIva = .Item("PIVA").ToString
+                                myReturn.CodiceFiscale = .Item("CFISC").ToString
 
-                                myReturn.IntestatarioR1 = .Item("DENOMINAZIONE")
-                                myReturn.IntestatarioR2 = .Item("INDIRIZZO")
+                                myReturn.IntestatarioR1 = .Item("DENOMINAZIONE").ToString
+                                myReturn.IntestatarioR2 = .Item("INDIRIZZO").ToString
                                 myReturn.IntestatarioR3 = .Item("CAP") & " " & .Item("COMUNE") & " (" & .Item("PROVINCIA") & ")"
-                                myReturn.IntestatarioR4 = .Item("MAIL")
+                                myReturn.IntestatarioR4 = .Item("MAIL").ToString
 
                             Loop
 
@@ -1122,6 +1122,7 @@ Public Class OrdiniEvasi
             Catch ex As Exception
 
                 ' ....... gestione errore...........
+                If Not IsNothing(_conn) AndAlso _conn.State = ConnectionState.Open Then CheckConnection(_conn)
 
                 MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
 

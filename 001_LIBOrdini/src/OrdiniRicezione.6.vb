@@ -118,16 +118,16 @@ Partial Public Class OrdiniRicezione
                             ' returns none, recipient, holder, VAT number and tax code keep the
                             ' empty strings set above.
                             Do While .Read
-                                myDatiReportDocumentoGenerico.DestinatarioR1 = dr.Item("DENOMINAZIONE")
-                                myDatiReportDocumentoGenerico.DestinatarioR2 = dr.Item("INDIRIZZO")
+                                myDatiReportDocumentoGenerico.DestinatarioR1 = dr.Item("DENOMINAZIONE").ToString
+                                myDatiReportDocumentoGenerico.DestinatarioR2 = dr.Item("INDIRIZZO").ToString
                                 myDatiReportDocumentoGenerico.DestinatarioR3 = dr.Item("CAP") & " " & dr.Item("COMUNE") & " (" & dr.Item("PROVINCIA") & ")"
-                                myDatiReportDocumentoGenerico.DestinatarioR4 = dr.Item("MAIL")
-                                myDatiReportDocumentoGenerico.PartitaIva = dr.Item("PIVA")
-                                myDatiReportDocumentoGenerico.CodiceFiscale = dr.Item("CFISC")
-                                myDatiReportDocumentoGenerico.IntestatarioR1 = dr.Item("DENOMINAZIONE")
-                                myDatiReportDocumentoGenerico.IntestatarioR2 = dr.Item("INDIRIZZO")
+                                myDatiReportDocumentoGenerico.DestinatarioR4 = dr.Item("MAIL").ToString
+                                myDatiReportDocumentoGenerico.PartitaIva = dr.Item("PIVA").ToString
+                                myDatiReportDocumentoGenerico.CodiceFiscale = dr.Item("CFISC").ToString
+                                myDatiReportDocumentoGenerico.IntestatarioR1 = dr.Item("DENOMINAZIONE").ToString
+                                myDatiReportDocumentoGenerico.IntestatarioR2 = dr.Item("INDIRIZZO").ToString
                                 myDatiReportDocumentoGenerico.IntestatarioR3 = dr.Item("CAP") & " " & dr.Item("COMUNE") & " (" & dr.Item("PROVINCIA") & ")"
-                                myDatiReportDocumentoGenerico.IntestatarioR4 = dr.Item("MAIL")
+                                myDatiReportDocumentoGenerico.IntestatarioR4 = dr.Item("MAIL").ToString
                             Loop
                             ' Closes the reader before CheckConnection is called on the same
                             ' connection.
@@ -203,6 +203,7 @@ Partial Public Class OrdiniRicezione
                 myDatiReportDocumentoGenerico.Peso = ""
                 myDatiReportDocumentoGenerico.TipoOrdine = Values.TypeOrdine.NONE
             Catch ex As Exception
+                If Not IsNothing(_conn) AndAlso _conn.State = ConnectionState.Open Then CheckConnection(_conn)
                 Call MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
             End Try
             Return myDatiReportDocumentoGenerico

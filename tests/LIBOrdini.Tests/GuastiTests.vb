@@ -77,6 +77,28 @@ Public Class GuastiTests
         Assert.Equal({cod & "|2", cod & "|6", altro & "|4"}, q.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & "|" & CDbl(r(2))))
     End Sub
 
+    ''' <summary>
+    ''' The printout data of a draft order whose supplier has a mail but no address, VAT number or tax
+    ''' code stored: the supplier's lines come back, the missing ones empty, with no error shown.
+    ''' </summary>
+    <Fact>
+    Public Sub DatiOrdineCompilazione_FornitoreSenzaPartitaIva()
+        Banco.Anagrafiche()
+        Dim c As New OrdiniCompilazione
+        _host.Add(Banco.Ospita(c))
+        Banco.CompilaOrdine(c, {"1A0000000000001", 10, "Negozio"})
+        ' as Retail's start leaves it once the settings are read
+        Dim prima = Libreria_Impostazioni._VG_inizializzazioneAvvenuta
+        Libreria_Impostazioni._VG_inizializzazioneAvvenuta = True
+        Try
+            Dim dati = c.DatiOrdineCompilazione
+            Assert.Equal({"Grossista Uno", "", "fornitore@fornitori.local", ""}, {dati.DestinatarioR1, dati.DestinatarioR2, dati.DestinatarioR4, dati.PartitaIva})
+            Assert.Empty(Banco.Messaggi)
+        Finally
+            Libreria_Impostazioni._VG_inizializzazioneAvvenuta = prima
+        End Try
+    End Sub
+
     Private Shared Sub Clicca(ByVal c As OrdiniCompilazione, ByVal riga As Integer, ByVal colonna As Integer)
         Dim g = Banco.Campo(Of DataGrid)(c, "_gridLista")
         Application.DoEvents()
