@@ -421,10 +421,13 @@ Partial Public Class OrdiniCompilazione
                 Dim tableInt As System.Data.DataTable = CType(_gridIntestazioni.DataSource, System.Data.DataTable)
 
                 ' HitTest can return a row index beyond the loaded data, so the row is checked
-                ' against the bound table's row count. Row -1 means no data row was hit.
-                Dim rowcount As Integer = tableInt.Rows.Count
+                ' against the count of rows the grid shows. Row -1 means no data row was hit.
+                Dim rowcount As Integer = tableInt.DefaultView.Count
 
                 If rowOrder > -1 And rowOrder < rowcount Then
+                    ' The grid shows the table's default view, which may be sorted; map the
+                    ' view row back to its index in the table.
+                    rowOrder = tableInt.Rows.IndexOf(tableInt.DefaultView(rowOrder).Row)
 
 
                     ' riempio le NUOVE textbox necessarie per l' inserimento di una riga di articolo

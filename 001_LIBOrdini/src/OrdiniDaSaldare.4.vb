@@ -92,12 +92,15 @@ Partial Public Class OrdiniDaSaldare
                     'imposto la tabella puntata dalla griglia come GridTable
                     TableOrder = CType(Me._gridIntestazioni.DataSource, DataTable)
 
-                    'ottengo il numero delle righe presenti all'interno della tabella.
-                    count = TableOrder.Rows.Count
+                    'ottengo il numero delle righe visualizzate dalla griglia.
+                    count = TableOrder.DefaultView.Count
 
-                    ' HitTest gives -1 outside data rows. Rows at or past the table's count are
+                    ' HitTest gives -1 outside data rows. Rows at or past the view's count are
                     ' skipped as well.
                     If row > -1 And row < count Then
+                        ' The grid shows the table's default view, which may be sorted; map the
+                        ' view row back to its index in the table.
+                        row = TableOrder.Rows.IndexOf(TableOrder.DefaultView(row).Row)
                         WriteTextValue(Me._txtDenFornitore, TableOrder.Rows(row).Item("DENOMINAZIONEFORNITORE"))
                         WriteTextValue(Me._txtNOrd, TableOrder.Rows(row).Item("NUMEROORDINE"))
                         ' Creation date and time sit in separate columns. They are joined with a

@@ -546,10 +546,13 @@ Public Class OrdiniEvasi
             If Me._gridIntestazioni.DataSource.GetType.ToString = "System.Data.DataTable" Then
 
                 dt = Me._gridIntestazioni.DataSource
-                nRowsCount = dt.Rows.Count
+                nRowsCount = dt.DefaultView.Count
 
                 ' Row -1 (the column header) and rows past the table end are ignored.
                 If nRow > -1 And nRow < nRowsCount Then
+                    ' The grid shows the table's default view, which may be sorted; map the
+                    ' view row back to its index in the table.
+                    nRow = dt.Rows.IndexOf(dt.DefaultView(nRow).Row)
 
 
                     WriteTextValue(Me._txtDenFornitore, dt.Rows(nRow).Item("DENOMINAZIONEFORNITORE"))
