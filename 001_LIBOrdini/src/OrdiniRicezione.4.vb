@@ -74,17 +74,18 @@ Partial Public Class OrdiniRicezione
                 ' HitTest gives -1 for the header row, and an index past the last row is rejected
                 ' too.
                 If xRow > -1 And xRow < numeroTotaleRecord Then
+                    Dim rigaOrdine As DataRow = dt.DefaultView(xRow).Row
 
-                    WriteTextValue(_txtDenFornitore, dt.Rows(xRow).Item("DENOMINAZIONEFORNITORE"))
-                    WriteTextValue(_txtNOrd, dt.Rows(xRow).Item("NUMEROORDINE"))
+                    WriteTextValue(_txtDenFornitore, rigaOrdine.Item("DENOMINAZIONEFORNITORE"))
+                    WriteTextValue(_txtNOrd, rigaOrdine.Item("NUMEROORDINE"))
                     ' The date and time columns are joined with a space and parsed with the
                     ' current culture. If parsing fails, supplier and number are already written,
                     ' but the buttons and _rowOrdini stay as they were.
-                    _dtpDataCreazione.Value = DateTime.Parse(dt.Rows(xRow).Item("DATACREAZIONE").ToString() + " " + dt.Rows(xRow).Item("ORARIOCREAZIONE").ToString())
+                    _dtpDataCreazione.Value = DateTime.Parse(rigaOrdine.Item("DATACREAZIONE").ToString() + " " + rigaOrdine.Item("ORARIOCREAZIONE").ToString())
                     _command = _conn.CreateCommand()
                     _command.CommandType = CommandType.StoredProcedure
                     _command.CommandText = "SP_SELECT_TIPOLOGIEPAGAMENTI_BYCODE"
-                    AddParameter(_command, "@code", ParameterDirection.Input, dt.Rows(xRow).Item("CODPAGAMENTO").ToString(), SqlDbType.NChar, 16)
+                    AddParameter(_command, "@code", ParameterDirection.Input, rigaOrdine.Item("CODPAGAMENTO").ToString(), SqlDbType.NChar, 16)
                     Dim denPagamento As SqlParameter = AddParameter(_command, "@denPagamento", ParameterDirection.Output, "", SqlDbType.NVarChar, 100)
 
                     _command.ExecuteNonQuery()
@@ -97,7 +98,7 @@ Partial Public Class OrdiniRicezione
                     ' This is set last, so a parse or database failure above keeps the previous
                     ' selection. Tabs 1 to 3 use this value directly as a combo index, so their
                     ' combos must list orders in the same row order as the table.
-                    _rowOrdini = xRow
+                    _rowOrdini = dt.Rows.IndexOf(rigaOrdine)
 
                 End If
             End If

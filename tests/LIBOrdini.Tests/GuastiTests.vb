@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports ElriTor
 Imports Xunit
 
-''' <summary>LIBOrdini's two mended faults: the external supplier's order file, the line picked from the article list.</summary>
+''' <summary>LIBOrdini's mended faults: the external supplier's order file, the line picked from the article list, the order picked in a sorted header grid, a supplier without VAT number on the printout.</summary>
 Public Class GuastiTests
     Implements IDisposable
 
@@ -75,6 +75,35 @@ Public Class GuastiTests
         c.Modifica()
         Dim q = Banco.Sql("SELECT v.CODORDINE, v.CODARTICOLO, SUM(c.QUANTITA) FROM VOCIINORDINE_CLIENTI c JOIN VOCIINORDINE v ON v.CODICE = c.CODVOCE GROUP BY v.CODORDINE, v.CODARTICOLO ORDER BY v.CODORDINE, v.CODARTICOLO")
         Assert.Equal({cod & "|2", cod & "|6", altro & "|4"}, q.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & "|" & CDbl(r(2))))
+    End Sub
+
+    ''' <summary>
+    ''' Two sent orders, numbers 6 and 7, the receiving header grid sorted by number downwards (as a click on
+    ''' its column header sorts it), its top row clicked and received: order 7 is received, order 6 stays sent.
+    ''' </summary>
+    <Fact>
+    Public Sub RiceviOrdine_GrigliaOrdinata_RiceveLOrdineCliccato()
+        Banco.Anagrafiche()
+        Dim c As New OrdiniCompilazione
+        _host.Add(Banco.Ospita(c))
+        Dim sei = Banco.CompilaOrdine(c, {"1A0000000000001", 10, "Negozio"})
+        Assert.True(c.Spedisci())
+        Banco.Sql("UPDATE ORDINI SET NUMEROORDINE = 6 WHERE CODICE = @p0", sei)
+        c = New OrdiniCompilazione
+        _host.Add(Banco.Ospita(c))
+        Dim sette = Banco.CompilaOrdine(c, {"1A0000000000002", 4, "Bar"})
+        Assert.True(c.Spedisci())
+        Dim r As New OrdiniRicezione
+        _host.Add(Banco.Ospita(r))
+        r.InizializzaVariabiliMembro()
+        r.TabControl.SelectedIndex = 0
+        r.CallPopolaGridIntestazioneOrdini()
+        CType(Banco.Campo(Of DataGrid)(r, "_gridIntestazioni").DataSource, DataTable).DefaultView.Sort = "NUMEROORDINE DESC"
+        Banco.CliccaRiga(r, "_gridIntestazioni", "_gridIntestazioni_MouseDown", 0)
+        Banco.Campo(Of TextBox)(r, "_txtNumeroDDT").Text = "DDT-17"
+        Banco.Campo(Of ComboBox)(r, "_cmbDeposito").Text = "1"
+        Assert.True(r.Ricevi(), String.Join("; ", Banco.Messaggi))
+        Assert.Equal({sei & "|1", sette & "|3"}, Banco.Sql("SELECT CODICE, STATO FROM ORDINI ORDER BY NUMEROORDINE").Rows.Cast(Of DataRow).Select(Function(o) o(0).ToString & "|" & CInt(o(1))))
     End Sub
 
     ''' <summary>
