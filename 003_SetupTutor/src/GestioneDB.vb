@@ -31,18 +31,23 @@ Module GestioneDB
             Dim arraycommandText() As String = Split(stringaComando, vbLf & "GO")
             Dim i As Integer
             For i = 0 To arraycommandText.Length - 1
-                With comando
-                    .CommandText = arraycommandText(i)
-                    ' Adds to the caller's value instead of replacing it: batches affecting 2, 0
-                    ' and 5 rows raise it by 7. Statements without a row count return -1, lowering
-                    ' the total by one each.
-                    righeInteressate += .ExecuteNonQuery
-                End With
+                ' A script ending with a GO line leaves an empty last batch, which is skipped.
+                If arraycommandText(i).Trim().Length > 0 Then
+                    With comando
+                        .CommandText = arraycommandText(i)
+                        ' Adds to the caller's value instead of replacing it: batches affecting 2, 0
+                        ' and 5 rows raise it by 7. Statements without a row count return -1,
+                        ' lowering the total by one each.
+                        righeInteressate += .ExecuteNonQuery
+                    End With
+                End If
             Next i
             returnValue = 0
         Catch ex As Exception
             returnValue = -2
             Throw ex
+        Finally
+            If comando IsNot Nothing Then comando.Dispose()
         End Try
 
         Return returnValue
