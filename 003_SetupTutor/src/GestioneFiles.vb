@@ -17,8 +17,11 @@ Module GestioneFiles
                 MsgBox("Errore numero nell'apertura dello stream.", MsgBoxStyle.Exclamation, "Informazione...")
                 Return returnValue
             End If
-            returnValue = streamLettura.ReadToEnd
-            ChiusuraStreamReader(streamLettura)
+            Try
+                returnValue = streamLettura.ReadToEnd
+            Finally
+                ChiusuraStreamReader(streamLettura)
+            End Try
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Informazione...")
         End Try
@@ -50,11 +53,11 @@ Module GestioneFiles
                                   ByVal percorsoFile As String, _
                                   ByVal nomeFile As String)
         Try
-            ' True detects the encoding from a byte order mark. Any exception, not only a lock,
-            ' triggers another attempt after 50 ms, with no limit and one more stack frame per
-            ' try.
+            ' True detects the encoding from a byte order mark. An I/O error while the file still
+            ' exists, such as a lock, triggers another attempt after 50 ms, with no limit and one
+            ' more stack frame per try.
             streamLettura = New System.IO.StreamReader(percorsoFile & nomeFile, True)
-        Catch ex As Exception
+        Catch ex As System.IO.IOException When System.IO.File.Exists(percorsoFile & nomeFile)
             'attendo che il file si liberi...
             System.Threading.Thread.Sleep(50)
             AttendiFileLibero(streamLettura, percorsoFile, nomeFile)
@@ -85,8 +88,11 @@ Module GestioneFiles
                 MsgBox("Errore numero nell'apertura dello stream.", MsgBoxStyle.Exclamation, "Informazione...")
                 Exit Sub
             End If
-            streamScrittura.WriteLine(strToWrite)
-            ChiusuraStreamWriter(streamScrittura)
+            Try
+                streamScrittura.WriteLine(strToWrite)
+            Finally
+                ChiusuraStreamWriter(streamScrittura)
+            End Try
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Informazione...")
         End Try
@@ -115,10 +121,10 @@ Module GestioneFiles
                                   ByVal nomeFile As String, _
                                   Optional ByVal modeAppend As Boolean = True)
         Try
-            ' The writer always opens in append mode, and failures retry every 50 ms like the
-            ' reader.
+            ' The writer always opens in append mode, and an I/O error while the file still exists
+            ' retries every 50 ms like the reader.
             streamSrittura = New System.IO.StreamWriter(percorsoFile & nomeFile, True)
-        Catch ex As Exception
+        Catch ex As System.IO.IOException When System.IO.File.Exists(percorsoFile & nomeFile)
             'attendo che il file si liberi per scrivere...
             System.Threading.Thread.Sleep(50)
             AttendiFileLibero(streamSrittura, percorsoFile, nomeFile, modeAppend)
