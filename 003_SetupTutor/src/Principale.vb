@@ -106,7 +106,11 @@ Public Class Principale
         _lblInfo.Text = "COPIA FILES IN CORSO!!  ATTENDERE......"
         Me.Refresh()
 
-        My.Computer.FileSystem.CopyDirectory(_directorySorgente, _directoryArchivio, True)
+        Try
+            My.Computer.FileSystem.CopyDirectory(_directorySorgente, _directoryArchivio, True)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Informazione...")
+        End Try
 
         _lblInfo.Text = "RIPRISTINO SERVIZIO SQL"
         Me.Refresh()
@@ -139,8 +143,8 @@ Public Class Principale
 
 
     ''' <summary>
-    ''' Returns 0 on success, 1 for a SqlException and 2 for any other exception. EseguiScript shows
-    ''' and absorbs its own errors.
+    ''' Returns 0 on success, 1 for a SqlException and 2 for any other exception. EseguiScript passes
+    ''' its errors on to this function, which shows them.
     ''' </summary>
     Private Function EseguiScriptSQL() As Integer
         Dim strfile As String
@@ -202,20 +206,22 @@ Public Class Principale
 
             'ESECUZIONE COMANDI
             For l As Integer = 0 To arraycomandi.Length - 1
-                With dbCommand
-                    .CommandText = arraycomandi(l)
-                    .ExecuteNonQuery()
-                End With
+                ' A script ending with a GO line leaves an empty last batch, which is skipped.
+                If arraycomandi(l).Trim().Length > 0 Then
+                    With dbCommand
+                        .CommandText = arraycomandi(l)
+                        .ExecuteNonQuery()
+                    End With
+                End If
             Next l
 
         Catch sqlel As SqlClient.SqlException
-            MsgBox(sqlel.Message, MsgBoxStyle.Exclamation, "Informazione...")
-            Return
+            Throw
         Catch el As Exception
-            MsgBox(el.Message, MsgBoxStyle.Exclamation, "Informazione...")
-            Return
+            Throw
         Finally
-            ' This also runs after the Return in either Catch.
+            ' This also runs after the Throw in either Catch.
+            If dbCommand IsNot Nothing Then dbCommand.Dispose()
             If dbConnect.State <> ConnectionState.Closed Then
                 dbConnect.Close()
             End If
