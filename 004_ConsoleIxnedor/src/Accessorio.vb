@@ -16,6 +16,7 @@ Public Class Accessorio
     Private _handFileXml As ElriTor.SostitutoHandlerXml
     Friend WithEvents _schermo As ElriTor.Schermo
     Private _codiceImpegno As String = ""
+    Private _toolTip As New ToolTip
 
 #End Region
 
@@ -51,7 +52,9 @@ Public Class Accessorio
                 End If
                 ' The image is set to Nothing when the name is empty or the file is missing, so
                 ' the previous accessory's picture is not kept.
+                Dim vecchiaImmagine As Image = _picAcc.Image
                 _picAcc.Image = immagine
+                If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
 
             Catch ex As Exception
                 ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, ElriTor.Libreria_Impostazioni._VG_errRoot, "", "", ElriTor.Libreria_Impostazioni._VG_errMode), True)
@@ -94,16 +97,20 @@ Public Class Accessorio
 
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
         Try
-            Dim toolT As New ToolTip
+            Dim toolT As ToolTip = _toolTip
             controllo.Location = New Point(CInt(ElriTor.OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/x/text()")), _schermo.Schermo)), CInt(ElriTor.OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/y/text()")), _schermo.Schermo)))
             controllo.Size = New Size(CInt(ElriTor.OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/width/text()")), _schermo.Schermo)), CInt(ElriTor.OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/height/text()")), _schermo.Schermo)))
             If Not immagine.Equals("") Then
                 ' Only an exact PictureBox takes the image directly, and every other control is
                 ' cast to Button, so an image entry on a label throws and stops the layout.
                 If controllo.GetType.Equals(GetType(PictureBox)) Then
+                    Dim vecchiaPic As Image = CType(controllo, PictureBox).Image
                     CType(controllo, PictureBox).Image = Image.FromFile(ElriTor.OLD_FUNCTION.MakePathForImage(immagine, Me._schermo.Schermo))
+                    If vecchiaPic IsNot Nothing Then vecchiaPic.Dispose()
                 Else
+                    Dim vecchiaBn As Image = CType(controllo, Button).Image
                     CType(controllo, Button).Image = Image.FromFile(ElriTor.OLD_FUNCTION.MakePathForImage(immagine, Me._schermo.Schermo))
+                    If vecchiaBn IsNot Nothing Then vecchiaBn.Dispose()
                 End If
             End If
             ' The text from the file replaces the designer text, including the "0" on _lblQta and
@@ -151,6 +158,8 @@ Public Class Accessorio
             Dim errCode As Short = NESSUN_ERRORE
             _schermo.Schermo = args.NewResolution
             Call RidisegnaForm(errCode, _schermo.Schermo)
+            _lblQta.Text = _prenotazioneAccessorio.Quantita.ToString
+            _lblData.Text = _prenotazioneAccessorio.GiornoPrenotazione.Day.ToString & "/" & _prenotazioneAccessorio.GiornoPrenotazione.Month.ToString
             Select Case errCode
                 Case NESSUN_ERRORE
                 Case Else
@@ -208,6 +217,7 @@ Public Class Accessorio
             ' beforeClose event reach the handler below.
             _frmMiniPlanning = New MiniPlanningForm(_prenotazioneAccessorio, _codiceImpegno)
             _frmMiniPlanning.ShowDialog()
+            _frmMiniPlanning.Dispose()
         Catch ex As Exception
             ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, ElriTor.Libreria_Impostazioni._VG_errRoot, "", "", ElriTor.Libreria_Impostazioni._VG_errMode), True)
         End Try
