@@ -30,6 +30,7 @@ Public Class ConsoleIxnedor
     Private _codiceOggetto As String = ""
     Private _statoOggetto As Integer = 0
     Private _bigliettoRidotto As Boolean = False
+    Private _tooltip As New ToolTip
 
     'Dichiarazione delle variabili globali necessarie alla stampa del biglietto.
     Dim _Font_01 As New Font("Arial Narrow", 12)
@@ -53,6 +54,7 @@ Public Class ConsoleIxnedor
     Dim _przLettinoRidotto As Decimal = 0
     Dim _prezzoGlobale As Decimal = 0
     Dim _numeroBiglietto As Integer = 0
+    Dim _operazioneRiuscita As Boolean = False
 
     Dim _numIngressi As Integer = 0
     Dim _numIngressiRidotti As Integer = 0
@@ -106,7 +108,7 @@ Public Class ConsoleIxnedor
     End Property
 
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
-        Dim tooltip1 As New ToolTip
+        Dim tooltip1 As ToolTip = _tooltip
 
         ' Coordinates are parsed with Double.Parse under the current culture and then scaled to
         ' the current screen resolution.
@@ -117,7 +119,9 @@ Public Class ConsoleIxnedor
         If Not immagine.Equals("") Then
             ' A non-empty image name is only allowed for Button controls; any other control type
             ' makes this cast throw.
+            Dim vecchiaImmagine As System.Drawing.Image = CType(controllo, Button).Image
             CType(controllo, Button).Image = System.Drawing.Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
+            If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
         End If
         tooltip1.SetToolTip(controllo, _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
         ' The valid attribute is looked up by control name anywhere in the file, not under the
@@ -126,14 +130,16 @@ Public Class ConsoleIxnedor
     End Sub
 
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal pannello As String, ByVal nome As String, ByVal immagine As String)
-        Dim tooltip1 As New ToolTip
+        Dim tooltip1 As ToolTip = _tooltip
 
         controllo.Location = New Point(adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//pannello[@nome='" & pannello & "']" & "/controllo[@nome='" & nome & "']" & "/x/text()")), _schermo.Schermo), _
                                         adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//pannello[@nome='" & pannello & "']" & "/controllo[@nome='" & nome & "']" & "/y/text()")), _schermo.Schermo))
         controllo.Size = New Size(adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//pannello[@nome='" & pannello & "']" & "/controllo[@nome='" & nome & "']" & "/width/text()")), Me._schermo.Schermo), _
                                   adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//pannello[@nome='" & pannello & "']" & "/controllo[@nome='" & nome & "']" & "/height/text()")), _schermo.Schermo))
         If Not immagine.Equals("") Then
+            Dim vecchiaImmagine As System.Drawing.Image = CType(controllo, Button).Image
             CType(controllo, Button).Image = System.Drawing.Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
+            If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
         End If
         controllo.Enabled = CType(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"), Boolean)
 
@@ -947,6 +953,7 @@ Public Class ConsoleIxnedor
             ' because PrintPage reads these fields.
             ritornaDatiIntestazione()
             ritornaPrezzoNumeroBiglietto()
+            If Not Me._operazioneRiuscita Then Exit Sub
 
             ' Worked example: 2 entries at 6 + 1 reduced at 4 + 3 sunbeds at 5 + 0 half sunbeds =
             ' 12 + 4 + 15 + 0 = 31.
@@ -959,6 +966,7 @@ Public Class ConsoleIxnedor
             ' The sale is recorded before any printing, so it is stored even when no printer is
             ' set or the printer is missing.
             inserisciBigliettoSpiaggia(Me._prezzoGlobale)
+            If Not Me._operazioneRiuscita Then Exit Sub
 
             ' An empty printer name skips printing without a message. A name not found among
             ' installed printers shows a message instead.
@@ -1031,7 +1039,7 @@ Public Class ConsoleIxnedor
                 .CommandType = CommandType.StoredProcedure
                 prm = AddParameter(cmd, "@esito", ParameterDirection.Output, 0, SqlDbType.Int, 0)
                 .ExecuteNonQuery()
-                If IsDBNull(prm) Then
+                If IsDBNull(prm.Value) Then
                     esito = 0
                 Else
                     esito = CType(prm.Value, Integer)
@@ -1193,6 +1201,7 @@ Public Class ConsoleIxnedor
 
     Private Sub ritornaPrezzoNumeroBiglietto()
         Dim cmd As SqlCommand = Nothing
+        Me._operazioneRiuscita = False
 
         Try
             If IsNothing(Me._conn) Then
@@ -1211,18 +1220,19 @@ Public Class ConsoleIxnedor
                 rd = .ExecuteReader
                 While rd.Read()
 
-                    ' Prices pass through CInt, so any fractional part from the database is
-                    ' rounded to a whole unit before use.
-                    Me._przNormale = CInt(rd("PREZZONORMALE"))
-                    Me._przRidotto = CInt(rd("PREZZORIDOTTO"))
-                    Me._przLettinoNormale = CInt(rd("PREZZOLETTINONORMALE"))
-                    Me._przLettinoRidotto = CInt(rd("PREZZOLETTINORIDOTTO"))
+                    ' Prices pass through CDec, so any fractional part from the database is
+                    ' kept.
+                    Me._przNormale = CDec(rd("PREZZONORMALE"))
+                    Me._przRidotto = CDec(rd("PREZZORIDOTTO"))
+                    Me._przLettinoNormale = CDec(rd("PREZZOLETTINONORMALE"))
+                    Me._przLettinoRidotto = CDec(rd("PREZZOLETTINORIDOTTO"))
                     ' With several rows the last row's values are kept. With no rows the previous
                     ' values stay, which are 0 before the first sale.
                     Me._numeroBiglietto = CInt(rd("NUMERO"))
 
                 End While
                 rd.Close()
+                Me._operazioneRiuscita = True
             End With
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
@@ -1271,6 +1281,7 @@ Public Class ConsoleIxnedor
 
     Private Sub inserisciBigliettoSpiaggia(ByVal prezzo As Decimal)
         Dim cmd As SqlCommand = Nothing
+        Me._operazioneRiuscita = False
 
         Try
             If IsNothing(Me._conn) Then
@@ -1288,6 +1299,7 @@ Public Class ConsoleIxnedor
                 ' The amount is sent as a Float parameter.
                 AddParameter(cmd, "@importo", ParameterDirection.Input, prezzo, SqlDbType.Float, 0)
                 .ExecuteNonQuery()
+                Me._operazioneRiuscita = True
             End With
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)

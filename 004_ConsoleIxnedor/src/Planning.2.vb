@@ -93,8 +93,10 @@ Partial Public Class Planning
 
     End Sub
 
+    Private _tip As New ToolTip
+
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
-        Dim tip As New ToolTip
+        Dim tip As ToolTip = _tip
         ' The name is inserted between single quotes in the XPath, so it must not contain a quote.
         ' Double.Parse reads the number in the current culture.
         controllo.Location = New Point(OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/x/text()")), _schermo.Schermo), OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/y/text()")), _schermo.Schermo))
@@ -102,7 +104,9 @@ Partial Public Class Planning
         ' A non-empty image path is only valid when the control is a Button, otherwise the cast
         ' throws.
         If Not immagine.Equals("") Then
+            Dim vecchiaImmagine As System.Drawing.Image = CType(controllo, Button).Image
             CType(controllo, Button).Image = System.Drawing.Image.FromFile(OLD_FUNCTION.MakePathForImage(immagine, _schermo.Schermo))
+            If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
         End If
         controllo.Text = _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/text/text()")
         tip.SetToolTip(controllo, _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
@@ -112,7 +116,7 @@ Partial Public Class Planning
     End Sub
 
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal pannello As String, ByVal nome As String, ByVal immagine As String)
-        Dim tip As New ToolTip
+        Dim tip As ToolTip = _tip
         controllo.Location = New Point(OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//pannello[@nome='" & pannello & "']/controllo[@nome='" & nome & "']/x/text()")), _schermo.Schermo), OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//pannello[@nome='" & pannello & "']/controllo[@nome='" & nome & "']/y/text()")), _schermo.Schermo))
         controllo.Size = New Size(OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//pannello[@nome='" & pannello & "']/controllo[@nome='" & nome & "']/width/text()")), _schermo.Schermo), OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//pannello[@nome='" & pannello & "']/controllo[@nome='" & nome & "']/height/text()")), _schermo.Schermo))
         If Not immagine.Equals("") Then

@@ -139,4 +139,25 @@ Public Class SpiaggiaTests
         Assert.Equal(30, periodo.AlleMinuti)
         Assert.Empty(Banco.Messaggi)
     End Sub
+    <Fact>
+    Public Sub Console_IngressiVendutiAPrezzoConCentesimi()
+        Banco.Sql("DELETE FROM INGRESSI")
+        Banco.Sql("DELETE FROM dbgestionale.LISTINI_SPIAGGIA")
+        Banco.Sql("DELETE FROM dbgestionale.STAGIONI")
+        Banco.Sql("INSERT INTO dbgestionale.STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) VALUES (@p0, @p1, @p2, @p3)", "ST1", "ESTATE", Date.Today.AddDays(-10), Date.Today.AddDays(30))
+        Banco.Sql("INSERT INTO dbgestionale.LISTINI_SPIAGGIA (TIPO, CODICESTAGIONE, PREZZO, PREZZORIDOTTO) VALUES (@p0, @p1, @p2, @p3)", "INGRESSO", "ST1", 4.5, 3)
+        Dim stampante = Libreria_Impostazioni._VG_IXNEDOR_Printer
+        Libreria_Impostazioni._VG_IXNEDOR_Printer = ""
+        Try
+            Dim c = Ospita(New Consolle())
+            Banco.Invoca(c, "_bnIngressi_Click", Nothing, EventArgs.Empty)
+            Banco.Invoca(c, "_bnIngressi_Click", Nothing, EventArgs.Empty)
+            Banco.Invoca(c, "_bnChiudiVeloce_Click", Nothing, EventArgs.Empty)
+        Finally
+            Libreria_Impostazioni._VG_IXNEDOR_Printer = stampante
+        End Try
+        ' two entrances at 4,50
+        Assert.Equal(9.0, CDbl(Banco.Sql("SELECT IMPORTO FROM INGRESSI").Rows.Cast(Of DataRow).Single()(0)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
 End Class
