@@ -566,7 +566,7 @@ Public Class ControlloConfigurazioneMappa
 
         endX = startX + Math.Truncate(spRelX / Me.widthLabel)
 
-        If spRelX < 0 Then
+        If spRelX < 0 AndAlso spRelX Mod Me.widthLabel <> 0 Then
             endX -= 1
         End If
 
@@ -589,7 +589,7 @@ Public Class ControlloConfigurazioneMappa
 
         endY = startY + Math.Truncate(spRelY / Me.heightLabel)
 
-        If spRelY < 0 Then
+        If spRelY < 0 AndAlso spRelY Mod Me.heightLabel <> 0 Then
             endY -= 1
         End If
 
@@ -1154,6 +1154,7 @@ Public Class ControlloConfigurazioneMappa
             sincronizzaMappaConMatrice()
         Catch ex As Exception
             ''Gestione errore
+            VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, ElriTor._VG_errRoot, "", "", ElriTor._VG_errMode), True)
         Finally
             OLD_FUNCTION.CheckConnection(Me._conn)
         End Try
@@ -1198,7 +1199,8 @@ Public Class ControlloConfigurazioneMappa
             End With
 
         Catch ex As Exception
-            VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, ElriTor._VG_errRoot, "", "", ElriTor._VG_errMode), True)
+            ' salvaMatriceMappa shows the error and skips the inserts.
+            Throw
 
         Finally
             OLD_FUNCTION.CheckConnection(Me._conn)
