@@ -12,6 +12,8 @@ Public Class MiniPlanningForm
 
     Private _handFileXml As SostitutoHandlerXml
 
+    Private _tool As New ToolTip
+
     Friend WithEvents _schermo As Schermo
 
     Private _codiceImpegno As String = ""
@@ -42,7 +44,7 @@ Public Class MiniPlanningForm
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
         ' The XPath is built from nome, so nome must match the controllo element's nome attribute
         ' in the configuration.
-        Dim tool As New ToolTip
+        Dim tool As ToolTip = _tool
 
         'location
         controllo.Location = New System.Drawing.Point( _
@@ -53,7 +55,11 @@ Public Class MiniPlanningForm
                         adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/width/text()")), _schermo.Schermo), _
                         adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/height/text()")), _schermo.Schermo))
         'image
-        If Not immagine.Equals("") Then CType(controllo, PictureBox).Image = Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
+        If Not immagine.Equals("") Then
+            Dim vecchiaImmagine As Image = CType(controllo, PictureBox).Image
+            CType(controllo, PictureBox).Image = Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
+            If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
+        End If
         'text
         controllo.Text = _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/text/text()")
         'tooltip
@@ -118,6 +124,7 @@ Public Class MiniPlanningForm
 
             ' Runs after getRisoluzioneSchermo, since RidisegnaForm sizes everything from
             ' _schermo.Schermo.
+            errCode = NESSUN_ERRORE
             RidisegnaForm(errCode, _schermo.Schermo)
             Select Case errCode
                 Case NESSUN_ERRORE
