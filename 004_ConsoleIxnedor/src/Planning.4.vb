@@ -548,7 +548,7 @@ Partial Public Class Planning
                 objRit = OLD_FUNCTION.AddParameter(sqlCmd, "@code", ParameterDirection.Output, "", SqlDbType.NChar, 16)
 
                 .ExecuteNonQuery()
-                If IsDBNull(objRit) Then
+                If IsDBNull(objRit.Value) Then
                     codiceOmbrellone = ""
                 Else
                     codiceOmbrellone = objRit.Value
@@ -586,7 +586,7 @@ Partial Public Class Planning
                 objRit = OLD_FUNCTION.AddParameter(sqlCmd, "@code", ParameterDirection.Output, "", SqlDbType.NChar, 16)
 
                 .ExecuteNonQuery()
-                If IsDBNull(objRit) Then
+                If IsDBNull(objRit.Value) Then
                     codiceCabina = ""
                 Else
                     codiceCabina = objRit.Value
@@ -623,7 +623,7 @@ Partial Public Class Planning
                 objRit = OLD_FUNCTION.AddParameter(sqlCmd, "@code", ParameterDirection.Output, "", SqlDbType.NChar, 16)
 
                 .ExecuteNonQuery()
-                If IsDBNull(objRit) Then
+                If IsDBNull(objRit.Value) Then
                     codiceSito = ""
                 Else
                     codiceSito = objRit.Value
