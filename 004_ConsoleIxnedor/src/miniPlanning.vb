@@ -7,6 +7,8 @@ Public Class miniPlanning
     Private Const NESSUN_ERRORE As Integer = 0
     Private _handFileXml As SostitutoHandlerXml
     Friend WithEvents _schermo As Schermo
+    'gestore tooltip unico per tutti i controlli
+    Private _tips As New ToolTip
 
     ''' <summary>
     ''' Month and day start from the current date when the control is created.
@@ -113,8 +115,7 @@ Public Class miniPlanning
 
         Try
 
-            'gestore tooltip
-            Dim _tips As New ToolTip
+            'gestore tooltip: si usa quello della classe
 
             'posizione controllo
             controllo.Location = New Point(CInt(OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" + nome + "']/x/text()")), _schermo.Schermo)), CInt(OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" + nome + "']/y/text()")), _schermo.Schermo)))
@@ -123,7 +124,11 @@ Public Class miniPlanning
             controllo.Size = New Size(CInt(OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" + nome + "']/width/text()")), _schermo.Schermo)), CInt(OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" + nome + "']/height/text()")), _schermo.Schermo)))
 
             'immagine di sfondo
-            If Not immagine.Equals("") Then CType(controllo, PictureBox).Image = Image.FromFile(OLD_FUNCTION.MakePathForImage(immagine, _schermo.Schermo))
+            If Not immagine.Equals("") Then
+                Dim vecchiaImmagine As Image = CType(controllo, PictureBox).Image
+                CType(controllo, PictureBox).Image = Image.FromFile(OLD_FUNCTION.MakePathForImage(immagine, _schermo.Schermo))
+                If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
+            End If
 
             'Caption controllo
             controllo.Text = _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" + nome + "']/text/text()")
@@ -246,6 +251,13 @@ Public Class miniPlanning
 
         'Verifica ogni tot(90ms) della resolution
         _schermo.getRisoluzioneSchermo()
+
+    End Sub
+
+    Private Sub miniPlanning_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+
+        'rilascia il gestore tooltip
+        _tips.Dispose()
 
     End Sub
 
