@@ -19,6 +19,7 @@ Public Class planningHours
     Private _handFileXml As ElriTor.SostitutoHandlerXml
     Friend WithEvents _schermo As ElriTor.Schermo
     Private _conn As SqlConnection
+    Private _tooltipControlli As New ToolTip()
     Private _codiceAccessorio As String = ""
     Private _codiceImpegno As String = ""
     Private _quantitaRichiesta As Integer = 0
@@ -106,7 +107,7 @@ Public Class planningHours
 
     ''' <summary>
     ''' Libera and Occupata come from the database. Selezionata is only ever set on slots that were
-    ''' Libera when clicked, except through impostaSelezioneDaEsterno.
+    ''' Libera.
     ''' </summary>
     Private Enum statoMezzOra
         Libera = 0
@@ -303,7 +304,7 @@ Public Class planningHours
 
         Try
 
-            myTooltip = New ToolTip()
+            myTooltip = _tooltipControlli
 
             ' Double.Parse uses the current culture, so decimal values in the XML must use that
             ' culture's separator.
@@ -314,7 +315,9 @@ Public Class planningHours
             ' an empty image entry, or the cast throws and the remaining labels are left
             ' unconfigured.
             If (Not immagine.Equals(String.Empty)) Then
+                Dim vecchiaImmagine As System.Drawing.Image = CType(controllo, Button).Image
                 CType(controllo, Button).Image = System.Drawing.Image.FromFile(OLD_FUNCTION.MakePathForImage(immagine, _schermo.Schermo))
+                If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
             End If
 
             controllo.Text = _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/text/text()")
@@ -504,7 +507,7 @@ Public Class planningHours
                 parOUT = OLD_FUNCTION.AddParameter(cmd, "@stato", ParameterDirection.Output, 0, SqlDbType.Int, 0)
                 .ExecuteNonQuery()
             End With
-            If Not IsDBNull(parOUT) Then
+            If Not IsDBNull(parOUT.Value) Then
                 intResult = CInt(parOUT.Value)
             End If
         Catch ex As Exception
@@ -867,8 +870,8 @@ Public Class planningHours
 
     ''' <summary>
     ''' Rebuilds the selection from the dalle/alle properties. This path does not call
-    ''' controllaIntervalloMatrice, so slots in the range become Selezionata whatever their earlier
-    ''' state.
+    ''' controllaIntervalloMatrice; free slots in the range become Selezionata and taken slots keep
+    ''' their state.
     ''' </summary>
     Private Sub impostaSelezioneDaEsterno()
         Try
@@ -898,9 +901,14 @@ Public Class planningHours
                     End If
                 End If
 
-                ' If the end index is below the start index, the loop marks nothing, but both
-                ' indexes keep their values.
-                selezionaIntervalloMatrice(_mezzOraInizioSelezione, _mezzOraFineSelezione)
+                ' If the end index is below the start index, nothing is marked and both indexes
+                ' are cleared to -1.
+                If _mezzOraFineSelezione < _mezzOraInizioSelezione Then
+                    _mezzOraInizioSelezione = -1
+                    _mezzOraFineSelezione = -1
+                Else
+                    selezionaIntervalloMatrice(_mezzOraInizioSelezione, _mezzOraFineSelezione)
+                End If
             End If
 
             ' Normalises dalle/alle from the indexes and raises selectionChanged, also when
@@ -932,12 +940,14 @@ Public Class planningHours
     End Function
 
     ''' <summary>
-    ''' Marks inizio..fine inclusive. If inizio &gt; fine, nothing is marked.
+    ''' Marks inizio..fine inclusive. If inizio &gt; fine, nothing is marked. Taken slots keep their state.
     ''' </summary>
     Private Sub selezionaIntervalloMatrice(ByVal inizio As mezzOre, ByVal fine As mezzOre)
         Try
             For scorriMatrice As mezzOre = inizio To fine
-                _matriceStatoLabel(scorriMatrice) = statoMezzOra.Selezionata
+                If _matriceStatoLabel(scorriMatrice) <> statoMezzOra.Occupata Then
+                    _matriceStatoLabel(scorriMatrice) = statoMezzOra.Selezionata
+                End If
             Next
             aggiornaColoreLabels()
         Catch ex As Exception

@@ -160,4 +160,22 @@ Public Class SpiaggiaTests
         Assert.Equal(9.0, CDbl(Banco.Sql("SELECT IMPORTO FROM INGRESSI").Rows.Cast(Of DataRow).Single()(0)))
         Assert.Empty(Banco.Messaggi)
     End Sub
+
+    <Fact>
+    Public Sub Ore_LaSceltaRidottaNonLiberaLeMezzOreOccupate()
+        Dim h = Ospita(New planningHours())
+        h.codiceAccessorio = "ACC1"
+        h.codiceImpegno = "IMP9"
+        h.quantitaRichiesta = 1
+        h.anno = Date.Today.Year
+        h.mese = Date.Today.Month
+        h.giorno = Date.Today.Day
+        ' 9:00-11:00 spans the other booking's 10:00-11:00; cut back to 9:00-9:30
+        h.dalleOra = 9 : h.dalleMinuti = 0 : h.alleOra = 11 : h.alleMinuti = 0
+        h.dalleOra = 9 : h.dalleMinuti = 0 : h.alleOra = 9 : h.alleMinuti = 30
+        Dim stati = CType(Banco.Campo(Of Array)(h, "_matriceStatoLabel"), Array)
+        Assert.Equal("Occupata", stati.GetValue(20).ToString())
+        Assert.Equal("Occupata", stati.GetValue(21).ToString())
+        Assert.Empty(Banco.Messaggi)
+    End Sub
 End Class
