@@ -196,6 +196,7 @@ Module Funzioni
         log = New EventLog
         log.Source = SourceLog
         log.WriteEntry(Message, type)
+        log.Dispose()
     End Sub
 
     ''' <summary>
@@ -273,7 +274,9 @@ Module Funzioni
             writer.Close()
             writer.dispose()
         Catch ex As Exception
-            TraceErr(ex, "", "", "")
+            If pathFileTrace <> "" Then
+                TraceErr(ex, "", "", "")
+            End If
 
         End Try
         ' The returned text is the custom message or the exception message, or the full report
