@@ -24,10 +24,10 @@ Public Class Main
             get_parametri_impostazioni_xml()
         Catch ex As Exception
             Dim msgErr As New StringBuilder("")
-            msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append("\n")
-            msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append("\n")
-            msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append("\n")
-            msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append("\n")
+            msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append(vbCrLf)
+            msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append(vbCrLf)
+            msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append(vbCrLf)
+            msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append(vbCrLf)
             LogEvent(msgErr.ToString(), System.Diagnostics.EventLogEntryType.Error)
             ' End stops the process at once, so nothing after this line and no form closing code
             ' runs.
@@ -67,10 +67,10 @@ Public Class Main
 
         Catch ex As System.Exception
             Dim msgErr As New StringBuilder("")
-            msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append("\n")
-            msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append("\n")
-            msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append("\n")
-            msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append("\n")
+            msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append(vbCrLf)
+            msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append(vbCrLf)
+            msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append(vbCrLf)
+            msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append(vbCrLf)
             LogEvent(msgErr.ToString(), System.Diagnostics.EventLogEntryType.Error)
             Application.[Exit]()
             End
@@ -561,10 +561,10 @@ Public Class Main
             ' and is tried again on the next Tick.
             If _debugInvio = "true" Then
                 Dim msgErr As New StringBuilder("")
-                msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append("\n")
-                msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append("\n")
-                msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append("\n")
-                msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append("\n")
+                msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append(vbCrLf)
+                msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append(vbCrLf)
+                msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append(vbCrLf)
+                msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append(vbCrLf)
                 LogEvent(msgErr.ToString(), System.Diagnostics.EventLogEntryType.Error)
             End If
         Finally
@@ -594,10 +594,10 @@ Public Class Main
         Catch ex As Exception
             If _debugInvio = "true" Then
                 Dim msgErr As New StringBuilder("")
-                msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append("\n")
-                msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append("\n")
-                msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append("\n")
-                msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append("\n")
+                msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append(vbCrLf)
+                msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append(vbCrLf)
+                msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append(vbCrLf)
+                msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append(vbCrLf)
                 LogEvent(msgErr.ToString(), System.Diagnostics.EventLogEntryType.Error)
             End If
 
@@ -632,10 +632,10 @@ Public Class Main
         Catch ex As Exception
             If _debugInvio = "true" Then
                 Dim msgErr As New StringBuilder("")
-                msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append("\n")
-                msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append("\n")
-                msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append("\n")
-                msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append("\n")
+                msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append(vbCrLf)
+                msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append(vbCrLf)
+                msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append(vbCrLf)
+                msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append(vbCrLf)
                 LogEvent(msgErr.ToString(), System.Diagnostics.EventLogEntryType.Error)
             End If
 
@@ -670,23 +670,23 @@ Public Class Main
                 ' Creo l'allegato e lo associo al messaggio
                 message.Attachments.Add(New Attachment(_percorso_file_dati + nomeFiledati, [ctype]))
 
-                Dim smtp As New SmtpClient(_smtp)
+                Using smtp As New SmtpClient(_smtp)
 
-                smtp.Credentials = New System.Net.NetworkCredential(_credUser, _credPwd)
-                ' Timeout in milliseconds: 30 seconds.
-                smtp.Timeout = 30000
-                smtp.Send(message)
-
-                message.DeliveryNotificationOptions = System.Net.Mail.DeliveryNotificationOptions.OnFailure
+                    smtp.Credentials = New System.Net.NetworkCredential(_credUser, _credPwd)
+                    ' Timeout in milliseconds: 30 seconds.
+                    smtp.Timeout = 30000
+                    message.DeliveryNotificationOptions = System.Net.Mail.DeliveryNotificationOptions.OnFailure
+                    smtp.Send(message)
+                End Using
             End Using
             result = True
         Catch ex As Exception
             If _debugInvio = "true" Then
                 Dim msgErr As New StringBuilder("")
-                msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append("\n")
-                msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append("\n")
-                msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append("\n")
-                msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append("\n")
+                msgErr.Append("TIPO D'ECCEZIONE  :      ").Append(ex.GetType.Name).Append(vbCrLf)
+                msgErr.Append("MESSAGGIO D'ERRORE:      ").Append(ex.Message).Append(vbCrLf)
+                msgErr.Append("ROUTINE IN ERRORE :      ").Append(ex.StackTrace).Append(vbCrLf)
+                msgErr.Append("IL                :      ").Append(DateTime.Now.ToString()).Append(vbCrLf)
                 LogEvent(msgErr.ToString(), System.Diagnostics.EventLogEntryType.Error)
             End If
         End Try
