@@ -58,9 +58,9 @@ Public Class Xml
                 Dim nodo As XmlNode
                 nodo = _xmlDoc.SelectSingleNode(queryXPath)
                 nodo.InnerText = nuovoValore
+                ' Saving rewrites the whole document at the path given to HandlerXml.
+                _xmlDoc.Save(_percorsoFile)
             End If
-            ' Saving rewrites the whole document at the path given to HandlerXml.
-            _xmlDoc.Save(_percorsoFile)
         Catch ex As Exception
             Throw ex
         End Try
