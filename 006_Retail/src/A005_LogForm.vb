@@ -338,7 +338,8 @@ Public Class A005_LogForm
                 numPassword = ""
                 If ACCESSOUTENTE_CREDENZIALI_DA_BARCODE(Me._txtBarcode.Text, numUtente, numPassword) Then
                     ' The loop does not stop at a match, so with duplicate names the last one is
-                    ' selected. If nothing matches, the earlier selection stays.
+                    ' selected. If nothing matches, no user stays selected.
+                    _lstNomeUtente.SelectedIndex = -1
                     For i = 0 To _lstNomeUtente.Items.Count - 1
                         If _lstNomeUtente.Items(i).ToString = numUtente Then
                             _lstNomeUtente.SelectedIndex = i
