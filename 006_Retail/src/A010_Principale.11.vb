@@ -582,7 +582,8 @@ Partial Public Class A010_Principale
             End If
 
 
-            _timerTastiera.Enabled = True : Catch ex As Exception : MSG_ERR(TraceErr(ex, _VG_errRoot, , , [_VG_errMode])) : End Try
+        Catch ex As Exception : MSG_ERR(TraceErr(ex, _VG_errRoot, , , [_VG_errMode]))
+        Finally : _timerTastiera.Enabled = True : End Try
     End Sub
 
 #End Region
