@@ -326,8 +326,12 @@ Partial Public Class A010_Principale
         Try
             ' The search form is built only to reuse its code lookup and is never shown.
             Dim formRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "", Nothing, Nothing, "", Nothing)
-            risultato = formRicerca.GetArticoloFromCode(code)
-            formRicerca = Nothing
+            Try
+                risultato = formRicerca.GetArticoloFromCode(code)
+            Finally
+                formRicerca.Dispose()
+                formRicerca = Nothing
+            End Try
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
