@@ -87,12 +87,16 @@ Partial Public Class A010_Principale
 
             Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_01) = False
             _frmSpiaggiaContatti = New SpiaggiaContatti(Me, Me)
+            Dim frm As Form = _frmSpiaggiaContatti
             _frmSpiaggiaContatti.ShowDialog()
+            frm.Dispose()
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_01) = True
+            Me.ResumeLayout()
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -104,12 +108,16 @@ Partial Public Class A010_Principale
 
             Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_03) = False
             _frmSpiaggiaStampe = New P050_SpiaggiaStampe(Me)
+            Dim frm As Form = _frmSpiaggiaStampe
             _frmSpiaggiaStampe.ShowDialog(Me)
+            frm.Dispose()
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_03) = True
+            Me.ResumeLayout()
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -121,13 +129,17 @@ Partial Public Class A010_Principale
 
             Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_04) = False
             _frmSpiaggiaPrenotazioni = New SpiaggiaPrenotazioni(Me)
+            Dim frm As Form = _frmSpiaggiaPrenotazioni
             _frmSpiaggiaPrenotazioni.ShowDialog()
+            frm.Dispose()
 
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_04) = True
+            Me.ResumeLayout()
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -139,12 +151,16 @@ Partial Public Class A010_Principale
 
             Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_05) = False
             _frmSpiaggiaConfiguraMappa = New SpiaggiaConfiguraMappa(Me)
+            Dim frm As Form = _frmSpiaggiaConfiguraMappa
             _frmSpiaggiaConfiguraMappa.ShowDialog()
+            frm.Dispose()
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_05) = True
+            Me.ResumeLayout()
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -156,12 +172,16 @@ Partial Public Class A010_Principale
 
             Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_06) = False
             _frmSpiaggiaIngressi = New SpiaggiaIngressi(Me)
+            Dim frm As Form = _frmSpiaggiaIngressi
             _frmSpiaggiaIngressi.ShowDialog()
+            frm.Dispose()
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_06) = True
+            Me.ResumeLayout()
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -173,12 +193,16 @@ Partial Public Class A010_Principale
 
             Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_07) = False
             _frmSpiaggiaListini = New SpiaggiaListini(Me)
+            Dim frm As Form = _frmSpiaggiaListini
             _frmSpiaggiaListini.ShowDialog()
+            frm.Dispose()
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_07) = True
+            Me.ResumeLayout()
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -190,13 +214,17 @@ Partial Public Class A010_Principale
 
             Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_08) = False
             _frmSpiaggiaStagioni = New SpiaggiaStagioni(Me)
+            Dim frm As Form = _frmSpiaggiaStagioni
             _frmSpiaggiaStagioni.ShowDialog()
+            frm.Dispose()
 
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_08) = True
+            Me.ResumeLayout()
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -208,13 +236,17 @@ Partial Public Class A010_Principale
 
             Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_09) = False
             _frmSpiaggiaOggetti = New SpiaggiaOggetti(Me)
+            Dim frm As Form = _frmSpiaggiaOggetti
             _frmSpiaggiaOggetti.ShowDialog()
+            frm.Dispose()
 
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_09) = True
+            Me.ResumeLayout()
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -226,13 +258,17 @@ Partial Public Class A010_Principale
 
             Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_10) = False
             _frmSpiaggiaAccessori = New SpiaggiaAccessori(Me)
+            Dim frm As Form = _frmSpiaggiaAccessori
             _frmSpiaggiaAccessori.ShowDialog()
+            frm.Dispose()
 
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_10) = True
+            Me.ResumeLayout()
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -244,13 +280,17 @@ Partial Public Class A010_Principale
 
             Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_11) = False
             _frmSpiaggiaConvenzioni = New SpiaggiaConvenzioni(Me)
+            Dim frm As Form = _frmSpiaggiaConvenzioni
             _frmSpiaggiaConvenzioni.ShowDialog()
+            frm.Dispose()
 
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me(StatiPanDin.SPIAGGIA, PulsantiPanDin.Pulsante_11) = True
+            Me.ResumeLayout()
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -342,9 +382,11 @@ Partial Public Class A010_Principale
                                 gestRec = Nothing
                             End If
 
+                            Dim frm As Form = _frmSpiaggiaPrenotazioni
                             ' This blocks until the booking screen closes. Its FormClosed handler
                             ' then clears the field, so the next click can open it again.
                             _frmSpiaggiaPrenotazioni.ShowDialog(Me)
+                            frm.Dispose()
                         Case -10
                             _frmSpiaggiaPrenotazioni = New SpiaggiaPrenotazioni(Me)
 
@@ -358,7 +400,9 @@ Partial Public Class A010_Principale
                                     _frmSpiaggiaPrenotazioni.aggiungiSito(_consoleIxnedor.getCodiceOggettoByCodiceNumerico(codiceOggetto))
                             End Select
 
+                            Dim frm As Form = _frmSpiaggiaPrenotazioni
                             _frmSpiaggiaPrenotazioni.ShowDialog(Me)
+                            frm.Dispose()
 
                     End Select
                 End If
@@ -447,7 +491,9 @@ Partial Public Class A010_Principale
                                 gestRec = Nothing
                             End If
 
+                            Dim frm As Form = _frmSpiaggiaPrenotazioni
                             _frmSpiaggiaPrenotazioni.ShowDialog(Me)
+                            frm.Dispose()
                         Case -10
                             _frmSpiaggiaPrenotazioni = New SpiaggiaPrenotazioni(Me)
                             Select Case codiceOggetto
@@ -458,7 +504,9 @@ Partial Public Class A010_Principale
                                 Case 3001 To 3999
                                     _frmSpiaggiaPrenotazioni.aggiungiSito(_consoleIxnedor.getCodiceOggettoByCodiceNumerico(codiceOggetto))
                             End Select
+                            Dim frm As Form = _frmSpiaggiaPrenotazioni
                             _frmSpiaggiaPrenotazioni.ShowDialog(Me)
+                            frm.Dispose()
                     End Select
                 End If
                 ' The console is updated with 20 only for codes inside the object ranges. Other
