@@ -297,13 +297,11 @@ Partial Public Class A010_Principale
                             Ngg = "DalAldayFatturazione"
                         Else
                             '
-                            'se la fatturazione non è impostata sul giorno esco dalla funzione
+                            'se la fatturazione non è impostata sul giorno passo al cliente successivo
                             '
-                            Me._timer_occupato = False
-                            ' A customer row with none of the three day fields set ends the whole
-                            ' run, not just this row: later customers are skipped and the check
-                            ' date is not saved, so the next tick starts over.
-                            Exit Sub
+                            ' A customer row with none of the three day fields set is skipped;
+                            ' later customers are still handled and the check date is saved.
+                            Continue For
 
                         End If
 
@@ -337,11 +335,11 @@ Partial Public Class A010_Principale
                                 ' The range covers the previous month, from day dal_DiOgniMese at
                                 ' 00:00 to day al_DiOgniMese at 23:59:59. For example, run in
                                 ' March with 1 and 28, it gives 1 to 28 February.
-                                MeseDay = New Date(Now.Year, Now.Month, CInt(vTras("dal_DiOgniMese")), 0, 0, 0)
-                                DalDay = MeseDay.AddMonths(-1)
+                                MeseDay = New Date(Now.Year, Now.Month, 1, 0, 0, 0).AddMonths(-1)
+                                DalDay = New Date(MeseDay.Year, MeseDay.Month, Math.Min(CInt(vTras("dal_DiOgniMese")), Date.DaysInMonth(MeseDay.Year, MeseDay.Month)), 0, 0, 0)
 
-                                MeseDay = New Date(Now.Year, Now.Month, CInt(vTras("al_DiOgniMese")), 23, 59, 59)
-                                AlDay = MeseDay.AddMonths(-1)
+                                MeseDay = New Date(Now.Year, Now.Month, 1, 23, 59, 59).AddMonths(-1)
+                                AlDay = New Date(MeseDay.Year, MeseDay.Month, Math.Min(CInt(vTras("al_DiOgniMese")), Date.DaysInMonth(MeseDay.Year, MeseDay.Month)), 23, 59, 59)
 
                                 vTrd.fatturaAutomatica(CInt(vTras("DalAldayFatturazione")), vTrd.controlloMese(DalDay), vTrd.controlloMese(AlDay), vTras("codCliente"), vTras("tipoFatturazione"), vTras("mail"), vTras("pdf"))
 
@@ -365,10 +363,11 @@ Partial Public Class A010_Principale
 
                         ' This runs for every customer row with today's date, whether or not it
                         ' was due today. A False result stops the run and disables the timer,
-                        ' leaving the busy flag set and the check date unsaved.
+                        ' clearing the busy flag and leaving the check date unsaved.
                         If Not vTrd.aggiornaClientiFatturazioneAutomatica(vTras("codCliente"), DataLancio) Then
                             vTrd.Dispose()
                             vTrd = Nothing
+                            Me._timer_occupato = False
                             Me._timerFatturazione.Enabled = False
                             Exit Sub
                         End If
@@ -394,6 +393,7 @@ Partial Public Class A010_Principale
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
             ' After any error the timer stops, and automatic invoicing stays off until it is
             ' enabled again.
+            Me._timer_occupato = False
             Me._timerFatturazione.Enabled = False
         End Try
     End Sub

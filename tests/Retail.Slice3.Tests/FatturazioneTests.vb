@@ -268,6 +268,26 @@ Public Class FatturazioneTests
         End Try
     End Sub
 
+    ''' <summary>A scheduled customer with none of the three invoicing days set is skipped: the timer still ends its pass and writes the day's check.</summary>
+    <Fact>
+    Public Sub FatturazioneAutomatica_ClienteSenzaGiorno_IlTimerFinisceIlGiro()
+        Dim w As A010_Principale = Sala.Principale()
+        Dim cliente As String = "CLE" & Now.Ticks Mod 1000000000L
+        Banco.Sql("INSERT INTO FATTURAZIONE_AUTOMATICA (CODCLIENTE) VALUES (@p0)", cliente)
+        Libreria_Impostazioni._VG_ORA_FATTURAZIONE_AUTOMATICA = Now.Hour
+        Dim impostazioni = File.ReadAllBytes(Libreria_Impostazioni._VG_fileConfigurazione)
+        Try
+            Campo(Of Timer)(w, "_timerFatturazione").Interval = 100
+            Dim controllo = Function() GestioneXml.GetValoreXML(Libreria_Impostazioni._VG_fileConfigurazione, "//FatturazioneAutomatica/@dataUltimoControllo")
+            Sala.Attendi(Function() controllo() = Today.ToString("yyyy-MM-dd"))
+            Assert.Equal(Today.ToString("yyyy-MM-dd"), controllo())
+        Finally
+            File.WriteAllBytes(Libreria_Impostazioni._VG_fileConfigurazione, impostazioni)
+            w.Dispose()
+            Banco.Sql("DELETE FROM FATTURAZIONE_AUTOMATICA WHERE CODCLIENTE = @p0", cliente)
+        End Try
+    End Sub
+
     ''' <summary>A customer's partial sales certificates of the period become one issued certificate (detailed and simplified print).</summary>
     <Fact>
     Public Sub AttestatoDiVendita_RaccoglieGliAttestatiParziali()
