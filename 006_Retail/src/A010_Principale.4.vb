@@ -81,7 +81,7 @@ Partial Public Class A010_Principale
                 ' The unchecked properties take the Sblocca images and the CHECKED properties take
                 ' the Blocca images. Keep each unchecked/checked pair matched when replacing
                 ' files.
-                ._pbp_T07_Check.A1_BackImageCHECKED = GestioneImmagini.GetImmagine(Libreria_Impostazioni._VG_imageRoot & "A010_Principale\" & "PSU_BloccaTouch_MHR.png")
+                ._pbp_T07_Check.A1_BackImageCHECKED = GestioneImmagini.GetImmagine(Libreria_Impostazioni._VG_imageRoot & "A010_Principale\" & "PSU_BloccaTouch.png")
                 ._pbp_T07_Check.A2_MouseHoverImage = GestioneImmagini.GetImmagine(Libreria_Impostazioni._VG_imageRoot & "A010_Principale\" & "PSU_SbloccaTouch_MHR.png")
                 ._pbp_T07_Check.A3_MouseHoverImageCHECKED = GestioneImmagini.GetImmagine(Libreria_Impostazioni._VG_imageRoot & "A010_Principale\" & "PSU_BloccaTouch_MHR.png")
                 ._pbp_T07_Check.A4_MouseClickImage = GestioneImmagini.GetImmagine(Libreria_Impostazioni._VG_imageRoot & "A010_Principale\" & "PSU_SbloccaTouch_CLK.png")
