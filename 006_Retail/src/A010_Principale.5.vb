@@ -67,19 +67,27 @@ Partial Public Class A010_Principale
             End If
 
             'Disattivazione dispositivi esterni se attivi
-            If _VG_SafePay_state Then
+            Try
+                If _VG_SafePay_state Then
 
-                DISPOSITIVO_SafePay.SafePay_ProtocolStop()
-                _VG_SafePay_diagnostic = 1
+                    DISPOSITIVO_SafePay.SafePay_ProtocolStop()
+                    _VG_SafePay_diagnostic = 1
 
-                _VG_SafePay_diagnostic = 0
+                    _VG_SafePay_diagnostic = 0
 
-            End If
+                End If
+            Catch ex As Exception
+                GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
+            End Try
 
             'Detact DB aggiuntivo se attivo
-            If GestioneDBSecondario.getAttachState(AppParameters.Postazione) Then
-                Dim result As Boolean = GestioneDBSecondario.setAttachDetach(AppParameters.Postazione)
-            End If
+            Try
+                If GestioneDBSecondario.getAttachState(AppParameters.Postazione) Then
+                    Dim result As Boolean = GestioneDBSecondario.setAttachDetach(AppParameters.Postazione)
+                End If
+            Catch ex As Exception
+                GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
+            End Try
 
             'Ripristino dei colori di sistema
             If _VG_ASPETTO_coloriSistema Then
