@@ -273,6 +273,8 @@ Partial Public Class A010_Principale
 
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_01) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
@@ -302,6 +304,8 @@ Partial Public Class A010_Principale
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_04) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
@@ -338,6 +342,8 @@ Partial Public Class A010_Principale
             End If
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_05) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
@@ -371,6 +377,8 @@ Partial Public Class A010_Principale
             End If
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_06) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
@@ -404,6 +412,8 @@ Partial Public Class A010_Principale
             End If
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_08) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
@@ -437,6 +447,8 @@ Partial Public Class A010_Principale
             End If
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_01) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
@@ -473,6 +485,8 @@ Partial Public Class A010_Principale
 
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_02) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
@@ -504,6 +518,8 @@ Partial Public Class A010_Principale
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_03) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
@@ -534,6 +550,8 @@ Partial Public Class A010_Principale
 
 
             Catch ex As Exception
+                Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_04) = True
+                Me.ResumeLayout()
                 VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
             End Try
 
@@ -582,6 +600,8 @@ Partial Public Class A010_Principale
 
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.PERSONE, PulsantiPanDin.Pulsante_05) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
@@ -616,6 +636,8 @@ Partial Public Class A010_Principale
 
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_01) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
@@ -657,6 +679,8 @@ Partial Public Class A010_Principale
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
+            Me.statoPulsante(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_02) = True
+            Me.ResumeLayout()
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, String.Empty, String.Empty, Libreria_Impostazioni._VG_errMode), True)
         End Try
 
