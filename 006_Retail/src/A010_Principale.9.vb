@@ -17,18 +17,20 @@ Partial Public Class A010_Principale
 
             Cursor.Current = Cursors.WaitCursor
             Me.SuspendLayout()
+            Try
+                Me(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_03) = False
+                _formEdicolaDistribuzione = New A052_EdicolaDistribuzione(Me, Me, 0D, 0D)
+                ' Setting Visible shows the sub-form modelessly, so this method returns at once and
+                ' does not wait for the sub-form to close.
+                _formEdicolaDistribuzione.Visible = True
 
-            Me(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_03) = False
-            _formEdicolaDistribuzione = New A052_EdicolaDistribuzione(Me, Me, 0D, 0D)
-            ' Setting Visible shows the sub-form modelessly, so this method returns at once and
-            ' does not wait for the sub-form to close.
-            _formEdicolaDistribuzione.Visible = True
-
-            ' ResumeLayout runs only after the sub-form has been constructed and shown, so the
-            ' main form lays itself out once instead of once per change.
-            Me.ResumeLayout()
-            Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+                ' ResumeLayout runs after the sub-form has been constructed and shown, or has failed
+                ' to be, so the main form lays itself out once instead of once per change.
+            Finally
+                Me.ResumeLayout()
+                Cursor.Current = Cursors.Default
+            End Try
+        Catch ex As Exception : Me(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_03) = True : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -48,7 +50,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.EDICOLA, PulsantiPanDin.Pulsante_04) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -71,7 +73,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_01) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -89,7 +91,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_02) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -109,7 +111,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_03) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -127,7 +129,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_04) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -145,7 +147,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ANAGRAFICHESECONDARIE, PulsantiPanDin.Pulsante_05) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 #End Region
@@ -167,7 +169,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.STAMPE, PulsantiPanDin.Pulsante_01) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -185,7 +187,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.STAMPE, PulsantiPanDin.Pulsante_02) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -208,7 +210,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_01) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -226,7 +228,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_03) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -241,7 +243,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_04) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -259,7 +261,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_05) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -278,7 +280,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.SETTAGGI, PulsantiPanDin.Pulsante_06) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -299,7 +301,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_01) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -322,7 +324,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ANAGRAFICHE, PulsantiPanDin.Pulsante_09) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -342,7 +344,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_02) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -362,7 +364,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_03) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -379,7 +381,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_04) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -397,7 +399,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.ARTICOLI, PulsantiPanDin.Pulsante_05) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -419,7 +421,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_02) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
@@ -444,7 +446,7 @@ Partial Public Class A010_Principale
 
             Me.ResumeLayout()
             Cursor.Current = Cursors.Default
-        Catch ex As Exception : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Catch ex As Exception : Me(StatiPanDin.DOCUMENTI, PulsantiPanDin.Pulsante_04) = True : Me.ResumeLayout() : VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 
