@@ -533,6 +533,7 @@ Partial Public Class A012_Scontrino
             End If
 
             Tran.Commit()
+            Tran = Nothing
             'Controllo la connessione e se aperta la chiudo
             CheckConnection(ConnectionLocal)
             ' Returns skip writing the last sale, printing and the display message.
