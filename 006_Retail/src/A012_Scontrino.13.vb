@@ -192,6 +192,7 @@ Partial Public Class A012_Scontrino
 
             ' Everything after this point runs after the receipt is committed.
             ct.Commit()
+            ct = Nothing
 
             Call OLD_FUNCTION.CheckConnection(cx)
 
@@ -311,6 +312,8 @@ Partial Public Class A012_Scontrino
 
         Catch exSQL As Exception
             VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(exSQL, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+        Finally
+            GestioneDB.DestroyConnection(cx)
         End Try
 
         Return AutoNum
@@ -366,6 +369,8 @@ Partial Public Class A012_Scontrino
 
         Catch exSQL As Exception
             VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(exSQL, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+        Finally
+            GestioneDB.DestroyConnection(cx)
         End Try
 
     End Sub
@@ -415,6 +420,8 @@ Partial Public Class A012_Scontrino
 
         Catch exSQL As Exception
             VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(exSQL, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+        Finally
+            GestioneDB.DestroyConnection(cx)
         End Try
 
         Return resBuoni
