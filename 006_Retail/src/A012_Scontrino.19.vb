@@ -156,6 +156,7 @@ Partial Public Class A012_Scontrino
             dialogResult.ShowDialog(Me)
             ' If the dialog returns a blank code, SellBoundle exits without selling.
             dialogResultCodice = dialogResult.CodiceBoundle
+            dialogResult.Dispose()
             SellBoundle(dialogResultCodice)
           End If
         Else
@@ -286,14 +287,17 @@ Partial Public Class A012_Scontrino
     Try
       If codiceBoundle.Trim = "" Then Exit Sub
       ' For an expired bundle the user can renew it, after which its articles are added once the
-      ' dialog closes. Declining deletes the bundle.
+      ' dialog closes with the bundle renewed. Declining deletes the bundle.
       If CheckIsNotExpired(codiceBoundle) Then
         GetArticlesByCodBoundle(codiceBoundle)
       Else
         If MSG_QUESTION("Boundle Scaduto." & vbCrLf & "Rinnovare?", True) Then
           Dim editBoundle As New A055_EdicolaBundleDati(Me, Nothing, Nothing, Nothing, codiceBoundle)
           editBoundle.ShowDialog(Me)
-          GetArticlesByCodBoundle(codiceBoundle)
+          editBoundle.Dispose()
+          If CheckIsNotExpired(codiceBoundle) Then
+            GetArticlesByCodBoundle(codiceBoundle)
+          End If
         Else
           DeleteBounded(codiceBoundle)
         End If
@@ -438,6 +442,7 @@ Partial Public Class A012_Scontrino
         End If
 
       End With
+      vFm_DocumentisticaEmissione.Dispose()
       vFm_DocumentisticaEmissione = Nothing
 
     Catch ex As Exception
