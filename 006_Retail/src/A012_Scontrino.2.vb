@@ -60,6 +60,7 @@ Partial Public Class A012_Scontrino
                 End If
             End If
             ' This is cleared first so that no earlier customer is kept if loading fails.
+            Dim clientePrecedente As Entita_Cliente = _entClienteCorrente
             _entClienteCorrente = Nothing
 
             '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
@@ -81,6 +82,16 @@ Partial Public Class A012_Scontrino
                 End Try
             End If
 
+            ' Errors inside InsertClienteConto are passed back here, so the bill and the display
+            ' are only changed once the database write has succeeded. On failure the previous
+            ' customer stays, as the database still holds it.
+            Try
+                InsertClienteConto(_entClienteCorrente._codice)
+            Catch
+                _entClienteCorrente = clientePrecedente
+                Throw
+            End Try
+
             _matriceConti(_idCA).codiceCliente = _entClienteCorrente._codice
             _matriceConti(_idCA).denominazioneCliente = _entClienteCorrente._denominazione
 
@@ -98,10 +109,6 @@ Partial Public Class A012_Scontrino
             ' can restore them afterwards.
             _txtPiva.Text = ""
             _txtCodFisc.Text = ""
-
-            ' Errors inside InsertClienteConto are shown there and not rethrown, so the steps
-            ' below still run even when the database write failed.
-            InsertClienteConto(_entClienteCorrente._codice)
 
             _matriceConti(_idCA).VARCLIApplicata = False
 
@@ -167,8 +174,8 @@ Partial Public Class A012_Scontrino
             SqlCommand1.ExecuteNonQuery()
             '############################################################################################################
         Catch ex As Exception
-            ' Failures are only shown to the user, and the caller is not told.
-            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+            ' Failures are passed to the caller, which shows them to the user.
+            Throw
         Finally
             '############################################################################################################
             '############ CHIUSURA DELLA CONNESSIONE AL DATABASE
