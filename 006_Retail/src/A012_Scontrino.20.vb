@@ -492,12 +492,10 @@ Partial Public Class A012_Scontrino
             vPar(0) = GestioneDB.GetPar__IN("@IDConto", IDConto, SqlDbType.BigInt)
             vPar(1) = GestioneDB.GetPar__IN("@IDContoNew", IDContoNew, SqlDbType.BigInt)
 
-            ' All rows of IDConto move to IDContoNew in one procedure call. Errors are shown here
-            ' and not passed on, so callers carry on with their next steps either way.
+            ' All rows of IDConto move to IDContoNew in one procedure call. Errors are passed on,
+            ' so callers stop before their next steps and show them.
             GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_UPDATE_IDCONTO_RIGA_ALL", vPar)
 
-        Catch ex As Exception
-            MSG_ERR(TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally
             GestioneDB.DestroyConnection(conn)
         End Try
