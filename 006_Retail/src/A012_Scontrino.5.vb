@@ -81,6 +81,9 @@ Partial Public Class A012_Scontrino
         Dim reader As SqlDataReader = Nothing
         Try
             _tbScontrino.Rows.Clear()
+            ' A piece count left from the previous load is cleared. The last sale, shown here after
+            ' a close (CaricaUltimaVendita), stays while the bill is empty.
+            If _txtArticoliNumber.Text.EndsWith(" PEZZO") Or _txtArticoliNumber.Text.EndsWith(" PEZZI") Then _txtArticoliNumber.Text = ""
             ' TOTCONTO is a running sum over the rows, so it must start at 0 on every reload.
             TOTCONTO = 0
             Dim Prodotto As ProdottoScontrino
@@ -354,9 +357,12 @@ Partial Public Class A012_Scontrino
                             ' first. The cashier's bill is loaded back afterwards.
                             Dim cacheCA As Long = _idCA
 
-                            CaricaDatiContoAttivo(Long.Parse(r(3)))
-                            GestioneChiusuraDelContoPALMARE()
-                            CaricaDatiContoAttivo(cacheCA)
+                            Try
+                                CaricaDatiContoAttivo(Long.Parse(r(3)))
+                                GestioneChiusuraDelContoPALMARE()
+                            Finally
+                                CaricaDatiContoAttivo(cacheCA)
+                            End Try
 
 
                         Case 8 ' PRECONTO
@@ -392,9 +398,12 @@ Partial Public Class A012_Scontrino
 
                             ' The fixed menu works on the active bill, so the device's bill is
                             ' swapped in for the call and then restored.
-                            CaricaDatiContoAttivo(Long.Parse(r(3)))
-                            CTRLREMOTO_ApplicaMenuFISSO(r(4))
-                            CaricaDatiContoAttivo(cacheCA)
+                            Try
+                                CaricaDatiContoAttivo(Long.Parse(r(3)))
+                                CTRLREMOTO_ApplicaMenuFISSO(r(4))
+                            Finally
+                                CaricaDatiContoAttivo(cacheCA)
+                            End Try
 
                     End Select
 
