@@ -58,6 +58,7 @@ Partial Public Class A012_Scontrino
                 _tastNum = New TastierinoNumericoNEW(Me.ParentForm, _DG("09050521"), 0, False, True, True, precisionePrezzoVariazione, False, _VG_SCONTRINO_VariazioneDefaultPercentuale, 1, False, True, False)
             End If
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             ' A cancelled dialog or a zero amount leaves the bill untouched.
@@ -236,6 +237,7 @@ Partial Public Class A012_Scontrino
             _txtCodArticolo.Text = " " & codiceArticolo
             _triggerCodiceEsatto = True
             _txtCodArticolo_KeyPress(Me, New KeyPressEventArgs(CChar(ChrW(13))))
+            _triggerCodiceEsatto = False
 
             If Not quantitaArticolo = 1 Then
                 ' The quantity is set after the add, on the row that is then current.
