@@ -38,14 +38,15 @@ Partial Public Class A012_Scontrino
         Try
 
             ' The list opens with the current search text and the chosen price list.
-            Dim FRM As New B011_ListaArticoliEdicola(Nothing, Nothing, 0, 0, _txtCodArticolo.Text.Trim, _codListinoOpzionato)
-            FRM.ShowDialog(Me)
+            Using FRM As New B011_ListaArticoliEdicola(Nothing, Nothing, 0, 0, _txtCodArticolo.Text.Trim, _codListinoOpzionato)
+                FRM.ShowDialog(Me)
 
-            ' An empty code means nothing was picked, and an empty ProdottoScontrino is returned.
-            If Not FRM.CodiceArticolo.Equals("") Then
-                ' A pick from the list is looked up as a non-exact article code, not as a barcode.
-                _articoloTrovato = GetArticoloEdicolaForGrid(FRM.CodiceArticolo.Trim, False, False)
-            End If
+                ' An empty code means nothing was picked, and an empty ProdottoScontrino is returned.
+                If Not FRM.CodiceArticolo.Equals("") Then
+                    ' A pick from the list is looked up as a non-exact article code, not as a barcode.
+                    _articoloTrovato = GetArticoloEdicolaForGrid(FRM.CodiceArticolo.Trim, False, False)
+                End If
+            End Using
 
         Catch ex As Exception
             TraceErr(ex)
