@@ -214,7 +214,7 @@ Partial Public Class A013_Touch
                     If _matriceGruppi(_gruppoVisualizzato) = "" Then
                         _gruppoVisualizzato = 0
                         AggiornaVisualizzazioneGruppi()
-                        CaricaPulsantiGruppo(numeroGruppo)
+                        Me._CTRLTouch.PULSANTI_CLEAR()
                         Exit Sub
                     End If
                 Else
@@ -241,7 +241,7 @@ Partial Public Class A013_Touch
                 If _matriceGruppi(numeroGruppo) <> "" Then
                     If longClick Then
                         ' The default is written to the database only when it changes, and the
-                        ' in-memory value is set afterwards.
+                        ' in-memory value is then read back from the database.
                         If _gruppoPredefinito <> numeroGruppo Then
                             Set_GruppoTouch_predefinito( _
                                         AppParameters.Radice.ToUpper, _
@@ -250,7 +250,7 @@ Partial Public Class A013_Touch
                                         numeroGruppo)
 
                             _gruppoPredefinito = numeroGruppo
-                            AggiornaVisualizzazioneGruppi()
+                            CaricaMatriceGruppiTouch()
                         End If
                     Else
                         _gruppoVisualizzato = numeroGruppo
