@@ -709,8 +709,8 @@ Public Class A015_Touch_GestionePulsante
             '
         Catch ex As Exception
             '
-            ' gestione errore
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            ' errore rilanciato al chiamante, che lo visualizza e non chiude la form
+            Throw
             '
         Finally
             '
@@ -772,8 +772,8 @@ Public Class A015_Touch_GestionePulsante
             '
         Catch ex As Exception
             '
-            ' gestione errore
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            ' errore rilanciato al chiamante, che lo visualizza e non chiude la form
+            Throw
             '
         Finally
             '
