@@ -437,7 +437,7 @@ Public Class A018_SplitScontrino
 
     Private Sub _gridDataNEW_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles _gridDataNEW.CellMouseUp
         Try
-            If _gridDataNEW.Rows.Count = 0 Then Exit Sub
+            If _gridDataNEW.Rows.Count = 0 OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
 
             ' The grid row index is used directly as the table row index. This holds only while
             ' the grid is bound unsorted, which the NotSortable columns keep.
