@@ -9190,11 +9190,11 @@ BEGIN
 END
 GO
 -- @giapresente: another record already has the name; @eccezione is the name of the record being
--- changed (empty on insert). Both come cut to 16 characters (NChar(16)), and so are compared.
-CREATE PROCEDURE SP_SETTORI_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(16), OUT p_giapresente BOOL)
+-- changed (empty on insert). Both are compared whole.
+CREATE PROCEDURE SP_SETTORI_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(200), OUT p_giapresente BOOL)
 BEGIN
-    SET p_giapresente = EXISTS (SELECT 1 FROM SETTORI WHERE ELIMINATO = 0 AND LEFT(DENOMINAZIONE, 16) = LEFT(TRIM(p_denominazione), 16)
-                                 AND LEFT(DENOMINAZIONE, 16) <> LEFT(IFNULL(TRIM(p_eccezione), ''), 16));
+    SET p_giapresente = EXISTS (SELECT 1 FROM SETTORI WHERE ELIMINATO = 0 AND DENOMINAZIONE = TRIM(p_denominazione)
+                                 AND DENOMINAZIONE <> IFNULL(TRIM(p_eccezione), ''));
 END
 GO
 CREATE PROCEDURE SP_SETTORI_INSERT(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_denominazione VARCHAR(200))
@@ -9225,10 +9225,10 @@ BEGIN
     SELECT CODICE, DENOMINAZIONE, CODSETTORE FROM GRUPPI WHERE ELIMINATO = 0 AND CODSETTORE = TRIM(p_settore) ORDER BY DENOMINAZIONE;
 END
 GO
-CREATE PROCEDURE SP_GRUPPI_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(16), OUT p_giapresente BOOL)
+CREATE PROCEDURE SP_GRUPPI_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(200), OUT p_giapresente BOOL)
 BEGIN
-    SET p_giapresente = EXISTS (SELECT 1 FROM GRUPPI WHERE ELIMINATO = 0 AND LEFT(DENOMINAZIONE, 16) = LEFT(TRIM(p_denominazione), 16)
-                                 AND LEFT(DENOMINAZIONE, 16) <> LEFT(IFNULL(TRIM(p_eccezione), ''), 16));
+    SET p_giapresente = EXISTS (SELECT 1 FROM GRUPPI WHERE ELIMINATO = 0 AND DENOMINAZIONE = TRIM(p_denominazione)
+                                 AND DENOMINAZIONE <> IFNULL(TRIM(p_eccezione), ''));
 END
 GO
 CREATE PROCEDURE SP_GRUPPI_INSERT(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_denominazione VARCHAR(200), IN p_settore VARCHAR(16))
@@ -9272,10 +9272,10 @@ BEGIN
      WHERE c.ELIMINATO = 0 AND c.CODGRUPPO = TRIM(p_gruppo) ORDER BY c.DENOMINAZIONE;
 END
 GO
-CREATE PROCEDURE SP_CATEGORIE_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(16), OUT p_giapresente BOOL)
+CREATE PROCEDURE SP_CATEGORIE_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(200), OUT p_giapresente BOOL)
 BEGIN
-    SET p_giapresente = EXISTS (SELECT 1 FROM CATEGORIE WHERE ELIMINATO = 0 AND LEFT(DENOMINAZIONE, 16) = LEFT(TRIM(p_denominazione), 16)
-                                 AND LEFT(DENOMINAZIONE, 16) <> LEFT(IFNULL(TRIM(p_eccezione), ''), 16));
+    SET p_giapresente = EXISTS (SELECT 1 FROM CATEGORIE WHERE ELIMINATO = 0 AND DENOMINAZIONE = TRIM(p_denominazione)
+                                 AND DENOMINAZIONE <> IFNULL(TRIM(p_eccezione), ''));
 END
 GO
 CREATE PROCEDURE SP_CATEGORIE_INSERT(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_denominazione VARCHAR(200), IN p_gruppo VARCHAR(16),

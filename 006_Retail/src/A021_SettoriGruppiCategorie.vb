@@ -496,8 +496,8 @@ Public Class A021_SettoriGruppiCategorie
 
             ReDim [ParamArray](2)
 
-            [ParamArray](0) = GetPar__IN("@denominazione", denominazione, SqlDbType.NChar, 16)
-            [ParamArray](1) = GetPar__IN("@eccezione", eccezione, SqlDbType.NChar, 16)
+            [ParamArray](0) = GetPar__IN("@denominazione", denominazione, SqlDbType.NVarChar, 200)
+            [ParamArray](1) = GetPar__IN("@eccezione", eccezione, SqlDbType.NVarChar, 200)
             [ParamArray](2) = GetPar_OUT("@giapresente", True, SqlDbType.Bit, 0)
 
             Dim Transazione As SqlClient.SqlTransaction = Nothing
@@ -863,8 +863,8 @@ Public Class A021_SettoriGruppiCategorie
 
             ReDim [ParamArray](2)
 
-            [ParamArray](0) = GetPar__IN("@denominazione", denominazione, SqlDbType.NChar, 16)
-            [ParamArray](1) = GetPar__IN("@eccezione", eccezione, SqlDbType.NChar, 16)
+            [ParamArray](0) = GetPar__IN("@denominazione", denominazione, SqlDbType.NVarChar, 200)
+            [ParamArray](1) = GetPar__IN("@eccezione", eccezione, SqlDbType.NVarChar, 200)
             [ParamArray](2) = GetPar_OUT("@giapresente", True, SqlDbType.Bit, 0)
 
             Dim Transazione As SqlClient.SqlTransaction = Nothing
@@ -1213,7 +1213,8 @@ Public Class A021_SettoriGruppiCategorie
                 dati_corretti = False
                 Exit Function
             End If
-            If Not IsNumeric(_txtReparto.Text) Then
+            Dim repartoCassa As Integer
+            If Not Integer.TryParse(_txtReparto.Text, repartoCassa) Then
                 Call VisualizzazioneMessaggi.MSG_INFO(_DG("00570533"), True)
                 dati_corretti = False
                 Exit Function
@@ -1255,8 +1256,8 @@ Public Class A021_SettoriGruppiCategorie
 
             ReDim [ParamArray](2)
 
-            [ParamArray](0) = GetPar__IN("@denominazione", denominazione, SqlDbType.NChar, 16)
-            [ParamArray](1) = GetPar__IN("@eccezione", eccezione, SqlDbType.NChar, 16)
+            [ParamArray](0) = GetPar__IN("@denominazione", denominazione, SqlDbType.NVarChar, 200)
+            [ParamArray](1) = GetPar__IN("@eccezione", eccezione, SqlDbType.NVarChar, 200)
             [ParamArray](2) = GetPar_OUT("@giapresente", True, SqlDbType.Bit, 0)
 
             Dim Transazione As SqlClient.SqlTransaction = Nothing
@@ -1294,8 +1295,9 @@ Public Class A021_SettoriGruppiCategorie
             ' _IdAliquotaSelezionato is kept in step with the combo by
             ' _cmbAliquota_SelectedIndexChanged. It is not read from the category row.
             [ParamArray](4) = GetPar__IN("@idaliquota", _IdAliquotaSelezionato, SqlDbType.Int, 0)
-            ' Both texts passed IsNumeric in ControlloDatiCategoria before this runs. The agio is
-            ' sent as Float and the department as Int.
+            ' The agio passed IsNumeric and the department Integer.TryParse in
+            ' ControlloDatiCategoria before this runs. The agio is sent as Float and the
+            ' department as Int.
             [ParamArray](5) = GetPar__IN("@agio", Decimal.Parse(_txtAgio.Text), SqlDbType.Float, 0)
             [ParamArray](6) = GetPar__IN("@repartocassa", Integer.Parse(_txtReparto.Text), SqlDbType.Int, 0)
             [ParamArray](7) = GetPar__IN("@scalaSempre", _chkScalaSempre.Checked, SqlDbType.Bit, 0)

@@ -176,6 +176,19 @@ Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
+    ''' Two sectors (A021) whose names differ only after their 16th character are both saved.
+    ''' </summary>
+    <Fact>
+    Public Sub Settori_NomiUgualiNeiPrimi16CaratteriSonoDistinti()
+        Dim radice = Unico("S") & " frutta e verdura", nomi = {radice & " fresca", radice & " secca"}
+        RegistriTests.DallaPiastrella(Of A021_SettoriGruppiCategorie)("_pbp_X01 _pbp_S04", Sub(f)
+            For Each nome In nomi : Scrivi(f, "_txtDenominazioneSettore", nome) : Clic(f, "_btnInserisciSettore") : Next
+        End Sub)
+        Assert.Empty(_messaggi)
+        Assert.Equal(2, CInt(Valore("SELECT COUNT(*) FROM SETTORI WHERE DENOMINAZIONE IN (@p0, @p1)", nomi(0), nomi(1))))
+    End Sub
+
+    ''' <summary>
     ''' A021's three lists show every row, not only the selected one: with two sectors, two groups
     ''' and two categories, a row that is not selected shows its text against its background in
     ''' each list, also in the sector list after the sector move is checked and unchecked.
