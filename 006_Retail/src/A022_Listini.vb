@@ -1051,6 +1051,7 @@ Public Class A022_Listini
             ' This form is passed to the dialog as the caller, and the dialog runs modally.
             Dim A_ARTICOLI As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", Values.ValueCallerToReturned.Articoli, Values.ModalityQuery.ARTICOLI_IN_LISTINO, "", Values.Applicativo.DBPrincipale)
             A_ARTICOLI.ShowDialog(Me)
+            A_ARTICOLI.Dispose()
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
@@ -1060,6 +1061,7 @@ Public Class A022_Listini
         Try
             Dim A_CONFEZIONI As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CONFEZIONI", Values.ValueCallerToReturned.Confezioni, Values.ModalityQuery.ARTICOLI_IN_LISTINO, "", Values.Applicativo.DBPrincipale)
             A_CONFEZIONI.ShowDialog(Me)
+            A_CONFEZIONI.Dispose()
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
@@ -1194,11 +1196,11 @@ Public Class A022_Listini
                 ' Copy and delete need no amount. For those two modes the text box is ignored and
                 ' valoreVariazione stays 0.
                 If Not ._rdbCopiaDaCorrente.Checked And Not ._rdbEliminaPrezzo.Checked Then
-                    ' The dot is turned into a comma before both the check and the parse, so
-                    ' "12.50" and "12,50" both become "12,50". That reads as 12.5 only under a
-                    ' culture whose decimal separator is the comma. Under a culture that uses the
-                    ' comma for thousands, the same text parses as 1250.
-                    If Not IsNumeric(Replace(._txtVariazione.Text, ".", ",")) Then
+                    ' Dot and comma are both turned into the decimal separator of the current
+                    ' culture before both the check and the parse, so "12.50" and "12,50" both
+                    ' read as 12.5 whatever the culture.
+                    Dim separatoreDecimale As String = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+                    If Not IsNumeric(Replace(Replace(._txtVariazione.Text, ",", "."), ".", separatoreDecimale)) Then
                         VisualizzazioneMessaggi.MSG_INFO(_DG("00390508"), True)
                         Exit Sub
                     Else
@@ -1206,7 +1208,7 @@ Public Class A022_Listini
                         ' outer Catch then reports it as an error rather than as the info message.
                         ' No sign or range check is made, so zero or a negative amount goes on to
                         ' the procedure unchanged.
-                        valoreVariazione = Decimal.Parse(Replace(._txtVariazione.Text, ".", ","))
+                        valoreVariazione = Decimal.Parse(Replace(Replace(._txtVariazione.Text, ",", "."), ".", separatoreDecimale))
                     End If
                 End If
 
