@@ -202,7 +202,7 @@ Partial Public Class A023_Operatori
                 ._bnGeneraBc.Text = ElriTor.Libreria_Impostazioni._DG("00440027")
                 ._gbScadenzaPwd.Text = ElriTor.Libreria_Impostazioni._DG("00440028")
                 ._lblInizioPwd.Text = ElriTor.Libreria_Impostazioni._DG("00440029")
-                ._lblFinePwd.Text = ElriTor.Libreria_Impostazioni._DG("00440031")
+                ._lblFinePwd.Text = ElriTor.Libreria_Impostazioni._DG("00440030")
                 ._chkPwdNoScad.Text = ElriTor.Libreria_Impostazioni._DG("00440033")
                 ._gbFondoCassa.Text = ElriTor.Libreria_Impostazioni._DG("00440034")
                 ._lbl500E.Text = ElriTor.Libreria_Impostazioni._DG("00440035")
@@ -409,6 +409,7 @@ Partial Public Class A023_Operatori
 
         Catch ex As Exception
             ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, ElriTor.Libreria_Impostazioni._VG_errRoot), True)
+            Throw
         End Try
 
         ' Side effect: _iCount also receives the number. For example, if the procedure sets
