@@ -230,7 +230,7 @@ Partial Public Class A023_Operatori
                 Next
             End With
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
     End Sub
 
@@ -283,6 +283,7 @@ Partial Public Class A023_Operatori
 
             Dim _obj As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "OPERATORI", Values.ValueCallerToReturned.Operatori, Values.ModalityQuery.GestioneOperatori, "", Values.Applicativo.Retail)
             _obj.ShowDialog(Me)
+            _obj.Dispose()
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
