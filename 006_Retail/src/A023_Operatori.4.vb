@@ -116,6 +116,7 @@ Partial Public Class A023_Operatori
             End With
         Catch Err As Exception
             MSG_ERR(TraceErr(Err, _VG_errRoot, "", "", _VG_errMode), True)
+            Return String.Empty
         End Try
 
         Return pValue.Value.ToString
@@ -223,6 +224,7 @@ Partial Public Class A023_Operatori
 
             Dim FormRic As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", ValueCallerToReturned.Operatori, ModalityQuery.IncrementoQuantita, "", Applicativo.Retail)
             FormRic.ShowDialog(Me)
+            FormRic.Dispose()
 
         Catch Err As Exception
              MSG_ERR(TraceErr(Err, _VG_errRoot, "", "", _VG_errMode), True)
