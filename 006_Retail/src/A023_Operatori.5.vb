@@ -39,7 +39,7 @@ Partial Public Class A023_Operatori
         Dim contatoreparole, pos As Integer
         pos = 1
         contatoreparole = 0
-        While Mid(stringa, pos, 1) <> " "
+        While Mid(stringa, pos, 1) <> " " And pos < Len(stringa)
             pos = pos + 1
         End While
         While contatoreparole < parolaCercata
@@ -156,6 +156,7 @@ Partial Public Class A023_Operatori
             reportName = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\Passaggi_operatori.rpt"
             myReport.VisualizzaReport(reportName, args, _data, selectionFormula)
             myReport.ShowDialog(Me)
+            myReport.Dispose()
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -220,7 +221,7 @@ Partial Public Class A023_Operatori
 
             If CType(sender, Control).Name = "_chk_resi" Then
 
-                If _chk_resi.Checked = True And _chk_annullati.Checked = True Or _chk_prodotti.Checked Then
+                If _chk_resi.Checked = True Then
 
                     _chk_annullati.Checked = False
                     _chk_prodotti.Checked = False
@@ -230,7 +231,7 @@ Partial Public Class A023_Operatori
 
             ElseIf CType(sender, Control).Name = "_chk_annullati" Then
 
-                If _chk_annullati.Checked = True And _chk_resi.Checked = True Or _chk_prodotti.Checked Then
+                If _chk_annullati.Checked = True Then
 
                     _chk_prodotti.Checked = False
                     _chk_resi.Checked = False
@@ -241,7 +242,7 @@ Partial Public Class A023_Operatori
 
             Else
 
-                If (_chk_prodotti.Checked = True And _chk_resi.Checked = True) Or _chk_annullati.Checked Then
+                If _chk_prodotti.Checked = True Then
 
                     _chk_resi.Checked = False
                     _chk_annullati.Checked = False
