@@ -285,6 +285,7 @@ Public Class A024_TipologieOperatori
             End With
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+            Throw
         End Try
         ' The integer is kept in _iCount and returned as text for the NChar(8) @progid input of
         ' the insert. For example, an output of 12 is sent as "12". The text form must fit in 8
@@ -621,6 +622,7 @@ Public Class A024_TipologieOperatori
         Try
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "TIPOLOGIEOPERATORI", Values.ValueCallerToReturned.TipologieOperatori, Values.ModalityQuery.ShowEveryFiliale, "", Values.Applicativo.Default)
             ricerca.ShowDialog(Me)
+            ricerca.Dispose()
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         End Try
