@@ -373,10 +373,11 @@ Public Class A026_ConfezioniRicercaConfezioniFornitori
                 If _gridDati.DataSource.GetType.ToString = "System.Data.DataTable" Then
                     dt = ((_gridDati.DataSource))
                     ' The row count rejects row indices outside the table, such as -1 for headers.
-                    count = dt.Rows.Count
+                    count = dt.DefaultView.Count
 
                     ' Switch sul tasto premuto
                     If selectedrow > -1 And selectedrow < count Then
+                        selectedrow = dt.Rows.IndexOf(dt.DefaultView(selectedrow).Row)
                         Select Case e.Button
                             Case MouseButtons.Right
                                 ' Only the package code goes to the constructor. The row's other
@@ -397,6 +398,7 @@ Public Class A026_ConfezioniRicercaConfezioniFornitori
                                     ' Modal and owned by this form, so the grid cannot be clicked
                                     ' until the dialog closes.
                                     .ShowDialog(Me)
+                                    .Dispose()
                                 End With
 
                             Case MouseButtons.Left
