@@ -20,6 +20,7 @@ Partial Public Class A027_Confezioni
             ' The search dialog is modal, with this form as both its owner and its caller.
             f = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", ValueCallerToReturned.ARTICOLI, ModalityQuery.STANDARD, "", Applicativo.RETAIL)
             f.ShowDialog(Me)
+            f.Dispose()
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
@@ -131,7 +132,7 @@ Partial Public Class A027_Confezioni
                 trans.Commit()
                 ' The caller's list row changes only after the commit, so it never shows an
                 ' uncommitted edit.
-                CType(_chiamante, A030_ArticoliAnagrafica).UpdateRowOnListConfezioni(_codeConfezione, _denTemp, Integer.Parse(_txtQtaInConfezione.Text))
+                CType(_chiamante, A030_ArticoliAnagrafica).UpdateRowOnListConfezioni(_codeConfezione, _denTemp, CInt(_txtQtaInConfezione.Text))
 
                 _modConfezioni = ModalityConfezioni.ADD
                 _codeConfezione = ""
@@ -199,7 +200,7 @@ Partial Public Class A027_Confezioni
                 AddParameter(cmd, "@scontoven", ParameterDirection.Input, Double.Parse(_txtScontoVendita.Text), SqlDbType.Float, 0)
                 AddParameter(cmd, "@maggiorazioneven", ParameterDirection.Input, Double.Parse(_txtMaggVendita.Text), SqlDbType.Float, 0)
                 AddParameter(cmd, "@aliqscontoven", ParameterDirection.Input, Double.Parse(_txtAliqScontoVendita.Text), SqlDbType.Float, 0)
-                AddParameter(cmd, "@aliqmaggiorazioneven", ParameterDirection.Input, Double.Parse(_txtAliqScontoVendita.Text), SqlDbType.Float, 0)
+                AddParameter(cmd, "@aliqmaggiorazioneven", ParameterDirection.Input, Double.Parse(_txtAliqMaggVendita.Text), SqlDbType.Float, 0)
 
                 AddParameter(cmd, "@denominazionefornitore", ParameterDirection.Input, _txtFornitore.Text, SqlDbType.VarChar, 0)
                 AddParameter(cmd, "@prezzoacq", ParameterDirection.Input, Double.Parse(_txtPrezzoAcquisto.Text), SqlDbType.Float, 0)
@@ -300,7 +301,7 @@ Partial Public Class A027_Confezioni
                 AddParameter(cmd, "@scontoven", ParameterDirection.Input, Double.Parse(_txtScontoVendita.Text), SqlDbType.Float, 0)
                 AddParameter(cmd, "@maggiorazioneven", ParameterDirection.Input, Double.Parse(_txtMaggVendita.Text), SqlDbType.Float, 0)
                 AddParameter(cmd, "@aliqscontoven", ParameterDirection.Input, Double.Parse(_txtAliqScontoVendita.Text), SqlDbType.Float, 0)
-                AddParameter(cmd, "@aliqmaggiorazioneven", ParameterDirection.Input, Double.Parse(_txtAliqScontoVendita.Text), SqlDbType.Float, 0)
+                AddParameter(cmd, "@aliqmaggiorazioneven", ParameterDirection.Input, Double.Parse(_txtAliqMaggVendita.Text), SqlDbType.Float, 0)
 
                 ' The insert takes the supplier name from _artSingolo, while the update takes it
                 ' from _txtFornitore.
@@ -340,6 +341,7 @@ Partial Public Class A027_Confezioni
                     _codeTemp = CStr(objProgId.Value)
                 Else
                     MSG_ERR(ERRORINSERTONTABLE, True)
+                    errCode = -1
                 End If
 
             End With
