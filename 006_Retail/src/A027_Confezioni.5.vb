@@ -184,7 +184,7 @@ Partial Public Class A027_Confezioni
         Finally
             CheckConnection(conn)
         End Try
-        Return parValue.Value.ToString
+        Return Convert.ToString(parValue.Value)
     End Function
 
     ''' <summary>
@@ -229,7 +229,7 @@ Partial Public Class A027_Confezioni
                     WriteTextValue(_txtPrezzoVendita, CStr(Double.Parse(_txtQtaInConfezione.Text) * _artSingolo.PrezzoVendita))
 
                     For Each ctrl As Control In _gbGestScontistica.Controls
-                        If ctrl.GetType.ToString.Equals("System.Windows.Forms.Form.TextBox") Then
+                        If ctrl.GetType.ToString.Equals("System.Windows.Forms.TextBox") Then
                             ' Fields holding "0" are skipped, so only the active discount or
                             ' markup is passed to the handler.
                             If Not ctrl.Text.Equals("0") Then
@@ -260,7 +260,7 @@ Partial Public Class A027_Confezioni
     _txtAliqScontoAcquisto.TextChanged, _txtMaggAcquisto.TextChanged, _txtScontoAcquisto.TextChanged, _txtAliqMaggAcquisto.TextChanged
 
         Try
-            If IsNumeric(sender) Then
+            If IsNumeric(CType(sender, TextBox).Text) Then
                 'controllo se la textbox è vuota o contiene caratteri non validi
                 If Not CheckIsEmpty() AndAlso Not CheckIsNotNumeric() Then
                     'disattiviamo il generating calcolo per i prezzi e le quantità
@@ -464,7 +464,7 @@ Partial Public Class A027_Confezioni
         Try
             ' This uses the same guards as ScontiMaggiorazioni_TextChanged, so empty or
             ' non-numeric input changes nothing.
-            If IsNumeric(sender) Then
+            If IsNumeric(CType(sender, TextBox).Text) Then
                 'controllo se la textbox è vuota o contiene caratteri non validi
                 If Not CheckIsEmpty() AndAlso Not CheckIsNotNumeric() Then
                     'disattiviamo il generating calcolo per i prezzi e le quantità
