@@ -23,23 +23,24 @@ Partial Public Class A027_Confezioni
                 Case "_txtPrezzoAcquisto"
                     If _qta > _prezzoOldAcquisto Then
                         ' The difference and rate are written only while the pack quantity still
-                        ' equals the loaded quantity. The clearing below runs either way.
-                        If Double.Parse(Me._txtQtaInConfezione.Text) = _qtaOld Then
+                        ' equals the loaded quantity and the old price is not 0, which has no rate.
+                        ' The clearing below runs either way.
+                        If Double.Parse(Me._txtQtaInConfezione.Text) = _qtaOld AndAlso _prezzoOldAcquisto <> 0 Then
                             WriteTextValue(_txtValScontoMaggAcquisto, (_qta - _prezzoOldAcquisto).ToString)
-                            ' `\` rounds both operands to whole numbers and discards the
-                            ' remainder, so the rate is a whole percent. Example: old price 10,
-                            ' new price 12.5 gives 1250 \ 10 - 100 = 25.
-                            _val = CType(stdRND(CType((_qta * 100) \ _prezzoOldAcquisto - 100, Decimal)), Double)
+                            ' `/` keeps the fractional part of both operands and of the
+                            ' quotient before stdRND. Example: old price 10,
+                            ' new price 12.5 gives 1250 / 10 - 100 = 25.
+                            _val = CType(stdRND(CType((_qta * 100) / _prezzoOldAcquisto - 100, Decimal)), Double)
                             WriteTextValue(_txtAliqMaggAcquisto, _val.ToString)
                         End If
 
                         ClearOtherTextBoxExcept(_txtAliqMaggAcquisto.Text)
                     ElseIf _qta < _prezzoOldAcquisto Then
-                        If Double.Parse(Me._txtQtaInConfezione.Text) = _qtaOld Then
+                        If Double.Parse(Me._txtQtaInConfezione.Text) = _qtaOld AndAlso _prezzoOldAcquisto <> 0 Then
                             WriteTextValue(_txtValScontoMaggAcquisto, (_prezzoOldAcquisto - _qta).ToString)
                             ' This mirrors the markup formula. Example: old price 10, new price 8
-                            ' gives 100 - 800 \ 10 = 20.
-                            _val = CType(stdRND(CType(100 - (_qta * 100) \ _prezzoOldAcquisto, Decimal)), Double)
+                            ' gives 100 - 800 / 10 = 20.
+                            _val = CType(stdRND(CType(100 - (_qta * 100) / _prezzoOldAcquisto, Decimal)), Double)
                             WriteTextValue(_txtAliqScontoAcquisto, _val.ToString)
                         End If
 
@@ -47,17 +48,17 @@ Partial Public Class A027_Confezioni
                     End If
                 Case "_txtPrezzoVendita"
                     If _qta > _prezzoOldVendita Then
-                        If Double.Parse(Me._txtQtaInConfezione.Text) = _qtaOld Then
+                        If Double.Parse(Me._txtQtaInConfezione.Text) = _qtaOld AndAlso _prezzoOldVendita <> 0 Then
                             WriteTextValue(_txtValScontoMaggVendita, (_qta - _prezzoOldVendita).ToString)
-                            _val = CType(stdRND(CType((_qta * 100) \ _prezzoOldVendita - 100, Decimal)), Double)
+                            _val = CType(stdRND(CType((_qta * 100) / _prezzoOldVendita - 100, Decimal)), Double)
                             WriteTextValue(_txtAliqMaggVendita, _val.ToString)
                         End If
 
                         ClearOtherTextBoxExcept(_txtAliqMaggVendita.Text)
                     ElseIf _qta < _prezzoOldVendita Then
-                        If Double.Parse(Me._txtQtaInConfezione.Text) = _qtaOld Then
+                        If Double.Parse(Me._txtQtaInConfezione.Text) = _qtaOld AndAlso _prezzoOldVendita <> 0 Then
                             WriteTextValue(_txtValScontoMaggVendita, (_prezzoOldVendita - _qta).ToString)
-                            _val = CType(stdRND(CType(100 - (_qta * 100) \ _prezzoOldVendita, Decimal)), Double)
+                            _val = CType(stdRND(CType(100 - (_qta * 100) / _prezzoOldVendita, Decimal)), Double)
                             WriteTextValue(_txtAliqScontoVendita, _val.ToString)
                         End If
 
@@ -88,7 +89,7 @@ Partial Public Class A027_Confezioni
                     Case ModalityIsPresent.ByBarCode
                         .CommandText = "SP_SELECT_IS_PRESENT_CODEBARCODE"
                         AddParameter(cmd, "@codArticolo", ParameterDirection.Input, codArticolo, SqlDbType.NChar, 16)
-                        AddParameter(cmd, "@barcode", ParameterDirection.Input, item, SqlDbType.NChar, 16)
+                        AddParameter(cmd, "@barcode", ParameterDirection.Input, item, SqlDbType.NChar, 20)
                         AddParameter(cmd, "@VENDITA_A_PESO_ON", ParameterDirection.Input, ElriTor.Libreria_Impostazioni._VG_leggi_bilance, SqlDbType.Bit, 0)
                     Case ModalityIsPresent.ByArticoloFornitore
                         .CommandText = "SP_SELECT_IS_PRESENT_CODARTFORNITORE_FOR_ANAGRAFICA"
@@ -118,6 +119,7 @@ Partial Public Class A027_Confezioni
         Try
             Dim form As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "FORNITORI", ValueCallerToReturned.Fornitori, ModalityQuery.Confezioni, "", Applicativo.Retail)
             form.ShowDialog(Me)
+            form.Dispose()
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         End Try
@@ -141,6 +143,7 @@ Partial Public Class A027_Confezioni
             ' limited to that package.
             Dim form As New A026_ConfezioniRicercaConfezioniFornitori(Me, Nothing, 0, 0, _codeConfezione, AppParameters.Azienda)
             form.ShowDialog(Me)
+            form.Dispose()
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         End Try
@@ -153,6 +156,7 @@ Partial Public Class A027_Confezioni
             ' while building the form reaches the message.
             Try
                 form.ShowDialog(Me)
+                form.Dispose()
             Catch ex As Exception 'Non faccio niente
             End Try
         Catch ex As Exception
@@ -161,8 +165,7 @@ Partial Public Class A027_Confezioni
     End Sub
 
     ''' <summary>
-    ''' Errors are shown to the user, not thrown, so the caller receives whatever the output
-    ''' parameter holds.
+    ''' Errors are shown to the user and then passed on to the caller.
     ''' </summary>
     Private Function GetCodFornitore(ByVal pConn As SqlConnection, ByVal fornitore As String, ByVal trans As SqlTransaction) As String
         Dim command As SqlCommand = pConn.CreateCommand()
@@ -182,6 +185,7 @@ Partial Public Class A027_Confezioni
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+            Throw
         End Try
         ' The output is NChar(16), so a shorter code comes back padded with trailing spaces. A
         ' NULL output gives an empty string.
