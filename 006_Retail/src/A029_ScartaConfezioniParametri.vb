@@ -85,8 +85,9 @@ Public Class A029_ScartaConfezioniParametri
             End If
 
             ' NumericUpDown.Value is Decimal and no Minimum or Maximum is set, so the limits are 0
-            ' to 100. A value outside that range, such as 150, throws here and skips the focus
-            ' step.
+            ' to 100. The Maximum is raised to the incoming value when that value is above it.
+            If CDec(Me._livelloGiacenza) > Me._nudLivelloGiacenza.Maximum Then Me._nudLivelloGiacenza.Maximum = CDec(Me._livelloGiacenza)
+            If CDec(Me._nConf) > Me._nudNumeroConfezioni.Maximum Then Me._nudNumeroConfezioni.Maximum = CDec(Me._nConf)
             Me._nudLivelloGiacenza.Value = Me._livelloGiacenza
             Me._nudNumeroConfezioni.Value = Me._nConf
             ' With clean False, ClearInput is skipped and only the focus moves to the checkbox.
