@@ -486,6 +486,8 @@ Partial Public Class A030_ArticoliAnagrafica
                     If value.InConfezione.Equals(True) Then
                         FillConfezioniList(value.Codice)
                         _bInConf = True
+                    Else
+                        _bInConf = False
                     End If
 
 
