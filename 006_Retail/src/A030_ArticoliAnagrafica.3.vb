@@ -117,12 +117,10 @@ Partial Public Class A030_ArticoliAnagrafica
     Public WriteOnly Property Confezione() As ConfezioneQuantita
         Set(ByVal value As ConfezioneQuantita)
             Try
-                ' Duplicates are judged by description only, and only the list box is changed
-                ' here; no row is added to CONFEZIONI_TEMPORANEE.
+                ' Duplicates are judged by description only; a new description is added both to
+                ' CONFEZIONI_TEMPORANEE and to the list box, so their indexes stay aligned.
                 If Me._lstConfezione.Items.Contains(value.Denominazione) = False Then
-                    Me._lstConfezione.BeginUpdate()
-                    Me._lstConfezione.Items.Add(value.Denominazione)
-                    Me._lstConfezione.EndUpdate()
+                    Call AddNewRowOnListConfezioni(value.Codice, value.Denominazione, CInt(value.Quantita), False)
                     ' The quantity textbox is updated only when a new description was actually
                     ' added.
                     OLD_FUNCTION.WriteTextValue(Me._txtQta, value.Quantita)
@@ -550,6 +548,7 @@ Partial Public Class A030_ArticoliAnagrafica
             ' ShowDialog blocks, so the barcode textbox is handled only after the search window
             ' closes.
             Call ricerca.ShowDialog(Me)
+            ricerca.Dispose()
             Call Clear(Me._txtCodiceABarre, False)
         Catch ex As Exception
             Call MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -561,6 +560,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "CATEGORIE", ValueCallerToReturned.Categorie, ModalityQuery.IncrementoQuantita, "", 0)
             Call ricerca.ShowDialog(Me)
+            ricerca.Dispose()
         Catch ex As Exception
             Call MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
@@ -570,6 +570,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "GRUPPI", ValueCallerToReturned.Gruppi, ModalityQuery.IncrementoQuantita, "", 0)
             Call ricerca.ShowDialog(Me)
+            ricerca.Dispose()
         Catch ex As Exception
             Call MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
@@ -579,6 +580,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
             Dim ricerca As New Z010_RicercaGeneralizzata(Me, Nothing, Nothing, Nothing, "FORNITORI", ValueCallerToReturned.Fornitori, ModalityQuery.IncrementoQuantita, "", 0)
             Call ricerca.ShowDialog(Me)
+            ricerca.Dispose()
         Catch ex As Exception
             Call MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
