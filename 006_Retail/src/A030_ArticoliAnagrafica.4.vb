@@ -317,6 +317,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
 
             Call VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
 
         End Try
 
@@ -356,11 +357,12 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
 
             Call VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
 
         End Try
 
-        ' Also runs after a failed call, after the error has been shown, so the caller always gets
-        ' a string back.
+        ' Reached only after a successful call; a failed call is shown and then passed on to the
+        ' caller.
         Return pParam.Value.ToString
 
     End Function
@@ -389,6 +391,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
 
             Call VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
 
         End Try
 
@@ -420,6 +423,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
 
             Call VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
 
         End Try
 
@@ -451,6 +455,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
 
             Call VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
 
         End Try
 
@@ -481,6 +486,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Catch ex As Exception
 
             Call VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
 
         End Try
 
