@@ -186,6 +186,8 @@ Partial Public Class A030_ArticoliAnagrafica
                     End If
 
                 Else
+                    OLD_FUNCTION.RollBackTransaction(trans)
+                    errCode = -1
                     VisualizzazioneMessaggi.MSG_ERR(Libreria_Impostazioni.ERRORINSERTONTABLE & " ARTICOLI", True)
                 End If
             End With
@@ -197,8 +199,7 @@ Partial Public Class A030_ArticoliAnagrafica
         End Try
     End Sub
     ''' <summary>
-    ''' On failure the error is shown, not thrown, and the method still returns the output
-    ''' parameter's value as text. The caller carries on with that value.
+    ''' On failure the error is shown and then passed on to the caller.
     ''' </summary>
     Private Function CalcolaCodArtFornitore(ByVal pConn As SqlConnection, ByVal trans As SqlTransaction) As String
         Dim Cmd As SqlCommand
@@ -216,6 +217,7 @@ Partial Public Class A030_ArticoliAnagrafica
             End With
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+            Throw
         End Try
         Return paramCodArtFornitore.Value.ToString
     End Function
@@ -355,6 +357,8 @@ Partial Public Class A030_ArticoliAnagrafica
                     Me.switchAggiornaInserisci(False)
                     _artArticolo.Codice = ""
                 Else
+                    OLD_FUNCTION.RollBackTransaction(trans)
+                    errCode = -1
                     VisualizzazioneMessaggi.MSG_ERR(Libreria_Impostazioni.ERRORUPDATEONTABLE & " ARTICOLI", True)
                 End If
             End With
