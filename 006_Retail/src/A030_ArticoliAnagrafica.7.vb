@@ -33,7 +33,7 @@ Partial Public Class A030_ArticoliAnagrafica
         Try
 
             ' The dialog starts from the current discard level and packaging count.
-            Dim a029 As New A029_ScartaConfezioniParametri(Me, Nothing, 0, 0, _scartaConfezioni.LivelloGiacenza, _scartaConfezioni.nConf)
+            Using a029 As New A029_ScartaConfezioniParametri(Me, Nothing, 0, 0, _scartaConfezioni.LivelloGiacenza, _scartaConfezioni.nConf)
             With a029
                 .ShowDialog(Me)
                 ' Both values are copied back however the dialog closes, so its properties decide
@@ -41,6 +41,7 @@ Partial Public Class A030_ArticoliAnagrafica
                 Me._scartaConfezioni.LivelloGiacenza = .LivelloGiacenza
                 Me._scartaConfezioni.nConf = .nConfDaScartare
             End With
+            End Using
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
@@ -166,7 +167,7 @@ Partial Public Class A030_ArticoliAnagrafica
                     Case ModalityIsPresent.IS_PRESENT_BARCODE_PR, ModalityIsPresent.COD_BARREC
                         .CommandText = "SP_SELECT_IS_PRESENT_CODEBARCODE"
                         AddParameter(mySqlCommand, "@codArticolo", ParameterDirection.Input, codArticolo, SqlDbType.NChar, 16)
-                        AddParameter(mySqlCommand, "@barcode", ParameterDirection.Input, item, SqlDbType.NChar, 16)
+                        AddParameter(mySqlCommand, "@barcode", ParameterDirection.Input, item, SqlDbType.NChar, 20)
                         ' Tells the procedure whether selling by weight is active, taken from the
                         ' scale-reading setting.
                         AddParameter(mySqlCommand, "@VENDITA_A_PESO_ON", ParameterDirection.Input, Libreria_Impostazioni._VG_leggi_bilance, SqlDbType.Bit, 0)
@@ -246,7 +247,7 @@ Partial Public Class A030_ArticoliAnagrafica
 
                             ElseIf valueCaller = ValueCallerToReturned.CONFEZIONI Then
 
-                                If Not IsNothing(_codConfezioneByBarcode) Then
+                                If _codConfezioneByBarcode <> "" Then
 
                                     'RITORNO A UTILIZZARE LA RICERCA COMPLETA
                                     'PER CARICARE L'ARTICOLO IN QUANTO OBSOLETA A QUESTO LIVELLO
@@ -556,12 +557,13 @@ Partial Public Class A030_ArticoliAnagrafica
 
         Try
             Dim a035 As New A035_StampaEtichette(Me, Nothing, 0, 0, CodiceArticolo)
-            ' This inner Try drops any error from the label dialog without a message. Only
+            ' This inner Try reports any error from the label dialog. Only
             ' construction errors reach the outer handler.
             Try
                 a035.ShowDialog(Me)
+                a035.Dispose()
             Catch ex As Exception
-
+                VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
             End Try
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
@@ -577,6 +579,7 @@ Partial Public Class A030_ArticoliAnagrafica
             'per portare il provvisorio sul campo mettere ARTICOLI IN VENDITA
             Dim Z10 As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", ValueCallerToReturned.Articoli, ModalityQuery.NuoviarticolidaSyntesis, "", Applicativo.ADMIN)
             Z10.ShowDialog(Me)
+            Z10.Dispose()
             Clear(_txtCodiceABarre, False)
 
         Catch ex As Exception
