@@ -26,8 +26,7 @@ Partial Public Class A030_ArticoliAnagrafica
         ' -- dichiarazioni
         Dim cmdSQL As SqlClient.SqlCommand = Nothing
 
-        ' Errors are shown and not rethrown, so the caller continues with the transaction still
-        ' open.
+        ' Errors are shown and then rethrown, so the caller can roll back its transaction.
         Try
             ' -- Inizializzo
             cmdSQL = _conn.CreateCommand
@@ -49,6 +48,7 @@ Partial Public Class A030_ArticoliAnagrafica
             ' GESTIONE ERRORE
             ' ''''''''''''''''''''''''''''''''''''''''''''''''''''''
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
 
         End Try
     End Sub
