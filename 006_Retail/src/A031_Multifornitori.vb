@@ -46,6 +46,7 @@ Partial Public Class A031_Multifornitori
     Private _nomiBrevi() As String
     Private _codiciFornitori() As String
     Private _index As Integer
+    Private _caricamentoFornitori As Boolean
     ''' <summary>
     ''' Written by _ricercaCodice as a side effect, next to the code it returns.
     ''' </summary>
@@ -397,6 +398,7 @@ Partial Public Class A031_Multifornitori
                 Values.ModalityQuery.MULTIFORNITORI_ARTICOLI, "", CType(0, Values.Applicativo))
 
             formRicerca.ShowDialog(Me)
+            formRicerca.Dispose()
             ' _codiceTrovato and _descrizioneTrovata are set only through BufferRicerca, which the
             ' search form fills while ShowDialog is blocking. If it was never set, the product
             ' code is reset to empty.
@@ -447,6 +449,8 @@ Partial Public Class A031_Multifornitori
             Dim drFornitori As SqlClient.SqlDataReader = cmsFornitori.ExecuteReader
             Dim count As Integer = 0
 
+            Dim selFornitore As String = _cmbFornitori.Text
+            _caricamentoFornitori = True
             _cmbFornitori.Items.Clear()
             _cmbFornitori.Items.Add("") 'aggiungo un elemento di reset della ricerca
             ' Slot 0 of _nomiBrevi and _codiciFornitori holds the blank reset entry added to the
@@ -469,10 +473,13 @@ Partial Public Class A031_Multifornitori
                 _codiciFornitori(count) = drFornitori(2).ToString
             End While
             drFornitori.Close()
+            _cmbFornitori.SelectedIndex = _cmbFornitori.FindStringExact(selFornitore)
+            _index = _cmbFornitori.SelectedIndex
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
+            _caricamentoFornitori = False
             CheckConnection(_conn)
         End Try
     End Sub
@@ -487,6 +494,7 @@ Partial Public Class A031_Multifornitori
             ' _index stays valid only while the combo and the arrays were filled by the same
             ' DropDown run. An index of -1, when nothing is selected, raises and ends in the Catch
             ' below.
+            If _caricamentoFornitori Then Exit Sub
             _index = _cmbFornitori.SelectedIndex
             WriteTextValue(_txtNomeBreve, _nomiBrevi(_index))
             WriteTextValue(_txtCodArtFornitore, _ricercaCodice(_codProdotto, _cmbFornitori.Text))
@@ -528,9 +536,14 @@ Partial Public Class A031_Multifornitori
             pPrezzo = AddParameter(cmsCodici, "@prezzo", ParameterDirection.Output, "", SqlDbType.Float, 0)
 
             cmsCodici.ExecuteNonQuery()
+            ' A NULL price, when the supplier has no code for the article, is taken as 0.
             ' If parsing fails, the exception is caught and _prezzoArticolo keeps the price from
             ' the last successful lookup. Callers then write that price into _txtPrezzo.
-            _prezzoArticolo = Decimal.Parse(CStr(pPrezzo.Value))
+            If IsDBNull(pPrezzo.Value) Then
+                _prezzoArticolo = 0
+            Else
+                _prezzoArticolo = Decimal.Parse(CStr(pPrezzo.Value))
+            End If
 
         Catch ex As Exception
             'GESTIONE ERRORI
@@ -541,6 +554,7 @@ Partial Public Class A031_Multifornitori
 
         ' This runs after Finally, so it is reached even when the procedure failed. The trim
         ' strips the trailing spaces padded into the NChar(16) output.
+        If IsNothing(pCodProdFornit) Then Return ""
         Return pCodProdFornit.Value.ToString.Trim()
     End Function
 
@@ -586,9 +600,9 @@ Partial Public Class A031_Multifornitori
 
                 With cmdInsMF
                     ' The branch is chosen by the button caption, compared with the translated
-                    ' text for key 00080518. A caption equal to it takes the insert check; any
+                    ' text for key 00080516. A caption equal to it takes the insert check; any
                     ' other caption takes the check that also filters by supplier code.
-                    If _bnInserisce.Text = _DG("00080518") Then
+                    If _bnInserisce.Text = _DG("00080516") Then
                         .CommandText = "SP_INSERT_CODICEFORNITORE_PER_ARTICOLO"
                         .CommandType = CommandType.StoredProcedure
 
