@@ -341,11 +341,13 @@ Public Class A033_GestioneBarcodes
                     New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", ValueCallerToReturned.Articoli, ModalityQuery.GestioneBarcode, "", Applicativo.ADMIN)
 
                 ricerca.ShowDialog(Me)
+                ricerca.Dispose()
             ElseIf _rbConfezioni.Checked Then
                 Dim ricerca As Z010_RicercaGeneralizzata = _
                     New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CONFEZIONI", ValueCallerToReturned.Confezioni, ModalityQuery.GestioneBarcode, "", Applicativo.ADMIN)
 
                 ricerca.ShowDialog(Me)
+                ricerca.Dispose()
             End If
             ' Moves focus only. The fields filled by the search are kept.
             Clear(_txtBarcode, False)
@@ -366,12 +368,14 @@ Public Class A033_GestioneBarcodes
                         ModalityQuery.GestioneBarcode, _codArticolo, Applicativo.ADMIN)
 
                 ricerca.ShowDialog(Me)
+                ricerca.Dispose()
             Else
                 Dim ricerca As Z010_RicercaGeneralizzata = _
                     New Z010_RicercaGeneralizzata(Me, Nothing, 0.0, 0.0, "BARCODES", ValueCallerToReturned.CodiceABarre, _
                         ModalityQuery.GestioneBarcode, _codConfezione, Applicativo.ADMIN)
 
                 ricerca.ShowDialog(Me)
+                ricerca.Dispose()
             End If
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
@@ -511,7 +515,7 @@ Public Class A033_GestioneBarcodes
                     AddParameter(cmd, "@codArticolo", ParameterDirection.Input, _codConfezione, SqlDbType.NChar, 16)
                 End If
 
-                AddParameter(cmd, "@barcode", ParameterDirection.Input, _txtBarcode.Text, SqlDbType.NChar, 16)
+                AddParameter(cmd, "@barcode", ParameterDirection.Input, _txtBarcode.Text, SqlDbType.NChar, 20)
                 AddParameter(cmd, "@isArticoliTab", ParameterDirection.Input, False, SqlDbType.Bit, 1)
 
                 '-- Parametri Output
@@ -600,6 +604,7 @@ Public Class A033_GestioneBarcodes
                     ' here change whether closing asks for confirmation.
                     _bnInserisci.Text = _DG("00130516")
                     _bnAnnulla.Text = _DG("00130517")
+                    _bnInserisci.Enabled = True
                     _codArticolo = ""
                     _codConfezione = ""
                     _txtBarcode.ReadOnly = False
@@ -654,6 +659,7 @@ Public Class A033_GestioneBarcodes
                 If Not IsNothing(value.Codice) Then
                     If Not _codConfezione.Trim().Equals(value.Codice.Trim) Then
                         _codConfezione = value.Codice
+                        _codArticolo = ""
                         WriteTextValue(_txtCodice, value.CodiceConfezioneFornitore)
                         WriteTextValue(_txtDenominazione, value.Denominazione)
                         _txtBarcode.Text = ""
