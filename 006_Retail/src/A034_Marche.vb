@@ -213,6 +213,7 @@ Public Class A034_Marche
             End With
         Catch exSQL As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(exSQL, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
         _iCount = _xPar.Value
         Return _xPar.Value.ToString
@@ -355,6 +356,7 @@ Public Class A034_Marche
             ' The search runs as a modal dialog owned by this window.
             Dim frm As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "MARCHE", ElriTor.Values.ValueCallerToReturned.Marche, ElriTor.Values.ModalityQuery.NOPARAMETER, "")
             frm.ShowDialog(Me)
+            frm.Dispose()
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
