@@ -427,6 +427,7 @@ Public Class A036_ParametriOrdineArticolo
 
             _tastNum = New TastierinoNumericoNEW(Me.ParentForm, _DG("00480502"), 0D, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             ' Setting the WithEvents field to Nothing detaches the keypad handlers.
             _tastNum = Nothing
 
@@ -449,6 +450,7 @@ Public Class A036_ParametriOrdineArticolo
 
             _tastNum = New TastierinoNumericoNEW(Me.ParentForm, _DG("00480503"), 0D, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -468,6 +470,7 @@ Public Class A036_ParametriOrdineArticolo
 
             _tastNum = New TastierinoNumericoNEW(Me.ParentForm, _DG("00480504"), 0D, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -487,6 +490,7 @@ Public Class A036_ParametriOrdineArticolo
 
             _tastNum = New TastierinoNumericoNEW(Me.ParentForm, _DG("00480505"), 0D, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -506,6 +510,7 @@ Public Class A036_ParametriOrdineArticolo
 
             _tastNum = New TastierinoNumericoNEW(Me.ParentForm, _DG("00480506"), 0D, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -527,6 +532,7 @@ Public Class A036_ParametriOrdineArticolo
 
             _tastNum = New TastierinoNumericoNEW(Me.ParentForm, _DG("00480507"), 0D, False, False, False, 0, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
