@@ -310,7 +310,7 @@ Public Class A037_GiacenzeProdotto
 
 
                     'poi prendo la somma delle giacenze negli articoli rinchiusi nelle confezioni
-                    Me._giacenzaInConfezione = GetTotaleArticoliInConfezioni(Me._codiceProdotto)
+                    Me._giacenzaInConfezione = GetTotaleArticoliInConfezioni(Me._codiceArticolo)
 
                     'ed infine sommo tali giacenze per farne il totale 
                     Me._giacenzaTotale = Me._giacenzaArticolo + Me._giacenzaSfusoArticoloPEZZI + Me._giacenzaInConfezione
@@ -520,10 +520,13 @@ Public Class A037_GiacenzeProdotto
             If Not Me._triggerClickBeforeUp AndAlso Me._lastSelectedItem <> "" Then
                 For Each ritemLv As ListViewItem In Me._lsvElementiCollegati.Items
                     If ritemLv.Text = Me._codiceProdotto Then
-                        ' Reselecting raises ItemSelectionChanged, which reloads the current
-                        ' product through the setter. Stock and prices typed on the keypad are
-                        ' then replaced by the stored values.
+                        ' Selection events are switched off around the reselect, so the setter
+                        ' does not reload the current product and stock and prices typed on the
+                        ' keypad are kept.
+                        Dim gestisciEventi As Boolean = Me._gestisciEventiListViewSelectionChange
+                        Me._gestisciEventiListViewSelectionChange = False
                         ritemLv.Selected = True
+                        Me._gestisciEventiListViewSelectionChange = gestisciEventi
                         Exit For
                     End If
                 Next
@@ -1084,7 +1087,7 @@ Public Class A037_GiacenzeProdotto
             End With
 
         Catch ex As Exception
-            GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode)
+            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
             If transaction IsNot Nothing Then
                 transaction.Rollback()
             End If
@@ -1165,7 +1168,7 @@ Public Class A037_GiacenzeProdotto
             newGiac = Decimal.Parse(par2.Value.ToString)
 
         Catch ex As Exception
-            GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode)
+            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
             If transaction IsNot Nothing Then
                 transaction.Rollback()
             End If
@@ -1302,6 +1305,7 @@ Public Class A037_GiacenzeProdotto
             ' ShowDialog blocks until the keypad closes. The valoreConfermato and annullamento
             ' handlers fill the buffer and cancel flag meanwhile.
             Me._tastNum.ShowDialog()
+            Me._tastNum.Dispose()
             ' Clearing the WithEvents field detaches the keypad handlers.
             Me._tastNum = Nothing
             ' If the keypad closes without a cancel, the buffer is applied as the new value. It
@@ -1362,6 +1366,7 @@ Public Class A037_GiacenzeProdotto
             'AVVIO IL TASTIERINO
             Me._tastNum = New ElriTor.TastierinoNumericoNEW(Me.ParentForm, descNewSfusoProd, valGiacSfusoEStatusTast, True, True, False, statusTastierino, True)
             Me._tastNum.ShowDialog()
+            Me._tastNum.Dispose()
             Me._tastNum = Nothing
             If Not Me._bufferAnnulloTastierino Then
                 '*************
@@ -1401,6 +1406,7 @@ Public Class A037_GiacenzeProdotto
             'AVVIO IL TASTIERINO
             Me._tastNum = New ElriTor.TastierinoNumericoNEW(Me.ParentForm, descPrezzoAcq, valPrezzoAcq, False, True, False, statusTastierino, True)
             Me._tastNum.ShowDialog()
+            Me._tastNum.Dispose()
             Me._tastNum = Nothing
             If Not Me._bufferAnnulloTastierino Then
                 '*************
@@ -1436,6 +1442,7 @@ Public Class A037_GiacenzeProdotto
             'AVVIO IL TASTIERINO
             Me._tastNum = New ElriTor.TastierinoNumericoNEW(Me.ParentForm, descPrezzoVend, valPrezzoVend, False, True, False, statusTastierino, True)
             Me._tastNum.ShowDialog()
+            Me._tastNum.Dispose()
             Me._tastNum = Nothing
             If Not Me._bufferAnnulloTastierino Then
                 '*************
@@ -1534,6 +1541,7 @@ Public Class A037_GiacenzeProdotto
                     Dim strutt As New Entita_StrutturaRiordinoArticolo(Me._codiceProdotto, Me._denominazioneProdotto, True)
                     frm = New A036_ParametriOrdineArticolo(Me, Nothing, 0, 0, strutt, True)
                     frm.ShowDialog()
+                    frm.Dispose()
                     strutt = Nothing
                 End If
             Catch ex As Exception
