@@ -530,8 +530,9 @@ Public Class A038_Giacenze : Inherits System.Windows.Forms.Form
                     With datagrid
                         ' ISCONFEZIONETEMPORANEA has no column style but must still come back from
                         ' SP_SELECT_CONFEZIONI_QUANTITA, or this lookup throws.
-                        Dim f As Retail.A028_ConfezioniQuantita = New Retail.A028_ConfezioniQuantita(Me, Nothing, 0, 0, .Rows(rowNumber).Item("CODICE"), .Rows(rowNumber).Item("QUANTITA"), .Rows(rowNumber).Item("ISCONFEZIONETEMPORANEA"))
+                        Dim f As Retail.A028_ConfezioniQuantita = New Retail.A028_ConfezioniQuantita(Me, Nothing, 0, 0, .DefaultView(rowNumber).Item("CODICE"), .DefaultView(rowNumber).Item("QUANTITA"), .DefaultView(rowNumber).Item("ISCONFEZIONETEMPORANEA"))
                         f.ShowDialog(Me)
+                        f.Dispose()
                     End With
                 End If
             End If
@@ -602,6 +603,7 @@ Public Class A038_Giacenze : Inherits System.Windows.Forms.Form
             Dim frmRicGen As New Retail.Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "ARTICOLI", Values.ValueCallerToReturned.Articoli _
                                                             , ElriTor.Values.ModalityQuery.Giacenze, "", Values.Applicativo.RETAIL)
             frmRicGen.ShowDialog(Me)
+            frmRicGen.Dispose()
 
         Catch ex As Exception
 
@@ -613,7 +615,8 @@ Public Class A038_Giacenze : Inherits System.Windows.Forms.Form
     Private Sub _bnImposta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnImposta.Click
 
         ' Nothing is saved or asked when the typed quantity equals the baseline.
-        If Double.Parse(_txtQtaSingolo.Text) <> _qtaArticolo Then
+        Dim qtaDigitata As Double
+        If Double.TryParse(_txtQtaSingolo.Text, qtaDigitata) AndAlso qtaDigitata <> _qtaArticolo Then
             If VisualizzazioneMessaggi.MSG_QUESTION(MSGQUERYONALTERQUANTITA, True) Then
                 Try
                     'connessione al DB
