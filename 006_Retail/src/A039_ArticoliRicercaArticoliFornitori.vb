@@ -533,23 +533,23 @@ Public Class A039_ArticoliRicercaArticoliFornitori
                 ' zero offsets.
                 Case Windows.Forms.MouseButtons.Right
                   'Click dx
-                  Dim myMultiFornitoriForm As New A031_Multifornitori(Me, Nothing, Decimal.Zero, Decimal.Zero, dt.Rows(numeroRiga)("CODARTICOLO").ToString)
+                  Dim myMultiFornitoriForm As New A031_Multifornitori(Me, Nothing, Decimal.Zero, Decimal.Zero, dt.DefaultView(numeroRiga)("CODARTICOLO").ToString)
 
                   'Codice dell'articolo
                   With myMultiFornitoriForm
-                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtCodArticolo, dt.Rows(numeroRiga)("CODARTICOLO"))
+                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtCodArticolo, dt.DefaultView(numeroRiga)("CODARTICOLO"))
 
-                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtDescrizioneArticolo, dt.Rows(numeroRiga)("DENOMINAZIONE"))
+                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtDescrizioneArticolo, dt.DefaultView(numeroRiga)("DENOMINAZIONE"))
 
                     ' The combo box only changes its selection if its list holds an item equal to
                     ' the DESCRIZIONE value. Otherwise the current selection stays.
-                    ._cmbFornitori.SelectedItem = dt.Rows(numeroRiga)("DESCRIZIONE")
+                    ._cmbFornitori.SelectedItem = dt.DefaultView(numeroRiga)("DESCRIZIONE")
 
-                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtCodArtFornitore, dt.Rows(numeroRiga)("CODARTFORNITORE"))
+                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtCodArtFornitore, dt.DefaultView(numeroRiga)("CODARTFORNITORE"))
 
-                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtNomeBreve, dt.Rows(numeroRiga)("NOMEBREVE"))
+                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtNomeBreve, dt.DefaultView(numeroRiga)("NOMEBREVE"))
 
-                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtPrezzo, dt.Rows(numeroRiga)("PREZZO"))
+                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtPrezzo, dt.DefaultView(numeroRiga)("PREZZO"))
 
                     ' The supplier article code is left fully selected, so typing replaces it.
                     ._txtCodArtFornitore.SelectAll()
@@ -559,6 +559,7 @@ Public Class A039_ArticoliRicercaArticoliFornitori
                     ._bnAnnulla.Text = ElriTor.Libreria_Impostazioni._DG("00530510")
 
                     .ShowDialog(Me)
+                    .Dispose()
                   End With
 
                 Case Windows.Forms.MouseButtons.Left
@@ -567,9 +568,9 @@ Public Class A039_ArticoliRicercaArticoliFornitori
                   With CType(_chiamante, A030_ArticoliAnagrafica)
                     ' CODARTFORNITORE goes to the supplier code, DESCRIZIONE to the supplier name
                     ' and PREZZO to the purchase price.
-                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtCodFornitore, dt.Rows(numeroRiga)("CODARTFORNITORE"))
-                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtFornitore, dt.Rows(numeroRiga)("DESCRIZIONE"))
-                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtPrezzoAcquisto, dt.Rows(numeroRiga)("PREZZO"))
+                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtCodFornitore, dt.DefaultView(numeroRiga)("CODARTFORNITORE"))
+                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtFornitore, dt.DefaultView(numeroRiga)("DESCRIZIONE"))
+                    ElriTor.OLD_FUNCTION.WriteTextValue(._txtPrezzoAcquisto, dt.DefaultView(numeroRiga)("PREZZO"))
                   End With
 
                   ' The flag is set only after all three fields have been written to the caller.
