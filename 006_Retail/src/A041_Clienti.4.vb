@@ -211,11 +211,12 @@ Partial Public Class A041_Clienti
                     .Close()
                 End With
             End With
-            ' Here CheckConnection is only reached when the load succeeds.
-            Call CheckConnection(_conn)
 
         Catch ex As Exception
             Call MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+        Finally
+            ' CheckConnection runs whether the load succeeds or fails.
+            Call CheckConnection(_conn)
         End Try
     End Sub
 
