@@ -394,6 +394,8 @@ Partial Public Class A041_Clienti
             End With
 
         Catch ex As Exception
+            'in caso di errore il codice non si considera libero
+            presenza = True
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
 
         Finally
