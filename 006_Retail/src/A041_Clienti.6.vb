@@ -101,26 +101,28 @@ Partial Public Class A041_Clienti
             ' fail, the customer and cards stay saved.
             ts.Commit()
 
-            OLD_FUNCTION.CheckConnection(_conn)
+            Try
+                OLD_FUNCTION.CheckConnection(_conn)
 
-            ' Existing exclusions are removed first, so the grid contents replace them rather than
-            ' adding duplicates.
-            deleteCategorieForFidelity()
+                ' Existing exclusions are removed first, so the grid contents replace them rather than
+                ' adding duplicates.
+                deleteCategorieForFidelity()
 
-            ' Each row's first cell is the category. Rows are written for _codCliente, which was
-            ' set from the output parameter of SP_INSERT_CLIENTI.
-            For i = 0 To _dgv_categorieEscluse.Rows.Count - 1
-                Categorie_escluse_Fidelity(_codCliente, _dgv_categorieEscluse.Rows.Item(i).Cells(0).Value)
-            Next
-
-            ' The card lists are cleared only after a full save, so the same cards are not applied
-            ' a second time.
-            _matriceFidelity = Nothing
-            _codFidelity = ""
-            _matriceFidelityToRemove = Nothing
-            Clear(_txtDenominazione, True)
-            clearFidelityField()
-            Me.Close()
+                ' Each row's first cell is the category. Rows are written for _codCliente, which was
+                ' set from the output parameter of SP_INSERT_CLIENTI.
+                For i = 0 To _dgv_categorieEscluse.Rows.Count - 1
+                    Categorie_escluse_Fidelity(_codCliente, _dgv_categorieEscluse.Rows.Item(i).Cells(0).Value)
+                Next
+            Finally
+                ' The card lists are cleared once the transaction is committed, so the same cards
+                ' are not applied a second time.
+                _matriceFidelity = Nothing
+                _codFidelity = ""
+                _matriceFidelityToRemove = Nothing
+                Clear(_txtDenominazione, True)
+                clearFidelityField()
+                Me.Close()
+            End Try
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         Finally
