@@ -447,6 +447,7 @@ Partial Public Class A041_Clienti
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, ElriTor.Libreria_Impostazioni._VG_errRoot, , , ElriTor.Libreria_Impostazioni._VG_errMode), True)
+            Throw
         End Try
 
         ' Besides being returned as text, the value is kept in _iCount.
@@ -481,6 +482,7 @@ Partial Public Class A041_Clienti
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, ElriTor.Libreria_Impostazioni._VG_errRoot, , , ElriTor.Libreria_Impostazioni._VG_errMode), True)
+            Throw
         End Try
 
         ' If the procedure leaves @value NULL, DBNull.ToString gives an empty string.
