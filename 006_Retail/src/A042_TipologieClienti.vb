@@ -291,8 +291,8 @@ Public Class A042_TipologieClienti
             End If
             ' modifico il path per memorizzarlo su DB
             pathInserimento = pathInserimento.ToUpper
-            ' Only an empty path label together with an empty name gives "" here.
-            If pathInserimento = "" Then
+            ' An empty name is refused whether or not a node is selected.
+            If _txtNomeNodo.Text = "" Then
                 Call ElriTor.VisualizzazioneMessaggi.MSG_INFO(ElriTor.Libreria_Impostazioni._DG("00660501"), True)
                 Exit Sub
             End If
@@ -362,6 +362,7 @@ Public Class A042_TipologieClienti
                 ' same parent. For example, "A\B" with the name "X" becomes "A\X".
                 newPath = GetPathPadre(_lblPercorsoNodo.Text) & separatore & _txtNomeNodo.Text
             End If
+            newPath = newPath.ToUpper
 
             ' controlli vari 
             If oldPath = "" Then
