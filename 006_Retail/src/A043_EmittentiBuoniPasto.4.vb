@@ -339,6 +339,7 @@ Partial Public Class A043_EmittentiBuoniPasto
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            errCode = -1
         Finally
             CheckConnection(cConn)
         End Try
