@@ -155,15 +155,23 @@ Partial Public Class A043_EmittentiBuoniPasto
                         ' accepts an empty box.
                         If Not value.Sconto.Equals("0") Then
                             WriteTextValue(_txtSconto, value.Sconto)
+                        Else
+                            WriteTextValue(_txtSconto, "")
                         End If
                         If Not value.Maggiorazione.Equals("0") Then
                             WriteTextValue(_txtMaggiorazione, value.Maggiorazione)
+                        Else
+                            WriteTextValue(_txtMaggiorazione, "")
                         End If
                         If Not value.AliqSconto.Equals("0") Then
                             WriteTextValue(_txtAliqSconto, value.AliqSconto)
+                        Else
+                            WriteTextValue(_txtAliqSconto, "")
                         End If
                         If Not value.AliqMaggiorazione.Equals("0") Then
                             WriteTextValue(_txtAliqMaggiorazione, value.AliqMaggiorazione)
+                        Else
+                            WriteTextValue(_txtAliqMaggiorazione, "")
                         End If
 
                         'Se chiamato da tabAnagrafica devo cambiare il testo del pulsante

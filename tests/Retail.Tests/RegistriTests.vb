@@ -492,6 +492,25 @@ Public Class RegistriTests
         Assert.Equal(prima, CInt(Valore("SELECT COUNT(*) FROM EMITTENTIBUONIPASTO")))
     End Sub
 
+    ''' <summary>Meal-voucher issuers (C05): an issuer with a discount loaded, then one without; the second is saved with no discount.</summary>
+    <Fact>
+    Public Sub EmittentiBuoniPasto_ScontoDelPrecedenteNonPassaAlSuccessivo()
+        Dim comune = NuovoComune()
+        Dim a = Unico("EMITTENTE"), b = Unico("EMITTENTE"), c As String() = Nothing
+        Dim sql = "SELECT e.CODICE, e.DENOMINAZIONE, e.VIA, e.COMUNE AS NOMECOMUNE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, @p1 AS BANCA, " &
+                  "g.DENOMINAZIONE AS AGENZIA, CAST(e.SCONTO AS CHAR) AS SCONTO, '0' AS MAGGIORAZIONE, '0' AS ALIQSCONTO, '0' AS ALIQMAGGIORAZIONE " &
+                  "FROM EMITTENTIBUONIPASTO e JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = e.CODPAGAMENTO JOIN AGENZIEBANCARIE g ON g.CODICE = e.CODAGENZIA WHERE e.CODICE = @p0"
+        DallaPiastrella(Of A043_EmittentiBuoniPasto)("_pbp_X01 _pbp_S03 _pbp_S05", Sub(f)
+            Scrivi(f, "_txtDenominazione", a, "_cmbComune", comune, "_txtSconto", "5") : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenominazione", b, "_cmbComune", comune) : Clic(f, "_bnInserisce")
+            c = Codici("EMITTENTIBUONIPASTO", a, b)
+            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(0), "BANCA GENERICA")
+            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(1), "BANCA GENERICA")
+            Clic(f, "_bnInserisce")
+        End Sub)
+        Assert.Equal({5.0, 0.0}, c.Select(Function(k) CDbl(Valore("SELECT SCONTO FROM EMITTENTIBUONIPASTO WHERE CODICE = @p0", k))).ToArray())
+    End Sub
+
     ''' <summary>
     ''' Customers (C02): a customer made on the screen, its town chosen by name, is found again
     ''' through the screen's search (Z010) and loaded with its town and its bank agency's hamlet.
