@@ -238,7 +238,7 @@ Partial Class A043_EmittentiBuoniPasto
         '
         Me._txtIBan.ForeColor = System.Drawing.Color.Black
         Me._txtIBan.Location = New System.Drawing.Point(118, 76)
-        Me._txtIBan.MaxLength = 16
+        Me._txtIBan.MaxLength = 34
         Me._txtIBan.Name = "_txtIBan"
         Me._txtIBan.Size = New System.Drawing.Size(100, 20)
         Me._txtIBan.TabIndex = 44
