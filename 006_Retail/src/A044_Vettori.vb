@@ -238,7 +238,8 @@ Public Class A044_Vettori
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
+            ' The insert handler that calls this function reports the error and stops the insert.
+            Throw
         End Try
 
         ' _iCount keeps the number for the counter update, and the text form feeds the NChar(8)
