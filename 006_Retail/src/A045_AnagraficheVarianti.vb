@@ -98,6 +98,7 @@ Public Class A045_AnagraficheVarianti
     ''' </summary>
     Private Sub text_keyup(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _txtdenominazioneVariante.KeyUp, _txtDenominazioneArticolo.KeyUp, _txtCodArticolo.KeyUp
         Try
+            If CType(sender, Control).Name = "_txtdenominazioneVariante" Then _varianteInModifica = False
             avvia_ricerca_Varianti_Articoli(sender)
             If CType(sender, Control).Name = "_txtdenominazioneVariante" Then
                 _lsbAssociati.Items.Clear()
