@@ -403,7 +403,7 @@ Public Class A046_CopiaVarianti
         ' While _rigaCliccata is 0 the array still holds every code in the listed rows, so an
         ' untouched list means all products. The first click after a reload empties it, and from
         ' then on only the rows the user marks are kept.
-        If _rigaCliccata = 0 Then
+        If _rigaCliccata = 0 And hti.Type = DataGridViewHitTestType.Cell Then
             array_prodotti = Nothing
         End If
 
@@ -436,7 +436,7 @@ Public Class A046_CopiaVarianti
 
         ' As with a single click, the first action after a reload drops the all-rows default. A
         ' double click as the first action therefore leaves nothing selected.
-        If _rigaCliccata = 0 Then
+        If _rigaCliccata = 0 And hti.Type = DataGridViewHitTestType.Cell Then
             array_prodotti = Nothing
         End If
 
@@ -493,9 +493,11 @@ Public Class A046_CopiaVarianti
 
             ' Each code gets its own call and its own connection. associa shows its own errors, so
             ' a failure on one product shows a message and the loop goes on with the next.
-            For Each codeArticoloSelect As String In array_prodotti
-                associa(_codeArticolo, codeArticoloSelect)
-            Next
+            If Not IsNothing(array_prodotti) Then
+                For Each codeArticoloSelect As String In array_prodotti
+                    associa(_codeArticolo, codeArticoloSelect)
+                Next
+            End If
             array_prodotti = Nothing
             Dim table As DataTable = New DataTable("files")
             table.Columns.Add("codarticolo")
