@@ -375,6 +375,7 @@ Public Class A050_AnagraficaEdicola
             ' The dialog is modal and owned by this form, so focus returns here only after it
             ' closes.
             FRM.ShowDialog(Me)
+            FRM.Dispose()
             _txtCodiceABarre.Focus()
 
         Catch ex As Exception
@@ -521,10 +522,10 @@ Public Class A050_AnagraficaEdicola
                     cmd = _conn.CreateCommand()
 
                     ' The update runs only when the button caption equals the text for key
-                    ' 00060523. Any other caption makes the click open and release the connection
+                    ' 00060027. Any other caption makes the click open and release the connection
                     ' without doing anything else.
                     Select Case _bnInserisci.Text
-                        Case ElriTor.Libreria_Impostazioni._DG("00060523")
+                        Case ElriTor.Libreria_Impostazioni._DG("00060027")
                             Try
                                 errCode = 0
                                 UpdateArticolo(cmd, tr, errCode)
@@ -532,9 +533,8 @@ Public Class A050_AnagraficaEdicola
                                 ' The fields are kept so the user can retry. Exit Sub still runs
                                 ' the Finally, so the connection is always released.
                                 If errCode <> 0 Then Exit Sub '**** errore scrittura articolo
-                                ' This is also reached when the procedure affected no rows. Only
-                                ' an exception sets errCode, so in that case the fields are
-                                ' cleared as well.
+                                ' This is reached only when the procedure affected at least one
+                                ' row, so the fields are cleared after a successful update.
                                 _codArticolo = ""
                                 Clear(_txtDenominazione)
                                 _dgv_lista.DataSource = Nothing
@@ -580,8 +580,9 @@ Public Class A050_AnagraficaEdicola
                 ElriTor.OLD_FUNCTION.AddParameter(pCmd, "@immagine", Data.ParameterDirection.Input, _txtImmagine.Text, Data.SqlDbType.VarChar, 255)
 
                 ' _iFormato is only assigned when a known folder name appears in the path. A path
-                ' without one sends whatever value was left from an earlier save.
+                ' without one sends 0.
                 If Not _txtImmagine.Text.Equals("") Then
+                    _iFormato = 0
                     SetFormatoImmagine(_txtImmagine.Text)
                     ElriTor.OLD_FUNCTION.AddParameter(pCmd, "@formato", Data.ParameterDirection.Input, _iFormato, Data.SqlDbType.Int, 0)
                 Else
@@ -605,6 +606,7 @@ Public Class A050_AnagraficaEdicola
                     _codArticolo = ""
                 Else
                     ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni.ERRORUPDATEONTABLE & " ARTICOLI", True)
+                    errCode = -1
                 End If
 
             End With
