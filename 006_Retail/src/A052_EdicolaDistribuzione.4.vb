@@ -255,14 +255,16 @@ Partial Public Class A052_EdicolaDistribuzione
         Try
             Dim index As Integer = _lstRicercaCliente.SelectedIndex
             If index > -1 Then
-                _txtRicercaCliente.Text = _matriceClienti(index).Denominazione
-                clienteSelezionato = _matriceClienti(index)
+                Dim cliente As ClienteInt = _matriceClienti(index)
+                _txtRicercaCliente.Text = cliente.Denominazione
+                clienteSelezionato = cliente
                 _txtRicercaCliente.BackColor = Color.FromArgb(255, 255, 255, 192)
                 _txtRicercaCliente.Focus()
                 SendKeys.Send("{END}")
                 _lstRicercaCliente.SelectedIndex = -1
             End If
         Catch ex As Exception
+            Call MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
 

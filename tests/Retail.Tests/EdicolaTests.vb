@@ -241,6 +241,20 @@ Public Class EdicolaTests
         Next
     End Sub
 
+    ''' <summary>Distribution (E03): of three customers listed, the one picked, whose name is part of another's, is the one selected.</summary>
+    <Fact>
+    Public Sub EdicolaDistribuzione_ClienteSceltoDallaLista()
+        Dim n = Nuovo(), codice As String = Nothing
+        R.Valore("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1), (@p2, @p3), (@p4, @p5)",
+                 "CA" & n, "ALFA " & n, "CB" & n, "SAT " & n, "CC" & n, "SAT " & n & " B")
+        R.DallaPiastrella(Of A052_EdicolaDistribuzione)("_pbp_X01 _pbp_S07 _pbp_S03", Sub(f)
+            R.Scrivi(f, "_txtRicercaCliente", n)
+            CType(R.Campo(f, "_lstRicercaCliente"), ListBox).SelectedIndex = 1
+            codice = CStr(R.Campo(R.Campo(f, "_clienteSelezionato"), "Codice"))
+        End Sub)
+        Assert.Equal("CB" & n, codice)
+    End Sub
+
     ''' <summary>
     ''' Bundle choice on the till (A056, as A012 opens it when a touch key's article is in more than
     ''' one bundle of the station): the second bundle chosen, its articles go on the till's account.
