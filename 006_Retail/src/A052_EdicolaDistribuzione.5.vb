@@ -260,15 +260,15 @@ Partial Public Class A052_EdicolaDistribuzione
 
             EseguiSPInTransazione(_conn, Nothing, "SP_REV_GIACENZE_PRODOTTI_GET_GIACENZE", _par)
 
-            If Not IsNothing(_par(1).Value) Then
+            If Not IsNothing(_par(1).Value) AndAlso Not IsDBNull(_par(1).Value) Then
                 _giacenza = CType(_par(1).Value, Decimal)
             End If
 
-            If Not IsNothing(_par(2).Value) Then
+            If Not IsNothing(_par(2).Value) AndAlso Not IsDBNull(_par(2).Value) Then
                 _giacenzaSfuso = CType(_par(2).Value, Decimal)
             End If
 
-            If Not IsNothing(_par(3).Value) Then
+            If Not IsNothing(_par(3).Value) AndAlso Not IsDBNull(_par(3).Value) Then
                 _giacenzaInConfezioni = CType(_par(3).Value, Decimal)
             End If
 
