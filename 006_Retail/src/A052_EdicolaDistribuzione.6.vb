@@ -156,6 +156,8 @@ Partial Public Class A052_EdicolaDistribuzione
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
+        Finally
+            GestioneDB.DestroyConnection(conn)
         End Try
 
         Return ID
@@ -269,7 +271,7 @@ Partial Public Class A052_EdicolaDistribuzione
             GestioneDB.EseguiSPInTransazione(conn, Nothing, "SP_SELECT_ANNOTAZIONI_CLIENTE_FROM_CODICE", param)
 
             ' Returns an empty string on error.
-            If Not IsNothing(param(1).Value) Then
+            If Not IsNothing(param(1).Value) AndAlso Not IsDBNull(param(1).Value) Then
                 res = param(1).Value
             End If
         Catch ex As Exception
@@ -290,7 +292,7 @@ Partial Public Class A052_EdicolaDistribuzione
             Dim esito_reso As Integer = InserisciResa()
             ' Sales are rung up after the return has been saved. Only products flagged resoInCorso
             ' with a sold quantity are involved.
-            EffettuaVenditeDeiNonResi()
+            If esito_reso <> -1 Then EffettuaVenditeDeiNonResi()
             'imposto la VISIBILITA in modo da scatenare gli eventi sulle aree visibili
             Me.clienteSelezionato = Me.clienteSelezionato
         Catch ex As Exception
@@ -300,7 +302,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
     ''' <summary>
     ''' Returns the return number used, or -1 when there is no product matrix or the transaction was
-    ''' rolled back.
+    ''' rolled back or the save failed.
     ''' </summary>
     Private Function InserisciResa() As Integer
         Dim numeroResa As Integer = -1
@@ -350,6 +352,7 @@ Partial Public Class A052_EdicolaDistribuzione
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
+            numeroResa = -1
         Finally
             GestioneDB.DestroyConnection(conn)
         End Try
@@ -432,18 +435,21 @@ Partial Public Class A052_EdicolaDistribuzione
             ' Sales are rung up on till account 1000. The previous account is put back afterwards.
             DirectCast(_chiamante, A010_Principale).SCONTRINO_SetIdContoAttivo(1000L)
 
-            For i As Integer = 0 To UBound(_matriceProdottiDistribuzioneCorrente)
-                Dim indice As Integer = i
-                ' Lines with zero or negative sold quantity are not rung up.
-                If _matriceProdottiDistribuzioneCorrente(indice).resoInCorso And _matriceProdottiDistribuzioneCorrente(indice).QtaVenduta > 0 Then
-                    DirectCast(_chiamante, A010_Principale).SCONTRINO_AggiuntaArticolo(_matriceProdottiDistribuzioneCorrente(indice).CodiceArticolo, _matriceProdottiDistribuzioneCorrente(indice).QtaVenduta)
-                End If
-            Next
-            ' The account is closed once, after all the articles have been added.
-            DirectCast(_chiamante, A010_Principale).SCONTRINO_ChiusuraDelContoAttivo()
+            Try
+                For i As Integer = 0 To UBound(_matriceProdottiDistribuzioneCorrente)
+                    Dim indice As Integer = i
+                    ' Lines with zero or negative sold quantity are not rung up.
+                    If _matriceProdottiDistribuzioneCorrente(indice).resoInCorso And _matriceProdottiDistribuzioneCorrente(indice).QtaVenduta > 0 Then
+                        DirectCast(_chiamante, A010_Principale).SCONTRINO_AggiuntaArticolo(_matriceProdottiDistribuzioneCorrente(indice).CodiceArticolo, _matriceProdottiDistribuzioneCorrente(indice).QtaVenduta)
+                    End If
+                Next
+                ' The account is closed once, after all the articles have been added.
+                DirectCast(_chiamante, A010_Principale).SCONTRINO_ChiusuraDelContoAttivo()
 
-            ' ripristino il cliente originale
-            DirectCast(_chiamante, A010_Principale).SCONTRINO_SetIdContoAttivo(clientePrecedente)
+            Finally
+                ' ripristino il cliente originale
+                DirectCast(_chiamante, A010_Principale).SCONTRINO_SetIdContoAttivo(clientePrecedente)
+            End Try
 
             res = 0
         Catch ex As Exception
