@@ -178,6 +178,9 @@ Partial Public Class A052_EdicolaDistribuzione
         Catch ex As Exception
             ' The error is shown here and not passed on. The caller gets an empty string.
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+        Finally
+            If Not IsNothing(_comm) Then _comm.Dispose()
+            DestroyConnection(_conn)
         End Try
 
 
@@ -216,7 +219,7 @@ Partial Public Class A052_EdicolaDistribuzione
             template_report = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\EDICOLAtemplates\Bolla_di_resa.rpt"
             ' Format with "00" pads the month and day to two digits, for example 3 becomes "03".
             ' Printing twice on the same day produces the same file name.
-            nome_report = "C:\PROGETTI_RETAIL\MASTER\Reports\Effettivi\EDICOLA\BOLLE_RESE\BR-" & Trim("XXX") & "-" & Format(dtmData_evasione.Year, "00") & Format(dtmData_evasione.Month, "00") & Format(dtmData_evasione.Day, "00") & ".pdf"
+            nome_report = "C:\PROGETTI_RETAIL\MASTER\Reports\Effettivi\EDICOLA\BOLLE_RESE\BR-" & Trim(_clienteSelezionato.Codice) & "-" & Format(dtmData_evasione.Year, "00") & Format(dtmData_evasione.Month, "00") & Format(dtmData_evasione.Day, "00") & ".pdf"
             '********** carico report
             viewer.VisualizzaReport(template_report, param, set_dati, nome_report)
             viewer.ShowDialog(Me)

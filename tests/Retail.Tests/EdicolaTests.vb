@@ -234,7 +234,7 @@ Public Class EdicolaTests
         ' the notes exported as PDF, under the run folder's Reports as the stand-in maps C:\PROGETTI_RETAIL\MASTER
         Dim codice = CStr(R.Valore("SELECT TRIM(CODEVASIONE) FROM DISTRIBUZIONI_SATELLITI WHERE CODCLIENTE = @p0", "CE" & n))
         Dim bolle = IO.Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "EDICOLA")
-        For Each pdf In {"BOLLE_EVASE/BE-" & codice, "BOLLE_RESE/BR-" & codice, "BOLLE_RESE/BR-XXX"}
+        For Each pdf In {"BOLLE_EVASE/BE-" & codice, "BOLLE_RESE/BR-" & codice, "BOLLE_RESE/BR-CE" & n}
             Dim file = IO.Path.Combine(bolle, pdf & "-" & Today.ToString("yyyyMMdd") & ".pdf")
             Assert.True(IO.File.Exists(file), file)
             IO.File.Delete(file)
