@@ -375,9 +375,8 @@ Public Class A053_EdicolaImportazioniRalretor
 
             End If
 
-            ' The report preview reuses this value, so it previews the content type of the last
-            ' search, not the current checkboxes. Until the first search it stays 0, and 0 is what
-            ' gets sent as @check.
+            ' The report preview sets this value again from the current checkboxes before it runs
+            ' its own query.
             _filtro = check
 
 
@@ -452,16 +451,18 @@ Public Class A053_EdicolaImportazioniRalretor
 
             Dim setDatiP As New DataSet("SETDATI")
 
+            _filtro = If(_chk_illustrati.Checked And _chk_quotidiani.Checked, 3, If(_chk_illustrati.Checked, 2, 1))
             setDatiP.Tables.Add(GetDatiForReportRalretor(_filtro, _dtp_data_import.Value))
 
-            Dim form As New NuovaReportViewer
+            Using form As New NuovaReportViewer
 
-            ' The template is read from a fixed absolute path on the local machine.
-            form.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\ReportLISTA_RALRETOR.rpt", _
-                                               Nothing, setDatiP, String.Empty)
+                ' The template is read from a fixed absolute path on the local machine.
+                form.VisualizzaReport("C:\PROGETTI_RETAIL\MASTER\Reports\Templates\ReportTemplates\ReportLISTA_RALRETOR.rpt", _
+                                                   Nothing, setDatiP, String.Empty)
 
-            ' Modal, so the cursor is reset only after the viewer is closed.
-            form.ShowDialog(Me)
+                ' Modal, so the cursor is reset only after the viewer is closed.
+                form.ShowDialog(Me)
+            End Using
 
 
             Cursor.Current = Cursors.Default
