@@ -288,8 +288,8 @@ Public Partial Class A055_EdicolaBundleDati
         Try
             ' Only integers pass. Text containing a comma is refused, and anything refused
             ' restores the text saved on GotFocus.
-            If IsNumeric(Me._txtGiorni.Text) And Not Me._txtGiorni.Text.Contains(",") Then
-                Dim num As Integer = Integer.Parse(Me._txtGiorni.Text)
+            Dim num As Integer
+            If Integer.TryParse(Me._txtGiorni.Text, num) And Not Me._txtGiorni.Text.Contains(",") Then
                 ' Typed input accepts 0 to 365 days.
                 If num >= 0 And num < 366 Then
                     Me._txtGiorni.Text = num.ToString
@@ -388,9 +388,11 @@ Public Partial Class A055_EdicolaBundleDati
                 ._lblDom.BackColor = DISABLE
             End If
 
-            ' Every refresh rewrites the text box from _numGiorni and the picker from _dataFine,
-            ' so they show only values already accepted.
-            Me._txtGiorni.Text = Me._numGiorni.ToString
+            ' Every refresh rewrites the picker from _dataFine, and the text box from _numGiorni
+            ' unless it has focus, where LostFocus still has to accept or refuse the typed text.
+            If Not Me._txtGiorni.Focused Then
+                Me._txtGiorni.Text = Me._numGiorni.ToString
+            End If
             Me._dtpDataFine.Value = Me._dataFine
 
             ' For any other mode value, the colours and enabled states of these controls are left
@@ -467,7 +469,7 @@ Public Partial Class A055_EdicolaBundleDati
                     dataInizio = New Date(CInt(.Item("YYINIZIO").ToString), CInt(.Item("MMINIZIO").ToString), CInt(.Item("GGINIZIO").ToString))
                     dataFine = New Date(CInt(.Item("YYFINE").ToString), CInt(.Item("MMFINE").ToString), CInt(.Item("GGFINE").ToString))
 
-                    If dataFine <> Me._dtpDataFine.Value Then
+                    If Me._modalitaFine = 3 And dataFine <> Me._dtpDataFine.Value.Date Then
                         .Close()
                         Return True
                     End If
@@ -521,10 +523,10 @@ Public Partial Class A055_EdicolaBundleDati
 
 
                     ' Whole days from the stored start to the stored end, compared with _numGiorni
-                    ' in every mode, not only mode 2. Example: start day 3 and end day 10 of the
+                    ' only in mode 2. Example: start day 3 and end day 10 of the
                     ' same month give 7.
                     days = DateDiff(DateInterval.Day, dataInizio, dataFine)
-                    If days <> Me._numGiorni Then
+                    If Me._modalitaFine = 2 And days <> Me._numGiorni Then
                         .Close()
                         Return True
                     End If
