@@ -252,8 +252,9 @@ Public Class A060_Banche
             End With
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
-        ' param.Value is read after the Try block, so it is used even when the call failed.
+        ' param.Value is read after the Try block, only when the call succeeded.
         _iCount = param.Value
         Return param.Value.ToString
     End Function
@@ -441,6 +442,7 @@ Public Class A060_Banche
             End With
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
 
     End Function
@@ -488,6 +490,7 @@ Public Class A060_Banche
             End With
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
     End Function
 
@@ -589,10 +592,12 @@ Public Class A060_Banche
                     _codbanca = param.Value
                     trans.Commit()
                 Else
+                    errCode = 1
                     MSG_ERR(ERROR_GENERAL, True)
                 End If
             End With
         Catch ex As Exception
+            errCode = 1
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -622,10 +627,12 @@ Public Class A060_Banche
                     ' until another bank is loaded.
                     _banca.codice = ""
                 Else
+                    errCode = 1
                     MSG_ERR(ERROR_GENERAL, True)
                 End If
             End With
         Catch ex As Exception
+            errCode = 1
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
