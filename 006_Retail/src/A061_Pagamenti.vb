@@ -279,12 +279,13 @@ Public Class A061_Pagamenti
         Catch ex As Exception
 
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
 
         End Try
 
         ' _iCount keeps the new progressive so the counter procedure can store it after the
-        ' insert. This is read after the Try, so par.Value must be set even when the procedure
-        ' fails.
+        ' insert. This is read after the Try, which is reached only when the procedure
+        ' succeeded, so par.Value is set.
         _iCount = CInt(par.Value)
         Return par.Value.ToString
 
