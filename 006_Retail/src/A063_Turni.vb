@@ -245,7 +245,7 @@ Public Class A063_Turni
             End With '------------------------------------------------------------------------------------------
 
         Catch ex As Exception
-            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+            Throw
         End Try
         _iCount = CInt(param.Value)
         Return param.Value.ToString
