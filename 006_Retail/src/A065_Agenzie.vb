@@ -229,9 +229,7 @@ Public Class A065_Agenzie
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            Dim err As String
-            err = GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
-            VisualizzazioneMessaggi.MSG_ERR(err, True)
+            Throw
         End Try
         _iCount = CType(dataParamProgId.Value, System.Int32)
         Return dataParamProgId.Value.ToString
