@@ -533,6 +533,8 @@ Partial Public Class A080_DispositiviStampa
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
+        Finally
+            GestioneDB.DestroyConnection(objConn)
         End Try
     End Sub
 
