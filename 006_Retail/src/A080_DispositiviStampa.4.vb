@@ -13,6 +13,7 @@ Partial Public Class A080_DispositiviStampa
     ''' checks decides which message the user sees.
     ''' </summary>
     Private Function checkValiditaDati() As Boolean
+        Dim valoreIntero As Integer
         Try
             If _cmbTipoMisuratore.Text = "" Then
                 VisualizzazioneMessaggi.MSG_INFO(_DG("00500505"), True)
@@ -30,11 +31,11 @@ Partial Public Class A080_DispositiviStampa
             End If
             ' Both display fields are later passed through Integer.Parse, so they must hold
             ' numeric text before a save is attempted.
-            If Not IsNumeric(_txtDisplaySize.Text) Then
+            If Not Integer.TryParse(_txtDisplaySize.Text, valoreIntero) Then
                 VisualizzazioneMessaggi.MSG_INFO(_DG("00500511"), True)
                 Return True
             End If
-            If Not IsNumeric(_txtDisplayRighe.Text) Then
+            If Not Integer.TryParse(_txtDisplayRighe.Text, valoreIntero) Then
                 VisualizzazioneMessaggi.MSG_INFO(_DG("00500513"), True)
                 Return True
             End If
@@ -240,7 +241,7 @@ Partial Public Class A080_DispositiviStampa
 
     ''' <summary>
     ''' The row is keyed by the workstation code plus the port name of the selected register item,
-    ''' which must exist.
+    ''' which must exist. A failure goes to the caller, which shows it and commits nothing.
     ''' </summary>
     Private Sub EliminaRegistratorePostazione(ByVal postazione As String, ByVal cmd As SqlCommand, ByVal trans As SqlTransaction)
         Try
@@ -257,7 +258,7 @@ Partial Public Class A080_DispositiviStampa
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
-            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
     End Sub
 
@@ -497,6 +498,8 @@ Partial Public Class A080_DispositiviStampa
             End If
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Finally
+            GestioneDB.DestroyConnection(cnAss)
         End Try
     End Sub
 

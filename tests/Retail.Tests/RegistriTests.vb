@@ -904,6 +904,27 @@ Public Class RegistriTests
     End Sub
 
     ''' <summary>
+    ''' Devices of the workstation (G01): a display size with a fraction is refused with its message,
+    ''' and the entry stays on screen, unsaved.
+    ''' </summary>
+    <Fact>
+    Public Sub Dispositivi_DisplayConDecimali_Rifiutato()
+        Dim postazione = AppParameters.Postazione
+        Try
+            DallaPiastrella(Of A080_DispositiviStampa)("_pbp_X03 _pbp_S01", Sub(f)
+                Scegli(f, "_cmbTipoMisuratore", "DISPLAY RCH POS") : Scegli(f, "_CmbPorta", "COM2")
+                Scrivi(f, "_txtDisplaySize", "20,5", "_txtDisplayRighe", "2")
+                Clic(f, "_bnInserisce")
+                Assert.Equal({_DG("00500511")}, _messaggi)
+                Assert.Equal("20,5", CType(Campo(f, "_txtDisplaySize"), TextBox).Text)
+            End Sub)
+            Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)))
+        Finally
+            Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Newsstand imported list (E04): the dailies imported on a day, with their totals, and the
     ''' preview of that list in the report engine.
     ''' </summary>
