@@ -277,11 +277,12 @@ Partial Public Class A080_DispositiviStampa
                 CaricaListaRiepilogoCategorieInformazioniSecondarie(_codicePostazione)
                 CaricaListaRiepilogoCategoriePreconti(_codicePostazione)
                 CaricaListaRiepilogoCategorieComande(_codicePostazione)
-                CheckConnection(cn)
             End If
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Finally
+            GestioneDB.DestroyConnection(cn)
         End Try
 
     End Sub
@@ -509,11 +510,12 @@ Partial Public Class A080_DispositiviStampa
                 CaricaListaRiepilogoCategorieInformazioniSecondarie(_codicePostazione)
                 CaricaListaRiepilogoCategoriePreconti(_codicePostazione)
                 CaricaListaRiepilogoCategorieComande(_codicePostazione)
-                CheckConnection(cn)
             End If
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Finally
+            GestioneDB.DestroyConnection(cn)
         End Try
 
     End Sub
