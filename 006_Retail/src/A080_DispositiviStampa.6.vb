@@ -95,11 +95,12 @@ Partial Public Class A080_DispositiviStampa
                 CaricaListaRiepilogoCategorieInformazioniSecondarie(_codicePostazione)
                 CaricaListaRiepilogoCategoriePreconti(_codicePostazione)
                 CaricaListaRiepilogoCategorieComande(_codicePostazione)
-                OLD_FUNCTION.CheckConnection(Conn)
 
             End If
         Catch errGen As Exception
             MSG_ERR(TraceErr(errGen, _VG_errRoot, , , _VG_errMode), True)
+        Finally
+            ElriTor.GestioneDB.DestroyConnection(Conn)
         End Try
     End Sub
 
@@ -337,11 +338,12 @@ Partial Public Class A080_DispositiviStampa
                 CaricaListaRiepilogoCategorieInformazioniSecondarie(_codicePostazione)
                 CaricaListaRiepilogoCategoriePreconti(_codicePostazione)
                 CaricaListaRiepilogoCategorieComande(_codicePostazione)
-                OLD_FUNCTION.CheckConnection(Conn)
 
             End If
         Catch errGen As Exception
             MSG_ERR(TraceErr(errGen, _VG_errRoot, , , _VG_errMode), True)
+        Finally
+            ElriTor.GestioneDB.DestroyConnection(Conn)
         End Try
     End Sub
 
