@@ -267,9 +267,11 @@ Partial Public Class A080_DispositiviStampa
                             End If
 
                             ' The cache follows the combo text only after the database calls have
-                            ' been made. The comparison above then ignores a repeat of this
+                            ' succeeded. The comparison above then ignores a repeat of this
                             ' selection.
-                            _portaPhotoEuro = _cmbPortaPhotoEuro.Text
+                            If errCode = 0 Then
+                                _portaPhotoEuro = _cmbPortaPhotoEuro.Text
+                            End If
 
                         Catch ex As Exception
                             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
@@ -341,6 +343,10 @@ Partial Public Class A080_DispositiviStampa
                             ' which lands in the outer Catch below. The reader is opened before
                             ' any database write, so a failed connection leaves the stored port
                             ' untouched.
+                            If Not IsNothing(CType(_chiamante, A010_Principale)._AZZURRA_Device) Then
+                                CType(_chiamante, A010_Principale)._AZZURRA_Device.Dispose()
+                                CType(_chiamante, A010_Principale)._AZZURRA_Device = Nothing
+                            End If
                             CType(_chiamante, A010_Principale)._AZZURRA_Device = New LibreriaRegistratori.DISPOSITIVO_GQ8CardsReader(CInt(Mid(_cmbPortaAzzurra.Text, 4)), _VG_AZZURRAREADER_TIMESCAN, True)
 
                             Dim cConn As SqlClient.SqlConnection = Nothing
@@ -378,7 +384,9 @@ Partial Public Class A080_DispositiviStampa
                                     trans.Rollback()
                                 End If
 
-                                _portaAzzurra = _cmbPortaAzzurra.Text
+                                If errCode = 0 Then
+                                    _portaAzzurra = _cmbPortaAzzurra.Text
+                                End If
 
                             Catch ex As Exception
                                 VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
