@@ -351,6 +351,9 @@ Public Class A082_ImpostazioniTouch
 
                 MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
 
+            Finally
+                'chiudo la connessione
+                If Not IsNothing(_conn) AndAlso _conn.State = ConnectionState.Open Then CheckConnection(_conn)
             End Try
         End If
     End Sub
@@ -391,6 +394,9 @@ Public Class A082_ImpostazioniTouch
 
                 MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
 
+            Finally
+                'chiudo la connessione
+                If Not IsNothing(_conn) AndAlso _conn.State = ConnectionState.Open Then CheckConnection(_conn)
             End Try
         End If
     End Sub
