@@ -202,7 +202,8 @@ Public Class A083_ImpronteBiometriche
                 Item.SubItems.Add(Reader(7).ToString)
                 Item.SubItems.Add(Reader(8).ToString)
                 Item.SubItems.Add(Reader(9).ToString)
-                Item.SubItems.Add(Reader(10).ToString)
+                Item.SubItems.Add(String.Empty)
+                Item.Tag = Reader(10).ToString
                 Item.SubItems.Add(Reader(11).ToString)
                 Item.SubItems.Add(Reader(12).ToString)
 
@@ -253,8 +254,8 @@ Public Class A083_ImpronteBiometriche
                 Me._txtMovimentoCorrenteGiornaliero.Text = Me._lstImpronte.SelectedItems(0).SubItems(7).Text
                 Me._txtDataUltimoMovimento.Text = Me._lstImpronte.SelectedItems(0).SubItems(8).Text
                 Me._txtAccessoUtente.Text = Me._lstImpronte.SelectedItems(0).SubItems(9).Text
-                Me._txtAccessoPassword.Text = Me._lstImpronte.SelectedItems(0).SubItems(10).Text
-                Me._txtConfermaPassword.Text = Me._lstImpronte.SelectedItems(0).SubItems(10).Text
+                Me._txtAccessoPassword.Text = CStr(Me._lstImpronte.SelectedItems(0).Tag)
+                Me._txtConfermaPassword.Text = CStr(Me._lstImpronte.SelectedItems(0).Tag)
             Else
                 ResetForm()
             End If
