@@ -572,8 +572,8 @@ Public Class A085_AggiornamentoTabacchi
     Private Sub _btnRichiamaAggiornamento_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _btnRichiamaAggiornamento.Click
         Try
             Cursor.Current = Cursors.WaitCursor
-            ' An error inside the check is traced and returns False, so a database failure is
-            ' handled here the same as "nothing to process" and no message is shown.
+            ' An error inside the check is shown to the user and returns False, so nothing is
+            ' processed.
             If ControllaRecordAggiornamentiPresenti() Then
                 '........se all'interno dei dati ci sono dei record da 
                 '........processare lo fa
@@ -617,9 +617,10 @@ Public Class A085_AggiornamentoTabacchi
             End If
 
         Catch ex As Exception
-            ElriTor.GestioneErrori.TraceErr(ex, _
-                                            ElriTor.Libreria_Impostazioni._VG_errRoot, _
-                                            "", "", ElriTor.Libreria_Impostazioni._VG_errMode)
+            ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, _
+                                                                       ElriTor.Libreria_Impostazioni._VG_errRoot, _
+                                                                       "", "", ElriTor.Libreria_Impostazioni._VG_errMode), _
+                                                                       True)
             esitoControllo = False
 
         Finally
@@ -631,7 +632,7 @@ Public Class A085_AggiornamentoTabacchi
     End Function
 
     ''' <summary>
-    ''' Returns True only when the procedure ran without an exception. Errors are traced but not
+    ''' Returns True only when the procedure ran without an exception. Errors are traced and
     ''' shown; the caller then skips the success message.
     ''' </summary>
     Private Function AggiornaPrezzi() As Boolean
@@ -649,9 +650,10 @@ Public Class A085_AggiornamentoTabacchi
             aggiornatoPrezzi = True
 
         Catch ex As Exception
-            ElriTor.GestioneErrori.TraceErr(ex, _
-                                            ElriTor.Libreria_Impostazioni._VG_errRoot, _
-                                            "", "", ElriTor.Libreria_Impostazioni._VG_errMode)
+            ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, _
+                                                                       ElriTor.Libreria_Impostazioni._VG_errRoot, _
+                                                                       "", "", ElriTor.Libreria_Impostazioni._VG_errMode), _
+                                                                       True)
             aggiornatoPrezzi = False
         Finally
             ElriTor.GestioneDB.DestroyConnection(myCN)
