@@ -27,6 +27,7 @@ Public Class A110_Ordini
 
     Private _tipo_ordine As Integer = 0
     Private _codiceOrdine As String = ""
+    Private _prezziAggiornati As Boolean = False
 
 
     ''' <summary>
@@ -474,7 +475,7 @@ Public Class A110_Ordini
                 End If
             ElseIf Me._rbDaSaldare.Checked Then
                 'Validazione dei parametri di inserimento
-                If Not (CheckIsEmpty(TAB_NAME_COMPILAZIONE, _ordiniDaSaldareControl.TabControl, _ordiniDaSaldareControl)) Then
+                If Not (CheckIsEmpty(TAB_NAME_DASALDARE, _ordiniDaSaldareControl.TabControl, _ordiniDaSaldareControl)) Then
                     If Not (CheckIsNotNumeric(TAB_NAME_DASALDARE, _ordiniDaSaldareControl.TabControl, _ordiniDaSaldareControl)) Then
                         If Me._bnInserisci.Text.Equals(_DG("00460515")) Then
                             ' Same second-tab rule as the receipt tab.
@@ -1192,11 +1193,11 @@ Public Class A110_Ordini
                 If _VG_esporta_ordine_logista_su_excel Then
                     Dim ris As Short = CreateFileXlsxOrdByCodOrdine()
                     ' CreateFileXlsxOrdByCodOrdine returns 2 only when the query returned no rows.
-                    ' Every other outcome reaches the file-created message.
+                    ' Only a saved file reaches the file-created message.
                     If ris = 1 Then
                         VisualizzazioneMessaggi.MSG_INFO("Il nome del File Excel creato è: " & _VG_file_excel & vbCrLf & vbCrLf & _
                                                             "E' stato creato nella directory:  " & _VG_percorso_file_excel, True)
-                    Else
+                    ElseIf ris = 2 Then
                         VisualizzazioneMessaggi.MSG_ERR("Nessuna Riga nell'ordine presente!", True)
                     End If
                 Else
@@ -1211,8 +1212,8 @@ Public Class A110_Ordini
     End Sub
 
     ''' <summary>
-    ''' Returns 2 only when the data was read and the order has no rows. All other paths keep the
-    ''' starting value 1, including a query that reported an error and a traced exception.
+    ''' Returns 1 when the file is saved, 2 when the data was read and the order has no rows, and
+    ''' 0 when the query reported an error or an exception was raised.
     ''' </summary>
     Public Function CreateFileXlsxOrdByCodOrdine() As Short
         Dim percorso As String = ""
@@ -1255,9 +1256,12 @@ Public Class A110_Ordini
                 Else
                     CreateFileXlsOrdByCodOrdine = 2
                 End If
+            Else
+                CreateFileXlsOrdByCodOrdine = 0
             End If
         Catch ex As Exception
-            TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
+            CreateFileXlsOrdByCodOrdine = 0
+            VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
         Return CreateFileXlsOrdByCodOrdine
     End Function
@@ -1305,7 +1309,7 @@ Public Class A110_Ordini
 
         Catch exSQL As System.Data.SqlClient.SqlException
             ' Only SqlException is caught here. Other exceptions go up to
-            ' CreateFileXlsxOrdByCodOrdine, which traces them without showing a message.
+            ' CreateFileXlsxOrdByCodOrdine, which traces and shows them.
             VisualizzazioneMessaggi.MSG_ERR(TraceErr(exSQL, _VG_errRoot, "", "", _VG_errMode), True)
             go = 2
         Finally
@@ -1610,14 +1614,15 @@ Public Class A110_Ordini
             ElseIf Me._rbDaSaldare.Checked Then
                 CallLoadArticoliInseritiByCodOrdine(errCode)
             End If
-            ' Shown whether or not the update raised an error; aggiornaPrezziOrdine shows its own
-            ' error message first.
-            VisualizzazioneMessaggi.MSG_INFO(_DG("00460562"), True)
+            ' Shown only when the update succeeded; aggiornaPrezziOrdine shows its own
+            ' error message otherwise.
+            If _prezziAggiornati Then VisualizzazioneMessaggi.MSG_INFO(_DG("00460562"), True)
         Else
             VisualizzazioneMessaggi.MSG_INFO(_DG("00460564"), True)
         End If
     End Sub
     Private Sub aggiornaPrezziOrdine(ByVal codiceOrdine As String, ByVal in_ricezione As Boolean)
+        _prezziAggiornati = False
         Dim cmd As SqlCommand = Nothing
         Dim connection As SqlConnection = Nothing
         Try
@@ -1637,6 +1642,7 @@ Public Class A110_Ordini
                     AddParameter(cmd, "@in_ricezione", ParameterDirection.Input, in_ricezione, SqlDbType.Bit, 0)
 
                     .ExecuteNonQuery()
+                    _prezziAggiornati = True
                 End With
 
             End With

@@ -578,12 +578,13 @@ Public Class A185_OrdiniFast
                 Case 2
                 Case 3
                 Case 4
-                    If Me.CreateFileXlsxOrdByCodOrdine = 1 Then
+                    Dim ris As Short = Me.CreateFileXlsxOrdByCodOrdine
+                    If ris = 1 Then
                         MSG_INFO("Il nome del File Excel creato è: " + _VG_file_excel + vbCrLf + vbCrLf + _
                                                                         "E' stato creato nella directory:  " + _VG_percorso_file_excel, True)
                         returnValue = True
 
-                    Else
+                    ElseIf ris = 2 Then
                         MSG_ERR("Nessuna Riga nell'ordine presente!", True)
                     End If
                 Case 5
@@ -601,8 +602,8 @@ Public Class A185_OrdiniFast
     End Function
 
     ''' <summary>
-    ''' Returns 1 when the file is written and 2 otherwise: procedure error, no rows or exception.
-    ''' Exceptions are only traced, so the caller shows its "no rows" message for all of these.
+    ''' Returns 1 when the file is written, 2 when the order has no rows, and 0 when the procedure
+    ''' reported an error or an exception was raised (shown here).
     ''' </summary>
     Public Function CreateFileXlsxOrdByCodOrdine() As Short
         Dim nomeFileIniziale As String = ""
@@ -617,7 +618,7 @@ Public Class A185_OrdiniFast
 
                 result = .RecuperaDatiFileXlsx
                 If result <> 1 Then
-                    Return retval
+                    Return 0
                 Else
                     'ho i dati in DS
                     Dim ROWS() As DataRow
@@ -660,7 +661,8 @@ Public Class A185_OrdiniFast
 
         Catch ex As Exception
             'GESTIONE DEL LOG DEGLI ERRORI  -->  CAMPI : PROCEDURA   , FORM   , DITTA   , UTENTE
-            TraceErr(ex, _VG_errRoot, , , _VG_errMode)
+            retval = 0
+            MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         End Try
 
         Return retval
