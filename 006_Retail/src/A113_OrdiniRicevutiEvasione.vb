@@ -328,8 +328,9 @@ Public Class A113_OrdiniRicevutiEvasione
         End If
 
         ' Must run after the numeric check, or Double.Parse throws on non-numeric text. Equal to
-        ' the remainder is allowed. Zero and negative entries pass this check and the stock check.
-        If Double.Parse(_txtInEvasione.Text) > Double.Parse(_txtRimanenza.Text) Then
+        ' the remainder is allowed. Zero and negative entries are stopped here as well.
+        If Double.Parse(_txtInEvasione.Text) > Double.Parse(_txtRimanenza.Text) OrElse _
+            Double.Parse(_txtInEvasione.Text) <= 0 Then
             MSG_INFO(_DG("00260503") & vbCrLf & _DG("00260504"), True)
             _txtInEvasione.Focus()
             _txtInEvasione.SelectionStart = 0

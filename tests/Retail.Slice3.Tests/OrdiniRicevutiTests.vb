@@ -107,6 +107,31 @@ Public Class OrdiniRicevutiTests
         Assert.Equal({"0/20", "2/18"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "/" & r(1)))
     End Sub
 
+    ''' <summary>A negative quantity to fulfil is refused: no fulfilment, no stock given back.</summary>
+    <Fact>
+    Public Sub RigaCliccata_QuantitaNegativaRifiutata()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 100000000000L
+        Anagrafiche(n)
+        Banco.Sql("INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, DATAORDINE, CODAZIENDA, CODCLIENTE) VALUES (@p0, '001', 0, 44, @p1, 'Z11', @p2)", "R" & n, Now, "CI" & n)
+        Banco.Sql("INSERT INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA) VALUES (@p0, @p1, 5)", "R" & n, "1AA" & n)
+        Using f As New A111_OrdiniRicevuti(Nothing, Nothing, 0, 0)
+            f.Show()
+            f.Ordine = "R" & n
+            ' after the answering timer's tick, so that it answers the message too
+            Banco.Dialoghi.Enqueue(Sub(d) d.BeginInvoke(Sub()
+                                                            Campo(Of TextBox)(d, "_txtInEvasione").Text = "-2"
+                                                            Campo(Of Button)(d, "_bnOk").PerformClick()
+                                                            d.Close()
+                                                        End Sub))
+            Dim g = Campo(Of DataGrid)(f, "_gridData"), cella = g.GetCellBounds(0, 0)
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
+            Assert.Equal({_DG("00260503") & vbCrLf & _DG("00260504")}, Banco.Messaggi)
+        End Using
+        Dim righe = Banco.Tabella("SELECT d.QTAEVASA, a.GIACENZA FROM DETTAGLIO_ORDINIRICEVUTI d JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO WHERE d.CODORDINE = @p0", "R" & n)
+        Assert.Equal({"0/20"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(0) & "/" & r(1)))
+    End Sub
+
     <Fact>
     Public Sub FileConUnaRigaSbagliata_NonCaricaNulla()
         Banco.Prepara()
