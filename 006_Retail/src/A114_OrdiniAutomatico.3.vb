@@ -50,7 +50,7 @@ Partial Public Class A114_OrdiniAutomatico
                 _txtPar_spesaMassima.Text = "0"
             Else
                 ' CInt rounds to the nearest even value, so "12.5" gives 12. A number beyond the
-                ' Integer range throws, and the Catch below rethrows it.
+                ' Integer range throws, and the Catch below shows it.
                 _txtPar_spesaMassima.Text = CInt(_TxtFido.Text).ToString
             End If
 
@@ -68,7 +68,7 @@ Partial Public Class A114_OrdiniAutomatico
             _txtPar_giorniPerVenduto.Text = _giorniPerMediaVenduto.ToString
 
         Catch ex As Exception
-            Throw ex
+            MSG_ERR(TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         End Try
     End Sub
 
@@ -86,6 +86,7 @@ Partial Public Class A114_OrdiniAutomatico
         If _dtpDataInizio.Value.ToString = _dtpDataFine.Value.ToString Then
             _numMaxGiorniChiusuraPossibili = 0
             _lblGiorniVendite.Text = _DG("00450501")
+            VisualizzaParametriAttuali()
             Exit Sub
         End If
 
@@ -115,6 +116,7 @@ Partial Public Class A114_OrdiniAutomatico
         If _dtpDataInizio.Value.ToString = _dtpDataFine.Value.ToString Then
             _numMaxGiorniChiusuraPossibili = 0
             _lblGiorniVendite.Text = _DG("00450504")
+            VisualizzaParametriAttuali()
             Exit Sub
         End If
 
@@ -277,8 +279,8 @@ Partial Public Class A114_OrdiniAutomatico
     Private Sub _txtGiorniVenduto_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _txtGiorniVenduto.LostFocus
         Try
             Dim investigato As Integer = Integer.Parse(_txtGiorniVenduto.Text)
-            ' Typed input accepts 0.._numMaxGiorniPerMediaVenduto.
-            If investigato >= 0 And investigato <= _numMaxGiorniPerMediaVenduto Then
+            ' Typed input accepts 1.._numMaxGiorniPerMediaVenduto.
+            If investigato >= 1 And investigato <= _numMaxGiorniPerMediaVenduto Then
                 _giorniPerMediaVenduto = investigato
             End If
         Catch ex As Exception
@@ -537,6 +539,7 @@ Partial Public Class A114_OrdiniAutomatico
     Private Sub btnEsegui_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnEsegui.Click
         Try
 
+            _isAlive = True
             _ElaboraThread.Start()
 
             'algoritmo caricamento barra di progressione
@@ -586,8 +589,8 @@ Partial Public Class A114_OrdiniAutomatico
 
                 Cursor.Current = Windows.Forms.Cursors.Default
                 ' "OK!" is the success value set when ElaboraOrdine starts. Any other text is
-                ' shown as an error.
-                If _ErroreGenerato <> "OK!" Then
+                ' shown as an error, unless the reload error above was already shown.
+                If errCode = 0 AndAlso _ErroreGenerato <> "OK!" Then
                     MSG_ERR(_ErroreGenerato, True)
                 End If
                 ' The form always closes once the worker has ended, whether or not an error was
@@ -662,7 +665,7 @@ Partial Public Class A114_OrdiniAutomatico
             End If
 
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode))
+            _ErroreGenerato = TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
 
         Finally
             OLD_FUNCTION.CheckConnection(_conn)
