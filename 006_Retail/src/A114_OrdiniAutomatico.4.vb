@@ -148,24 +148,26 @@ Partial Public Class A114_OrdiniAutomatico
 
         End With
 
-        _da = New SqlClient.SqlDataAdapter(cmd)
-        _ds.Tables.Clear()
-        _da.Fill(_ds, "Query")
+        Try
+            _da = New SqlClient.SqlDataAdapter(cmd)
+            _ds.Tables.Clear()
+            _da.Fill(_ds, "Query")
 
 
-        Me._ErroreGenerato = ParamERR.Value.ToString
-
-        ' This detaches only what this call attached.
-        If attivaDBSec Then
-            Dim result1 As Boolean = GestioneDBSecondario.setAttachDetach(AppParameters.Postazione)
-        End If
+            Me._ErroreGenerato = ParamERR.Value.ToString
+        Finally
+            ' This detaches only what this call attached.
+            If attivaDBSec Then
+                Dim result1 As Boolean = GestioneDBSecondario.setAttachDetach(AppParameters.Postazione)
+            End If
+        End Try
 
     End Sub
 
 #Region "BARRAscorta-ottimo 2013/12/05"
     'Vado a disegnarmi le linee per la barra.
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles _pcbBarra.Paint
-        Dim NewPen As Pen
+        Dim NewPen As Pen = Nothing
         Dim MaxX As Integer
         Dim x As Single
         Dim iMemoCode As Short = 0
@@ -219,6 +221,8 @@ Partial Public Class A114_OrdiniAutomatico
             Next
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
+        Finally
+            If NewPen IsNot Nothing Then NewPen.Dispose()
         End Try
     End Sub
 
