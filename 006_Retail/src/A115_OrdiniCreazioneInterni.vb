@@ -1364,7 +1364,8 @@ Public Class A115_OrdiniCreazioneInterni
                     CreateTextForProgressBar(.Item("AZIENDA").ToString, .Item("DEPOSITO").ToString)
                     ' The header step fills _iCount, _denFornitore, _numOrdine and _codOrdine,
                     ' which the item, send and reset steps read. It must therefore stay first.
-                    InsertHeaderOrdine(_connWrite, _cmdWrite, cTrans, .Item("AZIENDA").ToString, .Item("DEPOSITO").ToString, _perrCode)
+                    Dim _errOrdine As Int16 = 0
+                    InsertHeaderOrdine(_connWrite, _cmdWrite, cTrans, .Item("AZIENDA").ToString, .Item("DEPOSITO").ToString, _errOrdine)
                     ' Each order advances the progress counter once for the header, once per item,
                     ' once for the send and once for the reset, so items plus three.
                     ' CalculateMaxCount assumes the same count, so adding or removing a step here
@@ -1372,22 +1373,23 @@ Public Class A115_OrdiniCreazioneInterni
                     IncrementIndexProgressBar()
 
                     For Each _row1 In _rows
-                        InsertVociInOrdineCliente(_connWrite, _cmdWrite, cTrans, _row1.Item("CODARTICOLO").ToString, Double.Parse(_row1.Item("QTA").ToString), Boolean.Parse(_row1.Item("CONFEZIONE").ToString), _perrCode)
+                        InsertVociInOrdineCliente(_connWrite, _cmdWrite, cTrans, _row1.Item("CODARTICOLO").ToString, Double.Parse(_row1.Item("QTA").ToString), Boolean.Parse(_row1.Item("CONFEZIONE").ToString), _errOrdine)
                         IncrementIndexProgressBar()
                     Next
 
-                    SpostaOrdineInRicezione(_connWrite, _cmdWrite, cTrans, _perrCode)
+                    SpostaOrdineInRicezione(_connWrite, _cmdWrite, cTrans, _errOrdine)
                     IncrementIndexProgressBar()
 
                     ' The buffer rows are removed inside the same transaction, so a rollback
                     ' leaves them in place and the order stays on the grid to be registered again.
-                    ResetOrdineByAziendaDeposito(_connWrite, _cmdWrite, cTrans, .Item("AZIENDA").ToString, .Item("DEPOSITO").ToString, _perrCode)
+                    ResetOrdineByAziendaDeposito(_connWrite, _cmdWrite, cTrans, .Item("AZIENDA").ToString, .Item("DEPOSITO").ToString, _errOrdine)
                     IncrementIndexProgressBar()
 
-                    ' The steps above keep running after a failure and only set _perrCode. This
+                    ' The steps above keep running after a failure and only set _errOrdine. This
                     ' single check commits or rolls back the header, items, send, counters and
                     ' buffer removal together.
-                    If _perrCode <> 0 Then
+                    If _errOrdine <> 0 Then
+                        _perrCode = -1
                         SetErrorCaption(.Item("AZIENDA").ToString, .Item("DEPOSITO").ToString)
                         cTrans.Rollback()
                     Else
@@ -1651,6 +1653,10 @@ Public Class A115_OrdiniCreazioneInterni
             Dim _codOrdine As String = ""
             Dim k As Integer
 
+            If IsNothing(_arrCodOrdine) Then
+                Cursor.Current = Cursors.Default
+                Exit Sub
+            End If
             For k = 0 To _arrCodOrdine.Length - 1
                 _codOrdine = _arrCodOrdine(k)
 
