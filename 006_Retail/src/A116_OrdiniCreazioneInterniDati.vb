@@ -307,13 +307,13 @@ Public Class A116_OrdiniCreazioneInterniDati
             ' The mode is read back from the button caption, not from the constructor flag, so
             ' changing any of these caption texts changes which procedure runs. When the caption
             ' matches neither text, nothing is written and the window still closes.
-            If Me._bnInserisce.Text = ElriTor.Libreria_Impostazioni._DG("00210506") Then
+            If Me._bnInserisce.Text = ElriTor.Libreria_Impostazioni._DG("00210501") Then
                 InsertQtaForArticolo(cmd, errCode)
-            ElseIf Me._bnInserisce.Text = ElriTor.Libreria_Impostazioni._DG("00210507") Then
+            ElseIf Me._bnInserisce.Text = ElriTor.Libreria_Impostazioni._DG("00210502") Then
                 UpdateQtaFormArticolo(cmd, errCode)
                 ' The caller must be an A115_OrdiniCreazioneInterni, otherwise the cast throws and
-                ' the window stays open. This line runs whatever errCode the update returned.
-                CType(Me._chiamante, A115_OrdiniCreazioneInterni).NewQta = Double.Parse(Me._txtQta.Text)
+                ' the window stays open. This line runs only when the update returned errCode 0.
+                If errCode = 0 Then CType(Me._chiamante, A115_OrdiniCreazioneInterni).NewQta = Double.Parse(Me._txtQta.Text)
             End If
 
             ' The two helpers never throw. A failed procedure shows up only as errCode -1, and the
