@@ -216,7 +216,7 @@ Public Class A118_OrdiniAutomaticoInterni
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
 
-        If _ErroreGenerato <> "OK!" Then
+        If errCode = 0 AndAlso _ErroreGenerato <> "OK!" Then
           MSG_ERR(_ErroreGenerato, True)
         End If
 
@@ -232,13 +232,13 @@ Public Class A118_OrdiniAutomaticoInterni
   Private Sub _cmbClienti_DropDown(sender As Object, e As System.EventArgs) Handles _cmbClienti.DropDown
     Dim cmd As SqlCommand = Nothing
     Dim dr As SqlDataReader
+    Dim conn As New SqlConnection
 
     Try
-      If IsNothing(_conn) Then _conn = New SqlConnection
-      _conn.ConnectionString = getStringConnection(Values.Applicativo.Retail)
-      _conn.Open()
+      conn.ConnectionString = getStringConnection(Values.Applicativo.Retail)
+      conn.Open()
 
-      cmd = _conn.CreateCommand
+      cmd = conn.CreateCommand
 
       With cmd
         .CommandText = "SP_SELECT_CLIENTI"
@@ -269,7 +269,7 @@ Public Class A118_OrdiniAutomaticoInterni
     Catch ex As Exception
       MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
     Finally
-      CheckConnection(_conn)
+      CheckConnection(conn)
     End Try
   End Sub
 
@@ -281,6 +281,7 @@ Public Class A118_OrdiniAutomaticoInterni
       ' controls.
       _denominazioneCliente = _cmbClienti.Text
 
+      _isAlive = True
       _ElaboraThread.Start()
       'Timer per lanciare a intervalli la gestione della visualizzazione della progress bar
       Orologio2.Enabled = True
@@ -341,7 +342,7 @@ Public Class A118_OrdiniAutomaticoInterni
       _ErroreGenerato = paramErr.Value.ToString
 
     Catch ex As Exception
-      MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+      _ErroreGenerato = GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
     Finally
       CheckConnection(_conn)
       ' Cleared in Finally so the timer stops the animation and runs the closing steps even when
@@ -370,7 +371,7 @@ Public Class A118_OrdiniAutomaticoInterni
   End Sub
 
   Private Sub PictureBox1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles _pcbBarra.Paint
-    Dim pen1 As Pen
+    Dim pen1 As Pen = Nothing
     Dim errCode As Short
     Dim X1 As Integer
     Dim Y1 As Integer
@@ -424,7 +425,7 @@ Public Class A118_OrdiniAutomaticoInterni
     Catch ex As Exception
       MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
     Finally
-
+      If pen1 IsNot Nothing Then pen1.Dispose()
     End Try
   End Sub
 
