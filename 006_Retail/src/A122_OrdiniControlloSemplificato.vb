@@ -42,6 +42,7 @@ Public Class A122_OrdiniControlloSemplificato
 
 
     Private _qtaAnnullabile As Decimal
+    Private _ultimaRigaAnnullabile As Boolean = False
 
     Public Sub New(ByVal chiamante As Form, ByVal contenitoreMDI As Form, ByVal offsetMDIX As Decimal, ByVal offsetMDIY As Decimal, ByVal codOrdine As String)
         Try
@@ -495,7 +496,7 @@ Public Class A122_OrdiniControlloSemplificato
                 .CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 .CellTemplate.Style.Format = ""
-                .ReadOnly = False
+                .ReadOnly = True
             End With
 
 
@@ -662,8 +663,7 @@ Public Class A122_OrdiniControlloSemplificato
     Private Sub CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles _dgv_lista.CellEndEdit
         Try
             ' The handler is detached for the whole body so that the value writes and focus
-            ' changes below do not start it again. It is reattached only on the last line of the
-            ' Try.
+            ' changes below do not start it again. It is reattached in the Finally block.
             RemoveHandler _dgv_lista.CellEndEdit, AddressOf CellEndEdit
 
             Dim codvocericevuta As String
@@ -673,6 +673,7 @@ Public Class A122_OrdiniControlloSemplificato
             Dim unita As String
 
             _numriga = _dgv_lista.CurrentCell.RowIndex
+            _ultimaRigaAnnullabile = True
             ' Column 9 holds CODVOCECLIENTE and column 8 holds CODVOCERICEVUTA.
             ' aggiornaQuantitaOrdine takes codvocecliente first, so the crossed names cancel out:
             ' column 9 reaches @CODVOCECLIENTE and column 8 reaches @CODVOCERICEVUTA. Renaming
@@ -721,11 +722,12 @@ Public Class A122_OrdiniControlloSemplificato
             ' Differenza is arrived minus requested. For example, 5 arrived against 8 requested
             ' gives -3. The printed report includes only rows where this is not 0.
             _dgv_lista.Item(6, _numriga).Value = qtamodificata - _dgv_lista.Item(4, _numriga).Value
-            AddHandler _dgv_lista.CellEndEdit, AddressOf CellEndEdit
 
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Finally
+            AddHandler _dgv_lista.CellEndEdit, AddressOf CellEndEdit
         End Try
     End Sub
 
@@ -774,6 +776,7 @@ Public Class A122_OrdiniControlloSemplificato
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Return -1
 
         Finally
             DestroyConnection(conn)
@@ -929,6 +932,7 @@ Public Class A122_OrdiniControlloSemplificato
     End Sub
     Private Sub bn_annullaUltOperazione_Click(sender As Object, e As EventArgs) Handles bn_annullaUltOperazione.Click
         Try
+            If Not _ultimaRigaAnnullabile Then Exit Sub
 
             ' This is a single-level undo. It writes qtaPrecedente back into the row of the last
             ' CellEndEdit and saves it. Pressing it again writes the same value and does not step

@@ -144,4 +144,27 @@ Public Class ControlloSemplificatoTests
         Dim r = Banco.Tabella("SELECT CODICE, QUANTITAARRIVATA, MODIFICATAEASYCONTROL FROM VOCIRICEVUTE WHERE CODICE IN (@p0, @p1) ORDER BY CODICE", "RA" & n, "RB" & n)
         Assert.Equal({"0:False", "2:True"}, r.Rows.Cast(Of DataRow).Select(Function(x) CDbl(x(1)) & ":" & CBool(x(2))))
     End Sub
+
+    ''' <summary>Undo before any edit has nothing to undo: the first row's arrived quantity stays.</summary>
+    <Fact>
+    Public Sub AnnullaPrimaDiOgniModifica_LasciaLaQuantitaArrivata()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000000L
+        Banco.Sql("INSERT INTO ORDINI (CODICE, KEYAZ, PROGID, NUMEROORDINE, DATACREAZIONE, DENOMINAZIONEFORNITORE, STATO) VALUES (@p0, @p1, 0, 9, @p2, 'SPEDITO', 1)",
+                  "O" & n, AppParameters.Azienda, Now)
+        Banco.Sql("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE) VALUES (@p0, 'ANNULLATO')", "A" & n)
+        Banco.Sql("INSERT INTO VOCIINORDINE (CODICE, CODORDINE, CODARTICOLO, UDM) VALUES (@p0, @p1, @p2, 'PZ')", "V" & n, "O" & n, "A" & n)
+        Banco.Sql("INSERT INTO VOCIINORDINE_CLIENTI (ID, CODICE, CODVOCE, QUANTITA) SELECT IFNULL(MAX(ID), 0) + 1, @p0, @p1, 4 FROM VOCIINORDINE_CLIENTI", "C" & n, "V" & n)
+        Banco.Sql("INSERT INTO VOCIRICEVUTE (ID, CODICE, CODVOCE, CODVOCECLIENTE, QUANTITA, QUANTITAARRIVATA) SELECT IFNULL(MAX(ID), 0) + 1, @p0, @p1, @p2, 4, 3 FROM VOCIRICEVUTE",
+                  "R" & n, "V" & n, "C" & n)
+        Using f As New A122_OrdiniControlloSemplificato(Nothing, Nothing, 0, 0, "O" & n)
+            f.Show()
+            Application.DoEvents()
+            Banco.Clic(f, "bn_annullaUltOperazione")
+            Assert.Empty(Banco.Messaggi)
+            Campo(Of Button)(f, "_bn_esci").PerformClick()
+        End Using
+        Dim r = Banco.Tabella("SELECT QUANTITAARRIVATA, MODIFICATAEASYCONTROL FROM VOCIRICEVUTE WHERE CODICE = @p0", "R" & n)
+        Assert.Equal("3:False", CDbl(r.Rows(0)(0)) & ":" & CBool(r.Rows(0)(1)))
+    End Sub
 End Class
