@@ -462,6 +462,7 @@ Partial Public Class A130_Documentistica
 
             'setto il documentType
             _documentType = ValueDocumentType.DELIVERYNOTE
+            _fattRic = 0
 
             'nel caso sia in modalita inserimento ricaricho nuovamente
             'l'anagrafica e ricarico le configurazioni del mio documento
@@ -508,6 +509,7 @@ Partial Public Class A130_Documentistica
 
             'setto il documentType
             _documentType = ValueDocumentType.INVOICE
+            _fattRic = 0
 
             'nel caso sia in modalita inserimento ricaricho nuovamente
             'l'anagrafica e ricarico le configurazioni del mio documento
@@ -550,6 +552,7 @@ Partial Public Class A130_Documentistica
 
             'setto il documentType
             _documentType = ValueDocumentType.CASHINVOICE
+            _fattRic = 0
 
             'nel caso sia in modalita inserimento ricaricho nuovamente
             'l'anagrafica e ricarico le configurazioni del mio documento
@@ -591,6 +594,7 @@ Partial Public Class A130_Documentistica
 
             'setto il documentType
             _documentType = ValueDocumentType.PATENTINO
+            _fattRic = 0
 
             'nel caso sia in modalita inserimento ricaricho nuovamente
             'l'anagrafica e ricarico le configurazioni del mio documento
@@ -643,6 +647,7 @@ Partial Public Class A130_Documentistica
 
             'setto il documentType
             _documentType = ValueDocumentType.NONRISCOSSO
+            _fattRic = 0
 
             'nel caso sia in modalita inserimento ricaricho nuovamente
             'l'anagrafica e ricarico le configurazioni del mio documento
@@ -685,6 +690,7 @@ Partial Public Class A130_Documentistica
 
             'setto il documentType
             _documentType = ValueDocumentType.TICKET
+            _fattRic = 0
 
             'nel caso sia in modalita inserimento ricaricho nuovamente
             'l'anagrafica e ricarico le configurazioni del mio documento
@@ -727,6 +733,7 @@ Partial Public Class A130_Documentistica
 
             'setto il documentType
             _documentType = ValueDocumentType.CARTEVALORI
+            _fattRic = 0
 
             'nel caso sia in modalita inserimento ricaricho nuovamente
             'l'anagrafica e ricarico le configurazioni del mio documento
@@ -769,6 +776,7 @@ Partial Public Class A130_Documentistica
 
             'setto il documentType
             _documentType = ValueDocumentType.ATTESTATOVENDITA
+            _fattRic = 0
 
             'nel caso sia in modalita inserimento ricaricho nuovamente
             'l'anagrafica e ricarico le configurazioni del mio documento
