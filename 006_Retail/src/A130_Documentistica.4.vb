@@ -483,7 +483,7 @@ Partial Public Class A130_Documentistica
                 ' IncrementaContatoreDocumenti clears the parameter collection before
                 ' _codDocumento is read. The value is still available because pParamOutput keeps
                 ' its own reference to the output parameter. A row count of zero shows a message
-                ' but leaves errCode as it is; only a caught exception sets it to -1.
+                ' and sets errCode to -1, as a caught exception does.
                 If .ExecuteNonQuery > 0 Then
                     'Incrementa il contatore
                     IncrementaContatoreDocumenti(pCmd)
@@ -492,6 +492,7 @@ Partial Public Class A130_Documentistica
                     _codDocumento = CStr(pParamOutput.Value)
                 Else
                     VisualizzazioneMessaggi.MSG_ERR(ERRORINSERTONTABLE, True)
+                    errCode = -1
                 End If
             End With
 
