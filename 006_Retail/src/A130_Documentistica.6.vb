@@ -511,9 +511,9 @@ Partial Public Class A130_Documentistica
     End Sub
 
     ''' <summary>
-    ''' Returns the fourth-band VAT as text, adding 20% of the bank charges to the stored band
+    ''' Returns the fourth-band VAT as text, adding 22% of the bank charges to the stored band
     ''' amount. Example: IvaVenti "44,00" parsed under a comma-decimal culture gives 44, and bank
-    ''' charges of 10 add 2, so the result is "46". On any failure it sets errCode to -1 and returns
+    ''' charges of 10 add 2,2, so the result is "46,2". On any failure it sets errCode to -1 and returns
     ''' "0", because valore starts at zero.
     ''' </summary>
     Private Function GetTotIvaVenti(ByRef errCode As Short) As String
@@ -522,9 +522,9 @@ Partial Public Class A130_Documentistica
         Try
 
             ' Decimal.Parse follows the current culture, so the separator in IvaVenti must match
-            ' it. In Visual Basic a Decimal times the literal 0.2 is a Double, so the sum is a
+            ' it. In Visual Basic a Decimal times the literal 0.22 is a Double, so the sum is a
             ' Double and is converted back to Decimal on assignment.
-            valore = Decimal.Parse(_structTotali.IvaVenti) + _speseBancarie * 0.2
+            valore = Decimal.Parse(_structTotali.IvaVenti) + _speseBancarie * 0.22
 
         Catch ex As Exception
             TraceErr(ex, _VG_errRoot, , , _VG_errMode)
