@@ -92,7 +92,7 @@ Partial Public Class A130_Documentistica
     Private Function GetTotaleImponibile(ByRef errCode As Short) As String
         Dim RetVal As Decimal = 0
         Try
-            RetVal = Decimal.Add(Decimal.Add(Decimal.Add(Decimal.Add(Decimal.Parse(_structTotali.ImpDieci), Decimal.Parse(_structTotali.ImpEsente)), Decimal.Parse(_structTotali.ImpQuattro)), Decimal.Parse(_structTotali.ImpVenti)), _speseBancarie)
+            RetVal = Decimal.Add(Decimal.Add(Decimal.Add(Decimal.Parse(_structTotali.ImpDieci), Decimal.Parse(_structTotali.ImpEsente)), Decimal.Parse(_structTotali.ImpQuattro)), Decimal.Parse(_structTotali.ImpVenti))
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
