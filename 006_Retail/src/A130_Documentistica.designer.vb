@@ -236,7 +236,7 @@ Partial Class A130_Documentistica
         _txtIban.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         _txtIban.ForeColor = System.Drawing.Color.Black
         _txtIban.Location = New System.Drawing.Point(642, 45)
-        _txtIban.MaxLength = 11
+        _txtIban.MaxLength = 27
         _txtIban.Name = "_txtIban"
         _txtIban.Size = New System.Drawing.Size(173, 20)
         _txtIban.TabIndex = 41
