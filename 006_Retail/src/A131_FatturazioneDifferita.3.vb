@@ -344,7 +344,7 @@ Partial Public Class A131_FatturazioneDifferita
     Private Function GetTotaleImponibile(ByRef errCode As Short) As String
         Dim ris As Decimal = 0
         Try
-            ris = Decimal.Parse(_structTotali.ImpDieci) + Decimal.Parse(_structTotali.ImpEsente) + Decimal.Parse(_structTotali.ImpQuattro) + Decimal.Parse(_structTotali.ImpVenti) + _speseBancarie
+            ris = Decimal.Parse(_structTotali.ImpDieci) + Decimal.Parse(_structTotali.ImpEsente) + Decimal.Parse(_structTotali.ImpQuattro) + Decimal.Parse(_structTotali.ImpVenti)
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
