@@ -7793,7 +7793,8 @@ BEGIN
 END
 GO
 -- the invoice (or issued certificate) @codFattura takes the documents still to invoice of the
--- customer and period; it gets their customer
+-- customer and period; it gets their customer only when it took some, so that the rows counted
+-- by the caller (A131: none is an error) are 0 when no document matched
 CREATE PROCEDURE DOC_FATTURA_DOCUMENTI(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3),
     IN p_codFattura VARCHAR(16), IN p_codcliente VARCHAR(16))
 BEGIN
@@ -7801,7 +7802,9 @@ BEGIN
      WHERE d.TIPO = p_tipo AND d.CODAZIENDA = TRIM(p_codazienda) AND d.ELIMINATO = 0 AND d.ESCLUSO = 0 AND d.CODFATTURA IS NULL
        AND DATE(d.DATA) BETWEEN DATE(p_dataInizio) AND DATE(p_dataFine)
        AND EXISTS (SELECT 1 FROM SCONTRINI s WHERE s.CODDOCUMENTO = d.CODICE AND s.CODCLIENTE = TRIM(p_codcliente));
-    UPDATE DOCUMENTI_EMESSI SET CODCLIENTE = TRIM(p_codcliente) WHERE CODICE = TRIM(p_codFattura);
+    IF ROW_COUNT() > 0 THEN
+        UPDATE DOCUMENTI_EMESSI SET CODCLIENTE = TRIM(p_codcliente) WHERE CODICE = TRIM(p_codFattura);
+    END IF;
 END
 GO
 CREATE PROCEDURE SP_UPDATE_DDT_EMESSI_FROM_CODFATTURA(IN p_codazienda VARCHAR(16), IN p_codOpertore VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),

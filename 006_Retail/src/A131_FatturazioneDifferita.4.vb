@@ -390,6 +390,7 @@ Partial Public Class A131_FatturazioneDifferita
                     IncrementaContatoreFatture(pCmd)
                     _codFattura = outputCode.Value
                 Else
+                    errCode = -1
                     MSG_ERR(ERRORINSERTONTABLE, True)
                 End If
 
@@ -452,6 +453,7 @@ Partial Public Class A131_FatturazioneDifferita
                 ' The update covers the selected customer's source documents in the chosen date
                 ' range and assigns them to _codFattura.
                 If .ExecuteNonQuery() = 0 Then
+                    errCode = -1
                     MSG_ERR(ERRORUPDATEONTABLE & " DDT_EMESSI", True)
                 End If
 
@@ -562,6 +564,7 @@ Partial Public Class A131_FatturazioneDifferita
                     IncrementaContatoreAttestatiEmessi(pCmd)
                     _codFattura = outputCode.Value
                 Else
+                    errCode = -1
                     MSG_ERR(ERRORINSERTONTABLE, True)
                 End If
 

@@ -155,6 +155,23 @@ Public Class FatturazioneTests
         Assert.Equal(prima, DocumentiTests.Valore("SELECT COUNT(*) FROM DOCUMENTI_EMESSI WHERE TIPO = 'FATTURA'"))
     End Sub
 
+    ''' <summary>A customer with no DDT in the period: the invoice made for nothing is not kept.</summary>
+    <Fact>
+    Public Sub FatturaDifferitaSenzaDdt_NonRegistraLaFattura()
+        Banco.Prepara()
+        DocumentiTests.ChiudiAnteprime()
+        Dim cliente As String = "CLN" & Now.Ticks Mod 1000000000L
+        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, 'Nessun DDT')", cliente)
+        Dim fattura As String
+        Using f As A131_FatturazioneDifferita = Differita(cliente)
+            Banco.Clic(f, "_bnQuery")
+            Banco.Clic(f, "_bnRegistra")
+            fattura = Campo(Of String)(f, "_codFattura")
+        End Using
+        Assert.False(String.IsNullOrEmpty(fattura), String.Join(" | ", Banco.Messaggi))
+        Assert.Equal(0L, CLng(DocumentiTests.Valore("SELECT COUNT(*) FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", fattura)))
+    End Sub
+
     ''' <summary>
     ''' The unattended invoicing A010's timer starts for a scheduled customer: invoice, its PDF in the
     ''' customer's folder, the PDF mailed through the local SMTP peer, a history row.
