@@ -18,7 +18,8 @@ Partial Public Class A131_FatturazioneDifferita
     ''' <summary>
     ''' Marks the customer's sales certificates in the chosen date range as invoiced under
     ''' _codFattura. It runs on the caller's command and transaction, and _codFattura and _Cliente
-    ''' must be set before the call. errCode is set to -1 only when an exception is caught.
+    ''' must be set before the call. errCode is set to -1 when an exception is caught or no row
+    ''' is updated.
     ''' </summary>
     Private Sub UpdateAttestatiVendite(ByVal pCmd As SqlCommand, ByVal trans As SqlTransaction, ByRef errCode As Short)
         Try
@@ -43,10 +44,10 @@ Partial Public Class A131_FatturazioneDifferita
                 AddParameter(pCmd, "@codFattura", ParameterDirection.Input, _codFattura, SqlDbType.NChar, 16)
                 AddParameter(pCmd, "@eliminato", ParameterDirection.Input, False, SqlDbType.Bit, 1)
                 AddParameter(pCmd, "@codcliente", ParameterDirection.Input, _Cliente.codice, SqlDbType.NChar, 16)
-                ' ExecuteNonQuery returns the rows affected. Zero only shows a message and leaves
-                ' errCode unchanged. A procedure running with SET NOCOUNT ON returns -1 and never
-                ' reaches this message.
-                If .ExecuteNonQuery() = 0 Then MSG_ERR(ERRORUPDATEONTABLE + " DDT_EMESSI", True)
+                ' ExecuteNonQuery returns the rows affected. Zero shows a message and sets errCode,
+                ' so no certificate is stored without its sales. A procedure running with SET
+                ' NOCOUNT ON returns -1 and never reaches this message.
+                If .ExecuteNonQuery() = 0 Then errCode = -1 : MSG_ERR(ERRORUPDATEONTABLE + " DDT_EMESSI", True)
             End With
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -268,7 +269,7 @@ Partial Public Class A131_FatturazioneDifferita
             Dim setDataSet As New DataSet("SETDATI")
             ' The pre procedure must run before the read. Each call opens its own connection, so
             ' the read sees only what the pre step left in persisted tables. A failure there is
-            ' shown but not rethrown, and the read still runs.
+            ' rethrown, so the read does not run.
             ExecSpPreGetFatturaSemplificata(Azienda, _dtpDalladata.Value, _dtpAlladata.Value, _Cliente.codice)
             setDataSet.Tables.Add(GetDatiForFatturaSemplificata(Azienda, _dtpDalladata.Value, _dtpAlladata.Value, _Cliente.codice))
 
@@ -293,7 +294,7 @@ Partial Public Class A131_FatturazioneDifferita
         End Try
     End Sub
     ''' <summary>
-    ''' Prepares the data read by SP_READ_FATTURA_DIFFERITA. Errors are shown and not rethrown.
+    ''' Prepares the data read by SP_READ_FATTURA_DIFFERITA. Errors are traced and rethrown.
     ''' </summary>
     Private Sub ExecSpPreGetFatturaSemplificata(ByVal codazienda As String, ByVal dataInizioRicerca As Date, ByVal dataFineRicerca As Date, ByVal codcliente As String)
         Dim myCnxViaggiante As New SqlConnection
@@ -323,7 +324,8 @@ Partial Public Class A131_FatturazioneDifferita
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
+            Throw
         Finally
             ' The connection is closed on both success and failure.
             If myCnxViaggiante.State <> ConnectionState.Closed Then myCnxViaggiante.Close()
