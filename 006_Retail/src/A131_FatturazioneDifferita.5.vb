@@ -222,7 +222,7 @@ Partial Public Class A131_FatturazioneDifferita
             parameterList(47).NomeCampo = "ImportoIvaR3"
             parameterList(47).Valore = _structTotali.IvaDieci
             parameterList(48).NomeCampo = "ImportoIvaR4"
-            parameterList(48).Valore = GetTotIvaVenti(rowIndex)
+            parameterList(48).Valore = GetTotIvaVenti(rowIndex, controlloIVA2021)
             parameterList(49).NomeCampo = "ImportoIvaR5"
             parameterList(49).Valore = ""
             parameterList(50).NomeCampo = "TotaleImponibile"

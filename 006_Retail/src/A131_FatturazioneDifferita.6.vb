@@ -123,7 +123,7 @@ Partial Public Class A131_FatturazioneDifferita
             fd(47).NomeCampo = "ImportoIvaR3"
             fd(47).Valore = _structTotali.IvaDieci
             fd(48).NomeCampo = "ImportoIvaR4"
-            fd(48).Valore = GetTotIvaVenti(errCode)
+            fd(48).Valore = GetTotIvaVenti(errCode, controlloIVA2021)
             fd(49).NomeCampo = "ImportoIvaR5"
             fd(49).Valore = ""
 
@@ -173,8 +173,7 @@ Partial Public Class A131_FatturazioneDifferita
             ExecSpPreGetFatturaDettagliata(AppParameters.Azienda, _dtpDalladata.Value, _dtpAlladata.Value, _Cliente.codice)
             ' SP_READ_FATTURA_DIFFERITA gets no parameters, so it must run after the preparation
             ' procedure. Only that call receives company, period, customer and decimals. A failure
-            ' in the preparation step is shown but not rethrown, so the report still opens with
-            ' whatever the read returns.
+            ' in the preparation step is rethrown, so the read does not run.
             dataset.Tables.Add(GetDatiForFatturaDettagliata(AppParameters.Azienda, _dtpDalladata.Value, _dtpAlladata.Value, _Cliente.codice))
 
             frmViewer = New NuovaReportViewer()
@@ -234,7 +233,8 @@ Partial Public Class A131_FatturazioneDifferita
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), 1)
+            GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
+            Throw
         Finally
             ' The connection is closed on both success and error, so each call opens a fresh one.
             If dbConn.State <> ConnectionState.Closed Then dbConn.Close()
@@ -271,13 +271,14 @@ Partial Public Class A131_FatturazioneDifferita
         Return dt
     End Function
 
-    Private Function GetTotIvaVenti(ByRef errCode As Short) As String
+    Private Function GetTotIvaVenti(ByRef errCode As Short, ByVal controlloIVA2021 As Integer) As String
         Dim _ivaventi As Decimal = 0.0
         Try
-            ' Adds 0.2 times the bank charges to the stored VAT of the top band. Bank charges of
-            ' 10 add 2. A string that fails to parse yields "0" and sets errCode to -1. Success
-            ' never resets errCode, so one failure stays visible to later calls.
-            _ivaventi = Decimal.Parse(_structTotali.IvaVenti) + (_speseBancarie * 0.2)
+            ' Adds the VAT on the bank charges, at the rate printed for the top band (21% when
+            ' controlloIVA2021 is 1, otherwise 22%), to the stored VAT of that band. Bank charges
+            ' of 10 add 2,2 at 22%. A string that fails to parse yields "0" and sets errCode to -1.
+            ' Success never resets errCode, so one failure stays visible to later calls.
+            _ivaventi = Decimal.Parse(_structTotali.IvaVenti) + (_speseBancarie * IIf(controlloIVA2021 = 1, 0.21D, 0.22D))
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode)
             errCode = -1

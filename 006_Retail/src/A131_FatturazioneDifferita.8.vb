@@ -273,7 +273,7 @@ Partial Public Class A131_FatturazioneDifferita
             param(47).Valore = _structTotali.IvaDieci
             'import4
             param(48).NomeCampo = "ImportoIvaR4"
-            param(48).Valore = GetTotIvaVenti(perrCode)
+            param(48).Valore = GetTotIvaVenti(perrCode, controlloIVA2021)
             'import5
             param(49).NomeCampo = "ImportoIvaR5"
             param(49).Valore = ""
@@ -622,7 +622,7 @@ Partial Public Class A131_FatturazioneDifferita
             param(47).Valore = _structTotali.IvaDieci
             'import4
             param(48).NomeCampo = "ImportoIvaR4"
-            param(48).Valore = GetTotIvaVenti(perrCode)
+            param(48).Valore = GetTotIvaVenti(perrCode, controlloIVA2021)
             'import5
             param(49).NomeCampo = "ImportoIvaR5"
             param(49).Valore = ""
