@@ -7793,7 +7793,8 @@ BEGIN
 END
 GO
 -- the invoice (or issued certificate) @codFattura takes the documents still to invoice of the
--- customer and period; it gets their customer
+-- customer and period; it gets their customer only when it took some, so that the rows counted
+-- by the caller (A131: none is an error) are 0 when no document matched
 CREATE PROCEDURE DOC_FATTURA_DOCUMENTI(IN p_tipo VARCHAR(20), IN p_codazienda VARCHAR(16), IN p_dataInizio DATETIME(3), IN p_dataFine DATETIME(3),
     IN p_codFattura VARCHAR(16), IN p_codcliente VARCHAR(16))
 BEGIN
@@ -7801,7 +7802,9 @@ BEGIN
      WHERE d.TIPO = p_tipo AND d.CODAZIENDA = TRIM(p_codazienda) AND d.ELIMINATO = 0 AND d.ESCLUSO = 0 AND d.CODFATTURA IS NULL
        AND DATE(d.DATA) BETWEEN DATE(p_dataInizio) AND DATE(p_dataFine)
        AND EXISTS (SELECT 1 FROM SCONTRINI s WHERE s.CODDOCUMENTO = d.CODICE AND s.CODCLIENTE = TRIM(p_codcliente));
-    UPDATE DOCUMENTI_EMESSI SET CODCLIENTE = TRIM(p_codcliente) WHERE CODICE = TRIM(p_codFattura);
+    IF ROW_COUNT() > 0 THEN
+        UPDATE DOCUMENTI_EMESSI SET CODCLIENTE = TRIM(p_codcliente) WHERE CODICE = TRIM(p_codFattura);
+    END IF;
 END
 GO
 CREATE PROCEDURE SP_UPDATE_DDT_EMESSI_FROM_CODFATTURA(IN p_codazienda VARCHAR(16), IN p_codOpertore VARCHAR(16), IN p_dataInizioRicerca DATETIME(3),
@@ -9190,11 +9193,11 @@ BEGIN
 END
 GO
 -- @giapresente: another record already has the name; @eccezione is the name of the record being
--- changed (empty on insert). Both come cut to 16 characters (NChar(16)), and so are compared.
-CREATE PROCEDURE SP_SETTORI_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(16), OUT p_giapresente BOOL)
+-- changed (empty on insert). Both are compared whole.
+CREATE PROCEDURE SP_SETTORI_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(200), OUT p_giapresente BOOL)
 BEGIN
-    SET p_giapresente = EXISTS (SELECT 1 FROM SETTORI WHERE ELIMINATO = 0 AND LEFT(DENOMINAZIONE, 16) = LEFT(TRIM(p_denominazione), 16)
-                                 AND LEFT(DENOMINAZIONE, 16) <> LEFT(IFNULL(TRIM(p_eccezione), ''), 16));
+    SET p_giapresente = EXISTS (SELECT 1 FROM SETTORI WHERE ELIMINATO = 0 AND DENOMINAZIONE = TRIM(p_denominazione)
+                                 AND DENOMINAZIONE <> IFNULL(TRIM(p_eccezione), ''));
 END
 GO
 CREATE PROCEDURE SP_SETTORI_INSERT(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_denominazione VARCHAR(200))
@@ -9225,10 +9228,10 @@ BEGIN
     SELECT CODICE, DENOMINAZIONE, CODSETTORE FROM GRUPPI WHERE ELIMINATO = 0 AND CODSETTORE = TRIM(p_settore) ORDER BY DENOMINAZIONE;
 END
 GO
-CREATE PROCEDURE SP_GRUPPI_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(16), OUT p_giapresente BOOL)
+CREATE PROCEDURE SP_GRUPPI_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(200), OUT p_giapresente BOOL)
 BEGIN
-    SET p_giapresente = EXISTS (SELECT 1 FROM GRUPPI WHERE ELIMINATO = 0 AND LEFT(DENOMINAZIONE, 16) = LEFT(TRIM(p_denominazione), 16)
-                                 AND LEFT(DENOMINAZIONE, 16) <> LEFT(IFNULL(TRIM(p_eccezione), ''), 16));
+    SET p_giapresente = EXISTS (SELECT 1 FROM GRUPPI WHERE ELIMINATO = 0 AND DENOMINAZIONE = TRIM(p_denominazione)
+                                 AND DENOMINAZIONE <> IFNULL(TRIM(p_eccezione), ''));
 END
 GO
 CREATE PROCEDURE SP_GRUPPI_INSERT(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_denominazione VARCHAR(200), IN p_settore VARCHAR(16))
@@ -9272,10 +9275,10 @@ BEGIN
      WHERE c.ELIMINATO = 0 AND c.CODGRUPPO = TRIM(p_gruppo) ORDER BY c.DENOMINAZIONE;
 END
 GO
-CREATE PROCEDURE SP_CATEGORIE_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(16), OUT p_giapresente BOOL)
+CREATE PROCEDURE SP_CATEGORIE_CHECK_FOR_DUPLICATE(IN p_denominazione VARCHAR(200), IN p_eccezione VARCHAR(200), OUT p_giapresente BOOL)
 BEGIN
-    SET p_giapresente = EXISTS (SELECT 1 FROM CATEGORIE WHERE ELIMINATO = 0 AND LEFT(DENOMINAZIONE, 16) = LEFT(TRIM(p_denominazione), 16)
-                                 AND LEFT(DENOMINAZIONE, 16) <> LEFT(IFNULL(TRIM(p_eccezione), ''), 16));
+    SET p_giapresente = EXISTS (SELECT 1 FROM CATEGORIE WHERE ELIMINATO = 0 AND DENOMINAZIONE = TRIM(p_denominazione)
+                                 AND DENOMINAZIONE <> IFNULL(TRIM(p_eccezione), ''));
 END
 GO
 CREATE PROCEDURE SP_CATEGORIE_INSERT(IN p_key VARCHAR(3), IN p_keyaz VARCHAR(3), IN p_denominazione VARCHAR(200), IN p_gruppo VARCHAR(16),

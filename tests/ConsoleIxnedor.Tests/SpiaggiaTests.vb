@@ -139,4 +139,43 @@ Public Class SpiaggiaTests
         Assert.Equal(30, periodo.AlleMinuti)
         Assert.Empty(Banco.Messaggi)
     End Sub
+    <Fact>
+    Public Sub Console_IngressiVendutiAPrezzoConCentesimi()
+        Banco.Sql("DELETE FROM INGRESSI")
+        Banco.Sql("DELETE FROM dbgestionale.LISTINI_SPIAGGIA")
+        Banco.Sql("DELETE FROM dbgestionale.STAGIONI")
+        Banco.Sql("INSERT INTO dbgestionale.STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) VALUES (@p0, @p1, @p2, @p3)", "ST1", "ESTATE", Date.Today.AddDays(-10), Date.Today.AddDays(30))
+        Banco.Sql("INSERT INTO dbgestionale.LISTINI_SPIAGGIA (TIPO, CODICESTAGIONE, PREZZO, PREZZORIDOTTO) VALUES (@p0, @p1, @p2, @p3)", "INGRESSO", "ST1", 4.5, 3)
+        Dim stampante = Libreria_Impostazioni._VG_IXNEDOR_Printer
+        Libreria_Impostazioni._VG_IXNEDOR_Printer = ""
+        Try
+            Dim c = Ospita(New Consolle())
+            Banco.Invoca(c, "_bnIngressi_Click", Nothing, EventArgs.Empty)
+            Banco.Invoca(c, "_bnIngressi_Click", Nothing, EventArgs.Empty)
+            Banco.Invoca(c, "_bnChiudiVeloce_Click", Nothing, EventArgs.Empty)
+        Finally
+            Libreria_Impostazioni._VG_IXNEDOR_Printer = stampante
+        End Try
+        ' two entrances at 4,50
+        Assert.Equal(9.0, CDbl(Banco.Sql("SELECT IMPORTO FROM INGRESSI").Rows.Cast(Of DataRow).Single()(0)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub Ore_LaSceltaRidottaNonLiberaLeMezzOreOccupate()
+        Dim h = Ospita(New planningHours())
+        h.codiceAccessorio = "ACC1"
+        h.codiceImpegno = "IMP9"
+        h.quantitaRichiesta = 1
+        h.anno = Date.Today.Year
+        h.mese = Date.Today.Month
+        h.giorno = Date.Today.Day
+        ' 9:00-11:00 spans the other booking's 10:00-11:00; cut back to 9:00-9:30
+        h.dalleOra = 9 : h.dalleMinuti = 0 : h.alleOra = 11 : h.alleMinuti = 0
+        h.dalleOra = 9 : h.dalleMinuti = 0 : h.alleOra = 9 : h.alleMinuti = 30
+        Dim stati = CType(Banco.Campo(Of Array)(h, "_matriceStatoLabel"), Array)
+        Assert.Equal("Occupata", stati.GetValue(20).ToString())
+        Assert.Equal("Occupata", stati.GetValue(21).ToString())
+        Assert.Empty(Banco.Messaggi)
+    End Sub
 End Class

@@ -155,6 +155,23 @@ Public Class FatturazioneTests
         Assert.Equal(prima, DocumentiTests.Valore("SELECT COUNT(*) FROM DOCUMENTI_EMESSI WHERE TIPO = 'FATTURA'"))
     End Sub
 
+    ''' <summary>A customer with no DDT in the period: the invoice made for nothing is not kept.</summary>
+    <Fact>
+    Public Sub FatturaDifferitaSenzaDdt_NonRegistraLaFattura()
+        Banco.Prepara()
+        DocumentiTests.ChiudiAnteprime()
+        Dim cliente As String = "CLN" & Now.Ticks Mod 1000000000L
+        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, 'Nessun DDT')", cliente)
+        Dim fattura As String
+        Using f As A131_FatturazioneDifferita = Differita(cliente)
+            Banco.Clic(f, "_bnQuery")
+            Banco.Clic(f, "_bnRegistra")
+            fattura = Campo(Of String)(f, "_codFattura")
+        End Using
+        Assert.False(String.IsNullOrEmpty(fattura), String.Join(" | ", Banco.Messaggi))
+        Assert.Equal(0L, CLng(DocumentiTests.Valore("SELECT COUNT(*) FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", fattura)))
+    End Sub
+
     ''' <summary>
     ''' The unattended invoicing A010's timer starts for a scheduled customer: invoice, its PDF in the
     ''' customer's folder, the PDF mailed through the local SMTP peer, a history row.
@@ -265,6 +282,26 @@ Public Class FatturazioneTests
             File.WriteAllBytes(Libreria_Impostazioni._VG_fileConfigurazione, impostazioni)
             w.Dispose()
             Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
+    ''' <summary>A scheduled customer with none of the three invoicing days set is skipped: the timer still ends its pass and writes the day's check.</summary>
+    <Fact>
+    Public Sub FatturazioneAutomatica_ClienteSenzaGiorno_IlTimerFinisceIlGiro()
+        Dim w As A010_Principale = Sala.Principale()
+        Dim cliente As String = "CLE" & Now.Ticks Mod 1000000000L
+        Banco.Sql("INSERT INTO FATTURAZIONE_AUTOMATICA (CODCLIENTE) VALUES (@p0)", cliente)
+        Libreria_Impostazioni._VG_ORA_FATTURAZIONE_AUTOMATICA = Now.Hour
+        Dim impostazioni = File.ReadAllBytes(Libreria_Impostazioni._VG_fileConfigurazione)
+        Try
+            Campo(Of Timer)(w, "_timerFatturazione").Interval = 100
+            Dim controllo = Function() GestioneXml.GetValoreXML(Libreria_Impostazioni._VG_fileConfigurazione, "//FatturazioneAutomatica/@dataUltimoControllo")
+            Sala.Attendi(Function() controllo() = Today.ToString("yyyy-MM-dd"))
+            Assert.Equal(Today.ToString("yyyy-MM-dd"), controllo())
+        Finally
+            File.WriteAllBytes(Libreria_Impostazioni._VG_fileConfigurazione, impostazioni)
+            w.Dispose()
+            Banco.Sql("DELETE FROM FATTURAZIONE_AUTOMATICA WHERE CODCLIENTE = @p0", cliente)
         End Try
     End Sub
 

@@ -234,11 +234,25 @@ Public Class EdicolaTests
         ' the notes exported as PDF, under the run folder's Reports as the stand-in maps C:\PROGETTI_RETAIL\MASTER
         Dim codice = CStr(R.Valore("SELECT TRIM(CODEVASIONE) FROM DISTRIBUZIONI_SATELLITI WHERE CODCLIENTE = @p0", "CE" & n))
         Dim bolle = IO.Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "EDICOLA")
-        For Each pdf In {"BOLLE_EVASE/BE-" & codice, "BOLLE_RESE/BR-" & codice, "BOLLE_RESE/BR-XXX"}
+        For Each pdf In {"BOLLE_EVASE/BE-" & codice, "BOLLE_RESE/BR-" & codice, "BOLLE_RESE/BR-CE" & n}
             Dim file = IO.Path.Combine(bolle, pdf & "-" & Today.ToString("yyyyMMdd") & ".pdf")
             Assert.True(IO.File.Exists(file), file)
             IO.File.Delete(file)
         Next
+    End Sub
+
+    ''' <summary>Distribution (E03): of three customers listed, the one picked, whose name is part of another's, is the one selected.</summary>
+    <Fact>
+    Public Sub EdicolaDistribuzione_ClienteSceltoDallaLista()
+        Dim n = Nuovo(), codice As String = Nothing
+        R.Valore("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1), (@p2, @p3), (@p4, @p5)",
+                 "CA" & n, "ALFA " & n, "CB" & n, "SAT " & n, "CC" & n, "SAT " & n & " B")
+        R.DallaPiastrella(Of A052_EdicolaDistribuzione)("_pbp_X01 _pbp_S07 _pbp_S03", Sub(f)
+            R.Scrivi(f, "_txtRicercaCliente", n)
+            CType(R.Campo(f, "_lstRicercaCliente"), ListBox).SelectedIndex = 1
+            codice = CStr(R.Campo(R.Campo(f, "_clienteSelezionato"), "Codice"))
+        End Sub)
+        Assert.Equal("CB" & n, codice)
     End Sub
 
     ''' <summary>

@@ -492,6 +492,25 @@ Public Class RegistriTests
         Assert.Equal(prima, CInt(Valore("SELECT COUNT(*) FROM EMITTENTIBUONIPASTO")))
     End Sub
 
+    ''' <summary>Meal-voucher issuers (C05): an issuer with a discount loaded, then one without; the second is saved with no discount.</summary>
+    <Fact>
+    Public Sub EmittentiBuoniPasto_ScontoDelPrecedenteNonPassaAlSuccessivo()
+        Dim comune = NuovoComune()
+        Dim a = Unico("EMITTENTE"), b = Unico("EMITTENTE"), c As String() = Nothing
+        Dim sql = "SELECT e.CODICE, e.DENOMINAZIONE, e.VIA, e.COMUNE AS NOMECOMUNE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, @p1 AS BANCA, " &
+                  "g.DENOMINAZIONE AS AGENZIA, CAST(e.SCONTO AS CHAR) AS SCONTO, '0' AS MAGGIORAZIONE, '0' AS ALIQSCONTO, '0' AS ALIQMAGGIORAZIONE " &
+                  "FROM EMITTENTIBUONIPASTO e JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = e.CODPAGAMENTO JOIN AGENZIEBANCARIE g ON g.CODICE = e.CODAGENZIA WHERE e.CODICE = @p0"
+        DallaPiastrella(Of A043_EmittentiBuoniPasto)("_pbp_X01 _pbp_S03 _pbp_S05", Sub(f)
+            Scrivi(f, "_txtDenominazione", a, "_cmbComune", comune, "_txtSconto", "5") : Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtDenominazione", b, "_cmbComune", comune) : Clic(f, "_bnInserisce")
+            c = Codici("EMITTENTIBUONIPASTO", a, b)
+            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(0), "BANCA GENERICA")
+            f.EmittenteBuoniPasto = Record(Of Values.EmittenteBuoniPasto)(sql, c(1), "BANCA GENERICA")
+            Clic(f, "_bnInserisce")
+        End Sub)
+        Assert.Equal({5.0, 0.0}, c.Select(Function(k) CDbl(Valore("SELECT SCONTO FROM EMITTENTIBUONIPASTO WHERE CODICE = @p0", k))).ToArray())
+    End Sub
+
     ''' <summary>
     ''' Customers (C02): a customer made on the screen, its town chosen by name, is found again
     ''' through the screen's search (Z010) and loaded with its town and its bank agency's hamlet.
@@ -879,6 +898,27 @@ Public Class RegistriTests
                 Assert.Empty(_messaggi)
             End Sub)
             Assert.Equal("CUSTOM KUBE F 9600 N 8 1", CStr(Valore("SELECT CONCAT(DESCRIZIONE, ' ', BAUD, ' ', PARITA, ' ', DATO, ' ', STOP) FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0 AND NOMEPORTA = 'COM1'", postazione)))
+        Finally
+            Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Devices of the workstation (G01): a display size with a fraction is refused with its message,
+    ''' and the entry stays on screen, unsaved.
+    ''' </summary>
+    <Fact>
+    Public Sub Dispositivi_DisplayConDecimali_Rifiutato()
+        Dim postazione = AppParameters.Postazione
+        Try
+            DallaPiastrella(Of A080_DispositiviStampa)("_pbp_X03 _pbp_S01", Sub(f)
+                Scegli(f, "_cmbTipoMisuratore", "DISPLAY RCH POS") : Scegli(f, "_CmbPorta", "COM2")
+                Scrivi(f, "_txtDisplaySize", "20,5", "_txtDisplayRighe", "2")
+                Clic(f, "_bnInserisce")
+                Assert.Equal({_DG("00500511")}, _messaggi)
+                Assert.Equal("20,5", CType(Campo(f, "_txtDisplaySize"), TextBox).Text)
+            End Sub)
+            Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)))
         Finally
             Valore("DELETE FROM REGISTRATORI_POSTAZIONE WHERE CODPOSTAZIONE = @p0", postazione)
         End Try
