@@ -95,16 +95,17 @@ Partial Public Class A131_FatturazioneDifferita
             ' This object is created only to load the customer and is disposed right after.
             Dim objRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "", ElriTor.Values.ValueCallerToReturned.Report, ElriTor.Values.ModalityQuery.Load, "", ElriTor.Values.Applicativo.Retail)
 
-
+            Try
             'prelevo dati cliente 
             strutturaCliente = objRicerca.getfullclientebycode(cliente)
             ' strutturaCliente is kept in a field because ritorna_corpo_mail reads it. One of the
             ' print methods must run before the mail body is built.
             iban = strutturaCliente.iban
 
-
+            Finally
             objRicerca.Dispose()
             objRicerca = Nothing
+            End Try
 
             ' param(68) holds 69 entries, indices 0 to 68. Adding a report field needs the bound
             ' raised and the next free index used.
@@ -327,8 +328,8 @@ Partial Public Class A131_FatturazioneDifferita
             ' This call must come before the read at 317. The read procedure gets no parameters
             ' and returns only what this step has left in the database for the company, date range
             ' and customer.
-            fatturaAutomatica_ExecSpPreGetFatturaSemplificata(ElriTor.AppParameters.Azienda, _dtpDalladata.Value, _dtpAlladata.Value, cliente)
-            dataReport.Tables.Add(fatturaAutomatica_GetDatiForFatturaSemplificata(ElriTor.AppParameters.Azienda, _dtpDalladata.Value, _dtpAlladata.Value, cliente))
+            fatturaAutomatica_ExecSpPreGetFatturaSemplificata(ElriTor.AppParameters.Azienda, initdate, enddate, cliente)
+            dataReport.Tables.Add(fatturaAutomatica_GetDatiForFatturaSemplificata(ElriTor.AppParameters.Azienda, initdate, enddate, cliente))
             ' -2 means the data table was not found. The lookup depends on the name given at 395,
             ' so keep the two in sync.
             If IsNothing(dataReport.Tables("RPT_FATTURASEMPLIFICATA")) Then
@@ -467,12 +468,15 @@ Partial Public Class A131_FatturazioneDifferita
         Try
             Dim objRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, 0D, 0D, "", ElriTor.Values.ValueCallerToReturned.Report, ElriTor.Values.ModalityQuery.Load, "", ElriTor.Values.Applicativo.Retail)
 
+            Try
             'prelevo dati cliente 
             strutturaCliente = objRicerca.getfullclientebycode(cliente)
             iban = strutturaCliente.iban
 
+            Finally
             objRicerca.Dispose()
             objRicerca = Nothing
+            End Try
 
             Dim param(68) As ElriTor.Values.ParametroReport
 
