@@ -307,6 +307,7 @@ Public Class A132_FatturazioneBuoniPasto
         Try
             Dim frmRicerca As New Z010_RicercaGeneralizzata(Me, Nothing, Decimal.Zero, Decimal.Zero, "EMITTENTIBUONIPASTO", ElriTor.Values.ValueCallerToReturned.EmittentiBuoniPasto, ElriTor.Values.ModalityQuery.FATTURAZIONE_BUONI_PASTO, "", ElriTor.Values.Applicativo.Retail)
             frmRicerca.ShowDialog(Me)
+            frmRicerca.Dispose()
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, ElriTor.Libreria_Impostazioni._VG_errRoot, "", "", ElriTor.Libreria_Impostazioni._VG_errMode), True)
@@ -381,7 +382,8 @@ Public Class A132_FatturazioneBuoniPasto
 
             If _gridBuoni.DataSource.GetType.ToString.Equals("System.Data.DataTable") Then
                 dt = _gridBuoni.DataSource
-                If Not (currRow > -1 And currRow < dt.Rows.Count) Then Exit Sub
+                If Not (currRow > -1 And currRow < dt.DefaultView.Count) Then Exit Sub
+                currRow = dt.Rows.IndexOf(dt.DefaultView(currRow).Row)
                 _codScontrino = dt.Rows(currRow).Item("CODSCONTRINO").ToString
                 ' An empty or DBNull cell becomes "", which Double.Parse rejects. The exception is
                 ' caught and shown, and no dialog opens.
@@ -563,9 +565,13 @@ Public Class A132_FatturazioneBuoniPasto
 
                     ' InsertFattura must run before InsertBuoniInFattura, because it sets
                     ' _codFattura, which every voucher line is written with.
+                    ' A -2 means InsertFattura already showed its own message.
                     InsertFattura(scmd, trans, errCode)
                     Select Case errCode
                         Case 0
+                        Case -2
+                            trans.Rollback()
+                            Exit Sub
                         Case Else
                             trans.Rollback()
                             VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni.ERROR_GENERAL, True)
@@ -801,6 +807,7 @@ Public Class A132_FatturazioneBuoniPasto
                     _codFattura = CStr(iCodeAnaDoc.Value)
                 Else
                     VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni.ERRORINSERTONTABLE, True)
+                    errCode = -2
                 End If
             End With
         Catch ex As Exception
@@ -1018,6 +1025,7 @@ Public Class A132_FatturazioneBuoniPasto
     Private Sub StampaReportFatturaDifferitaDettagliata()
         Try
             Dim errCode As Short = 0
+            If Not IsNothing(_frmViewer) Then _frmViewer.Dispose()
             _frmViewer = New ReportViewer(Report.Fattura_Buoni_Pasto, ElriTor.Values.Applicativo.Retail)
             Dim pDati As New DatiReportBuoniPasto
             pDati.SocietaEmittenteR1 = AppParameters.Proprietario
@@ -1080,12 +1088,12 @@ Public Class A132_FatturazioneBuoniPasto
                         ElriTor.OLD_FUNCTION.WriteTextValue(_txtCodFiscale, value.codfisc)
                         ElriTor.OLD_FUNCTION.WriteTextValue(_txtVia, value.via)
                         ElriTor.OLD_FUNCTION.WriteTextValue(_txtComune, value.nomecomune)
-                        ' A value of exactly "0" is not written and the box is left as it was. An
+                        ' A value of exactly "0" is not written and the box is left empty. An
                         ' empty box is later sent as 0 by FindTotalsForReports.
-                        If Not value.Sconto.Equals("0") Then ElriTor.OLD_FUNCTION.WriteTextValue(_txtSconto, value.Sconto)
-                        If Not value.Maggiorazione.Equals("0") Then ElriTor.OLD_FUNCTION.WriteTextValue(_txtMaggiorazione, value.Maggiorazione)
-                        If Not value.AliqSconto.Equals("0") Then ElriTor.OLD_FUNCTION.WriteTextValue(_txtAliqSconto, value.AliqSconto)
-                        If Not value.AliqMaggiorazione.Equals("0") Then ElriTor.OLD_FUNCTION.WriteTextValue(_txtAliqMaggiorazione, value.AliqMaggiorazione)
+                        If Not value.Sconto.Equals("0") Then ElriTor.OLD_FUNCTION.WriteTextValue(_txtSconto, value.Sconto) Else _txtSconto.Text = ""
+                        If Not value.Maggiorazione.Equals("0") Then ElriTor.OLD_FUNCTION.WriteTextValue(_txtMaggiorazione, value.Maggiorazione) Else _txtMaggiorazione.Text = ""
+                        If Not value.AliqSconto.Equals("0") Then ElriTor.OLD_FUNCTION.WriteTextValue(_txtAliqSconto, value.AliqSconto) Else _txtAliqSconto.Text = ""
+                        If Not value.AliqMaggiorazione.Equals("0") Then ElriTor.OLD_FUNCTION.WriteTextValue(_txtAliqMaggiorazione, value.AliqMaggiorazione) Else _txtAliqMaggiorazione.Text = ""
                         _bnAnnulla.Text = ElriTor.Libreria_Impostazioni._DG(MSGPREFX + "0512")
                         ' Unbinding the grid forces a new query, so vouchers of the previous
                         ' issuer cannot be edited under the new one.
