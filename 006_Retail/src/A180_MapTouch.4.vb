@@ -178,6 +178,7 @@ Partial Public Class A180_MapTouch
             _timerAggiorna.Enabled = True
 
         Catch ex As Exception
+            _timerAggiorna.Enabled = True
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
@@ -320,7 +321,7 @@ Partial Public Class A180_MapTouch
                     If _matriceGruppi(_gruppoVisualizzato) = "" Then
                         _gruppoVisualizzato = 0
                         AggiornaVisualizzazioneGruppi()
-                        CaricaPulsantiGruppo(gruppoTouchSelezionato)
+                        CaricaPulsantiGruppo(_gruppoVisualizzato)
                     End If
                 Else
                     ' In programming mode a tap on an empty slot opens the dialog to create a
