@@ -6,6 +6,8 @@ Partial Public Class A180_MapTouch
 #Region "Eventi"
 #End Region
 
+    Private _righeContoSpostate As Boolean = False
+
     'fuori catena 
     Private Sub Insert_Prenotazione(ByVal codiceCliente As String, ByVal codiceAzienda As String, ByVal dataPrenotazione As DateTime, ByVal nomePrenotazione As String, ByVal codCliente As String, ByVal postiPrenotati As Byte, ByVal numeroTavolo As String, ByVal statoPrenotazione As Byte, ByVal dataApertura As DateTime, ByVal dataChiusura As DateTime)
         Dim DbConnection As New SqlConnection()
@@ -233,6 +235,7 @@ Partial Public Class A180_MapTouch
                             ' Order lines move only when the source is occupied, because an
                             ' unoccupied source has no bill to move.
                             If occupazioneSorgente Then RETRANSFERALLROWS(numeroContoSorgente, numeroContoDestinazione)
+                            If occupazioneSorgente AndAlso Not _righeContoSpostate Then Continue For
                             ' Tables merged earlier into the source are read before the source is
                             ' emptied, so they can be recorded again against the new destination.
                             Dim dtTAVUNITI As DataTable = GetDTContiUnitiSorgente(AppParameters.Radice.ToUpper(), AppParameters.Azienda.ToUpper(), _tavoloSorgente)
@@ -258,9 +261,8 @@ Partial Public Class A180_MapTouch
                             'Esempio: Tav 2 + Tav 3 = Tav 5 + Tav 8 = Tav 9 + Tav 15 = 36 posti
                             _tavoloSorgente = Pulsanti(i).label2
                             _statoTavoloSorgente = Pulsanti(i).statoTavolo
-                            ' The seat count comes from the button as read before the merge, not
-                            ' from the total just saved for this table.
-                            _personeTavoloSorgente = Pulsanti(i).postiOccupati
+                            ' The seat count is the total just saved for this table.
+                            _personeTavoloSorgente = _personeTavoloSorgente + Pulsanti(i).postiOccupati
                             Select Case _statoTavoloSorgente
                                 Case 0, 1, 4, 5
                                     occupazioneSorgente = False
@@ -280,6 +282,7 @@ Partial Public Class A180_MapTouch
 
     Private Sub RETRANSFERALLROWS(IDConto As Long, IDContoNew As Long)
         Dim DbConnection As New SqlConnection()
+        _righeContoSpostate = False
 
         Try
             DbConnection.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
@@ -290,6 +293,7 @@ Partial Public Class A180_MapTouch
             Pars(1) = GestioneDB.GetPar__IN("@IDContoNew", IDContoNew, SqlDbType.BigInt, 0)
             ' Moves every order line from the source bill to the destination bill in one call.
             GestioneDB.EseguiSPInTransazione(DbConnection, Nothing, "SP_UPDATE_IDCONTO_RIGA_ALL", Pars, 0)
+            _righeContoSpostate = True
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)

@@ -124,6 +124,21 @@ Public Class RistoranteTests
         Assert.Equal({"Selezionare il tavolo di destinazione", "Spostare il tavolo T1 al tavolo T3?", "Selezionare i tavoli da accorpare", "Tavolo libero", "Liberare il tavolo?"}, Banco.Messaggi)
     End Sub
 
+    ''' <summary>Three occupied tables joined at once (Unisci): the one table left holds the covers of all three.</summary>
+    <Fact>
+    Public Sub A180_UnisceTreTavoli_ICopertiDiTutti()
+        Occupa("T1", 3)
+        Occupa("T2", 2)
+        Occupa("T3", 1)
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T06"))
+        For Each t In {"T1", "T2", "T3"}
+            Tavolo(t, 3)
+        Next
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T06"))
+        Assert.Equal({"6 2"}, Sala.Righe("SELECT POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+    End Sub
+
     <Fact>
     Public Sub A180_ContoDelTavoloChiusoInCassa_TavoloEUnioneLiberati()
         Occupa("T2", 2)
