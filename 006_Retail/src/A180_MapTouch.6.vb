@@ -30,9 +30,10 @@ Partial Public Class A180_MapTouch
             Pars(7) = GestioneDB.GetPar__IN("@STATOPRENOTAZIONE", statoPrenotazione, SqlDbType.TinyInt, 0)
             Pars(8) = GestioneDB.GetPar__IN("@DATAAPERTURA", dataApertura, SqlDbType.SmallDateTime, 0)
             Pars(9) = GestioneDB.GetPar__IN("@DATACHIUSURA", dataChiusura, SqlDbType.SmallDateTime, 0)
-            ' A failure is shown to the user and not passed back, so the caller cannot tell
-            ' whether the booking was saved.
+            ' A failure is shown to the user; _inserimentoRiuscito tells the caller whether the
+            ' booking was saved.
             GestioneDB.EseguiSPInTransazione(DbConnection, Nothing, "SP_MAP_STATO_TAVOLI_INSERT", Pars, 0)
+            _inserimentoRiuscito = True
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
         Finally

@@ -260,6 +260,7 @@ Partial Public Class A180_MapTouch
             _bufferAnnulloTastierino = False
             _tastNum = New TastierinoNumericoNEW(Me.ParentForm, "Numero persone", 4, , , , 0)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
             If Not _bufferAnnulloTastierino Then
                 ' Confirming 0 seats one guest.
@@ -267,6 +268,7 @@ Partial Public Class A180_MapTouch
                 ' CByte rounds fractions to even, so 2.5 gives 2. Values above 255 or below 0
                 ' throw and are reported by the handler below.
                 InserimentoDiretto(source.label2, CByte(_bufferTastierino))
+                If Not _inserimentoRiuscito Then Exit Sub
                 RaiseEvent MAPTOUCH_Seleziona_Conto(source.numeroConto)
                 RaiseEvent MAPTOUCH_Chiudi()
             End If
@@ -276,7 +278,10 @@ Partial Public Class A180_MapTouch
         End Try
     End Sub
 
+    Private _inserimentoRiuscito As Boolean
+
     Private Sub InserimentoDiretto(ByVal nomeTavolo As String, ByVal numeroPersone As Byte)
+        _inserimentoRiuscito = False
         Try
 
             Dim ArrivoTheoretic As Integer = 2
@@ -297,6 +302,7 @@ Partial Public Class A180_MapTouch
             End If
             ' A walk-in is stored as a generic customer, with all three times set to now.
             Insert_Prenotazione(myradice, mySegno, Now, "CLIENTE GENERICO", "", numeroPersone, nomeTavolo, CByte(ArrivoTheoretic), Now, Now)
+            If Not _inserimentoRiuscito Then Exit Sub
             GeneraEvento_MAPTOUCH_Reset_Conto(nomeTavolo)
             ImpostaCopertiSuScontrino(numeroPersone)
 
@@ -483,6 +489,7 @@ Partial Public Class A180_MapTouch
         Try
             selettoreData = New V025_CommonDataSelector(Me, Nothing, 0, 0, DATA_ATTUALE)
             selettoreData.ShowDialog(Me)
+            selettoreData.Dispose()
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
         End Try

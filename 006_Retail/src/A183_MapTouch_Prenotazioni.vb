@@ -497,6 +497,7 @@ Uscita:
             ' and the error handler shows it with nothing saved. The booking time is also sent as
             ' both opening and closing time.
             Insert_Prenotazione(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, _dataPrenotazione, _lblNomePrenotazione.Text, _lblCodiceClienteNoto.Text, CType(_lblPersone.Text, Byte), _numerotavolo, _statoApertura, _dataPrenotazione, _dataPrenotazione)
+            If Not _inserimentoRiuscito Then Exit Sub
 
             ResetCampiPrenotazione()
 
@@ -570,6 +571,7 @@ Uscita:
 
             Insert_Prenotazione(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, Now, "CLIENTE GENERICO", "", _
                                 numeroPersone, _numerotavolo, _statoApertura, Now, Now)
+            If Not _inserimentoRiuscito Then Exit Sub
 
 
             CType(_chiamante, A180_MapTouch).GeneraEvento_MAPTOUCH_Reset_Conto(_numerotavolo)
@@ -625,14 +627,17 @@ Uscita:
         Return _DT_out
     End Function
 
+    Private _inserimentoRiuscito As Boolean
+
     ''' <summary>
-    ''' Inserts one row in SP_MAP_STATO_TAVOLI. Errors are shown but not rethrown, so callers carry
-    ''' on and reload the grid as if the insert had worked.
+    ''' Inserts one row in SP_MAP_STATO_TAVOLI. Errors are shown but not rethrown; _inserimentoRiuscito
+    ''' tells the callers whether the row was saved.
     ''' </summary>
     Private Sub Insert_Prenotazione(ByVal codiceCliente As String, ByVal codiceAzienda As String, ByVal dataPrenotazione As DateTime,
                                     ByVal nomePrenotazione As String, ByVal codCliente As String, ByVal postiPrenotati As Byte,
                                     ByVal numeroTavolo As String, ByVal statoPrenotazione As Byte,
                                     ByVal dataApertura As DateTime, ByVal dataChiusura As DateTime)
+        _inserimentoRiuscito = False
         Using conn As New SqlClient.SqlConnection
             Try
                 conn.ConnectionString = getStringConnection()
@@ -651,6 +656,7 @@ Uscita:
                 _par(8) = GetPar__IN("@DATAAPERTURA", dataApertura, SqlDbType.SmallDateTime, 0)
                 _par(9) = GetPar__IN("@DATACHIUSURA", dataChiusura, SqlDbType.SmallDateTime, 0)
                 EseguiSPInTransazione(conn, Nothing, "SP_MAP_STATO_TAVOLI_INSERT", _par, 0)
+                _inserimentoRiuscito = True
             Catch Err As Exception
                 Dim _errore As Integer = GestioneErrori.TraceErr(Err, Libreria_Impostazioni._VG_errRoot, "", "", _VG_errMode)
                 VisualizzazioneMessaggi.MSG_ERR(_errore, True)
