@@ -32,6 +32,10 @@ Public Class A181_MapTouch_GestioneGruppo
     Private _descrizioneGruppo As String = ""
     Private _isPredefinito As Boolean = False
     Private _numeroGruppoVisualizzato As Byte = 0
+    ''' <summary>
+    ''' Set by each database method: True when its stored procedure ran without error.
+    ''' </summary>
+    Private _esitoDB As Boolean = True
 
 #End Region
 
@@ -265,19 +269,19 @@ Public Class A181_MapTouch_GestioneGruppo
             ' between update and insert.
             If _descrizioneGruppo <> "" Then
 
-                ' The database methods show and swallow their own errors, so Close still runs when
-                ' the procedure failed.
+                ' The database methods show their own errors; the form closes only when the
+                ' procedure ran.
                 Update_GruppoTouch(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, AppParameters.Postazione, _numeroGruppo, _txtDescrizione.Text, _chkPredefinito.Checked)
 
                 'Comunico al chiamante di appioppare un refresh della visualizzazione
-                Close()
+                If _esitoDB Then Close()
 
             Else
 
                 Insert_GruppoTouch(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, AppParameters.Postazione, _numeroGruppo, _txtDescrizione.Text, _chkPredefinito.Checked)
 
                 'Comunico al chiamante di appioppare un refresh della visualizzazione
-                Close()
+                If _esitoDB Then Close()
 
             End If
 
@@ -301,7 +305,7 @@ Public Class A181_MapTouch_GestioneGruppo
                 Delete_GruppoTouch(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, AppParameters.Postazione, _numeroGruppo)
 
                 'Comunico al chiamante di appioppare un refresh della visualizzazione
-                Close()
+                If _esitoDB Then Close()
 
             End If
 
@@ -325,7 +329,7 @@ Public Class A181_MapTouch_GestioneGruppo
                 Move_GruppoTouch(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, AppParameters.Postazione, _numeroGruppo, _numeroGruppoVisualizzato)
 
                 'Comunico al chiamante di appioppare un refresh della visualizzazione
-                Close()
+                If _esitoDB Then Close()
 
             End If
 
@@ -342,6 +346,7 @@ Public Class A181_MapTouch_GestioneGruppo
     Private Sub Update_GruppoTouch(ByVal codiceCliente As String, ByVal codiceAzienda As String, ByVal codicePostazione As String, ByVal numeroGruppo As Byte, ByVal descrizione As String, ByVal isPredefinito As Boolean)
 
         Dim connessione As New System.Data.SqlClient.SqlConnection
+        _esitoDB = False
 
         Try
 
@@ -367,6 +372,7 @@ Public Class A181_MapTouch_GestioneGruppo
             transazione = Nothing
 
             GestioneDB.EseguiSPInTransazione(connessione, transazione, "SP_MAP_TOUCH_G_UPDATE_GRUPPO", parSTOREDARTCOL, 0)
+            _esitoDB = True
 
         Catch ex As Exception
 
@@ -383,6 +389,7 @@ Public Class A181_MapTouch_GestioneGruppo
     Private Sub Insert_GruppoTouch(ByVal codiceCliente As String, ByVal codiceAzienda As String, ByVal codicePostazione As String, ByVal numeroGruppo As Byte, ByVal descrizione As String, ByVal isPredefinito As Boolean)
 
         Dim connessione As New System.Data.SqlClient.SqlConnection
+        _esitoDB = False
 
         Try
 
@@ -403,6 +410,7 @@ Public Class A181_MapTouch_GestioneGruppo
             transazione = Nothing
 
             GestioneDB.EseguiSPInTransazione(connessione, transazione, "SP_MAP_TOUCH_G_INSERT_GRUPPO", parSTOREDARTCOL, 0)
+            _esitoDB = True
 
         Catch ex As Exception
 
@@ -418,6 +426,7 @@ Public Class A181_MapTouch_GestioneGruppo
     Private Sub Delete_GruppoTouch(ByVal codiceCliente As String, ByVal codiceAzienda As String, ByVal codicePostazione As String, ByVal numeroGruppo As Byte)
 
         Dim connessione As New System.Data.SqlClient.SqlConnection
+        _esitoDB = False
 
         Try
 
@@ -437,6 +446,7 @@ Public Class A181_MapTouch_GestioneGruppo
             transazione = Nothing
 
             GestioneDB.EseguiSPInTransazione(connessione, transazione, "SP_MAP_TOUCH_G_DELETE_GRUPPO", parSTOREDARTCOL, 0)
+            _esitoDB = True
 
         Catch ex As Exception
 
@@ -452,6 +462,7 @@ Public Class A181_MapTouch_GestioneGruppo
     Private Sub Move_GruppoTouch(ByVal codiceCliente As String, ByVal codiceAzienda As String, ByVal codicePostazione As String, ByVal numeroGruppo As Byte, ByVal numeroGruppoVisualizzato As Byte)
 
         Dim connessione As New System.Data.SqlClient.SqlConnection
+        _esitoDB = False
 
         Try
 
@@ -472,6 +483,7 @@ Public Class A181_MapTouch_GestioneGruppo
             transazione = Nothing
 
             GestioneDB.EseguiSPInTransazione(connessione, transazione, "SP_MAP_TOUCH_G_MOVE_GRUPPO", parSTOREDARTCOL, 0)
+            _esitoDB = True
 
         Catch ex As Exception
 

@@ -27,6 +27,10 @@ Public Class A182_MapTouch_GestionePulsante
     ''' </summary>
     Private _inAggiornamento As Boolean = False
     Private _pulsante As ElriTor.MapTouch.PULSANTE
+    ''' <summary>
+    ''' Set by each database helper: True when its stored procedure ran without error.
+    ''' </summary>
+    Private _esitoDB As Boolean = True
 
     ''' <summary>
     ''' One flag per shape, 1 to 14, set by the caller. True means the shape fits at this table's
@@ -462,9 +466,10 @@ Public Class A182_MapTouch_GestionePulsante
                                                              Y:=CType(._pulsante.posY, Byte), _
                                                              numeroTavolo:=._pulsante.label2)
 
-                        ' Check_Valid_Name also returns False after showing a database error, so
-                        ' that case reaches this message too.
-                        If Not ok Then
+                        ' Check_Valid_Name also returns False after showing a database error;
+                        ' that case stops here without this message.
+                        If Not _esitoDB Then
+                        ElseIf Not ok Then
                             Call ElriTor.VisualizzazioneMessaggi.MSG_INFO("Il nome del tavolo inserito è già utilizzato per un altro tavolo", True)
                         Else
 
@@ -492,8 +497,8 @@ Public Class A182_MapTouch_GestionePulsante
                                                           newX:=CType(._pulsante.posX, Byte), _
                                                           newY:=CType(._pulsante.posY, Byte))
                                 ' Update_PulsanteTouch shows its own database errors and returns
-                                ' normally, so this Close runs whether or not the row was written.
-                                Call Me.Close()
+                                ' normally; the form closes only when the row was written.
+                                If _esitoDB Then Call Me.Close()
                             End If
                         End If
                     End If
@@ -510,7 +515,8 @@ Public Class A182_MapTouch_GestionePulsante
                                                              Y:=CType(._pulsante.posY, Byte), _
                                                              numeroTavolo:=._pulsante.label2)
 
-                        If Not ok Then
+                        If Not _esitoDB Then
+                        ElseIf Not ok Then
                             Call ElriTor.VisualizzazioneMessaggi.MSG_INFO("Il nome del tavolo inserito è già utilizzato per un altro tavolo", True)
                         Else
 
@@ -530,8 +536,8 @@ Public Class A182_MapTouch_GestionePulsante
                                                           numeroConto:=._pulsante.numeroConto, _
                                                           numeroTavolo:=._pulsante.label2)
                                 ' Insert_PulsanteTouch shows its own database errors and returns
-                                ' normally, so this Close runs either way.
-                                Call Me.Close()
+                                ' normally; the form closes only when the row was written.
+                                If _esitoDB Then Call Me.Close()
                             End If
                         End If
 
@@ -556,8 +562,8 @@ Public Class A182_MapTouch_GestionePulsante
             With Me
                 If ElriTor.VisualizzazioneMessaggi.MSG_QUESTION("Eliminare il pulsante?", True) Then
                     ' Delete_PulsanteTouch returns False both when the procedure refuses and when
-                    ' the call fails. In the second case the error is shown first, and then this
-                    ' open-bill message follows.
+                    ' the call fails. In the second case only the error is shown, without this
+                    ' open-bill message.
                     If Delete_PulsanteTouch(codiceCliente:=ElriTor.AppParameters.Radice.ToUpper, _
                                          codiceAzienda:=ElriTor.AppParameters.Azienda.ToUpper, _
                                          numeroGruppo:=._numeroGruppo, _
@@ -565,7 +571,7 @@ Public Class A182_MapTouch_GestionePulsante
                                          Y:=CType(._pulsante.posY, Byte), _
                                          numeroConto:=._pulsante.numeroConto) Then
                         Call Me.Close()
-                    Else
+                    ElseIf _esitoDB Then
                         Call ElriTor.VisualizzazioneMessaggi.MSG_INFO("Il conto associato al tavolo è ancora aperto o ci sono delle prenotazioni attive associate al tavolo", True)
                     End If
                 End If
@@ -589,6 +595,7 @@ Public Class A182_MapTouch_GestionePulsante
                                       ByVal numeroTavolo As String) As Boolean
         Dim Cn As New SqlClient.SqlConnection
         Dim ok As Boolean = False
+        _esitoDB = False
 
         Try
 
@@ -619,6 +626,7 @@ Public Class A182_MapTouch_GestionePulsante
             If CType(par(6).Value, Boolean) = True Then
                 ok = True
             End If
+            _esitoDB = True
 
         Catch ex As Exception
             Call ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, _
@@ -649,6 +657,7 @@ Public Class A182_MapTouch_GestionePulsante
                                      ByVal newX As Byte, _
                                      ByVal newY As Byte)
         Dim Cn As New SqlClient.SqlConnection
+        _esitoDB = False
 
         Try
 
@@ -675,6 +684,7 @@ Public Class A182_MapTouch_GestionePulsante
                                                             "SP_MAP_TOUCH_P_UPDATE_PULSANTE", _
                                                             par, _
                                                             0)
+            _esitoDB = True
 
         Catch ex As Exception
             Call ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, _
@@ -703,6 +713,7 @@ Public Class A182_MapTouch_GestionePulsante
                                      ByVal numeroConto As Integer, _
                                      ByVal numeroTavolo As String)
         Dim Cn As New SqlClient.SqlConnection
+        _esitoDB = False
 
         Try
 
@@ -726,6 +737,7 @@ Public Class A182_MapTouch_GestionePulsante
                                                             "SP_MAP_TOUCH_P_INSERT_PULSANTE", _
                                                             par, _
                                                             0)
+            _esitoDB = True
 
         Catch ex As Exception
             Call ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, _
@@ -748,6 +760,7 @@ Public Class A182_MapTouch_GestionePulsante
                                        ByVal numeroConto As Integer) As Boolean
         Dim Cn As New SqlClient.SqlConnection
         Dim ok As Boolean = False
+        _esitoDB = False
 
         Try
 
@@ -775,6 +788,7 @@ Public Class A182_MapTouch_GestionePulsante
             If CType(par(6).Value, Boolean) = True Then
                 ok = True
             End If
+            _esitoDB = True
 
         Catch ex As Exception
             Call ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(ex, _
