@@ -785,9 +785,10 @@ Public Class A186_FatturazioneAutomatica
 
     ''' <summary>
     ''' CheckedChanged also fires when code sets Checked, as the client load and the resets do, so
-    ''' these resets run then too. Setting Text from code never raises KeyUp.
+    ''' these resets run then too whenever a box becomes ticked. Setting Text from code never raises KeyUp.
     ''' </summary>
     Private Sub _chkDayCompreso_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _chkDayCompreso.CheckedChanged
+        If Not _chkDayCompreso.Checked Then Exit Sub
         _txtNGiorniFatturazione.Text = "0"
         _txt_DayFatturazioneNGg.Text = "0"
         _chkDayNGgCompreso.Checked = False
@@ -808,6 +809,7 @@ Public Class A186_FatturazioneAutomatica
     End Sub
 
     Private Sub _chkDayNGgCompreso_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _chkDayNGgCompreso.CheckedChanged
+        If Not _chkDayNGgCompreso.Checked Then Exit Sub
         _txtDayFatturazione.Text = "0"
         _chkDayCompreso.Checked = False
         _txtDal.Text = "0"

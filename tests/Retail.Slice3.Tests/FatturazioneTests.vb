@@ -243,6 +243,29 @@ Public Class FatturazioneTests
         File.Delete(pdf)
     End Sub
 
+    ''' <summary>A186: a customer's stored fixed billing day and its tick are shown as stored, also when the customer shown before used the N-days mode.</summary>
+    <Fact>
+    Public Sub ProgrammazioneAGiornoFisso_CaricataDopoUnaAGiorniN()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 1000000000L
+        For Each c In {"A", "B"}
+            Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", "CG" & c & n, "Albergo " & c & n)
+        Next
+        Banco.Sql("INSERT INTO FATTURAZIONE_AUTOMATICA (CODCLIENTE, NGGDAFATTURARE, DAYNGFATTURAZIONECOMPRESO, NGDAYFATTURAZIONE) VALUES (@p0, 10, 1, 5)", "CGA" & n)
+        Banco.Sql("INSERT INTO FATTURAZIONE_AUTOMATICA (CODCLIENTE, DAYFATTURAZIONE, DAYFATTURAZIONECOMPRESO) VALUES (@p0, 15, 1)", "CGB" & n)
+        Using f As New A186_FatturazioneAutomatica(Nothing, Nothing, 0, 0)
+            f.Show()
+            Dim clienti = Campo(Of ComboBox)(f, "_cmbDenominazioneCliente")
+            GetType(ComboBox).GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(clienti, {EventArgs.Empty})
+            For Each c In {"A", "B"}
+                clienti.SelectedIndex = clienti.Items.Cast(Of String)().ToList().FindIndex(Function(x) x.StartsWith("Albergo " & c & n))
+            Next
+            Assert.Equal("15", Campo(Of TextBox)(f, "_txtDayFatturazione").Text)
+            Assert.True(Campo(Of CheckBox)(f, "_chkDayCompreso").Checked)
+        End Using
+        Banco.Sql("DELETE FROM FATTURAZIONE_AUTOMATICA WHERE CODCLIENTE IN (@p0, @p1)", "CGA" & n, "CGB" & n)
+    End Sub
+
     ''' <summary>
     ''' A customer scheduled in A186 (tile H07) for today's day is invoiced on schedule by the main
     ''' window's timer, as the shipped settings start it (its two minutes shortened, the daily hour
