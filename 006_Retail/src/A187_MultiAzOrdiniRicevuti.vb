@@ -1073,10 +1073,11 @@ Public Class A187_MultiAzOrdiniRicevuti
                 ' released in the editor again.
                 edit = False
             End If
-            AddHandler _dgv_lista.CellEndEdit, AddressOf CellEndEdit
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, ElriTor.Libreria_Impostazioni._VG_errRoot, , , ElriTor.Libreria_Impostazioni._VG_errMode), True)
+        Finally
+            AddHandler _dgv_lista.CellEndEdit, AddressOf CellEndEdit
         End Try
     End Sub
 
@@ -1112,6 +1113,7 @@ Public Class A187_MultiAzOrdiniRicevuti
         ' CellEndEdit checks.
         If TypeOf e.Control Is TextBox Then
             Dim myText As TextBox = CType(e.Control, TextBox)
+            RemoveHandler myText.KeyUp, AddressOf EditingControl_KeyUP
             AddHandler myText.KeyUp, AddressOf EditingControl_KeyUP
         End If
     End Sub
@@ -1216,6 +1218,7 @@ Public Class A187_MultiAzOrdiniRicevuti
                 ' Down arrow moves into an already visible, non-empty list and selects its first
                 ' item, without a new query.
                 If e.KeyCode = Keys.Down And l.Visible And l.Items.Count > 0 Then
+                    GestioneDB.DestroyConnection(conn)
                     l.Focus() : l.SelectedIndex = 0 : Exit Sub
                 End If
 
@@ -1269,6 +1272,7 @@ Public Class A187_MultiAzOrdiniRicevuti
 
             Else
                 l.Visible = False
+                GestioneDB.DestroyConnection(conn)
 
             End If
 
@@ -1411,9 +1415,8 @@ Public Class A187_MultiAzOrdiniRicevuti
                     findProdottoInGriglia(idRighePre)
 
                 End If
-
+                Me._txt_barcode.Text = ""
             End If
-            Me._txt_barcode.Text = ""
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, ElriTor.Libreria_Impostazioni._VG_errRoot, , , ElriTor.Libreria_Impostazioni._VG_errMode), True)

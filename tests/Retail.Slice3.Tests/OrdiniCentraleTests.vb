@@ -57,4 +57,17 @@ Public Class OrdiniCentraleTests
         Dim righe = Banco.Tabella("SELECT CODARTICOLO, QTA, QTAEVASA, QTAULTEVASIONE FROM DETTAGLIO_ORDINIRICEVUTI WHERE CODORDINE = @p0 ORDER BY CODARTICOLO", "R" & n)
         Assert.Equal({"4/0/0", "0/2/0"}, righe.Rows.Cast(Of DataRow).Select(Function(r) r(1) & "/" & r(2) & "/" & r(3)))
     End Sub
+
+    ''' <summary>A barcode typed (or scanned) key by key: the keys before Enter leave what is already in the box.</summary>
+    <Fact>
+    Public Sub Barcode_TastiPrimaDiInvio_TengonoIlTesto()
+        Banco.Prepara()
+        Using f As New A187_MultiAzOrdiniRicevuti(Nothing, Nothing, 0D, 0D)
+            f.Show()
+            Dim barcode = Campo(Of TextBox)(f, "_txt_barcode")
+            barcode.Text = "80"
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(barcode, {New KeyEventArgs(Keys.D1)})
+            Assert.Equal("80", barcode.Text)
+        End Using
+    End Sub
 End Class
