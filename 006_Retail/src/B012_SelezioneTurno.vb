@@ -262,11 +262,11 @@ Public Class B012_SelezioneTurno
             ' FillGrid has run.
             If _gridTurni.DataSource.GetType.ToString = "System.Data.DataTable" Then
                 xDT = CType(_gridTurni.DataSource, DataTable)
-                xRws = xDT.Rows.Count
+                xRws = xDT.DefaultView.Count
                 '
                 If xRow > -1 And xRow < xRws Then
-                    _codiceTurno = xDT.Rows(xRow).Item("CODICE")
-                    _denominazioneTurno = xDT.Rows(xRow).Item("DENOMINAZIONE")
+                    _codiceTurno = xDT.DefaultView(xRow).Item("CODICE")
+                    _denominazioneTurno = xDT.DefaultView(xRow).Item("DENOMINAZIONE")
                     ' Both fields must be set before Close, because the Closing handler reads them
                     ' to decide whether to return a shift.
                     Me.Close()
