@@ -40,6 +40,7 @@ Public Class B013_ImpostazioneResto
     Private PhEdat As datiPhotoEuro
     Private PhEisPresent As Boolean = False
     Private stringaScambio As String = ""
+    Private ReadOnly _lockScambio As New Object
     Private lastValidValue As Integer
     Private lastReadedIndexValue As Integer = 0
 
@@ -122,6 +123,7 @@ Public Class B013_ImpostazioneResto
             ' Going through text avoids Single widening artefacts. 12.3 converted directly gives
             ' 12.300000190734863, while through CStr it gives 12.3.
             _nConto = CDbl(CStr(nConto))
+            _nImporto = _nConto
             _txtResto = txtResto
             _pbResto = pbResto
 
@@ -277,9 +279,8 @@ Public Class B013_ImpostazioneResto
     End Property
     Private _nImporto As Double
     ''' <summary>
-    ''' The setter also writes _txtImporto. Closing computes the change from this value, not from
-    ''' the nConto given to the constructor. Unless Importo is set, the change is computed against
-    ''' 0.
+    ''' The setter also writes _txtImporto. Closing computes the change from this value, which
+    ''' starts as the nConto given to the constructor and can be replaced by setting Importo.
     ''' </summary>
     Public Property Importo() As Double
 
@@ -544,18 +545,20 @@ Public Class B013_ImpostazioneResto
                 End While
             End If
             'operazione da eseguire con la saldatura della stringa scambio e la sua interpretazione 
-            Select Case Me.stringaScambio
-                Case "5", "10", "20", "50", "100", "200", "500"
-                    ' almeno che non sia giÃ  numerica oppure stringa vuota la contante
-                    If IsNumeric(GestioneStringhe.SPCV(Me.Contante)) Then
-                        Me.Contante = CDec(GestioneStringhe.SPCV(Me.Contante)) + CInt(stringaScambio)
-                    ElseIf Contante = "" Then
-                        Me.Contante = CInt(stringaScambio)
-                    End If
+            SyncLock _lockScambio
+                Select Case Me.stringaScambio
+                    Case "5", "10", "20", "50", "100", "200", "500"
+                        ' almeno che non sia giÃ  numerica oppure stringa vuota la contante
+                        If IsNumeric(GestioneStringhe.SPCV(Me.Contante)) Then
+                            Me.Contante = CDec(GestioneStringhe.SPCV(Me.Contante)) + CInt(stringaScambio)
+                        ElseIf Contante = "" Then
+                            Me.Contante = CInt(stringaScambio)
+                        End If
 
-            End Select
+                End Select
 
-            stringaScambio = ""
+                stringaScambio = ""
+            End SyncLock
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -575,7 +578,9 @@ Public Class B013_ImpostazioneResto
                 ' CInt normalises the line before it is appended, so "050" becomes "50" and can
                 ' match a case in TimerGetTotale_Tick. All lines read between two ticks are
                 ' joined, so "20" and "50" give "2050", which matches no case.
-                stringaScambio += CInt(stringafinta).ToString
+                SyncLock _lockScambio
+                    stringaScambio += CInt(stringafinta).ToString
+                End SyncLock
             End If
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(ex.Message, True)
