@@ -292,6 +292,7 @@ Public Class B014_FunzioniDispositivi
             _tastNum = New ElriTor.TastierinoNumericoNEW(Me.ParentForm, _DG("09030505"), 0, False, UsaPercentuale, False, codiceTastiera, True)
 
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
 
             ' Releasing the reference detaches the WithEvents handlers until the next click
             ' creates a new keypad.
@@ -421,10 +422,10 @@ Public Class B014_FunzioniDispositivi
         ' Default used only until SP_REGISTRATORI_MISCONF_POSTAZIONE returns @MINRULLO; 80 or more
         ' selects the full report procedures, below 80 the _RED ones.
         Dim MinRullo As Integer = 80
-        ' This check runs before the Try below, so a failing conversion of _txtTot.Text reaches
-        ' the calling click handler's catch.
+        ' This check runs before the Try below, so an exception raised here reaches the calling
+        ' click handler's catch.
         If _VG_conteggio_cassa = True Then
-            If CType(_txtTot.Text, Double) <> 0 Then
+            If ConvertiOggettoinDecimal(_txtTot.Text) <> 0 Then
                 If Comando = 2 Then
                     ' Forcing the simplified report also raises CheckedChanged, which saves it as
                     ' the station's setting for later sessions.
@@ -618,8 +619,8 @@ Public Class B014_FunzioniDispositivi
                     AddParameter(myCMD, "@CODPOSTAZIONE", ParameterDirection.Input, AppParameters.Postazione, SqlDbType.NChar, 10)
                     ' The drawer total and the float go to the simplified report only; the
                     ' detailed report receives operator and station alone.
-                    myCMD.Parameters.Add(GestioneDB.GetParDecimal__IN("@CONTEGGGIO_CASSA", CDec(_txtTot.Text), 18, 9, 0))
-                    myCMD.Parameters.Add(GestioneDB.GetParDecimal__IN("@FONDO_CASSA", CDec(_txtFondoCassa.Text), 18, 9, 0))
+                    myCMD.Parameters.Add(GestioneDB.GetParDecimal__IN("@CONTEGGGIO_CASSA", If(String.IsNullOrEmpty(_txtTot.Text), 0D, CDec(_txtTot.Text)), 18, 9, 0))
+                    myCMD.Parameters.Add(GestioneDB.GetParDecimal__IN("@FONDO_CASSA", If(String.IsNullOrEmpty(_txtFondoCassa.Text), 0D, CDec(_txtFondoCassa.Text)), 18, 9, 0))
                     myCMD.Parameters.Add(GestioneDB.GetPar__IN("@N_BANCONOTE", _nBanconoteMonete, SqlDbType.VarChar, 4000))
 
                     If _ds.Tables.Contains("TabellaSemplificata") Then
@@ -651,21 +652,6 @@ Public Class B014_FunzioniDispositivi
 
             End If
 
-            ' The fiscal closure row is written here, before _Controllo, so it is stored even when
-            ' the check below reports an error and no command is sent.
-            If Comando = 2 Then
-                With myCMD
-                    .CommandText = "SP_INSERT_CHIUSUREFISCALI"
-                    .CommandTimeout = 0
-                    .Parameters.Clear()
-                End With
-                AddParameter(myCMD, "@CODOPERATORE", ParameterDirection.Input, Libreria_Impostazioni._VG_UTENTE_codice, SqlDbType.NChar, 16)
-                Dim Cop As String = Libreria_Impostazioni._VG_UTENTE_codice
-                AddParameter(myCMD, "@CODPOSTAZIONE", ParameterDirection.Input, AppParameters.Postazione, SqlDbType.NChar, 10)
-                Dim CPo As String = AppParameters.Postazione
-                myCMD.ExecuteNonQuery()
-            End If
-
             Dim ERR_Code As Integer = 0
             Dim controlloValoriValidi As Boolean = True
             ' Only command 1 skips the valid-values check; this form only sends 2 and 3.
@@ -688,6 +674,20 @@ Public Class B014_FunzioniDispositivi
                     If (Comando = 2 And _chkCFOrdinaria.Checked = True) Or (Comando = 3 And _chkCNFOrdinaria.Checked = True) Then
                         _StampaLibera(_ds.Tables("TabellaRegistratoriRapporti"), _ds.Tables("TabellaOrdinaria"))
                     End If
+                End If
+                ' The fiscal closure row is written only once the check has passed, just before
+                ' the command is sent.
+                If Comando = 2 Then
+                    With myCMD
+                        .CommandText = "SP_INSERT_CHIUSUREFISCALI"
+                        .CommandTimeout = 0
+                        .Parameters.Clear()
+                    End With
+                    AddParameter(myCMD, "@CODOPERATORE", ParameterDirection.Input, Libreria_Impostazioni._VG_UTENTE_codice, SqlDbType.NChar, 16)
+                    Dim Cop As String = Libreria_Impostazioni._VG_UTENTE_codice
+                    AddParameter(myCMD, "@CODPOSTAZIONE", ParameterDirection.Input, AppParameters.Postazione, SqlDbType.NChar, 10)
+                    Dim CPo As String = AppParameters.Postazione
+                    myCMD.ExecuteNonQuery()
                 End If
                 _Comando(_ds.Tables("TabellaRegistratori"), Comando, "", "")
             End If

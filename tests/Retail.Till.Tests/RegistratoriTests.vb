@@ -153,6 +153,69 @@ Public Class RegistratoriTests
         Assert.Contains("1080;1", testo)
     End Sub
 
+    ''' <summary>B014's drawer count with the float box left empty (as a cancelled keypad leaves it): the
+    ''' fiscal closure prints the simplified report, closes the day on the register and records the closure.</summary>
+    <Fact>
+    Public Sub ChiusuraFiscale_FondoCassaVuoto_RapportoSemplificatoEChiusura()
+        Prepara()
+        Dim p = AppParameters.Postazione
+        Esegui("DELETE FROM CHIUSUREFISCALI WHERE CODPOSTAZIONE = @p", "@p", p)
+        Dim testo As String, chiusure As Long
+        _VG_conteggio_cassa = True
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                _guida("B014_FunzioniDispositivi") =
+                    Sub(f)
+                        Campo(Of TextBox)(f, "_txt50E").Text = "1"
+                        Campo(Of TextBox)(f, "_txtFondoCassa").Text = ""
+                        Campo(Of Button)(f, "_bnChiusuraFiscale").PerformClick()
+                        f.Close()
+                    End Sub
+                Clic(principale, "_pbp_T14")
+                testo = Stampato()
+                chiusure = CLng(Esegui("SELECT COUNT(*) FROM CHIUSUREFISCALI WHERE CODPOSTAZIONE = @p", "@p", p))
+            Finally
+                _VG_conteggio_cassa = False
+                Chiudi(principale)
+                Esegui("DELETE FROM CHIUSUREFISCALI WHERE CODPOSTAZIONE = @p", "@p", p)
+            End Try
+        End Using
+        Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+        Assert.Contains("112;EURO 50 X 1", testo)
+        Assert.Contains("1080;1", testo)
+        Assert.Equal(1L, chiusure)
+    End Sub
+
+    ''' <summary>B014's fiscal closure while the register is not ready (a DITRON whose last command file
+    ''' is still waiting to be taken): the error is shown and no closure is recorded.</summary>
+    <Fact>
+    Public Sub ChiusuraFiscale_RegistratoreNonPronto_NessunaChiusuraRegistrata()
+        Prepara()
+        Dim p = AppParameters.Postazione
+        Esegui("UPDATE REGISTRATORI_POSTAZIONE SET DESCRIZIONE = 'DITRON ZIP' WHERE CODPOSTAZIONE = @p", "@p", p)
+        File.WriteAllText(_stampante & "Scontrino_DITRON.txt", "")
+        Esegui("DELETE FROM CHIUSUREFISCALI WHERE CODPOSTAZIONE = @p", "@p", p)
+        Dim chiusure As Long
+        Using timer As New Timer With {.Interval = 50}
+            Dim principale = Avvia(timer)
+            Try
+                _guida("B014_FunzioniDispositivi") =
+                    Sub(f)
+                        Campo(Of Button)(f, "_bnChiusuraFiscale").PerformClick()
+                        f.Close()
+                    End Sub
+                Clic(principale, "_pbp_T14")
+                chiusure = CLng(Esegui("SELECT COUNT(*) FROM CHIUSUREFISCALI WHERE CODPOSTAZIONE = @p", "@p", p))
+            Finally
+                Chiudi(principale)
+                Esegui("DELETE FROM CHIUSUREFISCALI WHERE CODPOSTAZIONE = @p", "@p", p)
+            End Try
+        End Using
+        Assert.Contains("DITRON", String.Join(" | ", _messaggi))
+        Assert.Equal(0L, chiusure)
+    End Sub
+
     <Fact>
     Public Sub Comande_SoloLaQuantitaNonInviata_PrecontoEAsporto()
         Prepara()
