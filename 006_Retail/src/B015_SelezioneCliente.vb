@@ -297,6 +297,7 @@ Public Class B015_SelezioneCliente
                                 ' An empty cfis makes InserisciClienteProvvisorio treat the value
                                 ' as a VAT number.
                                 InserisciClienteProvvisorio(_txtRicercaCliente.Text.Trim, "")
+                                If _codCliente = "" Then Exit Try
                                 FillGridClienti()
                                 Dim oggetto2 As String = _chiamante.GetType().ToString
                                 If oggetto2 = "Retail.A012_Scontrino" Then
@@ -305,6 +306,12 @@ Public Class B015_SelezioneCliente
                                     ' Hidden before checkout continues on the caller, then closed.
                                     Me.Visible = False
                                     CType(_chiamante, A012_Scontrino)._btnChiudiConto_Click(Nothing, Nothing)
+                                ElseIf oggetto2 = "Retail.A183_MapTouch_Prenotazioni" Then
+                                    CType(_chiamante, A183_MapTouch_Prenotazioni).NOME_PRENOTAZIONE = campoesterno
+                                    CType(_chiamante, A183_MapTouch_Prenotazioni).CODICE_CLIENTE = _codCliente
+                                ElseIf oggetto2 = "Retail.A184_GestioneAsporto" Then
+                                    CType(_chiamante, A184_GestioneAsporto).NOME_PRENOTAZIONE = campoesterno
+                                    CType(_chiamante, A184_GestioneAsporto).CODICE_CLIENTE = _codCliente
                                 End If
                                 Me.Close()
                             End If
@@ -320,6 +327,7 @@ Public Class B015_SelezioneCliente
                     Dim campoesterno As String = "CFIS " & _txtRicercaCliente.Text.Trim
                     If MSG_QUESTION("Inserire un cliente provvisorio con CFIS " & _txtRicercaCliente.Text.Trim, True) Then
                         InserisciClienteProvvisorio("", _txtRicercaCliente.Text.Trim)
+                        If _codCliente = "" Then Exit Try
                         FillGridClienti()
                         Dim oggetto2 As String = _chiamante.GetType().ToString
                         If oggetto2 = "Retail.A012_Scontrino" Then
@@ -327,6 +335,12 @@ Public Class B015_SelezioneCliente
                             CType(_chiamante, A012_Scontrino).REFOCUS(Nothing, Nothing)
                             Me.Visible = False
                             CType(_chiamante, A012_Scontrino)._btnChiudiConto_Click(Nothing, Nothing)
+                        ElseIf oggetto2 = "Retail.A183_MapTouch_Prenotazioni" Then
+                            CType(_chiamante, A183_MapTouch_Prenotazioni).NOME_PRENOTAZIONE = campoesterno
+                            CType(_chiamante, A183_MapTouch_Prenotazioni).CODICE_CLIENTE = _codCliente
+                        ElseIf oggetto2 = "Retail.A184_GestioneAsporto" Then
+                            CType(_chiamante, A184_GestioneAsporto).NOME_PRENOTAZIONE = campoesterno
+                            CType(_chiamante, A184_GestioneAsporto).CODICE_CLIENTE = _codCliente
                         End If
                         Me.Close()
                     End If
@@ -451,6 +465,7 @@ Public Class B015_SelezioneCliente
                             mp.Cliente = rg.getfullclientebycode(_dt_CLIENTI.Rows(_rigaCliccata)("CODCLIENTE"))
                             rg = Nothing
                             mp.ShowDialog(Me)
+                            mp.Dispose()
                         End If
                     ElseIf oggetto = "Retail.A183_MapTouch_Prenotazioni" Then
                         CType(_chiamante, A183_MapTouch_Prenotazioni).NOME_PRENOTAZIONE = _dt_CLIENTI.Rows(_rigaCliccata)("DENOMINAZIONE")
@@ -497,6 +512,7 @@ Public Class B015_SelezioneCliente
         Try
             _FT = New A041_Clienti(Me, Nothing, 0, 0)
             _FT.ShowDialog(Me)
+            _FT.Dispose()
             ' Reloads with the current text so a newly added customer can appear. If the search
             ' still finds nothing, the provisional-customer prompt can show again.
             HandGridClienti(Nothing, Nothing)
@@ -516,6 +532,7 @@ Public Class B015_SelezioneCliente
         Dim cmd As SqlCommand = Nothing
         Try
 
+            _codCliente = ""
             Dim Denominazione As String = ""
             Dim nome As String = ""
             Dim cognome As String = ""
@@ -545,7 +562,8 @@ Public Class B015_SelezioneCliente
                 CheckConnection(_conn)
             Catch exTrans As Exception
                 ' The failure was already reported by InsertCliente, so only the rollback happens
-                ' here and _codCliente keeps its previous value.
+                ' here and _codCliente is left empty for the caller.
+                _codCliente = ""
                 trans.Rollback()
             End Try
 

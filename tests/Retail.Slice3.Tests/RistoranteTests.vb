@@ -267,6 +267,27 @@ Public Class RistoranteTests
         Assert.Equal(7002L, _w.SCONTRINO_GetIdContoAttivo())
     End Sub
 
+    ''' <summary>A take-away booking for a new customer (B015 from A184's known-customer key): the tax code
+    ''' searched finds no one, the provisional customer is made, and it is the booking's customer.</summary>
+    <Fact>
+    Public Sub A184_ClienteProvvisorioDaB015_ClienteDellaPrenotazione()
+        Banco.Sql("DELETE FROM CLIENTI WHERE CODFISC = 'RSSMRA80A01H501U'")
+        Dim codice As String = "", nome As String = ""
+        Sala.Dialogo = Sub(f)
+                           Sala.Dialogo = Sub(c)
+                                              Banco.Campo(Of RadioButton)(c, "_rdbCFISC").Checked = True
+                                              Banco.Campo(Of TextBox)(c, "_txtRicercaCliente").Text = "RSSMRA80A01H501U"
+                                          End Sub
+                           Banco.Clic(f, "_btnClienteNoto")
+                           codice = Banco.Campo(Of Label)(f, "_lblCodiceClienteNoto").Text
+                           nome = Banco.Campo(Of Label)(f, "_lblNomePrenotazione").Text
+                           f.Close()
+                       End Sub
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X08"))
+        Assert.Equal("CFIS RSSMRA80A01H501U", nome)
+        Assert.Equal(CStr(Sala.Righe("SELECT CODICE FROM CLIENTI WHERE CODFISC = 'RSSMRA80A01H501U'").Rows.Cast(Of DataRow).Single()(0)), codice)
+    End Sub
+
     <Fact>
     Public Sub A181_A182_ProgrammazioneDiSaleETavoli()
         Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
