@@ -161,9 +161,9 @@ Public Class B016_SelezionePagamenti
 			' This is only reached when _pagamenti is not Nothing. If the procedure returns no
 			' rows, the array stays Nothing and every button keeps its hidden designer state.
 			Dim maxLenPagamenti As Integer = UBound(_pagamenti) + 1
-			' This counts the columns needed, three payments each. With 14 payments, Int(14 / 3) +
-			' 1 = 5 columns, so _MAXOFFSET = 5 - 4 = 1.
-			Dim numMaxPaginePagamenti As Integer = CInt(Int(maxLenPagamenti / _RIGHE) + 1)
+			' This counts the columns needed, three payments each. With 14 payments, 14 / 3
+			' rounded up = 5 columns, so _MAXOFFSET = 5 - 4 = 1.
+			Dim numMaxPaginePagamenti As Integer = CInt(Int((maxLenPagamenti + _RIGHE - 1) / _RIGHE))
 
 			' Clamped to 0 when every payment fits in the four visible columns, so no scrolling is
 			' possible.
