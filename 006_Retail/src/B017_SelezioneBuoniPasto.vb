@@ -945,9 +945,12 @@ Public Class B017_SelezioneBuoniPasto
                     ' prima dell'inserimento dell'emittente devo verificare il valori di progid attivo nel db
                     'e incrementare di 1
                     cmd = cConn.CreateCommand
+                    Dim codEmittentePrecedente As String = Me._codEmittente
                     Me.InsertEmittente(cConn, cmd, trans, errCode)
                     If errCode <> 0 Then
                         trans.Rollback()
+                        Me._isInsertSuccesfull = False
+                        Me._codEmittente = codEmittentePrecedente
                         ' Exit Sub inside Try still runs the Finally, so CheckConnection is
                         ' reached.
                         Exit Sub
