@@ -496,10 +496,10 @@ Public Class B018_SelezioneBuoniPastoEmittenti
 
             End With
 
-            CheckConnection(_conn)
-
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Finally
+            If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
         End Try
 
     End Sub
@@ -519,7 +519,7 @@ Public Class B018_SelezioneBuoniPastoEmittenti
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
 
         Return param.Value.ToString
