@@ -89,11 +89,12 @@ Public Class B026_MenuAnagrafica
             End If
 
             'PORTATE CONFIGURAZIONE
+            Dim modalitaSalvata As Integer = CInt(_VG_MENU_ModalitaConfigurazione)
             _btnTAB_Click(_btnComposizioneMenu, Nothing)
             AGGIORNA_DATI_1()
             ' Setting a radio button raises _radioCHANGE_CheckedChanged, which already saves the
             ' mode and refreshes. The call after passes True so the radio state is not read again.
-            Select Case _VG_MENU_ModalitaConfigurazione
+            Select Case modalitaSalvata
                 Case 1
                     _rdbGiornaliero.Checked = True
                 Case 2
@@ -355,7 +356,7 @@ Public Class B026_MenuAnagrafica
 
             selezionato = _lsbPortate.SelectedIndex
             ' The last row cannot move down.
-            If selezionato < _lsbPortate.Items.Count - 1 Then
+            If selezionato > -1 AndAlso selezionato < _lsbPortate.Items.Count - 1 Then
                 _PORTATA.AumentaOrdine()
 
                 AGGIORNA_DATI_1()
@@ -557,6 +558,7 @@ Public Class B026_MenuAnagrafica
 
     Private Sub _btnAggiungiArticolo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnAggiungiArticolo.Click
         Try
+            If _PORTATA2.ID.Trim = "" Then Exit Sub
             ' Reset first, because it is filled only by the search callback while the dialog is
             ' open. Empty afterwards means nothing was chosen.
             _CODARTICOLOfromRicerca = "" ' Agiunge il valore nella variabile pubblica _CODARTICOLOfromRicerca
@@ -706,7 +708,7 @@ Public Class B026_MenuAnagrafica
                 Dim rtfMenu As String = "{\rtf1\ansi\ansicpg1252\deff0\deflang1040{\fonttbl{\f0\fnil\fcharset0 Arial;}{\f1\fnil\fcharset0 Calibri;}}" & _
                 "{\colortbl ;\red0\green0\blue255;}" & _
                 "{\*\generator Msftedit 5.41.21.2510;}\viewkind4\uc1\pard\sa200\sl276\slmult1" & _
-                "\qc\cf0\lang16\b\i\f0\fs36 " & ._MENU.DENOMINAZIONE
+                "\qc\cf0\lang16\b\i\f0\fs36 " & EscapeRtf(._MENU.DENOMINAZIONE)
                 Select Case _VG_MENU_ModalitaConfigurazione
                     Case 1
                         ' The validity line uses today's weekday or date, not the weekday or date
@@ -722,13 +724,13 @@ Public Class B026_MenuAnagrafica
                                 Dim portata As String = Entita_PORTATA.GetDENOMINAZIONE(.IDPORTATA)
                                 Dim denominazione As String = CStr(.QTA) & " " & portata
                                 _lsbPortateQuantita.Items.Add(denominazione)
-                                rtfMenu = rtfMenu & "\line\pard\sa200\sl276\slmult1\b\i0\fs24\qc\cf0 " & portata
+                                rtfMenu = rtfMenu & "\line\pard\sa200\sl276\slmult1\b\i0\fs24\qc\cf0 " & EscapeRtf(portata)
                                 If .QTA > 1 Then rtfMenu = rtfMenu & " x" & .QTA
                                 ' The articles under each course are those configured for today in
                                 ' the current global mode.
                                 Dim rows() As DataRow = Entita_PORTATA_CONFIGURAZIONE.GetDataTableEntita("", 1, _VG_MENU_ModalitaConfigurazione, CByte(Now.DayOfWeek), Now.Date, .IDPORTATA).Select
                                 For Each row As DataRow In rows
-                                    rtfMenu = rtfMenu & ("\line\pard\sa200\sl276\slmult1\b0\fs20\qc " & row("DENART"))
+                                    rtfMenu = rtfMenu & ("\line\pard\sa200\sl276\slmult1\b0\fs20\qc " & EscapeRtf(row("DENART")))
                                 Next
 
                             End With
@@ -757,6 +759,11 @@ Public Class B026_MenuAnagrafica
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
         End Try
     End Sub
+
+    Private Function EscapeRtf(ByVal testo As Object) As String
+        If IsNothing(testo) OrElse IsDBNull(testo) Then Return ""
+        Return CStr(testo).Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
+    End Function
 
     Private Sub INNESTO_DATI_3()
         Try
@@ -882,6 +889,7 @@ Public Class B026_MenuAnagrafica
             _bufferAnnulloTastierino = False
             _tastNum = New TastierinoNumericoNEW(Me, "Prezzo del Menù", Decimal.Parse(_lblPrezzo.Text), False, True, False, 2, True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             _tastNum = Nothing
 
             If Not _bufferAnnulloTastierino Then
@@ -1348,7 +1356,7 @@ Public Class B026_MenuAnagrafica
             Dim rtfMenu As String = "{\rtf1\ansi\ansicpg1252\deff0\deflang1040{\fonttbl{\f0\fnil\fcharset0 Arial;}{\f1\fnil\fcharset0 Calibri;}}" & _
             "{\colortbl ;\red0\green0\blue255;}" & _
             "{\*\generator Msftedit 5.41.21.2510;}\viewkind4\uc1\pard\sa200\sl276\slmult1" & _
-            "\qc\cf0\lang16\b\i\f0\fs96 " & _MENU.DENOMINAZIONE
+            "\qc\cf0\lang16\b\i\f0\fs96 " & EscapeRtf(_MENU.DENOMINAZIONE)
             Select Case _VG_MENU_ModalitaConfigurazione
                 Case 1
                     rtfMenu = rtfMenu & "\line\pard\sa200\sl276\slmult1\b\fs40\qc\cf1 Valido il " & GetNomeGiorno(CByte(Now.DayOfWeek))
@@ -1361,11 +1369,11 @@ Public Class B026_MenuAnagrafica
                         With _MENU.MATRICE_MENU_COMPONENTI(i)
                             Dim portata As String = Entita_PORTATA.GetDENOMINAZIONE(.IDPORTATA)
                             Dim denominazione As String = CStr(.QTA) & " " & portata
-                            rtfMenu = rtfMenu & "\line\pard\sa200\sl276\slmult1\b\i0\fs48\qc\cf0 " & portata
+                            rtfMenu = rtfMenu & "\line\pard\sa200\sl276\slmult1\b\i0\fs48\qc\cf0 " & EscapeRtf(portata)
                             If .QTA > 1 Then rtfMenu = rtfMenu & " x" & .QTA
                             Dim rows() As DataRow = Entita_PORTATA_CONFIGURAZIONE.GetDataTableEntita("", 1, _VG_MENU_ModalitaConfigurazione, CByte(Now.DayOfWeek), Now.Date, .IDPORTATA).Select
                             For Each row As DataRow In rows
-                                rtfMenu = rtfMenu & ("\line\pard\sa200\sl276\slmult1\b0\fs40\qc " & row("DENART"))
+                                rtfMenu = rtfMenu & ("\line\pard\sa200\sl276\slmult1\b0\fs40\qc " & EscapeRtf(row("DENART")))
                             Next
 
                         End With
@@ -1479,6 +1487,13 @@ Public Class B026_MenuAnagrafica
                     End If
                 Next
             End If
+
+            fontT.Dispose()
+            fontS.Dispose()
+            fontD.Dispose()
+            fontV.Dispose()
+            stringFormat.Dispose()
+            stringFormat2.Dispose()
 
             ' A single page is printed, so content past its bottom is not carried over.
             e.HasMorePages = False

@@ -403,6 +403,36 @@ Public Class TouchTests
         End Using
     End Sub
 
+    ''' <summary>B026 opened with the menus configured by weekday (the mode saved before): the weekday
+    ''' option is the one set, and the saved mode is still by weekday.</summary>
+    <Fact>
+    Public Sub Menu_ModalitaPerGiornoSalvata_RestaAllApertura()
+        Prepara()
+        Using timer As New Timer With {.Interval = 50}, scade As New Timer With {.Interval = 30000}
+            AddHandler scade.Tick, AddressOf Scaduto
+            scade.Start()
+            Dim principale = Avvia(timer)
+            Dim impostazioni = File.ReadAllBytes(_VG_fileConfigurazione), modo = _VG_MENU_ModalitaConfigurazione
+            Dim giornaliero As Boolean
+            Try
+                _VG_MENU_ModalitaConfigurazione_SET(1)
+                _guida("B026_MenuAnagrafica") =
+                    Sub(f)
+                        giornaliero = Campo(Of RadioButton)(f, "_rdbGiornaliero").Checked
+                        Clic(f, "_btnChiudi")
+                    End Sub
+                ClicLungo(Campo(Of Control)(principale, "_pbp_X11"))
+                Assert.True(giornaliero)
+                Assert.Equal(1, CInt(_VG_MENU_ModalitaConfigurazione))
+                Assert.True(_messaggi.Count = 0, String.Join(" | ", _messaggi))
+            Finally
+                principale.Dispose()
+                File.WriteAllBytes(_VG_fileConfigurazione, impostazioni)
+                _VG_MENU_ModalitaConfigurazione = modo
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Menu_ConfigurazionePortate_ArticoliSceltiNellaRicercaGrafica()
         Prepara()
