@@ -335,6 +335,7 @@ Public Class B040_DispositivoAzzurra
             ' Blocks until the keypad closes, so the buffers are final when the next test runs. A
             ' zero amount is treated as nothing to do.
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             ' Releasing the field drops the WithEvents handlers, so this keypad instance raises no
             ' more events here. The amount is sent as an integer: CInt rounds half to even, so 2.5
             ' becomes 2 and 3.5 becomes 4.
@@ -378,6 +379,7 @@ Public Class B040_DispositivoAzzurra
                                                 0, _
                                                 True)
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             ' Unloading reuses CARICA_SCARICA with the negated amount, so 15 typed here is sent as
             ' -15.
             _tastNum = Nothing
