@@ -258,6 +258,7 @@ Public Class B041_DispositivoSafePay
                 Me.SuspendLayout()
                 _formDispositivoSafePayChange = New B042_DispositivoSafePayChange(Me, Nothing, Nothing, Nothing, "")
                 _formDispositivoSafePayChange.ShowDialog(Me)
+                _formDispositivoSafePayChange.Dispose()
                 Me.ResumeLayout()
             End If
             ' The field is cleared on both paths, so the next click can open the dialog again.
@@ -288,6 +289,7 @@ Public Class B041_DispositivoSafePay
                 Me.SuspendLayout()
                 _formDispositivoSafePayChange = New B042_DispositivoSafePayChange(Me, Nothing, Nothing, Nothing, _lblOUTPUT.Text)
                 _formDispositivoSafePayChange.ShowDialog(Me)
+                _formDispositivoSafePayChange.Dispose()
                 Me.ResumeLayout()
             End If
             _formDispositivoSafePayChange = Nothing
@@ -370,6 +372,7 @@ Public Class B041_DispositivoSafePay
             ' ShowDialog blocks until the keypad closes. The valoreConfermato and annullamento
             ' handlers fill the two buffers before it returns.
             _tastNum.ShowDialog()
+            _tastNum.Dispose()
             ' Setting a WithEvents field to Nothing unhooks its Handles methods, so this keypad
             ' instance raises nothing more here.
             _tastNum = Nothing
