@@ -458,6 +458,7 @@ Public Class B042_DispositivoSafePayChange
                 Me._tastNum = New TastierinoNumericoNEW(CType(Me, Form), "Quantità pezzi da " & tagliotoccato & "...", Me.DettaglioEmissione(j).QuantitaTaglio, False, False, False, 0, True)
                 CType(Me._tastNum, Form).ShowDialog()
                 'Form.ShowDialog è sincrono
+                CType(Me._tastNum, Form).Dispose()
                 Me._tastNum = Nothing
 
                 'GESTIONE CASO ANNULLAMENTO O ESCAPE TASTIERINO
