@@ -37,6 +37,13 @@ Public Class NuovaReportViewer
                                              Handles Me.FormClosed
         Try
 
+            If _reportDocument IsNot Nothing Then
+                Me._crptViewer.ReportSource = Nothing
+                _reportDocument.Close()
+                _reportDocument.Dispose()
+                _reportDocument = Nothing
+            End If
+
             ' If this fails, the jump to Catch skips restoring the directory.
             If Not ElriTor.GestioneMemoria.Clean_GC() Then
                 Throw New Exception(ERROR_CLEAR_HM)
@@ -52,6 +59,12 @@ Public Class NuovaReportViewer
     Public Sub VisualizzaReport(ByVal reportPath As String, ByVal parametri() As ParametroReport, _
                                        ByVal setDati As DataSet, ByVal reportPathSave As String)
         Try
+
+            If _reportDocument IsNot Nothing Then
+                Me._crptViewer.ReportSource = Nothing
+                _reportDocument.Close()
+                _reportDocument.Dispose()
+            End If
 
             _reportDocument = New ReportDocument()
 
@@ -106,11 +119,11 @@ Public Class NuovaReportViewer
 
             Select Case nomecartella
                 Case "POSTE"
-                    ' The number is the count of every file already in the folder plus one, so
-                    ' three files give "Fit2_4.pdf".
-                    diskOpts.DiskFileName = reportPathSave + "\" + "Fit2_" + CStr(System.IO.Directory.GetFiles(reportPathSave).Length + 1) + ".pdf"
+                    ' The number starts at the count of every file already in the folder plus one and
+                    ' is raised past any name in use, so three files give "Fit2_4.pdf" when it is free.
+                    diskOpts.DiskFileName = reportPathSave + "\" + "Fit2_" + CStr(PrimoNumeroLibero(reportPathSave, "Fit2_", ".pdf")) + ".pdf"
                 Case "U88_PATENTINO"
-                    diskOpts.DiskFileName = reportPathSave + "\" + CStr(System.IO.Directory.GetFiles(reportPathSave).Length + 1) + "_Richiesta_Tabacchi.pdf"
+                    diskOpts.DiskFileName = reportPathSave + "\" + CStr(PrimoNumeroLibero(reportPathSave, "", "_Richiesta_Tabacchi.pdf")) + "_Richiesta_Tabacchi.pdf"
                 Case Else
                     ' Here reportPathSave is used as the full file name, not a folder.
                     diskOpts.DiskFileName = reportPathSave
@@ -131,4 +144,12 @@ Public Class NuovaReportViewer
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         End Try
     End Sub
+
+    Private Function PrimoNumeroLibero(ByVal cartella As String, ByVal prefisso As String, ByVal suffisso As String) As Integer
+        Dim numero As Integer = System.IO.Directory.GetFiles(cartella).Length + 1
+        While System.IO.File.Exists(cartella + "\" + prefisso + CStr(numero) + suffisso)
+            numero = numero + 1
+        End While
+        Return numero
+    End Function
 End Class

@@ -4,6 +4,7 @@
 ' when the report is rendered, as the caller fills it after binding), SetParameterValue keeps the
 ' parameters, SetDatabaseLogon the logon, and Export(PDF to disk) writes the file the caller names:
 ' a plain PDF listing the report's name, its parameters and the rows of the DataSet's tables.
+' Close and Dispose have nothing to release: the stand-in holds no files or handles.
 
 Imports System.IO
 Imports CrystalDecisions.Shared
@@ -40,6 +41,13 @@ Namespace CrystalDecisions.CrystalReports.Engine
             _path = filename
             _dati = Nothing
             _parametri.Clear()
+        End Sub
+
+        Public Sub Close()
+        End Sub
+
+        Public Sub Dispose()
+            Close()
         End Sub
 
         Public Sub SetDataSource(ByVal dataSet As DataSet)
