@@ -280,8 +280,9 @@ Public Class P050_SpiaggiaStampe
         Try
             ' Incremented on the UI thread before Start, so the wait picture appears on the next
             ' timer tick even if the worker is slow to begin.
-            _threadAperti += 1
+            Threading.Interlocked.Increment(_threadAperti)
             _mioThread = New Threading.Thread(AddressOf Me.metodoThread)
+            _mioThread.SetApartmentState(Threading.ApartmentState.STA)
             _mioThread.Start()
 
 
@@ -331,6 +332,7 @@ Public Class P050_SpiaggiaStampe
     ''' VenditeSpiaggia_NEW.rpt with three parameters: start, end and business name.
     ''' </summary>
     Private Sub REPORT_Vendite()
+        Dim daDecrementare As Boolean = True
         Try
             Dim parametriReport(2) As ElriTor.Values.ParametroReport
 
@@ -366,13 +368,16 @@ Public Class P050_SpiaggiaStampe
 
             ' Decremented once the viewer has its data and before ShowDialog, so the wait picture
             ' goes away while the viewer is open.
-            _threadAperti -= 1
+            Threading.Interlocked.Decrement(_threadAperti)
+            daDecrementare = False
             ' The viewer is modal on this worker thread and runs its own message loop there, so
             ' the main form stays usable. The thread is a foreground thread, so the process keeps
             ' running until the viewer is closed.
             mioReportViewer.ShowDialog()
+            mioReportViewer.Dispose()
 
         Catch ex As Exception
+            If daDecrementare Then Threading.Interlocked.Decrement(_threadAperti)
 
             Throw ex
         End Try
@@ -408,6 +413,7 @@ Public Class P050_SpiaggiaStampe
     ''' second, both in the "Risultati" dataset passed to the viewer.
     ''' </summary>
     Private Sub REPORT_VenditeDettagliate()
+        Dim daDecrementare As Boolean = True
         Try
             Dim parametriReport(2) As ElriTor.Values.ParametroReport
 
@@ -441,9 +447,12 @@ Public Class P050_SpiaggiaStampe
 
             mioReportViewer.VisualizzaReport(pathCR, parametriReport, dsrep, "")
 
-            _threadAperti -= 1
+            Threading.Interlocked.Decrement(_threadAperti)
+            daDecrementare = False
             mioReportViewer.ShowDialog()
+            mioReportViewer.Dispose()
         Catch ex As Exception
+            If daDecrementare Then Threading.Interlocked.Decrement(_threadAperti)
             Throw ex
         End Try
     End Sub
@@ -537,6 +546,7 @@ Public Class P050_SpiaggiaStampe
     End Sub
 
     Private Sub REPORT_PrenotazioniMappa()
+        Dim daDecrementare As Boolean = True
         Try
             Dim parametriReport(1) As ElriTor.Values.ParametroReport
             ' The time is dropped: both the report and the query get midnight of the start date,
@@ -562,9 +572,12 @@ Public Class P050_SpiaggiaStampe
             Dim pathCR As String = "C:\PROGETTI_RETAIL\MASTER\Reports\Templates\STAMPE_SPIAGGIA Templates\Spiaggia_Prenotazioni.rpt"
 
             mioReportViewer.VisualizzaReport(pathCR, parametriReport, dsrep, "")
-            _threadAperti -= 1
+            Threading.Interlocked.Decrement(_threadAperti)
+            daDecrementare = False
             mioReportViewer.ShowDialog()
+            mioReportViewer.Dispose()
         Catch ex As Exception
+            If daDecrementare Then Threading.Interlocked.Decrement(_threadAperti)
             Throw ex
         End Try
     End Sub
@@ -589,6 +602,7 @@ Public Class P050_SpiaggiaStampe
         Return dataTableDaRitornare
     End Function
     Private Sub REPORT_PrenotazioniOggetti()
+        Dim daDecrementare As Boolean = True
         Try
             Dim parametriReport(2) As ElriTor.Values.ParametroReport
             Me.ritornaDatiIntestazione()
@@ -620,9 +634,12 @@ Public Class P050_SpiaggiaStampe
 
             mioReportViewer.VisualizzaReport(pathCR, parametriReport, dsrep, "")
 
-            _threadAperti -= 1
+            Threading.Interlocked.Decrement(_threadAperti)
+            daDecrementare = False
             mioReportViewer.ShowDialog()
+            mioReportViewer.Dispose()
         Catch ex As Exception
+            If daDecrementare Then Threading.Interlocked.Decrement(_threadAperti)
             Throw ex
         End Try
     End Sub
