@@ -51,9 +51,9 @@ Partial Public Class ReportViewer
     ''' code.
     ''' </summary>
     Private Sub ExecSpVenditaArticoliConfezioniInData(ByRef pErrCode As Short)
+        Dim attachIncorso As Boolean = False
+        Dim attachNow As Boolean = False
         Try
-            Dim attachIncorso As Boolean = False
-            Dim attachNow As Boolean = False
             ' Secondary data needs the secondary database attached for this station. If it is
             ' already attached it is left alone. Otherwise it is attached here, and attachNow
             ' records that this call did the attaching.
@@ -132,11 +132,6 @@ Partial Public Class ReportViewer
                 .ExecuteNonQuery()
             End With
 
-            ' Detach only when this call did the attaching, so an attachment made elsewhere stays
-            ' in place after the report.
-            If (Me._modalitaSecondaria = True Or _modalitaSecondaria_all = True) And attachNow = True Then
-                Dim result As Boolean = ElriTor.GestioneDBSecondario.setAttachDetach(ElriTor.AppParameters.Postazione)
-            End If
             ' Both mode flags are cleared after a successful run, so each secondary report has to
             ' set them again.
             Me._modalitaSecondaria = False
@@ -145,6 +140,11 @@ Partial Public Class ReportViewer
             ElriTor.GestioneErrori.TraceErr(ex, ElriTor.Libreria_Impostazioni._VG_errRoot, "", "", ElriTor.Libreria_Impostazioni._VG_errMode)
             pErrCode = -1
         Finally
+            ' Detach only when this call did the attaching, so an attachment made elsewhere stays
+            ' in place after the report.
+            If attachNow = True Then
+                Dim result As Boolean = ElriTor.GestioneDBSecondario.setAttachDetach(ElriTor.AppParameters.Postazione)
+            End If
             ElriTor.OLD_FUNCTION.CheckConnection(Me._conn)
         End Try
     End Sub
