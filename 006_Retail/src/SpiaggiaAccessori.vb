@@ -218,6 +218,8 @@ Public Class SpiaggiaAccessori
 
                 If VisualizzazioneMessaggi.MSG_QUESTION(WARNINGCANCELOPERATION, True) Then
 
+                    _accessorioSpiaggia = Nothing
+
                     Clear(_txtDescrizione)
                     _bnInserisce.Text = _DG("06010504")
                     _bnAnnulla.Text = _DG("06010505")
@@ -417,12 +419,12 @@ Public Class SpiaggiaAccessori
 
         Catch ex As Exception
 
-            VisualizzazioneMessaggi.MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
 
         End Try
 
-        ' _iCount is assigned after the Try, so it always takes the output parameter's value. The
-        ' counter written after the insert is the value read here.
+        ' _iCount is assigned after the Try, so only a successful call sets it. The counter
+        ' written after the insert is the value read here.
         _iCount = CInt(sqlParamCount.Value)
 
         Return sqlParamCount.Value.ToString

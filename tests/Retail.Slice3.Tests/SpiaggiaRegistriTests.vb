@@ -115,6 +115,21 @@ Public Class SpiaggiaRegistriTests
     End Sub
 
     <Fact>
+    Public Sub P10_AccessorioTrovatoEAnnullatoNonSiElimina()
+        Banco.Sql("INSERT INTO IxnedorDb.ACCESSORI (CODICE, DENOMINAZIONE, CODICEACCESSORIO) VALUES (@p0, @p1, @p2)", "ACN" & _sigla, "Ombrellino " & _sigla, "N" & _sigla)
+        ' found through the search, cleared with Annulla (confirmed), then Elimina on the empty form
+        Sala.Dialogo = Sub(f)
+                           Trova(f, "_bnRicerca", "Ombrellino " & _sigla)
+                           Banco.Clic(f, "_bnAnnulla")
+                           Banco.Clic(f, "_bnElimina")
+                           f.Close()
+                       End Sub
+        Sala.Tessera(_w, "P10")
+        Assert.Equal({"Ombrellino " & _sigla}, Elenco(Sala.Righe("SELECT DENOMINAZIONE FROM IxnedorDb.ACCESSORI WHERE CODICE = @p0", "ACN" & _sigla)))
+        Assert.Equal({Libreria_Impostazioni.WARNINGCANCELOPERATION}, Banco.Messaggi)
+    End Sub
+
+    <Fact>
     Public Sub P08_StagioneTrovataDallaRicercaEProlungata()
         For Each n In {1, 2}
             Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE, NOTE) VALUES (@p0, @p1, @p2, @p3, '')", "STZ" & _sigla & n, "MARE" & n & " " & _sigla, Today, Today.AddDays(10 * n))
