@@ -84,7 +84,7 @@ Partial Class SpiaggiaChiudiConto
         '
         'DataGridTableStyle1
         '
-        Me.DataGridTableStyle1.DataGrid = Me._gridRiepilogoBar
+        Me.DataGridTableStyle1.DataGrid = Me._gridRiepilogoSpiaggia
         Me.DataGridTableStyle1.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.DataGridTextBoxColumn1, Me.DataGridTextBoxColumn2, Me.DataGridTextBoxColumn3})
         Me.DataGridTableStyle1.HeaderForeColor = System.Drawing.SystemColors.ControlText
         '
@@ -118,7 +118,6 @@ Partial Class SpiaggiaChiudiConto
         Me._gridRiepilogoBar.ReadOnly = True
         Me._gridRiepilogoBar.Size = New System.Drawing.Size(312, 420)
         Me._gridRiepilogoBar.TabIndex = 61
-        Me._gridRiepilogoBar.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
         '
         '_bnResto
         '
