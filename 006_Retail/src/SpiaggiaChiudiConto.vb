@@ -25,6 +25,7 @@ Public Class SpiaggiaChiudiConto
 
     'GESTIONE MULTI RISOLUZIONE
     Friend WithEvents _schermo As ElriTor.Schermo
+    Private _tpControlli As New ToolTip
 
     Private _mdiContainer As A010_Principale
 
@@ -228,7 +229,7 @@ Public Class SpiaggiaChiudiConto
         applicaConvenzioneAlTotaleSpiaggia()
         ricavaAccontoImpegno(_structIMPEGNO.Codice)
         _txtAcconto.Text = _acconto
-        _saldo = _totaleSpiaggia - _acconto
+        _saldo = _totaleSpiaggia - _acconto + _scontoMaggiorazione
         _txtSaldo.Text = _saldo
 
         _txtTotaleSpiaggia.Text = _totaleSpiaggia.ToString
@@ -310,7 +311,7 @@ Public Class SpiaggiaChiudiConto
     End Sub
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
 
-        Dim TP As New ToolTip
+        Dim TP As ToolTip = _tpControlli
         ' Position and size come from the XML entry whose nome matches, scaled to the current
         ' resolution. A missing or non-numeric value makes Double.Parse throw, which RidisegnaForm
         ' reports as errCode -1.
@@ -320,9 +321,13 @@ Public Class SpiaggiaChiudiConto
             ' Any control with a non-empty image that is not a PictureBox is cast to Button.
             ' Labels, text boxes and grids therefore need an empty image entry.
             If controllo.GetType.Equals(GetType(PictureBox)) Then
+                Dim vecchiaImmagine As Image = CType(controllo, PictureBox).Image
                 CType(controllo, PictureBox).Image = Image.FromFile(OLD_FUNCTION.MakePathForImage(immagine, _schermo.Schermo))
+                If Not IsNothing(vecchiaImmagine) Then vecchiaImmagine.Dispose()
             Else
+                Dim vecchiaImmagine As Image = CType(controllo, Button).Image
                 CType(controllo, Button).Image = Image.FromFile(OLD_FUNCTION.MakePathForImage(immagine, _schermo.Schermo))
+                If Not IsNothing(vecchiaImmagine) Then vecchiaImmagine.Dispose()
             End If
 
         End If
@@ -407,6 +412,7 @@ Public Class SpiaggiaChiudiConto
             End Select
 
             _schermo.getRisoluzioneSchermo()
+            errCode = NESSUN_ERRORE
             RidisegnaForm(errCode, _schermo.Schermo)
 
             Select Case errCode
@@ -860,13 +866,12 @@ Public Class SpiaggiaChiudiConto
                 dr = .ExecuteReader
                 While dr.Read
                     _convDescrizione = dr.Item("DESCRIZIONE")
-                    ' CInt rounds to a whole number with banker's rounding before the value goes
-                    ' into a Decimal. So 2.50 becomes 2 and 7.5% becomes 8%.
-                    _convSconto = CInt(dr.Item("SCONTO"))
-                    _convAliquotaSconto = CInt(dr.Item("ALIQSCONTO"))
-                    _convMaggiorazione = CInt(dr.Item("MAGGIORAZIONE"))
-                    _convAliquotaMaggiorazione = CInt(dr.Item("ALIQMAGGIORAZIONE"))
-                    _convPacchetto = CInt(dr.Item("PACCHETTO"))
+                    ' Values are read as Decimal, keeping cents and fractional percentages.
+                    _convSconto = CDec(dr.Item("SCONTO"))
+                    _convAliquotaSconto = CDec(dr.Item("ALIQSCONTO"))
+                    _convMaggiorazione = CDec(dr.Item("MAGGIORAZIONE"))
+                    _convAliquotaMaggiorazione = CDec(dr.Item("ALIQMAGGIORAZIONE"))
+                    _convPacchetto = CDec(dr.Item("PACCHETTO"))
                 End While
                 dr.Close()
             End With
@@ -939,7 +944,7 @@ Public Class SpiaggiaChiudiConto
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+            Throw
         End Try
         ' _iCount and the returned string come from the same output value.
         _iCount = p.Value

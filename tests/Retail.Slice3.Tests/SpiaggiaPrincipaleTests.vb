@@ -574,4 +574,45 @@ Public Class SpiaggiaPrincipaleTests
         Assert.Equal({"30 -5 10"}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
         Assert.Empty(Banco.Messaggi)
     End Sub
+
+    <Fact>
+    Public Sub ChiudiConto_ScontoPrimaDellAcconto_ConvenzioneAiCentesimi()
+        DuePrenotazioni()
+        ' 907's customer has an agreement of 2.50 off
+        Banco.Sql("INSERT INTO CONVENZIONI (CODICE, DENOMINAZIONE, SCONTO) VALUES (@p0, @p1, 2.5)", "CV" & _sigla, "CENTESIMI " & _sigla)
+        Banco.Sql("INSERT INTO CLIENTI (CODICE, DENOMINAZIONE, CODCONVENZIONE) VALUES (@p0, @p1, @p2)", "CL" & _sigla & "7", "Cliente7 " & _sigla, "CV" & _sigla)
+        Banco.Sql("DELETE FROM IxnedorDb.MAPPE")
+        Banco.Sql("DELETE FROM LISTINI_SPIAGGIA")
+        Banco.Sql("DELETE FROM STAGIONI")
+        Banco.Sql("INSERT INTO STAGIONI (CODICE, DENOMINAZIONE, DATAINIZIO, DATAFINE) SELECT 'ST" & _sigla & "', 'ESTATE', DATE(DATAINIZIO) + INTERVAL 5658 SECOND, " &
+                  "DATAINIZIO + INTERVAL 30 DAY FROM IxnedorDb.IMPEGNI WHERE CODICE = @p0", "IMP" & _sigla & "7")
+        Banco.Sql("INSERT INTO LISTINI_SPIAGGIA (TIPO, CODICESTAGIONE, RIFERIMENTO, PREZZO) VALUES ('OMBRELLONE', 'ST" & _sigla & "', '1', 10)")
+        Banco.Sql("INSERT INTO IxnedorDb.MAPPE (COLONNA, RIGA, CODICEOGGETTO) VALUES (7, 2, 1907)")
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X02"))
+        Dim mappa = Banco.Campo(Of ConsoleIxnedor.ControlloConfigurazioneMappa)(_w, "_mappaIxnedor")
+        Dim console = Banco.Campo(Of ConsoleIxnedor.ConsoleIxnedor)(_w, "_consoleIxnedor")
+        console.ImpostaTimerAggiornamentoOccupati = False
+        Banco.Esegui(mappa, "LabelClick", Banco.Campo(Of Label(,))(mappa, "_matriceLabels")(6, 1), EventArgs.Empty)
+        ' 907's bill of 30 less 2.50: a discount of 5 (keypad), then a deposit of 10 (notes window), then closed
+        Dim saldo As String = Nothing
+        Sala.Dialogo = Sub(f)
+                           Sala.Dialogo = Sub(k)
+                                              Banco.Clic(k, "_btn5")
+                                              Banco.Clic(k, "_btnInvio")
+                                          End Sub
+                           Banco.Clic(f, "_bnSconto")
+                           Sala.Dialogo = Sub(d)
+                                              Banco.Clic(d, "_btnADD_10E")
+                                              d.Close()
+                                          End Sub
+                           Banco.Clic(f, "_bnAcconto")
+                           saldo = Banco.Campo(Of TextBox)(f, "_txtAcconto").Text & " " & Banco.Campo(Of TextBox)(f, "_txtSaldo").Text
+                           Banco.Clic(f, "_bnChiudiConto")
+                       End Sub
+        Sala.Clic(console, Banco.Campo(Of Control)(console, "_bnChiudiConto"))
+        Assert.Equal("10 " & 12.5D.ToString(), saldo)
+        Dim r = Sala.Righe("SELECT IMPORTO, SCO_MAG, CONVENZIONE FROM MOVIMENTI_SPIAGGIA WHERE IMPEGNO = @p0", "IMP" & _sigla & "7")
+        Assert.Equal({String.Join(" ", 27.5, -5.0, -2.5)}, r.Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Empty(Banco.Messaggi)
+    End Sub
 End Class
