@@ -20,6 +20,7 @@ Public Class SpiaggiaConfiguraMappa
 #Region "PRIVATE CLASS"
 
     Private _handFileXml As SostitutoHandlerXml
+    Private _toolTip As New ToolTip()
 
 #End Region
 
@@ -77,7 +78,7 @@ Public Class SpiaggiaConfiguraMappa
     ''' name, not only one under parametri/controlli.
     ''' </summary>
     Private Sub ConfiguraControllo(ByVal controllo As Windows.Forms.Control, ByVal nome As String, ByVal immagine As String)
-        Dim me_tooltip As New ToolTip()
+        Dim me_tooltip As ToolTip = Me._toolTip
 
         '@@ posizionamento
         controllo.Location = New System.Drawing.Point(OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(Me._handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/x/text()")), Me._schermo.Schermo), OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(Me._handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/y/text()")), Me._schermo.Schermo))
@@ -86,7 +87,11 @@ Public Class SpiaggiaConfiguraMappa
         controllo.Size = New System.Drawing.Size(OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(Me._handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/width/text()")), Me._schermo.Schermo), OLD_FUNCTION.adattaPerRisoluzione(Double.Parse(Me._handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/height/text()")), Me._schermo.Schermo))
 
         'map icon
-        If Not immagine.Equals("") Then CType(controllo, Button).Image = Image.FromFile(OLD_FUNCTION.MakePathForImage(immagine, Me._schermo.Schermo))
+        If Not immagine.Equals("") Then
+            Dim vecchiaImmagine As Image = CType(controllo, Button).Image
+            CType(controllo, Button).Image = Image.FromFile(OLD_FUNCTION.MakePathForImage(immagine, Me._schermo.Schermo))
+            If Not vecchiaImmagine Is Nothing Then vecchiaImmagine.Dispose()
+        End If
 
         ' tooltip
         me_tooltip.SetToolTip(controllo, Me._handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
@@ -124,10 +129,11 @@ Public Class SpiaggiaConfiguraMappa
             ConfiguraControllo(Me._rdbSettore2, "_rdbSettore2", Me._handFileXml.GetValue("//parametri/controlli/controllo[@nome='_rdbSettore2']/image/text()"))
             ConfiguraControllo(Me._rdbSettore1, "_rdbSettore1", Me._handFileXml.GetValue("//parametri/controlli/controllo[@nome='_rdbSettore1']/image/text()"))
 
-            Me.ResumeLayout() ' fine lavorazione form
         Catch ex As Exception
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot)
             errCode = -1
+        Finally
+            Me.ResumeLayout() ' fine lavorazione form
         End Try
     End Sub
 
@@ -175,6 +181,7 @@ Public Class SpiaggiaConfiguraMappa
             Me._schermo.getRisoluzioneSchermo()
             ' Needs _handFileXml and the resolution read just above. It must also run after
             ' InitializeComponent, because it resizes the designer's controls.
+            errCode = 0
             Me.RidisegnaForm(errCode, Me._schermo.Schermo)
             Select Case errCode : Case 0 : Case Else : VisualizzazioneMessaggi.MSG_ERR(ERROR_ON_RIDISEGNA_FORM, True) : End Select
 
@@ -338,6 +345,10 @@ Public Class SpiaggiaConfiguraMappa
         End Try
     End Sub
 
+    Private Sub SpiaggiaConfiguraMappa_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        Me._toolTip.Dispose()
+    End Sub
+
     ''' <summary>
     ''' Closes directly only when no field is filled.
     ''' </summary>
@@ -463,7 +474,7 @@ Public Class SpiaggiaConfiguraMappa
         Me._ctrMappa.salvaMatriceSettori()
         ' Map and sectors are saved first so the main screen's map reloads the saved data. The
         ' cast requires the caller to be an A010_Principale.
-        CType(Me._formCaller, A010_Principale)._mappaIxnedor.caricaMatriceMappa()
+        If Not Me._formCaller Is Nothing Then CType(Me._formCaller, A010_Principale)._mappaIxnedor.caricaMatriceMappa()
         Me.Close()
     End Sub
 
