@@ -28,6 +28,7 @@ Public Class SpiaggiaContatti
     ''' </summary>
     Private _iCount As Integer
     Private _clienteSpiaggia As Cliente_Spiaggia
+    Private _formDisegnato As Boolean = False
 #End Region
 
 #Region "Funzioni"
@@ -78,7 +79,7 @@ Public Class SpiaggiaContatti
     Private Sub ConfiguraControllo(ByVal controllo As Control, _
                                     ByVal nome As String, _
                                     ByVal immagine As String)
-        Dim tolTip As New ToolTip
+        Static tolTip As New ToolTip
         controllo.Location = New Point( _
             OLD_FUNCTION.adattaPerRisoluzione( _
                 Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/x/text()")), _schermo.Schermo), _
@@ -93,12 +94,17 @@ Public Class SpiaggiaContatti
         ' A non-empty image is only valid for buttons. The cast fails for any other control, and
         ' the error stops the rest of RidisegnaForm.
         If Not immagine.Equals("") Then
-            CType(controllo, Button).Image = Image.FromFile(OLD_FUNCTION.MakePathForImage(immagine, _schermo.Schermo))
+            Dim vecchiaImmagine As Image = CType(controllo, Button).Image
+            Using img As Image = Image.FromFile(OLD_FUNCTION.MakePathForImage(immagine, _schermo.Schermo))
+                CType(controllo, Button).Image = New Bitmap(img)
+            End Using
+            If Not IsNothing(vecchiaImmagine) Then vecchiaImmagine.Dispose()
         End If
         tolTip.SetToolTip(controllo, _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
         ' This XPath searches //controllo anywhere in the file, not only under
-        ' parametri/controlli. CBool needs text such as True, False or a number.
-        controllo.Enabled = CBool(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"))
+        ' parametri/controlli. CBool needs text such as True, False or a number. Only the first
+        ' layout sets it, so a redraw keeps the modality's buttons.
+        If Not _formDisegnato Then controllo.Enabled = CBool(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"))
     End Sub
 
     Private Sub RidisegnaForm(ByRef errCode As Short, _
@@ -207,7 +213,9 @@ Public Class SpiaggiaContatti
             ' The resolution is read before the first redraw so that _schermo.Schermo holds a
             ' value for the scaling.
             _schermo.getRisoluzioneSchermo()
+            errCode = NESSUN_ERRORE
             RidisegnaForm(errCode, _schermo.Schermo)
+            _formDisegnato = True
             Select Case errCode
                 Case NESSUN_ERRORE
                     '<niente da fare>
@@ -641,9 +649,9 @@ Public Class SpiaggiaContatti
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot))
+            Throw
         End Try
-        ' These lines run after the Try, so they also run when the procedure call raised an error.
+        ' These lines run after the Try, only when the procedure call succeeded; an error goes to the caller.
         _iCount = CInt(paramInt.Value)
         Return (paramInt.Value.ToString)
     End Function
