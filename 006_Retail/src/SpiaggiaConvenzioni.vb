@@ -19,6 +19,8 @@ Public Class SpiaggiaConvenzioni
     Private _modOperate As Values.Modality
     Private _iCount As Integer
     Private _convenzioneSpiaggia As CostantiSpiaggia.Convenzione_Spiaggia
+    Private _toolTip As New ToolTip
+    Private _formDisegnato As Boolean = False
 #Region "Routine di pulizia variabili"
     'Libera la memoria occupata negli oggetti
     Private Sub CleanGC(ByRef perrCode As Short)
@@ -76,7 +78,7 @@ Public Class SpiaggiaConvenzioni
         End Try
     End Sub
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
-        Dim tt As New ToolTip
+        Dim tt As ToolTip = _toolTip
         ' Every control name must have numeric x, y, width and height in the XML. Double.Parse
         ' uses the current culture. A missing or bad value throws, and RidisegnaForm then skips
         ' every control after this one.
@@ -87,14 +89,16 @@ Public Class SpiaggiaConvenzioni
         'Setto l'immagine del controllo
         If Not immagine.Equals("") Then
             ' An image may be set only for Buttons. On any other control the CType cast throws.
+            Dim vecchiaImmagine As Image = CType(controllo, Button).Image
             CType(controllo, Button).Image = (Image.FromFile(MakePathForImage(immagine, _schermo.Schermo)))
+            If Not IsNothing(vecchiaImmagine) Then vecchiaImmagine.Dispose()
         End If
         'setto il tooltip del controllo
         tt.SetToolTip(controllo, _
                       _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
         ' The @valid text is converted implicitly to Boolean, so it must read as True/False or as
-        ' a number.
-        controllo.Enabled = _handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid")
+        ' a number. Only the first layout sets it, so a redraw keeps the modality's buttons.
+        If Not _formDisegnato Then controllo.Enabled = _handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid")
     End Sub
 
     'Ridisegna la maschera in base alle impostazioni del file xml
@@ -146,8 +150,9 @@ Public Class SpiaggiaConvenzioni
                 MSG_ERR(_DG(MSGPREFX & "0503"), True)
             End If
             _schermo.getRisoluzioneSchermo()
+            errCode = NESSUN_ERRORE
             RidisegnaForm(errCode, _schermo.Schermo)
-            ' errCode is not reset after Init, so an Init failure also shows this message.
+            _formDisegnato = True
             If errCode <> NESSUN_ERRORE Then
                 MSG_ERR(ERROR_ON_RIDISEGNA_FORM, True)
             End If
@@ -186,7 +191,7 @@ Public Class SpiaggiaConvenzioni
         Try
             ' These buttons run after RidisegnaForm has applied the XML @valid flags, so the mode
             ' can enable a button but never disable one. A later redraw after a resolution change
-            ' applies the XML flags again over these.
+            ' keeps them.
             _modOperate = use
             Select Case _modOperate
                 Case Values.Modality.add
@@ -432,10 +437,9 @@ Public Class SpiaggiaConvenzioni
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
-        ' _iCount is read even after a failure in the command. It is the value the counter
-        ' procedure later receives.
+        ' _iCount is the value the counter procedure later receives.
         _iCount = CInt(pout.Value)
         Return pout.Value.ToString
     End Function
@@ -474,6 +478,7 @@ Public Class SpiaggiaConvenzioni
     Private Sub _bnRicerca_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _bnRicerca.Click
         Dim ric As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "CONVENZIONI", Values.ValueCallerToReturned.SpiaggiaConvenzioni, Values.ModalityQuery.SpiaggiaConvenzioni, "", Values.Applicativo.Movimenti)
         ric.ShowDialog(Me)
+        ric.Dispose()
     End Sub
 
     Private Sub _bnElimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnElimina.Click
