@@ -20,6 +20,7 @@ Public Class SpiaggiaIngressi
   Private _da As SqlClient.SqlDataAdapter
   Private _conn As SqlClient.SqlConnection
   Private _modOperate As Values.Modality
+  Private _tt As New ToolTip
 #End Region
 
 #Region "Funzioni Private"
@@ -59,7 +60,7 @@ Public Class SpiaggiaIngressi
   End Sub
 
   Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
-    Dim tt As New ToolTip
+    Dim tt As ToolTip = _tt
     'carica la posizione, la larghezza e la altezza da xml
     controllo.Location = New Point(adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/x/text()")), _schermo.Schermo), _
                                     adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/y/text()")), _schermo.Schermo))
@@ -68,7 +69,9 @@ Public Class SpiaggiaIngressi
     If Not immagine.Equals("") Then
       ' Only buttons may have an image in the XML; a non-empty image on a label or text box throws
       ' on this cast.
+      Dim vecchiaImmagine As System.Drawing.Image = CType(controllo, Button).Image
       CType(controllo, Button).Image = System.Drawing.Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
+      If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
     End If
     tt.SetToolTip(controllo, _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
     ' The attribute text is converted implicitly to Boolean; a value other than a Boolean word
@@ -134,6 +137,7 @@ Public Class SpiaggiaIngressi
       ' The resolution must be read before RidisegnaForm, which sizes everything from
       ' _schermo.Schermo.
       Call _schermo.getRisoluzioneSchermo()
+      errCode = NESSUN_ERRORE
       Call RidisegnaForm(errCode, _schermo.Schermo)
       Select Case errCode
         Case 0
@@ -234,8 +238,11 @@ Public Class SpiaggiaIngressi
       ' Stored before redrawing because RidisegnaForm sizes from _schermo.Schermo and ignores its
       ' resolution argument.
       _schermo.Schermo = args.NewResolution
-      ' A redraw sets Enabled again from the XML for every control, including the update button.
+      ' A redraw sets Enabled again from the XML for every control, including the update button,
+      ' so the update button's state is restored afterwards.
+      Dim inserisceAbilitato As Boolean = _bnInserisce.Enabled
       Call RidisegnaForm(errCode, _schermo.Schermo)
+      _bnInserisce.Enabled = inserisceAbilitato
       Select Case errCode
         Case 0
         Case Else
@@ -271,6 +278,7 @@ Public Class SpiaggiaIngressi
 
       End If
 
+      _tt.Dispose()
       errCode = NESSUN_ERRORE
       ' A failed collection is turned into an exception so it reaches the same error message as
       ' other failures.
