@@ -50,6 +50,8 @@ Public Class SpiaggiaListini
     Private _ds As DataSet
     Private _da As SqlDataAdapter
     Private _conn As SqlConnection
+    Private _tooltip As New ToolTip
+    Private _formDisegnato As Boolean = False
 
     Private _modOperate As Values.Modality
 
@@ -124,15 +126,17 @@ Public Class SpiaggiaListini
 
     End Sub
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
-        Dim info As New ToolTip
+        Dim info As ToolTip = _tooltip
 
         controllo.Location = New Point(adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/x/text()")), _schermo.Schermo), adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/y/text()")), _schermo.Schermo))
         controllo.Size = New Size(adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/width/text()")), _schermo.Schermo), adattaPerRisoluzione(Double.Parse(_handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/height/text()")), _schermo.Schermo))
         If Not immagine.Equals("") Then
+            Dim vecchiaImmagine As Image = CType(controllo, Button).Image
             CType(controllo, Button).Image = Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
+            If Not IsNothing(vecchiaImmagine) Then vecchiaImmagine.Dispose()
         End If
         info.SetToolTip(controllo, _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
-        controllo.Enabled = CBool(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"))
+        If Not _formDisegnato Then controllo.Enabled = CBool(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"))
 
     End Sub
     ''' <summary>
@@ -311,6 +315,7 @@ Public Class SpiaggiaListini
             ' _schermo.Schermo.
             _schermo.getRisoluzioneSchermo()
             RidisegnaForm(err, _schermo.Schermo)
+            _formDisegnato = True
             Select Case err
                 Case NESSUN_ERRORE
 
@@ -323,6 +328,8 @@ Public Class SpiaggiaListini
             ' Must follow CaricaTesti, which fills the price boxes with message text. This call
             ' replaces that text with the stored prices.
             aggiornaDati()
+
+            SetForms(caller, fcontainer)
 
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot))
@@ -402,9 +409,8 @@ Public Class SpiaggiaListini
 
     End Sub
     ''' <summary>
-    ''' Re-runs RidisegnaForm, which reads Enabled from the XML again for every control. After a
-    ''' resolution change, _bnInserisce follows the XML flag rather than the modality given to the
-    ''' constructor.
+    ''' Re-runs RidisegnaForm, which reads Enabled from the XML on the first layout only. After a
+    ''' resolution change, _bnInserisce keeps the state the modality given to the constructor set.
     ''' </summary>
     Private Sub _schermo_ChangedScreenResolution(ByVal sender As Object, ByVal args As ChangedScreenResolutionEventArgs) Handles _schermo.ChangedScreenResolution
         Dim err As Short
@@ -458,6 +464,7 @@ Public Class SpiaggiaListini
     End Sub
     Private Sub SpiaggiaListini_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         Try
+            _tooltip.Dispose()
             If Not _mdiContainer Is Nothing Then
 
             End If
@@ -808,10 +815,10 @@ Public Class SpiaggiaListini
                 Dim prezzo As SqlParameter
                 prezzo = AddParameter(cmd, "@prezzo", ParameterDirection.Output, "", SqlDbType.Float)
                 cmd.ExecuteNonQuery()
-                ' A SQL NULL output arrives as DBNull.Value, which is not Nothing. Converting it
-                ' to Decimal throws, the catch shows the error, and the method returns 0.
+                ' A SQL NULL output arrives as DBNull.Value, which is not Nothing. It is skipped
+                ' and the method returns 0.
                 ' Otherwise the Float output, a Double, is converted implicitly to Decimal.
-                If Not IsNothing(prezzo.Value) Then
+                If Not IsNothing(prezzo.Value) AndAlso Not IsDBNull(prezzo.Value) Then
                     ris = prezzo.Value
                 End If
             End With
@@ -848,7 +855,7 @@ Public Class SpiaggiaListini
                 Dim prezzo As SqlParameter
                 prezzo = AddParameter(cmd, "@prezzo", ParameterDirection.Output, "", SqlDbType.Float)
                 cmd.ExecuteNonQuery()
-                If Not IsNothing(prezzo.Value) Then
+                If Not IsNothing(prezzo.Value) AndAlso Not IsDBNull(prezzo.Value) Then
                     ris = prezzo.Value
                 End If
             End With
@@ -885,7 +892,7 @@ Public Class SpiaggiaListini
                 Dim prezzo As SqlParameter
                 prezzo = AddParameter(cmd, "@prezzo", ParameterDirection.Output, "", SqlDbType.Float)
                 cmd.ExecuteNonQuery()
-                If Not IsNothing(prezzo.Value) Then
+                If Not IsNothing(prezzo.Value) AndAlso Not IsDBNull(prezzo.Value) Then
                     ris = prezzo.Value
                 End If
             End With
@@ -928,7 +935,7 @@ Public Class SpiaggiaListini
                     Dim prezzo As SqlParameter
                     prezzo = AddParameter(cmd, "@prezzo", ParameterDirection.Output, "", SqlDbType.Float)
                     cmd.ExecuteNonQuery()
-                    If Not IsNothing(prezzo.Value) Then
+                    If Not IsNothing(prezzo.Value) AndAlso Not IsDBNull(prezzo.Value) Then
                         ris = prezzo.Value
                     End If
                 End With
@@ -974,10 +981,10 @@ Public Class SpiaggiaListini
                 prezzoI = AddParameter(cmd, "@prezzointero", ParameterDirection.Output, "", SqlDbType.Float)
                 prezzoR = AddParameter(cmd, "@prezzoridotto", ParameterDirection.Output, "", SqlDbType.Float)
                 cmd.ExecuteNonQuery()
-                If Not IsNothing(prezzoI.Value) Then
+                If Not IsNothing(prezzoI.Value) AndAlso Not IsDBNull(prezzoI.Value) Then
                     ris.prezzoIntero = prezzoI.Value
                 End If
-                If Not IsNothing(prezzoR.Value) Then
+                If Not IsNothing(prezzoR.Value) AndAlso Not IsDBNull(prezzoR.Value) Then
                     ris.prezzoRidotto = prezzoR.Value
                 End If
             End With
@@ -1019,10 +1026,10 @@ Public Class SpiaggiaListini
                 prezzoI = AddParameter(cmd, "@prezzointero", ParameterDirection.Output, "", SqlDbType.Float)
                 prezzoR = AddParameter(cmd, "@prezzoridotto", ParameterDirection.Output, "", SqlDbType.Float)
                 cmd.ExecuteNonQuery()
-                If Not IsNothing(prezzoI.Value) Then
+                If Not IsNothing(prezzoI.Value) AndAlso Not IsDBNull(prezzoI.Value) Then
                     ris.prezzoIntero = prezzoI.Value
                 End If
-                If Not IsNothing(prezzoR.Value) Then
+                If Not IsNothing(prezzoR.Value) AndAlso Not IsDBNull(prezzoR.Value) Then
                     ris.prezzoRidotto = prezzoR.Value
                 End If
             End With
