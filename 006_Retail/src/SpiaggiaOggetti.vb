@@ -41,6 +41,14 @@ Public Class SpiaggiaOggetti
     ''' change.
     ''' </summary>
     Private _tabPageCorrente As Integer = 0
+    ''' <summary>
+    ''' Single tooltip shared by every control, so each layout pass reuses it.
+    ''' </summary>
+    Private _ttControlli As New ToolTip
+    ''' <summary>
+    ''' True once the first layout pass has applied the enabled states from the XML.
+    ''' </summary>
+    Private _abilitazioniApplicate As Boolean = False
 
 #End Region
 
@@ -173,7 +181,7 @@ Public Class SpiaggiaOggetti
     ''' XML entry whose nome attribute equals nome, so control names and XML names must match.
     ''' </summary>
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
-        Dim ttControllo As New ToolTip
+        Dim ttControllo As ToolTip = _ttControlli
 
         ' Values are parsed with Double.Parse under the current culture, so decimal separators in
         ' the XML must follow it; a missing or non-numeric entry throws and ends the whole
@@ -186,13 +194,17 @@ Public Class SpiaggiaOggetti
         ' Only Buttons may have a non-empty image entry; any other control type with an image
         ' fails the cast.
         If Not immagine.Equals("") Then
+            Dim vecchiaImmagine As Image = CType(controllo, Button).Image
             CType(controllo, Button).Image = Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
+            If Not IsNothing(vecchiaImmagine) Then vecchiaImmagine.Dispose()
         End If
 
         ttControllo.SetToolTip(controllo, _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
-        ' Enabled is reset from the XML @valid attribute each time this runs, which includes every
-        ' resolution change, not only start-up.
-        controllo.Enabled = CType(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"), Boolean)
+        ' Enabled is read from the XML @valid attribute only on the first layout pass, so the
+        ' states set afterwards survive resolution changes.
+        If Not _abilitazioniApplicate Then
+            controllo.Enabled = CType(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"), Boolean)
+        End If
 
     End Sub
 
@@ -240,6 +252,7 @@ Public Class SpiaggiaOggetti
             Me.ResumeLayout()
 
         Catch ex As Exception
+            Me.ResumeLayout()
             GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)
             errCode = -1
         End Try
@@ -284,6 +297,7 @@ Public Class SpiaggiaOggetti
             ' value.
             _schermo.getRisoluzioneSchermo()
 
+            errCode = NESSUN_ERRORE
             RidisegnaForm(errCode, _schermo.Schermo)
             Select Case errCode
                 Case NESSUN_ERRORE
@@ -291,9 +305,12 @@ Public Class SpiaggiaOggetti
                 Case Else
                     MSG_ERR(ERROR_ON_RIDISEGNA_FORM)
             End Select
+            _abilitazioniApplicate = True
 
-            ' Texts are loaded last, after layout, from the translation table.
+            ' Texts are loaded after layout, from the translation table.
             CaricaTesti()
+
+            SetForms(caller, fcontainer)
        
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
@@ -346,7 +363,7 @@ Public Class SpiaggiaOggetti
                     _bnElimina.Enabled = True
 
                 Case Values.Modality.Update
-
+                    _bnInserisce.Enabled = True
 
                 Case Values.Modality.Query
                     _bnRicerca.Enabled = True
@@ -825,10 +842,10 @@ Public Class SpiaggiaOggetti
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+            Throw
         End Try
-        ' Read after the Try, so it runs even when the procedure call failed and the error was
-        ' already shown.
+        ' Read after the Try; a failed procedure call is rethrown to the caller, which shows it,
+        ' so it does not reach this line.
         _iCountOmbrellone = par1.Value
 
         Return par1.Value.ToString
@@ -849,7 +866,7 @@ Public Class SpiaggiaOggetti
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+            Throw
         End Try
         _iCountCabina = par1.Value
 
@@ -871,7 +888,7 @@ Public Class SpiaggiaOggetti
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
+            Throw
         End Try
         _iCountSito = par1.Value
 
