@@ -13,6 +13,8 @@ Partial Public Class SpiaggiaPrenotazioni
     Private _clearTextBeforeWrite As Boolean = True
     Private _firstIndexElement As Integer = 0
     Private _elementNumber As Integer = 0
+    Private _toolTip As New System.Windows.Forms.ToolTip
+    Private _formDisegnato As Boolean = False
 
 #End Region
 
@@ -65,7 +67,7 @@ Partial Public Class SpiaggiaPrenotazioni
 
     'Cambio risoluzione delle immagini dei controlli
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
-        Dim i As New System.Windows.Forms.ToolTip
+        Dim i As System.Windows.Forms.ToolTip = _toolTip
 
         ' A failed lookup or parse here propagates to RidisegnaForm, which skips every control
         ' after this one and returns errCode -1. Double.Parse uses the current culture, so the
@@ -81,17 +83,21 @@ Partial Public Class SpiaggiaPrenotazioni
             ' InvalidCastException and the rest of the redraw stops.
             If controllo.GetType.Equals(GetType(PictureBox)) Then
                 ' Image.FromFile keeps the file locked for as long as the Image is alive.
+                Dim vecchiaPb As System.Drawing.Image = DirectCast(controllo, PictureBox).Image
                 DirectCast(controllo, PictureBox).Image = System.Drawing.Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
+                If vecchiaPb IsNot Nothing Then vecchiaPb.Dispose()
             Else
+                Dim vecchiaBn As System.Drawing.Image = DirectCast(controllo, Button).Image
                 DirectCast(controllo, Button).Image = System.Drawing.Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
+                If vecchiaBn IsNot Nothing Then vecchiaBn.Dispose()
             End If
         End If
         i.SetToolTip(controllo, _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
         ' The enabled state comes from the XML @valid attribute, searched anywhere in the document
-        ' rather than under parametri/controlli. Every redraw reruns this, so a resolution change
-        ' resets Enabled to the XML value and drops whatever the modality constructor enabled.
+        ' rather than under parametri/controlli, on the first layout only, so a resolution change
+        ' keeps whatever the modality constructor enabled.
         ' CBool needs "True", "False" or a number here, or it throws.
-        controllo.Enabled = CBool(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"))
+        If Not _formDisegnato Then controllo.Enabled = CBool(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"))
     End Sub
 
     'Ridisegno della maschera
@@ -104,6 +110,7 @@ Partial Public Class SpiaggiaPrenotazioni
             ' Layout is suspended while dozens of controls move and resize, so the form lays out
             ' once at ResumeLayout.
             Me.SuspendLayout()
+            Try
 
             ConfiguraControllo(Me._ctrlScroll, "_ctrlScroll", _handFileXml.GetValue("//parametri/controlli/controllo[@nome='_ctrlScroll']/image/text()"))
             ConfiguraControllo(Me._grbCliente, "_grbCliente", _handFileXml.GetValue("//parametri/controlli/controllo[@nome='_grbCliente']/image/text()"))
@@ -157,7 +164,9 @@ Partial Public Class SpiaggiaPrenotazioni
             ConfiguraControllo(Me._bnElimina, "_bnElimina", _handFileXml.GetValue("//parametri/controlli/controllo[@nome='_bnElimina']/image/text()"))
             ConfiguraControllo(Me._bnRicerca, "_bnRicerca", _handFileXml.GetValue("//parametri/controlli/controllo[@nome='_bnRicerca']/image/text()"))
 
-            Me.ResumeLayout()
+            Finally
+                Me.ResumeLayout()
+            End Try
         Catch ex As Exception
             TraceErr(ex, _VG_errRoot, , , _VG_errMode)
             errCode = -1
@@ -203,9 +212,11 @@ Partial Public Class SpiaggiaPrenotazioni
             'Inizializzione schermo
             _schermo.getRisoluzioneSchermo()
 
-            ' This needs the screen resolution read just above. m_ErrorCode is not reset after
-            ' Init, so a failure there is reported again as a redraw error.
+            ' This needs the screen resolution read just above. m_ErrorCode is reset after
+            ' Init, so a failure there is not reported again as a redraw error.
+            m_ErrorCode = 0
             Me.RidisegnaForm(m_ErrorCode, _schermo.Schermo)
+            _formDisegnato = True
 
             Select Case m_ErrorCode
                 Case 0
@@ -219,6 +230,8 @@ Partial Public Class SpiaggiaPrenotazioni
             CaricaTesti()
 
             inizializzaStrutturaIMPEGNO()
+
+            SetForms(caller, fcontainer)
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         End Try
@@ -253,7 +266,7 @@ Partial Public Class SpiaggiaPrenotazioni
 
     Public Sub New(ByVal caller As Form, ByVal container As Form, ByVal use As Values.Modality)
         ' The chained constructor has already laid out the form, so the Enabled changes below
-        ' override the XML @valid values until the next resolution change. Modalities not listed
+        ' override the XML @valid values, also after a resolution change. Modalities not listed
         ' leave the buttons as the layout set them.
         Me.New(caller, container)
         Try
