@@ -327,8 +327,10 @@ Partial Public Class SpiaggiaPrenotazioni
         ' The progressive number from GetProgIdForCodeClienteWithoutTran keeps each generic
         ' customer's company name distinct.
         _txtRagioneSociale.Text = "CLIENTE GENERICO " & progr
-        ' Both lists are loaded with the current combo text as filter before the defaults are set.
+        ' The town text is cleared so the town list loads unfiltered, while the agreement list is
+        ' loaded with the current combo text as filter before the defaults are set.
         ' SelectedItem only takes effect for a value present in the loaded items.
+        _cmbComune.Text = ""
         CaricaListaComuni(_cmbComune)
         _cmbComune.SelectedItem = "ABANO TERME"
         CaricaListaConvenzioni(_cmbConvenzione)
@@ -355,7 +357,7 @@ Partial Public Class SpiaggiaPrenotazioni
             If Not IsNothing(_conn) Then CheckConnection(_conn)
         End Try
         ' A NULL output comes back as DBNull, which turns into an empty string here.
-        Return parConvenzione.Value.ToString
+        Return Convert.ToString(parConvenzione.Value)
     End Function
 
     Private Sub _cmbComune_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles _cmbComune.DropDown
