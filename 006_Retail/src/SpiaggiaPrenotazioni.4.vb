@@ -256,6 +256,7 @@ Partial Public Class SpiaggiaPrenotazioni
         Dim errCode As Integer
         Dim sqlCmd As SqlCommand = Nothing
         Dim sqlTrans As SqlTransaction
+        Dim nuovoCliente As Boolean = False
 
         ' Nothing is saved unless CheckIsEmpty returns False.
         If CheckIsEmpty() = False Then
@@ -285,10 +286,11 @@ Partial Public Class SpiaggiaPrenotazioni
 
                 'INSERISCO CLIENTI
                 If IsNothing(_structIMPEGNO.Cliente.Codice) Then
+                    nuovoCliente = True
                     InsertCliente(sqlCmd, sqlTrans, errCode)
 
                     If errCode <> 0 Then
-                        _structIMPEGNO.Cliente.Codice = ""
+                        _structIMPEGNO.Cliente.Codice = Nothing
                         sqlTrans.Rollback()
                         Exit Sub
                     End If
@@ -348,6 +350,7 @@ Partial Public Class SpiaggiaPrenotazioni
                 End If
 
                 sqlTrans.Commit()
+                nuovoCliente = False
 
                 Call CheckConnection(_conn)
                 Clear(_lstClienti, True)
@@ -364,6 +367,9 @@ Partial Public Class SpiaggiaPrenotazioni
                 ' a connection with a transaction still pending rolls that transaction back.
                 If Not IsNothing(_conn) AndAlso _conn.State <> ConnectionState.Closed Then
                     _conn.Close()
+                End If
+                If nuovoCliente Then
+                    _structIMPEGNO.Cliente.Codice = Nothing
                 End If
             End Try
 
