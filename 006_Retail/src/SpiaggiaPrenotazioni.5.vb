@@ -169,7 +169,7 @@ Partial Public Class SpiaggiaPrenotazioni
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
         ' The number is kept in _countImpegno, and the caller gets it back as a string.
         _countImpegno = pPar.Value
@@ -192,7 +192,7 @@ Partial Public Class SpiaggiaPrenotazioni
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
         End Try
         ' The number is kept in _countCliente, and the caller gets it back as a string.
         _countCliente = pPar.Value
@@ -224,7 +224,7 @@ Partial Public Class SpiaggiaPrenotazioni
             End With
 
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            Throw
 
         Finally
             If Not (IsNothing(_conn)) Then
