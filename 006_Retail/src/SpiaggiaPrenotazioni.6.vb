@@ -74,7 +74,7 @@ Partial Public Class SpiaggiaPrenotazioni
                 _conn.ConnectionString = getStringConnection()
                 _conn.Open()
                 Dim trans As SqlTransaction
-                ' All four deletes share this transaction and the cliRecord flag, which starts at
+                ' All five deletes share this transaction and the cliRecord flag, which starts at
                 ' 0. Any step that sets it non-zero rolls back everything already deleted. Commit
                 ' is reached only when every step has succeeded. Exit Sub still runs the Finally
                 ' block, so the connection is closed on every path.
@@ -96,6 +96,11 @@ Partial Public Class SpiaggiaPrenotazioni
                     Exit Sub
                 End If
                 DeleteAccessoriClienti(pCmd, trans, cliRecord, _structIMPEGNO.Cliente.Codice, _structIMPEGNO.Codice)
+                If cliRecord <> 0 Then
+                    trans.Rollback()
+                    Exit Sub
+                End If
+                DeleteSitiClienti(pCmd, trans, cliRecord, _structIMPEGNO.Cliente.Codice, _structIMPEGNO.Codice)
                 If cliRecord <> 0 Then
                     trans.Rollback()
                     Exit Sub
@@ -126,8 +131,8 @@ Partial Public Class SpiaggiaPrenotazioni
                 .Transaction = trans
                 .CommandText = "SP_DELETE_IMPEGNI"
                 .CommandType = CommandType.StoredProcedure
-                ' The booking itself is removed first, by its own code. Its umbrellas, cabins and
-                ' accessories follow, keyed by client and booking code.
+                ' The booking itself is removed first, by its own code. Its umbrellas, cabins,
+                ' accessories and sites follow, keyed by client and booking code.
                 OLD_FUNCTION.AddParameter(pCmd, "@code", ParameterDirection.Input, _structIMPEGNO.Codice, SqlDbType.NChar, 16)
                 .ExecuteNonQuery()
             End With
