@@ -15,6 +15,7 @@ Partial Public Class SpiaggiaPrenotazioni
             CF = New Retail.Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "IMPEGNI", Values.ValueCallerToReturned.SpiaggiaPrenotazioni, Values.ModalityQuery.SpiaggiaPrenotazioni, "", Values.Applicativo.CRMRetail)
             ' Modal dialog; this form waits until the search closes.
             CF.ShowDialog(Me)
+            CF.Dispose()
 
         Catch ex As Exception
             ' Errors are shown to the user instead of being passed up to the caller.
