@@ -17,6 +17,8 @@ Public Class SpiaggiaStagioni
 
     Dim _iCount As Integer
     Dim _stagioneSpiaggia As CostantiSpiaggia.Stagione_Spiaggia
+    Private _toolTipControlli As New ToolTip
+    Private _formDisegnato As Boolean = False
 
 #End Region
 
@@ -82,7 +84,7 @@ Public Class SpiaggiaStagioni
 
     'Configura il controllo associandoli dimensione, posizione e tooltip
     Private Sub ConfiguraControllo(ByVal controllo As Control, ByVal nome As String, ByVal immagine As String)
-        Dim _objToolTip As New ToolTip
+        Dim _objToolTip As ToolTip = _toolTipControlli
 
         ' Each control is found in the configuration by its name. A missing or non-numeric x, y,
         ' width or height makes Double.Parse throw. Parsing follows the current culture.
@@ -91,12 +93,16 @@ Public Class SpiaggiaStagioni
         If Not immagine.Equals("") Then
             ' A non-empty image is allowed only on a Button; any other control throws on this
             ' cast.
+            Dim vecchiaImmagine As Image = CType(controllo, Button).Image
             CType(controllo, Button).Image = Image.FromFile(MakePathForImage(immagine, _schermo.Schermo))
+            If Not IsNothing(vecchiaImmagine) Then vecchiaImmagine.Dispose()
         End If
         _objToolTip.SetToolTip(controllo, _handFileXml.GetValue("//parametri/controlli/controllo[@nome='" & nome & "']/tooltip/text()"))
-        ' Enabled comes from the configuration, so every redraw resets it and drops the enabling
-        ' done for the operating mode.
-        controllo.Enabled = CType(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"), Boolean)
+        ' Enabled comes from the configuration only on the first layout, so a later redraw keeps
+        ' the enabling done for the operating mode.
+        If Not _formDisegnato Then
+            controllo.Enabled = CType(_handFileXml.GetValue("//controllo[@nome='" & nome & "']/@valid"), Boolean)
+        End If
     End Sub
 
     'Raggruppa i metodi per configurare i controlli
@@ -153,7 +159,9 @@ Public Class SpiaggiaStagioni
                     VisualizzazioneMessaggi.MSG_ERR(ERROR_ON_INIT, True)
             End Select
             _schermo.getRisoluzioneSchermo()
+            errCode = NESSUN_ERRORE
             RidisegnaForm(errCode, _schermo.Schermo)
+            _formDisegnato = True
             Select Case errCode
                 Case NESSUN_ERRORE
                     'nop
@@ -468,10 +476,10 @@ Public Class SpiaggiaStagioni
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, , , Libreria_Impostazioni._VG_errMode), True)
+            Throw
         End Try
-        ' This runs even after a failed call, so the caller gets whatever value the parameter
-        ' holds then.
+        ' This runs only after a successful call; a failure reaches the caller, which shows the
+        ' error and stops the insert.
         _iCount = CType(_pCountId.Value, Integer)
         Return _pCountId.Value.ToString
     End Function
