@@ -294,12 +294,14 @@ Public Class V014_CommonKeyboard
 
             End Select
 
-            ' Unlike normal keys, special keys update only a TextBox or a Label, never a ComboBox.
+            ' Like normal keys, special keys update a TextBox, a Label or a ComboBox.
             If Not IsNothing(_controlloSincronizzato) Then
                 If _controlloSincronizzato.GetType().ToString().Equals("System.Windows.Forms.TextBox") Then
                     CType(_controlloSincronizzato, TextBox).Text = _lblDisplay.Text
                 ElseIf _controlloSincronizzato.GetType().ToString().Equals("System.Windows.Forms.Label") Then
                     CType(_controlloSincronizzato, Label).Text = _lblDisplay.Text
+                ElseIf _controlloSincronizzato.GetType().ToString().Equals("System.Windows.Forms.ComboBox") Then
+                    CType(_controlloSincronizzato, ComboBox).Text = _lblDisplay.Text
                 End If
             End If
         Catch ex As Exception
