@@ -483,7 +483,9 @@ Public Class V020_CommonTimeSelector
 			Dim drawRect As New Rectangle(0 + sbordo, 0 + sbordo, _pcb_00.Width - 1 - sbordo * 2, _pcb_00.Height - 1 - sbordo * 2)
 			Dim drawCircolo As New RectangleF(0 + sbordo, 0 + sbordo, _pcb_00.Width - 1 - sbordo * 2, _pcb_00.Height - 1 - sbordo * 2)
 
-			e.Graphics.DrawEllipse(New Pen(Color.White, 2), drawCircolo)
+			Using penna As New Pen(Color.White, 2)
+				e.Graphics.DrawEllipse(penna, drawCircolo)
+			End Using
 
 		Catch ex As Exception
 
@@ -504,7 +506,9 @@ Public Class V020_CommonTimeSelector
 			Dim drawRect As New Rectangle(0 + sbordo, 0 + sbordo, _pcb_15.Width - 1 - sbordo * 2, _pcb_15.Height - 1 - sbordo * 2)
 			Dim drawCircolo As New RectangleF(0 + sbordo, 0 + sbordo, _pcb_15.Width - 1 - sbordo * 2, _pcb_15.Height - 1 - sbordo * 2)
 
-			e.Graphics.DrawEllipse(New Pen(Color.White, 2), drawCircolo)
+			Using penna As New Pen(Color.White, 2)
+				e.Graphics.DrawEllipse(penna, drawCircolo)
+			End Using
 			' A start angle of 270 is 12 o'clock in GDI+. The 90° sweep fills a clockwise quarter
 			' like a clock face; the 30 and 45 dials use 180 and 270.
 			e.Graphics.FillPie(Brushes.White, drawRect, 270, 90)
@@ -528,7 +532,9 @@ Public Class V020_CommonTimeSelector
 			Dim drawRect As New Rectangle(0 + sbordo, 0 + sbordo, _pcb_30.Width - 1 - sbordo * 2, _pcb_30.Height - 1 - sbordo * 2)
 			Dim drawCircolo As New RectangleF(0 + sbordo, 0 + sbordo, _pcb_30.Width - 1 - sbordo * 2, _pcb_30.Height - 1 - sbordo * 2)
 
-			e.Graphics.DrawEllipse(New Pen(Color.White, 2), drawCircolo)
+			Using penna As New Pen(Color.White, 2)
+				e.Graphics.DrawEllipse(penna, drawCircolo)
+			End Using
 			e.Graphics.FillPie(Brushes.White, drawRect, 270, 180)
 
 		Catch ex As Exception
@@ -550,7 +556,9 @@ Public Class V020_CommonTimeSelector
 			Dim drawRect As New Rectangle(0 + sbordo, 0 + sbordo, _pcb_45.Width - 1 - sbordo * 2, _pcb_45.Height - 1 - sbordo * 2)
 			Dim drawCircolo As New RectangleF(0 + sbordo, 0 + sbordo, _pcb_45.Width - 1 - sbordo * 2, _pcb_45.Height - 1 - sbordo * 2)
 
-			e.Graphics.DrawEllipse(New Pen(Color.White, 2), drawCircolo)
+			Using penna As New Pen(Color.White, 2)
+				e.Graphics.DrawEllipse(penna, drawCircolo)
+			End Using
 			e.Graphics.FillPie(Brushes.White, drawRect, 270, 270)
 
 		Catch ex As Exception
