@@ -394,7 +394,9 @@ Public Class V021_CommonTimeSelector2
             Dim r1 As Rectangle = New Rectangle(0 + inset1, 0 + inset1, _pcb_00.Width - 1 - (inset1 * 2), _pcb_00.Height - 1 - (inset1 * 2))
             Dim r2 As RectangleF = New RectangleF(0 + inset1, 0 + inset1, _pcb_00.Width - 1 - (inset1 * 2), _pcb_00.Height - 1 - (inset1 * 2))
 
-            e.Graphics.DrawEllipse(New Pen(Color.Blue, 1), r2)
+            Using p As New Pen(Color.Blue, 1)
+                e.Graphics.DrawEllipse(p, r2)
+            End Using
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
@@ -409,7 +411,9 @@ Public Class V021_CommonTimeSelector2
             Dim r1 As Rectangle = New Rectangle(0 + inset1, 0 + inset1, _pcb_15.Width - 1 - (inset1 * 2), _pcb_15.Height - 1 - (inset1 * 2))
             Dim r2 As RectangleF = New RectangleF(0 + inset1, 0 + inset1, _pcb_15.Width - 1 - (inset1 * 2), _pcb_15.Height - 1 - (inset1 * 2))
 
-            e.Graphics.DrawEllipse(New Pen(Color.Blue, 1), r2)
+            Using p As New Pen(Color.Blue, 1)
+                e.Graphics.DrawEllipse(p, r2)
+            End Using
 
             ' The arc starts at 270 degrees, which is 12 o'clock, and sweeps 90 degrees clockwise
             ' for a quarter of the dial.
@@ -427,7 +431,9 @@ Public Class V021_CommonTimeSelector2
             Dim r1 As Rectangle = New Rectangle(0 + inset1, 0 + inset1, _pcb_30.Width - 1 - (inset1 * 2), _pcb_30.Height - 1 - (inset1 * 2))
             Dim r2 As RectangleF = New RectangleF(0 + inset1, 0 + inset1, _pcb_30.Width - 1 - (inset1 * 2), _pcb_30.Height - 1 - (inset1 * 2))
 
-            e.Graphics.DrawEllipse(New Pen(Color.Blue, 1), r2)
+            Using p As New Pen(Color.Blue, 1)
+                e.Graphics.DrawEllipse(p, r2)
+            End Using
 
             ' A sweep of 180 degrees fills half of the dial for 30.
             e.Graphics.FillPie(Brushes.Blue, r1, 270, 180)
@@ -444,7 +450,9 @@ Public Class V021_CommonTimeSelector2
             Dim r1 As Rectangle = New Rectangle(0 + inset1, 0 + inset1, _pcb_45.Width - 1 - (inset1 * 2), _pcb_45.Height - 1 - (inset1 * 2))
             Dim r2 As RectangleF = New RectangleF(0 + inset1, 0 + inset1, _pcb_45.Width - 1 - (inset1 * 2), _pcb_45.Height - 1 - (inset1 * 2))
 
-            e.Graphics.DrawEllipse(New Pen(Color.Blue, 1), r2)
+            Using p As New Pen(Color.Blue, 1)
+                e.Graphics.DrawEllipse(p, r2)
+            End Using
 
             ' A sweep of 270 degrees fills three quarters of the dial for 45.
             e.Graphics.FillPie(Brushes.Blue, r1, 270, 270)
