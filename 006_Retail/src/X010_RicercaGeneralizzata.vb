@@ -366,8 +366,8 @@ Public Class X010_RicercaGeneralizzata
             ' Identifica il test da ricercare come filtro
             PopolaListaRicerca(_txtRicerca.Text)
             ' Setting the text below raises TextChanged again before this handler returns. This
-            ' flag stops that nested call from reselecting the single match. It is reset only when
-            ' a search returns several rows.
+            ' flag stops that nested call from reselecting the single match. It is reset once the
+            ' text has been set, or when a search returns several rows.
             Static noSelectionChange As Boolean = False
 
             If _numeroRisultatiProdotti = 1 Then
@@ -377,6 +377,7 @@ Public Class X010_RicercaGeneralizzata
                     ' starts as soon as the text is set below.
                     tabellaSelezionato = _tabRISULTATI.Copy
                     _txtRicerca.Text = tabellaSelezionato.Rows(0)(_nomeCampoRicercaPer)
+                    noSelectionChange = False
                     ' This moves the caret to the end after the text is replaced in code.
                     SendKeys.Send("{END}")
                 End If
@@ -441,7 +442,7 @@ Public Class X010_RicercaGeneralizzata
             ' neither the box nor the grid. It is restored to the confirmed name, or emptied if
             ' nothing is selected.
             If _txtRicerca.Focused Or _dgvRicerca.Focused Then Exit Sub
-            _noTextChange = True
+            _noTextChange = (_txtRicerca.Text <> _lblDENOMINAZIONE.Text)
             _txtRicerca.Text = _lblDENOMINAZIONE.Text
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
