@@ -374,7 +374,7 @@ Public Class X011_RicercaGeneralizzataGrafica
             If _txtRicerca.Focused Or _ckbHideText.Focused Then Exit Sub
             ' FOCUS perso.
 
-            _noTextChange = True
+            If _txtRicerca.Text <> _lblDENOMINAZIONE.Text Then _noTextChange = True
 
             _txtRicerca.Text = _lblDENOMINAZIONE.Text
 
@@ -632,6 +632,8 @@ Public Class X011_RicercaGeneralizzataGrafica
 
                 ' Scrive la stringa.
                 PaintScriviStringa(pe, Me._bufferTesto, stringaFont, Brushes.Black, RectanglePanel, stringaFormat, True, Brushes.White)
+                stringaFont.Dispose()
+                stringaFormat.Dispose()
 
             Catch ex As Exception
                 Throw ex
@@ -651,7 +653,9 @@ Public Class X011_RicercaGeneralizzataGrafica
                 ' oversized text can measure taller than the tile.
                 While e.Graphics.MeasureString(stringa, fontStringa, LayoutSize, formatoTesto).Height > layoutRettangoloF.Height AndAlso fontStringa.Size > 10
                     Dim tagliaMe As Single = CSng(fontStringa.Size * 0.75)
+                    Dim fontPrecedente As Font = fontStringa
                     fontStringa = New Font(fontStringa.FontFamily, tagliaMe, fontStringa.Style)
+                    fontPrecedente.Dispose()
                     tagliaFont = tagliaFont + 1
 
                 End While
@@ -890,6 +894,7 @@ Public Class X011_RicercaGeneralizzataGrafica
 
             ' --------------------------------------------------------------------
 
+            If IsNothing(CType(sender, PictureEXT).bufferDataRow) Then Exit Sub
             nomeSelezionato = CStr(CType(sender, PictureEXT).bufferDataRow(_nomeCampoRicercaPer))
             ' Set before the text changes below, so the TextChanged raised by that assignment
             ' keeps this selection even when the name matches several records. It is False when
@@ -942,7 +947,7 @@ Public Class X011_RicercaGeneralizzataGrafica
 
 
             ' effettua un ricalcolo on the fly del massimo delta disponibile
-            offsetMax = CInt((_tabRISULTATI.Rows.Count - _VISION_NCX * _VISION_NCY) / _VISION_NCX)
+            offsetMax = CInt(Math.Ceiling((_tabRISULTATI.Rows.Count - _VISION_NCX * _VISION_NCY) / _VISION_NCX))
             ' offsetMax is the last top row, counted in rows. With 77 results in an 11 x 5 grid it
             ' is (77 - 55) / 11 = 2, so the deepest view shows items 22 to 76. With fewer results
             ' than tiles the value is negative and is clamped to 0, which disables scrolling.
