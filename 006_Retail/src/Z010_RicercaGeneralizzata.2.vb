@@ -246,6 +246,7 @@ Partial Public Class Z010_RicercaGeneralizzata
                         Dim f117_OrdiniRicevutiDatiRicerca As New A117_OrdiniRicevutiDatiRicerca(Me, Nothing, 0, 0, Me)
                         With f117_OrdiniRicevutiDatiRicerca
                             .ShowDialog(Me)
+                            .Dispose()
                         End With
                         ' _giorno, _mese and _anno are read back from this form after the dialog
                         ' closes. Nothing here resets them before it opens, so a cancelled dialog
@@ -265,6 +266,7 @@ Partial Public Class Z010_RicercaGeneralizzata
                             Dim f121_OrdiniRicevutiDatiRicercaDDT As New A121_OrdiniRicevutiDatiRicercaDDT(Me, Nothing, 0, 0, Me)
                             With f121_OrdiniRicevutiDatiRicercaDDT
                                 .ShowDialog(Me)
+                                .Dispose()
                             End With
                             If _giorno > 31 Or _giorno <= 0 Or _mese > 12 Or _mese <= 0 Or _anno <= 0 Then
                                 Exit Sub
@@ -285,6 +287,7 @@ Partial Public Class Z010_RicercaGeneralizzata
                                 Dim f134_DocumentisticaDatiRicerca As New A134_DocumentisticaDatiRicerca(Me, Nothing, 0, 0, Me)
                                 With f134_DocumentisticaDatiRicerca
                                     .ShowDialog(Me)
+                                    .Dispose()
                                 End With
 
                                 ' Only the company code is checked for this dialog; the dates are
@@ -613,7 +616,7 @@ Partial Public Class Z010_RicercaGeneralizzata
     Private Sub _btnAggiungi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnAggiungi.Click
 
         Try
-            Dim F As Form
+            Dim F As Form = Nothing
 
             'tab non primaria, no modifica, no nuova
             If _nomeTabella.Equals("CATEGORIE") Then
@@ -663,6 +666,7 @@ Partial Public Class Z010_RicercaGeneralizzata
             ElseIf _nomeTabella.Equals("GRUPPITOUCH") Then
 
             End If
+            If F IsNot Nothing Then F.Dispose()
 
 
         Catch ex As Exception
