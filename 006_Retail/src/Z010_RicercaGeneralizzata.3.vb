@@ -20,9 +20,9 @@ Partial Public Class Z010_RicercaGeneralizzata
             hinfo = _gridData.HitTest(e.X, e.Y)
             Dim activeMoreItem As Boolean = False
 
-            ' A click on the grid background or outside any cell gives Column -1. The handler
-            ' leaves at once, without selecting or closing.
-            If hinfo.Column = -1 Then
+            ' A click on the grid background or outside any cell gives Column -1, and a click on
+            ' a column header gives Row -1. The handler leaves at once, without selecting or closing.
+            If hinfo.Column = -1 OrElse hinfo.Row = -1 Then
                 Exit Sub
             End If
             Dim rowNum As Integer
@@ -47,14 +47,15 @@ Partial Public Class Z010_RicercaGeneralizzata
                 If rowNum > -1 And rowNum < numRows Then
 
                     ' The table name decides which columns are read. Each name must match the
-                    ' result set's column names exactly, or the row lookup throws.
+                    ' result set's column names exactly, or the row lookup throws. Rows are read
+                    ' through the table's view, in the order a header click sorts the grid.
                     If _nomeTabella.Equals("ORDINIRICEVUTI") Then
-                        _codeItemSelected = CStr(t.Rows(rowNum)("CODORDINE"))
+                        _codeItemSelected = CStr(t.DefaultView(rowNum).Row("CODORDINE"))
 
                     ElseIf _nomeTabella.Equals("DDT_ORDINI_INTERNI") Then
-                        _codeItemSelected = CStr(t.Rows(rowNum)("CODDDT"))
-                        _codOrdine = CStr(t.Rows(rowNum)("CODORDINE"))
-                        _dataDDT = CDate(t.Rows(rowNum)("DATA"))
+                        _codeItemSelected = CStr(t.DefaultView(rowNum).Row("CODDDT"))
+                        _codOrdine = CStr(t.DefaultView(rowNum).Row("CODORDINE"))
+                        _dataDDT = CDate(t.DefaultView(rowNum).Row("DATA"))
 
                     ElseIf _nomeTabella.Equals("DDT_EMESSI") Or
                         _nomeTabella.Equals("FATTURE_EMESSE") Or
@@ -66,27 +67,27 @@ Partial Public Class Z010_RicercaGeneralizzata
                         ' The document tables leave _codeItemSelected unchanged and store number,
                         ' type and date instead. DATA is stored as a string here but as a Date in
                         ' the DDT branch above.
-                        _numeroDoc = CInt(t.Rows(rowNum)("NUMERO"))
-                        _tipoDoc = CStr(t.Rows(rowNum)("DOCTYPE"))
-                        _dataDoc = CStr(t.Rows(rowNum)("DATA"))
+                        _numeroDoc = CInt(t.DefaultView(rowNum).Row("NUMERO"))
+                        _tipoDoc = CStr(t.DefaultView(rowNum).Row("DOCTYPE"))
+                        _dataDoc = CStr(t.DefaultView(rowNum).Row("DATA"))
 
                     ElseIf _nomeTabella.Equals("SCONTRINI") Then
-                        _codeItemSelected = CStr(t.Rows(rowNum)("CODICE"))
+                        _codeItemSelected = CStr(t.DefaultView(rowNum).Row("CODICE"))
 
                     ElseIf _nomeTabella.Equals("BACKUPDB") Then
                         ' ToString turns a DBNull code into an empty string, whereas CStr in the
                         ' other branches throws on DBNull.
-                        _codeItemSelected = t.Rows(rowNum)("CODICE").ToString
+                        _codeItemSelected = t.DefaultView(rowNum).Row("CODICE").ToString
 
                     ElseIf _nomeTabella.Equals("ARTICOLI_EDICOLA") Then
-                        _codeItemSelected = t.Rows(rowNum)("CODICEINFORETE").ToString
-                        _descrizioneItemSelected = CStr(t.Rows(rowNum)("TITOLO"))
+                        _codeItemSelected = t.DefaultView(rowNum).Row("CODICEINFORETE").ToString
+                        _descrizioneItemSelected = CStr(t.DefaultView(rowNum).Row("TITOLO"))
                     Else
 
                         ' This branch covers every table not named above, so those result sets
                         ' must expose CODICE and Denominazione.
-                        _codeItemSelected = CStr(t.Rows(rowNum)("CODICE"))
-                        _descrizioneItemSelected = CStr(t.Rows(rowNum)("Denominazione"))
+                        _codeItemSelected = CStr(t.DefaultView(rowNum).Row("CODICE"))
+                        _descrizioneItemSelected = CStr(t.DefaultView(rowNum).Row("Denominazione"))
 
                     End If
 
@@ -686,8 +687,7 @@ Partial Public Class Z010_RicercaGeneralizzata
                                     ' must carry CODICE and Denominazione columns.
                                     If Not _nomeTabella.Equals("CORRISPETTIVONONRISCOSSO") Then
                                         If Not _nomeTabella.Equals("SCONTRINOPARLANTE") Then
-                                            ' Close also runs when no row was read, for a click
-                                            ' below the last row or a data source that is not a
+                                            ' Close also runs for a data source that is not a
                                             ' DataTable. In that case nothing is handed to the
                                             ' caller.
                                             Close()
@@ -704,9 +704,7 @@ Partial Public Class Z010_RicercaGeneralizzata
 
             ' For DDT_ORDINI_INTERNI, a table with more than one row previews the chosen note
             ' through visualizzaDDT and keeps the window open for another pick. A single-row table
-            ' only sets stampaDDT and closes, and the caller does the printing. If the click
-            ' missed every row, the code, order and date are the ones left by the last valid
-            ' click.
+            ' only sets stampaDDT and closes, and the caller does the printing.
             If _nomeTabella.Equals("DDT_ORDINI_INTERNI") Then
                 If activeMoreItem Then
                     Windows.Forms.Cursor.Current = Cursors.WaitCursor

@@ -194,6 +194,34 @@ Public Class RicercaGeneralizzataTests
     End Sub
 
     ''' <summary>
+    ''' Brands (A034): two brands found through the search, their codes the other way round to their
+    ''' names; a click of the mouse on the code's column header keeps the search open and sorts it by
+    ''' code, and the first row clicked then is the brand loaded.
+    ''' </summary>
+    <Fact>
+    Public Sub Ricerca_ClicSullIntestazioneOrdina_RigaSceltaPoi()
+        Dim codice = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper(), nome = "Z" & codice
+        RegistriTests.Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", codice & "B", nome & "A")
+        RegistriTests.Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p1)", codice & "A", nome & "B")
+        Dim letto As String = Nothing
+        RegistriTests.DallaPiastrella(Of A034_Marche)("_pbp_X01 _pbp_S02 _pbp_S05", Sub(f)
+            _suRicerca = Sub(ricerca)
+                             CType(Campo(ricerca, "_txtRadice"), TextBox).Text = nome
+                             RegistriTests.Clic(ricerca, "_bnQuery")
+                             Dim griglia = CType(Campo(ricerca, "_gridData"), DataGrid)
+                             griglia.Width -= 1
+                             Dim x = griglia.GetCellBounds(0, 0).X + 10
+                             Clic(griglia, x, 8)
+                             If ricerca.Visible Then Clic(griglia, x, 30)
+                         End Sub
+            RegistriTests.Clic(f, "_bnRicerca")
+            letto = CType(Campo(f, "_txtDenominazione"), TextBox).Text
+        End Sub)
+        Assert.Empty(_eccezioni)
+        Assert.Equal(nome & "B", letto)
+    End Sub
+
+    ''' <summary>
     ''' Brands (A034): a search that finds nothing, then a click of the mouse in its empty grid: no exception
     ''' (the main window would close on it), the search stays open with its empty list.
     ''' </summary>
