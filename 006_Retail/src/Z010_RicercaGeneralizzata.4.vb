@@ -28,9 +28,9 @@ Partial Public Class Z010_RicercaGeneralizzata
             Dim myHit As DataGrid.HitTestInfo = _gridData.HitTest(e.X, e.Y)
 
             If ((e.Button = MouseButtons.Left) And (myHit.Type = DataGrid.HitTestType.RowHeader)) Then
-                ' The upper bound is the row count of the bound list taken from the
+                ' The upper bound is the last row index of the bound list taken from the
                 ' BindingContext, so it tracks the DataSource and DataMember the grid shows now.
-                For i As Integer = 0 To _gridData.BindingContext(_gridData.DataSource, _gridData.DataMember).Count
+                For i As Integer = 0 To _gridData.BindingContext(_gridData.DataSource, _gridData.DataMember).Count - 1
                     _gridData.UnSelect(i)
                 Next i
 
@@ -46,7 +46,7 @@ Partial Public Class Z010_RicercaGeneralizzata
 
     ''' <summary>
     ''' Looks up one text value by code through an output parameter. Each call opens its own
-    ''' connection. Errors from Open or ExecuteNonQuery reach the caller, because there is no Try
+    ''' connection. Errors from Open or ExecuteNonQuery reach the caller, because there is no Catch
     ''' here.
     ''' </summary>
     Private Function GetMarcaByCode(ByVal code As String) As String
@@ -64,6 +64,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         myCmd = myconn.CreateCommand
 
         'TIPO OPERAZIONE DA ESEGUIRE
+        Try
         With myCmd
             .CommandText = "SP_SELECT_MARCA_FROM_CODICE"
             .CommandType = CommandType.StoredProcedure
@@ -87,9 +88,11 @@ Partial Public Class Z010_RicercaGeneralizzata
 
         myCmd.ExecuteNonQuery()
 
+        Finally
         ' The value is read after CheckConnection. An output parameter keeps its value once
         ' ExecuteNonQuery has returned.
-        CheckConnection(myconn)
+        If myconn.State = ConnectionState.Open Then CheckConnection(myconn)
+        End Try
 
         Return myValue.Value
     End Function
@@ -108,6 +111,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         myCmd = myconn.CreateCommand
 
         'TIPO OPERAZIONE DA ESEGUIRE
+        Try
         With myCmd
             .CommandText = "SP_SELECT_CATEGORIA_FROM_CODICE"
             .CommandType = CommandType.StoredProcedure
@@ -127,7 +131,9 @@ Partial Public Class Z010_RicercaGeneralizzata
 
         myCmd.ExecuteNonQuery()
 
-        CheckConnection(myconn)
+        Finally
+        If myconn.State = ConnectionState.Open Then CheckConnection(myconn)
+        End Try
 
         Return myValue.Value
 
@@ -147,6 +153,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         myCmd = myconn.CreateCommand
 
         'TIPO OPERAZIONE DA ESEGUIRE
+        Try
         With myCmd
             .CommandText = "SP_SELECT_GRUPPO_FROM_CODICE"
             .CommandType = CommandType.StoredProcedure
@@ -166,7 +173,9 @@ Partial Public Class Z010_RicercaGeneralizzata
 
         myCmd.ExecuteNonQuery()
 
-        CheckConnection(myconn)
+        Finally
+        If myconn.State = ConnectionState.Open Then CheckConnection(myconn)
+        End Try
 
         Return myValue.Value
     End Function
@@ -185,6 +194,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         myCmd = myconn.CreateCommand
 
         'TIPO OPERAZIONE DA ESEGUIRE
+        Try
         With myCmd
             .CommandText = "SP_SELECT_COMUNE_FROM_CODICE"
             .CommandType = CommandType.StoredProcedure
@@ -204,7 +214,9 @@ Partial Public Class Z010_RicercaGeneralizzata
 
         myCmd.ExecuteNonQuery()
 
-        CheckConnection(myconn)
+        Finally
+        If myconn.State = ConnectionState.Open Then CheckConnection(myconn)
+        End Try
 
         Return myValue.Value
     End Function
@@ -223,6 +235,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         myCmd = myconn.CreateCommand
 
         'TIPO OPERAZIONE DA ESEGUIRE
+        Try
         With myCmd
             .CommandText = "SP_SELECT_DATI_COMUNE_FROM_CODICE"
             .CommandType = CommandType.StoredProcedure
@@ -244,7 +257,9 @@ Partial Public Class Z010_RicercaGeneralizzata
 
         myCmd.ExecuteNonQuery()
 
-        CheckConnection(myconn)
+        Finally
+        If myconn.State = ConnectionState.Open Then CheckConnection(myconn)
+        End Try
 
         Return myValue.Value
     End Function
@@ -263,6 +278,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         myCmd = myconn.CreateCommand
 
         'TIPO OPERAZIONE DA ESEGUIRE
+        Try
         With myCmd
             .CommandText = "SP_SELECT_TIPOLOGIAPAGAMENTO_BY_CODE"
             .CommandType = CommandType.StoredProcedure
@@ -282,7 +298,9 @@ Partial Public Class Z010_RicercaGeneralizzata
 
         myCmd.ExecuteNonQuery()
 
-        CheckConnection(myconn)
+        Finally
+        If myconn.State = ConnectionState.Open Then CheckConnection(myconn)
+        End Try
 
         Return myValue.Value
     End Function
@@ -436,6 +454,7 @@ Partial Public Class Z010_RicercaGeneralizzata
             .Value = 0
         End With
 
+        Try
         With myCmd
             .CommandText = "SP_SELECT_AGIOFORCATEGORIA_BYCODE"
             .CommandType = CommandType.StoredProcedure
@@ -446,7 +465,9 @@ Partial Public Class Z010_RicercaGeneralizzata
 
         myCmd.ExecuteNonQuery()
 
-        CheckConnection(myconn)
+        Finally
+        If myconn.State = ConnectionState.Open Then CheckConnection(myconn)
+        End Try
 
         ' Or evaluates both sides.
         If IsNothing(myValue.Value) Or myValue.Value = 0 Then
@@ -579,6 +600,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         myCmd = myconn.CreateCommand
 
         'TIPO OPERAZIONE DA ESEGUIRE
+        Try
         With myCmd
             .CommandText = "SP_SELECT_FORNITORE_FROM_CODICE"
             .CommandType = CommandType.StoredProcedure
@@ -598,7 +620,9 @@ Partial Public Class Z010_RicercaGeneralizzata
 
         myCmd.ExecuteNonQuery()
 
-        CheckConnection(myconn)
+        Finally
+        If myconn.State = ConnectionState.Open Then CheckConnection(myconn)
+        End Try
 
         Return myValue.Value
     End Function
