@@ -22,6 +22,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         ' Every column read below must be in the procedure's result set. A missing name makes the
         ' reader's indexer throw IndexOutOfRangeException.
         Dim rdr As SqlDataReader = COMM.ExecuteReader
+        Try
         art = New Article
         While rdr.Read
             art.Codice = code
@@ -52,8 +53,10 @@ Partial Public Class Z010_RicercaGeneralizzata
             art.DataUltimoAggiornamento = rdr("DATAULTIMOAGGIORNAMENTO")
             art.VisualizzazaSuStatistica = rdr("VISUALIZZASUSTATISTICA")
         End While
+        Finally
         rdr.Close()
-        CheckConnection(_conn)
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
         Return art
     End Function
     ''' <summary>
@@ -128,6 +131,7 @@ Partial Public Class Z010_RicercaGeneralizzata
             .Parameters.Add(New SqlParameter("@denominazioneFornitore", fornitore))
         End With
         Dim rdr As SqlDataReader = COMM.ExecuteReader
+        Try
         art = New Article
         While rdr.Read
             art.Codice = code
@@ -153,8 +157,10 @@ Partial Public Class Z010_RicercaGeneralizzata
             art.UnitiesInRiordino = rdr("UDMRIORDINO")
             art.Peso = rdr("PESO")
         End While
+        Finally
         rdr.Close()
-        CheckConnection(_conn)
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
         Return art
     End Function
 
@@ -172,13 +178,16 @@ Partial Public Class Z010_RicercaGeneralizzata
             .Parameters.Add(New SqlParameter("@code", code))
         End With
         Dim rdr As SqlDataReader = COMM.ExecuteReader
+        Try
         codicebarra = New CodiceABarre
         While rdr.Read
             codicebarra.Codice = code
             codicebarra.Denominazione = rdr("DENOMINAZIONE")
         End While
+        Finally
         rdr.Close()
-        CheckConnection(_conn)
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
         Return codicebarra
     End Function
     ''' <summary>
@@ -196,13 +205,16 @@ Partial Public Class Z010_RicercaGeneralizzata
         End With
         Dim rdr As SqlDataReader = COMM.ExecuteReader
         Dim cq As New ConfezioneQuantita
+        Try
         While rdr.Read
             cq.Codice = code
             cq.Denominazione = rdr("DENOMINAZIONE")
             cq.Quantita = rdr("QUANTITA")
         End While
+        Finally
         rdr.Close()
-        CheckConnection(_conn)
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
         Return cq
     End Function
 
@@ -221,12 +233,15 @@ Partial Public Class Z010_RicercaGeneralizzata
         End With
         Dim rdr As SqlDataReader = COMM.ExecuteReader
         Dim ag As New Agenziaexist
+        Try
         While rdr.Read
             ag.codice = code
             ag.denominazione = rdr("DENOMINAZIONE")
         End While
+        Finally
         rdr.Close()
-        CheckConnection(_conn)
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
         Return ag
     End Function
 
@@ -245,6 +260,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         End With
         Dim rdr As SqlDataReader = COMM.ExecuteReader
         Dim cq As New Confezione
+        Try
         While rdr.Read
             cq.Codice = code
             cq.Denominazione = rdr("DENOMINAZIONE")
@@ -276,8 +292,10 @@ Partial Public Class Z010_RicercaGeneralizzata
             cq.UdmRiordino = rdr("UDMRIORDINO")
             cq.isdefault = rdr("ISDEFAULT")
         End While
+        Finally
         rdr.Close()
-        CheckConnection(_conn)
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
         Return cq
     End Function
     ''' <summary>
@@ -296,6 +314,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         End With
         Dim rdr As SqlDataReader = COMM.ExecuteReader
         Dim cq As New Confezione
+        Try
         While rdr.Read
             cq.Codice = code
             cq.Denominazione = rdr("DENOMINAZIONE")
@@ -326,8 +345,10 @@ Partial Public Class Z010_RicercaGeneralizzata
             cq.UdmRiordino = rdr("UDMRIORDINO")
             cq.isdefault = rdr("ISDEFAULT")
         End While
+        Finally
         rdr.Close()
-        CheckConnection(_conn)
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
         Return cq
     End Function
     ''' <summary>
@@ -346,6 +367,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         End With
         Dim rdr As SqlDataReader = COMM.ExecuteReader
         Dim cq As New Confezione
+        Try
         While rdr.Read
             cq.Codice = code
             cq.Denominazione = rdr("DENOMINAZIONE")
@@ -368,8 +390,10 @@ Partial Public Class Z010_RicercaGeneralizzata
             cq.Valorescmagven = rdr("VALORESCMAGGVEN")
             cq.isdefault = rdr("ISDEFAULT")
         End While
+        Finally
         rdr.Close()
-        CheckConnection(_conn)
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
         Return cq
     End Function
     ''' <summary>
@@ -386,12 +410,15 @@ Partial Public Class Z010_RicercaGeneralizzata
         End With
         Dim rdr As SqlDataReader = COMM.ExecuteReader
         Dim cq As New TipologiePagamenti
+        Try
         While rdr.Read
             cq.codice = code
             cq.denominazione = rdr("DENOMINAZIONE")
         End While
+        Finally
         rdr.Close()
-        CheckConnection(_conn)
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
         Return cq
     End Function
 
