@@ -22,14 +22,15 @@ Partial Public Class Z010_RicercaGeneralizzata
         End If
 
         _conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(ElriTor.Values.Applicativo.Retail)
-        ' Open throws InvalidOperationException if the shared _conn is already open. Nothing in
-        ' this method is inside a Try, so any exception from here on goes to the caller before
-        ' CheckConnection runs.
+        ' Open throws InvalidOperationException if the shared _conn is already open. Exceptions
+        ' after Open still go to the caller, but only after CheckConnection runs.
         _conn.Open()
 
         Dim com As SqlCommand
         Dim dataReader As SqlDataReader
         Dim tmp As ElriTor.Values.Settore
+
+        Try
 
         com = _conn.CreateCommand
         With com
@@ -50,8 +51,9 @@ Partial Public Class Z010_RicercaGeneralizzata
         End While
 
         dataReader.Close()
-
-        ElriTor.OLD_FUNCTION.CheckConnection(_conn)
+        Finally
+            If _conn.State = ConnectionState.Open Then ElriTor.OLD_FUNCTION.CheckConnection(_conn)
+        End Try
 
         Return tmp
     End Function
@@ -59,7 +61,7 @@ Partial Public Class Z010_RicercaGeneralizzata
 
 #Region " TipoInterv "
     ''' <summary>
-    ''' Loads a customer type by code on the shared _conn. Same single-column, no-Try pattern as
+    ''' Loads a customer type by code on the shared _conn. Same single-column, Try/Finally pattern as
     ''' GetFullSettoreByCode.
     ''' </summary>
     Private Function GetFulltipologiaclienteByCode(ByVal code As String) As ElriTor.Values.TipologiaCliente
@@ -73,6 +75,8 @@ Partial Public Class Z010_RicercaGeneralizzata
         Dim com As SqlCommand
         Dim dataReader As SqlDataReader
         Dim tmp As ElriTor.Values.TipologiaCliente
+
+        Try
 
         com = _conn.CreateCommand
         With com
@@ -91,8 +95,9 @@ Partial Public Class Z010_RicercaGeneralizzata
         End While
 
         dataReader.Close()
-
-        ElriTor.OLD_FUNCTION.CheckConnection(_conn)
+        Finally
+            If _conn.State = ConnectionState.Open Then ElriTor.OLD_FUNCTION.CheckConnection(_conn)
+        End Try
 
         Return tmp
     End Function
@@ -114,6 +119,8 @@ Partial Public Class Z010_RicercaGeneralizzata
         Dim dataReader As SqlDataReader
         Dim tmp As ElriTor.Values.Marca
 
+        Try
+
         com = _conn.CreateCommand
         With com
             .CommandText = "SP_SELECT_MARCA_BYCODE"
@@ -131,8 +138,9 @@ Partial Public Class Z010_RicercaGeneralizzata
         End While
 
         dataReader.Close()
-
-        ElriTor.OLD_FUNCTION.CheckConnection(_conn)
+        Finally
+            If _conn.State = ConnectionState.Open Then ElriTor.OLD_FUNCTION.CheckConnection(_conn)
+        End Try
 
         Return tmp
     End Function
@@ -523,6 +531,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         Dim dataReader As New SqlParameter
         Dim sp_param_out As SqlParameter
 
+        Try
         com = strConnection.CreateCommand
         With com
             .CommandText = "SP_SELECT_BANCA_FROM_CODICE"
@@ -546,10 +555,11 @@ Partial Public Class Z010_RicercaGeneralizzata
             .Parameters.Add(dataReader)
         End With
         com.ExecuteNonQuery()
+        Finally
+            If strConnection.State = ConnectionState.Open Then ElriTor.OLD_FUNCTION.CheckConnection(strConnection)
+        End Try
 
-        ElriTor.OLD_FUNCTION.CheckConnection(strConnection)
-
-        ' The name is read from the output parameter after ExecuteNonQuery. There is no Try here,
+        ' The name is read from the output parameter after ExecuteNonQuery. There is no Catch here,
         ' so a connection or procedure error reaches the caller; from the customer and issuer
         ' loaders it lands in their Catch.
         Return dataReader.Value
@@ -570,6 +580,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         Dim dataReader As New SqlParameter
         Dim sp_param_out As SqlParameter
 
+        Try
         com = strConnection.CreateCommand
         With com
             .CommandText = "SP_SELECT_AGENZIABANCARIA_FROM_CODICE"
@@ -590,8 +601,9 @@ Partial Public Class Z010_RicercaGeneralizzata
             .Parameters.Add(dataReader)
         End With
         com.ExecuteNonQuery()
-
-        ElriTor.OLD_FUNCTION.CheckConnection(strConnection)
+        Finally
+            If strConnection.State = ConnectionState.Open Then ElriTor.OLD_FUNCTION.CheckConnection(strConnection)
+        End Try
 
         Return dataReader.Value
     End Function
