@@ -88,7 +88,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         End Try
     End Function
     ''' <summary>
-    ''' This method has no Try block, so a failed open, query or read goes to the caller as an
+    ''' This method has no Catch block, so a failed open, query or read goes to the caller as an
     ''' exception rather than to MSG_ERR.
     ''' </summary>
     Private Function GetbancaFromCode(ByVal code As String) As Banca
@@ -97,6 +97,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         ' Precondition: _conn must be closed on entry; setting ConnectionString or calling Open on
         ' an already open SqlConnection throws.
         _conn.Open()
+        Try
         Dim cmd As SqlClient.SqlCommand = _conn.CreateCommand
         With cmd
             .CommandText = "SP_SELECT_BANCHE_BYCODE"
@@ -116,7 +117,9 @@ Partial Public Class Z010_RicercaGeneralizzata
             GetbancaFromCode.nomecomune = Me.GetComuneByCode(rd("CODICECOMUNE"))
         End While
         rd.Close()
-        CheckConnection(_conn)
+        Finally
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
     End Function
 
     Public Function getfullbancabycode(ByVal code As String, Optional ByVal denominazione As String = "") As Banca
@@ -226,6 +229,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
         _conn.ConnectionString = getStringConnection(Applicativo.Retail)
         _conn.Open()
+        Try
         Dim cmd As SqlClient.SqlCommand = _conn.CreateCommand
         With cmd
             .CommandText = "SP_SELECT_POSTAZIONE_FROM_CODICE"
@@ -239,12 +243,15 @@ Partial Public Class Z010_RicercaGeneralizzata
             GetFullPostazioneByCode.denominazione = rd("DENOMINAZIONE")
         End While
         rd.Close()
-        CheckConnection(_conn)
+        Finally
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
     End Function
     Private Function GetFullAliquotaByCode(ByVal code As String) As Aliquota
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
         _conn.ConnectionString = getStringConnection(Applicativo.Retail)
         _conn.Open()
+        Try
         Dim cmd As SqlClient.SqlCommand = _conn.CreateCommand
         With cmd
             .CommandText = "SP_SELECT_ALIQUOTA_FROM_CODICE"
@@ -258,12 +265,15 @@ Partial Public Class Z010_RicercaGeneralizzata
             GetFullAliquotaByCode.denominazione = rd("DENOMINAZIONE")
         End While
         rd.Close()
-        CheckConnection(_conn)
+        Finally
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
     End Function
     Private Function GetFullComuneByCode(ByVal code As String) As Comune
         If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
         _conn.ConnectionString = getStringConnection(Applicativo.Retail)
         _conn.Open()
+        Try
         Dim cmd As SqlClient.SqlCommand = _conn.CreateCommand
         With cmd
             .CommandText = "SP_SELECT_FULL_COMUNE_FROM_CODICE"
@@ -280,7 +290,9 @@ Partial Public Class Z010_RicercaGeneralizzata
             GetFullComuneByCode.Prefisso = rd("PREF")
         End While
         rd.Close()
-        CheckConnection(_conn)
+        Finally
+        If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
+        End Try
     End Function
 
     ''' <summary>
