@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
 ''' <summary>
 ''' Helpers that run text scripts and stored procedures on a connection the caller opens and
 ''' owns. They return 0 on success. Any failure is rethrown, so callers receive an exception
@@ -22,8 +23,8 @@ Public Module GestioneDB
         ' -1 marks that nothing has run yet. It is replaced by 0 only after every batch has
         ' executed.
         EseguiScriptInTransazione = -1
+        Dim command As SqlCommand = Nothing
         Try
-            Dim command As SqlCommand
             Dim vettorePerSplit As String()
             Dim i As Integer
 
@@ -39,14 +40,16 @@ Public Module GestioneDB
                 If Not IsNothing(transazione) Then .Transaction = transazione
                 .CommandType = CommandType.Text
             End With
-            ' GO is not T-SQL, so batches are separated here on a line feed followed by "GO".
+            ' GO is not T-SQL, so batches are separated here on a line feed followed by "GO"
+            ' and then whitespace or the end of the script.
             ' The match is case-sensitive. For example, "A" & vbLf & "GO" & vbLf & "B" becomes
             ' two batches: "A" and vbLf & "B".
-            vettorePerSplit = Split(stringaComando, vbLf & "GO")
+            vettorePerSplit = Regex.Split(stringaComando, "\nGO(?=\s|$)")
             ' Batches run in order on one command, so they all share the transaction. The
             ' first failing batch stops the loop, and rolling back the earlier ones is left to
             ' the caller.
             For i = 0 To vettorePerSplit.Length - 1
+                If vettorePerSplit(i) <> "" Then
                 With command
                     .CommandText = vettorePerSplit(i)
                     ' The count is added to the caller's variable rather than assigned, so the
@@ -54,11 +57,14 @@ Public Module GestioneDB
                     ' report no rows, so batches returning 3, -1 and 2 sum to 4.
                     righeInteressate += .ExecuteNonQuery
                 End With
+                End If
             Next
             EseguiScriptInTransazione = 0
         Catch ex As Exception
             EseguiScriptInTransazione = -2
             Throw ex
+        Finally
+            If Not IsNothing(command) Then command.Dispose()
         End Try
     End Function
 
