@@ -49,6 +49,7 @@ Public Module GestioneErrori
 
             'dovrebbe creare il file di trace se no esiste
             If pathFileTrace = "" Then pathFileTrace = "C:\"
+            If Not pathFileTrace.EndsWith(System.IO.Path.DirectorySeparatorChar.ToString()) AndAlso Not pathFileTrace.EndsWith(System.IO.Path.AltDirectorySeparatorChar.ToString()) Then pathFileTrace &= System.IO.Path.DirectorySeparatorChar
             If Not System.IO.Directory.Exists(pathFileTrace) Then
                 System.IO.Directory.CreateDirectory(pathFileTrace)
             End If
@@ -131,6 +132,7 @@ Public Module GestioneErrori
         ' With onlyMsg, the message is written alone, with no date or frame.
         Try
             If pathFileTrace = "" Then pathFileTrace = "C:\"
+            If Not pathFileTrace.EndsWith(System.IO.Path.DirectorySeparatorChar.ToString()) AndAlso Not pathFileTrace.EndsWith(System.IO.Path.AltDirectorySeparatorChar.ToString()) Then pathFileTrace &= System.IO.Path.DirectorySeparatorChar
             If Not System.IO.Directory.Exists(pathFileTrace) Then
                 System.IO.Directory.CreateDirectory(pathFileTrace)
             End If

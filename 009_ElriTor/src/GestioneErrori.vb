@@ -52,9 +52,10 @@ Public Module GestioneErrori
                e = messaggio
             End If
          End If
-         ' The folder is joined to "Trace.log" with no separator, so it must end in "\": "C:\Logs"
-         ' would write "C:\LogsTrace.log".
+         ' A folder given without a closing separator gets one, so "C:\Logs" writes
+         ' "C:\Logs\Trace.log".
          If pathFileTrace = "" Then pathFileTrace = "C:\"
+         If Not pathFileTrace.EndsWith(System.IO.Path.DirectorySeparatorChar.ToString()) AndAlso Not pathFileTrace.EndsWith(System.IO.Path.AltDirectorySeparatorChar.ToString()) Then pathFileTrace &= System.IO.Path.DirectorySeparatorChar
          If System.IO.Directory.Exists(pathFileTrace) = False Then
             System.IO.Directory.CreateDirectory(pathFileTrace)
          End If
@@ -128,9 +129,9 @@ Public Module GestioneErrori
    ''' <remarks></remarks>
    Public Sub TraceMsg(ByVal pathFileTrace As String, ByVal messaggio As String, Optional ByVal addInfo As String = "", Optional ByVal onlyMsg As Boolean = False)
       Try
-         ' Same folder rule as TraceErr: the path must end in "\" because it is joined directly to
-         ' "Trace.log".
+         ' Same folder rule as TraceErr: a separator is added where the path has none.
          If pathFileTrace = "" Then pathFileTrace = "C:\"
+         If Not pathFileTrace.EndsWith(System.IO.Path.DirectorySeparatorChar.ToString()) AndAlso Not pathFileTrace.EndsWith(System.IO.Path.AltDirectorySeparatorChar.ToString()) Then pathFileTrace &= System.IO.Path.DirectorySeparatorChar
          If System.IO.Directory.Exists(pathFileTrace) = False Then
             System.IO.Directory.CreateDirectory(pathFileTrace)
          End If
