@@ -7,6 +7,7 @@ Public Module GestioneFiles
       Dim streamLettura As StreamReader = Nothing
       If AperturaStreamReader(streamLettura, percorsoFile, nomeFile) Then
         MsgBox("Errore numero nell'apertura dello stream.", vbExclamation, "Informazione...")
+        Return strDaRestituire
       End If
       strDaRestituire = streamLettura.ReadToEnd
       ChiusuraStreamReader(streamLettura)
@@ -34,18 +35,26 @@ Public Module GestioneFiles
   End Function
 
   ''' <summary>
-  ''' Retries by calling itself on any exception, with no delay and no count, until the file can be
+  ''' Retries every 50 ms while the file is in use, with no count, until the file can be
   ''' opened. This waits out a file locked by another process.
   ''' </summary>
   Private Sub AttendiFileLibero(ByRef streamLettura As StreamReader, percorsoFile As String,
                                 nomeFile As String)
-    Try
-      ' True lets the reader detect the encoding from a byte-order mark.
-      streamLettura = New StreamReader(percorsoFile & nomeFile, True)
-    Catch ex As Exception
-      AttendiFileLibero(streamLettura, percorsoFile, nomeFile)
-    End Try
+    Do
+      Try
+        ' True lets the reader detect the encoding from a byte-order mark.
+        streamLettura = New StreamReader(percorsoFile & nomeFile, True)
+        Exit Do
+      Catch ex As IOException When FileOccupato(ex)
+        System.Threading.Thread.Sleep(50)
+      End Try
+    Loop
   End Sub
+
+  Private Function FileOccupato(ex As IOException) As Boolean
+    Return Not (TypeOf ex Is FileNotFoundException OrElse TypeOf ex Is DirectoryNotFoundException OrElse
+                TypeOf ex Is PathTooLongException OrElse TypeOf ex Is DriveNotFoundException)
+  End Function
 
   Private Sub ChiusuraStreamReader(ByRef streamLettura As StreamReader)
     Try
@@ -66,8 +75,11 @@ Public Module GestioneFiles
 
       ' The default append mode keeps the existing content, and WriteLine adds a newline after
       ' each write.
-      streamSrittura.WriteLine(strToWrite)
-      ChiusuraStreamWriter(streamSrittura)
+      Try
+        streamSrittura.WriteLine(strToWrite)
+      Finally
+        ChiusuraStreamWriter(streamSrittura)
+      End Try
     Catch ex As Exception
       Throw ex
     End Try
@@ -82,8 +94,11 @@ Public Module GestioneFiles
         MsgBox("Errore numero nell'apertura dello stream.", vbExclamation, "Informazione...")
       End If
 
-      streamSrittura.WriteLine(strToWrite)
-      ChiusuraStreamWriter(streamSrittura)
+      Try
+        streamSrittura.WriteLine(strToWrite)
+      Finally
+        ChiusuraStreamWriter(streamSrittura)
+      End Try
     Catch ex As Exception
       Throw ex
     End Try
@@ -111,16 +126,19 @@ Public Module GestioneFiles
   End Function
 
   ''' <summary>
-  ''' Same retry-on-any-exception loop as the reader version. modeAppend is passed through on every
+  ''' Same retry loop as the reader version. modeAppend is passed through on every
   ''' attempt.
   ''' </summary>
   Private Sub AttendiFileLibero(ByRef streamSrittura As StreamWriter, percorsoFile As String,
                                 nomeFile As String, Optional modeAppend As Boolean = True)
-    Try
-      streamSrittura = New StreamWriter(percorsoFile & nomeFile, modeAppend)
-    Catch ex As Exception
-      AttendiFileLibero(streamSrittura, percorsoFile, nomeFile, modeAppend)
-    End Try
+    Do
+      Try
+        streamSrittura = New StreamWriter(percorsoFile & nomeFile, modeAppend)
+        Exit Do
+      Catch ex As IOException When FileOccupato(ex)
+        System.Threading.Thread.Sleep(50)
+      End Try
+    Loop
   End Sub
 
   Private Sub ChiusuraStreamWriter(ByRef streamScrittura As StreamWriter)
@@ -144,7 +162,7 @@ Public Module GestioneFiles
       Dim i As Integer
       Dim x As String
       i = Len(percorso)
-      Do While Not Mid$(percorso, i, 1) = "\"
+      Do While i > 0 AndAlso Not Mid$(percorso, i, 1) = "\"
         x = Mid$(percorso, i, 1)
         strCaratteri = x & strCaratteri
         i = i - 1
