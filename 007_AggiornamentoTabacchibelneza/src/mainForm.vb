@@ -156,6 +156,8 @@ Partial Public Class mainForm
                 Me.Refresh()
             End If
         Catch err As Exception
+            _controllo_timer_url = 0
+            _picComputer.Visible = False
             GestioneErrori.TraceErr(err, _pathErrori, "", "", _errorMode)
         End Try
     End Sub
@@ -185,6 +187,7 @@ Partial Public Class mainForm
                 _controllo_timer_locale = 0
             End If
         Catch err As Exception
+            _controllo_timer_locale = 0
             GestioneErrori.TraceErr(err, _pathErrori, "", "", _errorMode)
         End Try
     End Sub
@@ -214,6 +217,7 @@ Partial Public Class mainForm
                 _controllo_connessione = 0
             End If
         Catch err As Exception
+            _controllo_connessione = 0
             GestioneErrori.TraceErr(err, _pathErrori, "", "", _errorMode)
         End Try
     End Sub
@@ -239,7 +243,7 @@ Partial Public Class mainForm
             If Not IsNothing(_matriceAggiornamenti) Then
                 For i As Integer = 0 To UBound(_matriceAggiornamenti)
                     If Not _matriceAggiornamenti(i).effettuato Then
-                        If DownloadFile(percorso & _matriceAggiornamenti(i).nomeFile, _pathFileListaAggiornamenti & _matriceAggiornamenti(i).nomeFile) Then
+                        If DownloadFile(percorso & _matriceAggiornamenti(i).nomeFile, _pathFileAggiornamenti & _matriceAggiornamenti(i).nomeFile) Then
                             If CaricaEseguiFile(_pathFileAggiornamenti & _matriceAggiornamenti(i).nomeFile) Then
                                 If CaricaBuffer(_matriceAggiornamenti(i).data) Then
                                     AggiornamentoEffettuato(_matriceAggiornamenti(i).data, _matriceAggiornamenti(i).nomeFile)
