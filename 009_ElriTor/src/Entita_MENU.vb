@@ -225,9 +225,9 @@ Public Class Entita_MENU : Implements ICloneable
 			'IMPORTANTE!! SE HO AGGIUNTO O TOLTO DEI COMPONENTI DA UN MENU, VENGONO SALVATI QUA!!
 			SincronizzaMatriceMenuComponenti(conn, tran)
 
-			' Reloads every field and the component array from the database on its own connection,
-			' and sets SYNC to True.
-			ValorizzaEntitaDaDB()
+			' When no transaction is passed, reloads every field and the component array from the
+			' database on its own connection, and sets SYNC to True.
+			If IsNothing(tran) Then ValorizzaEntitaDaDB()
 
 		Catch ex As Exception
 			Throw ex
@@ -277,7 +277,7 @@ Public Class Entita_MENU : Implements ICloneable
 			'se ho detto di eliminare logicamente il menu, allora distruggo tutti i componenti
 			SincronizzaMatriceMenuComponenti(conn, tran, _ELIMINATO)
 
-			ValorizzaEntitaDaDB()
+			If IsNothing(tran) Then ValorizzaEntitaDaDB()
 
 		Catch ex As Exception
 			Throw ex
