@@ -167,6 +167,33 @@ Public Class Entita_MENU_COMPONENTE
 
     End Sub
 
+    Private Sub ValorizzaEntitaDaDBInTransazione(ByVal conn As SqlClient.SqlConnection, ByVal tran As SqlClient.SqlTransaction)
+        Dim cmdRead As SqlClient.SqlDataReader = Nothing
+        Try
+            Dim par(0) As SqlClient.SqlParameter
+            par(0) = GetPar__IN("@ID", _ID, SqlDbType.NChar, 16)
+            FillReaderBySPInTransazione(conn, tran, "SP_" & _SPNAME & "_SELECT", par, cmdRead)
+            If Not cmdRead.HasRows Then
+                Dim idNonTrovato As String = _ID
+                Me._ID = ""
+                Throw New SystemException("Recupero " + _ENTITYNAME + " con codice (" + idNonTrovato + ") da DB non riuscito")
+            End If
+            While cmdRead.Read()
+                _KAZI = cmdRead.Item("KAZI")
+                _IDMENU = cmdRead.Item("IDMENU")
+                _QTA = cmdRead.Item("QTA")
+                _IDPORTATA = cmdRead.Item("IDPORTATA")
+                _UTENTE = cmdRead.Item("UTENTE")
+                _CREATEDON = cmdRead.Item("CREATEDON")
+                _LASTMODIFIED = cmdRead.Item("LASTMODIFIED")
+                _ELIMINATO = cmdRead.Item("ELIMINATO")
+            End While
+            _SYNC = True
+        Finally
+            If Not IsNothing(cmdRead) Then cmdRead.Close()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Only an instance without an ID is inserted. One that already has an ID is left untouched
     ''' without error. With no transaction, any conn passed in is replaced by a private
@@ -198,9 +225,9 @@ Public Class Entita_MENU_COMPONENTE
             EseguiSPInTransazione(conn, tran, "SP_" & _SPNAME & "_INSERT", par, 0)
 
             _ID = par(0).Value
-            ' This reload reads KAZI, UTENTE and the timestamps set on the server. It opens
-            ' its own connection, not the caller's transaction.
-            Me.ValorizzaEntitaDaDB()
+            ' This reload reads KAZI, UTENTE and the timestamps set on the server. Without a
+            ' transaction it opens its own connection; with one it reads inside the caller's transaction.
+            If IsNothing(tran) Then Me.ValorizzaEntitaDaDB() Else Me.ValorizzaEntitaDaDBInTransazione(conn, tran)
         Catch ex As Exception
             Throw ex
         Finally
@@ -239,7 +266,9 @@ Public Class Entita_MENU_COMPONENTE
 
             ' After a logical delete the row is not read back, so the in-memory fields stay as
             ' they were.
-            If Not _ELIMINATO Then ValorizzaEntitaDaDB()
+            If Not _ELIMINATO Then
+                If IsNothing(tran) Then ValorizzaEntitaDaDB() Else ValorizzaEntitaDaDBInTransazione(conn, tran)
+            End If
 
         Catch ex As Exception
 
