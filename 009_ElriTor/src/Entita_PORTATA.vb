@@ -101,18 +101,26 @@ Public Class Entita_PORTATA
     '-------------------------------------------------------------------------------------------------------
     '-------------------------------------------------------------------------------------------------------
     Public Sub ValorizzaEntitaDaDB()
+        ValorizzaEntitaDaDB(Nothing, Nothing)
+    End Sub
+    Private Sub ValorizzaEntitaDaDB(ByVal connTran As SqlClient.SqlConnection, ByVal tran As SqlClient.SqlTransaction)
         ' An unsaved entity has nothing to load, so its fields are left as they are.
         If _ID.Trim = "" Then
             Exit Sub
         End If
-        Dim conn As SqlClient.SqlConnection = New SqlClient.SqlConnection
+        Dim conn As SqlClient.SqlConnection = connTran
+        If IsNothing(tran) Then
+            conn = New SqlClient.SqlConnection
+        End If
         Dim dr As SqlClient.SqlDataReader = Nothing
         Try
-            conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
-            conn.Open()
+            If IsNothing(tran) Then
+                conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
+                conn.Open()
+            End If
             Dim myPar(0) As SqlClient.SqlParameter
             myPar(0) = GestioneDB.GetPar__IN("@ID", _ID, SqlDbType.NChar, 16)
-            GestioneDB.FillReaderBySPInTransazione(conn, Nothing, "SP_PORTATE_SELECT", myPar, dr)
+            GestioneDB.FillReaderBySPInTransazione(conn, tran, "SP_PORTATE_SELECT", myPar, dr)
             If dr.HasRows Then
                 ' If the procedure returns more than one row, the last row's values win.
                 While dr.Read
@@ -140,7 +148,11 @@ Public Class Entita_PORTATA
         Catch ex As Exception
             Throw ex
         Finally
-            GestioneDB.DestroyConnection(conn)
+            If IsNothing(tran) Then
+                GestioneDB.DestroyConnection(conn)
+            ElseIf Not IsNothing(dr) AndAlso Not dr.IsClosed Then
+                dr.Close()
+            End If
         End Try
     End Sub
     '-------------------------------------------------------------------------------------------------------
@@ -177,9 +189,9 @@ Public Class Entita_PORTATA
             ' empty code.
             _ID = myPar(0).Value
             _ORDINE = myPar(5).Value
-            ' The reload fills KAZI, UTENTE and the dates from the database. It runs on its own
-            ' connection, outside tran.
-            ValorizzaEntitaDaDB()
+            ' The reload fills KAZI, UTENTE and the dates from the database. It runs inside tran
+            ' when one is given.
+            ValorizzaEntitaDaDB(conn, tran)
         Catch ex As Exception
             Throw ex
         Finally
@@ -214,7 +226,7 @@ Public Class Entita_PORTATA
             myPar(3) = GestioneDB.GetPar__IN("@DENOMINAZIONE", _DENOMINAZIONE, SqlDbType.NVarChar, 200)
 
             GestioneDB.EseguiSPInTransazione(conn, tran, "SP_PORTATE_UPDATE", myPar, 0)
-            ValorizzaEntitaDaDB()
+            ValorizzaEntitaDaDB(conn, tran)
         Catch ex As Exception
             Throw ex
         Finally
