@@ -187,6 +187,36 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
         End Try
     End Sub
 
+    Private Sub ValorizzaEntitaDaDB(ByVal conn As SqlConnection, ByVal tran As SqlTransaction)
+        Dim Rec As SqlDataReader = Nothing
+        Try
+            Dim Pars(0) As SqlParameter
+            Pars(0) = GestioneDB.GetPar__IN("@ID", _ID, SqlDbType.NChar, 16)
+
+            GestioneDB.FillReaderBySPInTransazione(conn, tran, "SP_PORTATE_CONFIGURAZIONI_SELECT", Pars, Rec)
+            If Not Rec.HasRows Then
+                Dim codice As String = _ID
+                _ID = ""
+                Throw New SystemException("Recupero PORTATA_CONFIGURAZIONE con codice (" & codice & ") da DB non riuscito")
+            End If
+            While Rec.Read
+                _KAZI = Rec("KAZI")
+                _MODE = Rec("MODE")
+                _NELGIORNO = Rec("NELGIORNO")
+                _INDATA = Rec("INDATA")
+                _IDPORTATA = Rec("IDPORTATA")
+                _CODARTICOLO = Rec("CODARTICOLO")
+                _UTENTE = Rec("UTENTE")
+                _CREATEDON = Rec("CREATEDON")
+                _LASTMODIFIED = Rec("LASTMODIFIED")
+                _ELIMINATO = Rec("ELIMINATO")
+            End While
+            _SYNC = True
+        Finally
+            If Rec IsNot Nothing Then Rec.Close()
+        End Try
+    End Sub
+
     Public Sub InserisciEntitaNelDB(Optional ByVal conn As SqlConnection = Nothing, Optional ByVal tran As SqlTransaction = Nothing)
         ' Only a record without an ID can be inserted; a second call after a successful insert
         ' does nothing.
@@ -221,8 +251,8 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
             _ID = Pars(0).Value
 
             ' Reloads the row to pick up KAZI, UTENTE and the timestamps set by the database. This
-            ' runs on its own connection, outside tran.
-            ValorizzaEntitaDaDB()
+            ' runs on conn, inside tran when one is given.
+            ValorizzaEntitaDaDB(conn, tran)
 
         Catch ex As Exception
             Throw ex
@@ -261,7 +291,7 @@ Public Class Entita_PORTATA_CONFIGURAZIONE
 
             ' No reload after a soft delete, so the fields are not refreshed and SYNC is not set
             ' back to True.
-            If Not _ELIMINATO Then ValorizzaEntitaDaDB()
+            If Not _ELIMINATO Then ValorizzaEntitaDaDB(conn, tran)
 
         Catch ex As Exception
             Throw ex
