@@ -7,11 +7,11 @@ Public Module GestioneClipBoard
    ''' <param name="stringa">Stringa da inserire</param>
    ''' <remarks></remarks>
    Public Sub CLB_SET_STRING(ByVal stringa As String, Optional ByVal suono As Boolean = True)
-      ' Clipboard calls need an STA thread. SetText throws on a null or empty string after the
-      ' clipboard is already cleared.
+      ' Clipboard calls need an STA thread. SetText throws on a null or empty string; the
+      ' clipboard is cleared only when there is text to set.
       Try
          If suono Then GestioneSuoni.MessageBeep(GestioneSuoni.MessageBeepType.[OK])
-         Clipboard.Clear()
+         If Not String.IsNullOrEmpty(stringa) Then Clipboard.Clear()
          Clipboard.SetText(stringa)
       Catch ex As Exception
          Throw ex
