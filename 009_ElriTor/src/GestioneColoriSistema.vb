@@ -39,10 +39,11 @@ Public Module GestioneColoriSistema
     Private Declare Sub DwmGetColorizationParameters Lib "dwmapi.dll" Alias "#127" (ByRef parameters As WDM_COLORIZATION_PARAMS)
 
     ''' <summary>
-    ''' Holds the glass settings captured by the last ImpostaVetro call with salvaSuBuffer True.
+    ''' Holds the glass settings captured by the first ImpostaVetro call with salvaSuBuffer True.
     ''' Until then it keeps default field values.
     ''' </summary>
     Private bufferVetro As WDM_COLORIZATION_PARAMS
+    Private bufferVetroSalvato As Boolean = False
 
     'buffer in cui vengono salvati i colori iniziali del sistema così da permettere un ripristino
     Private bufferColori(30) As System.Drawing.Color
@@ -65,10 +66,9 @@ Public Module GestioneColoriSistema
 
             'mi salvo sempre il colore originale di sistema nel momento in cui lo modifico da codice, così da permettere un suo
             'successivo ripristino
-            If salvaSuBuffer = True Then
+            If salvaSuBuffer = True AndAlso bufferColori(idColore).IsEmpty Then
                 ' The current colour is read before the change so the buffer holds the
-                ' pre-change value. Calling again with the default True overwrites that slot
-                ' with the already-changed colour, so repeat changes need False to keep the
+                ' pre-change value. A slot already saved is kept, so repeat changes keep the
                 ' first original. idColore must be 0..30 or the array access throws.
                 bufferColori(idColore) = GestioneColoriSistema.RitornaColoreSistema(idColore)
             End If
@@ -146,9 +146,10 @@ Public Module GestioneColoriSistema
             Dim tempBuf As New WDM_COLORIZATION_PARAMS
             ' The snapshot is taken before any field is overwritten. Afterwards, every field
             ' of tempBuf is replaced anyway.
-            If salvaSuBuffer = True Then
+            If salvaSuBuffer = True AndAlso Not bufferVetroSalvato Then
                 GestioneColoriSistema.DwmGetColorizationParameters(tempBuf)
                 bufferVetro = tempBuf
+                bufferVetroSalvato = True
             End If
 
             ' ARGB written twice gives 16 hex digits. For example A=FF R=10 G=20 B=30 gives
