@@ -19,6 +19,12 @@ Public Module GestioneComunicazioneSeriale
 	''' <remarks></remarks>
 	Private _datiRicevuti As String = ""
 
+	''' <summary>
+	''' Oggetto di sincronizzazione per _datiRicevuti
+	''' </summary>
+	''' <remarks></remarks>
+	Private ReadOnly _bloccoRicevuti As New Object
+
 #End Region '-------------------------------------------------------------------------------------------------------------------------
 #Region "Metodi pubblici"
 
@@ -89,7 +95,9 @@ Public Module GestioneComunicazioneSeriale
 				risposta = _datiRicevuti
 			End While
 			' Received text is discarded after every send, even when no check was requested.
-			_datiRicevuti = ""
+			SyncLock _bloccoRicevuti
+				_datiRicevuti = ""
+			End SyncLock
 
 		Catch ex As Exception
 			Throw ex
@@ -150,7 +158,9 @@ Public Module GestioneComunicazioneSeriale
 	Private Sub ricezioneDati(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles _comunicatore.DataReceived
 		Try
 			Dim valoreRicevuto As String = _comunicatore.ReadExisting
-			_datiRicevuti &= valoreRicevuto
+			SyncLock _bloccoRicevuti
+				_datiRicevuti &= valoreRicevuto
+			End SyncLock
 		Catch ex As Exception
 		End Try
 	End Sub
