@@ -29,6 +29,7 @@ Public Module GestioneDBSecondario
             SqlConnection.Open()
             'creo il command
             SqlCommand = SqlConnection.CreateCommand()
+            Try
 
             With SqlCommand
                 .CommandType = CommandType.StoredProcedure
@@ -39,13 +40,15 @@ Public Module GestioneDBSecondario
                 Dim esitoParam As SqlParameter = AddParameter(SqlCommand, "@stato", ParameterDirection.Output, False, SqlDbType.Bit, 0)
                 .ExecuteNonQuery()
 
-                If Not IsNothing(esitoParam.Value) Then
-                    ' If Value is Nothing, returnValue stays False, which is reported as detached.
+                If Not IsNothing(esitoParam.Value) AndAlso Not IsDBNull(esitoParam.Value) Then
+                    ' If Value is Nothing or a database null, returnValue stays False, which is reported as detached.
                     returnValue = esitoParam.Value
                 End If
 
             End With
-            SqlConnection.Close()
+            Finally
+                SqlConnection.Close()
+            End Try
 
             Return returnValue
         Catch ex As Exception
@@ -80,6 +83,7 @@ Public Module GestioneDBSecondario
             SqlConnection.Open()
             'creo il command
             SqlCommand = SqlConnection.CreateCommand()
+            Try
 
             ' @attach is the inverse of the state just read. Attached gives False, which detaches;
             ' detached gives True, which attaches.
@@ -101,7 +105,9 @@ Public Module GestioneDBSecondario
             End With
             ' The value returned to the caller comes from a fresh getAttachState call, not from
             ' @esito.
-            SqlConnection.Close()
+            Finally
+                SqlConnection.Close()
+            End Try
             'recupero lo stato del db:
             returnValue = getAttachState(postazione)
             Return returnValue
