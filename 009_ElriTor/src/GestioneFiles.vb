@@ -11,8 +11,11 @@ Public Module GestioneFiles
                 MsgBox("Errore nell'apertura dello stream")
                 Return contenutoFile
             End If
-            contenutoFile = streamLettura.ReadToEnd()
-            ChiusuraStreamReader(streamLettura)
+            Try
+                contenutoFile = streamLettura.ReadToEnd()
+            Finally
+                ChiusuraStreamReader(streamLettura)
+            End Try
 
         Catch ex As Exception
             Throw ex
@@ -39,14 +42,17 @@ Public Module GestioneFiles
         'Attende la liberazione del File, poniamo il caso che sia aperto con Excel e Visual Studio
         'provi ad aprirlo, verifichiamo che non sia gia in uso e quindi eliminiamo il problema
         'di gestione in contemporanea allo stesso file 
-        Try
-            ' True lets the reader detect the encoding from a byte order mark.
-            streamLettura = New System.IO.StreamReader(percorsoFile & nomeFile, True)
-        Catch ex As Exception
-            ' On any exception the sub calls itself and tries again, returning only once the open
-            ' succeeds.
-            AttendiFileLibero(streamLettura, percorsoFile, nomeFile)
-        End Try
+        Do
+            Try
+                ' True lets the reader detect the encoding from a byte order mark.
+                streamLettura = New System.IO.StreamReader(percorsoFile & nomeFile, True)
+                Exit Do
+            Catch ex As System.IO.IOException When ex.GetType() Is GetType(System.IO.IOException)
+                ' While the file is in use the sub tries again after 50 ms, returning only once
+                ' the open succeeds. Any other exception is passed to the caller.
+                System.Threading.Thread.Sleep(50)
+            End Try
+        Loop
     End Sub
     Private Sub ChiusuraStreamReader(ByRef streamLettura As System.IO.StreamReader)
         Try
@@ -67,8 +73,11 @@ Public Module GestioneFiles
                 MsgBox("Errore nell'apertura dello stream")
             End If
             ' WriteLine adds a line break after the text, so each call writes a complete line.
-            streamScrittura.WriteLine(strToWrite)
-            ChiusuraStreamWriter(streamScrittura)
+            Try
+                streamScrittura.WriteLine(strToWrite)
+            Finally
+                ChiusuraStreamWriter(streamScrittura)
+            End Try
 
         Catch ex As Exception
             Throw ex
@@ -82,8 +91,11 @@ Public Module GestioneFiles
             If AperturaStreamWriter(streamScrittura, percorsoFile, nomeFile, False) <> 0 Then
                 MsgBox("Errore nell'apertura dello stream")
             End If
-            streamScrittura.WriteLine(strToWrite)
-            ChiusuraStreamWriter(streamScrittura)
+            Try
+                streamScrittura.WriteLine(strToWrite)
+            Finally
+                ChiusuraStreamWriter(streamScrittura)
+            End Try
 
         Catch ex As Exception
             Throw ex
@@ -112,13 +124,16 @@ Public Module GestioneFiles
         'Attende la liberazione del File, poniamo il caso che sia aperto con Excel e Visual Studio
         'provi ad aprirlo, verifichiamo che non sia gia in uso e quindi eliminiamo il problema
         'di gestione in contemporanea allo stesso file 
-        Try
-            ' With modeAppend True new text goes to the end of the file. With False the file is
-            ' overwritten. A missing file is created in both cases.
-            streamSrittura = New System.IO.StreamWriter(percorsoFile & nomeFile, modeAppend)
-        Catch ex As Exception
-            AttendiFileLibero(streamSrittura, percorsoFile, nomeFile, modeAppend)
-        End Try
+        Do
+            Try
+                ' With modeAppend True new text goes to the end of the file. With False the file is
+                ' overwritten. A missing file is created in both cases.
+                streamSrittura = New System.IO.StreamWriter(percorsoFile & nomeFile, modeAppend)
+                Exit Do
+            Catch ex As System.IO.IOException When ex.GetType() Is GetType(System.IO.IOException)
+                System.Threading.Thread.Sleep(50)
+            End Try
+        Loop
     End Sub
     Private Sub ChiusuraStreamWriter(ByRef streamScrittura As System.IO.StreamWriter)
         Try
@@ -140,7 +155,7 @@ Public Module GestioneFiles
 
         Try
             i = Len(percorso)
-            Do While (Mid(percorso, i, 1) <> "\")
+            Do While i > 0 AndAlso (Mid(percorso, i, 1) <> "\")
                 nomeFile = Mid(percorso, i, 1) & nomeFile
                 i = i - 1
                 If i = 0 Then Exit Do

@@ -168,4 +168,11 @@ Public Class ElriTorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WriteToAMissingFolderThrows()
+        ' the open is retried only while the file is in use: a missing folder is an error to the caller
+        Dim cartella = CartellaTemp() & "manca" & Path.DirectorySeparatorChar
+        Assert.Throws(Of DirectoryNotFoundException)(Sub() ScriviFile(cartella, "riga.txt", "riga"))
+    End Sub
+
 End Class
