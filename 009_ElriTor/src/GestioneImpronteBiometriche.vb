@@ -174,12 +174,14 @@ Public Class GestioneImpronteBiometriche
 
         'immagine finale da mostrare
         Me.immagineMostrata = CType(image.Clone(), NGrayscaleImage)
+        Me.modelloImprontaMostrataNBuf = Nothing
 
         Dim immagis As NGrayscaleImage = CType(image.Clone(), NGrayscaleImage)
         Dim modello As NFRecord = Nothing
+        Dim extractor As NFExtractor = Nothing
         Try
             'estrazione dei modelli
-            Dim extractor As NFExtractor = New NFExtractor()
+            extractor = New NFExtractor()
             Dim status As NfeExtractionStatus
             ' Any status other than TemplateCreated ends silently, with neither event raised.
             modello = extractor.Extract(immagis, NFPosition.Unknown, NFImpressionType.LiveScanPlain, status)
@@ -202,6 +204,10 @@ Public Class GestioneImpronteBiometriche
         Catch ex As Exception
             ' GestoreErroriInterna rethrows, so errors reach the caller of this method.
             Me.GestoreErroriInterna(ex)
+        Finally
+            If Not extractor Is Nothing Then
+                extractor.Dispose()
+            End If
         End Try
 
     End Sub
@@ -293,9 +299,10 @@ Public Class GestioneImpronteBiometriche
         'ritorna lo score dell'impronta
 
         Dim ritorno As Integer = 0
+        Dim match As NMatcher = Nothing
 
         Try
-            Dim match As NMatcher = New NMatcher()
+            match = New NMatcher()
 
             ' A missing template yields score 0, which counts as no match.
             If Not modello1 Is Nothing AndAlso Not modello2 Is Nothing Then
@@ -308,6 +315,10 @@ Public Class GestioneImpronteBiometriche
 
         Catch ex As Exception
             Me.GestoreErroriInterna(ex)
+        Finally
+            If Not match Is Nothing Then
+                match.Dispose()
+            End If
         End Try
 
         Return ritorno
@@ -315,7 +326,7 @@ Public Class GestioneImpronteBiometriche
     End Function
 
     ''' <summary>
-    ''' Returns the new row ID, or -1 when nothing has been captured yet. The ID 0 passed to
+    ''' Returns the new row ID, or -1 when the last capture has no template. The ID 0 passed to
     ''' RigaDati is not written, and DENOMINAZIONE is stored as an empty string.
     ''' </summary>
     Public Function AggiungiImprontaDB() As Integer
@@ -328,8 +339,8 @@ Public Class GestioneImpronteBiometriche
             '-------------------------------------------------------------------------------
             If Not IsNothing(Me.immagineMostrata) AndAlso Not IsNothing(Me.modelloImprontaMostrataNBuf) Then
                 Dim memStream As New MemoryStream
-                ' The image and template stored together come from the same capture only if
-                ' the last extraction succeeded.
+                ' The template is cleared when an extraction fails, so the image and template
+                ' stored together come from the same capture.
                 Me.immagineMostrata.Save(CType(memStream, Stream))
 
                 Dim rigaImpronta As New RigaDati(0, memStream.ToArray(), Me.modelloImprontaMostrataNBuf.ToArray(), "")
@@ -480,6 +491,8 @@ Public Class GestioneImpronteBiometriche
 
             Catch ex As Exception
                 Throw ex
+            Finally
+                Me.ChiudiConnessione()
             End Try
 
             Return ritorno
@@ -512,6 +525,8 @@ Public Class GestioneImpronteBiometriche
 
             Catch ex As Exception
                 Throw ex
+            Finally
+                Me.ChiudiConnessione()
             End Try
 
             Return ritorno
@@ -565,12 +580,15 @@ Public Class GestioneImpronteBiometriche
                     ritorno(UBound(ritorno)) = New RigaDati(ID, IMMAGINE, MODELLO, DENOMINAZIONE)
 
                 End While
+                readerDati.Close()
                 comandoRitornaDati.Dispose()
 
                 Me.ChiudiConnessione()
 
             Catch ex As Exception
                 Throw ex
+            Finally
+                Me.ChiudiConnessione()
             End Try
 
             Return ritorno
@@ -593,6 +611,8 @@ Public Class GestioneImpronteBiometriche
 
             Catch ex As Exception
                 Throw ex
+            Finally
+                Me.ChiudiConnessione()
             End Try
 
         End Sub
