@@ -6,7 +6,7 @@ Public Module GestioneIstanzeProgramma
     ''' </summary>
     Public Function GiaInEsecuzione() As Boolean
         Try
-            Dim currentProcess As Process = System.Diagnostics.Process.GetCurrentProcess
+            Using currentProcess As Process = System.Diagnostics.Process.GetCurrentProcess
 
             Dim nomeProcesso As String = currentProcess.ProcessName
 
@@ -16,6 +16,7 @@ Public Module GestioneIstanzeProgramma
             Dim processList() As Process = Array.FindAll(System.Diagnostics.Process.GetProcesses(), Function(p) NomeProgramma(p) = nomeProcesso OrElse p.Id = currentProcess.Id)
 
 
+            Try
             If processList.Length = 1 Then
                 Return False
             Else
@@ -29,6 +30,12 @@ Public Module GestioneIstanzeProgramma
             End If
 
             Return False
+            Finally
+                For Each p As Process In processList
+                    p.Dispose()
+                Next
+            End Try
+            End Using
 
         Catch ex As Exception
             Throw ex
