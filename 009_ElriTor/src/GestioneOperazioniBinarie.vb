@@ -46,9 +46,9 @@ Public Module GestioneOperazioniBinarie
 
                 For ii As Integer = 32 To 1 Step -1
 
-                    ' The first character weighs 2^31, which CInt cannot hold, so a leading
-                    ' "1" raises OverflowException.
-                    ritorno = CInt(ritorno + CInt(Mid(valore, ii, 1)) * 2 ^ zz)
+                    ' The first character is the sign bit and weighs -2^31, so a leading
+                    ' "1" gives a negative value.
+                    ritorno = CInt(ritorno + CInt(Mid(valore, ii, 1)) * If(ii = 1, -(2 ^ zz), 2 ^ zz))
                     zz += 1
 
                 Next ii
