@@ -37,7 +37,8 @@ Public Module GestioneRegistroSistema
         Try
             Dim permessiMacchinaLocale As Microsoft.Win32.RegistryKey
             permessiMacchinaLocale = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(percorso, True)
-            permessiMacchinaLocale.CreateSubKey(chiave)
+            permessiMacchinaLocale.CreateSubKey(chiave).Close()
+            permessiMacchinaLocale.Close()
             permessiMacchinaLocale = Nothing
         Catch ex As Exception
             Throw ex
@@ -85,8 +86,9 @@ Public Module GestioneRegistroSistema
                 SubKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(percorso & "\" & chiave, False)
             End If
 
-            letturaSottoChiaveRegistro_LOCAL_MACHINE = SubKey.GetValue(sottoChiave).ToString
+            Dim valoreLetto As Object = SubKey.GetValue(sottoChiave)
             SubKey.Close()
+            letturaSottoChiaveRegistro_LOCAL_MACHINE = valoreLetto.ToString
             SubKey = Nothing
 
         Catch ex As Exception
