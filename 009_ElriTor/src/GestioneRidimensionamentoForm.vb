@@ -290,6 +290,7 @@ Public Class GestioneRidimensionamentoForm
             Dim objForm As _SG_bufferProprietaCTRL = ritornaElementoByNome(_matrixProperties, "MAIN\" & _formToResize.Name)
 
             _formToResize.SuspendLayout()
+            Try
 
             'PRIMA DI TUTTO IMPOSTO LE DIMENSIONI DELLA FORM
             Dim X As Decimal = reX * objForm.X
@@ -327,7 +328,9 @@ Public Class GestioneRidimensionamentoForm
             'DOPO AVER REIMPOSTATO LE DIMENSIONI DELLA FORM REIMPOSTO QUELLE DEI CONTROLLI CONTENUTI
             ReimpostaControlliContenuti(reX, reY, OffsetMDIX, OffsetMDIY, _formToResize, le)
 
-            _formToResize.ResumeLayout()
+            Finally
+                _formToResize.ResumeLayout()
+            End Try
 
             ' Raised only after a pass that completed without an exception.
             RaiseEvent RidimensionamentoEffettuato()
@@ -349,8 +352,8 @@ Public Class GestioneRidimensionamentoForm
             For Each _CTRL In CTRL.Controls
                 Dim _IDCTRL As String = _CTRL.GetType.Name
 
-                ' The MDI client area is never stored or resized.
-                If _CTRL.Name <> "MdiClient" Then
+                ' The MDI client area is never resized.
+                If _IDCTRL <> "MdiClient" Then
                     'VADO A PRENDERE IN LISTA LE DIMENSIONI ORIGINALI DEL CONTROLLO DALLA MATRICE DELLE DIMENSIONI
                     Dim objCtrl As _SG_bufferProprietaCTRL = ritornaElementoByNome(_matrixProperties, String.Concat(strLIV, _CTRL.Name))
 
@@ -395,7 +398,7 @@ Public Class GestioneRidimensionamentoForm
                         .Width = W
                         .Height = H
                         'REIMPOSTO L'EVENTUALE FONT CAMBIANDO SOLO LA DIMENSIONE
-                        If objCtrl.FNT.Height > 0 Then
+                        If Not IsNothing(objCtrl.FNT) AndAlso objCtrl.FNT.Height > 0 Then
                             ' Fonts follow the vertical ratio plus ADJUSTFONTS, applied to the
                             ' stored design size so they do not compound. Example: reY 1.3333 and
                             ' ADJUSTFONTS -0.1 give a 9pt font about 11.1pt. The 0.01 floor keeps
