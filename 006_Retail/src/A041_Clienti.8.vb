@@ -342,8 +342,9 @@ Partial Public Class A041_Clienti
             ' The lines are built first and checked afterwards, so with no printer chosen nothing
             ' is sent to any printer.
             If _cmbStampantiDiSistema.Text <> String.Empty Then
-                Dim StampaSistema As New ElriTor.GestioneStampantiSistema(_cmbStampantiDiSistema.Text, "Courier New", 8.0F, FontStyle.Regular, rga)
-                Call StampaSistema.Stampa()
+                Using StampaSistema As New ElriTor.GestioneStampantiSistema(_cmbStampantiDiSistema.Text, "Courier New", 8.0F, FontStyle.Regular, rga)
+                    Call StampaSistema.Stampa()
+                End Using
             Else
                 MSG_INFO(_DG("00150625"), True)
             End If

@@ -1030,8 +1030,9 @@ Uscita:
                             _stringhe(UBound(_stringhe)) = GestioneStringhe.UniformaStringa("_______________________________________________________", 36, True)
                             GestioneMatrici.aggiungiElementoMatriceStringhe(_stringhe)
                             _stringhe(UBound(_stringhe)) = GestioneStringhe.UniformaStringa("   ", 36, True)
-                            Dim _stampa As New ElriTor.GestioneStampantiSistema(_cmbStampantiDiSistema.Text, "Arial", 16, FontStyle.Bold, _stringhe)
-                            _stampa.Stampa()
+                            Using _stampa As New ElriTor.GestioneStampantiSistema(_cmbStampantiDiSistema.Text, "Arial", 16, FontStyle.Bold, _stringhe)
+                                _stampa.Stampa()
+                            End Using
                         Next
 
                     End If

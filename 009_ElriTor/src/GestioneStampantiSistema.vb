@@ -80,6 +80,7 @@ Public Class SostitutoHandlerXml
 End Class
 
 Public Class GestioneStampantiSistema
+    Implements IDisposable
     ''' <summary>
     ''' Oggetto per la stampa
     ''' </summary>
@@ -147,6 +148,14 @@ Public Class GestioneStampantiSistema
         Catch ex As Exception
             Throw ex
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Rilascia il carattere e il documento di stampa
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If _fontStampa IsNot Nothing Then _fontStampa.Dispose()
+        If _docToPrint IsNot Nothing Then _docToPrint.Dispose()
     End Sub
 
 End Class
