@@ -768,10 +768,10 @@ Public Class LabelScroll
             speedmovimenti = _scrollMinSpeed / (_listaStackMovimenti.Count + 1) 'Conto anche il valore corrente
 
             'Non posso spostare meno di 1 pixel 
-            moveX = Convert.ToInt32(lblToView.Width / speedmovimenti)
+            moveX = Math.Max(1, Convert.ToInt32(lblToView.Width / speedmovimenti))
             ' moveX comes from the width and moveY from the height, so horizontal and vertical
             ' slides take about the same number of ticks.
-            moveY = Convert.ToInt32(lblToView.Height / speedmovimenti)
+            moveY = Math.Max(1, Convert.ToInt32(lblToView.Height / speedmovimenti))
 
 
             'Dove mi trovo sulla X diversa da zero devo spostarmi verso la posizione 0,0 in entambe le label
