@@ -283,7 +283,7 @@ Public Class MapTouch
         Try
             ' Rebuilds from the original image, not the scaled copy, so repeated resizes always
             ' scale from the source. The slice of each table is cut again from the new copy.
-            Me.INIZIALIZZA(Me._sfondoTouch)
+            If WTouch > 0 AndAlso HTouch > 0 Then Me.INIZIALIZZA(Me._sfondoTouch)
         Catch ex As Exception
             Throw ex
         End Try

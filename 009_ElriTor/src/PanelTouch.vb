@@ -147,6 +147,10 @@ Public Class PanelTouch
 
     Public Sub SETBACKGROUND(ByVal immagineSfondo As Image)
         Try
+            If Not IsNothing(_sfondoTouchResize) Then
+                _sfondoTouchResize.Dispose()
+                _sfondoTouchResize = Nothing
+            End If
             If IsNothing(immagineSfondo) Then
                 _sfondoTouch = Nothing
                 _sfondoTouchResize = Nothing
@@ -164,7 +168,9 @@ Public Class PanelTouch
             For Each ctl As Control In Me.Controls
                 If (ctl.GetType.Equals(GetType(PictureTouch))) Then
                     Dim pic As PictureTouch = CType(ctl, PictureTouch)
+                    Dim vecchiaCrop As Image = pic.SfondoContainer
                     pic.SfondoContainer = CopyBitmap(_sfondoTouchResize, New Rectangle(pic.Left, pic.Top, pic.Width, pic.Height))
+                    If Not IsNothing(vecchiaCrop) Then vecchiaCrop.Dispose()
                     pic = Nothing
                 End If
             Next
@@ -181,7 +187,7 @@ Public Class PanelTouch
 
             ' Resizing rescales the backdrop and recrops the button slices. The button bounds keep
             ' the pixel values they were given when added or moved.
-            INIZIALIZZA(_sfondoTouch)
+            If WTouch > 0 AndAlso HTouch > 0 Then INIZIALIZZA(_sfondoTouch)
 
         Catch ex As Exception
             Throw ex
@@ -239,6 +245,7 @@ Public Class PanelTouch
                         e.Graphics.DrawRectangle(penSfondo, WMIN * (C - 1), HMIN * (R - 1), WMIN - 1, HMIN - 1)
                     Next
                 Next
+                penSfondo.Dispose()
             End If
 
             'Spostamento pulsante richiesto
@@ -280,6 +287,8 @@ Public Class PanelTouch
                         PAINT_Strigliatura(e, PenStrigliatura, X, Y, WMIN * 3 - 1, HMIN * 3 - 1)
                         e.Graphics.DrawRectangle(Pen, X, Y, WMIN * 3 - 1, HMIN * 3 - 1)
                 End Select
+                PenStrigliatura.Dispose()
+                Pen.Dispose()
 
             End If
 
@@ -408,7 +417,15 @@ Public Class PanelTouch
 
     Public Sub PULSANTI_CLEAR()
         Try
+            Dim vecchi(Me.Controls.Count - 1) As Control
+            Me.Controls.CopyTo(vecchi, 0)
             Me.Controls.Clear()
+            For Each ctl As Control In vecchi
+                If TypeOf ctl Is PictureTouch AndAlso Not IsNothing(CType(ctl, PictureTouch).SfondoContainer) Then
+                    CType(ctl, PictureTouch).SfondoContainer.Dispose()
+                End If
+                ctl.Dispose()
+            Next
 
         Catch ex As Exception
             Throw ex
@@ -574,7 +591,9 @@ Public Class PanelTouch
                         .Location = New Point(WMIN * (_PosXRichiesta - 1), HMIN * (_PosYRichiesta - 1))
                         ' The backdrop slice depends on position, so it is recropped after the
                         ' move.
+                        Dim vecchiaCrop As Image = .SfondoContainer
                         .SfondoContainer = CopyBitmap(_sfondoTouchResize, New Rectangle(.Left, .Top, .Width, .Height))
+                        If Not IsNothing(vecchiaCrop) Then vecchiaCrop.Dispose()
                     End With
 
                     Dim P As PULSANTE
@@ -1102,7 +1121,7 @@ Public Class PanelTouch
             Try
                 _mouseISIN = True
                 AGGIORNA_SFONDO()
-                MyBase.OnMouseHover(e)
+                MyBase.OnMouseEnter(e)
             Catch ex As Exception
                 Throw ex
             End Try
@@ -1152,7 +1171,8 @@ Public Class PanelTouch
         End Sub
 
         ''' <summary>
-        ''' Pressed wins over hover. A disabled button is given the NORMAL state.
+        ''' Pressed wins over hover. A disabled button is given the DISABLE state when a disable
+        ''' image is set, otherwise the NORMAL state.
         ''' </summary>
         Private Sub AGGIORNA_SFONDO()
             Try
@@ -1164,8 +1184,10 @@ Public Class PanelTouch
                     Else
                         _statoCorrente = Stati.NORMAL
                     End If
-                Else
+                ElseIf IsNothing(_disableImage) Then
                     _statoCorrente = Stati.NORMAL
+                Else
+                    _statoCorrente = Stati.DISABLE
                 End If
                 Me.Refresh()
             Catch ex As Exception
@@ -1340,6 +1362,8 @@ Public Class PanelTouch
                 nAutoAdattamentiFont = PaintAutoAdattamentoFont(pe, _testo, _fontTesto, _layoutRectangleF, _stringFormat)
                 ' Un piccola scrittura:
                 PaintScriviStringa(pe, Me.TESTO, _fontTesto, Brushes.Black, _layoutRectangleF, _stringFormat, True, Brushes.White)
+                _fontTesto.Dispose()
+                _stringFormat.Dispose()
 
             Catch ex As Exception
                 Throw ex
@@ -1356,7 +1380,9 @@ Public Class PanelTouch
                 ' Riduco il carattere finché il testo non entra nel rettangolo:
                 While e.Graphics.MeasureString(stringa, fontStringa, maxLayoutSizeF, formatoTesto).Height > layoutRettangoloF.Height AndAlso fontStringa.Size > 10
                     Dim DimensioneFont As Single = fontStringa.Size * 0.75
+                    Dim vecchioFont As Font = fontStringa
                     fontStringa = New Font(fontStringa.FontFamily, DimensioneFont, fontStringa.Style)
+                    vecchioFont.Dispose()
                     nAutoAdattamentiFont += 1
                 End While
             Catch ex As Exception

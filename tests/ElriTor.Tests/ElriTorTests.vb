@@ -175,4 +175,13 @@ Public Class ElriTorTests
         Assert.Throws(Of DirectoryNotFoundException)(Sub() ScriviFile(cartella, "riga.txt", "riga"))
     End Sub
 
+    <Fact>
+    Public Sub TouchPanelWithBackgroundShrinksToNothingAndBack()
+        Using p As New PanelTouch With {.Size = New Drawing.Size(120, 160)}
+            p.SETBACKGROUND(New Drawing.Bitmap(12, 16))
+            p.Height = 0
+            p.Height = 160
+        End Using
+    End Sub
+
 End Class
