@@ -199,14 +199,13 @@ Public Module TMP
         ScriviFile(nomePath, nomeFile, daScrivere)
         daScrivere = "      <width></width>"
         ScriviFile(nomePath, nomeFile, daScrivere)
-        daScrivere = "    </controllo>"
-        ScriviFile(nomePath, nomeFile, daScrivere)
-
         daScrivere = "      <tooltip></tooltip>"
         ScriviFile(nomePath, nomeFile, daScrivere)
         daScrivere = "      <image></image>"
         ScriviFile(nomePath, nomeFile, daScrivere)
         daScrivere = "      <text></text>"
+        ScriviFile(nomePath, nomeFile, daScrivere)
+        daScrivere = "    </controllo>"
         ScriviFile(nomePath, nomeFile, daScrivere)
 
         daScrivere = "    <!-- eccetera -->"
