@@ -85,7 +85,7 @@ Partial Public Class TastieraAlfanumerica
             Try
                 _mouseISIN = True
                 AGGIORNA_SFONDO()
-                MyBase.OnMouseHover(e)
+                MyBase.OnMouseEnter(e)
             Catch ex As Exception
                 Throw ex
             End Try
@@ -414,11 +414,27 @@ Partial Public Class TastieraAlfanumerica
                 ' top-left, Q2 top-right, Q3 bottom-right, Q4 bottom-left, QC centred. Font sizes
                 ' are in points; a size of zero or less makes the Font constructor throw while
                 ' painting.
-                Me.PaintScriviStringa(pe, _Q1_testo, New Font("Arial", _Q1_fontSize, FontStyle.Regular), _Q1_fontColor, _rettagloloBordato, formatoTestoTopLeft, _bordoTesto, _bordoColor)
-                Me.PaintScriviStringa(pe, _Q2_testo, New Font("Arial", _Q2_fontSize, FontStyle.Regular), _Q2_fontColor, _rettagloloBordato, formatoTestoTopRight, _bordoTesto, _bordoColor)
-                Me.PaintScriviStringa(pe, _Q3_testo, New Font("Arial", _Q3_fontSize, FontStyle.Regular), _Q3_fontColor, _rettagloloBordato, formatoTestoBottonRight, _bordoTesto, _bordoColor)
-                Me.PaintScriviStringa(pe, _Q4_testo, New Font("Arial", _Q4_fontSize, FontStyle.Regular), _Q4_fontColor, _rettagloloBordato, formatoTestoBottonLeft, _bordoTesto, _bordoColor)
-                Me.PaintScriviStringa(pe, _QC_testo, New Font("Arial", _QC_fontSize, FontStyle.Regular), _QC_fontColor, _rettagloloBordato, formatoTestoCenter, _bordoTesto, _bordoColor)
+                Using fontQ1 As New Font("Arial", _Q1_fontSize, FontStyle.Regular)
+                    Me.PaintScriviStringa(pe, _Q1_testo, fontQ1, _Q1_fontColor, _rettagloloBordato, formatoTestoTopLeft, _bordoTesto, _bordoColor)
+                End Using
+                Using fontQ2 As New Font("Arial", _Q2_fontSize, FontStyle.Regular)
+                    Me.PaintScriviStringa(pe, _Q2_testo, fontQ2, _Q2_fontColor, _rettagloloBordato, formatoTestoTopRight, _bordoTesto, _bordoColor)
+                End Using
+                Using fontQ3 As New Font("Arial", _Q3_fontSize, FontStyle.Regular)
+                    Me.PaintScriviStringa(pe, _Q3_testo, fontQ3, _Q3_fontColor, _rettagloloBordato, formatoTestoBottonRight, _bordoTesto, _bordoColor)
+                End Using
+                Using fontQ4 As New Font("Arial", _Q4_fontSize, FontStyle.Regular)
+                    Me.PaintScriviStringa(pe, _Q4_testo, fontQ4, _Q4_fontColor, _rettagloloBordato, formatoTestoBottonLeft, _bordoTesto, _bordoColor)
+                End Using
+                Using fontQC As New Font("Arial", _QC_fontSize, FontStyle.Regular)
+                    Me.PaintScriviStringa(pe, _QC_testo, fontQC, _QC_fontColor, _rettagloloBordato, formatoTestoCenter, _bordoTesto, _bordoColor)
+                End Using
+
+                formatoTestoTopLeft.Dispose()
+                formatoTestoTopRight.Dispose()
+                formatoTestoBottonRight.Dispose()
+                formatoTestoBottonLeft.Dispose()
+                formatoTestoCenter.Dispose()
 
             Catch ex As Exception
                 Throw ex
