@@ -827,9 +827,9 @@ Partial Public Class TastieraAlfanumerica
                 Case 1 'minuscolo
                     ch = "6"
                 Case 2 'maiuscolo
-                    ch = "&&"
+                    ch = "&"
                 Case 3 'maiuscolo
-                    ch = "&&"
+                    ch = "&"
                 Case 4 'alfa ortografico 
                     ch = ""
                 Case 5 'alfa grafico 
