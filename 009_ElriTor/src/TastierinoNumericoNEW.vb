@@ -520,7 +520,7 @@ Public Class TastierinoNumericoNEW
                     If Len(_stringaNumero) < 14 Then
                         ' Each digit shifts the value one place left and enters as the last
                         ' hundredth: 12.34 then 5 gives 123.40 + 0.05 = 123.45.
-                        _stringaNumero = Format((valore * 10) + (CDec(cifra) / 100), "0.00")
+                        _stringaNumero = "-" & Format((Math.Abs(valore) * 10) + (CDec(cifra) / 100), "0.00")
                         valore = Decimal.Parse(_stringaNumero)
                     End If
                 Else

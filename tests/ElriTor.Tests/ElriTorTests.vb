@@ -155,6 +155,27 @@ Public Class ElriTorTests
     End Sub
 
     <Fact>
+    Public Sub NumericKeypadKeepsTheMinusOfANegativePrice()
+        _VG_errRoot = CartellaTemp()
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            ' a price typed with the moving decimal point, as the till asks for it, turned negative midway
+            Using f As New TastierinoNumericoNEW(Nothing, "Prezzo", 0, True, True, False, 2, False, False, 0, False, True, True)
+                Dim valore As Decimal = 0
+                AddHandler f.valoreConfermato, Sub(v, perc, singolo) valore = v
+                For Each b In {"_btn1", "_btnNegativo", "_btn2", "_btn5"}
+                    Clic(Campo(Of Button)(f, b))
+                Next
+                Clic(Campo(Of Button)(f, "_btnInvio"))
+                Assert.Equal(-1.25D, valore)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PasswordKeypadGivesBackTypedDigits()
         _VG_errRoot = CartellaTemp()
         Using f As New TastierinoNumericoPWD(Nothing, "Password", "", 8, True)
