@@ -183,6 +183,11 @@ Public Class DISPOSITIVO_HIDCardsReader
             ' is released after its check.
             SCardReleaseContext(hContext)
 
+            If retval = &H8010002E Then
+                'nessun lettore collegato: verifico i lettori memorizzati non piu' presenti
+                ControlloLettoriNonPiuPresenti(Nothing)
+            End If
+
             If retval = 0 Then
                 'ho acceduto con successo al sottosistema SmartCard
                 'estraggo i nomi dei lettori dalla stringa "buffer"
@@ -206,6 +211,7 @@ Public Class DISPOSITIVO_HIDCardsReader
                             retval = SCardEstablishContext(0, 0, 0, hContext)
 
                             If retval = 0 Then
+                              Try
                                 'eseguo il controllo del lettore
                                 Dim status As HiDWinscard.SCARD_READERSTATE
                                 Dim tempoTimeOut As Integer
@@ -282,8 +288,10 @@ Public Class DISPOSITIVO_HIDCardsReader
                                         AggiuntaStatoLettore(MAT_NOMI_LETTORI(indice), status.ATRLength, UID, ATR)
                                 End Select
 
+                              Finally
                                 'chiudo il contesto
                                 retval = SCardReleaseContext(hContext)
+                              End Try
 
                             End If
 
@@ -362,7 +370,7 @@ Public Class DISPOSITIVO_HIDCardsReader
                 'controllo la risposta dei dati dalla carta a bassa frequenza
                 'deve finire per 90 00
 
-                If (RecvBuff(RecvBuffLen - 2) = &H90) And (RecvBuff(RecvBuffLen - 1) = &H0) Then
+                If retval = 0 AndAlso RecvBuffLen >= 2 AndAlso ((RecvBuff(RecvBuffLen - 2) = &H90) And (RecvBuff(RecvBuffLen - 1) = &H0)) Then
                     'trasferimento dei bytes dell'UID della card a bassa frequenza
                     UID = mpToHex(RecvBuff)
                     ' The whole 256-byte buffer is converted, so only the UID hex is kept.

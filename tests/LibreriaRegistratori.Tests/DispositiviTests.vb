@@ -69,6 +69,33 @@ Public Class DispositiviTests
     End Sub
 
     <Fact>
+    Public Sub LettoreHID_UltimoLettoreStaccato_EventoCartaRimossa()
+        Dim lettori As String = If(Environment.GetEnvironmentVariable("PCSC_READERS"), "/tmp/pcsc")
+        Dim nome As String = "Lettore-" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Directory.CreateDirectory(lettori)
+        File.WriteAllText(Path.Combine(lettori, nome), "04A1B2C3")
+        Dim lettore As DISPOSITIVO_HIDCardsReader = Nothing
+        Try
+            Dim uid As String = Nothing, rimossa As String = Nothing
+            lettore = New DISPOSITIVO_HIDCardsReader(100, True)
+            AddHandler lettore.cartaAggiunta, Sub(l, s, u, a)
+                                                  If l = nome Then uid = u
+                                              End Sub
+            AddHandler lettore.cartaRimossa, Sub(l, s, u, a)
+                                                 If l = nome Then rimossa = u
+                                             End Sub
+            Attendi(Function() uid IsNot Nothing)
+            Assert.Equal("04A1B2C3", uid)
+            File.Delete(Path.Combine(lettori, nome))
+            Attendi(Function() rimossa IsNot Nothing)
+            Assert.Equal("04A1B2C3", rimossa)
+        Finally
+            If lettore IsNot Nothing Then lettore.DISATTIVA()
+            File.Delete(Path.Combine(lettori, nome))
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SafePay_SenzaRiciclatore_IlLoginSiFermaAllAvvio()
         Assert.Equal(0, DISPOSITIVO_SafePay.SafePay_ProtocolSelect())
         Assert.True(DISPOSITIVO_SafePay.SafePay_ProtocolStart() <= 0)
