@@ -481,7 +481,7 @@ Public Class NEW_DATAPROCESS
                 sStringaDaStampare = ""
                 If _RESTOCALCOLATO > 0 Then
 
-                    sStringaDaStampare = UniformaStringa("CONTANTE", 22, True) & UniformaStringa(stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                    sStringaDaStampare = UniformaStringa("CONTANTE", 22, True) & UniformaStringa(stdFRM(_PAGCONTANTE), 10, False)
                     .WriteLine("" & sStringaDaStampare & cS6)
 
                     sStringaDaStampare = UniformaStringa("RESTO", 22, True) & UniformaStringa(stdFRM(_RESTOCALCOLATO), 10, False)

@@ -546,12 +546,10 @@ Public Class NEW_DITRON
             RIGA = UniformaStringa("TOTALE EURO", 20) & UniformaStringa(Format(_TOTALESCONTRINO, "0.00"), 10, False)
             ListaComandi.WriteLine("NOFIS RIGA='" & RIGA & "',OPZ=8")
 
-            ' CONTANTE is printed as total plus change, which equals the sum of all payment kinds.
-            ' For example, 22.50 plus 2.50 prints 25.00, even when part of that came from tickets
-            ' or credit.
+            ' CONTANTE is the cash received, RESTO the change.
             If _RESTOCALCOLATO > 0 Then
 
-                RIGA = UniformaStringa("CONTANTE", 20) & UniformaStringa(Format(_TOTALESCONTRINO + _RESTOCALCOLATO, "0.00"), 10, False)
+                RIGA = UniformaStringa("CONTANTE", 20) & UniformaStringa(Format(_PAGCONTANTE, "0.00"), 10, False)
                 ListaComandi.WriteLine("NOFIS RIGA='" & RIGA & "'")
 
                 RIGA = UniformaStringa("RESTO", 20) & UniformaStringa(Format(_RESTOCALCOLATO, "0.00"), 10, False)

@@ -622,7 +622,7 @@ Public Class NEW_EPSONFPMATE
 
                     If _RESTOCALCOLATO > 0 Then
                         'SE NON ERA INTERESSANTE NON PASSAVA IL CONTANTE
-                        rigaFinaleTotale = "CONTANTE                      " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                        rigaFinaleTotale = "CONTANTE                      " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                         ListaComandi.WriteLine("printNormal|1|1|" & rigaFinaleTotale)
 
                         rigaFinaleTotale = "RESTO                         " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)
@@ -639,7 +639,7 @@ Public Class NEW_EPSONFPMATE
 
                     If _RESTOCALCOLATO > 0 Then
                         'SE NON ERA INTERESSANTE NON PASSAVA IL CONTANTE
-                        rigaFinaleTotale = "CONTANTE      " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                        rigaFinaleTotale = "CONTANTE      " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                         ListaComandi.WriteLine("printNormal|1|1|" & rigaFinaleTotale)
 
                         rigaFinaleTotale = "RESTO         " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)
@@ -1222,6 +1222,7 @@ Public Class NEW_EPSONFPMATE
                     'RIPRISTINATO IL CONTROLLO AL FILE SCRITTO
                     strReader = Nothing
                     AttendiFileLibero(strReader, percorsoCompletoOutput)
+                    If strReader Is Nothing Then Continue While
                     contenuto = strReader.ReadToEnd()
                     strReader.Close()
                     strReader.Dispose()
@@ -1346,14 +1347,16 @@ Public Class NEW_EPSONFPMATE
     Public Sub AttendiFileLibero(ByRef strReader As StreamReader, ByVal fullPath As String)
         '*** THIS FUNCT, AWAIT AN FREE ACCESS ON FILE IN ORDER TO REEAD DATA
         '*** WITHOUT ERROR
-        Try
-            strReader = New StreamReader(fullPath, True)
-            ' errore file impegnato
-        Catch Err As Exception
+        Do
+            Try
+                strReader = New StreamReader(fullPath, True)
+                ' errore file impegnato
+            Catch Err As Exception
 
-            AttendiFileLibero(strReader, fullPath)
+                System.Threading.Thread.Sleep(50)
 
-        End Try
+            End Try
+        Loop While strReader Is Nothing AndAlso File.Exists(fullPath)
     End Sub
 #End Region
 

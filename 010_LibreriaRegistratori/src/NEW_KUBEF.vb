@@ -600,9 +600,8 @@ exitsub:
 
                 'Se lo scontrino è incassato aggiungo le 2 righe di resto e contanti fittizie
                 If Me._RESTOCALCOLATO > 0 Then
-                    ' The cash row shows total plus change, which is everything tendered across
-                    ' cash, voucher and credit: 12.50 with 7.50 change prints 20.00.
-                    s = "CONTANTE              " + Me.UniformaStringa(Format(Me._TOTALESCONTRINO + Me._RESTOCALCOLATO, "0.00"), 10, False)
+                    ' The cash row shows the cash received.
+                    s = "CONTANTE              " + Me.UniformaStringa(Format(Me._PAGCONTANTE, "0.00"), 10, False)
                     s = "4003132" + Me.UniformaStringa(s, 32, True)
                     rv = VbCEFWrite(s, rc)
                     s = "RESTO                 " + Me.UniformaStringa(Format(Me._RESTOCALCOLATO, "0.00"), 10, False)

@@ -497,12 +497,11 @@ Public Class NEW_MICRELEC
                     ListaComandi.WriteLine("7/1/2/" & descrizioneRiga & "/")
 
                     If _RESTOCALCOLATO > 0 Then
-                        ' The CONTANTE row shows total plus change, which equals the sum of all
-                        ' three payments. Example: total 17.50 and change 2.50 print 20.00. This
+                        ' The CONTANTE row shows the cash received. This
                         ' row and RESTO appear only when change is positive. Each label literal is
                         ' exactly 26 characters (22 on the narrow roll), matching the description
                         ' column.
-                        descrizioneRiga = "CONTANTE                  " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                        descrizioneRiga = "CONTANTE                  " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                         ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
                         descrizioneRiga = "RESTO                     " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)
                         ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
@@ -517,7 +516,7 @@ Public Class NEW_MICRELEC
                     descrizioneRiga = UniformaStringa("TOTALE EURO", 22) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO), 10, False)
                     ListaComandi.WriteLine("7/1/2/" & descrizioneRiga & "/")
                     If _RESTOCALCOLATO > 0 Then
-                        descrizioneRiga = "CONTANTE              " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                        descrizioneRiga = "CONTANTE              " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                         ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
                         descrizioneRiga = "RESTO                 " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)
                         ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")

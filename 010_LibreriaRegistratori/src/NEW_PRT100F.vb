@@ -436,10 +436,9 @@ Public Class NEW_PRT100F
                     ListaComandi.WriteLine("112;" & RigaLavoro & ";8;1;1")
 
                     If _RESTOCALCOLATO > 0 Then
-                        ' CONTANTE prints the total plus the change, which is the sum of all
-                        ' payments, not the cash alone. A total of 12.50 paid with an 8.00 ticket
-                        ' and 10.00 cash prints 18.00, with change 5.50.
-                        RigaLavoro = "CONTANTE                  " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                        ' CONTANTE prints the cash received. A total of 12.50 paid with an 8.00
+                        ' ticket and 10.00 cash prints 10.00, with change 5.50.
+                        RigaLavoro = "CONTANTE                  " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                         ListaComandi.WriteLine("112;" & RigaLavoro & ";0;1;1")
 
                         RigaLavoro = "RESTO                     " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)
@@ -454,7 +453,7 @@ Public Class NEW_PRT100F
                     ListaComandi.WriteLine("112;" & RigaLavoro & ";8;1;1")
 
                     If _RESTOCALCOLATO > 0 Then
-                        RigaLavoro = "CONTANTE      " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                        RigaLavoro = "CONTANTE      " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                         ListaComandi.WriteLine("112;" & RigaLavoro & ";0;1;1")
 
                         RigaLavoro = "RESTO         " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)

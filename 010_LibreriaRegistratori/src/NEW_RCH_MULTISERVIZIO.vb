@@ -680,10 +680,9 @@ Public Class NEW_RCH_MULTISERVIZIO
                     ris = UniformaStringa("TOTALE EURO", 22, True) & UniformaStringa((stdFRM(_TOTALESCONTRINO)), 10, False)
                     SEND_CMD("=""/(" & ris & ")" & "/*2")          '----------NON FISCAL_PRINTER----------
                     If _RESTOCALCOLATO > 0 Then
-                        ' Prints the sum of all payments as CONTANTE, ticket and credit included:
-                        ' a total of 55 with change 5 prints 60 and 5. Neither line is printed
+                        ' Prints the cash received as CONTANTE and the change. Neither line is printed
                         ' when the change is zero, whether payment was exact or short.
-                        ris = UniformaStringa("CONTANTE", 22, True) & UniformaStringa((stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO)), 10, False)
+                        ris = UniformaStringa("CONTANTE", 22, True) & UniformaStringa((stdFRM(_PAGCONTANTE)), 10, False)
                         SEND_CMD("=""/(" & ris & ")")          '----------NON FISCAL_PRINTER----------
                         'resto
                         ris = UniformaStringa("RESTO", 22, True) & UniformaStringa((stdFRM(_RESTOCALCOLATO)), 10, False)

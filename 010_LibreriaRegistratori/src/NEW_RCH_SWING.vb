@@ -342,10 +342,9 @@ Public Class NEW_RCH_SWING
             riga = UniformaStringa("TOTALE EURO", 22, True) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO), 10, False)
             ListaComandi.WriteLine("=""/(" & riga & ")" & "/*2")
             If _RESTOCALCOLATO > 0 Then
-                ' Total plus change equals the sum of all three payments, so this line shows
-                ' card and ticket amounts together with cash. For example, 10.00 ticket plus
-                ' 10.00 cash on a 17.30 total prints CONTANTE 20.00 and RESTO 2.70.
-                riga = UniformaStringa("CONTANTE", 22, True) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                ' This line shows the cash received. For example, 10.00 ticket plus 10.00
+                ' cash on a 17.30 total prints CONTANTE 10.00 and RESTO 2.70.
+                riga = UniformaStringa("CONTANTE", 22, True) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                 ListaComandi.WriteLine("=""/(" & riga & ")")
                 riga = UniformaStringa("RESTO", 22, True) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)
                 ListaComandi.WriteLine("=""/(" & riga & ")")

@@ -541,10 +541,8 @@ Public Class NEW_XONXOFF
 
                         If _RESTOCALCOLATO > 0 Then
 
-                            ' The "CONTANTE" figure is total plus change, which is the sum of
-                            ' every payment type, not cash alone. Example: total 23.50, change
-                            ' 6.50 prints "CONTANTE 30.00".
-                            linea = UniformaStringa("CONTANTE              ", lun - 10) & UniformaStringa(Format(_TOTALESCONTRINO + _RESTOCALCOLATO, "0.00"), 10, False)
+                            ' The "CONTANTE" figure is the cash received.
+                            linea = UniformaStringa("CONTANTE              ", lun - 10) & UniformaStringa(Format(_PAGCONTANTE, "0.00"), 10, False)
                             InvioComandoSeriale("""" & UniformaStringa(linea, lun) & """" & "@")
 
                             linea = UniformaStringa("RESTO                 ", lun - 10) & UniformaStringa(Format(_RESTOCALCOLATO, "0.00"), 10, False)

@@ -83,6 +83,17 @@ Public Class PlanciaTests
     End Sub
 
     <Fact>
+    Public Sub NonFiscale_EpsonFpMateConBuonoPasto_ContanteRicevutoEResto()
+        Dim cartella As String = CartellaTemporanea()
+        Dim t As DataTable = NuovaTabella()
+        Riga(t, "EPSON FPMATE", 1, cartella, "1Pranzo", 12.5D, totale:=12.5D, contanti:=5D)("PAGTICKET") = "10"
+        Assert.Equal(0, Plancia._NonFiscale(t, False, 0))
+        Dim testo As String = File.ReadAllText(Directory.GetFiles(cartella, "Scontrino_*.txt").Single())
+        Assert.Matches("CONTANTE +5,00", testo)
+        Assert.Matches("RESTO +2,50", testo)
+    End Sub
+
+    <Fact>
     Public Sub Fattura_SuSpoolMicrelec_PrelevataConIDatiDelCliente()
         Dim cartella As String = CartellaTemporanea()
         Dim consumatore As Process = Avvia("stubs/spool/spoolconsumer", cartella)
