@@ -366,7 +366,7 @@ Public Class NEW_DATAPROCESS
         Try
 
             sData = Now.Date
-            sOra = Now.Hour & ":" & Now.Minute
+            sOra = Now.Hour & ":" & Now.Minute.ToString("00")
 
             With ListaComandi
                 .WriteLine("" & UniformaStringa("----------------------------------------", 32, True) & cS6)

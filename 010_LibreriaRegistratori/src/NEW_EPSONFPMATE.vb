@@ -456,7 +456,7 @@ Public Class NEW_EPSONFPMATE
         Dim rigaScontoBonusParlante As DataRow
         Try
             dataFattura = Now.Date
-            oraFattura = Now.Hour & ":" & Now.Minute
+            oraFattura = Now.Hour & ":" & Now.Minute.ToString("00")
             Select Case _RULLO
                     Case Is >= 80
                     ListaComandi.WriteLine("printFiscalDocumentLine|1|1|----------------------------------------")

@@ -267,18 +267,21 @@ exitsub:
                 ' when changing the wording.
                 s = "300511BUONO PASTO" + prezzoS
                 rv = VbCEFWrite(s, rc)
+                If rv Then Throw New Exception("Comando non eseguito dal registratore: " + s)
             End If
             If Me._PAGCREDITO > 0 Then
                 'credito non riscosso
                 prezzoS = NEW_KUBEF.UniformaPrezzo(Me._PAGCREDITO)
                 s = "300518CORR. NON RISCOSSO" + prezzoS
                 rv = VbCEFWrite(s, rc)
+                If rv Then Throw New Exception("Comando non eseguito dal registratore: " + s)
             End If
             If Me._PAGCONTANTE > 0 Then
                 'contante
                 prezzoS = NEW_KUBEF.UniformaPrezzo(Me._PAGCONTANTE)
                 s = "300408CONTANTE" + prezzoS
                 rv = VbCEFWrite(s, rc)
+                If rv Then Throw New Exception("Comando non eseguito dal registratore: " + s)
             End If
             'Gestione delle informazioni relative al cliente
             If (Me._PARTITAIVA <> "") Or (Me._CODICEFISCALE <> "") Then
@@ -316,6 +319,7 @@ exitsub:
             ' feed, drawer and port close follow it.
             s = "3011"
             rv = VbCEFWrite(s, rc)
+            If rv Then Throw New Exception("Comando non eseguito dal registratore: " + s)
 
             'Eventuale avanzamento carta
             Me.FUNZ_CUT(False)
@@ -468,7 +472,7 @@ exitsub:
         Try
 
             day = Now.Date
-            tm = Now.Hour & ":" & Now.Minute
+            tm = Now.Hour & ":" & Now.Minute.ToString("00")
 
             'Aggiungiamo al pie' di pagina della fattura le informazioni aggiuntive del cliente
             s = "4003132" + Me.UniformaStringa("----------------------------------------", 32, True)
@@ -489,7 +493,7 @@ exitsub:
 
             s = "4003132" + Me.UniformaStringa("", 32, True)
             rv = VbCEFWrite(s, rc)
-            ' Hour and minute are joined as plain numbers, so 9:05 prints as 9:5.
+            ' The hour is a plain number and the minute has two digits, so 9:05 prints as 9:05.
             s = "4003132" + Me.UniformaStringa(day + "  " + tm, 32, True)
             rv = VbCEFWrite(s, rc)
             s = "4003132" + Me.UniformaStringa("", 32, True)

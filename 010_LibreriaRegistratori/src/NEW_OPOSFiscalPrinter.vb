@@ -486,8 +486,8 @@ Public Class NEW_OPOSFiscalPrinter
 
         Try
             data = Now.Date
-            ' Hour and minute are not zero-padded, so 9:05 prints as "9:5".
-            orario = Now.Hour & ":" & Now.Minute
+            ' The minute has two digits, so 9:05 prints as "9:05".
+            orario = Now.Hour & ":" & Now.Minute.ToString("00")
             With OPOS_OBJ
                 ' The 40-dash separator is cut to 30 characters.
                 CType(OPOS_OBJ, OposFiscalPrinter_1_11_Lib.IOPOSFiscalPrinter).PrintNormal(1, Chr(27) & "|1C" & UniformaStringa("----------------------------------------", LEN_NONFISCROW))

@@ -511,8 +511,8 @@ Public Class NEW_RCH_GLOBE
 
             'Recupero data e ora correnti
             data = Now.Date
-            ' Hour and minute are not zero-padded, so 9:05 prints as "9:5".
-            ora = Now.Hour & ":" & Now.Minute
+            ' The minute has two digits, so 9:05 prints as "9:05".
+            ora = Now.Hour & ":" & Now.Minute.ToString("00")
 
             'Stampo un stringa di separazione
             ListaComandi.WriteLine("=""/(" & UniformaStringa("----------------------------------------", 32) & ")")

@@ -549,8 +549,8 @@ Public Class NEW_RCH_MULTISERVIZIO
                 Case Else
 
                     data = Now.Date
-                    ' Hour and minute are not zero-padded: 9:05 prints as "9:5".
-                    ora = Now.Hour & ":" & Now.Minute
+                    ' The minute has two digits: 9:05 prints as "9:05".
+                    ora = Now.Hour & ":" & Now.Minute.ToString("00")
                     ' 40 dashes, cut to 32 columns by UniformaStringa.
                     SEND_CMD("=""/(" & UniformaStringa("----------------------------------------", 32, True) & ")")
                     ' _TABSCOPARLANTE must be set, not Nothing, through SET_CLASS for this branch.
