@@ -152,7 +152,7 @@ Public Class NEW_MICRELEC
             ' decimal comma is turned into a dot; with a comma culture, 1.5 becomes "1,500" and
             ' then "1.500". The VAT rate is sent with no decimals. The description is cut to 30
             ' characters.
-            ListaComandi.WriteLine("3/S/" & descrizione & "//" & Replace(Format(quantita, "0.000"), ",", ".") & "/" & Replace(ElriTor.GestioneMatematica.stdFRM(prezzo), ",", ".") & "/" & reparto.ToString & "/" & Format(aliquotaIva, "0") & "/")
+            ListaComandi.WriteLine("3/S/" & Replace(descrizione, "/", "-") & "//" & Replace(Format(quantita, "0.000"), ",", ".") & "/" & Replace(ElriTor.GestioneMatematica.stdFRM(prezzo), ",", ".") & "/" & reparto.ToString & "/" & Format(aliquotaIva, "0") & "/")
         Catch ex As Exception
             Throw ex
         End Try
@@ -316,7 +316,7 @@ Public Class NEW_MICRELEC
             End If
             ' Same line format as FIS_ADDART: 30-character description, dot decimals, and a
             ' whole-number VAT rate.
-            ListaComandi.WriteLine("3/S/" & descrizione & "//" & Replace(Format(quantita, "0.000"), ",", ".") & "/" & Replace(ElriTor.GestioneMatematica.stdFRM(prezzo), ",", ".") & "/" & reparto.ToString & "/" & Format(aliquotaIVA, "0") & "/")
+            ListaComandi.WriteLine("3/S/" & Replace(descrizione, "/", "-") & "//" & Replace(Format(quantita, "0.000"), ",", ".") & "/" & Replace(ElriTor.GestioneMatematica.stdFRM(prezzo), ",", ".") & "/" & reparto.ToString & "/" & Format(aliquotaIVA, "0") & "/")
         Catch ex As Exception
             Throw ex
         End Try
@@ -408,12 +408,12 @@ Public Class NEW_MICRELEC
                     ' first 10.
                     descrizioneRiga = UniformaStringa(quantita.ToString & " X " & ElriTor.GestioneMatematica.stdFRM(prezzo), 36)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
-                    descrizioneRiga = UniformaStringa(descrizione, 26) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 26) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
                 Case Else
                     descrizioneRiga = UniformaStringa(quantita.ToString & " X " & ElriTor.GestioneMatematica.stdFRM(prezzo), 32)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
-                    descrizioneRiga = UniformaStringa(descrizione, 22) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 22) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
             End Select
         Catch ex As Exception
@@ -660,13 +660,13 @@ Public Class NEW_MICRELEC
                     descrizioneRiga = UniformaStringa(quantita.ToString & " X " & ElriTor.GestioneMatematica.stdFRM(prezzo), 36)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
 
-                    descrizioneRiga = UniformaStringa(descrizione, 26) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 26) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
                 Case Else
                     descrizioneRiga = UniformaStringa(quantita.ToString & " X " & ElriTor.GestioneMatematica.stdFRM(prezzo), 32)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
 
-                    descrizioneRiga = UniformaStringa(descrizione, 22) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 22) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
             End Select
         Catch ex As Exception
@@ -802,10 +802,10 @@ Public Class NEW_MICRELEC
                 Case Is >= 80
                     ' Only quantity is printed for order items; prezzo and prezzoPerQuantita are
                     ' not shown.
-                    descrizioneRiga = UniformaStringa(descrizione, 26) & UniformaStringa(" X " & ElriTor.GestioneMatematica.stdFRM(quantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 26) & UniformaStringa(" X " & ElriTor.GestioneMatematica.stdFRM(quantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
                 Case Else
-                    descrizioneRiga = UniformaStringa(descrizione, 22) & UniformaStringa(" X " & ElriTor.GestioneMatematica.stdFRM(quantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 22) & UniformaStringa(" X " & ElriTor.GestioneMatematica.stdFRM(quantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
             End Select
         Catch ex As Exception
