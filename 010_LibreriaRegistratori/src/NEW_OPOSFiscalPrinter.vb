@@ -170,6 +170,7 @@ Public Class NEW_OPOSFiscalPrinter
                 ' ClaimDevice waits at most 2000 milliseconds for exclusive access.
                 op = CType(OPOS_OBJ, OposFiscalPrinter_1_11_Lib.IOPOSFiscalPrinter).ClaimDevice(2000)
                 If op <> 0 Then
+                    .Close()
                     res = 320
                     Return res
                 End If
@@ -225,6 +226,7 @@ Public Class NEW_OPOSFiscalPrinter
                 End If
                 op = CType(OPOS_OBJ, OposFiscalPrinter_1_11_Lib.IOPOSFiscalPrinter).ClaimDevice(2000)
                 If op <> 0 Then
+                    .Close()
                     Throw New Exception("Chiamata al dispositivo non riuscita")
 
                 End If
@@ -612,7 +614,7 @@ Public Class NEW_OPOSFiscalPrinter
 
                 If _RESTOCALCOLATO > 0 Then
                     'STAMPO IL CONTANTE RICEVUTO DAL CLIENTE PER CALCOLARE IL RESTO
-                    stringa = UniformaStringa("CONTANTE", 20, True) & UniformaStringa(stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), LEN_NONFISCROW - 20, False)
+                    stringa = UniformaStringa("CONTANTE", 20, True) & UniformaStringa(stdFRM(_PAGCONTANTE), LEN_NONFISCROW - 20, False)
                     CType(OPOS_OBJ, OposFiscalPrinter_1_11_Lib.IOPOSFiscalPrinter).PrintNormal(1, Chr(27) & "|1C" & stringa)
                     'STAMPA IL RESTO
                     stringa = UniformaStringa("RESTO", 20, True) & UniformaStringa(stdFRM(_RESTOCALCOLATO), LEN_NONFISCROW - 20, False)
