@@ -137,6 +137,12 @@ Public Class NEW_PRT100F
                 NOME_FILE = "Scontrino_" & i.ToString & ".txt"
             End While
 
+            If ListaComandi IsNot Nothing Then
+                Try
+                    ListaComandi.Close()
+                Catch
+                End Try
+            End If
             ListaComandi = New StreamWriter(_PERCORSO & NOME_FILE, True)
         Catch ex As Exception
             Throw ex
@@ -275,6 +281,12 @@ Public Class NEW_PRT100F
             ' ObjectDisposedException until the next COM_OPEN.
             COM_CLOSE()
         Catch ex As Exception
+            If ListaComandi IsNot Nothing Then
+                Try
+                    ListaComandi.Close()
+                Catch
+                End Try
+            End If
             Throw ex
         End Try
     End Sub
