@@ -133,6 +133,7 @@ Public Class NEW_DATAPROCESS
                 NOME_FILE = "Scontrino_" & Format(cont, "000") & ".txt"
             End While
 
+            If ListaComandi IsNot Nothing Then ListaComandi.Close()
             ListaComandi = New System.IO.StreamWriter(_PERCORSO & NOME_FILE, True)
         Catch ex As Exception
             Throw (ex)

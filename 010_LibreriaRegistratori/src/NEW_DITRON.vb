@@ -171,6 +171,7 @@ Public Class NEW_DITRON
         Try
             ' Opens in append mode, so anything written here is added after a script still waiting
             ' in the file. The path is joined without a separator, so _PERCORSO must end with one.
+            If ListaComandi IsNot Nothing Then ListaComandi.Close()
             ListaComandi = New StreamWriter(_PERCORSO & NOME_FILE, True)
         Catch ex As Exception
             Throw ex

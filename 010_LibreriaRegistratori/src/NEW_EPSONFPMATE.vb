@@ -146,6 +146,7 @@ Public Class NEW_EPSONFPMATE
             ' _PERCORSO is concatenated directly, so it must end with a path separator. The writer
             ' opens in append mode, so an existing file of the same name is extended rather than
             ' replaced.
+            If ListaComandi IsNot Nothing Then ListaComandi.Close()
             ListaComandi = New StreamWriter(_PERCORSO & NOME_FILE, True)
             'ASSEGNO LA MODALITA PRINTER
             ModalitaComandiImpostata = String.Empty

@@ -101,6 +101,7 @@ Public Class NEW_MICRELEC
             ' there is treated as a batch not yet taken, so the loop polls for up to 15 seconds
             ' and then throws. _PERCORSO is joined to the name as is, so it must already end with
             ' a path separator.
+            If ListaComandi IsNot Nothing Then ListaComandi.Close()
             Do While DateDiff(DateInterval.Second, VerificaTimeout, Now) < 15
 
                 If Not File.Exists(_PERCORSO & NOME_FILE) Then

@@ -6,7 +6,7 @@ Imports ElriTor
 ''' Writes one command file per document into _PERCORSO. Each document opener creates a new
 ''' Scontrino_NNN.txt through COM_OPEN, and the matching close writes the end commands and closes
 ''' it. ListaComandi holds only one writer, so a document must be closed before the next is opened.
-''' A second COM_OPEN replaces the reference without closing the earlier file.
+''' A second COM_OPEN closes the earlier file before replacing the reference.
 ''' </summary>
 Public Class NEW_RCH_GLOBE
     Implements LibreriaRegistratori.InterfacciaGenerale
@@ -218,6 +218,7 @@ Public Class NEW_RCH_GLOBE
             End While
 
             'Apertura del file su cui scrivere i comandi
+            If ListaComandi IsNot Nothing Then ListaComandi.Close()
             ListaComandi = New System.IO.StreamWriter(_PERCORSO & NOME_FILE, True)
 
 
@@ -398,12 +399,11 @@ Public Class NEW_RCH_GLOBE
             ListaComandi.WriteLine("=C1")
 
             ' The number written is numeroFattura minus one, in four digits: invoice 15 gives
-            ' "0014". The "=F" command that follows uses Write, not WriteLine, so it ends up on
-            ' the same text line as the "FATTURA" header command after it.
+            ' "0014". The "=F" command that follows is written on its own text line.
             ListaComandi.WriteLine(">>/?F/*2/$" & Format(numeroFattura - 1, "0000"))
 
             'Ad ogni stampa del documento viene inizializzata la causale pagamento.
-            ListaComandi.Write("=F/*5/$" & uniformaValoreGlobe(_TOTALESCONTRINO) & "/&0/]1")
+            ListaComandi.WriteLine("=F/*5/$" & uniformaValoreGlobe(_TOTALESCONTRINO) & "/&0/]1")
 
 
             'Verifico se necessario inserire la partita iva ed il codice fiscale
@@ -647,11 +647,10 @@ Public Class NEW_RCH_GLOBE
 
             'Se ricevuto del contnte visualizzo la stringa del valore cambiale
             If _RESTOCALCOLATO > 0 Then
-                ' CONTANTE is total plus change, which equals the sum of all three payments, not
-                ' cash alone. For example, with a total of 12.50, 10.00 credit and 5.00 cash give
-                ' CONTANTE 15.00 and RESTO 2.50. Both rows are skipped when the payments do not
-                ' exceed the total.
-                stringa = UniformaStringa("CONTANTE", 22) & UniformaStringa(GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                ' CONTANTE is the cash received. For example, with a total of 12.50, 10.00
+                ' credit and 5.00 cash give CONTANTE 5.00 and RESTO 2.50. Both rows are skipped
+                ' when the payments do not exceed the total.
+                stringa = UniformaStringa("CONTANTE", 22) & UniformaStringa(GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                 ListaComandi.WriteLine("=""/(" & stringa & ")")
 
                 stringa = UniformaStringa("RESTO", 22) & UniformaStringa(GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)

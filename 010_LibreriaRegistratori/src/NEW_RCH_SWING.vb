@@ -112,6 +112,7 @@ Public Class NEW_RCH_SWING
             ' The chosen name does not exist, so append mode creates a new file. Lines stay
             ' buffered in the writer until COM_CLOSE, so the file on disk can be empty or
             ' partial before then.
+            If ListaComandi IsNot Nothing Then ListaComandi.Close()
             ListaComandi = New System.IO.StreamWriter(_PERCORSO & NOME_FILE, True)
         Catch ex As Exception : Throw ex
         End Try
