@@ -148,15 +148,14 @@ Public Class NEW_RCH_MULTISERVIZIO
 
                         End Try
 
-                        ' The optional fifth part is the TCP port. It also goes through CByte, so
-                        ' only 0 to 255 is taken; a larger value fails the conversion and the
-                        ' default port is kept.
+                        ' The optional fifth part is the TCP port. It goes through CInt; a value
+                        ' that fails the conversion leaves the default port.
                         If arrIP.Length >= 5 Then
                             Dim Conv1 As String
                             Dim Conv2 As Integer
 
                             Try
-                                Conv1 = CByte(arrIP(4)) & ""
+                                Conv1 = CInt(arrIP(4)) & ""
                                 Conv2 = Conv1
 
                                 PORTSTAMPANTE_TCP = Conv2
@@ -358,10 +357,9 @@ Public Class NEW_RCH_MULTISERVIZIO
 
 
         Try
-            ' Compares the whole _PERCORSO. "SPOT" and "SWING" match only when nothing follows the
-            ' model name, so a LAN path with an address after the name takes Case Else, the
-            ' free-text invoice.
-            Select Case _PERCORSO
+            ' Compares only the model name, the first word of _PERCORSO, so a LAN path with an
+            ' address after the name takes the same branch as the bare name.
+            Select Case _PERCORSO.Split(" ")(0)
                 Case "SPOT"
 
                     COM_OPEN()
@@ -440,8 +438,8 @@ Public Class NEW_RCH_MULTISERVIZIO
     Public Sub DOC_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIVA As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.DOC_ADDART
         Dim ris As String
         Try
-            ' As in DOC_OPEN, the whole _PERCORSO is compared, so a LAN path falls to Case Else.
-            Select Case _PERCORSO
+            ' As in DOC_OPEN, only the model name is compared.
+            Select Case _PERCORSO.Split(" ")(0)
 
                 Case "SPOT", "SWING"
                     If quantita = 1 Then
@@ -472,7 +470,7 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim dest As String
 
         Try
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
                 Case "SPOT", "SWING"
                     If variazione < 0 Then
                         If suTotale Then
@@ -530,8 +528,8 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim dataRow() As DataRow
 
         Try
-            ' As in DOC_OPEN, the whole _PERCORSO is compared, so a LAN path falls to Case Else.
-            Select Case _PERCORSO
+            ' As in DOC_OPEN, only the model name is compared.
+            Select Case _PERCORSO.Split(" ")(0)
                 Case "SPOT", "SWING"
 
                     If _PAGTICKET > 0 Then
@@ -587,7 +585,7 @@ Public Class NEW_RCH_MULTISERVIZIO
 #Region "GESTIONE NON FISCALE (comanda, scontro di prova, busta paga, prospetto interno di magazzino, comanda richiesta)"
     Public Sub NFIS_OPEN(Optional ByVal StampaIntestazione As Boolean = False) Implements InterfacciaGenerale.NFIS_OPEN
         Try
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
                 ' For "SPOT" only the fiscal receipt is opened. The other non-fiscal methods print
                 ' nothing for "SPOT"; NFIS_CLOSE only closes the connection.
                 Case "SPOT"
@@ -612,7 +610,7 @@ Public Class NEW_RCH_MULTISERVIZIO
     Public Sub NFIS_ADDART(ByVal reparto As Integer, ByVal descrizione As String, ByVal prezzo As Decimal, ByVal quantita As Decimal, ByVal prezzoPerQuantita As Decimal, ByVal aliquotaIva As Decimal, Optional ByVal rigaMultipla As Boolean = True) Implements InterfacciaGenerale.NFIS_ADDART
         Dim ris As String
         Try
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
 
                 Case "SPOT"
 
@@ -632,7 +630,7 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim dest As String
 
         Try
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
                 Case "SPOT"
                 Case Else
                     If variazione < 0 Then
@@ -666,7 +664,7 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim ris As String
 
         Try
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
                 Case "SPOT"
                     Me.COM_CLOSE()
 
@@ -711,7 +709,7 @@ Public Class NEW_RCH_MULTISERVIZIO
     ''' </summary>
     Public Sub NFIS_RESBP() Implements InterfacciaGenerale.NFIS_RESBP
         Try
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
                 Case "SPOT"
 
                 Case Else
@@ -744,7 +742,7 @@ Public Class NEW_RCH_MULTISERVIZIO
     'GESTIONE DOCUMENTO NON FISCALE 
     Public Sub NFIS_OPENDOC() Implements InterfacciaGenerale.NFIS_OPENDOC
         Try
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
                 Case "SPOT"
 
                 Case Else
@@ -768,7 +766,7 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim ris As String
         Try
 
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
                 Case "SPOT"
 
                 Case Else
@@ -785,7 +783,7 @@ Public Class NEW_RCH_MULTISERVIZIO
     End Sub
     Public Sub NFIS_CLOSEDOC() Implements InterfacciaGenerale.NFIS_CLOSEDOC
         Try
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
                 Case "SPOT"
 
                 Case Else
@@ -803,7 +801,7 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim str() As String
         Try
 
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
                 Case "SPOT"
 
                 Case Else
@@ -838,7 +836,7 @@ Public Class NEW_RCH_MULTISERVIZIO
 
         Try
 
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
 
                 Case "SPOT"
 
@@ -860,7 +858,7 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim dest As String
 
         Try
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
 
                 Case "SPOT"
 
@@ -898,7 +896,7 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim ris As String
         Try
 
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
 
                 Case "SPOT"
 
@@ -937,7 +935,7 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim str() As String
         Try
 
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
 
                 Case "SPOT"
 
@@ -966,7 +964,7 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim ris As String
         Try
 
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
 
                 Case "SPOT"
 
@@ -990,7 +988,7 @@ Public Class NEW_RCH_MULTISERVIZIO
         Dim ris As String
         Try
 
-            Select Case _PERCORSO
+            Select Case _PERCORSO.Split(" ")(0)
 
                 Case "SPOT"
 
@@ -1053,20 +1051,21 @@ Public Class NEW_RCH_MULTISERVIZIO
         Try
             prima = "" : seconda = ""
 
-            ' Each line is forced to exactly 20 characters. On a 16 to 19 column display,
-            ' DISP_LOAD keeps only the first 32 of these 40. The second row then shows the last 4
-            ' characters of the first line and the first 12 of the second.
+            ' Each line is forced to exactly one display row: 20 characters, or 16 on a 16 to 19
+            ' column display, matching the rows DISP_LOAD sends.
+            Dim larghezza As Integer = 20
+            If _DISPLAYSIZE >= 16 And _DISPLAYSIZE <= 19 Then larghezza = 16
             Select Case Len(primaRiga)
-                Case Is >= 20
-                    prima = Mid(primaRiga, 1, 20)
+                Case Is >= larghezza
+                    prima = Mid(primaRiga, 1, larghezza)
                 Case Else
-                    prima = primaRiga & Space(20 - Len(primaRiga))
+                    prima = primaRiga & Space(larghezza - Len(primaRiga))
             End Select
             Select Case Len(secondaRiga)
-                Case Is >= 20
-                    seconda = Mid(secondaRiga, 1, 20)
+                Case Is >= larghezza
+                    seconda = Mid(secondaRiga, 1, larghezza)
                 Case Else
-                    seconda = secondaRiga & Space(20 - Len(secondaRiga))
+                    seconda = secondaRiga & Space(larghezza - Len(secondaRiga))
             End Select
 
             DISP_LOAD(prima & seconda)
