@@ -266,7 +266,7 @@ Public Class NEW_RCH_SWING
         Dim dataCorrente As String
         Dim oraCorrente As String
         dataCorrente = Now.Date
-        oraCorrente = Now.Hour & ":" & Now.Minute
+        oraCorrente = Now.Hour.ToString("00") & ":" & Now.Minute.ToString("00")
         Try
             ListaComandi.WriteLine("=""/(" & UniformaStringa("----------------------------------------", 32, True) & ")")
 
