@@ -20,6 +20,11 @@ Public Class NEW_STAMPANTE_SISTEMA
     Private _FNT2 As New Font("DejaVu Sans Mono DH", 10, FontStyle.Bold)
     Private Const _NCF2 As Integer = 32
 
+    Private _FNT3 As New Font("Arial", 10, FontStyle.Regular)
+    Private _FNT4 As New Font("Arial", 10, FontStyle.Bold)
+    Private _FNT5 As New Font("Arial", 9, FontStyle.Bold)
+    Private _FNT6 As New Font("Arial", 9, FontStyle.Regular)
+
 
     Private _VARIAZIONESUTOT As Decimal = 0D
     Private _TOTALESCONTRINO As Decimal = 0D
@@ -304,10 +309,10 @@ Public Class NEW_STAMPANTE_SISTEMA
             ' empty header still yields one empty row, and Nothing throws.
             intestazioneProspettoArray = intestazioneProspetto.Split(vbCr)
             For c As Integer = 0 To UBound(intestazioneProspettoArray) Step 1
-                GRP_GEST.ADD_TESTO(Replace(intestazioneProspettoArray(c), vbLf, ""), New Font("Arial", 10, FontStyle.Bold), StringAlignment.Center)
+                GRP_GEST.ADD_TESTO(Replace(intestazioneProspettoArray(c), vbLf, ""), _FNT4, StringAlignment.Center)
             Next
             ' A blank centered row separates the header from the articles.
-            GRP_GEST.ADD_TESTO("", New Font("Arial", 10, FontStyle.Bold), StringAlignment.Center)
+            GRP_GEST.ADD_TESTO("", _FNT4, StringAlignment.Center)
         Catch ex As Exception
             Throw ex
         End Try
@@ -319,12 +324,12 @@ Public Class NEW_STAMPANTE_SISTEMA
             ' The "quantity X unit price" line appears only for quantities above 1. A quantity of
             ' 1, or a fractional one such as 0.5, prints just the description and amount.
             If quantita > 1D Then
-                GRP_GEST.ADD_TESTO(quantita.ToString & " X " & stdFRM(prezzo), New Font("Arial", 10, FontStyle.Regular), StringAlignment.Near)
+                GRP_GEST.ADD_TESTO(quantita.ToString & " X " & stdFRM(prezzo), _FNT3, StringAlignment.Near)
             End If
             ' The _DA overload sets disattivaAvanzamento on this row, and the amount that follows
             ' is aligned Far. The description is cut or padded to 24 characters.
-            GRP_GEST.ADD_TESTO_DA(UniformaStringa(descrizione, 24), New Font("Arial", 10, FontStyle.Regular), StringAlignment.Near)
-            GRP_GEST.ADD_TESTO(stdFRM(prezzoPerQuantita) & " €", New Font("Arial", 10, FontStyle.Regular), StringAlignment.Far)
+            GRP_GEST.ADD_TESTO_DA(UniformaStringa(descrizione, 24), _FNT3, StringAlignment.Near)
+            GRP_GEST.ADD_TESTO(stdFRM(prezzoPerQuantita) & " €", _FNT3, StringAlignment.Far)
         Catch ex As Exception
             Throw ex
         End Try
@@ -342,8 +347,8 @@ Public Class NEW_STAMPANTE_SISTEMA
                     Else
                         DescrizionePro = "Sconto"
                     End If
-                    GRP_GEST.ADD_TESTO_DA(DescrizionePro, New Font("Arial", 10, FontStyle.Regular), StringAlignment.Near)
-                    GRP_GEST.ADD_TESTO(stdFRM(variazione) & " €", New Font("Arial", 10, FontStyle.Regular), StringAlignment.Far)
+                    GRP_GEST.ADD_TESTO_DA(DescrizionePro, _FNT3, StringAlignment.Near)
+                    GRP_GEST.ADD_TESTO(stdFRM(variazione) & " €", _FNT3, StringAlignment.Far)
 
                 ElseIf variazione > 0D Then
                     If suTotale Then
@@ -351,8 +356,8 @@ Public Class NEW_STAMPANTE_SISTEMA
                     Else
                         DescrizionePro = "Maggiorazione"
                     End If
-                    GRP_GEST.ADD_TESTO_DA(DescrizionePro, New Font("Arial", 10, FontStyle.Regular), StringAlignment.Near)
-                    GRP_GEST.ADD_TESTO(stdFRM(variazione) & " €", New Font("Arial", 10, FontStyle.Regular), StringAlignment.Far)
+                    GRP_GEST.ADD_TESTO_DA(DescrizionePro, _FNT3, StringAlignment.Near)
+                    GRP_GEST.ADD_TESTO(stdFRM(variazione) & " €", _FNT3, StringAlignment.Far)
 
                 End If
         Catch ex As Exception
@@ -364,18 +369,18 @@ Public Class NEW_STAMPANTE_SISTEMA
         Dim codaProspettoArray() As String
         Dim linea_chiusura_prospetto As String
         Try
-            GRP_GEST.ADD_TESTO("", New Font("Arial", 9, FontStyle.Bold), StringAlignment.Center)
+            GRP_GEST.ADD_TESTO("", _FNT5, StringAlignment.Center)
             ' A rule of 61 dashes, drawn with its own sheet width of 300 instead of _LC.
             linea_chiusura_prospetto = New String("-"c, 61)
-            GRP_GEST.ADD_TESTO_LA(linea_chiusura_prospetto, New Font("Arial", 9, FontStyle.Regular), StringAlignment.Near, 300D)
-            GRP_GEST.ADD_TESTO_DA("TOTALE", New Font("Arial", 9, FontStyle.Bold), StringAlignment.Near)
+            GRP_GEST.ADD_TESTO_LA(linea_chiusura_prospetto, _FNT6, StringAlignment.Near, 300D)
+            GRP_GEST.ADD_TESTO_DA("TOTALE", _FNT5, StringAlignment.Near)
             ' The total printed is the _TOTALESCONTRINO given to SET_CLASS, not a sum of the rows
             ' printed. SET_CLASS must run before this call for the figure to match.
-            GRP_GEST.ADD_TESTO(stdFRM(_TOTALESCONTRINO) & " €", New Font("Arial", 9, FontStyle.Bold), StringAlignment.Far)
+            GRP_GEST.ADD_TESTO(stdFRM(_TOTALESCONTRINO) & " €", _FNT5, StringAlignment.Far)
 
             codaProspettoArray = codaProspetto.Split(vbCr)
             For c As Integer = 0 To UBound(codaProspettoArray) Step 1
-                GRP_GEST.ADD_TESTO(Replace(codaProspettoArray(c), vbLf, ""), New Font("Arial", 9, FontStyle.Regular), StringAlignment.Center)
+                GRP_GEST.ADD_TESTO(Replace(codaProspettoArray(c), vbLf, ""), _FNT6, StringAlignment.Center)
             Next
             ' Closing the summary prints it. NFIS_OPENPROS and NFIS_CLOSEPROS must be paired, or
             ' the rows are never printed.
