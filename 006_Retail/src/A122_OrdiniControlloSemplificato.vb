@@ -209,11 +209,11 @@ Public Class A122_OrdiniControlloSemplificato
 
     End Sub
 
-    Private Sub OrdiniControlloSemplificato_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub OrdiniControlloSemplificato_Closing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         Try
-            ' Any close that does not come from the ESCI button is cancelled, including the window
+            ' Any user close that does not come from the ESCI button is cancelled, including the window
             ' close box. _chiudi is set only in _bn_esci_Click.
-            If Not _chiudi Then
+            If Not _chiudi AndAlso e.CloseReason = CloseReason.UserClosing Then
                 e.Cancel = True
             End If
 

@@ -135,8 +135,8 @@ Public Class A185_OrdiniFast
     End Sub
 
     Private Sub OrdiniFast_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Any close not started from ESCI is cancelled, including the title-bar close button.
-        If Me._chiudi = False Then
+        ' Any user close not started from ESCI is cancelled, including the title-bar close button.
+        If Me._chiudi = False AndAlso e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
         Else
             'NULL
@@ -303,6 +303,7 @@ Public Class A185_OrdiniFast
 
         Dim cn As New SqlConnection
         Dim cmd As SqlCommand = Nothing
+        Dim csDbFattureApeno As Boolean = False
 
         Try
             'apro la connessione
@@ -346,14 +347,14 @@ Public Class A185_OrdiniFast
             'INSERISCO IL DOCUMENTO NELLA TABELLA ORDINI
             _nOrdine = FindNumeroOrdinePrecedente(denominazioneFornitore.Value) + 1
 
-            ' InserisciFast shows its own error message, so this only stops.
+            ' InserisciFast shows its own error message, so this only clears the labels and stops.
             If Not InserisciFast(denominazioneFornitore.Value.ToString) Then
-
+                Me.Label1.Text = ""
+                Me.Label2.Text = ""
                 Exit Sub
             End If
             'avvio elaborazione ordine
             Dim csDbFatture As Boolean = False
-            Dim csDbFattureApeno As Boolean = False
             ' If the secondary database is already attached it is left as it is. Otherwise it is
             ' attached here, and the same call is repeated after the sales procedure so it goes
             ' back to detach mode.
@@ -406,6 +407,7 @@ Public Class A185_OrdiniFast
             If csDbFattureApeno = True Then
                 'setta il db secondario in detach mode
                 setAttachDetach(Postazione)
+                csDbFattureApeno = False
             End If
 
             _ErroreGenerato = errDescr.Value
@@ -438,6 +440,7 @@ Public Class A185_OrdiniFast
         Catch ex As Exception
             Me.Label1.Text = ""
             Me.Label2.Text = ""
+            If csDbFattureApeno = True Then setAttachDetach(Postazione)
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
         Finally
             CheckConnection(cn)

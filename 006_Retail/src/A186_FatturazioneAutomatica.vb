@@ -91,13 +91,13 @@ Public Class A186_FatturazioneAutomatica
     End Sub
 
     ''' <summary>
-    ''' Any close not started by ESCI is cancelled, title-bar X included, because only
+    ''' Any user close not started by ESCI is cancelled, title-bar X included, because only
     ''' _bnAnnulla_Click sets _chiudi.
     ''' </summary>
     Private Sub FatturazioneAutomatica_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         'blocco la chiusura del form dalla "x"
-        If Not _chiudi Then e.Cancel = True
+        If Not _chiudi AndAlso e.CloseReason = CloseReason.UserClosing Then e.Cancel = True
 
     End Sub
 

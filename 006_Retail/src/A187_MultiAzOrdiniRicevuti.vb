@@ -182,9 +182,9 @@ Public Class A187_MultiAzOrdiniRicevuti
     '   FORM EVENT LEVEL   '
     ''''''''''''''''''''''''
     Private Sub A187_MultiAzOrdiniRicevuti_FormClosing(ByVal sender As Object, ByVal e As Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The form closes only through the Esci button. Any other close request is cancelled while
-        ' _chiudi is False.
-        If Not Me._chiudi Then
+        ' The form closes only through the Esci button. Any other user close request is cancelled
+        ' while _chiudi is False.
+        If Not Me._chiudi AndAlso e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
             Exit Sub
         End If
