@@ -133,6 +133,7 @@ Public Class NEW_DATAPROCESS
                 NOME_FILE = "Scontrino_" & Format(cont, "000") & ".txt"
             End While
 
+            If ListaComandi IsNot Nothing Then ListaComandi.Close()
             ListaComandi = New System.IO.StreamWriter(_PERCORSO & NOME_FILE, True)
         Catch ex As Exception
             Throw (ex)
@@ -366,7 +367,7 @@ Public Class NEW_DATAPROCESS
         Try
 
             sData = Now.Date
-            sOra = Now.Hour & ":" & Now.Minute
+            sOra = Now.Hour & ":" & Now.Minute.ToString("00")
 
             With ListaComandi
                 .WriteLine("" & UniformaStringa("----------------------------------------", 32, True) & cS6)
@@ -481,7 +482,7 @@ Public Class NEW_DATAPROCESS
                 sStringaDaStampare = ""
                 If _RESTOCALCOLATO > 0 Then
 
-                    sStringaDaStampare = UniformaStringa("CONTANTE", 22, True) & UniformaStringa(stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                    sStringaDaStampare = UniformaStringa("CONTANTE", 22, True) & UniformaStringa(stdFRM(_PAGCONTANTE), 10, False)
                     .WriteLine("" & sStringaDaStampare & cS6)
 
                     sStringaDaStampare = UniformaStringa("RESTO", 22, True) & UniformaStringa(stdFRM(_RESTOCALCOLATO), 10, False)

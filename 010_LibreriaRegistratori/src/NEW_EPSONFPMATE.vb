@@ -146,6 +146,7 @@ Public Class NEW_EPSONFPMATE
             ' _PERCORSO is concatenated directly, so it must end with a path separator. The writer
             ' opens in append mode, so an existing file of the same name is extended rather than
             ' replaced.
+            If ListaComandi IsNot Nothing Then ListaComandi.Close()
             ListaComandi = New StreamWriter(_PERCORSO & NOME_FILE, True)
             'ASSEGNO LA MODALITA PRINTER
             ModalitaComandiImpostata = String.Empty
@@ -456,7 +457,7 @@ Public Class NEW_EPSONFPMATE
         Dim rigaScontoBonusParlante As DataRow
         Try
             dataFattura = Now.Date
-            oraFattura = Now.Hour & ":" & Now.Minute
+            oraFattura = Now.Hour & ":" & Now.Minute.ToString("00")
             Select Case _RULLO
                     Case Is >= 80
                     ListaComandi.WriteLine("printFiscalDocumentLine|1|1|----------------------------------------")
@@ -622,7 +623,7 @@ Public Class NEW_EPSONFPMATE
 
                     If _RESTOCALCOLATO > 0 Then
                         'SE NON ERA INTERESSANTE NON PASSAVA IL CONTANTE
-                        rigaFinaleTotale = "CONTANTE                      " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                        rigaFinaleTotale = "CONTANTE                      " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                         ListaComandi.WriteLine("printNormal|1|1|" & rigaFinaleTotale)
 
                         rigaFinaleTotale = "RESTO                         " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)
@@ -639,7 +640,7 @@ Public Class NEW_EPSONFPMATE
 
                     If _RESTOCALCOLATO > 0 Then
                         'SE NON ERA INTERESSANTE NON PASSAVA IL CONTANTE
-                        rigaFinaleTotale = "CONTANTE      " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                        rigaFinaleTotale = "CONTANTE      " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                         ListaComandi.WriteLine("printNormal|1|1|" & rigaFinaleTotale)
 
                         rigaFinaleTotale = "RESTO         " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)
@@ -1222,6 +1223,7 @@ Public Class NEW_EPSONFPMATE
                     'RIPRISTINATO IL CONTROLLO AL FILE SCRITTO
                     strReader = Nothing
                     AttendiFileLibero(strReader, percorsoCompletoOutput)
+                    If strReader Is Nothing Then Continue While
                     contenuto = strReader.ReadToEnd()
                     strReader.Close()
                     strReader.Dispose()
@@ -1346,14 +1348,16 @@ Public Class NEW_EPSONFPMATE
     Public Sub AttendiFileLibero(ByRef strReader As StreamReader, ByVal fullPath As String)
         '*** THIS FUNCT, AWAIT AN FREE ACCESS ON FILE IN ORDER TO REEAD DATA
         '*** WITHOUT ERROR
-        Try
-            strReader = New StreamReader(fullPath, True)
-            ' errore file impegnato
-        Catch Err As Exception
+        Do
+            Try
+                strReader = New StreamReader(fullPath, True)
+                ' errore file impegnato
+            Catch Err As Exception
 
-            AttendiFileLibero(strReader, fullPath)
+                System.Threading.Thread.Sleep(50)
 
-        End Try
+            End Try
+        Loop While strReader Is Nothing AndAlso File.Exists(fullPath)
     End Sub
 #End Region
 

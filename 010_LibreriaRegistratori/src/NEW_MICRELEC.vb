@@ -101,6 +101,7 @@ Public Class NEW_MICRELEC
             ' there is treated as a batch not yet taken, so the loop polls for up to 15 seconds
             ' and then throws. _PERCORSO is joined to the name as is, so it must already end with
             ' a path separator.
+            If ListaComandi IsNot Nothing Then ListaComandi.Close()
             Do While DateDiff(DateInterval.Second, VerificaTimeout, Now) < 15
 
                 If Not File.Exists(_PERCORSO & NOME_FILE) Then
@@ -152,7 +153,7 @@ Public Class NEW_MICRELEC
             ' decimal comma is turned into a dot; with a comma culture, 1.5 becomes "1,500" and
             ' then "1.500". The VAT rate is sent with no decimals. The description is cut to 30
             ' characters.
-            ListaComandi.WriteLine("3/S/" & descrizione & "//" & Replace(Format(quantita, "0.000"), ",", ".") & "/" & Replace(ElriTor.GestioneMatematica.stdFRM(prezzo), ",", ".") & "/" & reparto.ToString & "/" & Format(aliquotaIva, "0") & "/")
+            ListaComandi.WriteLine("3/S/" & Replace(descrizione, "/", "-") & "//" & Replace(Format(quantita, "0.000"), ",", ".") & "/" & Replace(ElriTor.GestioneMatematica.stdFRM(prezzo), ",", ".") & "/" & reparto.ToString & "/" & Format(aliquotaIva, "0") & "/")
         Catch ex As Exception
             Throw ex
         End Try
@@ -316,7 +317,7 @@ Public Class NEW_MICRELEC
             End If
             ' Same line format as FIS_ADDART: 30-character description, dot decimals, and a
             ' whole-number VAT rate.
-            ListaComandi.WriteLine("3/S/" & descrizione & "//" & Replace(Format(quantita, "0.000"), ",", ".") & "/" & Replace(ElriTor.GestioneMatematica.stdFRM(prezzo), ",", ".") & "/" & reparto.ToString & "/" & Format(aliquotaIVA, "0") & "/")
+            ListaComandi.WriteLine("3/S/" & Replace(descrizione, "/", "-") & "//" & Replace(Format(quantita, "0.000"), ",", ".") & "/" & Replace(ElriTor.GestioneMatematica.stdFRM(prezzo), ",", ".") & "/" & reparto.ToString & "/" & Format(aliquotaIVA, "0") & "/")
         Catch ex As Exception
             Throw ex
         End Try
@@ -408,12 +409,12 @@ Public Class NEW_MICRELEC
                     ' first 10.
                     descrizioneRiga = UniformaStringa(quantita.ToString & " X " & ElriTor.GestioneMatematica.stdFRM(prezzo), 36)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
-                    descrizioneRiga = UniformaStringa(descrizione, 26) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 26) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
                 Case Else
                     descrizioneRiga = UniformaStringa(quantita.ToString & " X " & ElriTor.GestioneMatematica.stdFRM(prezzo), 32)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
-                    descrizioneRiga = UniformaStringa(descrizione, 22) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 22) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
             End Select
         Catch ex As Exception
@@ -497,12 +498,11 @@ Public Class NEW_MICRELEC
                     ListaComandi.WriteLine("7/1/2/" & descrizioneRiga & "/")
 
                     If _RESTOCALCOLATO > 0 Then
-                        ' The CONTANTE row shows total plus change, which equals the sum of all
-                        ' three payments. Example: total 17.50 and change 2.50 print 20.00. This
+                        ' The CONTANTE row shows the cash received. This
                         ' row and RESTO appear only when change is positive. Each label literal is
                         ' exactly 26 characters (22 on the narrow roll), matching the description
                         ' column.
-                        descrizioneRiga = "CONTANTE                  " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                        descrizioneRiga = "CONTANTE                  " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                         ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
                         descrizioneRiga = "RESTO                     " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)
                         ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
@@ -517,7 +517,7 @@ Public Class NEW_MICRELEC
                     descrizioneRiga = UniformaStringa("TOTALE EURO", 22) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO), 10, False)
                     ListaComandi.WriteLine("7/1/2/" & descrizioneRiga & "/")
                     If _RESTOCALCOLATO > 0 Then
-                        descrizioneRiga = "CONTANTE              " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_TOTALESCONTRINO + _RESTOCALCOLATO), 10, False)
+                        descrizioneRiga = "CONTANTE              " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_PAGCONTANTE), 10, False)
                         ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
                         descrizioneRiga = "RESTO                 " & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(_RESTOCALCOLATO), 10, False)
                         ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
@@ -661,13 +661,13 @@ Public Class NEW_MICRELEC
                     descrizioneRiga = UniformaStringa(quantita.ToString & " X " & ElriTor.GestioneMatematica.stdFRM(prezzo), 36)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
 
-                    descrizioneRiga = UniformaStringa(descrizione, 26) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 26) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
                 Case Else
                     descrizioneRiga = UniformaStringa(quantita.ToString & " X " & ElriTor.GestioneMatematica.stdFRM(prezzo), 32)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
 
-                    descrizioneRiga = UniformaStringa(descrizione, 22) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 22) & UniformaStringa(ElriTor.GestioneMatematica.stdFRM(prezzoPerQuantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
             End Select
         Catch ex As Exception
@@ -803,10 +803,10 @@ Public Class NEW_MICRELEC
                 Case Is >= 80
                     ' Only quantity is printed for order items; prezzo and prezzoPerQuantita are
                     ' not shown.
-                    descrizioneRiga = UniformaStringa(descrizione, 26) & UniformaStringa(" X " & ElriTor.GestioneMatematica.stdFRM(quantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 26) & UniformaStringa(" X " & ElriTor.GestioneMatematica.stdFRM(quantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
                 Case Else
-                    descrizioneRiga = UniformaStringa(descrizione, 22) & UniformaStringa(" X " & ElriTor.GestioneMatematica.stdFRM(quantita), 10, False)
+                    descrizioneRiga = UniformaStringa(Replace(descrizione, "/", "-"), 22) & UniformaStringa(" X " & ElriTor.GestioneMatematica.stdFRM(quantita), 10, False)
                     ListaComandi.WriteLine("7/1/1/" & descrizioneRiga & "/")
             End Select
         Catch ex As Exception

@@ -124,6 +124,21 @@ Public Class RistoranteTests
         Assert.Equal({"Selezionare il tavolo di destinazione", "Spostare il tavolo T1 al tavolo T3?", "Selezionare i tavoli da accorpare", "Tavolo libero", "Liberare il tavolo?"}, Banco.Messaggi)
     End Sub
 
+    ''' <summary>Three occupied tables joined at once (Unisci): the one table left holds the covers of all three.</summary>
+    <Fact>
+    Public Sub A180_UnisceTreTavoli_ICopertiDiTutti()
+        Occupa("T1", 3)
+        Occupa("T2", 2)
+        Occupa("T3", 1)
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T06"))
+        For Each t In {"T1", "T2", "T3"}
+            Tavolo(t, 3)
+        Next
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T06"))
+        Assert.Equal({"6 2"}, Sala.Righe("SELECT POSTIOCCUPATI, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+    End Sub
+
     <Fact>
     Public Sub A180_ContoDelTavoloChiusoInCassa_TavoloEUnioneLiberati()
         Occupa("T2", 2)
@@ -250,6 +265,27 @@ Public Class RistoranteTests
         Assert.Equal({"Inserire il nome di chi prenota"}, messaggi)
         ' the last booking's bill is the till's active one
         Assert.Equal(7002L, _w.SCONTRINO_GetIdContoAttivo())
+    End Sub
+
+    ''' <summary>A take-away booking for a new customer (B015 from A184's known-customer key): the tax code
+    ''' searched finds no one, the provisional customer is made, and it is the booking's customer.</summary>
+    <Fact>
+    Public Sub A184_ClienteProvvisorioDaB015_ClienteDellaPrenotazione()
+        Banco.Sql("DELETE FROM CLIENTI WHERE CODFISC = 'RSSMRA80A01H501U'")
+        Dim codice As String = "", nome As String = ""
+        Sala.Dialogo = Sub(f)
+                           Sala.Dialogo = Sub(c)
+                                              Banco.Campo(Of RadioButton)(c, "_rdbCFISC").Checked = True
+                                              Banco.Campo(Of TextBox)(c, "_txtRicercaCliente").Text = "RSSMRA80A01H501U"
+                                          End Sub
+                           Banco.Clic(f, "_btnClienteNoto")
+                           codice = Banco.Campo(Of Label)(f, "_lblCodiceClienteNoto").Text
+                           nome = Banco.Campo(Of Label)(f, "_lblNomePrenotazione").Text
+                           f.Close()
+                       End Sub
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X08"))
+        Assert.Equal("CFIS RSSMRA80A01H501U", nome)
+        Assert.Equal(CStr(Sala.Righe("SELECT CODICE FROM CLIENTI WHERE CODFISC = 'RSSMRA80A01H501U'").Rows.Cast(Of DataRow).Single()(0)), codice)
     End Sub
 
     <Fact>
