@@ -821,7 +821,8 @@ Public Class RegistriTests
     <Fact>
     Public Sub AggiornamentoTabacchi_ReimpostaApplicaStampa()
         Dim n = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
-        Dim data = Date.Today.AddMinutes(-(Now.Ticks Mod 1400))
+        ' never midnight: that is the date of the update file that AggiornamentoTabacchi.Tests applies
+        Dim data = Date.Today.AddMinutes(-(1 + Now.Ticks Mod 1400))
         Valore("INSERT INTO TBAGGTAB_LISTA_AGGIORNAMENTI (DATA, NOMEFILE, EFFETTUATO) VALUES (@p0, @p1, 1)", data, "TAB" & n)
         Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODARTFORNITORE, PREZZOVENDITA) VALUES (@p0, @p0, @p1, 5)", "AT" & n, "T" & n)
         Valore("INSERT INTO TBAGGTAB_RECORD_AGGIORNAMENTI (DATA, CODARTFORNITORE, PREZZO, STATO) VALUES (@p0, @p1, 5.5, 10), (@p0, @p2, 3, 4)", data, "T" & n, "X" & n)
