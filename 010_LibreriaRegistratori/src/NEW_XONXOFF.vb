@@ -304,7 +304,7 @@ Public Class NEW_XONXOFF
             End If
 
             If _PERCORSO = "Cassetto" Then
-                InvioComandoSeriale("a")
+                InvioComandoSeriale("a" & Chr(7))
             End If
 
             ' Reached only if every send succeeded. An exception leaves the port open.
@@ -431,7 +431,7 @@ Public Class NEW_XONXOFF
             End Select
 
             If _PERCORSO = "Cassetto" Then
-                InvioComandoSeriale("a")
+                InvioComandoSeriale("a" & Chr(7))
             End If
             COM_CLOSE()
         Catch ex As Exception
@@ -635,7 +635,7 @@ Public Class NEW_XONXOFF
                     ' Ends the document but does not close the port.
                     InvioComandoSeriale("J")
                     If _PERCORSO = "Cassetto" Then
-                        InvioComandoSeriale("a")
+                        InvioComandoSeriale("a" & Chr(7))
                     End If
             End Select
 
@@ -739,7 +739,7 @@ Public Class NEW_XONXOFF
                     InvioComandoSeriale("J")
 
                     If _PERCORSO = "Cassetto" Then
-                        InvioComandoSeriale("a")
+                        InvioComandoSeriale("a" & Chr(7))
                     End If
                     COM_CLOSE()
             End Select
@@ -803,7 +803,7 @@ Public Class NEW_XONXOFF
                     InvioComandoSeriale("J")
 
                     If _PERCORSO = "Cassetto" Then
-                        InvioComandoSeriale("a")
+                        InvioComandoSeriale("a" & Chr(7))
                     End If
                     COM_CLOSE()
             End Select
@@ -1081,7 +1081,7 @@ Public Class NEW_XONXOFF
             End If
 
             ' With "Cassetto" every command except the drawer-open string is dropped, so a receipt
-            ' produces no output. That includes the bare "a" sent at the close of documents.
+            ' only opens the drawer.
             If _PERCORSO = "Cassetto" And comando <> "a" & Chr(7) Then
                 Exit Sub
             End If

@@ -83,6 +83,20 @@ Public Class PlanciaTests
     End Sub
 
     <Fact>
+    Public Sub Scontrino_SoloCassetto_AllaChiusuraApreIlCassetto()
+        Dim cassetto As Process = PerifericaSeriale("echo", 44)
+        Try
+            Dim t As DataTable = NuovaTabella()
+            Riga(t, "XONXOFF", 44, "Cassetto", "1Panino", 3.5D, totale:=3.5D, contanti:=5D)
+            Assert.Equal(0, Plancia._Scontrino(t, "", "", Nothing, "", 0))
+            ' Every other command is dropped for the drawer-only model.
+            Assert.Equal("a" & Chr(7), DatiRicevuti(44, "a" & Chr(7)))
+        Finally
+            Ferma(cassetto)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NonFiscale_EpsonFpMateConBuonoPasto_ContanteRicevutoEResto()
         Dim cartella As String = CartellaTemporanea()
         Dim t As DataTable = NuovaTabella()
