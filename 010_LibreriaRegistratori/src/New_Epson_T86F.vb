@@ -627,6 +627,12 @@ Public Class NEW_EPSON_T86F
             numeroPagina = 1
             paginaCorpo = Nothing
             Dim contatoreRighePagina As Integer
+            If IsNothing(corpo) Then
+                corpo = New String() {}
+            End If
+            If totalePagine < 1 Then
+                totalePagine = 1
+            End If
             Do While contatoreRigheCorpo <= UBound(corpo) Or numeroPagina <= totalePagine
                 paginaCorpo = Nothing
                 contatoreRighePagina = 0
@@ -1002,6 +1008,9 @@ Public Class NEW_EPSON_T86F
 
             ' Free the unmanaged memory that you allocated earlier.
             Marshal.FreeCoTaskMem(pUnmanagedBytes)
+
+            br.Close()
+            fs.Close()
 
 
         End Function
