@@ -1031,7 +1031,11 @@ Public Class NEW_EPSON_T86F
             ' the string to ANSI text.
             pBytes = Marshal.StringToCoTaskMemAnsi(szString)
             ' Send the converted ANSI string to the printer.
-            RawPrinterHelper.SendBytesToPrinter(szPrinterName, pBytes, dwCount)
+            If Not RawPrinterHelper.SendBytesToPrinter(szPrinterName, pBytes, dwCount) Then
+                Dim dwError As Int32 = Marshal.GetLastWin32Error()
+                Marshal.FreeCoTaskMem(pBytes)
+                Throw New System.ComponentModel.Win32Exception(dwError)
+            End If
             Marshal.FreeCoTaskMem(pBytes)
         End Sub
 

@@ -693,17 +693,21 @@ Public Class NEW_STAMPANTE_SISTEMA_CM
 
             Dim fs As New FileStream(szFileName, FileMode.Open)
             br = New BinaryReader(fs)
-            Dim bytes(fs.Length) As Byte
+            Try
+                Dim bytes(fs.Length) As Byte
 
-            bytes = br.ReadBytes(fs.Length)
+                bytes = br.ReadBytes(fs.Length)
 
-            pBytes = Marshal.AllocCoTaskMem(fs.Length)
+                pBytes = Marshal.AllocCoTaskMem(fs.Length)
 
-            Marshal.Copy(bytes, 0, pBytes, fs.Length)
+                Marshal.Copy(bytes, 0, pBytes, fs.Length)
 
-            bSuccess = SendBytesToPrinter(szPrinterName, pBytes, fs.Length)
+                bSuccess = SendBytesToPrinter(szPrinterName, pBytes, fs.Length)
 
-            Marshal.FreeCoTaskMem(pBytes)
+                Marshal.FreeCoTaskMem(pBytes)
+            Finally
+                br.Close()
+            End Try
 
             Return bSuccess
 
@@ -725,7 +729,11 @@ Public Class NEW_STAMPANTE_SISTEMA_CM
             ' the string to ANSI text.
             pBytes = Marshal.StringToCoTaskMemAnsi(szString)
             ' Send the converted ANSI string to the printer.
-            SendBytesToPrinter(szPrinterName, pBytes, dwCount)
+            If Not SendBytesToPrinter(szPrinterName, pBytes, dwCount) Then
+                Dim dwError As Int32 = Marshal.GetLastWin32Error()
+                Marshal.FreeCoTaskMem(pBytes)
+                Throw New System.ComponentModel.Win32Exception(dwError)
+            End If
             ' The unmanaged copy is freed whatever the result of the send.
             Marshal.FreeCoTaskMem(pBytes)
         End Sub
