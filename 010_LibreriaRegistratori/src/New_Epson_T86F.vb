@@ -627,6 +627,12 @@ Public Class NEW_EPSON_T86F
             numeroPagina = 1
             paginaCorpo = Nothing
             Dim contatoreRighePagina As Integer
+            If IsNothing(corpo) Then
+                corpo = New String() {}
+            End If
+            If totalePagine < 1 Then
+                totalePagine = 1
+            End If
             Do While contatoreRigheCorpo <= UBound(corpo) Or numeroPagina <= totalePagine
                 paginaCorpo = Nothing
                 contatoreRighePagina = 0
@@ -1003,6 +1009,9 @@ Public Class NEW_EPSON_T86F
             ' Free the unmanaged memory that you allocated earlier.
             Marshal.FreeCoTaskMem(pUnmanagedBytes)
 
+            br.Close()
+            fs.Close()
+
 
         End Function
 
@@ -1022,7 +1031,11 @@ Public Class NEW_EPSON_T86F
             ' the string to ANSI text.
             pBytes = Marshal.StringToCoTaskMemAnsi(szString)
             ' Send the converted ANSI string to the printer.
-            RawPrinterHelper.SendBytesToPrinter(szPrinterName, pBytes, dwCount)
+            If Not RawPrinterHelper.SendBytesToPrinter(szPrinterName, pBytes, dwCount) Then
+                Dim dwError As Int32 = Marshal.GetLastWin32Error()
+                Marshal.FreeCoTaskMem(pBytes)
+                Throw New System.ComponentModel.Win32Exception(dwError)
+            End If
             Marshal.FreeCoTaskMem(pBytes)
         End Sub
 
