@@ -7304,7 +7304,7 @@ BEGIN
 END
 GO
 -- the articles of a bundle (A016's grid, A012's sale of a bundle): CODICE the article, its heading's titles
--- (also on the till's list, issue 15: one copy stays at the merge)
+-- (the till calls it too)
 CREATE PROCEDURE SP_SELECT_ANAARTICOLI_BOUNDED_BYCODE(IN p_codbounded VARCHAR(16), IN p_codpostazione VARCHAR(10))
 BEGIN
     SELECT ab.CODARTICOLO AS CODICE, IFNULL(t.TITOLO, a.DENOMINAZIONE) AS TITOLO, IFNULL(t.SOTTOTITOLO, '') AS SOTTOTITOLO
@@ -7316,7 +7316,7 @@ BEGIN
 END
 GO
 -- whether the till's article belongs to a bundle of the station that is in force today (the touch
--- keyboard's sale passes here; also on the till's list, issue 15: one copy stays at the merge)
+-- keyboard's sale passes here; the till calls it too)
 CREATE PROCEDURE SP_CHECK_ARTICOLO_IN_BOUNDLE_FOR_SCONTRINO(IN p_codarticolo VARCHAR(16), IN p_codpostazione VARCHAR(10),
     OUT p_isInBoundle BOOL)
 BEGIN
@@ -7371,13 +7371,13 @@ BEGIN
      WHERE BARCODE = v_barcode AND BARCODEUSCITA = v_uscita;
 END
 GO
--- the price A017's free sale gives the line it rings (also on the till's list, issue 15: one copy stays at the merge)
+-- the price A017's free sale gives the line it rings (the till calls it too)
 CREATE PROCEDURE SP_UPDATE_PREUNI_RIGA(IN p_IDRiga BIGINT, IN p_prezzounitario DECIMAL(19,4))
 BEGIN
     UPDATE CONTISCONTRINO SET PREZZOUNITARIO = p_prezzounitario WHERE IDRIGA = p_IDRiga;
 END
 GO
--- the line's description with the variants B020 gives it (also on the till's list, issue 15: one copy stays at the merge)
+-- the line's description with the variants B020 gives it (the till calls it too)
 CREATE PROCEDURE SP_UPDATE_DESC_RIGA(IN p_IDRiga BIGINT, IN p_descrizione VARCHAR(1000))
 BEGIN
     UPDATE CONTISCONTRINO SET DESCRIZIONE = p_descrizione WHERE IDRIGA = p_IDRiga;

@@ -60,7 +60,7 @@ Public Class OrdiniRicevutiTests
                                        d.DialogResult = DialogResult.Cancel
                                    End Sub)
             Banco.Clic(f, "_bnAnnulla")
-            ' The DDT goes to ReportViewer (its document kinds are issue 18's).
+            ' The DDT goes to ReportViewer.
             Assert.Equal(CONFERMA_EVASIONE_ORDINE_INTERNO, Banco.Messaggi(0))
             Assert.Equal("ReportViewer", report)
             Dim righe = Banco.Tabella("SELECT d.CODARTICOLO, d.QTA, d.QTAEVASA, a.GIACENZA FROM DETTAGLIO_ORDINIRICEVUTI d JOIN ARTICOLI a ON a.CODICE = d.CODARTICOLO WHERE d.CODORDINE = @p0 ORDER BY 1", codice)
