@@ -73,7 +73,7 @@ Partial Public Class WatchFolder
     Private _is_ralretor_gold As String
     ' variabile che legge il nome della cartella fsall sulla quale è installata l'infoRete Gold
     Private _name_dbfs As String
-    Private _Variabiledata As Date
+    Private _dataAggiornamento As Date
 
     Private _sqlConnection As SqlConnection
     Private _sqlTransaction As SqlTransaction
@@ -204,7 +204,7 @@ Partial Public Class WatchFolder
         Try
             Dim errCode As Short = NESSUN_ERRORE
             ' Date of this run, sent as the last-update date of every row written.
-            Me._Variabiledata = DateTime.Now
+            Me._dataAggiornamento = DateTime.Now
 
             Try
                 ReadCatalogoDat(errCode)
@@ -488,7 +488,7 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@barcodeuscita", ParameterDirection.Input, Me._line.Substring(25, 5).Trim, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@prezzo", ParameterDirection.Input, prezzo, SqlDbType.Decimal)
                 AddParameter(pCmd, "@codazienda", ParameterDirection.Input, Me._keyaz, SqlDbType.NVarChar)
-                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
                 AddParameter(pCmd, "@codinforete", ParameterDirection.Input, Me._line.Substring(0, 12).Trim, SqlDbType.NVarChar)
 
                 .ExecuteNonQuery()
@@ -738,7 +738,7 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@idtitolo", ParameterDirection.Input, idTitolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@filler", ParameterDirection.Input, filler, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@codazienda", ParameterDirection.Input, Me._keyaz, SqlDbType.NVarChar)
-                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
 
                 .ExecuteNonQuery()
             End With
@@ -775,7 +775,7 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@inconfezione", ParameterDirection.Input, False, SqlDbType.Bit, 1)
                 AddParameter(pCmd, "@utente", ParameterDirection.Input, Me._utente, SqlDbType.NChar, 16)
                 AddParameter(pCmd, "@codazienda", ParameterDirection.Input, "", SqlDbType.NChar, 16)
-                AddParameter(pCmd, "@dataultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@dataultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
                 AddParameter(pCmd, "@denominazione", ParameterDirection.Input, titolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@destouch", ParameterDirection.Input, titolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@codmarca", ParameterDirection.Input, Me._codicemarca, SqlDbType.NChar, 16)
@@ -1041,7 +1041,7 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@idtitolo", ParameterDirection.Input, idTitolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@filler", ParameterDirection.Input, filler, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@codazienda", ParameterDirection.Input, Me._keyaz, SqlDbType.NVarChar)
-                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
 
                 .ExecuteNonQuery()
             End With
@@ -1082,7 +1082,7 @@ Partial Public Class WatchFolder
 
                 AddParameter(pCmd, "@codarticolo", ParameterDirection.Input, Me._codArticolo, SqlDbType.NChar, 16)
                 AddParameter(pCmd, "@codinforete", ParameterDirection.Input, Me._line.Substring(0, 12).Trim, SqlDbType.NVarChar)
-                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
 
                 .ExecuteNonQuery()
             End With
@@ -1117,7 +1117,7 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@inconfezione", ParameterDirection.Input, False, SqlDbType.Bit, 1)
                 AddParameter(pCmd, "@utente", ParameterDirection.Input, Me._utente, SqlDbType.NChar, 16)
                 AddParameter(pCmd, "@codazienda", ParameterDirection.Input, "", SqlDbType.NChar, 16)
-                AddParameter(pCmd, "@dataultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@dataultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
                 AddParameter(pCmd, "@denominazione", ParameterDirection.Input, titolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@destouch", ParameterDirection.Input, titolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@codmarca", ParameterDirection.Input, Me._codicemarca, SqlDbType.NChar, 16)
