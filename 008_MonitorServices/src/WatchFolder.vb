@@ -886,7 +886,7 @@ Partial Public Class WatchFolder
      ) As DataTable
 
         Dim myCmd As SqlCommand
-        Dim vDafree As DataSet
+        Dim vDataSet As DataSet
         Dim vAdap As SqlDataAdapter
         Dim myResultTable As DataTable = Nothing
         myResultTable = Nothing
@@ -901,25 +901,25 @@ Partial Public Class WatchFolder
             AddParameter(myCmd, "@lastprogid", ParameterDirection.Input, Me._iCount, SqlDbType.Int)
         End With
 
-        vDafree = New DataSet
+        vDataSet = New DataSet
         vAdap = New SqlDataAdapter(myCmd)
 
         Try
-            If vDafree.Tables.Contains("Query") Then
-                vDafree.Tables("Query").Clear()
+            If vDataSet.Tables.Contains("Query") Then
+                vDataSet.Tables("Query").Clear()
             End If
 
-            vAdap.Fill(vDafree, "Query")
+            vAdap.Fill(vDataSet, "Query")
 
-            myResultTable = vDafree.Tables("Query")
-            vDafree.Tables("Query").Dispose()
+            myResultTable = vDataSet.Tables("Query")
+            vDataSet.Tables("Query").Dispose()
 
         Catch sqlExpt As System.Exception
             'Avvio della gestione dell'errore
             Throw sqlExpt
         Finally
             vAdap.Dispose()
-            vDafree.Dispose()
+            vDataSet.Dispose()
         End Try
 
         Return myResultTable
