@@ -889,7 +889,6 @@ Partial Public Class WatchFolder
         Dim vDataSet As DataSet
         Dim vAdap As SqlDataAdapter
         Dim myResultTable As DataTable = Nothing
-        myResultTable = Nothing
 
 
         myCmd = pConn.CreateCommand
