@@ -272,7 +272,7 @@ Public Class Main
         Dim risultato As Integer = 0
         Dim sqlProvider As SqlConnection = New SqlConnection()
         Try
-            Dim sp_ElencoOrdini As SqlCommand
+            Dim sp_TabellaControllo As SqlCommand
             Dim risultatoControllo As SqlParameter
             Dim lunedi_A As DateTime
             Dim martedi_A As DateTime
@@ -312,16 +312,16 @@ Public Class Main
                     giovedi_A = oggi
                     Exit Select
             End Select
-            sp_ElencoOrdini = Nothing
+            sp_TabellaControllo = Nothing
 
             With sqlProvider
                 .ConnectionString = GetStringaConnessione()
                 .Open()
             End With
 
-            sp_ElencoOrdini = sqlProvider.CreateCommand
+            sp_TabellaControllo = sqlProvider.CreateCommand
             risultatoControllo = Nothing
-            With sp_ElencoOrdini
+            With sp_TabellaControllo
                 .CommandText = "SP_CALTAVIA_CONTROLLO_TABELLA_CONTROLLO"
                 .CommandType = CommandType.StoredProcedure
 
@@ -382,7 +382,7 @@ Public Class Main
     ''' </summary>
     ''' <returns>Date</returns>
     Private Function returnUltimaDataCreazioneFile() As DateTime
-        Dim sp_ElencoOrdini As SqlCommand = Nothing
+        Dim sp_TabellaControllo As SqlCommand = Nothing
         Dim risultato As DateTime = Nothing
         Dim sqlProvider As SqlConnection = New SqlConnection()
         Try
@@ -391,9 +391,9 @@ Public Class Main
                 .Open()
             End With
 
-            sp_ElencoOrdini = sqlProvider.CreateCommand
+            sp_TabellaControllo = sqlProvider.CreateCommand
             Dim risultatoControllo As SqlParameter = Nothing
-            With sp_ElencoOrdini
+            With sp_TabellaControllo
                 .CommandText = "SP_CALTAVIA_SELECT_ULTIMA_DATA_TABELLA_CONTROLLO"
                 .CommandType = CommandType.StoredProcedure
 
