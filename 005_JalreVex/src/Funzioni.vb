@@ -25,7 +25,6 @@ Module Funzioni
         Dim serverDB As String
         Dim nomeDB As String
         Dim utenteDB As String
-        Dim strConnessione As String
 
         'recupero i parametri xml che mi occorrono
         Dim xmlImp As New Xml
@@ -43,9 +42,7 @@ Module Funzioni
 
         ' Each value goes into the string exactly as read, with surrounding spaces already trimmed
         ' by GetValue.
-        strConnessione = "SERVER=" + serverDB + ";DATABASE=" + nomeDB + ";UID=" + utenteDB + ";PWD=" + pwdDB + ";"
-
-        Return strConnessione
+        Return "SERVER=" + serverDB + ";DATABASE=" + nomeDB + ";UID=" + utenteDB + ";PWD=" + pwdDB + ";"
     End Function
 
     ''' <summary>
