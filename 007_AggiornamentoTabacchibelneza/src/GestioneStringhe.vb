@@ -37,8 +37,6 @@ Public Module GestioneStringhe
                 End If
             End If
 
-            UniformaStringa = UniformaStringa
-
         Catch ex As Exception
             Throw ex
         End Try
