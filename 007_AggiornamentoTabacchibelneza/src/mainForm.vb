@@ -396,7 +396,7 @@ Partial Public Class mainForm
             GestioneDB.DestroyConnection(connection)
         End Try
     End Sub
-    Public Shared Function spcv(ByVal Testo As String) As String
+    Public Shared Function SostituisciPuntoConVirgola(ByVal Testo As String) As String
         Dim S As String = Testo
         Try
             S = S.Replace(".", ",") ' Nell'Ordinato Web, su vb i simboli di valuta, devono essere mandati in stampa negli SQL senza simbolu
