@@ -465,9 +465,9 @@ Public Class Main
             ' 7) = 0, giving week 2. CInt rounds to nearest, half to even, and the result depends
             ' on that.
             If intStartWDay >= 4 Then
-                WeekNumber = Fix(intWeek) + 2
+                WeekNumber = intWeek + 2
             Else
-                WeekNumber = Fix(intWeek) + 1
+                WeekNumber = intWeek + 1
             End If
             'correction if last year exactly 52 weeks
             If Not (WeekNumber > 52 And blnLastNext = False) Then
