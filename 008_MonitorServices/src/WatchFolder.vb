@@ -73,7 +73,7 @@ Partial Public Class WatchFolder
     Private _is_ralretor_gold As String
     ' variabile che legge il nome della cartella fsall sulla quale è installata l'infoRete Gold
     Private _name_dbfs As String
-    Private _Variabiledata As Date
+    Private _dataAggiornamento As Date
 
     Private _sqlConnection As SqlConnection
     Private _sqlTransaction As SqlTransaction
@@ -204,7 +204,7 @@ Partial Public Class WatchFolder
         Try
             Dim errCode As Short = NESSUN_ERRORE
             ' Date of this run, sent as the last-update date of every row written.
-            Me._Variabiledata = DateTime.Now
+            Me._dataAggiornamento = DateTime.Now
 
             Try
                 ReadCatalogoDat(errCode)
@@ -488,7 +488,7 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@barcodeuscita", ParameterDirection.Input, Me._line.Substring(25, 5).Trim, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@prezzo", ParameterDirection.Input, prezzo, SqlDbType.Decimal)
                 AddParameter(pCmd, "@codazienda", ParameterDirection.Input, Me._keyaz, SqlDbType.NVarChar)
-                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
                 AddParameter(pCmd, "@codinforete", ParameterDirection.Input, Me._line.Substring(0, 12).Trim, SqlDbType.NVarChar)
 
                 .ExecuteNonQuery()
@@ -738,7 +738,7 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@idtitolo", ParameterDirection.Input, idTitolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@filler", ParameterDirection.Input, filler, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@codazienda", ParameterDirection.Input, Me._keyaz, SqlDbType.NVarChar)
-                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
 
                 .ExecuteNonQuery()
             End With
@@ -775,15 +775,15 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@inconfezione", ParameterDirection.Input, False, SqlDbType.Bit, 1)
                 AddParameter(pCmd, "@utente", ParameterDirection.Input, Me._utente, SqlDbType.NChar, 16)
                 AddParameter(pCmd, "@codazienda", ParameterDirection.Input, "", SqlDbType.NChar, 16)
-                AddParameter(pCmd, "@dataultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@dataultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
                 AddParameter(pCmd, "@denominazione", ParameterDirection.Input, titolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@destouch", ParameterDirection.Input, titolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@codmarca", ParameterDirection.Input, Me._codicemarca, SqlDbType.NChar, 16)
                 AddParameter(pCmd, "@codfornitore", ParameterDirection.Input, Me._codicefornitore, SqlDbType.NChar, 16)
                 AddParameter(pCmd, "@codartfornitore", ParameterDirection.Input, codInforete, SqlDbType.NVarChar)
-                AddParameter(pCmd, "@dazio", ParameterDirection.Input, Double.Parse("0"), SqlDbType.Float)
-                AddParameter(pCmd, "@permanenza", ParameterDirection.Input, Int32.Parse("0"), SqlDbType.Int)
-                AddParameter(pCmd, "@peso", ParameterDirection.Input, Double.Parse("0"), SqlDbType.Float)
+                AddParameter(pCmd, "@dazio", ParameterDirection.Input, 0.0, SqlDbType.Float)
+                AddParameter(pCmd, "@permanenza", ParameterDirection.Input, 0, SqlDbType.Int)
+                AddParameter(pCmd, "@peso", ParameterDirection.Input, 0.0, SqlDbType.Float)
                 AddParameter(pCmd, "@annotazioni", ParameterDirection.Input, "", SqlDbType.NVarChar)
                 AddParameter(pCmd, "@eliminato", ParameterDirection.Input, False, SqlDbType.Bit, 1)
                 AddParameter(pCmd, "@isfornitoredefault", ParameterDirection.Input, True, SqlDbType.Bit, 1)
@@ -796,8 +796,8 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@prezzovendita", ParameterDirection.Input, prezzo, SqlDbType.Float)
                 AddParameter(pCmd, "@barcode", ParameterDirection.Input, "", SqlDbType.NVarChar)
                 AddParameter(pCmd, "@venditaLibera", ParameterDirection.Input, False, SqlDbType.Bit, 1)
-                AddParameter(pCmd, "@livelloGiacenza", ParameterDirection.Input, Double.Parse("0"), SqlDbType.Float)
-                AddParameter(pCmd, "@nConfDaScartare", ParameterDirection.Input, Double.Parse("0"), SqlDbType.Float)
+                AddParameter(pCmd, "@livelloGiacenza", ParameterDirection.Input, 0.0, SqlDbType.Float)
+                AddParameter(pCmd, "@nConfDaScartare", ParameterDirection.Input, 0.0, SqlDbType.Float)
                 ' Double.Parse on the quantity column uses the current culture. A blank or
                 ' non-numeric value throws and aborts the file.
                 AddParameter(pCmd, "@qtaSingoli", ParameterDirection.Input, Double.Parse(giacenza), SqlDbType.Float)
@@ -886,10 +886,9 @@ Partial Public Class WatchFolder
      ) As DataTable
 
         Dim myCmd As SqlCommand
-        Dim vDafree As DataSet
+        Dim vDataSet As DataSet
         Dim vAdap As SqlDataAdapter
         Dim myResultTable As DataTable = Nothing
-        myResultTable = Nothing
 
 
         myCmd = pConn.CreateCommand
@@ -901,25 +900,25 @@ Partial Public Class WatchFolder
             AddParameter(myCmd, "@lastprogid", ParameterDirection.Input, Me._iCount, SqlDbType.Int)
         End With
 
-        vDafree = New DataSet
+        vDataSet = New DataSet
         vAdap = New SqlDataAdapter(myCmd)
 
         Try
-            If vDafree.Tables.Contains("Query") Then
-                vDafree.Tables("Query").Clear()
+            If vDataSet.Tables.Contains("Query") Then
+                vDataSet.Tables("Query").Clear()
             End If
 
-            vAdap.Fill(vDafree, "Query")
+            vAdap.Fill(vDataSet, "Query")
 
-            myResultTable = vDafree.Tables("Query")
-            vDafree.Tables("Query").Dispose()
+            myResultTable = vDataSet.Tables("Query")
+            vDataSet.Tables("Query").Dispose()
 
         Catch sqlExpt As System.Exception
             'Avvio della gestione dell'errore
             Throw sqlExpt
         Finally
             vAdap.Dispose()
-            vDafree.Dispose()
+            vDataSet.Dispose()
         End Try
 
         Return myResultTable
@@ -1041,7 +1040,7 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@idtitolo", ParameterDirection.Input, idTitolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@filler", ParameterDirection.Input, filler, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@codazienda", ParameterDirection.Input, Me._keyaz, SqlDbType.NVarChar)
-                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
 
                 .ExecuteNonQuery()
             End With
@@ -1082,7 +1081,7 @@ Partial Public Class WatchFolder
 
                 AddParameter(pCmd, "@codarticolo", ParameterDirection.Input, Me._codArticolo, SqlDbType.NChar, 16)
                 AddParameter(pCmd, "@codinforete", ParameterDirection.Input, Me._line.Substring(0, 12).Trim, SqlDbType.NVarChar)
-                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@datatultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
 
                 .ExecuteNonQuery()
             End With
@@ -1117,7 +1116,7 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@inconfezione", ParameterDirection.Input, False, SqlDbType.Bit, 1)
                 AddParameter(pCmd, "@utente", ParameterDirection.Input, Me._utente, SqlDbType.NChar, 16)
                 AddParameter(pCmd, "@codazienda", ParameterDirection.Input, "", SqlDbType.NChar, 16)
-                AddParameter(pCmd, "@dataultimoaggiornamento", ParameterDirection.Input, Me._Variabiledata, SqlDbType.SmallDateTime)
+                AddParameter(pCmd, "@dataultimoaggiornamento", ParameterDirection.Input, Me._dataAggiornamento, SqlDbType.SmallDateTime)
                 AddParameter(pCmd, "@denominazione", ParameterDirection.Input, titolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@destouch", ParameterDirection.Input, titolo, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@codmarca", ParameterDirection.Input, Me._codicemarca, SqlDbType.NChar, 16)
@@ -1125,9 +1124,9 @@ Partial Public Class WatchFolder
                 AddParameter(pCmd, "@codartfornitore", ParameterDirection.Input, codInforete, SqlDbType.NVarChar)
                 AddParameter(pCmd, "@image", ParameterDirection.Input, "", SqlDbType.NVarChar)
                 AddParameter(pCmd, "@formato", ParameterDirection.Input, 0, SqlDbType.Int)
-                AddParameter(pCmd, "@dazio", ParameterDirection.Input, Double.Parse("0"), SqlDbType.Float)
-                AddParameter(pCmd, "@permanenza", ParameterDirection.Input, Int32.Parse("0"), SqlDbType.Int)
-                AddParameter(pCmd, "@peso", ParameterDirection.Input, Double.Parse("0"), SqlDbType.Float)
+                AddParameter(pCmd, "@dazio", ParameterDirection.Input, 0.0, SqlDbType.Float)
+                AddParameter(pCmd, "@permanenza", ParameterDirection.Input, 0, SqlDbType.Int)
+                AddParameter(pCmd, "@peso", ParameterDirection.Input, 0.0, SqlDbType.Float)
                 AddParameter(pCmd, "@annotazioni", ParameterDirection.Input, "", SqlDbType.NVarChar)
                 AddParameter(pCmd, "@eliminato", ParameterDirection.Input, False, SqlDbType.Bit, 1)
                 AddParameter(pCmd, "@modeacquisto", ParameterDirection.Input, "PEZZI", SqlDbType.NVarChar, 5)
@@ -1142,8 +1141,8 @@ Partial Public Class WatchFolder
                 ' aborts the whole file.
                 AddParameter(pCmd, "@qtaSingoli", ParameterDirection.Input, Double.Parse(giacenza), SqlDbType.Float)
                 AddParameter(pCmd, "@venditaLibera", ParameterDirection.Input, False, SqlDbType.Bit, 1)
-                AddParameter(pCmd, "@livelloGiacenza", ParameterDirection.Input, Double.Parse("0"), SqlDbType.Float)
-                AddParameter(pCmd, "@nConfDaScartare", ParameterDirection.Input, Double.Parse("0"), SqlDbType.Float)
+                AddParameter(pCmd, "@livelloGiacenza", ParameterDirection.Input, 0.0, SqlDbType.Float)
+                AddParameter(pCmd, "@nConfDaScartare", ParameterDirection.Input, 0.0, SqlDbType.Float)
                 AddParameter(pCmd, "@isralretor", ParameterDirection.Input, True, SqlDbType.Bit, 1)
 
                 param = AddParameter(pCmd, "@code", ParameterDirection.Output, "", SqlDbType.NChar, 16)
