@@ -544,7 +544,7 @@ Public Class MetodiVari
     ''' Writes the per-rate totals and the overall totals to the boxes of the tab named tabName. No
     ''' tax is computed here, only sums. Tab names other than the four handled write nothing.
     ''' </summary>
-    Public Shared Sub VisualizzaTotaliAVideo(ByRef cUserControl As System.Windows.Forms.UserControl, ByVal tabName As String, ByVal impEsente As Double, ByVal ivaEsente As Double, ByVal impDieci As Double, ByVal ivaDieci As Double, ByVal impQuattro As Double, ByVal ivaQuattro As Double, ByVal impVenti As Double, ByVal ivaVenti As Double, ByVal totaleVendite As Double, ByVal totaleQtaConf As Double, Optional ByVal iva20 As Boolean = False)
+    Public Shared Sub VisualizzaTotaliAVideo(ByRef cUserControl As System.Windows.Forms.UserControl, ByVal tabName As String, ByVal impEsente As Double, ByVal ivaEsente As Double, ByVal impDieci As Double, ByVal ivaDieci As Double, ByVal impQuattro As Double, ByVal ivaQuattro As Double, ByVal impVenti As Double, ByVal ivaVenti As Double, ByVal totaleVendite As Double, ByVal totaleQtaConf As Double, Optional ByVal iva21 As Boolean = False)
         Dim totIva As Double
         Dim totImp As Double
 
@@ -586,9 +586,9 @@ Public Class MetodiVari
                 ElriTor.OLD_FUNCTION.WriteTextValue(CType(cUserControl, OrdiniCompilazione)._txtTotPrezzoVendite, totaleVendite.ToString())
                 ElriTor.OLD_FUNCTION.WriteTextValue(CType(cUserControl, OrdiniCompilazione)._txt_tot_conf, totaleQtaConf.ToString())
 
-                ' iva20 only switches the captions of the Venti row between 21% and 22%. The
+                ' iva21 only switches the captions of the Venti row between 21% and 22%. The
                 ' amounts in that row are taken as passed.
-                If iva20 Then
+                If iva21 Then
                     CType(cUserControl, OrdiniCompilazione)._lblTotaliImpVenti.Text = "IMPONIBILE IVA 21%"
                     CType(cUserControl, OrdiniCompilazione)._lblTotaliIvaVenti.Text = "IVA 21%"
                     CType(cUserControl, OrdiniCompilazione)._lblTotaliTotaleVenti.Text = "TOTALE IVA 21%"
@@ -626,7 +626,7 @@ Public Class MetodiVari
                 ElriTor.OLD_FUNCTION.WriteTextValue(CType(cUserControl, OrdiniRicezione)._txtTotPrezzoVendite_ricezione, totaleVendite.ToString())
                 ElriTor.OLD_FUNCTION.WriteTextValue(CType(cUserControl, OrdiniRicezione)._txt_tot_conf, totaleQtaConf.ToString())
 
-                If iva20 Then
+                If iva21 Then
                     CType(cUserControl, OrdiniRicezione)._lblTotaliImpVenti.Text = "IMPONIBILE IVA 21%"
                     CType(cUserControl, OrdiniRicezione)._lblTotaliIvaVenti.Text = "IVA 21%"
                     CType(cUserControl, OrdiniRicezione)._lblTotaliTotaleVenti.Text = "TOTALE IVA 21%"
@@ -663,7 +663,7 @@ Public Class MetodiVari
 
                 ElriTor.OLD_FUNCTION.WriteTextValue(CType(cUserControl, OrdiniEvasi)._txtTotPrezzoVendite_evasi, totaleVendite.ToString())
                 ElriTor.OLD_FUNCTION.WriteTextValue(CType(cUserControl, OrdiniEvasi)._txt_tot_conf, totaleQtaConf.ToString())
-                If iva20 Then
+                If iva21 Then
                     CType(cUserControl, OrdiniEvasi)._lblTotaliImpVenti.Text = "IMPONIBILE IVA 21%"
                     CType(cUserControl, OrdiniEvasi)._lblTotaliIvaVenti.Text = "IVA 21%"
                     CType(cUserControl, OrdiniEvasi)._lblTotaliTotaleVenti.Text = "TOTALE IVA 21%"
@@ -701,7 +701,7 @@ Public Class MetodiVari
 
                 ElriTor.OLD_FUNCTION.WriteTextValue(CType(cUserControl, OrdiniDaSaldare)._txtTotPrezzoVendite_saldare, totaleVendite.ToString())
                 ElriTor.OLD_FUNCTION.WriteTextValue(CType(cUserControl, OrdiniDaSaldare)._txt_tot_conf, totaleQtaConf.ToString())
-                If iva20 Then
+                If iva21 Then
                     CType(cUserControl, OrdiniDaSaldare)._lblTotaliImpVenti.Text = "IMPONIBILE IVA 21%"
                     CType(cUserControl, OrdiniDaSaldare)._lblTotaliIvaVenti.Text = "IVA 21%"
                     CType(cUserControl, OrdiniDaSaldare)._lblTotaliTotaleVenti.Text = "TOTALE IVA 21%"
