@@ -305,10 +305,10 @@ Partial Public Class OrdiniRicezione
             ' This counts only rows of this order whose BTNVEDI is '+' or '-'. For example, three
             ' such rows plus one row with another marker give 3. It throws, and lands in the
             ' handler, if the ULTIMI_ARTICOLI table is not in the DataSet.
-            Dim romff As DataRow() = _ds.Tables(GRIGLIAULTIMIARTICOLI).Select("CODICEORDINE = '" + _
+            Dim righeArticoli As DataRow() = _ds.Tables(GRIGLIAULTIMIARTICOLI).Select("CODICEORDINE = '" + _
                                                         _ds.Tables(tableNameOrdini).Rows(_rowOrdini).Item("CODORDINE") + _
                                                         "' AND (BTNVEDI = '+' OR BTNVEDI = '-')")
-            WriteTextValue(_txtTotArticoliOrdine, romff.Length)
+            WriteTextValue(_txtTotArticoliOrdine, righeArticoli.Length)
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
