@@ -107,7 +107,7 @@ Partial Public Class OrdiniRicezione
         Dim i As Integer
         Dim y As Integer
         Dim trovato As Boolean
-        Dim stop_frmHazard As Boolean
+        Dim intestazioneTrovata As Boolean
         Dim flagFornInt As Short = 0
         Dim row As DataRow
         Dim totOrd As Double
@@ -139,9 +139,9 @@ Partial Public Class OrdiniRicezione
                 If _isProvByListaArticoli Then
                     ' per non perdere il riferimento al primo articolo della lista articoli con stesso codice articolo del fornitore
 
-                    stop_frmHazard = False
+                    intestazioneTrovata = False
                     i = (_ds.Tables(GRIGLIAULTIMIARTICOLI).Rows.Count - 1)
-                    While stop_frmHazard = False And i >= 0
+                    While intestazioneTrovata = False And i >= 0
 
                         ' The matching row is never tested for BTNVEDI itself, so y is always a
                         ' smaller index than the match.
@@ -153,7 +153,7 @@ Partial Public Class OrdiniRicezione
                         Else
                             If Not _ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(i).Item("BTNVEDI").Equals("") Then
                                 y = i
-                                stop_frmHazard = True
+                                intestazioneTrovata = True
                             End If
                         End If
                         i = i - 1
