@@ -33,11 +33,11 @@ Partial Public Class Planning
     Private Sub aggiornaCalendario(ByVal primoMese As Mesi)
         ' Each label is the first three letters of the enum name, so renaming a Mesi member
         ' changes what is shown.
-        _lblMese01.Text = Mid(CType(primoMese, Mesi).ToString, 1, 3)
+        _lblMese01.Text = Mid(primoMese.ToString, 1, 3)
         ' Mod 12 wraps past Dicembre. For example, Novembre (10) + 2 = 12 becomes Gennaio.
-        _lblMese02.Text = Mid(CType(CInt((primoMese + 1)) Mod 12, Mesi).ToString, 1, 3)
-        _lblMese03.Text = Mid(CType(CInt((primoMese + 2)) Mod 12, Mesi).ToString, 1, 3)
-        _lblMese04.Text = Mid(CType(CInt((primoMese + 3)) Mod 12, Mesi).ToString, 1, 3)
+        _lblMese02.Text = Mid(CType((primoMese + 1) Mod 12, Mesi).ToString, 1, 3)
+        _lblMese03.Text = Mid(CType((primoMese + 2) Mod 12, Mesi).ToString, 1, 3)
+        _lblMese04.Text = Mid(CType((primoMese + 3) Mod 12, Mesi).ToString, 1, 3)
 
         ' The first row always lies in _annoVisualizzato. Adding 1 turns the zero-based Mesi value
         ' into a calendar month.
@@ -46,9 +46,9 @@ Partial Public Class Planning
         ' year once the index passes Dicembre, and Mod 12 + 1 gives the calendar month. Example:
         ' with Novembre (10) first, row 3 uses 12 \ 12 = 1 and (12 Mod 12) + 1 = 1, which is
         ' January of the next year. The year matters for the length of February.
-        abilitaPalliniMese(2, Date.DaysInMonth(_annoVisualizzato + (CInt(primoMese) + 1) \ 12, ((CInt(primoMese + 1) Mod 12) + 1)))
-        abilitaPalliniMese(3, Date.DaysInMonth(_annoVisualizzato + (CInt(primoMese) + 2) \ 12, (((CInt(primoMese + 2)) Mod 12) + 1)))
-        abilitaPalliniMese(4, Date.DaysInMonth(_annoVisualizzato + (CInt(primoMese) + 3) \ 12, (((CInt(primoMese + 3)) Mod 12) + 1)))
+        abilitaPalliniMese(2, Date.DaysInMonth(_annoVisualizzato + (CInt(primoMese) + 1) \ 12, (((primoMese + 1) Mod 12) + 1)))
+        abilitaPalliniMese(3, Date.DaysInMonth(_annoVisualizzato + (CInt(primoMese) + 2) \ 12, (((primoMese + 2) Mod 12) + 1)))
+        abilitaPalliniMese(4, Date.DaysInMonth(_annoVisualizzato + (CInt(primoMese) + 3) \ 12, (((primoMese + 3) Mod 12) + 1)))
     End Sub
 
     Private Sub abilitaPalliniMese(ByVal rigaDaAggiornare As Integer, ByVal numeroGiorni As Integer)
@@ -149,7 +149,7 @@ Partial Public Class Planning
         ' operand non-negative, since Mod keeps the sign of the dividend. Example: with Novembre
         ' (10) first and a date in February, (2 - 1 - 10 + 12) Mod 12 = 3, the fourth row. The
         ' year of the date is not used, so only the month decides the row.
-        Dim riga As Integer = CInt(mese - 1 - _primoMeseVisualizzato + 12) Mod 12
+        Dim riga As Integer = (mese - 1 - _primoMeseVisualizzato + 12) Mod 12
         Dim objPCB As PictureBox = Nothing
 
         ' Rows 0 to 3 and days 1 to 31 are the only values that select a box.
