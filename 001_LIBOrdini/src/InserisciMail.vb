@@ -143,7 +143,7 @@ Public Class InserisciMail
     Private Sub _bnInserisce_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _bnInserisce.Click
         Try
             ' The address is saved before closing, so Mail holds it once the dialog returns OK.
-            _indirizzoMail = _txtIndirizzoMail.Text.ToString
+            _indirizzoMail = _txtIndirizzoMail.Text
             Me.ParentForm.DialogResult = Windows.Forms.DialogResult.OK
             Me.ParentForm.Close()
         Catch ex As Exception
