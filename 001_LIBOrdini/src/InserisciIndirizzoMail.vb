@@ -71,7 +71,7 @@ Public Class InserisciIndirizzoMail
     ''' places _ctrlInserisciMail, which it creates.
     ''' </summary>
     Public Sub New(ByVal caller As Form, ByVal fcontainer As Form)
-        Dim errCode As Short = 0
+        Dim errCode As Short = NESSUN_ERRORE
 
         Try
             InitializeComponent()
@@ -161,7 +161,7 @@ Public Class InserisciIndirizzoMail
     End Sub
 
     Private Sub _schermo_ChangedScreenResolution(ByVal sender As Object, ByVal args As ElriTor.ChangedScreenResolutionEventArgs) Handles _schermo.ChangedScreenResolution
-        Dim errCode As Short = 0
+        Dim errCode As Short = NESSUN_ERRORE
 
         Try
             ' ConfiguraControllo reads _schermo.Schermo rather than the resolution argument, so

@@ -74,7 +74,7 @@ Partial Public Class InviaOrdine
                     If errCode Then Exit Function
                 End If
                 SendMail(errCode)
-                If errCode = 0 Then
+                If errCode = NESSUN_ERRORE Then
                     retval = True
                 Else
                     Exit Function
@@ -408,9 +408,9 @@ Partial Public Class InviaOrdine
                     While exit_ = False
                         Select Case .ShowDialog(_mdiContainer)
                             Case Windows.Forms.DialogResult.OK
-                                retError = 0
+                                retError = NESSUN_ERRORE
                                 .InserisciMailFornitore(_codeItemSelected, retError)
-                                If retError = 0 Then
+                                If retError = NESSUN_ERRORE Then
                                     retval = ._ctrlInserisciMail.Mail
                                     exit_ = True
                                 Else
@@ -460,9 +460,9 @@ Partial Public Class InviaOrdine
                     While exit_ = False
                         Select Case .ShowDialog(_mdiContainer)
                             Case Windows.Forms.DialogResult.OK
-                                retError = 0
+                                retError = NESSUN_ERRORE
                                 .InserisciMailFornitore(_codeItemSelected, retError)
-                                If retError = 0 Then
+                                If retError = NESSUN_ERRORE Then
                                     retval = ._ctrlInserisciMail.Mail
                                     exit_ = True
                                 Else

@@ -17,7 +17,7 @@ Partial Public Class OrdiniCompilazione
 
         Try
 
-            errCode = 0
+            errCode = NESSUN_ERRORE
 
             Dim codiceOrdine As String = _ds.Tables("ORDINI").Rows(_rowOrdini)("CODORDINE")
 
@@ -43,7 +43,7 @@ Partial Public Class OrdiniCompilazione
 
                     EliminaVociDiUnOrdine(errCode, codiceOrdine)
 
-                    If errCode = 0 Then
+                    If errCode = NESSUN_ERRORE Then
                         ret = 1
                     Else
                         ret = 0
