@@ -220,7 +220,7 @@ Public Class ConsoleIxnedor
             _schermo.Schermo = args.NewResolution
             RidisegnaForm(_errCode, _schermo.Schermo)
             Select Case _errCode
-                Case 0
+                Case NESSUN_ERRORE
                 Case Else
                     MSG_ERR(ERROR_GENERAL, True)
             End Select
@@ -257,7 +257,7 @@ Public Class ConsoleIxnedor
             _schermo.getRisoluzioneSchermo()
             RidisegnaForm(_errCode, _schermo.Schermo)
             Select Case _errCode
-                Case 0
+                Case NESSUN_ERRORE
                 Case Else
                     MSG_ERR(ERROR_GENERAL, True)
             End Select

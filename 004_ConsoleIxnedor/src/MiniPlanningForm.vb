@@ -177,7 +177,7 @@ Public Class MiniPlanningForm
     ''' </summary>
     Private Sub _schermo_ChangedScreenResolution(ByVal sender As Object, ByVal args As ElriTor.ChangedScreenResolutionEventArgs) Handles _schermo.ChangedScreenResolution
         Try
-            Dim errCode As Short = 0
+            Dim errCode As Short = NESSUN_ERRORE
             'change screen resolution
             _schermo.Schermo = args.NewResolution
             'redraw the form according to the new resolution
@@ -206,7 +206,7 @@ Public Class MiniPlanningForm
 
     Private Sub MiniPlanningForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
-            Dim errCode As Short = 0
+            Dim errCode As Short = NESSUN_ERRORE
 
             CleanGC(errCode)
 

@@ -4,7 +4,7 @@ Partial Public Class Planning
 
     Private Sub _schermo_ChangedScreenResolution(ByVal sender As Object, ByVal args As ElriTor.ChangedScreenResolutionEventArgs) Handles _schermo.ChangedScreenResolution
         Try
-            Dim sRet As Short = 0
+            Dim sRet As Short = NESSUN_ERRORE
 
             ' The new resolution is stored first and then passed to RidisegnaForm.
             _schermo.Schermo = args.NewResolution
@@ -13,7 +13,7 @@ Partial Public Class Planning
 
             ' A non-zero sRet means the redraw reported an error, so a general error message is
             ' shown.
-            If sRet <> 0 Then
+            If sRet <> NESSUN_ERRORE Then
                 Call VisualizzazioneMessaggi.MSG_ERR(Libreria_Impostazioni.ERROR_GENERAL, True)
 
                 Exit Sub

@@ -74,14 +74,14 @@ Partial Public Class Planning
             ' istanzio il gestore del file xml
             '------------------------------------------------------------
             _handFileXml = New SostitutoHandlerXml("..\..\Configs\Planning.xml")
-            Dim errore As Short = 0
+            Dim errore As Short = NESSUN_ERRORE
             ' The resolution must be read before RidisegnaForm, because every size and position is
             ' scaled by _schermo.Schermo.
             _schermo.getRisoluzioneSchermo()
             Me.RidisegnaForm(errore, _schermo.Schermo)
             ' A nonzero layout error shows a message, but construction continues and the calendar
             ' is still built.
-            If errore <> 0 Then
+            If errore <> NESSUN_ERRORE Then
                 VisualizzazioneMessaggi.MSG_ERR(Libreria_Impostazioni.ERROR_GENERAL, True)
             End If
 
