@@ -514,20 +514,20 @@ Public Class ControlloConfigurazioneMappa
     ''' row * colNumber + 1. For TabIndex 78: (78 - 1) Mod 37 = 3.
     ''' </summary>
     Private Function getXfromTab(ByVal stringa As String) As Integer
-        Dim riga As Integer
+        Dim colonna As Integer
         Dim trn As Integer
 
         Dim tabindex As Integer
 
-        riga = 0
+        colonna = 0
         trn = 0
         tabindex = CType(stringa, Integer) - 1
 
         trn = tabindex Mod Me.colNumber
 
-        riga = trn
+        colonna = trn
 
-        Return riga
+        Return colonna
 
     End Function
 
@@ -536,21 +536,21 @@ Public Class ControlloConfigurazioneMappa
     ''' floating point, so the truncation is what yields a whole row number.
     ''' </summary>
     Private Function getYfromTab(ByVal stringa As String) As Integer
-        Dim colonna As Integer
+        Dim riga As Integer
         Dim trn As Double
 
         Dim tabindex As Integer
 
-        colonna = 0
+        riga = 0
         trn = 0
 
         tabindex = CType(stringa, Integer)
 
         trn = (tabindex - 1) / colNumber
 
-        colonna = Math.Truncate(trn)
+        riga = Math.Truncate(trn)
 
-        Return colonna
+        Return riga
 
     End Function
 
