@@ -864,7 +864,7 @@ Public Class ControlloConfigurazioneMappa
         If Me._FILA_INSERIMENTO_OGGETTO = 0 Then
             primoOmbrelloneLibero = 1001
             While (Me._listaOggettiPresenti.Contains(primoOmbrelloneLibero))
-                primoOmbrelloneLibero = CType(primoOmbrelloneLibero, Integer) + 1
+                primoOmbrelloneLibero = primoOmbrelloneLibero + 1
 
             End While
             ''Fila di Inserimento Fra 1 e 9
@@ -877,7 +877,7 @@ Public Class ControlloConfigurazioneMappa
 
             While temporaneo < 100
                 If (Me._listaOggettiPresenti.Contains(candidato)) Then
-                    temporaneo = CType(temporaneo + 1, Integer)
+                    temporaneo = temporaneo + 1
                     candidato = 1000 + (Me._FILA_INSERIMENTO_OGGETTO * 100) + temporaneo
                 Else
                     primoOmbrelloneLibero = candidato
@@ -900,7 +900,7 @@ Public Class ControlloConfigurazioneMappa
         If Me._FILA_INSERIMENTO_OGGETTO = 0 Then
             primaCabinaLibera = 2001
             While (Me._listaOggettiPresenti.Contains(primaCabinaLibera))
-                primaCabinaLibera = CType(primaCabinaLibera, Integer) + 1
+                primaCabinaLibera = primaCabinaLibera + 1
             End While
             ''Fila di Inserimento fra 1 e 9
         ElseIf Me._FILA_INSERIMENTO_OGGETTO > 0 And Me._FILA_INSERIMENTO_OGGETTO < 10 Then
@@ -912,7 +912,7 @@ Public Class ControlloConfigurazioneMappa
 
             While temporaneo < 100
                 If (Me._listaOggettiPresenti.Contains(candidata)) Then
-                    temporaneo = CType(temporaneo + 1, Integer)
+                    temporaneo = temporaneo + 1
                     candidata = 2000 + (Me._FILA_INSERIMENTO_OGGETTO * 100) + temporaneo
                 Else
                     primaCabinaLibera = candidata
@@ -935,7 +935,7 @@ Public Class ControlloConfigurazioneMappa
         If Me._FILA_INSERIMENTO_OGGETTO = 0 Then
             primoSitoLibero = 3001
             While (Me._listaOggettiPresenti.Contains(primoSitoLibero))
-                primoSitoLibero = CType(primoSitoLibero, Integer) + 1
+                primoSitoLibero = primoSitoLibero + 1
             End While
 
             ''Fila di Inserimento Fra 1 e 9
@@ -949,7 +949,7 @@ Public Class ControlloConfigurazioneMappa
 
             While temporaneo < 100
                 If (Me._listaOggettiPresenti.Contains(candidato)) Then
-                    temporaneo = CType(temporaneo + 1, Integer)
+                    temporaneo = temporaneo + 1
                     candidato = 3000 + (Me._FILA_INSERIMENTO_OGGETTO * 100) + temporaneo
                 Else
                     primoSitoLibero = candidato
