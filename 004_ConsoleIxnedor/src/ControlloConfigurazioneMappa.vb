@@ -514,20 +514,20 @@ Public Class ControlloConfigurazioneMappa
     ''' row * colNumber + 1. For TabIndex 78: (78 - 1) Mod 37 = 3.
     ''' </summary>
     Private Function getXfromTab(ByVal stringa As String) As Integer
-        Dim riga As Integer
+        Dim colonna As Integer
         Dim trn As Integer
 
         Dim tabindex As Integer
 
-        riga = 0
+        colonna = 0
         trn = 0
         tabindex = CType(stringa, Integer) - 1
 
         trn = tabindex Mod Me.colNumber
 
-        riga = trn
+        colonna = trn
 
-        Return riga
+        Return colonna
 
     End Function
 
@@ -536,21 +536,21 @@ Public Class ControlloConfigurazioneMappa
     ''' floating point, so the truncation is what yields a whole row number.
     ''' </summary>
     Private Function getYfromTab(ByVal stringa As String) As Integer
-        Dim colonna As Integer
+        Dim riga As Integer
         Dim trn As Double
 
         Dim tabindex As Integer
 
-        colonna = 0
+        riga = 0
         trn = 0
 
         tabindex = CType(stringa, Integer)
 
         trn = (tabindex - 1) / colNumber
 
-        colonna = Math.Truncate(trn)
+        riga = Math.Truncate(trn)
 
-        Return colonna
+        Return riga
 
     End Function
 
@@ -864,7 +864,7 @@ Public Class ControlloConfigurazioneMappa
         If Me._FILA_INSERIMENTO_OGGETTO = 0 Then
             primoOmbrelloneLibero = 1001
             While (Me._listaOggettiPresenti.Contains(primoOmbrelloneLibero))
-                primoOmbrelloneLibero = CType(primoOmbrelloneLibero, Integer) + 1
+                primoOmbrelloneLibero = primoOmbrelloneLibero + 1
 
             End While
             ''Fila di Inserimento Fra 1 e 9
@@ -877,7 +877,7 @@ Public Class ControlloConfigurazioneMappa
 
             While temporaneo < 100
                 If (Me._listaOggettiPresenti.Contains(candidato)) Then
-                    temporaneo = CType(temporaneo + 1, Integer)
+                    temporaneo = temporaneo + 1
                     candidato = 1000 + (Me._FILA_INSERIMENTO_OGGETTO * 100) + temporaneo
                 Else
                     primoOmbrelloneLibero = candidato
@@ -900,7 +900,7 @@ Public Class ControlloConfigurazioneMappa
         If Me._FILA_INSERIMENTO_OGGETTO = 0 Then
             primaCabinaLibera = 2001
             While (Me._listaOggettiPresenti.Contains(primaCabinaLibera))
-                primaCabinaLibera = CType(primaCabinaLibera, Integer) + 1
+                primaCabinaLibera = primaCabinaLibera + 1
             End While
             ''Fila di Inserimento fra 1 e 9
         ElseIf Me._FILA_INSERIMENTO_OGGETTO > 0 And Me._FILA_INSERIMENTO_OGGETTO < 10 Then
@@ -912,7 +912,7 @@ Public Class ControlloConfigurazioneMappa
 
             While temporaneo < 100
                 If (Me._listaOggettiPresenti.Contains(candidata)) Then
-                    temporaneo = CType(temporaneo + 1, Integer)
+                    temporaneo = temporaneo + 1
                     candidata = 2000 + (Me._FILA_INSERIMENTO_OGGETTO * 100) + temporaneo
                 Else
                     primaCabinaLibera = candidata
@@ -935,7 +935,7 @@ Public Class ControlloConfigurazioneMappa
         If Me._FILA_INSERIMENTO_OGGETTO = 0 Then
             primoSitoLibero = 3001
             While (Me._listaOggettiPresenti.Contains(primoSitoLibero))
-                primoSitoLibero = CType(primoSitoLibero, Integer) + 1
+                primoSitoLibero = primoSitoLibero + 1
             End While
 
             ''Fila di Inserimento Fra 1 e 9
@@ -949,7 +949,7 @@ Public Class ControlloConfigurazioneMappa
 
             While temporaneo < 100
                 If (Me._listaOggettiPresenti.Contains(candidato)) Then
-                    temporaneo = CType(temporaneo + 1, Integer)
+                    temporaneo = temporaneo + 1
                     candidato = 3000 + (Me._FILA_INSERIMENTO_OGGETTO * 100) + temporaneo
                 Else
                     primoSitoLibero = candidato
