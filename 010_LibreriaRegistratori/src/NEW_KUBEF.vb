@@ -106,7 +106,7 @@ Public Class NEW_KUBEF
     '****
     Public Function COM_CTRL() As Integer Implements InterfacciaGenerale.COM_CTRL
         Dim intrc, iOpenRC As Integer
-        Dim o As Integer = 0
+        Dim codiceErrore As Integer = 0
         'Apertura della comunicazione
         Try
             Dim byRetData(1000) As Byte
@@ -120,8 +120,8 @@ Public Class NEW_KUBEF
             End If
             ' A nonzero result from the DLL means the open failed, and 1 is returned at once.
             If intrc Then
-                o = 1
-                Return o 'Errore
+                codiceErrore = 1
+                Return codiceErrore 'Errore
             End If
 
             ' On success the port is closed again straight away, so this call only tests that it
@@ -129,11 +129,11 @@ Public Class NEW_KUBEF
             COM_CLOSE()
 
         Catch ex As Exception
-            o = 5
+            codiceErrore = 5
         End Try
 
 exitsub:
-        Return o
+        Return codiceErrore
     End Function
     Public Sub COM_OPEN() Implements InterfacciaGenerale.COM_OPEN
         Dim rv As Integer
