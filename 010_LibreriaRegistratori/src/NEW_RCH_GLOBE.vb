@@ -157,7 +157,7 @@ Public Class NEW_RCH_GLOBE
         ' Returns 0 when the current command file disappears within about 20 seconds, and 250 when
         ' it is still there. Before any COM_OPEN, the default Scontrino_001.txt is the one
         ' checked.
-        Dim ci As Integer = 0
+        Dim codiceErrore As Integer = 0
 
 
 
@@ -186,7 +186,7 @@ Public Class NEW_RCH_GLOBE
 
             If Not i Then
                 'Esito della verifica false -> CONNESSIONE PERSA
-                ci = 250
+                codiceErrore = 250
 
             End If
 
@@ -194,7 +194,7 @@ Public Class NEW_RCH_GLOBE
             Throw ex
         End Try
 
-        Return ci
+        Return codiceErrore
     End Function
 
     'Function che permette l'apertura della connessione
