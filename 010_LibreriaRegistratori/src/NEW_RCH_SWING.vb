@@ -78,7 +78,7 @@ Public Class NEW_RCH_SWING
         End Try
     End Sub
     Public Function COM_CTRL() As Integer Implements InterfacciaGenerale.COM_CTRL
-        Dim oer As Integer = 0
+        Dim codiceErrore As Integer = 0
         Try
             Dim t1 As Date = Now
             Dim found As Boolean = False
@@ -92,11 +92,11 @@ Public Class NEW_RCH_SWING
                 End If
             End While
             If Not found Then
-                oer = 200
+                codiceErrore = 200
             End If
         Catch ex As Exception : Throw ex
         End Try
-        Return oer
+        Return codiceErrore
     End Function
     Public Sub COM_OPEN() Implements InterfacciaGenerale.COM_OPEN
         Try
