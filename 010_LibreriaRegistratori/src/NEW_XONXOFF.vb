@@ -143,17 +143,17 @@ Public Class NEW_XONXOFF
     Public Function COM_CTRL() As Integer Implements InterfacciaGenerale.COM_CTRL
         ' Returns 0 when the port could be opened and closed again, and 410 when any step threw.
         ' No command is sent to the register.
-        Dim ok As Integer = 0
+        Dim codiceErrore As Integer = 0
         Try
             GestioneComunicazioneSeriale.settaComunicazione("COM" & _PORTA.ToString, _BAUD, _PARITA, _DATO, _STOP)
             GestioneComunicazioneSeriale.apriComunicazione()
             COM_CLOSE()
         Catch ex As Exception
-            ok = 410
+            codiceErrore = 410
         End Try
 
 
-        Return ok
+        Return codiceErrore
     End Function
     Public Sub COM_OPEN() Implements InterfacciaGenerale.COM_OPEN
         Try
