@@ -165,18 +165,18 @@ Public Class NEW_RCH_GLOBE
 
 
             'Dichiarazione di tutte le variabili utilizzate dalla procedura
-            Dim i As Boolean
+            Dim fileRimosso As Boolean
 
             'Inizializzazzione iniziale delle variabili
             Dim Inizio As DateTime = Now
 
-            i = False
+            fileRimosso = False
 
             ' The loop polls the file system continuously, with no delay between checks.
             While DateDiff(DateInterval.Second, Inizio, Now) < 20
 
                 If Not System.IO.File.Exists(_PERCORSO & NOME_FILE) Then
-                    i = True
+                    fileRimosso = True
                     'ATTENZIONE DARE IL TEMPO SUFFICIENTE PER FARE IN MODO DI GENERARE IL FILE DI SCONTRINO
                     'AL TERMINE DELL'INSERIMENTO DELLO SCONTIRNO RIMUOVERE IL FILE DI SCONTIRNO (Non È Detto)
                     Exit While
@@ -184,7 +184,7 @@ Public Class NEW_RCH_GLOBE
 
             End While
 
-            If Not i Then
+            If Not fileRimosso Then
                 'Esito della verifica false -> CONNESSIONE PERSA
                 codiceErrore = 250
 
