@@ -139,25 +139,25 @@ Public Class NEW_DITRON
         'VALORE<>0 => PORTA NON PRONTA
         Dim VALORE As Integer = 0
         Dim DATAOPERAZIONE As DateTime
-        Dim TMP As Boolean
+        Dim fileRimosso As Boolean
 
 
         DATAOPERAZIONE = Now
-        TMP = False
+        fileRimosso = False
         Try
             ' Polls for up to about 5 seconds until no command file is waiting at _PERCORSO &
             ' NOME_FILE. The port counts as ready only once that file is gone.
             While DateDiff(DateInterval.Second, DATAOPERAZIONE, Now) < 5
 
                 If Not File.Exists(_PERCORSO & NOME_FILE) Then
-                    TMP = True
+                    fileRimosso = True
                     Exit While
                 End If
 
             End While
             ' Returns 0 if the file disappeared within the wait. Returns 60 if it was still there
             ' when the wait ran out.
-            VALORE = IIf(TMP, 0, 60)
+            VALORE = IIf(fileRimosso, 0, 60)
 
 
         Catch ex As Exception
