@@ -218,11 +218,11 @@ Public Class NEW_DITRON
                 ListaComandi.WriteLine("; Vendita su reparto articolo avente quantità 1")
                 ' Any comma in the formatted price becomes a dot, because the script takes a dot
                 ' as the decimal separator whatever the machine culture.
-                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",PREZZO=" & Replace(stdFRM(prezzo).ToString, ",", ".") & ",DES='" & descrizione & "'")
+                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",PREZZO=" & Replace(stdFRM(prezzo), ",", ".") & ",DES='" & descrizione & "'")
                 ListaComandi.WriteLine("")
             Else
                 ListaComandi.WriteLine("; Vendita su reparto articolo avente quantità diversa da 1")
-                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",QTY=" & Replace(quantita.ToString, ",", ".") & ",PREZZO=" & Replace(stdFRM(prezzo).ToString, ",", ".") & ",DES='" & descrizione & "'")
+                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",QTY=" & Replace(quantita.ToString, ",", ".") & ",PREZZO=" & Replace(stdFRM(prezzo), ",", ".") & ",DES='" & descrizione & "'")
                 ListaComandi.WriteLine("")
             End If
 
@@ -374,11 +374,11 @@ Public Class NEW_DITRON
             descrizione = Replace(descrizione, "'", " ")
             If quantita = 1 Then
                 ListaComandi.WriteLine("; Vendita su reparto articolo avente quantità 1")
-                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",PREZZO=" & Replace(stdFRM(prezzo).ToString, ",", ".") & ",DES='" & descrizione & "'")
+                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",PREZZO=" & Replace(stdFRM(prezzo), ",", ".") & ",DES='" & descrizione & "'")
                 ListaComandi.WriteLine("")
             Else
                 ListaComandi.WriteLine("; Vendita su reparto articolo avente quantità diversa da 1")
-                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",QTY=" & Replace(quantita.ToString, ",", ".") & ",PREZZO=" & Replace(stdFRM(prezzo).ToString, ",", ".") & ",DES='" & descrizione & "'")
+                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",QTY=" & Replace(quantita.ToString, ",", ".") & ",PREZZO=" & Replace(stdFRM(prezzo), ",", ".") & ",DES='" & descrizione & "'")
                 ListaComandi.WriteLine("")
             End If
 
