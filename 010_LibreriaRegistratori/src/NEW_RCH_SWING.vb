@@ -692,7 +692,6 @@ Public Class NEW_RCH_SWING
                     StrRit = StrRit & Space(lun - Len(str))
                 End If
             End If
-            StrRit = StrRit
         Catch ex As Exception : Throw ex
         End Try
         Return StrRit
@@ -714,8 +713,7 @@ Public Class NEW_RCH_SWING
             End If
             x = x - 1
         End While
-        Dim res As String = workingstring
-        Return res
+        Return workingstring
     End Function
     Private Function rimuoviCarattere(ByVal stringa As String, ByVal posizione As Integer) As String
         Dim strTmp As String = stringa
