@@ -1201,7 +1201,6 @@ Public Class NEW_RCH_GLOBE
             dispStr = Replace(dispStr, "TOTALE", "TOT.  ")
             dispStr = Replace(dispStr, "totale", "TOT.  ")
 
-            dispStr = dispStr
 
         Catch ex As Exception
             Throw ex
@@ -1255,8 +1254,6 @@ Public Class NEW_RCH_GLOBE
                 End If
             End If
 
-            'Restituisce la stringa formattata
-            dispStr = dispStr
 
         Catch ex As Exception
             Throw ex

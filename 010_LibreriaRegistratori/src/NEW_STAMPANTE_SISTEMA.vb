@@ -559,7 +559,6 @@ Public Class NEW_STAMPANTE_SISTEMA
                 End If
             End If
 
-            UniformaStringa = UniformaStringa
         Catch ex As Exception
             Throw ex
         End Try

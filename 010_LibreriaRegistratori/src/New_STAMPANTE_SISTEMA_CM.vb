@@ -601,7 +601,6 @@ Public Class NEW_STAMPANTE_SISTEMA_CM
             Else
                 UniformaStringa = Space(lun - Len(str)) + str
             End If
-            UniformaStringa = UniformaStringa
         Catch ex As Exception
             Throw ex
         End Try
@@ -635,7 +634,6 @@ Public Class NEW_STAMPANTE_SISTEMA_CM
                 CentraStringa = Space(nSpazi) + str
                 CentraStringa = CentraStringa + Space(lun - Len(CentraStringa))
             End If
-            CentraStringa = CentraStringa
         Catch ex As Exception
             Throw ex
         End Try

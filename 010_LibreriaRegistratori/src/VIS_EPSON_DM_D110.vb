@@ -590,7 +590,6 @@ Public Class VIS_EPSON_DM_D110
                 End If
 
             End If
-            esito = esito
         Catch ex As Exception
             Throw ex
         End Try
@@ -630,7 +629,6 @@ Public Class VIS_EPSON_DM_D110
                 End If
 
             End If
-            esito = esito
         Catch ex As Exception
             Throw ex
         End Try
