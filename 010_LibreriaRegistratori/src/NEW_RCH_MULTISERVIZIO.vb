@@ -14,7 +14,7 @@ Public Class NEW_RCH_MULTISERVIZIO
     ''' WithEvents lets the Handles clauses below receive the device's events. One device object
     ''' serves every open and close of this instance.
     ''' </summary>
-    Friend WithEvents MySerialTest As Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter = New Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter
+    Friend WithEvents StampanteFiscale As Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter = New Microsoft.PointOfService.RCHGROUP.UPOS.MULTIFiscalPrinter
     Dim IOUserData As Microsoft.PointOfService.DirectIOData
     Dim _LANPARTY As Boolean = False
     ''' <summary>
@@ -120,7 +120,7 @@ Public Class NEW_RCH_MULTISERVIZIO
     Public Sub COM_OPEN() Implements InterfacciaGenerale.COM_OPEN
         Try
 
-            Me.MySerialTest.FormMode = True
+            Me.StampanteFiscale.FormMode = True
             Dim IPSTAMPANTE_TCP As String = "192.168.1.10"
             Dim PORTSTAMPANTE_TCP As Integer = 23
 
@@ -179,53 +179,53 @@ Public Class NEW_RCH_MULTISERVIZIO
             Dim arrPercorso() As String = _PERCORSO.Split(" ")
             Select Case arrPercorso(0)
                 Case "IGLOBE"
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.EPSON_TM_U220FI2
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.EPSON_TM_U220FI2
                 Case "ISWING"
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.EPSON_TM_H6000FIV
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.EPSON_TM_H6000FIV
                     ' BypassCTS is only ever set to True in this class. A later COM_OPEN with
                     ' another model on the same instance does not set it back.
-                    Me.MySerialTest.BypassCTS = True
+                    Me.StampanteFiscale.BypassCTS = True
                 Case "SWING"
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.EPSON_TMU950
-                    Me.MySerialTest.BypassCTS = True
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.EPSON_TMU950
+                    Me.StampanteFiscale.BypassCTS = True
                 Case "FLEA"
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.RCH_M_FLEA
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.RCH_M_FLEA
                 Case "GLOBE"
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.RCH_M_GLOBE
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.RCH_M_GLOBE
                 Case "TILL"
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.LIBRARY
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.LIBRARY
                 Case "ONDA"
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.RCH_M_ONDAPLUS
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.RCH_M_ONDAPLUS
 
                 Case "PRINTF"
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.MICROPOS_PRINTF
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.MICROPOS_PRINTF
                 Case "SPOT"
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.EPSON_NON_FISCALE_POS
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.EPSON_NON_FISCALE_POS
                 Case "OVER"
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.EPSON_TM_T88III
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.EPSON_TM_T88III
                 Case Else
-                    Me.MySerialTest.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.RCH_M_GLOBE
+                    Me.StampanteFiscale.ECRModels = RCHGROUP.UPOS.MULTIFiscalPrinter.CurrentECRModels.RCH_M_GLOBE
             End Select
 
             If Not _LANPARTY Then   'collegamento usb o seriale
-                Me.MySerialTest.IsServer = False
-                Me.MySerialTest.IsLAN = False
+                Me.StampanteFiscale.IsServer = False
+                Me.StampanteFiscale.IsLAN = False
 
                 ' Numbers below 51 become serial port names, "COM" plus the number. 51 and above
                 ' select USB mode and leave ECRPortCOM as it was.
                 If _PORTA < 51 Then 'collegamento seriale
-                    Me.MySerialTest.USBComMode = False
-                    Me.MySerialTest.ECRPortCOM = "COM" & _PORTA.ToString
-                    Me.MySerialTest.Open()
+                    Me.StampanteFiscale.USBComMode = False
+                    Me.StampanteFiscale.ECRPortCOM = "COM" & _PORTA.ToString
+                    Me.StampanteFiscale.Open()
                 Else 'collegamento usb 
-                    Me.MySerialTest.USBComMode = True
-                    Me.MySerialTest.Open()
+                    Me.StampanteFiscale.USBComMode = True
+                    Me.StampanteFiscale.Open()
                 End If
             Else    'collegamento lan
-                Me.MySerialTest.USBComMode = False
-                Me.MySerialTest.IsServer = False
-                Me.MySerialTest.IsLAN = True
-                Me.MySerialTest.OpenIP(IPSTAMPANTE_TCP, PORTSTAMPANTE_TCP.ToString)
+                Me.StampanteFiscale.USBComMode = False
+                Me.StampanteFiscale.IsServer = False
+                Me.StampanteFiscale.IsLAN = True
+                Me.StampanteFiscale.OpenIP(IPSTAMPANTE_TCP, PORTSTAMPANTE_TCP.ToString)
                 'gestione attesa per collegamento alla stampante lanparty
                 Dim tempoPartenza As DateTime = Now
                 Dim limiteSecondi As Integer = 2
@@ -250,7 +250,7 @@ Public Class NEW_RCH_MULTISERVIZIO
             ' Only the LAN connection is closed and its flag cleared; serial and USB connections
             ' stay open after this call.
             If _LANPARTY Then
-                Me.MySerialTest.Close()
+                Me.StampanteFiscale.Close()
                 _LANPARTY_CONNECTED = False
             End If
         Catch ex As Exception
@@ -1154,14 +1154,14 @@ Public Class NEW_RCH_MULTISERVIZIO
     End Function
 
     'Gestione eventi scaturiti da registratore telematico
-    Private Sub RispondiAEvento(ByVal o As Object, ByVal e As Microsoft.PointOfService.DirectIOEventArgs) Handles MySerialTest.DirectIOEvent
+    Private Sub RispondiAEvento(ByVal o As Object, ByVal e As Microsoft.PointOfService.DirectIOEventArgs) Handles StampanteFiscale.DirectIOEvent
         Try
             Dim prova As String = ""
         Catch ex As Exception
             Throw ex
         End Try
     End Sub
-    Private Sub RispondiAEventoStatusUpdate(ByVal o As Object, ByVal e As Microsoft.PointOfService.StatusUpdateEventArgs) Handles MySerialTest.StatusUpdateEvent
+    Private Sub RispondiAEventoStatusUpdate(ByVal o As Object, ByVal e As Microsoft.PointOfService.StatusUpdateEventArgs) Handles StampanteFiscale.StatusUpdateEvent
         Try
             Dim prova As String = ""
         Catch ex As Exception
@@ -1172,7 +1172,7 @@ Public Class NEW_RCH_MULTISERVIZIO
 
 
 
-    Private Sub RispondiAErrorEvent(ByVal o As Object, ByVal e As Microsoft.PointOfService.DeviceErrorEventArgs) Handles MySerialTest.ErrorEvent
+    Private Sub RispondiAErrorEvent(ByVal o As Object, ByVal e As Microsoft.PointOfService.DeviceErrorEventArgs) Handles StampanteFiscale.ErrorEvent
         Try
             Dim errore As String = e.ErrorCode.ToString()
             Dim errore2 As String = e.ErrorCodeExtended.ToString()
@@ -1181,14 +1181,14 @@ Public Class NEW_RCH_MULTISERVIZIO
             Throw ex
         End Try
     End Sub
-    Private Sub RispondiATimeOutEvent(ByVal Messaggio As String) Handles MySerialTest.TimeOutEvent
+    Private Sub RispondiATimeOutEvent(ByVal Messaggio As String) Handles StampanteFiscale.TimeOutEvent
         Try
             Dim prova As String = ""
         Catch ex As Exception
             Throw ex
         End Try
     End Sub
-    Private Sub RispondiALANSocketEvent(ByVal Messaggio As String) Handles MySerialTest.LANSocketEvent
+    Private Sub RispondiALANSocketEvent(ByVal Messaggio As String) Handles StampanteFiscale.LANSocketEvent
         Try
 
             ' Any LANSocketEvent counts as connected; the message text is not looked at. COM_OPEN
@@ -1226,7 +1226,7 @@ Public Class NEW_RCH_MULTISERVIZIO
                 stringaComando = stringaComando.Replace("à", "a")
 
 
-                IOUserData = MySerialTest.DirectIO(0, 0, stringaComando)
+                IOUserData = StampanteFiscale.DirectIO(0, 0, stringaComando)
 
             End If
 
