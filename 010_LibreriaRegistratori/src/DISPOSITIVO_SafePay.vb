@@ -53,7 +53,6 @@ Public Class DISPOSITIVO_SafePay
                 connection = "pro:" & _VG_SafePay_pro & ";cha:tcp;addr:" & _VG_SafePay_addr & ";port:" & _VG_SafePay_port & ";reentrant:" & _VG_SafePay_reentrant
             End If
 
-            Dim _riga As String = connection
             SafePay_ProtocolSelect = CCC_ProtocolSelect(connection)
         Catch ex As Exception
             Throw ex
@@ -78,7 +77,6 @@ Public Class DISPOSITIVO_SafePay
                     minor = CShort(Mid(_VG_SafePay_version, 3, 1))
             End Select
 
-            Dim _riga As String = "Version: 2." & minor
             SafePay_ProtocolStart = CCC_ProtocolStartV(2, minor)
         Catch ex As Exception
             Throw ex

@@ -1156,14 +1156,12 @@ Public Class NEW_RCH_MULTISERVIZIO
     'Gestione eventi scaturiti da registratore telematico
     Private Sub RispondiAEvento(ByVal o As Object, ByVal e As Microsoft.PointOfService.DirectIOEventArgs) Handles StampanteFiscale.DirectIOEvent
         Try
-            Dim prova As String = ""
         Catch ex As Exception
             Throw ex
         End Try
     End Sub
     Private Sub RispondiAEventoStatusUpdate(ByVal o As Object, ByVal e As Microsoft.PointOfService.StatusUpdateEventArgs) Handles StampanteFiscale.StatusUpdateEvent
         Try
-            Dim prova As String = ""
         Catch ex As Exception
             Throw ex
         End Try
@@ -1183,7 +1181,6 @@ Public Class NEW_RCH_MULTISERVIZIO
     End Sub
     Private Sub RispondiATimeOutEvent(ByVal Messaggio As String) Handles StampanteFiscale.TimeOutEvent
         Try
-            Dim prova As String = ""
         Catch ex As Exception
             Throw ex
         End Try
