@@ -25,7 +25,7 @@ Public Interface InterfacciaGenerale
                   ByVal BAUD As Integer, _
                   ByVal PARITA As String, _
                   ByVal DATO As Integer, _
-                  ByVal POTS As Integer, _
+                  ByVal BITSTOP As Integer, _
                   ByVal PORTA As Integer, _
                   ByVal FLUSSO As Integer, _
                   ByVal PERCORSO As String, _

@@ -58,7 +58,7 @@ Public Class NEW_DATAPROCESS
                          BAUD As Integer, _
                          PARITA As String, _
                          DATO As Integer, _
-                         POTS As Integer, _
+                         BITSTOP As Integer, _
                          PORTA As Integer, _
                          FLUSSO As Integer, _
                          PERCORSO As String, _
@@ -84,7 +84,7 @@ Public Class NEW_DATAPROCESS
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
             _FLUSSO = FLUSSO
 

@@ -75,7 +75,7 @@ Public Class NEW_EPSONFPMATE
     ByVal BAUD As Integer, _
     ByVal PARITA As String, _
     ByVal DATO As Integer, _
-    ByVal POTS As Integer, _
+    ByVal BITSTOP As Integer, _
     ByVal PORTA As Integer, _
     ByVal FLUSSO As Integer, _
     ByVal PERCORSO As String, _
@@ -100,7 +100,7 @@ Public Class NEW_EPSONFPMATE
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
             _FLUSSO = FLUSSO
             _PERCORSO = PERCORSO

@@ -54,7 +54,7 @@ Public Class NEW_KUBEF
 
 #Region "Property della classe"
     Public Sub SET_CLASS(ByVal VARIAZIONESUTOT As Decimal, ByVal TOTALESCONTRINO As Decimal, ByVal PAGTICKET As Decimal, ByVal PAGCREDITO As Decimal, ByVal PAGCONTANTE As Decimal, ByVal RESTOTICKET As Decimal, ByVal SCONTRINOFINALE As Boolean, _
-    ByVal MISURATORE As String, ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String, ByVal DATO As Integer, ByVal POTS As Integer, ByVal PORTA As Integer, ByVal FLUSSO As Integer, ByVal PERCORSO As String, ByVal RULLO As Integer, _
+    ByVal MISURATORE As String, ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String, ByVal DATO As Integer, ByVal BITSTOP As Integer, ByVal PORTA As Integer, ByVal FLUSSO As Integer, ByVal PERCORSO As String, ByVal RULLO As Integer, _
     ByVal DISPLAYSIZE As Integer, ByVal DISPLAYRIGHE As Integer, ByVal PARTITAIVA As String, ByVal CODICEFISCALE As String, ByVal TABSCOPARLANTE As DataTable, ByVal RESIDUOBP As Decimal, ByVal DESCRESIDUOBP As String) Implements InterfacciaGenerale.SET_CLASS
         Try
 
@@ -71,8 +71,8 @@ Public Class NEW_KUBEF
             Me._BAUD = BAUD
             Me._PARITA = PARITA
             Me._DATO = DATO
-            ' POTS is kept as the stop-bit count passed to VbCEFOpen.
-            Me._STOP = POTS
+            ' BITSTOP is kept as the stop-bit count passed to VbCEFOpen.
+            Me._STOP = BITSTOP
             Me._PORTA = PORTA
             Me._FLUSSO = FLUSSO
             Me._PERCORSO = PERCORSO

@@ -61,7 +61,7 @@ Public Class NEW_OPOSFiscalPrinter
 
     ''' <summary>
     ''' Stores the receipt and connection settings for later calls and derives _RESTOCALCOLATO. The
-    ''' POTS argument is kept in _STOP.
+    ''' BITSTOP argument is kept in _STOP.
     ''' </summary>
     Public Sub SET_CLASS(ByVal VARIAZIONESUTOT As Decimal,
                          ByVal TOTALESCONTRINO As Decimal,
@@ -75,7 +75,7 @@ Public Class NEW_OPOSFiscalPrinter
                          ByVal BAUD As Integer,
                          ByVal PARITA As String,
                          ByVal DATO As Integer,
-                         ByVal POTS As Integer,
+                         ByVal BITSTOP As Integer,
                          ByVal PORTA As Integer,
                          ByVal FLUSSO As Integer,
                          ByVal PERCORSO As String,
@@ -100,7 +100,7 @@ Public Class NEW_OPOSFiscalPrinter
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
             _FLUSSO = FLUSSO
             _PERCORSO = PERCORSO

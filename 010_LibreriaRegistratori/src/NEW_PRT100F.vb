@@ -63,7 +63,7 @@ Public Class NEW_PRT100F
                          ByVal BAUD As Integer,
                          ByVal PARITA As String,
                          ByVal DATO As Integer,
-                         ByVal POTS As Integer,
+                         ByVal BITSTOP As Integer,
                          ByVal PORTA As Integer,
                          ByVal FLUSSO As Integer,
                          ByVal PERCORSO As String,
@@ -75,7 +75,7 @@ Public Class NEW_PRT100F
                          ByVal TABSCOPARLANTE As DataTable,
                          ByVal RESIDUOBP As Decimal,
                          ByVal DESCRESIDUOBP As String) Implements InterfacciaGenerale.SET_CLASS
-        ' SET_CLASS must run before the document methods, which read these fields. POTS is stored
+        ' SET_CLASS must run before the document methods, which read these fields. BITSTOP is stored
         ' in _STOP.
         Try
             _VARIAZIONESUTOT = VARIAZIONESUTOT
@@ -90,7 +90,7 @@ Public Class NEW_PRT100F
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
             _FLUSSO = FLUSSO
             _PERCORSO = PERCORSO

@@ -70,7 +70,7 @@ Public Class NEW_RCH_GLOBE
 
     ''' <summary>
     ''' Stores every setting used by later calls, so it must run before a document is written for
-    ''' the totals, payments and path to be in place. The POTS argument is stored into _STOP.
+    ''' the totals, payments and path to be in place. The BITSTOP argument is stored into _STOP.
     ''' </summary>
     Public Sub SET_CLASS(ByVal VARIAZIONESUTOT As Decimal, _
                     ByVal TOTALESCONTRINO As Decimal, _
@@ -84,7 +84,7 @@ Public Class NEW_RCH_GLOBE
                     ByVal BAUD As Integer, _
                     ByVal PARITA As String, _
                     ByVal DATO As Integer, _
-                    ByVal POTS As Integer, _
+                    ByVal BITSTOP As Integer, _
                     ByVal PORTA As Integer, _
                     ByVal FLUSSO As Integer, _
                     ByVal PERCORSO As String, _
@@ -116,7 +116,7 @@ Public Class NEW_RCH_GLOBE
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
 
             '-Definizione delle variabili per l'utilizzo della stamnpante parallela

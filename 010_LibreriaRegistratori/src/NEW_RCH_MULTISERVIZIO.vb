@@ -57,12 +57,12 @@ Public Class NEW_RCH_MULTISERVIZIO
     Private _RESTOCALCOLATO As Decimal = Nothing    'Resto calcolato in base a pagamento e totale della comanda, utile in fattura e in calcolo resto predefinito
 
     ''' <summary>
-    ''' Stores every value for later calls; POTS is stored as _STOP. All three payment types count
+    ''' Stores every value for later calls; BITSTOP is stored as _STOP. All three payment types count
     ''' toward the change, for example 10 ticket + 50 cash against 55 gives 5.
     ''' </summary>
     Public Sub SET_CLASS(ByVal VARIAZIONESUTOT As Decimal, ByVal TOTALESCONTRINO As Decimal, ByVal PAGTICKET As Decimal,
                   ByVal PAGCREDITO As Decimal, ByVal PAGCONTANTE As Decimal, ByVal RESTOTICKET As Decimal, ByVal SCONTRINOFINALE As Boolean, ByVal MISURATORE As String,
-                  ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String, ByVal DATO As Integer, ByVal POTS As Integer, ByVal PORTA As Integer, ByVal FLUSSO As Integer, ByVal PERCORSO As String,
+                  ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String, ByVal DATO As Integer, ByVal BITSTOP As Integer, ByVal PORTA As Integer, ByVal FLUSSO As Integer, ByVal PERCORSO As String,
                   ByVal RULLO As Integer, ByVal DISPLAYSIZE As Integer, ByVal DISPLAYRIGHE As Integer, ByVal PARTITAIVA As String, ByVal CODICEFISCALE As String, ByVal TABSCOPARLANTE As DataTable, ByVal RESIDUOBP As Decimal, ByVal DESCRESIDUOBP As String) Implements InterfacciaGenerale.SET_CLASS
 
         Try
@@ -80,7 +80,7 @@ Public Class NEW_RCH_MULTISERVIZIO
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
             _FLUSSO = FLUSSO
             _PERCORSO = PERCORSO

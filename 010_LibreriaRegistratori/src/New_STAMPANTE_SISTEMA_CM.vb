@@ -81,7 +81,7 @@ Public Class NEW_STAMPANTE_SISTEMA_CM
                         ByVal PAGCONTANTE As Decimal, ByVal RESTOTICKET As Decimal,
                         ByVal SCONTRINOFINALE As Boolean, ByVal MISURATORE As String,
                         ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String,
-                        ByVal DATO As Integer, ByVal POTS As Integer, ByVal PORTA As Integer,
+                        ByVal DATO As Integer, ByVal BITSTOP As Integer, ByVal PORTA As Integer,
                         ByVal FLUSSO As Integer, ByVal PERCORSO As String, ByVal RULLO As Integer,
                         ByVal DISPLAYSIZE As Integer, ByVal DISPLAYRIGHE As Integer,
                         ByVal PARTITAIVA As String, ByVal CODICEFISCALE As String,
@@ -102,9 +102,9 @@ Public Class NEW_STAMPANTE_SISTEMA_CM
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            ' The arguments are positional in the signature's order (DATO, POTS, PORTA, FLUSSO),
+            ' The arguments are positional in the signature's order (DATO, BITSTOP, PORTA, FLUSSO),
             ' which differs from the order in the input list above.
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
             _FLUSSO = FLUSSO
             _PERCORSO = PERCORSO

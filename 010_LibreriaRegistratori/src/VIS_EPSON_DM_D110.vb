@@ -46,7 +46,7 @@ Public Class VIS_EPSON_DM_D110
                          ByVal BAUD As Integer, _
                          ByVal PARITA As String, _
                          ByVal DATO As Integer, _
-                         ByVal POTS As Integer, _
+                         ByVal BITSTOP As Integer, _
                          ByVal PORTA As Integer, _
                          ByVal FLUSSO As Integer, _
                          ByVal PERCORSO As String, _
@@ -75,9 +75,9 @@ Public Class VIS_EPSON_DM_D110
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            ' The parameter named POTS carries the stop bits, so callers must pass stop bits in
+            ' The parameter named BITSTOP carries the stop bits, so callers must pass stop bits in
             ' that position.
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
             _FLUSSO = FLUSSO
             _PERCORSO = PERCORSO
