@@ -199,10 +199,10 @@ Public Class NEW_RCH_SWING
             ListaComandi.WriteLine("=K")
             ListaComandi.WriteLine("=C1")
             ListaComandi.WriteLine("=o")
-            Dim kk As String = partitaIva
+            Dim idFiscale As String = partitaIva
             ' The partita IVA is preferred; the codice fiscale is printed only when it is
             ' empty.
-            If kk = "" Then kk = codiceFiscale
+            If idFiscale = "" Then idFiscale = codiceFiscale
             ListaComandi.WriteLine("=""/(" & UniformaStringa("FATTURA", 32, True) & ")")
             ListaComandi.WriteLine("=""/(" & UniformaStringa("", 32, True) & ")")
             ListaComandi.WriteLine("=""/(" & UniformaStringa("NUMERO : " & numeroFattura, 32, True) & ")")
@@ -213,7 +213,7 @@ Public Class NEW_RCH_SWING
             ListaComandi.WriteLine("=""/(" & UniformaStringa(Trim(denominazione), 32, True) & ")")
             ListaComandi.WriteLine("=""/(" & UniformaStringa(Trim(indirizzo), 32, True) & ")")
             ListaComandi.WriteLine("=""/(" & UniformaStringa(Trim(cap), 32, True) & ")")
-            ListaComandi.WriteLine("=""/(" & UniformaStringa(Trim(kk), 32, True) & ")")
+            ListaComandi.WriteLine("=""/(" & UniformaStringa(Trim(idFiscale), 32, True) & ")")
 
             ListaComandi.WriteLine("=""/(" & UniformaStringa("", 32, True) & ")")
             ListaComandi.WriteLine("=""/(" & UniformaStringa("", 32, True) & ")")
