@@ -1119,13 +1119,12 @@ Public Class NEW_OPOSFiscalPrinter
     Private Function rimuoviCarattere(stringa As String, posizione As Integer) As String
 
         Dim d As String = stringa
-        Dim s As Integer = posizione
 
 
-        If s >= 1 AndAlso s <= Len(stringa) Then
-            If s = 1 Then
+        If posizione >= 1 AndAlso posizione <= Len(stringa) Then
+            If posizione = 1 Then
                 d = Mid(stringa, 2, Len(stringa) - 1)
-            ElseIf s = Len(stringa) Then
+            ElseIf posizione = Len(stringa) Then
                 d = Mid(stringa, 1, Len(stringa) - 1)
             Else
                 d = Mid(stringa, 1, posizione - 1) & Mid(stringa, posizione + 1, Len(stringa) - (posizione))
