@@ -1327,11 +1327,10 @@ Public Class NEW_RCH_MULTISERVIZIO
     ''' </summary>
     Private Function rimuoviCarattere(ByVal stringa As String, ByVal posizione As Integer) As String
         Dim ris As String = stringa
-        Dim pos As Integer = posizione
-        If pos >= 1 AndAlso pos <= Len(stringa) Then
-            If pos = 1 Then
+        If posizione >= 1 AndAlso posizione <= Len(stringa) Then
+            If posizione = 1 Then
                 ris = Mid(stringa, 2, Len(stringa) - 1)
-            ElseIf pos = Len(stringa) Then
+            ElseIf posizione = Len(stringa) Then
                 ris = Mid(stringa, 1, Len(stringa) - 1)
             Else
                 ris = Mid(stringa, 1, posizione - 1) & Mid(stringa, posizione + 1, Len(stringa) - posizione)
