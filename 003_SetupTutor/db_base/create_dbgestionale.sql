@@ -7622,7 +7622,7 @@ BEGIN
 END
 GO
 -- the open bill's lines as the DDT, invoice and receipt print them (RIGO: line amount, PIVA: VAT rate);
--- the description (here, in the value cards' and the U88 form's rows) as the fiscal printer reads it (Plancia.FV): before the variants (§), without the course digit
+-- the description (here, in the value cards' and the U88 form's rows) as the fiscal printer reads it (Plancia.FiltraDescrizione): before the variants (§), without the course digit
 CREATE PROCEDURE DOC_RIGHE_CONTO(IN p_contoAttivo BIGINT, IN p_codicePostazione VARCHAR(10))
 BEGIN
     SELECT c.CODARTICOLO, SUBSTRING(SUBSTRING_INDEX(c.DESCRIZIONE, '§', 1), 2) AS DESCRIZIONE, c.QUANTITA, IFNULL(a.MODEVENDITA, 'PZ') AS UNITA, c.PREZZOUNITARIO AS PREZZO, c.VARIAZIONE,

@@ -280,7 +280,7 @@ Public Class Plancia
                         Call IfG.FIS_OPEN()
                     End If
                     Call IfG.FIS_ADDART(Integer.Parse(Riga("REPARTO")), _
-                                        FV(Riga("DESCRIZIONE").ToString), _
+                                        FiltraDescrizione(Riga("DESCRIZIONE").ToString), _
                                         Decimal.Parse(Riga("PREZZO")), _
                                         Decimal.Parse(Riga("QUANTITA")), _
                                         Decimal.Parse(Riga("PRZQTA")), _
@@ -364,7 +364,7 @@ Public Class Plancia
                         End If
                     End If
                     If stampa Then
-                        Call IfG.NFIS_ADDART(Integer.Parse(Riga("REPARTO")), FV(Riga("DESCRIZIONE").ToString), Decimal.Parse(Riga("PREZZO")), Decimal.Parse(Riga("QUANTITA")), Decimal.Parse(Riga("PRZQTA")), Decimal.Parse(Riga("IVA")), stampaArt)
+                        Call IfG.NFIS_ADDART(Integer.Parse(Riga("REPARTO")), FiltraDescrizione(Riga("DESCRIZIONE").ToString), Decimal.Parse(Riga("PREZZO")), Decimal.Parse(Riga("QUANTITA")), Decimal.Parse(Riga("PRZQTA")), Decimal.Parse(Riga("IVA")), stampaArt)
                         Call IfG.NFIS_ADDSCOMAG(Decimal.Parse(Riga("VALORESCOMAG")), False, Integer.Parse(Riga("REPARTO")))
                     End If
                 Next
@@ -421,7 +421,7 @@ Public Class Plancia
                         ' number.
                         Call IfG.DOC_OPEN(denominazione, indirizzo, cap, codiceFiscale, partitaIva, numeroFattura, provenienza)
                     End If
-                    Call IfG.DOC_ADDART(Integer.Parse(Riga("REPARTO")), FV(Riga("DESCRIZIONE").ToString), Decimal.Parse(Riga("PREZZO")), Decimal.Parse(Riga("QUANTITA")), Decimal.Parse(Riga("PRZQTA")), Decimal.Parse(Riga("IVA")), True)
+                    Call IfG.DOC_ADDART(Integer.Parse(Riga("REPARTO")), FiltraDescrizione(Riga("DESCRIZIONE").ToString), Decimal.Parse(Riga("PREZZO")), Decimal.Parse(Riga("QUANTITA")), Decimal.Parse(Riga("PRZQTA")), Decimal.Parse(Riga("IVA")), True)
                     Call IfG.DOC_ADDSCOMAG(Decimal.Parse(Riga("VALORESCOMAG")), False, Integer.Parse(Riga("REPARTO")))
                 Next
                 If portaDesc <> "" Then
@@ -545,7 +545,7 @@ Public Class Plancia
                     ' Codes are compared after trimming, so padded values still match.
                     If Trim(Riga("CODARTICOLO")) = Trim(CodiceArticoloCoperto) Then ArticoloCoperto = ArticoloCoperto + Decimal.Parse(Riga("QUANTITA"))
                     Call IfG.NFIS_ADDARTPROS(Integer.Parse(Riga("REPARTO")), _
-                                                FV(Riga("DESCRIZIONE").ToString), Decimal.Parse(Riga("PREZZO")), _
+                                                FiltraDescrizione(Riga("DESCRIZIONE").ToString), Decimal.Parse(Riga("PREZZO")), _
                                                 Decimal.Parse(Riga("QUANTITA")), Decimal.Parse(Riga("PRZQTA")), _
                                                 Decimal.Parse(Riga("IVA")), True)
 
@@ -556,7 +556,7 @@ Public Class Plancia
                         Dim DesVariante As String
                         ArrayDesVarianti = Riga("DESCRIZIONE").ToString.Split(New Char() {"§"c})
                         If Not IsNothing(ArrayDesVarianti) Then
-                            ' Element 0 is the item text itself, which FV handles, so variants
+                            ' Element 0 is the item text itself, which FiltraDescrizione handles, so variants
                             ' start at index 1. Each variant segment is read by position.
                             ' Characters 1-16 are the variant code, character 17 is "-" for a
                             ' negative count, and character 18 is a single-digit count. For
@@ -670,9 +670,9 @@ Public Class Plancia
                     ' The ç prefix is added only for STP_DI_SISTEMA, not STP_DI_SISTEMA_CM, and
                     ' only when Ristampa is True.
                     If Riga("MISURATORE").ToString <> STP_DI_SISTEMA Or Not Ristampa Then
-                        Call IfG.NFIS_ADDARTCMDA(Integer.Parse(Riga("REPARTO")), FV(Riga("DESCRIZIONE").ToString), Decimal.Parse(Riga("PREZZO")), Decimal.Parse(Riga("QUANTITA")), Decimal.Parse(Riga("PRZQTA")), Decimal.Parse(Riga("IVA")), True)
+                        Call IfG.NFIS_ADDARTCMDA(Integer.Parse(Riga("REPARTO")), FiltraDescrizione(Riga("DESCRIZIONE").ToString), Decimal.Parse(Riga("PREZZO")), Decimal.Parse(Riga("QUANTITA")), Decimal.Parse(Riga("PRZQTA")), Decimal.Parse(Riga("IVA")), True)
                     Else
-                        Call IfG.NFIS_ADDARTCMDA(Integer.Parse(Riga("REPARTO")), "ç" & FV(Riga("DESCRIZIONE").ToString), Decimal.Parse(Riga("PREZZO")), Decimal.Parse(Riga("QUANTITA")), Decimal.Parse(Riga("PRZQTA")), Decimal.Parse(Riga("IVA")), True)
+                        Call IfG.NFIS_ADDARTCMDA(Integer.Parse(Riga("REPARTO")), "ç" & FiltraDescrizione(Riga("DESCRIZIONE").ToString), Decimal.Parse(Riga("PREZZO")), Decimal.Parse(Riga("QUANTITA")), Decimal.Parse(Riga("PRZQTA")), Decimal.Parse(Riga("IVA")), True)
                     End If
 
                     If Riga("DESCRIZIONE").ToString.Contains("§") Then
@@ -851,7 +851,7 @@ Public Class Plancia
     ''' Returns the text before the first §, without its first character. In kitchen orders that
     ''' first character is the course digit, so "2Pasta§..." gives "Pasta". Empty input gives "".
     ''' </summary>
-    Private Shared Function FV(ByVal descrizioneDaFiltrare As String) As String
+    Private Shared Function FiltraDescrizione(ByVal descrizioneDaFiltrare As String) As String
         Dim ArrayDesVarianti As String()
         Dim descrizioneFiltrata As String = ""
         Try
