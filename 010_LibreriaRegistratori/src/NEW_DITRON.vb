@@ -74,7 +74,7 @@ Public Class NEW_DITRON
                         ByVal BAUD As Integer, _
                         ByVal PARITA As String, _
                         ByVal DATO As Integer, _
-                        ByVal POTS As Integer, _
+                        ByVal BITSTOP As Integer, _
                         ByVal PORTA As Integer, _
                         ByVal FLUSSO As Integer, _
                         ByVal PERCORSO As String, _
@@ -101,7 +101,7 @@ Public Class NEW_DITRON
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
             _FLUSSO = FLUSSO
             _PERCORSO = PERCORSO
@@ -139,25 +139,25 @@ Public Class NEW_DITRON
         'VALORE<>0 => PORTA NON PRONTA
         Dim VALORE As Integer = 0
         Dim DATAOPERAZIONE As DateTime
-        Dim TMP As Boolean
+        Dim fileRimosso As Boolean
 
 
         DATAOPERAZIONE = Now
-        TMP = False
+        fileRimosso = False
         Try
             ' Polls for up to about 5 seconds until no command file is waiting at _PERCORSO &
             ' NOME_FILE. The port counts as ready only once that file is gone.
             While DateDiff(DateInterval.Second, DATAOPERAZIONE, Now) < 5
 
                 If Not File.Exists(_PERCORSO & NOME_FILE) Then
-                    TMP = True
+                    fileRimosso = True
                     Exit While
                 End If
 
             End While
             ' Returns 0 if the file disappeared within the wait. Returns 60 if it was still there
             ' when the wait ran out.
-            VALORE = IIf(TMP, 0, 60)
+            VALORE = IIf(fileRimosso, 0, 60)
 
 
         Catch ex As Exception
@@ -218,11 +218,11 @@ Public Class NEW_DITRON
                 ListaComandi.WriteLine("; Vendita su reparto articolo avente quantità 1")
                 ' Any comma in the formatted price becomes a dot, because the script takes a dot
                 ' as the decimal separator whatever the machine culture.
-                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",PREZZO=" & Replace(stdFRM(prezzo).ToString, ",", ".") & ",DES='" & descrizione & "'")
+                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",PREZZO=" & Replace(stdFRM(prezzo), ",", ".") & ",DES='" & descrizione & "'")
                 ListaComandi.WriteLine("")
             Else
                 ListaComandi.WriteLine("; Vendita su reparto articolo avente quantità diversa da 1")
-                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",QTY=" & Replace(quantita.ToString, ",", ".") & ",PREZZO=" & Replace(stdFRM(prezzo).ToString, ",", ".") & ",DES='" & descrizione & "'")
+                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",QTY=" & Replace(quantita.ToString, ",", ".") & ",PREZZO=" & Replace(stdFRM(prezzo), ",", ".") & ",DES='" & descrizione & "'")
                 ListaComandi.WriteLine("")
             End If
 
@@ -374,11 +374,11 @@ Public Class NEW_DITRON
             descrizione = Replace(descrizione, "'", " ")
             If quantita = 1 Then
                 ListaComandi.WriteLine("; Vendita su reparto articolo avente quantità 1")
-                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",PREZZO=" & Replace(stdFRM(prezzo).ToString, ",", ".") & ",DES='" & descrizione & "'")
+                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",PREZZO=" & Replace(stdFRM(prezzo), ",", ".") & ",DES='" & descrizione & "'")
                 ListaComandi.WriteLine("")
             Else
                 ListaComandi.WriteLine("; Vendita su reparto articolo avente quantità diversa da 1")
-                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",QTY=" & Replace(quantita.ToString, ",", ".") & ",PREZZO=" & Replace(stdFRM(prezzo).ToString, ",", ".") & ",DES='" & descrizione & "'")
+                ListaComandi.WriteLine("VEND REP=" & reparto.ToString & ",QTY=" & Replace(quantita.ToString, ",", ".") & ",PREZZO=" & Replace(stdFRM(prezzo), ",", ".") & ",DES='" & descrizione & "'")
                 ListaComandi.WriteLine("")
             End If
 

@@ -54,7 +54,7 @@ Public Class NEW_KUBEF
 
 #Region "Property della classe"
     Public Sub SET_CLASS(ByVal VARIAZIONESUTOT As Decimal, ByVal TOTALESCONTRINO As Decimal, ByVal PAGTICKET As Decimal, ByVal PAGCREDITO As Decimal, ByVal PAGCONTANTE As Decimal, ByVal RESTOTICKET As Decimal, ByVal SCONTRINOFINALE As Boolean, _
-    ByVal MISURATORE As String, ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String, ByVal DATO As Integer, ByVal POTS As Integer, ByVal PORTA As Integer, ByVal FLUSSO As Integer, ByVal PERCORSO As String, ByVal RULLO As Integer, _
+    ByVal MISURATORE As String, ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String, ByVal DATO As Integer, ByVal BITSTOP As Integer, ByVal PORTA As Integer, ByVal FLUSSO As Integer, ByVal PERCORSO As String, ByVal RULLO As Integer, _
     ByVal DISPLAYSIZE As Integer, ByVal DISPLAYRIGHE As Integer, ByVal PARTITAIVA As String, ByVal CODICEFISCALE As String, ByVal TABSCOPARLANTE As DataTable, ByVal RESIDUOBP As Decimal, ByVal DESCRESIDUOBP As String) Implements InterfacciaGenerale.SET_CLASS
         Try
 
@@ -71,8 +71,8 @@ Public Class NEW_KUBEF
             Me._BAUD = BAUD
             Me._PARITA = PARITA
             Me._DATO = DATO
-            ' POTS is kept as the stop-bit count passed to VbCEFOpen.
-            Me._STOP = POTS
+            ' BITSTOP is kept as the stop-bit count passed to VbCEFOpen.
+            Me._STOP = BITSTOP
             Me._PORTA = PORTA
             Me._FLUSSO = FLUSSO
             Me._PERCORSO = PERCORSO
@@ -106,7 +106,7 @@ Public Class NEW_KUBEF
     '****
     Public Function COM_CTRL() As Integer Implements InterfacciaGenerale.COM_CTRL
         Dim intrc, iOpenRC As Integer
-        Dim o As Integer = 0
+        Dim codiceErrore As Integer = 0
         'Apertura della comunicazione
         Try
             Dim byRetData(1000) As Byte
@@ -120,8 +120,8 @@ Public Class NEW_KUBEF
             End If
             ' A nonzero result from the DLL means the open failed, and 1 is returned at once.
             If intrc Then
-                o = 1
-                Return o 'Errore
+                codiceErrore = 1
+                Return codiceErrore 'Errore
             End If
 
             ' On success the port is closed again straight away, so this call only tests that it
@@ -129,11 +129,11 @@ Public Class NEW_KUBEF
             COM_CLOSE()
 
         Catch ex As Exception
-            o = 5
+            codiceErrore = 5
         End Try
 
 exitsub:
-        Return o
+        Return codiceErrore
     End Function
     Public Sub COM_OPEN() Implements InterfacciaGenerale.COM_OPEN
         Dim rv As Integer

@@ -70,7 +70,7 @@ Public Class NEW_RCH_GLOBE
 
     ''' <summary>
     ''' Stores every setting used by later calls, so it must run before a document is written for
-    ''' the totals, payments and path to be in place. The POTS argument is stored into _STOP.
+    ''' the totals, payments and path to be in place. The BITSTOP argument is stored into _STOP.
     ''' </summary>
     Public Sub SET_CLASS(ByVal VARIAZIONESUTOT As Decimal, _
                     ByVal TOTALESCONTRINO As Decimal, _
@@ -84,7 +84,7 @@ Public Class NEW_RCH_GLOBE
                     ByVal BAUD As Integer, _
                     ByVal PARITA As String, _
                     ByVal DATO As Integer, _
-                    ByVal POTS As Integer, _
+                    ByVal BITSTOP As Integer, _
                     ByVal PORTA As Integer, _
                     ByVal FLUSSO As Integer, _
                     ByVal PERCORSO As String, _
@@ -116,7 +116,7 @@ Public Class NEW_RCH_GLOBE
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
 
             '-Definizione delle variabili per l'utilizzo della stamnpante parallela
@@ -157,7 +157,7 @@ Public Class NEW_RCH_GLOBE
         ' Returns 0 when the current command file disappears within about 20 seconds, and 250 when
         ' it is still there. Before any COM_OPEN, the default Scontrino_001.txt is the one
         ' checked.
-        Dim ci As Integer = 0
+        Dim codiceErrore As Integer = 0
 
 
 
@@ -165,18 +165,18 @@ Public Class NEW_RCH_GLOBE
 
 
             'Dichiarazione di tutte le variabili utilizzate dalla procedura
-            Dim i As Boolean
+            Dim fileRimosso As Boolean
 
             'Inizializzazzione iniziale delle variabili
             Dim Inizio As DateTime = Now
 
-            i = False
+            fileRimosso = False
 
             ' The loop polls the file system continuously, with no delay between checks.
             While DateDiff(DateInterval.Second, Inizio, Now) < 20
 
                 If Not System.IO.File.Exists(_PERCORSO & NOME_FILE) Then
-                    i = True
+                    fileRimosso = True
                     'ATTENZIONE DARE IL TEMPO SUFFICIENTE PER FARE IN MODO DI GENERARE IL FILE DI SCONTRINO
                     'AL TERMINE DELL'INSERIMENTO DELLO SCONTIRNO RIMUOVERE IL FILE DI SCONTIRNO (Non È Detto)
                     Exit While
@@ -184,9 +184,9 @@ Public Class NEW_RCH_GLOBE
 
             End While
 
-            If Not i Then
+            If Not fileRimosso Then
                 'Esito della verifica false -> CONNESSIONE PERSA
-                ci = 250
+                codiceErrore = 250
 
             End If
 
@@ -194,7 +194,7 @@ Public Class NEW_RCH_GLOBE
             Throw ex
         End Try
 
-        Return ci
+        Return codiceErrore
     End Function
 
     'Function che permette l'apertura della connessione
@@ -1201,7 +1201,6 @@ Public Class NEW_RCH_GLOBE
             dispStr = Replace(dispStr, "TOTALE", "TOT.  ")
             dispStr = Replace(dispStr, "totale", "TOT.  ")
 
-            dispStr = dispStr
 
         Catch ex As Exception
             Throw ex
@@ -1255,8 +1254,6 @@ Public Class NEW_RCH_GLOBE
                 End If
             End If
 
-            'Restituisce la stringa formattata
-            dispStr = dispStr
 
         Catch ex As Exception
             Throw ex

@@ -42,7 +42,7 @@ Public Class NEW_RCH_SWING
     Public Sub New()
 
     End Sub
-    Public Sub SET_CLASS(ByVal VARIAZIONESUTOT As Decimal, ByVal TOTALESCONTRINO As Decimal, ByVal PAGTICKET As Decimal, ByVal PAGCREDITO As Decimal, ByVal PAGCONTANTE As Decimal, ByVal RESTOTICKET As Decimal, ByVal SCONTRINOFINALE As Boolean, ByVal MISURATORE As String, ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String, ByVal DATO As Integer, ByVal POTS As Integer, ByVal PORTA As Integer, ByVal FLUSSO As Integer, ByVal PERCORSO As String, ByVal RULLO As Integer, ByVal DISPLAYSIZE As Integer, ByVal DISPLAYRIGHE As Integer, ByVal PARTITAIVA As String, ByVal CODICEFISCALE As String, ByVal TABSCOPARLANTE As System.Data.DataTable, ByVal RESIDUOBP As Decimal, ByVal DESCRESIDUOBP As String) Implements InterfacciaGenerale.SET_CLASS
+    Public Sub SET_CLASS(ByVal VARIAZIONESUTOT As Decimal, ByVal TOTALESCONTRINO As Decimal, ByVal PAGTICKET As Decimal, ByVal PAGCREDITO As Decimal, ByVal PAGCONTANTE As Decimal, ByVal RESTOTICKET As Decimal, ByVal SCONTRINOFINALE As Boolean, ByVal MISURATORE As String, ByVal NONFISCALE As Boolean, ByVal BAUD As Integer, ByVal PARITA As String, ByVal DATO As Integer, ByVal BITSTOP As Integer, ByVal PORTA As Integer, ByVal FLUSSO As Integer, ByVal PERCORSO As String, ByVal RULLO As Integer, ByVal DISPLAYSIZE As Integer, ByVal DISPLAYRIGHE As Integer, ByVal PARTITAIVA As String, ByVal CODICEFISCALE As String, ByVal TABSCOPARLANTE As System.Data.DataTable, ByVal RESIDUOBP As Decimal, ByVal DESCRESIDUOBP As String) Implements InterfacciaGenerale.SET_CLASS
         Try
             _VARIAZIONESUTOT = VARIAZIONESUTOT
             _TOTALESCONTRINO = TOTALESCONTRINO
@@ -56,7 +56,7 @@ Public Class NEW_RCH_SWING
             _BAUD = BAUD
             _PARITA = PARITA
             _DATO = DATO
-            _STOP = POTS
+            _STOP = BITSTOP
             _PORTA = PORTA
             _FLUSSO = FLUSSO
             _PERCORSO = PERCORSO
@@ -78,7 +78,7 @@ Public Class NEW_RCH_SWING
         End Try
     End Sub
     Public Function COM_CTRL() As Integer Implements InterfacciaGenerale.COM_CTRL
-        Dim oer As Integer = 0
+        Dim codiceErrore As Integer = 0
         Try
             Dim t1 As Date = Now
             Dim found As Boolean = False
@@ -92,11 +92,11 @@ Public Class NEW_RCH_SWING
                 End If
             End While
             If Not found Then
-                oer = 200
+                codiceErrore = 200
             End If
         Catch ex As Exception : Throw ex
         End Try
-        Return oer
+        Return codiceErrore
     End Function
     Public Sub COM_OPEN() Implements InterfacciaGenerale.COM_OPEN
         Try
@@ -199,10 +199,10 @@ Public Class NEW_RCH_SWING
             ListaComandi.WriteLine("=K")
             ListaComandi.WriteLine("=C1")
             ListaComandi.WriteLine("=o")
-            Dim kk As String = partitaIva
+            Dim idFiscale As String = partitaIva
             ' The partita IVA is preferred; the codice fiscale is printed only when it is
             ' empty.
-            If kk = "" Then kk = codiceFiscale
+            If idFiscale = "" Then idFiscale = codiceFiscale
             ListaComandi.WriteLine("=""/(" & UniformaStringa("FATTURA", 32, True) & ")")
             ListaComandi.WriteLine("=""/(" & UniformaStringa("", 32, True) & ")")
             ListaComandi.WriteLine("=""/(" & UniformaStringa("NUMERO : " & numeroFattura, 32, True) & ")")
@@ -213,7 +213,7 @@ Public Class NEW_RCH_SWING
             ListaComandi.WriteLine("=""/(" & UniformaStringa(Trim(denominazione), 32, True) & ")")
             ListaComandi.WriteLine("=""/(" & UniformaStringa(Trim(indirizzo), 32, True) & ")")
             ListaComandi.WriteLine("=""/(" & UniformaStringa(Trim(cap), 32, True) & ")")
-            ListaComandi.WriteLine("=""/(" & UniformaStringa(Trim(kk), 32, True) & ")")
+            ListaComandi.WriteLine("=""/(" & UniformaStringa(Trim(idFiscale), 32, True) & ")")
 
             ListaComandi.WriteLine("=""/(" & UniformaStringa("", 32, True) & ")")
             ListaComandi.WriteLine("=""/(" & UniformaStringa("", 32, True) & ")")
@@ -692,7 +692,6 @@ Public Class NEW_RCH_SWING
                     StrRit = StrRit & Space(lun - Len(str))
                 End If
             End If
-            StrRit = StrRit
         Catch ex As Exception : Throw ex
         End Try
         Return StrRit
@@ -714,8 +713,7 @@ Public Class NEW_RCH_SWING
             End If
             x = x - 1
         End While
-        Dim res As String = workingstring
-        Return res
+        Return workingstring
     End Function
     Private Function rimuoviCarattere(ByVal stringa As String, ByVal posizione As Integer) As String
         Dim strTmp As String = stringa
