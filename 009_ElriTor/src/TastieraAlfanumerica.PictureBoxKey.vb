@@ -376,10 +376,10 @@ Partial Public Class TastieraAlfanumerica
                 If Me.Name = "_Key_029" Then
                     ' Coordinates are on an 86-unit grid scaled to the key's size, e.g. a key 172
                     ' pixels wide puts x = 22 at 44 pixels.
-                    Dim donoMe As Decimal = CDec(Me.Width / 86)
-                    Dim donoMa As Decimal = CDec(Me.Height / 86)
-                    pe.Graphics.DrawLine(Pens.Black, 0, 39 * donoMa, 22 * donoMe, 39 * donoMa)
-                    pe.Graphics.DrawLine(Pens.White, 22 * donoMe, 39 * donoMa, 22 * donoMe, Me.Height)
+                    Dim fattoreLarghezza As Decimal = CDec(Me.Width / 86)
+                    Dim fattoreAltezza As Decimal = CDec(Me.Height / 86)
+                    pe.Graphics.DrawLine(Pens.Black, 0, 39 * fattoreAltezza, 22 * fattoreLarghezza, 39 * fattoreAltezza)
+                    pe.Graphics.DrawLine(Pens.White, 22 * fattoreLarghezza, 39 * fattoreAltezza, 22 * fattoreLarghezza, Me.Height)
                 End If
 
                 ' Shifted by -1, this frame's top and left edges fall off the control and only its
