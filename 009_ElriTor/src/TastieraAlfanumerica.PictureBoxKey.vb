@@ -363,7 +363,7 @@ Partial Public Class TastieraAlfanumerica
                 ' Labels are laid out 2 pixels in from every edge; an 80 x 40 key gives the
                 ' rectangle (2, 2, 76, 36).
                 Dim border As Integer = 2
-                Dim _rettagloloBordato As New RectangleF(0 + border, 0 + border, Me.Width - border * 2, Me.Height - border * 2)
+                Dim _rettangoloBordato As New RectangleF(0 + border, 0 + border, Me.Width - border * 2, Me.Height - border * 2)
 
 
                 ' DrawRectangle with the full Width and Height puts the right and bottom edges one
@@ -415,19 +415,19 @@ Partial Public Class TastieraAlfanumerica
                 ' are in points; a size of zero or less makes the Font constructor throw while
                 ' painting.
                 Using fontQ1 As New Font("Arial", _Q1_fontSize, FontStyle.Regular)
-                    Me.PaintScriviStringa(pe, _Q1_testo, fontQ1, _Q1_fontColor, _rettagloloBordato, formatoTestoTopLeft, _bordoTesto, _bordoColor)
+                    Me.PaintScriviStringa(pe, _Q1_testo, fontQ1, _Q1_fontColor, _rettangoloBordato, formatoTestoTopLeft, _bordoTesto, _bordoColor)
                 End Using
                 Using fontQ2 As New Font("Arial", _Q2_fontSize, FontStyle.Regular)
-                    Me.PaintScriviStringa(pe, _Q2_testo, fontQ2, _Q2_fontColor, _rettagloloBordato, formatoTestoTopRight, _bordoTesto, _bordoColor)
+                    Me.PaintScriviStringa(pe, _Q2_testo, fontQ2, _Q2_fontColor, _rettangoloBordato, formatoTestoTopRight, _bordoTesto, _bordoColor)
                 End Using
                 Using fontQ3 As New Font("Arial", _Q3_fontSize, FontStyle.Regular)
-                    Me.PaintScriviStringa(pe, _Q3_testo, fontQ3, _Q3_fontColor, _rettagloloBordato, formatoTestoBottonRight, _bordoTesto, _bordoColor)
+                    Me.PaintScriviStringa(pe, _Q3_testo, fontQ3, _Q3_fontColor, _rettangoloBordato, formatoTestoBottonRight, _bordoTesto, _bordoColor)
                 End Using
                 Using fontQ4 As New Font("Arial", _Q4_fontSize, FontStyle.Regular)
-                    Me.PaintScriviStringa(pe, _Q4_testo, fontQ4, _Q4_fontColor, _rettagloloBordato, formatoTestoBottonLeft, _bordoTesto, _bordoColor)
+                    Me.PaintScriviStringa(pe, _Q4_testo, fontQ4, _Q4_fontColor, _rettangoloBordato, formatoTestoBottonLeft, _bordoTesto, _bordoColor)
                 End Using
                 Using fontQC As New Font("Arial", _QC_fontSize, FontStyle.Regular)
-                    Me.PaintScriviStringa(pe, _QC_testo, fontQC, _QC_fontColor, _rettagloloBordato, formatoTestoCenter, _bordoTesto, _bordoColor)
+                    Me.PaintScriviStringa(pe, _QC_testo, fontQC, _QC_fontColor, _rettangoloBordato, formatoTestoCenter, _bordoTesto, _bordoColor)
                 End Using
 
                 formatoTestoTopLeft.Dispose()
