@@ -35,28 +35,28 @@ Public Class TastierinoNumericoPWD
         Try
             ' Every display text starts with these eleven spaces.
             Dim _sFasull As String = "           "
-            Dim _schiar As String
+            Dim _cursoreMostrato As String
 
-            _schiar = ""
+            _cursoreMostrato = ""
             ' The blinking cursor is shown only while another digit still fits.
             If Len(_stringaPWD) < _lunghezzaMassima Then
-                _schiar = _cursore
+                _cursoreMostrato = _cursore
             End If
             ' The reveal needs both the local flag and the global switch. With the switch off, the
             ' code stays masked.
             If _vediTutto And _VG_TASTIERINOPWD_SeeAll Then
-                _lblDisplay.Text = _sFasull + _stringaPWD + _schiar
+                _lblDisplay.Text = _sFasull + _stringaPWD + _cursoreMostrato
             ElseIf _vediUltimaCifra And _VG_TASTIERINOPWD_LastChar Then
                 If Len(_stringaPWD) > 0 Then
                     ' Only the last digit is shown: "1234" gives "***4" plus the cursor.
                     _lblDisplay.Text = _sFasull _
                                         + New String("*"c, Len(_stringaPWD) - 1) _
-                                        + Mid(_stringaPWD, Len(_stringaPWD), 1) + _schiar
+                                        + Mid(_stringaPWD, Len(_stringaPWD), 1) + _cursoreMostrato
                 Else
-                    _lblDisplay.Text = _sFasull + _schiar
+                    _lblDisplay.Text = _sFasull + _cursoreMostrato
                 End If
             Else
-                _lblDisplay.Text = _sFasull + New String("*"c, Len(_stringaPWD)) + _schiar
+                _lblDisplay.Text = _sFasull + New String("*"c, Len(_stringaPWD)) + _cursoreMostrato
             End If
         Catch ex As Exception
             VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, , , _VG_errMode), True)
