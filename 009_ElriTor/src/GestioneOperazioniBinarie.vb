@@ -42,14 +42,14 @@ Public Module GestioneOperazioniBinarie
             ' without an error.
             If lun = 32 Then
 
-                Dim zz As Integer = 0
+                Dim esponente As Integer = 0
 
                 For ii As Integer = 32 To 1 Step -1
 
                     ' The first character is the sign bit and weighs -2^31, so a leading
                     ' "1" gives a negative value.
-                    ritorno = CInt(ritorno + CInt(Mid(valore, ii, 1)) * If(ii = 1, -(2 ^ zz), 2 ^ zz))
-                    zz += 1
+                    ritorno = CInt(ritorno + CInt(Mid(valore, ii, 1)) * If(ii = 1, -(2 ^ esponente), 2 ^ esponente))
+                    esponente += 1
 
                 Next ii
 
