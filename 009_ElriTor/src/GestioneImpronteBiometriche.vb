@@ -341,7 +341,7 @@ Public Class GestioneImpronteBiometriche
                 Dim memStream As New MemoryStream
                 ' The template is cleared when an extraction fails, so the image and template
                 ' stored together come from the same capture.
-                Me.immagineMostrata.Save(CType(memStream, Stream))
+                Me.immagineMostrata.Save(memStream)
 
                 Dim rigaImpronta As New RigaDati(0, memStream.ToArray(), Me.modelloImprontaMostrataNBuf.ToArray(), "")
                 Dim gestoreDB As New GestioneImpronteBiometriche.GestoreDBSQLite
