@@ -120,7 +120,7 @@ Public Module GestioneFiles
             Throw ex
         End Try
     End Function
-    Private Sub AttendiFileLibero(ByRef streamSrittura As System.IO.StreamWriter, ByVal percorsoFile As String, ByVal nomeFile As String, Optional ByVal modeAppend As Boolean = True)
+    Private Sub AttendiFileLibero(ByRef streamScrittura As System.IO.StreamWriter, ByVal percorsoFile As String, ByVal nomeFile As String, Optional ByVal modeAppend As Boolean = True)
         'Attende la liberazione del File, poniamo il caso che sia aperto con Excel e Visual Studio
         'provi ad aprirlo, verifichiamo che non sia gia in uso e quindi eliminiamo il problema
         'di gestione in contemporanea allo stesso file 
@@ -128,7 +128,7 @@ Public Module GestioneFiles
             Try
                 ' With modeAppend True new text goes to the end of the file. With False the file is
                 ' overwritten. A missing file is created in both cases.
-                streamSrittura = New System.IO.StreamWriter(percorsoFile & nomeFile, modeAppend)
+                streamScrittura = New System.IO.StreamWriter(percorsoFile & nomeFile, modeAppend)
                 Exit Do
             Catch ex As System.IO.IOException When ex.GetType() Is GetType(System.IO.IOException)
                 System.Threading.Thread.Sleep(50)
