@@ -14,7 +14,7 @@ Public Module GestioneColoriSistema
     '<summary>
     'Parametri di colorizzazione (Vetro)
     '</summary>
-    Private Structure WDM_COLORIZATION_PARAMS
+    Private Structure DWM_COLORIZATION_PARAMS
         'color, I haven't figured this one out.
         Dim Par1 As Long
         'color
@@ -35,14 +35,14 @@ Public Module GestioneColoriSistema
     ''' These are imported by ordinal, so the structure layout must match what dwmapi.dll reads
     ''' and writes.
     ''' </summary>
-    Private Declare Sub DwmSetColorizationParameters Lib "dwmapi.dll" Alias "#131" (ByRef parameters As WDM_COLORIZATION_PARAMS, ByVal uUnknown As Long)
-    Private Declare Sub DwmGetColorizationParameters Lib "dwmapi.dll" Alias "#127" (ByRef parameters As WDM_COLORIZATION_PARAMS)
+    Private Declare Sub DwmSetColorizationParameters Lib "dwmapi.dll" Alias "#131" (ByRef parameters As DWM_COLORIZATION_PARAMS, ByVal uUnknown As Long)
+    Private Declare Sub DwmGetColorizationParameters Lib "dwmapi.dll" Alias "#127" (ByRef parameters As DWM_COLORIZATION_PARAMS)
 
     ''' <summary>
     ''' Holds the glass settings captured by the first ImpostaVetro call with salvaSuBuffer True.
     ''' Until then it keeps default field values.
     ''' </summary>
-    Private bufferVetro As WDM_COLORIZATION_PARAMS
+    Private bufferVetro As DWM_COLORIZATION_PARAMS
     Private bufferVetroSalvato As Boolean = False
 
     'buffer in cui vengono salvati i colori iniziali del sistema così da permettere un ripristino
@@ -143,7 +143,7 @@ Public Module GestioneColoriSistema
 
             'mi salvo il colore originale del vetro nel momento in cui lo modifico da codice, così da permettere un suo
             'successivo ripristino
-            Dim tempBuf As New WDM_COLORIZATION_PARAMS
+            Dim tempBuf As New DWM_COLORIZATION_PARAMS
             ' The snapshot is taken before any field is overwritten. Afterwards, every field
             ' of tempBuf is replaced anyway.
             If salvaSuBuffer = True AndAlso Not bufferVetroSalvato Then
