@@ -51,7 +51,7 @@ Partial Public Class ReportViewer
                 DropTablesBuffer(_bufferTableNames_ALL, errCode)
                 '--------------------------------------------------------------------------------------------------------------
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ' Each step passes its own code to _DG, so the message shown tells which
                         ' step failed.
@@ -61,7 +61,7 @@ Partial Public Class ReportViewer
                 'Popolamento tabella
                 Call ExecSpVenditaArticoliConfezioniInData(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510502"), True)
                         Exit Sub
@@ -85,7 +85,7 @@ Partial Public Class ReportViewer
                 DropTablesBuffer(_bufferTableNames, errCode)
 
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510503"), True)
                         Exit Sub
@@ -93,7 +93,7 @@ Partial Public Class ReportViewer
                 'Popolamento tabella
                 Call ExecSpGiacenze(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510504"), True)
                         Exit Sub
@@ -117,7 +117,7 @@ Partial Public Class ReportViewer
                 DropTablesBuffer(_bufferTableNames, errCode)
                 '--------------------------------------------------------------------------------------------------------------
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510505"), True)
                         Exit Sub
@@ -125,7 +125,7 @@ Partial Public Class ReportViewer
                 'Popolamento tabella
                 Call ExecSpOrdine(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510506"), True)
                         Exit Sub
@@ -142,7 +142,7 @@ Partial Public Class ReportViewer
                 'Popolamento tabella
                 Call ExecSpPreDdtInterno(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510507"), True)
                         Exit Sub
@@ -170,7 +170,7 @@ Partial Public Class ReportViewer
                 'Popolamento tabella
                 Call ExecSpPreGetU88(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510508"), True)
                         Exit Sub
@@ -188,7 +188,7 @@ Partial Public Class ReportViewer
                 'Popolamento tabella
                 Call ExecSpPreGetFatturaSemplificata(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510509"), True)
                         Exit Sub
@@ -200,7 +200,7 @@ Partial Public Class ReportViewer
                 'Popolamento tabella
                 Call ExecSpPreGetFatturaDettagliata(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510510"), True)
                         Exit Sub
@@ -212,7 +212,7 @@ Partial Public Class ReportViewer
                 'Popolamento tabella
                 Call ExecSpPreGetU88DataFax(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510511"), True)
                         Exit Sub
@@ -224,7 +224,7 @@ Partial Public Class ReportViewer
             Case ElriTor.Values.Report.PreGetOrdiniEsterniInCompilazione
                 Call ExecSpPreGetOrdiniEsterniInCompilazione(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510512"), True)
                         Exit Sub
@@ -234,7 +234,7 @@ Partial Public Class ReportViewer
             Case ElriTor.Values.Report.PreGetOrdiniEsterniInSpedizione
                 Call ExecSpPreGetOrdiniEsterniInSpedizione(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510513"), True)
                         Exit Sub
@@ -244,7 +244,7 @@ Partial Public Class ReportViewer
             Case ElriTor.Values.Report.PreGetOrdiniEsterniInEvasione
                 Call ExecSpPreGetOrdiniEsterniInEvasione(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510514"), True)
                         Exit Sub
@@ -254,7 +254,7 @@ Partial Public Class ReportViewer
             Case ElriTor.Values.Report.PreGetOrdiniEsterniDaSaldare
                 Call ExecSpPreGetOrdiniEsterniDaSaldare(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510515"), True)
                         Exit Sub
@@ -264,7 +264,7 @@ Partial Public Class ReportViewer
             Case ElriTor.Values.Report.PreGetOrdiniInterniInCompilazione
                 Call ExecSpPreGetOrdiniInterniInCompilazione(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510516"), True)
                         Exit Sub
@@ -274,7 +274,7 @@ Partial Public Class ReportViewer
             Case ElriTor.Values.Report.PreGetOrdiniInterniInSpedizione
                 Call ExecSpPreGetOrdiniInterniInSpedizione(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510517"), True)
                         Exit Sub
@@ -284,7 +284,7 @@ Partial Public Class ReportViewer
             Case ElriTor.Values.Report.PreGetOrdiniInterniInEvasione
                 Call ExecSpPreGetOrdiniInterniInEvasione(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510518"), True)
                         Exit Sub
@@ -294,7 +294,7 @@ Partial Public Class ReportViewer
             Case ElriTor.Values.Report.PreGetOrdiniInterniDaSaldare
                 Call ExecSpPreGetOrdiniInterniDaSaldare(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510519"), True)
                         Exit Sub
@@ -304,7 +304,7 @@ Partial Public Class ReportViewer
             Case ElriTor.Values.Report.PreGetOrdiniInterniInRicezione
                 Call ExecSpPreGetOrdiniInterniInRicezione(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510520"), True)
                         Exit Sub
@@ -343,7 +343,7 @@ Partial Public Class ReportViewer
                 ' exactly one step.
                 Call ExecSpPreGetStatistica_Movimenti(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510522"), True)
                         Exit Sub
@@ -375,7 +375,7 @@ Partial Public Class ReportViewer
             Case ElriTor.Values.Report.StampaOrdineXLS
                 Call ExecSpPreGetStampaOrdineXLS(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510523"), True)
                         Exit Sub
@@ -419,7 +419,7 @@ Partial Public Class ReportViewer
                 DropTablesBuffer(_bufferTableNames_ALL, errCode)
                 '--------------------------------------------------------------------------------------------------------------
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510524"), True)
                         Exit Sub
@@ -427,7 +427,7 @@ Partial Public Class ReportViewer
                 'Popolamento tabella
                 Call ExecSpVenditaArticoliConfezioniInData(errCode)
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510525"), True)
                         Exit Sub
@@ -453,7 +453,7 @@ Partial Public Class ReportViewer
                 DropTablesBuffer(_bufferTableNames, errCode)
                 '--------------------------------------------------------------------------------------------------------------
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510526"), True)
                         Exit Sub
@@ -463,7 +463,7 @@ Partial Public Class ReportViewer
                 ' The message code 00510527 is reported when the filling procedure fails. The drop
                 ' failure before it uses 00510526.
                 Select Case errCode
-                    Case 0
+                    Case NESSUN_ERRORE
                     Case Else
                         ElriTor.VisualizzazioneMessaggi.MSG_ERR(ElriTor.Libreria_Impostazioni._DG("00510527"), True)
                         Exit Sub

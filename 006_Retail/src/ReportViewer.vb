@@ -555,7 +555,7 @@ Partial Public Class ReportViewer
             Dim Stato As Short = 0
 
             CleanGC(Stato)
-            If Stato <> 0 Then
+            If Stato <> NESSUN_ERRORE Then
                 Throw New Exception(Libreria_Impostazioni.ERROR_CLEAR_HM)
             Else 'ripristino la 'dir' predefinita del progetto
                 ' The folder is put back only when CleanGC reports no error. On failure the
