@@ -570,7 +570,7 @@ Partial Public Class ReportViewer
         End Try
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ReportViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' All report preparation waits until Load. Every property below must be set before the
         ' form is shown.
         Me.caricaForm()
