@@ -430,7 +430,7 @@ Partial Public Class ReportViewer
             ' ERROR_CLEAR_HM, so a cleanup failure is reported through the same catch as load or
             ' export errors.
             CleanGC(resultClearMemory)
-            If resultClearMemory <> 0 Then
+            If resultClearMemory <> NESSUN_ERRORE Then
 
                 Throw New Exception(ElriTor.Libreria_Impostazioni.ERROR_CLEAR_HM)
             End If
