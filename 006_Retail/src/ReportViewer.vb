@@ -555,7 +555,7 @@ Partial Public Class ReportViewer
             Dim Stato As Short = 0
 
             CleanGC(Stato)
-            If Stato <> 0 Then
+            If Stato <> NESSUN_ERRORE Then
                 Throw New Exception(Libreria_Impostazioni.ERROR_CLEAR_HM)
             Else 'ripristino la 'dir' predefinita del progetto
                 ' The folder is put back only when CleanGC reports no error. On failure the
@@ -570,7 +570,7 @@ Partial Public Class ReportViewer
         End Try
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ReportViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' All report preparation waits until Load. Every property below must be set before the
         ' form is shown.
         Me.caricaForm()
