@@ -250,7 +250,7 @@ Public Class Values
         Import
         NextInsert
         Progressivo
-        ' the callers' names of the same steps (A130_Documentistica.4)
+        ' the callers' names of the same steps (A130_Documentistica.Registrazione)
         Insert = Documento
         GetProgId = Progressivo
         ProgIdAdd = Import
