@@ -408,7 +408,7 @@ Public Class A115_OrdiniCreazioneInterni
             _conn.Open()
 
             ' Only Enter in a non-empty box starts a search; other keys pass through unchanged.
-            If e.KeyChar = Chr(13) And Not _txtCodiceABarre.Text.Equals("") Then
+            If e.KeyChar = ChrW(Keys.Enter) And Not _txtCodiceABarre.Text.Equals("") Then
                 e.Handled = True
 
                 If Not Me._cmbAzienda.Text.Equals("") Then

@@ -183,7 +183,7 @@ Partial Public Class Z010_RicercaGeneralizzata
     End Function
 
     Private Sub _txtRadice_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _txtRadice.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             ' Marks Enter as handled so the text box does not process it further, then runs the
             ' same search as the button.
             e.Handled = True
