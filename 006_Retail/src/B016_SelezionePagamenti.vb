@@ -57,8 +57,8 @@ Public Class B016_SelezionePagamenti
 			'+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
 			' GESTIONE PROPRIETA' PERSONALIZZATE (BEGIN) QUI (Se Necessario): +++++++++++++++++++++++++++++++++++++++++++++++++
 			With Me
-				.Width = CInt(647)
-				.Height = CInt(347)
+				.Width = 647
+				.Height = 347
 				.Font = New Font(.Font.FontFamily, CSng(8.25D), .Font.Style)
 				.Location = New Point(188, 195)
 				If Not IsNothing(._contenitoreMDI) Then
