@@ -414,7 +414,7 @@ Public Class B018_SelezioneBuoniPastoEmittenti
             ' Agencies are filtered by the code of the chosen bank, so a bank name is required
             ' first. The name is resolved to its code on the connection opened just above.
             If Me._txtBanca.Text <> "" Then
-                Dim F As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.agenzie, ModalityQuery.GestioneBuoniPasto, GetCodBanca(_conn, Me._txtBanca.Text.ToString), Applicativo.PuntoCassa)
+                Dim F As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.agenzie, ModalityQuery.GestioneBuoniPasto, GetCodBanca(_conn, Me._txtBanca.Text), Applicativo.PuntoCassa)
                 F.ShowDialog(Me)
             Else
                 MSG_INFO(WARNING_ON_ISTITUTO_BANCARIO_IN_FORM_CLIENTI, True)
