@@ -1777,7 +1777,6 @@ Public Class A111_OrdiniRicevuti
     End Sub
 
     Private Function VerificaGiacenzaPerEvasioneParziale(ByRef errCode As Int16) As Boolean
-        Dim ris As Boolean = False
         Dim cmd As SqlCommand = Nothing
         If IsNothing(_conn) Then _conn = New SqlConnection
         _conn.ConnectionString = getStringConnection(Applicativo.TURISMO)
@@ -1794,8 +1793,7 @@ Public Class A111_OrdiniRicevuti
             prmGiacenza = AddParameter(cmd, "@giacenzaSufficente", ParameterDirection.Output, 1, SqlDbType.Bit, 0)
             cmd.ExecuteNonQuery()
 
-            ris = CType(prmGiacenza.Value, Boolean)
-            Return ris
+            Return CType(prmGiacenza.Value, Boolean)
 
         Catch ex As SqlException
             errCode = -1

@@ -1265,12 +1265,10 @@ Public Class SpiaggiaChiudiConto
     End Sub
 #Region "FUNZIONI NECESSARIE"
     Private Function getPrezzoFormattato(ByVal prezzo As Decimal) As String
-        Dim prezzoString As String = ""
         ' Two decimals, right-aligned in 8 characters, and longer strings are cut to their first
         ' 8. Example: 12.5 gives "   12.50" and 123456.78 gives "123456.7". The decimal separator
         ' follows the current culture.
-        prezzoString = UniformaStringa(Format(prezzo, "0.00"), 8, False)
-        Return prezzoString
+        Return UniformaStringa(Format(prezzo, "0.00"), 8, False)
     End Function
     'utilizzata per le stampe
     Private Function UniformaStringa(ByVal str As String, ByVal lun As Integer, Optional ByVal allSin As Boolean = True) As String
