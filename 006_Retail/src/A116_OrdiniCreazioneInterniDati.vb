@@ -295,7 +295,7 @@ Public Class A116_OrdiniCreazioneInterniDati
             ' ConnectionString can only be set, and Open called, on a closed connection. The
             ' Finally block's CheckConnection must leave _conn closed, or the next click fails
             ' here.
-            _conn.ConnectionString = getStringConnection(0)
+            _conn.ConnectionString = getStringConnection(Values.Applicativo.Retail)
             _conn.Open()
 
             ' The connection is already open here. Exit Sub inside Try still runs the Finally
@@ -405,7 +405,7 @@ Public Class A116_OrdiniCreazioneInterniDati
         Dim errCode As Short = 0
         Try
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = getStringConnection(0)
+            _conn.ConnectionString = getStringConnection(Values.Applicativo.Retail)
             _conn.Open()
 
             cmd = _conn.CreateCommand()

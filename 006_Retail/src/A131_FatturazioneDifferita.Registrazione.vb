@@ -76,7 +76,7 @@ Partial Public Class A131_FatturazioneDifferita
             End If
 
 
-            _conn.ConnectionString = GestioneDB.getStringConnection(0)
+            _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
             _conn.Open()
             ' errCode 0 commits. Any other value rolls back and shows the error.
             _myTrans = _conn.BeginTransaction(IsolationLevel.ReadUncommitted)
@@ -123,7 +123,7 @@ Partial Public Class A131_FatturazioneDifferita
                 _conn = New SqlClient.SqlConnection
             End If
 
-            _conn.ConnectionString = GestioneDB.getStringConnection(0)
+            _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
             _conn.Open()
 
             ' Nothing is done unless a customer with a non-empty code is selected.
@@ -322,7 +322,7 @@ Partial Public Class A131_FatturazioneDifferita
                 pConn = New SqlClient.SqlConnection
             End If
 
-            pConn.ConnectionString = GestioneDB.getStringConnection(0)
+            pConn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
             pConn.Open()
 
             cmd = pConn.CreateCommand
@@ -503,7 +503,7 @@ Partial Public Class A131_FatturazioneDifferita
                 pConn = New SqlClient.SqlConnection
             End If
 
-            pConn.ConnectionString = GestioneDB.getStringConnection(0)
+            pConn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
             pConn.Open()
 
             cmd = pConn.CreateCommand

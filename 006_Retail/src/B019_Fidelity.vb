@@ -249,7 +249,7 @@ Public Class B019_Fidelity
             ' ADO.NET accepts a new ConnectionString only on a closed connection. _conn is shared
             ' with movimentoFidelity, so each call's Finally has to leave it usable for the next
             ' one.
-            _conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(0)
+            _conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(ElriTor.Values.Applicativo.Retail)
             _conn.Open()
             com = _conn.CreateCommand
             With com
@@ -454,7 +454,7 @@ Public Class B019_Fidelity
         Dim scattibonus As New SqlClient.SqlParameter
         Try
             If IsNothing(_conn) Then _conn = New SqlClient.SqlConnection
-            _conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(0)
+            _conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(ElriTor.Values.Applicativo.Retail)
             _conn.Open()
             com = _conn.CreateCommand
             With com
@@ -593,7 +593,7 @@ Public Class B019_Fidelity
         Dim com As SqlClient.SqlCommand = Nothing
         Try
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(0)
+            conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(ElriTor.Values.Applicativo.Retail)
             conn.Open()
             Dim rulloParam As SqlClient.SqlParameter = Nothing
             com = conn.CreateCommand
@@ -775,7 +775,7 @@ Public Class B019_Fidelity
         Dim dt As New DataTable("RPT_CLEAR_FIDELITY")
         Try
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(0)
+            conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(ElriTor.Values.Applicativo.Retail)
             conn.Open()
             com = conn.CreateCommand
             With com
@@ -812,7 +812,7 @@ Public Class B019_Fidelity
         Dim dt As New DataTable("TABELLA")
         Try
             If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-            conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(0)
+            conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(ElriTor.Values.Applicativo.Retail)
             conn.Open()
             com = conn.CreateCommand
             With com
@@ -857,7 +857,7 @@ Public Class B019_Fidelity
             Dim errEX As Boolean = False
             Try
                 If IsNothing(conn) Then conn = New SqlClient.SqlConnection
-                conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(0)
+                conn.ConnectionString = ElriTor.GestioneDB.getStringConnection(ElriTor.Values.Applicativo.Retail)
                 conn.Open()
                 com = conn.CreateCommand
                 With com

@@ -12,7 +12,7 @@ Partial Public Class Z010_RicercaGeneralizzata
     Public Function GetArticoloFromCode(ByVal code As String) As Article
         Dim art As New Article
         If IsNothing(_conn) Then _conn = New SqlConnection
-        _conn.ConnectionString = GestioneDB.getStringConnection(0)
+        _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
         _conn.Open()
         Dim COMM As SqlCommand = _conn.CreateCommand
         With COMM
@@ -69,7 +69,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         art = New Articolo_Edicola
         Try
             If IsNothing(_conn) Then _conn = New SqlConnection
-            _conn.ConnectionString = GestioneDB.getStringConnection(0)
+            _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
             _conn.Open()
             Dim COMM As SqlCommand = _conn.CreateCommand
             With COMM
@@ -122,7 +122,7 @@ Partial Public Class Z010_RicercaGeneralizzata
         Dim art As New Article
 
         If IsNothing(_conn) Then _conn = New SqlConnection
-        _conn.ConnectionString = GestioneDB.getStringConnection(0)
+        _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
         _conn.Open()
         Dim COMM As SqlCommand = _conn.CreateCommand
         With COMM
@@ -170,7 +170,7 @@ Partial Public Class Z010_RicercaGeneralizzata
     Private Function GetFullCodiceABarreByCode(ByVal code As String) As CodiceABarre
         Dim codicebarra As New CodiceABarre
         If IsNothing(_conn) Then _conn = New SqlConnection
-        _conn.ConnectionString = GestioneDB.getStringConnection(0)
+        _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
         _conn.Open()
         Dim COMM As SqlCommand = _conn.CreateCommand
         With COMM
@@ -196,7 +196,7 @@ Partial Public Class Z010_RicercaGeneralizzata
     ''' </summary>
     Private Function GetQuantitaForConfezioneByCode(ByVal code As String) As ConfezioneQuantita
         If IsNothing(_conn) Then _conn = New SqlConnection
-        _conn.ConnectionString = GestioneDB.getStringConnection(0)
+        _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
         _conn.Open()
         Dim COMM As SqlCommand = _conn.CreateCommand
         With COMM
@@ -224,7 +224,7 @@ Partial Public Class Z010_RicercaGeneralizzata
     ''' </summary>
     Private Function GetAgenziaforlist(ByVal code As String) As Agenziaexist
         If IsNothing(_conn) Then _conn = New SqlConnection
-        _conn.ConnectionString = GestioneDB.getStringConnection(0)
+        _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
         _conn.Open()
         Dim COMM As SqlCommand = _conn.CreateCommand
         With COMM
@@ -251,7 +251,7 @@ Partial Public Class Z010_RicercaGeneralizzata
     ''' </summary>
     Public Function GetFullConfezioneByCode(ByVal code As String) As Confezione
         If IsNothing(_conn) Then _conn = New SqlConnection
-        _conn.ConnectionString = GestioneDB.getStringConnection(0)
+        _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
         _conn.Open()
         Dim COMM As SqlCommand = _conn.CreateCommand
         With COMM
@@ -304,7 +304,7 @@ Partial Public Class Z010_RicercaGeneralizzata
     ''' </summary>
     Private Function GetFullConfezioneByCodeAndFornitore(ByVal code As String, ByVal fornitore As String) As Confezione
         If IsNothing(_conn) Then _conn = New SqlConnection
-        _conn.ConnectionString = GestioneDB.getStringConnection(0)
+        _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
         _conn.Open()
         Dim COMM As SqlCommand = _conn.CreateCommand
         With COMM
@@ -358,7 +358,7 @@ Partial Public Class Z010_RicercaGeneralizzata
     ''' </summary>
     Private Function GetConfezioneByCode(ByVal code As String) As Confezione
         If IsNothing(_conn) Then _conn = New SqlConnection
-        _conn.ConnectionString = GestioneDB.getStringConnection(0)
+        _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
         _conn.Open()
         Dim COMM As SqlCommand = _conn.CreateCommand
         With COMM
@@ -401,7 +401,7 @@ Partial Public Class Z010_RicercaGeneralizzata
     ''' </summary>
     Private Function GetFullTipologiaPagamentoByCode(ByVal code As String) As TipologiePagamenti
         If IsNothing(_conn) Then _conn = New SqlConnection
-        _conn.ConnectionString = GestioneDB.getStringConnection(0)
+        _conn.ConnectionString = GestioneDB.getStringConnection(Values.Applicativo.Retail)
         _conn.Open()
         Dim COMM As SqlCommand = _conn.CreateCommand
         With COMM
