@@ -7,7 +7,7 @@ Imports System.Data.SqlClient
 Partial Public Class A012_Scontrino
     Inherits System.Windows.Forms.UserControl
 
-    ' _idCA, emissioneDocumento and TxtCodArticolo are declared in A012_Scontrino.2/.6/.7.vb
+    ' _idCA, emissioneDocumento and TxtCodArticolo are declared in A012_Scontrino.ProprietaCliente/.ContoAttivo/.VariazioniArticolo.vb
 
     Private Sub _txtCodArticolo_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles _txtCodArticolo.KeyUp
 
