@@ -482,7 +482,7 @@ Partial Public Class A023_Operatori
     Private Function CheckPassword() As Boolean
         Dim Esito As Boolean = False
         Try
-            If _txtPwd.Text.ToString.Equals(_txtConfermaPwd.Text.ToString) Then
+            If _txtPwd.Text.Equals(_txtConfermaPwd.Text) Then
                 Esito = True
             Else
                 ' On a mismatch both boxes are emptied before the message, so the password has to

@@ -665,7 +665,7 @@ Public Class A040_Fornitori
             ' bank is set.
             If _txtBanca.Text <> "" Then
                 Dim Ricerca As Z010_RicercaGeneralizzata = _
-                  New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", Values.ValueCallerToReturned.Agenzie, Values.ModalityQuery.Anagrafica, GetCodBanca(_conn, _txtBanca.Text.ToString()), Values.Applicativo.Videoscript)
+                  New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", Values.ValueCallerToReturned.Agenzie, Values.ModalityQuery.Anagrafica, GetCodBanca(_conn, _txtBanca.Text), Values.Applicativo.Videoscript)
                 Ricerca.ShowDialog(Me)
             Else
                 MSG_INFO(WARNING_ON_ISTITUTO_BANCARIO_IN_FORM_FORNITORI, True)

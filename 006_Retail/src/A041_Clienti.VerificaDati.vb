@@ -331,7 +331,7 @@ Partial Public Class A041_Clienti
             If _txtBanca.Text <> "" Then
                 'apertura della finestra su ricerca generica: ritorno a _txtAgenzia
 
-                Dim fRicercaAgenzie As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.agenzie, ModalityQuery.IncrementoQuantita, GetCodBanca(_conn, _txtBanca.Text.ToString), Applicativo.Gestionale)
+                Dim fRicercaAgenzie As New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.agenzie, ModalityQuery.IncrementoQuantita, GetCodBanca(_conn, _txtBanca.Text), Applicativo.Gestionale)
                 fRicercaAgenzie.ShowDialog(Me)
 
             Else

@@ -122,7 +122,7 @@ Partial Public Class A043_EmittentiBuoniPasto
             ' The branch search is filtered by the code of the chosen bank, looked up from its
             ' name, so a bank must be chosen first.
             If Me._txtBanca.Text <> "" Then
-                Dim frmAgenzia As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.agenzie, ModalityQuery.VENDITA_BUONO_PASTO, GetCodBanca(_conn, Me._txtBanca.Text.ToString), Applicativo.WinRetail)
+                Dim frmAgenzia As Z010_RicercaGeneralizzata = New Z010_RicercaGeneralizzata(Me, Nothing, 0, 0, "AGENZIE", ValueCallerToReturned.agenzie, ModalityQuery.VENDITA_BUONO_PASTO, GetCodBanca(_conn, Me._txtBanca.Text), Applicativo.WinRetail)
                 frmAgenzia.ShowDialog(Me)
             Else
                 MSG_INFO(WARNING_ON_ISTITUTO_BANCARIO_IN_FORM_CLIENTI, True)

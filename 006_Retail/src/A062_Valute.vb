@@ -731,7 +731,7 @@ Public Class A062_Valute
             ' The read-only _txtDivDiRiferimento, not this combo, is what insert and update send
             ' as @divisariferimento, so a pick in the combo takes effect only after Conferma
             ' copies it here.
-            DivisaDiRif = Me._cmbDivDiRiferimento.Text.ToString()
+            DivisaDiRif = Me._cmbDivDiRiferimento.Text
 
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
