@@ -360,7 +360,7 @@ Public Class A026_ConfezioniRicercaConfezioniFornitori
         Dim selectedrow As Integer
         Dim count As Integer
         Dim dt As DataTable
-        Dim aa As A031_Multifornitori
+        Dim frmMultifornitori As A031_Multifornitori
 
         Try
             hti = _gridDati.HitTest(e.X, e.Y)
@@ -382,8 +382,8 @@ Public Class A026_ConfezioniRicercaConfezioniFornitori
                             Case MouseButtons.Right
                                 ' Only the package code goes to the constructor. The row's other
                                 ' values are written into the dialog's fields afterwards.
-                                aa = New A031_Multifornitori(Me, Nothing, Nothing, Nothing, dt.Rows(selectedrow)("CODCONFEZIONE").ToString)
-                                With aa
+                                frmMultifornitori = New A031_Multifornitori(Me, Nothing, Nothing, Nothing, dt.Rows(selectedrow)("CODCONFEZIONE").ToString)
+                                With frmMultifornitori
                                     WriteTextValue(._txtCodArticolo, dt.Rows(selectedrow)("CODCONFEZIONE"))
                                     WriteTextValue(._txtDescrizioneArticolo, dt.Rows(selectedrow)("DENOMINAZIONE"))
                                     ' Selects the supplier only if the combo list holds an item
