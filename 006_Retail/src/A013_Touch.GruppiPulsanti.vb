@@ -141,9 +141,7 @@ Partial Public Class A013_Touch
     Private Sub CaricaPulsantiGruppo(ByVal gruppo As Byte)
         'CARICO LA LISTA DEI PULSANTI DEL GRUPPO SELEZIONATO NEL RELATIVO CONTROLLO CREATO DINAMICAMENTE
         Dim dt_pulsanti As DataTable
-        Dim x As Date
         Try
-            x = Now
             dt_pulsanti = Get_DT_PulsantiTouch( _
                                         AppParameters.Radice.ToUpper, _
                                         AppParameters.Azienda.ToUpper, _
