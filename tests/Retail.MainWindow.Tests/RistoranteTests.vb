@@ -15,7 +15,7 @@ Public Class RistoranteTests
     Private ReadOnly _kcli As String
     Private ReadOnly _kazi As String
 
-    ''' <summary>Room 1 (SALA) with tables T1, T2 and T3, no bookings.</summary>
+    ''' <summary>Room 1 (SALA) with tables T1, T2 and T3, no bookings, their bills empty.</summary>
     Public Sub New()
         _w = Sala.Principale()
         _kcli = AppParameters.Radice.ToUpper
@@ -23,6 +23,8 @@ Public Class RistoranteTests
         For Each t In {"MAP_STATO_TAVOLI", "MAP_TOUCH_PULSANTI", "MAP_TOUCH_GRUPPI", "MAP_TAVOLI_UNITI"}
             Banco.Sql("DELETE FROM " & t)
         Next
+        ' the tables' bills start empty (another test's order lines would be moved or joined with them)
+        Banco.Sql("DELETE FROM CONTISCONTRINO WHERE IDCONTO BETWEEN 5001 AND 5003")
         Banco.Sql("INSERT INTO MAP_TOUCH_GRUPPI (KCLI, KAZI, NUMGRUPPO, DESCRIZIONE, PREDEFINITO) VALUES (@p0, @p1, 1, 'SALA', 1)", _kcli, _kazi)
         For Each t In {1, 2, 3}
             Banco.Sql("INSERT INTO MAP_TOUCH_PULSANTI (KCLI, KAZI, NUMGRUPPO, X, Y, FORMA, POSTI, NUMEROCONTO, NUMEROTAVOLO) VALUES (@p0, @p1, 1, @p2, 1, 0, 4, @p3, @p4)",
