@@ -477,7 +477,7 @@ Public Class DISPOSITIVO_SafePay
             Dim AppoStato As Integer = 0
             SafePay_Status = CCC_Status(AppoStato)
             If SafePay_Status = 0 Then
-                Dim mask As Integer = &H1
+                Dim mask As Long = &H1
                 ReDim STATUS(31)
 
                 For idx = 0 To 31

@@ -103,4 +103,23 @@ Public Class DispositiviTests
         Assert.Equal("---", DISPOSITIVO_SafePay.SafePay_GetCashCount())
     End Sub
 
+    <Fact>
+    Public Sub SafePay_Collegato_LoStatoSiLeggeBitPerBit()
+        Dim cartella As String = CartellaTemporanea()
+        Environment.SetEnvironmentVariable("SAFEPAY_DIR", cartella)
+        Try
+            Assert.Equal(0, DISPOSITIVO_SafePay.SafePay_ProtocolSelect())
+            Assert.True(DISPOSITIVO_SafePay.SafePay_ProtocolStart() > 0)
+            Dim stato() As Boolean = Nothing
+            ' started, no operator logged in
+            Assert.Equal(0, DISPOSITIVO_SafePay.SafePay_Status(stato))
+            Assert.True(stato(0))
+            Assert.False(stato(1))
+        Finally
+            DISPOSITIVO_SafePay.SafePay_ProtocolStop()
+            Environment.SetEnvironmentVariable("SAFEPAY_DIR", Nothing)
+            Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
 End Class
