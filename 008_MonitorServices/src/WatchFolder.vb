@@ -254,7 +254,7 @@ Partial Public Class WatchFolder
                 fStream = Global.System.IO.File.Open(pathFile, Global.System.IO.FileMode.Truncate)
             End If
         Catch ex As Exception
-            OpenFileStreamForResetFile(fEmpty, pathFile)
+            Throw ex
         End Try
 
         Return fStream

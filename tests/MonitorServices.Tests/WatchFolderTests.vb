@@ -143,4 +143,21 @@ Public Class WatchFolderTests
         Assert.True(New FileInfo(Path.Combine(inforete, "Catalogo.DAT")).Length > 0)
         Assert.NotNull(Valore("SELECT CODARTICOLO FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = @p0", secondo))
     End Sub
+
+    <Fact>
+    Public Sub CatalogoThatCannotBeEmptiedEndsItsImportAndTheRunGoesOn()
+        Dim run = Cartella()
+        Dim primo = Codice(7), secondo = Codice(8)
+        Dim inforete = Path.Combine(run, "inforete")
+        File.WriteAllLines(Path.Combine(inforete, "Catalogo.DAT"), {Riga(primo, Codice(17) & "7", "PRIMA", "1", "00", "1")})
+        File.WriteAllLines(Path.Combine(inforete, "Update.DAT"), {Riga(secondo, Codice(18) & "8", "SECONDA", "1", "00", "1")})
+
+        ' another reader holds Catalogo.DAT open and lets nobody write it, so it cannot be truncated
+        Using altro As New FileStream(Path.Combine(inforete, "Catalogo.DAT"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            UnGiroDelTimer(run)
+        End Using
+
+        Assert.NotNull(Valore("SELECT CODARTICOLO FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = @p0", primo))
+        Assert.NotNull(Valore("SELECT CODARTICOLO FROM ANAARTICOLI_RALRETOR WHERE CODINFORETE = @p0", secondo))
+    End Sub
 End Class
