@@ -26,8 +26,7 @@ Partial Public Class ReportViewer
     ''' EXPORT DEL REPORT SU PDF COL NOME UTILE NELLA SCANSIONE
     ''' </summary>
     Public Sub ExportReport()
-        ' This is empty only for report types that neither lookup knows. The attestato types with
-        ' a blank name get a path, so they pass this check.
+        ' This is empty only for report types that neither lookup knows.
         If Me.GetDiskFileName = [String].Empty Then
             Return
         End If
@@ -91,12 +90,12 @@ Partial Public Class ReportViewer
 
     Private Function FindReportName() As String
         Select Case Me._reportToView
-            ' The attestato types return a blank name, so the file name would be the folder path
-            ' plus ".pdf".
+            ' The attestato types name the file from _numeroDocumento and _dataDocumento, as the
+            ' Attestati_Vendita types below do.
             Case Values.Report.AttestatoVendita_Cliente_Semplificato, Values.Report.AttestatoVendita_Semplificato
-                Return ""
+                Return Me._numeroDocumento & "_" & Me.GetDateForExportReport(System.DateTime.Parse(Me._dataDocumento))
             Case Values.Report.AttestatoVendita_Cliente_Dettagliato, Values.Report.AttestatoVendita_Dettagliato
-                Return ""
+                Return Me._numeroDocumento & "_" & Me.GetDateForExportReport(System.DateTime.Parse(Me._dataDocumento))
             Case Values.Report.documentoGenerico
                 ' DateTime.Parse reads the stored date with the current culture. A blank or
                 ' unreadable date throws a FormatException, which escapes ExportReport before any

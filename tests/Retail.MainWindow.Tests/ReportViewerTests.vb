@@ -32,4 +32,23 @@ Public Class ReportViewerTests
             File.Delete(pdf)
         End Try
     End Sub
+
+    ''' <summary>A sale certificate exports under its own number and date, so the next one does not overwrite it.</summary>
+    <Fact>
+    Public Sub AttestatoVendita_EsportaColNumeroEDataDelDocumento()
+        Banco.Prepara()
+        Dim numero As String = CStr(Now.Ticks Mod 1000000L)
+        Dim pdf As String = Path.Combine(Environment.CurrentDirectory, "..", "..", "Reports", "Effettivi", "Reports", numero & "_05032026.pdf")
+        Try
+            Using v As New ReportViewer(Values.Report.AttestatoVendita_Semplificato, Values.Applicativo.Retail)
+                Campo(Of CrystalDecisions.CrystalReports.Engine.ReportDocument)(v, "_report").Load("StampaAttestatoVenditaSemplificato.rpt")
+                v.NumeroDocumento = numero
+                v.DataDocumento = New Date(2026, 3, 5).ToString()
+                v.ExportReport()
+            End Using
+            Assert.True(File.Exists(pdf))
+        Finally
+            File.Delete(pdf)
+        End Try
+    End Sub
 End Class
