@@ -47,7 +47,9 @@ Partial Public Class OrdiniDaSaldare
 
                     _codArt = ""
                     ' _rowUltArtIns is -1 when no row of the last-inserted grid is selected. The
-                    ' owed quantity is then looked up with an empty code.
+                    ' owed quantity is then looked up with an empty code. A line picked in the
+                    ' article list is looked up by its own row, the one Modifica writes.
+                    If _isProvByListaArticoli Then _rowUltArtIns = MetodiGriglie.RigaUltimiArticoli(_ds, _rowCurrListaArticoli)
                     If _rowUltArtIns > -1 Then
                         _codArt = _ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(_rowUltArtIns)("CODICEVOCE_OR_VOCECLIENTE").ToString
                     Else
@@ -150,6 +152,9 @@ Partial Public Class OrdiniDaSaldare
             _cmbInsertOrdineSelezionato.Text = _cmbInsertOrdineSelezionato.SelectedItem
 
             LoadArticoliInseritiByCodOrdine(_ds.Tables("ORDINI_DA_SALDARE").Rows(_rowOrdini)("CODORDINE").ToString, _gridUltimiArticoli, "ORDINI_DA_SALDARE", _ds, _rowOrdini, _TablesAlreadyAddedGridUltimiArticoli, _isProvByOrdineAutomatico, _codeVoceCliente)
+            ' Another order's rows may just have gone on top of the grid, so the row of an earlier
+            ' pick there is dropped rather than kept as an index that now points elsewhere.
+            _rowUltArtIns = -1
 
             If _ds.Tables.Contains(GRIGLIAULTIMIARTICOLI) Then
 

@@ -31,7 +31,9 @@ Partial Public Class OrdiniRicezione
 
                         CodiceVoce = ""
                         ' -1 means no row from the last-articles grid is selected, and an empty
-                        ' item code is passed in that case.
+                        ' item code is passed in that case. A line picked in the article list is
+                        ' looked up by its own row, the one Modifica writes.
+                        If _isProvByListaArticoli Then _rowUltArtIns = MetodiGriglie.RigaUltimiArticoli(_ds, _rowCurrListaArticoli)
                         If _rowUltArtIns > -1 Then
                             CodiceVoce = _ds.Tables(GRIGLIAULTIMIARTICOLI).Rows(_rowUltArtIns)("CODICEVOCE_OR_VOCECLIENTE").ToString
                         Else
@@ -125,6 +127,9 @@ Partial Public Class OrdiniRicezione
 
 
             MetodiGriglie.LoadArticoliInseritiByCodOrdine(_ds.Tables("ORDINI_SPEDITI").Rows(_rowOrdini)("CODORDINE").ToString, _gridUltimiArticoli, "ORDINI_SPEDITI", _ds, _rowOrdini, _TablesAlreadyAddedGridUltimiArticoli, _isProvByOrdineAutomatico, _codeVoceCliente)
+            ' Another order's rows may just have gone on top of the grid, so the row of an earlier
+            ' pick there is dropped rather than kept as an index that now points elsewhere.
+            _rowUltArtIns = -1
 
 
             If _ds.Tables.Contains(GRIGLIAULTIMIARTICOLI) Then

@@ -183,6 +183,56 @@ Public Class OrdiniTests
         Assert.Equal(3, CInt(Banco.Sql("SELECT STATO FROM ORDINI WHERE CODICE = @p0", cod).Rows(0)(0)))
     End Sub
 
+    ''' <summary>
+    ''' An order to settle, water 10 and bread 4, one of each arrived: the bread's line picked in the last-items
+    ''' grid, then the water's line in the article list and 2 typed: still owed is the water's 10 - 1 - 2.
+    ''' </summary>
+    <Fact>
+    Public Sub DaSaldare_RigaDellaListaDopoLaGriglia_QuantitaDaSaldareDellaRigaScelta()
+        Banco.Anagrafiche()
+        Ricevi(True, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"})
+        Banco.Sql("UPDATE VOCIRICEVUTE SET DASALDARE = 1, QUANTITAARRIVATA = 1")
+        Dim s = Nuovo(Of OrdiniDaSaldare)()
+        s.InizializzaVariabiliMembro()
+        s.TabControl.SelectedIndex = 0
+        s.CallPopolaGridIntestazioneOrdini()
+        Banco.CliccaRiga(s, "_gridIntestazioni", "_gridIntestazioni_MouseDown", 0)
+        s.TabControl.SelectedIndex = 1
+        Banco.CliccaRiga(s, "_gridUltimiArticoli", "_gridUltimiArticoli_MouseUp", 0)
+        Assert.Equal("Pane", Banco.Campo(Of TextBox)(s, "_txtDenArticolo").Text)
+        s.TabControl.SelectedIndex = 2
+        Banco.Campo(Of ComboBox)(s, "_cmbListaOrdineSelezionato").SelectedIndex = 0
+        Dim lista = CType(Banco.Campo(Of DataGrid)(s, "_gridLista").DataSource, DataTable)
+        Banco.CliccaRiga(s, "_gridLista", "_gridLista_MouseUp", lista.Rows.IndexOf(lista.Select("DENOMINAZIONEARTICOLO_OR_CLIENTE = 'Acqua minerale'")(0)))
+        Assert.Equal(1, s.TabControl.SelectedIndex)
+        Banco.Campo(Of TextBox)(s, "_txtQta").Text = "2"
+        Assert.Equal(7.0, Num(Banco.Campo(Of TextBox)(s, "_txtQtaDaSaldare")), 2)
+    End Sub
+
+    ''' <summary>
+    ''' Two orders to settle: the water's line of the first picked in the last-items grid, then the second
+    ''' order chosen (its lines go on top of the grid) and Cancella: no line is deleted, the first order's
+    ''' bread that the old row number now points at included.
+    ''' </summary>
+    <Fact>
+    Public Sub DaSaldare_CambioOrdineDopoLaGriglia_CancellaNonTogliAltreRighe()
+        Banco.Anagrafiche()
+        Ricevi(True, {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"})
+        Ricevi(True, {"1A0000000000002", 3, "Bar"})
+        Banco.Sql("UPDATE VOCIRICEVUTE SET DASALDARE = 1, QUANTITAARRIVATA = 1")
+        Dim s = Nuovo(Of OrdiniDaSaldare)()
+        s.InizializzaVariabiliMembro()
+        s.TabControl.SelectedIndex = 0
+        s.CallPopolaGridIntestazioneOrdini()
+        Banco.CliccaRiga(s, "_gridIntestazioni", "_gridIntestazioni_MouseDown", 0)
+        s.TabControl.SelectedIndex = 1
+        Banco.CliccaRiga(s, "_gridUltimiArticoli", "_gridUltimiArticoli_MouseUp", 1)
+        Assert.Equal("Acqua minerale", Banco.Campo(Of TextBox)(s, "_txtDenArticolo").Text)
+        Banco.Campo(Of ComboBox)(s, "_cmbInsertOrdineSelezionato").SelectedIndex = 1
+        s.Cancella()
+        Assert.Equal(3, Banco.Sql("SELECT CODICE FROM VOCIRICEVUTE").Rows.Count)
+    End Sub
+
     <Fact>
     Public Sub OrdiniEvasi_MostraGliArticoliDellOrdine()
         Banco.Anagrafiche()
