@@ -36,6 +36,9 @@ Partial Public Class OrdiniCompilazione
             _cmbInsertOrdineSelezionato.Text = _cmbInsertOrdineSelezionato.SelectedItem
 
             LoadArticoliInseritiByCodOrdine(_ds.Tables("ORDINI").Rows(_rowOrdini).Item("CODORDINE").ToString, _gridUltimiArticoli, "ORDINI", _ds, _rowOrdini, _TablesAlreadyAddedGridUltimiArticoli, _isProvByOrdineAutomatico, _codeVoceCliente)
+            ' Another order's rows may just have gone on top of the grid, so the row of an earlier
+            ' pick there is dropped rather than kept as an index that now points elsewhere.
+            _rowUltArtIns = -1
 
             ' Without the ULTIMI_ARTICOLI table no highlight is applied, but the order total
             ' is still computed below.

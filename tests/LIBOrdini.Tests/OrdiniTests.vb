@@ -281,6 +281,29 @@ Public Class OrdiniTests
         Assert.Equal(20.0, CDbl(padre("PREZZOTOTALE")))
     End Sub
 
+    ''' <summary>
+    ''' Two draft orders: the water's customer line of the first picked in the last-items grid, then the second
+    ''' order chosen (its lines go on top of the grid) and Cancella: no customer line is deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub CancellaRigaCliente_DopoCambioOrdine_NonTogliAltreRighe()
+        Banco.Anagrafiche()
+        Dim cod = Banco.CompilaOrdine(Nuovo(Of OrdiniCompilazione)(), {"1A0000000000001", 10, "Negozio"}, {"1A0000000000002", 4, "Bar"})
+        Banco.Sql("UPDATE ORDINI SET NUMEROORDINE = 6 WHERE CODICE = @p0", cod)
+        Banco.CompilaOrdine(Nuovo(Of OrdiniCompilazione)(), {"1A0000000000002", 3, "Bar"})
+        Dim c = Nuovo(Of OrdiniCompilazione)()
+        c.InizializzaVariabiliMembro()
+        c.CallPopolaGridIntestazioneOrdini()
+        c.TabControl.SelectedIndex = 1
+        Dim ordini = Banco.Campo(Of ComboBox)(c, "_cmbInsertOrdineSelezionato")
+        ordini.SelectedIndex = 0
+        Banco.CliccaRiga(c, "_gridUltimiArticoli", "_gridUltimiArticoli_MouseUp", 1)
+        Assert.Equal("Acqua minerale", Banco.Campo(Of TextBox)(c, "_txtDenArticolo").Text)
+        ordini.SelectedIndex = 1
+        c.Cancella()
+        Assert.Equal(3, Banco.Sql("SELECT CODICE FROM VOCIINORDINE_CLIENTI").Rows.Count)
+    End Sub
+
     <Fact>
     Public Sub EliminaArticoliOrdine_SvuotaLOrdine()
         Banco.Anagrafiche()
