@@ -144,6 +144,8 @@ Public Class PictureBoxPlusCheckedTextTimer
 
     Protected Overrides Sub OnPaint(ByVal pe As System.Windows.Forms.PaintEventArgs)
         Try
+            ' The picture and the Paint event come first, so the caption is drawn over them.
+            MyBase.OnPaint(pe)
 
             ' The caption always lays out over the whole control, centred both ways.
             Dim rettangoloControlloF As New RectangleF(0, 0, Me.Width, Me.Height)

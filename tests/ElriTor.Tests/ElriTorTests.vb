@@ -205,4 +205,17 @@ Public Class ElriTorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CheckedTextButtonDrawsItsPictureUnderTheCaption()
+        Using b As New PictureBoxPlusCheckedTextTimer With {.Size = New Drawing.Size(40, 40), .Image = New Drawing.Bitmap(40, 40), .A8_TESTO = "1"}
+            Using g = Drawing.Graphics.FromImage(b.Image)
+                g.Clear(Drawing.Color.Red)
+            End Using
+            Using foto As New Drawing.Bitmap(40, 40)
+                b.DrawToBitmap(foto, New Drawing.Rectangle(0, 0, 40, 40))
+                Assert.Equal(Drawing.Color.Red.ToArgb(), foto.GetPixel(1, 1).ToArgb())
+            End Using
+        End Using
+    End Sub
+
 End Class
