@@ -25,6 +25,12 @@ Public Module GestioneComunicazioneSeriale
 	''' <remarks></remarks>
 	Private ReadOnly _bloccoRicevuti As New Object
 
+	''' <summary>
+	''' Attesa massima, in millisecondi, della risposta di controllo della periferica
+	''' </summary>
+	''' <remarks></remarks>
+	Private Const _attesaRisposta As Integer = 5000
+
 #End Region '-------------------------------------------------------------------------------------------------------------------------
 #Region "Metodi pubblici"
 
@@ -73,7 +79,8 @@ Public Module GestioneComunicazioneSeriale
 	''' <param name="stringaDati">Stringa da inviare</param>
 	''' <param name="controlloRisposta">Controllo sulla risposta dell'utente
 	''' (se vera, il programma si mette in attesa finchè la periferica non 
-	''' restituisce la stessa stringa inviata a scopo di controllo
+	''' restituisce la stessa stringa inviata a scopo di controllo, al massimo _attesaRisposta
+	''' millisecondi: una risposta diversa, incompleta o assente solleva una TimeoutException)
 	''' </param>
 	''' <remarks></remarks>
 	Public Sub invioDati(ByVal stringaDati As String, Optional ByVal controlloRisposta As Boolean = False)
@@ -88,16 +95,22 @@ Public Module GestioneComunicazioneSeriale
 			Next
 
 			' Controllo sulla comunicazione
-			Dim risposta As String
-			' With controlloRisposta the call returns only when the accumulated reply equals
-			' exactly the sent text. The reply is filled on the DataReceived thread.
-			While stringaDati <> _datiRicevuti And controlloRisposta = True
-				risposta = _datiRicevuti
+			Dim risposta As String = ""
+			Dim attesa As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
+			' With controlloRisposta the call waits, at most _attesaRisposta milliseconds, until the
+			' accumulated reply equals exactly the sent text. The reply is filled on the
+			' DataReceived thread, so it is read with Volatile.Read to see each append.
+			While stringaDati <> risposta And controlloRisposta = True And attesa.ElapsedMilliseconds < _attesaRisposta
+				risposta = Threading.Volatile.Read(_datiRicevuti)
 			End While
-			' Received text is discarded after every send, even when no check was requested.
+			' Received text is discarded after every send, even when no check was requested or
+			' the check failed.
 			SyncLock _bloccoRicevuti
 				_datiRicevuti = ""
 			End SyncLock
+			If controlloRisposta = True And stringaDati <> risposta Then
+				Throw New TimeoutException("La periferica non ha restituito la stringa inviata")
+			End If
 
 		Catch ex As Exception
 			Throw ex

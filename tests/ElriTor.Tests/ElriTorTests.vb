@@ -206,6 +206,36 @@ Public Class ElriTorTests
     End Sub
 
     <Fact>
+    Public Sub SerialSendWithReplyCheckFailsWhenTheDeviceNeverAnswers()
+        ' the serial peer as a banknote reader with no note in it: it takes the bytes and sends nothing
+        Dim porta = Path.Combine(Environment.CurrentDirectory, "COM47")
+        Dim periferica = Process.Start(New ProcessStartInfo(Path.Combine(MainRoot, "..", "..", "stubs", "serial", "bin", "serialpeer"), "photoeuro3 " & porta) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            periferica.StandardOutput.ReadLine()
+            GestioneComunicazioneSeriale.settaComunicazione("COM47", 9600, 0, 8, 1)
+            GestioneComunicazioneSeriale.apriComunicazione()
+            Dim errore As Exception = Nothing
+            Dim invio As New Threading.Thread(Sub()
+                                                  Try
+                                                      GestioneComunicazioneSeriale.invioDati("Kc", True)
+                                                  Catch ex As Exception
+                                                      errore = ex
+                                                  End Try
+                                              End Sub) With {.IsBackground = True}
+            invio.Start()
+            Assert.True(invio.Join(10000), "the send is still waiting for a reply")
+            Assert.IsType(Of TimeoutException)(errore)
+        Finally
+            GestioneComunicazioneSeriale.chiudiComunicazione()
+            periferica.Kill()
+            periferica.WaitForExit()
+            File.Delete(porta)
+            File.Delete(porta & ".log")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CheckedTextButtonDrawsItsPictureUnderTheCaption()
         Using b As New PictureBoxPlusCheckedTextTimer With {.Size = New Drawing.Size(40, 40), .Image = New Drawing.Bitmap(40, 40), .A8_TESTO = "1"}
             Using g = Drawing.Graphics.FromImage(b.Image)
