@@ -125,7 +125,6 @@ Partial Public Class A027_Confezioni
                         AddHandler _txtScontoAcquisto.TextChanged, AddressOf Me.ScontiMaggiorazioni_TextChanged
                         AddHandler _txtPrezzoAcquisto.TextChanged, AddressOf Me.Prezzo_TextChanged
                         AddHandler _txtPrezzoVendita.TextChanged, AddressOf Me.Prezzo_TextChanged
-                        AddHandler _txtAliqMaggVendita.TextChanged, AddressOf Me.ScontiMaggiorazioni_TextChanged
                     Case Is = "_txtPrezzoAcquisto"
                         AddHandler _txtAliqScontoAcquisto.TextChanged, AddressOf Me.ScontiMaggiorazioni_TextChanged
                         AddHandler _txtMaggAcquisto.TextChanged, AddressOf Me.ScontiMaggiorazioni_TextChanged

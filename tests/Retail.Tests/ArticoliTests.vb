@@ -148,6 +148,29 @@ Partial Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
+    ''' A pack of 6 of a new article sold at 2 (A027 from A030's pack button): a sale markup rate of 10
+    ''' typed, then a sale discount of 2 instead; the discount stays and the sale price is 12 - 2.
+    ''' </summary>
+    <Fact>
+    Public Sub Confezioni_ScontoVenditaDopoAliquotaMaggiorazione_PrezzoScontato()
+        Dim nome = Unico("ART"), marca = Unico("M"), categoria = Unico("C"), fornitore = Unico("F"), visti As String = Nothing
+        Valore("INSERT INTO MARCHE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", marca)
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO FORNITORI (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", fornitore)
+        RegistriTests.DallaPiastrella(Of A030_ArticoliAnagrafica)("_pbp_X01 _pbp_S02 _pbp_S01", Sub(f)
+            ScriviArticolo(f, nome, marca, categoria, fornitore)
+            _suRicerca = Sub(confezione)
+                             Scrivi(confezione, "_txtConfezione", nome) : Scrivi(confezione, "_txtGiacenza", "1") : Scrivi(confezione, "_txtQtaInConfezione", "6")
+                             Scrivi(confezione, "_txtAliqMaggVendita", "10") : Scrivi(confezione, "_txtScontoVendita", "2")
+                             visti = CType(Campo(confezione, "_txtScontoVendita"), TextBox).Text & " " & CType(Campo(confezione, "_txtPrezzoVendita"), TextBox).Text
+                             confezione.Close()
+                         End Sub
+            Clic(f, "_bnConfezione")
+        End Sub)
+        Assert.Equal("2 10", visti)
+    End Sub
+
+    ''' <summary>
     ''' Labels (A030's label button opens A035 for the article loaded by its barcode): the article's
     ''' name and barcode are shown and two labels go to the system printer of the label formats.
     ''' </summary>
