@@ -290,10 +290,10 @@ Public Class A040_Fornitori
                 .ExecuteNonQuery()
             End With
         Catch ex As Exception
-            MSG_ERR(GestioneErrori.TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+            ' The insert handler that calls this function reports the error and stops the insert.
+            Throw
         End Try
 
-        ' The value is read after the Try, so a failed call still reaches these two lines.
         _iCount = CInt(prmIn.Value)
         Return prmIn.Value.ToString
     End Function

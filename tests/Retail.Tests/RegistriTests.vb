@@ -172,6 +172,36 @@ Public Class RegistriTests
     End Function
 
     ''' <summary>
+    ''' A table that another connection holds (LOCK TABLES ... WRITE) until disposed, as on a busy
+    ''' database: meanwhile a statement of the program that reads it waits 1 s and fails.
+    ''' </summary>
+    Friend Class TabellaBloccata
+        Implements IDisposable
+        Private ReadOnly _cn As New SqlConnection(GestioneDB.getStringConnection() & ";Pooling=false")
+        Private ReadOnly _attesa As Integer
+
+        Public Sub New(ByVal tabella As String)
+            _cn.Open()
+            _attesa = CInt(Esegui("SELECT @@GLOBAL.lock_wait_timeout"))
+            Esegui("SET GLOBAL lock_wait_timeout = 1")
+            SqlConnection.ClearAllPools()
+            Esegui("LOCK TABLES " & tabella & " WRITE")
+        End Sub
+
+        Private Function Esegui(ByVal sql As String) As Object
+            Using cmd As New SqlCommand(sql, _cn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Esegui("UNLOCK TABLES")
+            Esegui("SET GLOBAL lock_wait_timeout = " & _attesa)
+            _cn.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>
     ''' The record as the search hands it to a form's property: each field of the structure takes
     ''' the column of the same name ("" where the row has none).
     ''' </summary>
@@ -394,6 +424,20 @@ Public Class RegistriTests
             Assert.Equal({_DG("00320506")}, _messaggi)
             Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM FORNITORI WHERE DENOMINAZIONE = @p0", d)))
         End Sub)
+    End Sub
+
+    ''' <summary>Suppliers (C01): a supplier saved while another connection holds the suppliers' counter locked: its progressive number can't be read, so the save stops with the error and stores no supplier.</summary>
+    <Fact>
+    Public Sub Fornitori_ProgressivoNonLetto_NessunFornitore()
+        Dim comune = NuovoComune(), nome = Unico("FORNITORE")
+        DallaPiastrella(Of A040_Fornitori)("_pbp_X01 _pbp_S03 _pbp_S01", Sub(f)
+            Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", comune, "_txtIva", "01234567890", "_txtCodFiscale", "01234567890")
+            Using New TabellaBloccata("CONTATOREFORNITORI")
+                Clic(f, "_bnInserisce")
+            End Using
+        End Sub)
+        Assert.Single(_messaggi)
+        Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM FORNITORI WHERE DENOMINAZIONE = @p0", nome)))
     End Sub
 
     ''' <summary>Suppliers (C01): a 27-character IBAN typed key by key into the box under the label IBAN is saved whole (the supplier reopened shows it).</summary>
