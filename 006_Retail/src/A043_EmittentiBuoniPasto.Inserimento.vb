@@ -98,9 +98,12 @@ Partial Public Class A043_EmittentiBuoniPasto
                     .Close()
                 End With
             End With
-            CheckConnection(_conn)
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Finally
+            ' Closing the connection also closes a reader a failed read left open. A connection
+            ' that never opened is left as it is, since CheckConnection would open it again.
+            If _conn.State = ConnectionState.Open Then CheckConnection(_conn)
         End Try
     End Sub
 

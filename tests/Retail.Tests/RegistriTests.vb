@@ -536,6 +536,20 @@ Public Class RegistriTests
         Assert.Equal(prima, CInt(Valore("SELECT COUNT(*) FROM EMITTENTIBUONIPASTO")))
     End Sub
 
+    ''' <summary>Meal-voucher issuers (C05): the payment list opened while another connection holds the payment types locked shows the error; the issuer typed next is saved.</summary>
+    <Fact>
+    Public Sub EmittentiBuoniPasto_ListaPagamentiNonLetta_PoiSalva()
+        Dim comune = NuovoComune(), nome = Unico("EMITTENTE")
+        DallaPiastrella(Of A043_EmittentiBuoniPasto)("_pbp_X01 _pbp_S03 _pbp_S05", Sub(f)
+            Using New TabellaBloccata("TIPOLOGIEPAGAMENTI")
+                GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Campo(f, "_cmbPagamenti"), {EventArgs.Empty})
+            End Using
+            Scrivi(f, "_txtDenominazione", nome, "_cmbComune", comune) : Clic(f, "_bnInserisce")
+        End Sub)
+        Assert.Single(_messaggi)
+        Assert.Equal(1, CInt(Valore("SELECT COUNT(*) FROM EMITTENTIBUONIPASTO WHERE DENOMINAZIONE = @p0", nome)))
+    End Sub
+
     ''' <summary>Meal-voucher issuers (C05): an issuer with a discount loaded, then one without; the second is saved with no discount.</summary>
     <Fact>
     Public Sub EmittentiBuoniPasto_ScontoDelPrecedenteNonPassaAlSuccessivo()
