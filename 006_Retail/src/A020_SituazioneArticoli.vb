@@ -1730,8 +1730,13 @@ Public Class A020_SituazioneArticoli
             Finally
                 OLD_FUNCTION.CheckConnection(_conn)
                 ' This runs in the Finally, so the grid is reloaded whether or not the reset
-                ' succeeded.
-                LoadSituazioneArticoli()
+                ' succeeded. A failed reload is shown here, as the constructor shows it, and the
+                ' cursor is still restored.
+                Try
+                    LoadSituazioneArticoli()
+                Catch err As Exception
+                    VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(err, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+                End Try
                 Windows.Forms.Cursor.Current = Cursors.Default
             End Try
 

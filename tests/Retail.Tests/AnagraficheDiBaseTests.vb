@@ -322,6 +322,27 @@ Public Class AnagraficheDiBaseTests
     End Sub
 
     ''' <summary>
+    ''' Stock status (A020): the category's stock zeroed while another connection holds the groups
+    ''' locked, so the list can't be read again: the stock is zeroed, the error shown and the cursor
+    ''' back to normal.
+    ''' </summary>
+    <Fact>
+    Public Sub SituazioneArticoli_AzzeraGiacenza_ElencoNonRiletto()
+        Dim categoria = Unico("CAT"), articolo = Unico("A")
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, GIACENZA) VALUES (@p0, @p0, @p1, 5)", articolo, categoria)
+        RegistriTests.DallaPiastrella(Of A020_SituazioneArticoli)("_pbp_X01 _pbp_S01", Sub(f)
+            RegistriTests.Scegli(f, "_cmbCategorie", categoria)
+            Using New RegistriTests.TabellaBloccata("GRUPPI")
+                Clic(f, "_bnAzzeraGiacenza")
+            End Using
+            Assert.Equal(Cursors.Default, Cursor.Current)
+        End Sub)
+        Assert.Equal(0, CInt(Valore("SELECT GIACENZA FROM ARTICOLI WHERE CODICE = @p0", articolo)))
+        Assert.Equal(2, _messaggi.Count)
+    End Sub
+
+    ''' <summary>
     ''' Operators (A023): an operator is added with type, town, cash float and a reward on a
     ''' category; a second one whose password confirmation differs is refused; the first, loaded
     ''' back through the general search with its reward, is changed in place and then deleted.
