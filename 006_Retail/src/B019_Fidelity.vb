@@ -12,6 +12,7 @@ Public Class B019_Fidelity
     Private _codiceFidelity As String = ""
     Private _valoreDopoRicarica As Decimal
     Private _totaleContoPassato As Decimal
+    Private _totaleContoEuro As Decimal
     Private _barcodeFidelity As String = ""
     Private _codiceCliente As String = ""
     Private _denominazioneCliente As String = ""
@@ -86,6 +87,7 @@ Public Class B019_Fidelity
             ' The bill total has to be stored before datiFidelity runs just below, because every
             ' type branch subtracts it from or adds it to the card value.
             _totaleContoPassato = totaleConto
+            _totaleContoEuro = totaleConto
             _codiceFidelity = ""
             _txtBarcode.Text = barcodeFidelity
             _barcodeFidelity = barcodeFidelity
@@ -278,8 +280,9 @@ Public Class B019_Fidelity
                     ' other figure is computed: total * PUNTI / EURO, rounded by stdRND. With
                     ' total 25.00, PUNTI 1 and EURO 5 the form works with 5 points. The result
                     ' replaces _totaleContoPassato, so every later figure on this form is in
-                    ' points.
-                    _totaleContoPassato = ElriTor.GestioneMatematica.stdRND((_totaleContoPassato * dr.Item("PUNTI")) / dr.Item("EURO"))
+                    ' points. It is taken from the bill in euro, so a card read again after a
+                    ' recharge is not converted twice.
+                    _totaleContoPassato = ElriTor.GestioneMatematica.stdRND((_totaleContoEuro * dr.Item("PUNTI")) / dr.Item("EURO"))
                 Else
                     _idUnita = 1
                 End If

@@ -42,6 +42,27 @@ Public Class FidelityTests
         Assert.Contains("SALDO 45.50 EURO", testo)
     End Sub
 
+    ''' <summary>A points card (10 points a euro) read on a bill of 2.50, worth 25 points, then recharged
+    ''' from B019's keypad with 10 points: read again, its value after the bill is 110 - 25.</summary>
+    <Fact>
+    Public Sub CartaAPunti_RicaricataDalTastierino_ContoConvertitoUnaVolta()
+        Esegui("INSERT INTO FIDELITY (CODICE, BARCODE, IDTIPOLOGIA, IDUNITA, EURO, PUNTI, VALORECORRENTE) VALUES ('PAYT00003', 'PAYT00003', 1, 2, 1, 10, 100)")
+        Dim nuovo As String = Nothing
+        Dialogo = Function(f)
+                      If Not TypeOf f Is B019_Fidelity Then Return Nothing
+                      Return Sub()
+                                 Campo(Of TextBox)(f, "_txtRicarica").Text = "10"
+                                 Chiama(f, "_ctrlTastierino_tastoOkPressed")
+                                 nuovo = Campo(Of TextBox)(f, "_txtNuovoValore").Text
+                                 f.Close()
+                             End Sub
+                  End Function
+        Digita(" TILLT01")
+        Digita("PAYT00003")
+        Assert.Equal(110D, CDec(Esegui("SELECT VALORECORRENTE FROM FIDELITY WHERE CODICE = 'PAYT00003'")))
+        Assert.Equal(Format(85D, "0.000"), nuovo)
+    End Sub
+
     <Fact>
     Public Sub CartaScaduta_AvvisoAllaChiusura()
         Digita(" TILLT01")
