@@ -429,8 +429,9 @@ Public Class A184_GestioneAsporto
             End If
 
             Dim statoPrenotazione As Integer = 0
-            ' A failed insert returns -1, and that value is still passed on to the calls below.
+            ' A failed insert returns -1: no bill is handed on and the window stays open.
             Dim ID As Long = Insert_Prenotazione(AppParameters.Radice.ToUpper, AppParameters.Azienda.ToUpper, dataComposta, Me._lblNomePrenotazione.Text, Me._lblCodiceClienteNoto.Text, statoPrenotazione)
+            If ID = -1 Then Exit Sub
 
             ' This call must follow the insert because it needs the new bill number.
             CType(Me._chiamante, A010_Principale).A180_MapTouch1_MAPTOUCH_Reset_Conto(ID)

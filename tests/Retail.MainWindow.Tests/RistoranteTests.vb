@@ -269,6 +269,28 @@ Public Class RistoranteTests
         Assert.Equal(7002L, _w.SCONTRINO_GetIdContoAttivo())
     End Sub
 
+    ''' <summary>A take-away booking the database fails to store (its table out of reach): the till's
+    ''' bill stays as it was and the window stays open, the booking not done.</summary>
+    <Fact>
+    Public Sub A184_PrenotazioneNonRegistrata_FinestraResta()
+        Dim conto = _w.SCONTRINO_GetIdContoAttivo()
+        Dim aperta As Boolean
+        Sala.Dialogo = Sub(f)
+                           Banco.Campo(Of Label)(f, "_lblNomePrenotazione").Text = "Neri"
+                           Banco.Sql("RENAME TABLE MAP_ASPORTO TO MAP_ASPORTO_FUORI")
+                           Try
+                               Banco.Clic(f, "_btnInserisci")
+                           Finally
+                               Banco.Sql("RENAME TABLE MAP_ASPORTO_FUORI TO MAP_ASPORTO")
+                           End Try
+                           aperta = f.Visible
+                           f.Close()
+                       End Sub
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_X08"))
+        Assert.True(aperta)
+        Assert.Equal(conto, _w.SCONTRINO_GetIdContoAttivo())
+    End Sub
+
     ''' <summary>A take-away booking for a new customer (B015 from A184's known-customer key): the tax code
     ''' searched finds no one, the provisional customer is made, and it is the booking's customer.</summary>
     <Fact>
