@@ -28,10 +28,10 @@ Partial Public Class A180_MapTouch
                 Exit Sub
             End If
 
-            ' Partially occupied tables get the same "free" warning as free ones, so only other
-            ' states reach the confirmation.
+            ' A free table gets the "free" warning; a partially occupied one, like any other
+            ' state, reaches the confirmation.
             Select Case valoreNew.statoTavolo
-                Case MapTouch.PULSANTE.ConstStato.TAVOLO_LIBERO, MapTouch.PULSANTE.ConstStato.TAVOLO_OCCUPATO_PARZIALMENTE
+                Case MapTouch.PULSANTE.ConstStato.TAVOLO_LIBERO
                     VisualizzazioneMessaggi.MSG_INFO("Tavolo libero", True)
                     Exit Sub
             End Select

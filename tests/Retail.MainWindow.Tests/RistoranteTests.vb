@@ -126,6 +126,18 @@ Public Class RistoranteTests
         Assert.Equal({"Selezionare il tavolo di destinazione", "Spostare il tavolo T1 al tavolo T3?", "Selezionare i tavoli da accorpare", "Tavolo libero", "Liberare il tavolo?"}, Banco.Messaggi)
     End Sub
 
+    ''' <summary>An occupied table as the map shows it partially occupied (yellow, state 2): Libera frees it.</summary>
+    <Fact>
+    Public Sub A180_TavoloOccupatoInParte_Liberato()
+        Occupa("T1", 2)
+        Sala.Clic(_w, Banco.Campo(Of Control)(_w, "_pbp_T01"))
+        Tavolo("T1", 3)
+        Banco.Campo(Of MapTouch)(Mappa, "_CTRLTouch").Controls.OfType(Of MapTouch.MapComponent)().First(Function(x) x.LABEL2 = "T1").STATO_TAVOLO = 2
+        Sala.Clic(Mappa, Banco.Campo(Of Control)(Mappa, "_pbp_T07"))
+        Assert.Equal({"T1 3"}, Sala.Righe("SELECT NUMEROTAVOLO, STATOPRENOTAZIONE FROM MAP_STATO_TAVOLI").Rows.Cast(Of DataRow).Select(Function(x) String.Join(" ", x.ItemArray)))
+        Assert.Equal({"Liberare il tavolo?"}, Banco.Messaggi)
+    End Sub
+
     ''' <summary>Three occupied tables joined at once (Unisci): the one table left holds the covers of all three.</summary>
     <Fact>
     Public Sub A180_UnisceTreTavoli_ICopertiDiTutti()
