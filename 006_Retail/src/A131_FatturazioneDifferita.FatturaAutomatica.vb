@@ -143,11 +143,9 @@ Partial Public Class A131_FatturazioneDifferita
                     dataInvioPdf = New Date(Now.Year, Now.Month, Now.Day, Now.Hour, Now.Minute, Now.Second)
 
                     'Insert in fatture_automatica_storico
+                    ' A failed history row is shown by the insert and does not undo the invoice:
+                    ' its PDF is written and may already be in the customer's mail.
                     fatturaAutomatica_InsertFatturaStorico(cliente, dayFatturazione, dataCrezionePdf, dataInvioPdf, _reportPathSave, mail, tipoFattura, cmd, trans, perrCode)
-                    If perrCode <> 0 Then
-                        trans.Rollback()
-                        Exit Sub
-                    End If
 
                     trans.Commit()
 

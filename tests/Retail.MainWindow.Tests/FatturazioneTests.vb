@@ -202,6 +202,36 @@ Public Class FatturazioneTests
     End Sub
 
     ''' <summary>
+    ''' The unattended invoicing with the history table out of reach as its row is written: the invoice
+    ''' already mailed to the customer is kept, with its DDTs.
+    ''' </summary>
+    <Fact>
+    Public Sub FatturazioneAutomatica_StoricoNonScritto_FatturaMandataResta()
+        Banco.Prepara()
+        Dim ddt() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Dim cartella As String = Path.Combine(Path.GetTempPath(), "fatt-auto-" & cliente) & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(cartella)
+        Libreria_Impostazioni._VG_MAIL_MITTENTE_FATTURAZIONE_AUTOMATICA = "negozio@example.test"
+        Libreria_Impostazioni._VG_SMTP_FATTURAZIONE_AUTOMATICA = "127.0.0.1"
+        Libreria_Impostazioni._VG_CRED_USER_FATTURAZIONE_AUTOMATICA = "negozio"
+        Libreria_Impostazioni._VG_CRED_PWD_FATTURAZIONE_AUTOMATICA = "segreta"
+        Banco.Sql("RENAME TABLE FATTURAZIONE_AUTOMATICA_STORICO TO FATTURAZIONE_AUTOMATICA_STORICO_FUORI")
+        Using smtp As New PeerSmtp()
+            Try
+                Call New A131_FatturazioneDifferita(Nothing).fatturaAutomatica(15, Today.AddDays(-30), Today, cliente, False, "albergo@example.test", cartella)
+            Finally
+                Banco.Sql("RENAME TABLE FATTURAZIONE_AUTOMATICA_STORICO_FUORI TO FATTURAZIONE_AUTOMATICA_STORICO")
+            End Try
+            Assert.Contains(smtp.Ricevuti, Function(m) m.Contains("RCPT TO:<albergo@example.test>"))
+            Dim fattura As String = Convert.ToString(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(1)))
+            Assert.False(String.IsNullOrEmpty(fattura), String.Join(" | ", Banco.Messaggi))
+            Assert.Equal(1L, CLng(DocumentiTests.Valore("SELECT COUNT(*) FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", fattura)))
+        End Using
+        Directory.Delete(cartella, True)
+    End Sub
+
+    ''' <summary>
     ''' A186 (H07): a customer's schedule is saved, and an invoice PDF of its history is mailed again
     ''' (double click on the history row), which adds a history row.
     ''' </summary>
