@@ -279,6 +279,7 @@ Implements IDisposable
         Catch ex As Exception
             'disattivo
             Dispose()
+            Throw
         End Try
     End Sub
     '
@@ -323,7 +324,7 @@ Implements IDisposable
         Try
             ' The timer is stopped first, so no later tick reaches the port once it is closed.
             DISATTIVA()
-            If Me.SCO.ISOPEN Then
+            If Me.SCO IsNot Nothing AndAlso Me.SCO.ISOPEN Then
                 Me.SCO.CLOSE()
             End If
 

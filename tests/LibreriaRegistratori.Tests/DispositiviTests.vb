@@ -45,6 +45,19 @@ Public Class DispositiviTests
     End Sub
 
     <Fact>
+    Public Sub LettoreGQ8_DisposeDueVolte_NessunErrore()
+        Dim lettore As New DISPOSITIVO_GQ8CardsReader(0, 100, False)
+        lettore.Dispose()
+        lettore.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LettoreGQ8_CaricaSenzaPorta_ErroreAlChiamante()
+        Dim lettore As New DISPOSITIVO_GQ8CardsReader(0, 100, False)
+        Assert.ThrowsAny(Of Exception)(Sub() lettore.CARICA_SCARICA(1000))
+    End Sub
+
+    <Fact>
     Public Sub LettoreHID_CartaAppoggiata_EventoConUID()
         Dim lettori As String = If(Environment.GetEnvironmentVariable("PCSC_READERS"), "/tmp/pcsc")
         Dim nome As String = "Lettore-" & Guid.NewGuid().ToString("N").Substring(0, 6)
