@@ -212,19 +212,21 @@ Public Class GestioneRidimensionamentoForm
                         .H = 0
                         .FNT = Nothing
                     End With
-                    ' Only the first table style is read, here and when rescaling, so a DataGrid
-                    ' must have at least one TableStyle.
-                    For Each Column As System.Windows.Forms.DataGridColumnStyle In (CType(CTRL, System.Windows.Forms.DataGrid).TableStyles(0).GridColumnStyles)
-                        aggiungiElementoMatriceProprieta(matriceProprieta)
-                        With matriceProprieta(UBound(matriceProprieta))
-                            .ID = String.Concat(strLIV, CTRL.Name, ".", Column.MappingName)
-                            .X = 0
-                            .Y = 0
-                            .W = Column.Width
-                            .H = 0
-                            .FNT = Nothing
-                        End With
-                    Next
+                    ' Only the first table style is read, here and when rescaling; a DataGrid
+                    ' without table styles keeps its own column widths.
+                    If CType(CTRL, System.Windows.Forms.DataGrid).TableStyles.Count > 0 Then
+                        For Each Column As System.Windows.Forms.DataGridColumnStyle In (CType(CTRL, System.Windows.Forms.DataGrid).TableStyles(0).GridColumnStyles)
+                            aggiungiElementoMatriceProprieta(matriceProprieta)
+                            With matriceProprieta(UBound(matriceProprieta))
+                                .ID = String.Concat(strLIV, CTRL.Name, ".", Column.MappingName)
+                                .X = 0
+                                .Y = 0
+                                .W = Column.Width
+                                .H = 0
+                                .FNT = Nothing
+                            End With
+                        Next
+                    End If
                 Case "DataGridView", "DataGridViewPlus"
                     For Each Column As System.Windows.Forms.DataGridViewColumn In (CType(CTRL, System.Windows.Forms.DataGridView).Columns)
                         aggiungiElementoMatriceProprieta(matriceProprieta)
@@ -431,10 +433,12 @@ Public Class GestioneRidimensionamentoForm
                                 CType(_CTRL, System.Windows.Forms.DataGrid).RowHeaderWidth = RTX * objRHW.W
                                 CType(_CTRL, System.Windows.Forms.DataGrid).DataSource = dsRCV
 
-                                For Each Column As System.Windows.Forms.DataGridColumnStyle In (CType(_CTRL, System.Windows.Forms.DataGrid).TableStyles(0).GridColumnStyles)
-                                    Dim objCol As _SG_bufferProprietaCTRL = ritornaElementoByNome(_matrixProperties, String.Concat(strLIV, _CTRL.Name, ".", Column.MappingName))
-                                    Column.Width = RTX * objCol.W
-                                Next
+                                If CType(_CTRL, System.Windows.Forms.DataGrid).TableStyles.Count > 0 Then
+                                    For Each Column As System.Windows.Forms.DataGridColumnStyle In (CType(_CTRL, System.Windows.Forms.DataGrid).TableStyles(0).GridColumnStyles)
+                                        Dim objCol As _SG_bufferProprietaCTRL = ritornaElementoByNome(_matrixProperties, String.Concat(strLIV, _CTRL.Name, ".", Column.MappingName))
+                                        Column.Width = RTX * objCol.W
+                                    Next
+                                End If
                             Case "DataGridView", "DataGridViewPlus"
                                 'GESTIONE COLONNE CON PARAMETRO NAME
                                 For Each Column As System.Windows.Forms.DataGridViewColumn In (CType(_CTRL, System.Windows.Forms.DataGridView).Columns)

@@ -287,6 +287,17 @@ Public Class PictureBoxPlusCheckedTextTimer
         End Try
     End Sub
     ''' <summary>
+    ''' A release off the control gives no click, so the timer stops on the release too.
+    ''' </summary>
+    Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
+        Try
+            _temporizzatore.Enabled = False
+            MyBase.OnMouseUp(e)
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
+    ''' <summary>
     ''' Disabling the control mid-press stops the timer, so no long click fires afterwards.
     ''' </summary>
     Protected Overrides Sub OnEnabledChanged(ByVal e As System.EventArgs)

@@ -36,6 +36,15 @@ Public Class PictureBoxPlusTimer
             Throw ex
         End Try
     End Sub
+    ' a release off the control gives no click, so the timer stops on the release too
+    Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
+        Try
+            _temporizzatore.Enabled = False
+            MyBase.OnMouseUp(e)
+        Catch ex As Exception
+            Throw ex
+        End Try
+    End Sub
     Protected Overrides Sub OnEnabledChanged(ByVal e As System.EventArgs)
         Try
             MyBase.OnEnabledChanged(e)

@@ -248,4 +248,30 @@ Public Class ElriTorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ResizerTakesAFormWithAPlainDataGrid()
+        Using f As New Form With {.Size = New Drawing.Size(400, 300)}
+            f.Controls.Add(New DataGrid With {.Name = "griglia"})
+            Dim r As New GestioneRidimensionamentoForm(f, 1024, 768, 0, 0, 0, 0, False, 400, 300)
+            Assert.Equal(CInt(Screen.PrimaryScreen.Bounds.Width * 400 / 1024), f.Width)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckedTextButtonReleasedOffItGivesNoLongClick()
+        Using b As New PictureBoxPlusCheckedTextTimer With {.LONGCLICK = 20}
+            Dim clic As Boolean = False
+            AddHandler b.ClickPlus, Sub(s, e, lungo) clic = True
+            ' pressed, then released off the control: no Click follows
+            Dim fuori As New MouseEventArgs(MouseButtons.Left, 1, 200, 5, 0)
+            GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(b, {fuori})
+            GetType(Control).GetMethod("OnMouseUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(b, {fuori})
+            Dim fine = Now.AddMilliseconds(300)
+            Do While Now < fine
+                Application.DoEvents()
+            Loop
+            Assert.False(clic)
+        End Using
+    End Sub
+
 End Class
