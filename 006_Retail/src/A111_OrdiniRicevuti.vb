@@ -573,7 +573,8 @@ Public Class A111_OrdiniRicevuti
                 CType(ctrl, System.Windows.Forms.CheckBox).Checked = False
             End If
         Next
-        ' Afterwards the grid holds just the blank placeholder row; _codOrdine is left as it was.
+        ' Afterwards the grid holds just the blank placeholder row and no order is loaded.
+        _codOrdine = ""
         ClearTables()
         ResetOrder()
         MakeRecordDefaultOnTableOrder()
@@ -967,7 +968,6 @@ Public Class A111_OrdiniRicevuti
                         Case 0 'Tutto ok
                         Case Else
                             MSG_ERR(ERROR_ON_INSERT_ORDINIRICEVUTI, True)
-                            trans.Rollback()
                             Exit Sub
                     End Select
                 ElseIf rowsAffected = 0 Then
@@ -988,7 +988,6 @@ Public Class A111_OrdiniRicevuti
                     Case 0 'Tutto ok
                     Case Else
                         MSG_ERR(ERROR_ON_INSERT_ORDINIRICEVUTI, True)
-                        trans.Rollback()
                         Exit Sub
                 End Select
             End If
@@ -1264,6 +1263,10 @@ Public Class A111_OrdiniRicevuti
             End If
         Catch ex As Exception
             MSG_ERR(TraceErr(ex, _VG_errRoot, "", "", _VG_errMode), True)
+        Finally
+            ' A document not written leaves the connection open; closing it rolls back and frees it
+            ' for the next open.
+            If _conn IsNot Nothing Then _conn.Close()
         End Try
     End Sub
 

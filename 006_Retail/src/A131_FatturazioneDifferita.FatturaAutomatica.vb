@@ -59,7 +59,7 @@ Partial Public Class A131_FatturazioneDifferita
 
             If Iva2122 = 3 Then
                 trans.Rollback()
-                ' This exception is handled by the Catch of this method, which returns.
+                ' This exception is handled by the Catch of this method, which shows it and returns.
                 Throw New Exception("Sono presenti sia documenti con iva 21% che con iva 22%. Chiudere separatamente.")
             End If
 
@@ -152,8 +152,8 @@ Partial Public Class A131_FatturazioneDifferita
             End Select
 
         Catch ex As Exception
-            ' Every exception ends the run here without a Commit. The mixed VAT rate message is
-            ' not shown.
+            ' Every exception ends the run here without a Commit, and its message is shown.
+            VisualizzazioneMessaggi.MSG_ERR(GestioneErrori.TraceErr(ex, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
             Return
 
         Finally
@@ -511,7 +511,7 @@ Partial Public Class A131_FatturazioneDifferita
                 mail.IsBodyHtml = True
                 mail.Priority = MailPriority.High
 
-                Dim file As New System.Net.Mime.ContentType(System.Net.Mime.MediaTypeNames.Text.Plain)
+                Dim file As New System.Net.Mime.ContentType(System.Net.Mime.MediaTypeNames.Application.Pdf)
 
                 mail.Attachments.Add(New System.Net.Mail.Attachment(nomeFiledati, file))
 

@@ -231,6 +231,32 @@ Public Class FatturazioneTests
         Directory.Delete(cartella, True)
     End Sub
 
+    ''' <summary>The unattended invoicing of DDTs at both 21% and 22% VAT: nothing is invoiced and the reason is shown.</summary>
+    <Fact>
+    Public Sub FatturazioneAutomatica_Iva21E22_MostraIlMotivo()
+        Banco.Prepara()
+        Dim ddt() As String = Nothing
+        Dim cliente As String = ClienteConDueDdt(ddt)
+        Banco.Sql("UPDATE RIGHESCONTRINI SET ALIQUOTAIVA = 21 WHERE CODSCONTRINO = @p0", "0S" & ddt(0))
+        Call New A131_FatturazioneDifferita(Nothing).fatturaAutomatica(15, Today.AddDays(-30), Today, cliente, False, "", Path.GetTempPath())
+        Assert.Equal({"Sono presenti sia documenti con iva 21% che con iva 22%. Chiudere separatamente."}, Banco.Messaggi)
+        Assert.Equal("", Convert.ToString(DocumentiTests.Valore("SELECT CODFATTURA FROM DOCUMENTI_EMESSI WHERE CODICE = @p0", ddt(0))))
+    End Sub
+
+    ''' <summary>The invoice PDF mailed by A131 (also A186's resend) goes as a PDF attachment.</summary>
+    <Fact>
+    Public Sub SpedisciEmail_AllegatoPdf()
+        Banco.Prepara()
+        Dim pdf As String = Path.Combine(Path.GetTempPath(), "fattura-" & Now.Ticks & ".pdf")
+        File.WriteAllText(pdf, "%PDF-1.4")
+        Using smtp As New PeerSmtp()
+            Assert.True(New A131_FatturazioneDifferita(Nothing).SpedisciEmail("negozio@example.test", "albergo@example.test", pdf, "127.0.0.1", "negozio", "segreta", 1))
+            Sala.Attendi(Function() smtp.Ricevuti.Count > 0)
+            Assert.Contains(smtp.Ricevuti, Function(m) m.IndexOf("Content-Type: application/pdf", StringComparison.OrdinalIgnoreCase) >= 0)
+        End Using
+        File.Delete(pdf)
+    End Sub
+
     ''' <summary>
     ''' A186 (H07): a customer's schedule is saved, and an invoice PDF of its history is mailed again
     ''' (double click on the history row), which adds a history row.

@@ -147,4 +147,89 @@ Public Class OrdiniRicevutiTests
         End Using
         IO.File.Delete(file)
     End Sub
+
+    ''' <summary>A file's detail line the database does not store: the registration is undone and only its error is shown.</summary>
+    <Fact>
+    Public Sub FileOrdine_DettaglioNonScritto_SoloIlSuoErrore()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 100000000000L
+        Dim cliente = Anagrafiche(n)
+        Dim file = Cartella() & "ORDINI INTERNI RICEVUTI\" & n & ".ord"
+        IO.File.WriteAllLines(file, {Riga(47, "1AA" & n, 3)})
+        Dim sp = CStr(Banco.Tabella("SHOW CREATE PROCEDURE SP_INSERT_DETTAGLIO_ORDINI_RICEVUTI").Rows(0)(2))
+        Banco.Sql("CREATE OR REPLACE PROCEDURE SP_INSERT_DETTAGLIO_ORDINI_RICEVUTI(IN p_codordine VARCHAR(16), IN p_codarticolo VARCHAR(16), IN p_qta DOUBLE, IN p_evaso BOOL, IN p_dataultimoaggiornamento DATETIME(3)) UPDATE DETTAGLIO_ORDINIRICEVUTI SET QTA = QTA WHERE 1 = 0")
+        Try
+            Using f As New A111_OrdiniRicevuti(Nothing, Nothing, 0, 0)
+                f.Show()
+                Campo(Of TextBox)(f, "_txtPathFile").Text = file
+                Banco.Dialoghi.Enqueue(Sub(d)
+                                           Dim clienti = Campo(Of ComboBox)(d, "_cmbCliente")
+                                           Banco.Esegui(d, "_cmbCliente_DropDown", clienti, EventArgs.Empty)
+                                           clienti.Text = cliente
+                                           Campo(Of Button)(d, "_bnConferma").PerformClick()
+                                       End Sub)
+                Banco.Clic(f, "_bnRegistra")
+            End Using
+        Finally
+            Banco.Sql("DROP PROCEDURE SP_INSERT_DETTAGLIO_ORDINI_RICEVUTI")
+            Banco.Sql(sp)
+            IO.File.Delete(file)
+        End Try
+        Assert.NotEmpty(Banco.Messaggi)
+        Assert.All(Banco.Messaggi, Sub(m) Assert.Equal(ERROR_ON_INSERT_ORDINIRICEVUTI, m))
+        Assert.Equal(0, Banco.Tabella("SELECT CODICE FROM ORDINIRICEVUTI WHERE CODCLIENTE = @p0", "CI" & n).Rows.Count)
+    End Sub
+
+    ''' <summary>A fulfilled order's DDT (Emetti DDT) the database fails to write: pressed again, the DDT is issued.</summary>
+    <Fact>
+    Public Sub DDTNonScritto_RiprovatoVieneEmesso()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 100000000000L
+        Anagrafiche(n)
+        Banco.Sql("INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, DATAORDINE, CODAZIENDA, CODCLIENTE) VALUES (@p0, '001', 0, 45, @p1, 'Z11', @p2)", "R" & n, Now, "CI" & n)
+        Banco.Sql("INSERT INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA) VALUES (@p0, @p1, 5)", "R" & n, "1AA" & n)
+        Using f As New A111_OrdiniRicevuti(Nothing, Nothing, 0, 0)
+            f.Show()
+            f.Ordine = "R" & n
+            Banco.Clic(f, "_bnEvadiOrdine")
+            Banco.Sql("RENAME TABLE DDT_ORDINI_INTERNI TO DDT_ORDINI_INTERNI_FUORI")
+            Try
+                Banco.Clic(f, "_bnAnnulla")
+            Finally
+                Banco.Sql("RENAME TABLE DDT_ORDINI_INTERNI_FUORI TO DDT_ORDINI_INTERNI")
+            End Try
+            Banco.Messaggi.Clear()
+            Banco.Dialoghi.Enqueue(Sub(d) d.DialogResult = DialogResult.Cancel)
+            Banco.Clic(f, "_bnAnnulla")
+            Assert.Empty(Banco.Messaggi)
+        End Using
+        Assert.Equal(1, Banco.Tabella("SELECT CODICE FROM DDT_ORDINI_INTERNI WHERE CODORDINE = @p0", "R" & n).Rows.Count)
+    End Sub
+
+    ''' <summary>An order loaded and cleared (Annulla), then a file opened: a click on the file's line opens no fulfilment (A113) of the cleared order.</summary>
+    <Fact>
+    Public Sub OrdineAnnullato_RigaDelFileNonApreEvasione()
+        Banco.Prepara()
+        Dim n As Long = Now.Ticks Mod 100000000000L
+        Anagrafiche(n)
+        Banco.Sql("INSERT INTO ORDINIRICEVUTI (CODICE, KEYAZ, PROGID, NUMORDINE, DATAORDINE, CODAZIENDA, CODCLIENTE) VALUES (@p0, '001', 0, 46, @p1, 'Z11', @p2)", "R" & n, Now, "CI" & n)
+        Banco.Sql("INSERT INTO DETTAGLIO_ORDINIRICEVUTI (CODORDINE, CODARTICOLO, QTA) VALUES (@p0, @p1, 5)", "R" & n, "1AA" & n)
+        Dim file = Cartella() & "ORDINI INTERNI RICEVUTI\" & n & ".ord"
+        IO.File.WriteAllLines(file, {Riga(46, "1AA" & n, 3)})
+        Dim evasione As String = Nothing
+        Using f As New A111_OrdiniRicevuti(Nothing, Nothing, 0, 0)
+            f.Show()
+            f.Ordine = "R" & n
+            Banco.Clic(f, "_bnAnnulla")
+            Campo(Of TextBox)(f, "_txtPathFile").Text = file
+            Banco.Dialoghi.Enqueue(Sub(d)
+                                       evasione = d.GetType().Name
+                                       d.Close()
+                                   End Sub)
+            Dim g = Campo(Of DataGrid)(f, "_gridData"), cella = g.GetCellBounds(0, 0)
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(g, {New MouseEventArgs(MouseButtons.Left, 1, cella.X + 2, cella.Y + 2, 0)})
+        End Using
+        IO.File.Delete(file)
+        Assert.Null(evasione)
+    End Sub
 End Class
