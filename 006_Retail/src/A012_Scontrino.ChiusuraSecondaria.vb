@@ -205,7 +205,7 @@ Partial Public Class A012_Scontrino
 
                 _txtArticoliNumber.Text = Me.CaricaUltimaVendita
 
-                ' Guards against the empty number returned when numbering fails.
+                ' Guards against an empty receipt number.
                 If VG_nuovoCodiceScontrino <> "" Then
 
                     Call Me.NuovaInviaInfoSecondarie(_idCA, Libreria_Impostazioni._VG_UTENTE_codice, AppParameters.Postazione, False, 0, "", resto, _txtPiva.Text, _txtCodFisc.Text, _nonFiscaleOnDemand, _duplicazioneScontrino)
@@ -278,8 +278,8 @@ Partial Public Class A012_Scontrino
     End Sub
 
     ''' <summary>
-    ''' Gets the next receipt code from the database for the current root and company keys. Returns
-    ''' "" if the call fails; the error is shown, not thrown.
+    ''' Gets the next receipt code from the database for the current root and company keys. A failed
+    ''' call is thrown to the caller, whose close then stops before any receipt is written.
     ''' </summary>
     Public Function AUTOINCID_Scontrini() As String
 
@@ -311,7 +311,8 @@ Partial Public Class A012_Scontrino
             If Not IsNothing(lx) Then AutoNum = lx.Value
 
         Catch exSQL As Exception
-            VisualizzazioneMessaggi.MSG_ERR(ElriTor.GestioneErrori.TraceErr(exSQL, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode), True)
+            ' The closes that call this function report the error and keep the bill.
+            Throw
         Finally
             GestioneDB.DestroyConnection(cx)
         End Try

@@ -692,14 +692,15 @@ Public Class A020_SituazioneArticoli
                 ' its zero width. The DataGrid indexer counts columns in the table style's order,
                 ' so these positions break if the styles are reordered.
                 If Me._gridSituazioneArticoli(i, 9).ToString = codiceArticolo Then
-                    ' Only the first matching row is taken. If no row matches, _currentRow keeps
-                    ' the value from the previous lookup and errCode is left unchanged.
+                    ' Only the first matching row is taken. If no row matches, errCode is set
+                    ' below, so no detail opens on the row of the previous lookup.
                     Me._currentRow = i
                     Exit For
 
                 End If
 
             Next
+            If i = numRighe Then errCode = -1
 
         Catch err As Exception
             GestioneErrori.TraceErr(err, Libreria_Impostazioni._VG_errRoot, "", "", Libreria_Impostazioni._VG_errMode)

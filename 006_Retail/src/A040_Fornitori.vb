@@ -594,10 +594,9 @@ Public Class A040_Fornitori
                     .CommandText = "SP_DELETE_FORNITORI"
                     .CommandType = CommandType.StoredProcedure
 
-                    ' The code to delete comes from the record last passed to the Fornitore
-                    ' property, not from the code text box. The form has to be filled by that
-                    ' property before a delete means anything.
-                    AddParameter(cmd, "@code", ParameterDirection.Input, _artFornitore.Codice, SqlDbType.NChar, 0)
+                    ' The code to delete is the one on screen, as for the update. A cleared form
+                    ' holds no code, so no earlier supplier is deleted.
+                    AddParameter(cmd, "@code", ParameterDirection.Input, _txtCodFornitore.Text, SqlDbType.NChar, 0)
                     param = AddParameter(cmd, "@esito", ParameterDirection.Output, 0, SqlDbType.Int, 0)
 
                     .ExecuteNonQuery()
@@ -736,7 +735,6 @@ Public Class A040_Fornitori
     Public WriteOnly Property Fornitore() As Values.Fornitore
         Set(ByVal Value As Values.Fornitore)
             Try
-                ' This record is what the delete later uses for its code.
                 _artFornitore = Value
 
                 ' ****** GRUPPO 1

@@ -635,7 +635,8 @@ Public Class A062_Valute
             pCommand.ExecuteNonQuery()
 
         Catch ex As Exception
-            MSG_ERR(TraceErr(ex, _VG_errRoot, , , _VG_errMode))
+            ' The insert handler that calls this function reports the error and stops the insert.
+            Throw
         End Try
 
         ' These lines run outside the Try. An error while reading the output value reaches the

@@ -150,4 +150,23 @@ Public Class AnagraficheTests
         Assert.Empty(_messaggi)
     End Sub
 
+    ''' <summary>
+    ''' Currencies (D03): a currency saved while another connection holds the currencies' counter
+    ''' locked: its progressive number can't be read, so the save stops with the error and stores
+    ''' no currency.
+    ''' </summary>
+    <Fact>
+    Public Sub Valute_ProgressivoNonLetto_NessunaValuta()
+        Dim nome = Unico("VALUTA")
+        Valore("DELETE FROM DIVISE WHERE PROGID = 0")
+        RegistriTests.DallaPiastrella(Of A062_Valute)("_pbp_X01 _pbp_S10 _pbp_S03", Sub(f)
+            Scrivi(f, "_txtDivisa", nome) : Scrivi(f, "_txtCambio", "2") : Scrivi(f, "_txtDivDiRiferimento", "EURO")
+            Using New RegistriTests.TabellaBloccata("CONTATOREDIVISE")
+                Clic(f, "_bnInserisce")
+            End Using
+        End Sub)
+        Assert.Single(_messaggi)
+        Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM DIVISE WHERE DENOMINAZIONE = @p0", nome)))
+    End Sub
+
 End Class

@@ -482,4 +482,29 @@ Partial Public Class AnagraficheDiBaseTests
         Assert.Empty(_messaggi)
     End Sub
 
+    ''' <summary>
+    ''' Stock status (A020) with a category chosen: the barcode of an article of no category finds
+    ''' no row of the grid, so the error is shown and no stock A037 opens on the row shown.
+    ''' </summary>
+    <Fact>
+    Public Sub SituazioneArticoli_BarcodeFuoriDallaCategoria_Errore()
+        Dim categoria = Unico("CAT"), articolo = "1A" & Unico("A"), altro = "1A" & Unico("A"), barcode = "83" & CStr(DateTime.Now.Ticks Mod 10000000000L).PadLeft(10, "0"c)
+        Valore("INSERT INTO CATEGORIE (CODICE, DENOMINAZIONE) VALUES (@p0, @p0)", categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODCATEGORIA, GIACENZA) VALUES (@p0, @p0, @p1, 5)", articolo, categoria)
+        Valore("INSERT INTO ARTICOLI (CODICE, DENOMINAZIONE, CODEBARCODE) VALUES (@p0, @p0, @p1)", altro, barcode)
+        Dim aperti As New List(Of String)
+        Using scade = Scadenza(60), giacenze = EdicolaTests.AllaFinestra(Of A037_GiacenzeProdotto)(Sub(g)
+                                                                                                    aperti.Add(g.CodiceProdotto.Trim())
+                                                                                                    g.Close()
+                                                                                                End Sub)
+            RegistriTests.DallaPiastrella(Of A020_SituazioneArticoli)("_pbp_X01 _pbp_S01", Sub(f)
+                RegistriTests.Scegli(f, "_cmbCategorie", categoria)
+                Scrivi(f, "_txtCodiceABarre", barcode)
+                GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Campo(f, "_txtCodiceABarre"), {New KeyEventArgs(Keys.Enter)})
+            End Sub)
+        End Using
+        Assert.Empty(aperti)
+        Assert.Equal({Libreria_Impostazioni.ERROR_GENERAL}, _messaggi)
+    End Sub
+
 End Class

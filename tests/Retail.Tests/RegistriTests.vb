@@ -440,6 +440,24 @@ Public Class RegistriTests
         Assert.Equal(0, CInt(Valore("SELECT COUNT(*) FROM FORNITORI WHERE DENOMINAZIONE = @p0", nome)))
     End Sub
 
+    ''' <summary>Suppliers (C01): a supplier loaded and saved (the form is cleared), then a tax code typed for another entry and delete pressed: the saved supplier is not deleted.</summary>
+    <Fact>
+    Public Sub Fornitori_EliminaDopoIlSalvataggio_IlSalvatoResta()
+        Dim comune = NuovoComune(), nome = Unico("FORNITORE")
+        DallaPiastrella(Of A040_Fornitori)("_pbp_X01 _pbp_S03 _pbp_S01", Sub(f)
+            Scrivi(f, "_txtDenominazione", nome, "_txtVia", "VIA PO 1", "_cmbComune", comune, "_txtIva", "01234567890", "_txtCodFiscale", "01234567890")
+            Clic(f, "_bnInserisce")
+            f.Fornitore = Record(Of Values.Fornitore)("SELECT f.CODICE, f.DENOMINAZIONE, f.VIA, f.COMUNE, f.PIVA, f.CFISC AS CODICEFISCALE, p.DENOMINAZIONE AS TIPOLOGIAPAGAMENTO, " &
+                                                      "'BANCA GENERICA' AS BANCA, g.DENOMINAZIONE AS AGENZIA FROM FORNITORI f JOIN TIPOLOGIEPAGAMENTI p ON p.CODICE = f.CODPAGAMENTO " &
+                                                      "JOIN AGENZIEBANCARIE g ON g.CODICE = f.CODAGENZIA WHERE f.DENOMINAZIONE = @p0", nome)
+            Clic(f, "_bnInserisce")
+            Scrivi(f, "_txtCodFiscale", "09876543210")
+            Clic(f, "_bnElimina")
+        End Sub)
+        Assert.Equal({CANCEL_CONFIRM_REQUEST}, _messaggi)
+        Assert.False(CBool(Valore("SELECT ELIMINATO FROM FORNITORI WHERE DENOMINAZIONE = @p0", nome)))
+    End Sub
+
     ''' <summary>Suppliers (C01): a 27-character IBAN typed key by key into the box under the label IBAN is saved whole (the supplier reopened shows it).</summary>
     <Fact>
     Public Sub Fornitori_IbanDigitatoSottoLEtichettaIban_SalvatoIntero()

@@ -23,6 +23,26 @@ Public Class ChiusureTests
         Assert.False(GestioneDBSecondario.getAttachState(AppParameters.Postazione))
     End Sub
 
+    ''' <summary>A bill closed in the secondary store while the receipts' counter can't be read: the close
+    ''' stops with the error, no receipt without a number is written and the bill keeps its line.</summary>
+    <Fact>
+    Public Sub Secondaria_NumeroNonLetto_NessunoScontrinoEContoTenuto()
+        Esegui("DELETE FROM INFOSEC_STATO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)
+        Esegui("DELETE FROM SCONTRINI WHERE CODICE = ''")
+        Chiama(Campo(Of Control)(Cassa, "_txtTotale"), "OnClick", EventArgs.Empty)
+        Digita(" TILLT01")
+        Esegui("RENAME TABLE CONTATORESCONTRINI TO CONTATORESCONTRINI_FUORI")
+        Try
+            Tocca("_btnChiudiConto")
+        Finally
+            Esegui("RENAME TABLE CONTATORESCONTRINI_FUORI TO CONTATORESCONTRINI")
+            Esegui("DELETE FROM INFOSEC_STATO WHERE CODPOSTAZIONE = @p", "@p", AppParameters.Postazione)
+        End Try
+        Assert.Single(Messaggi)
+        Assert.Equal(0, CInt(Esegui("SELECT COUNT(*) FROM SCONTRINI WHERE CODICE = ''")))
+        Assert.Equal(1, Righe.Rows.Count)
+    End Sub
+
     ''' <summary>A customer's bill closed as an invoice (A130) with receipts on the TM86 printer: the till
     ''' prints it under the uncollected takings' number and their counter advances; the invoice's rows print the articles' text.</summary>
     <Fact>
